@@ -1,0 +1,3654 @@
+using System.ComponentModel;
+using System.Diagnostics;
+using System.Runtime.CompilerServices;
+using System.Windows.Forms;
+using DevComponents.DotNetBar;
+using DevComponents.DotNetBar.Controls;
+using DevComponents.DotNetBar.SuperGrid;
+using DevComponents.DotNetBar.SuperGrid.Style;
+using DevComponents.DotNetBar.Validator;
+using DevComponents.Editors;
+using Microsoft.VisualBasic;
+using Microsoft.VisualBasic.CompilerServices;
+
+namespace Contabilidad
+{
+	[DesignerGenerated()]
+	public partial class FrmParametros : Office2007RibbonForm
+	{
+
+		//Form reemplaza a Dispose para limpiar la lista de componentes.
+		[DebuggerNonUserCode()]
+		protected override void Dispose(bool disposing)
+		{
+			try
+			{
+				if ((disposing && components != null))
+				{
+					components.Dispose();
+				}
+			}
+			finally
+			{
+				base.Dispose(disposing);
+			}
+		}
+
+		//Requerido por el Diseñador de Windows Forms
+		private System.ComponentModel.IContainer components;
+
+		internal virtual System.Windows.Forms.CheckBox ChkModfecha
+		{
+			get
+			{
+				return _ChkModfecha;
+			}
+
+			set
+			{
+				_ChkModfecha = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _ChkModfecha;
+
+		internal virtual System.Windows.Forms.CheckBox ChkCenxdetalle
+		{
+			get
+			{
+				return _ChkCenxdetalle;
+			}
+
+			set
+			{
+				_ChkCenxdetalle = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _ChkCenxdetalle;
+
+		internal virtual System.Windows.Forms.DateTimePicker DTPFecha
+		{
+			get
+			{
+				return _DTPFecha;
+			}
+
+			set
+			{
+				_DTPFecha = value;
+			}
+		}
+		private System.Windows.Forms.DateTimePicker _DTPFecha;
+
+		internal virtual System.Windows.Forms.Label Label5
+		{
+			get
+			{
+				return _Label5;
+			}
+
+			set
+			{
+				_Label5 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label5;
+
+		internal virtual System.Windows.Forms.Label Label4
+		{
+			get
+			{
+				return _Label4;
+			}
+
+			set
+			{
+				_Label4 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label4;
+
+		internal virtual System.Windows.Forms.Label Label6
+		{
+			get
+			{
+				return _Label6;
+			}
+
+			set
+			{
+				_Label6 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label6;
+
+		internal virtual RibbonControl RibbonControl1
+		{
+			get
+			{
+				return _RibbonControl1;
+			}
+			set
+			{
+				_RibbonControl1 = value;
+			}
+		}
+		private RibbonControl _RibbonControl1;
+
+		internal virtual Office2007StartButton Office2007StartButton1
+		{
+			get
+			{
+				return _Office2007StartButton1;
+			}
+
+			set
+			{
+				_Office2007StartButton1 = value;
+			}
+		}
+		private Office2007StartButton _Office2007StartButton1;
+
+		internal virtual System.Windows.Forms.Label Label12
+		{
+			get
+			{
+				return _Label12;
+			}
+
+			set
+			{
+				_Label12 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label12;
+
+		internal virtual System.Windows.Forms.Label Label11
+		{
+			get
+			{
+				return _Label11;
+			}
+
+			set
+			{
+				_Label11 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label11;
+
+		internal virtual DevComponents.Editors.IntegerInput TxtCtaiva
+		{
+			get
+			{
+				return _TxtCtaiva;
+			}
+
+			set
+			{
+				_TxtCtaiva = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _TxtCtaiva;
+
+		internal virtual DevComponents.Editors.IntegerInput TxtCtaclientes
+		{
+			get
+			{
+				return _TxtCtaclientes;
+			}
+
+			set
+			{
+				_TxtCtaclientes = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _TxtCtaclientes;
+
+		internal virtual DevComponents.Editors.IntegerInput TxtAño
+		{
+			get
+			{
+				return _TxtAño;
+			}
+
+			set
+			{
+				_TxtAño = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _TxtAño;
+
+		internal virtual DevComponents.Editors.IntegerInput TxtCtaDescuentos
+		{
+			get
+			{
+				return _TxtCtaDescuentos;
+			}
+
+			set
+			{
+				_TxtCtaDescuentos = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _TxtCtaDescuentos;
+
+		internal virtual System.Windows.Forms.Label Label13
+		{
+			get
+			{
+				return _Label13;
+			}
+
+			set
+			{
+				_Label13 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label13;
+
+		internal virtual System.Windows.Forms.ComboBox CmbDoctoElec
+		{
+			get
+			{
+				return _CmbDoctoElec;
+			}
+
+			set
+			{
+				_CmbDoctoElec = value;
+			}
+		}
+		private System.Windows.Forms.ComboBox _CmbDoctoElec;
+
+		internal virtual System.Windows.Forms.Label Label10
+		{
+			get
+			{
+				return _Label10;
+			}
+
+			set
+			{
+				_Label10 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label10;
+
+		internal virtual System.Windows.Forms.Label Label7
+		{
+			get
+			{
+				return _Label7;
+			}
+
+			set
+			{
+				_Label7 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label7;
+
+		internal virtual System.Windows.Forms.Label Label9
+		{
+			get
+			{
+				return _Label9;
+			}
+
+			set
+			{
+				_Label9 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label9;
+
+		internal virtual System.Windows.Forms.Label Label8
+		{
+			get
+			{
+				return _Label8;
+			}
+
+			set
+			{
+				_Label8 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label8;
+
+		internal virtual System.Windows.Forms.ComboBox CmbDocumento
+		{
+			get
+			{
+				return _CmbDocumento;
+			}
+
+			set
+			{
+				_CmbDocumento = value;
+			}
+		}
+		private System.Windows.Forms.ComboBox _CmbDocumento;
+
+		internal virtual System.Windows.Forms.Label Label14
+		{
+			get
+			{
+				return _Label14;
+			}
+
+			set
+			{
+				_Label14 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label14;
+
+		internal virtual System.Windows.Forms.TextBox TxtComent
+		{
+			get
+			{
+				return _TxtComent;
+			}
+
+			set
+			{
+				_TxtComent = value;
+			}
+		}
+		private System.Windows.Forms.TextBox _TxtComent;
+
+		internal virtual System.Windows.Forms.ComboBox CmbMes
+		{
+			get
+			{
+				return _CmbMes;
+			}
+
+			set
+			{
+				_CmbMes = value;
+			}
+		}
+		private System.Windows.Forms.ComboBox _CmbMes;
+
+		internal virtual System.Windows.Forms.Label Label15
+		{
+			get
+			{
+				return _Label15;
+			}
+
+			set
+			{
+				_Label15 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label15;
+
+		internal virtual Highlighter Highlighter1
+		{
+			get
+			{
+				return _Highlighter1;
+			}
+			set
+			{
+				_Highlighter1 = value;
+			}
+		}
+		private Highlighter _Highlighter1;
+
+		internal virtual System.Windows.Forms.Label Label20
+		{
+			get
+			{
+				return _Label20;
+			}
+
+			set
+			{
+				_Label20 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label20;
+
+		internal virtual System.Windows.Forms.Label Label19
+		{
+			get
+			{
+				return _Label19;
+			}
+
+			set
+			{
+				_Label19 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label19;
+
+		internal virtual System.Windows.Forms.ComboBox cmbReferencia3
+		{
+			get
+			{
+				return _cmbReferencia3;
+			}
+
+			set
+			{
+				_cmbReferencia3 = value;
+			}
+		}
+		private System.Windows.Forms.ComboBox _cmbReferencia3;
+
+		internal virtual System.Windows.Forms.TextBox txtetiq_ref3
+		{
+			get
+			{
+				return _txtetiq_ref3;
+			}
+
+			set
+			{
+				_txtetiq_ref3 = value;
+			}
+		}
+		private System.Windows.Forms.TextBox _txtetiq_ref3;
+
+		internal virtual System.Windows.Forms.Label Label18
+		{
+			get
+			{
+				return _Label18;
+			}
+
+			set
+			{
+				_Label18 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label18;
+
+		internal virtual System.Windows.Forms.ComboBox cmbReferencia2
+		{
+			get
+			{
+				return _cmbReferencia2;
+			}
+
+			set
+			{
+				_cmbReferencia2 = value;
+			}
+		}
+		private System.Windows.Forms.ComboBox _cmbReferencia2;
+
+		internal virtual System.Windows.Forms.TextBox txtetiq_ref2
+		{
+			get
+			{
+				return _txtetiq_ref2;
+			}
+
+			set
+			{
+				_txtetiq_ref2 = value;
+			}
+		}
+		private System.Windows.Forms.TextBox _txtetiq_ref2;
+
+		internal virtual System.Windows.Forms.Label Label17
+		{
+			get
+			{
+				return _Label17;
+			}
+
+			set
+			{
+				_Label17 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label17;
+
+		internal virtual System.Windows.Forms.ComboBox cmbReferencia1
+		{
+			get
+			{
+				return _cmbReferencia1;
+			}
+
+			set
+			{
+				_cmbReferencia1 = value;
+			}
+		}
+		private System.Windows.Forms.ComboBox _cmbReferencia1;
+
+		internal virtual System.Windows.Forms.TextBox txtetiq_ref1
+		{
+			get
+			{
+				return _txtetiq_ref1;
+			}
+
+			set
+			{
+				_txtetiq_ref1 = value;
+			}
+		}
+		private System.Windows.Forms.TextBox _txtetiq_ref1;
+
+		internal virtual System.Windows.Forms.Label Label16
+		{
+			get
+			{
+				return _Label16;
+			}
+
+			set
+			{
+				_Label16 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label16;
+
+		internal virtual System.Windows.Forms.ComboBox CmbCodloc
+		{
+			get
+			{
+				return _CmbCodloc;
+			}
+
+			set
+			{
+				_CmbCodloc = value;
+			}
+		}
+		private System.Windows.Forms.ComboBox _CmbCodloc;
+
+		internal virtual System.Windows.Forms.Label Lb_Local
+		{
+			get
+			{
+				return _Lb_Local;
+			}
+
+			set
+			{
+				_Lb_Local = value;
+			}
+		}
+		private System.Windows.Forms.Label _Lb_Local;
+
+		internal virtual System.Windows.Forms.Label Label21
+		{
+			get
+			{
+				return _Label21;
+			}
+
+			set
+			{
+				_Label21 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label21;
+
+		internal virtual System.Windows.Forms.ComboBox Cmb_Imp_Def
+		{
+			get
+			{
+				return _Cmb_Imp_Def;
+			}
+
+			set
+			{
+				_Cmb_Imp_Def = value;
+			}
+		}
+		private System.Windows.Forms.ComboBox _Cmb_Imp_Def;
+
+		internal virtual SuperTabControl SuperTabControl1
+		{
+			get
+			{
+				return _SuperTabControl1;
+			}
+
+			set
+			{
+				_SuperTabControl1 = value;
+			}
+		}
+		private SuperTabControl _SuperTabControl1;
+
+		internal virtual SuperTabControlPanel SuperTabControlPanel2
+		{
+			get
+			{
+				return _SuperTabControlPanel2;
+			}
+
+			set
+			{
+				_SuperTabControlPanel2 = value;
+			}
+		}
+		private SuperTabControlPanel _SuperTabControlPanel2;
+
+		internal virtual SuperTabItem SuperTabItem2
+		{
+			get
+			{
+				return _SuperTabItem2;
+			}
+
+			set
+			{
+				_SuperTabItem2 = value;
+			}
+		}
+		private SuperTabItem _SuperTabItem2;
+
+		internal virtual SuperTabControlPanel SuperTabControlPanel1
+		{
+			get
+			{
+				return _SuperTabControlPanel1;
+			}
+
+			set
+			{
+				_SuperTabControlPanel1 = value;
+			}
+		}
+		private SuperTabControlPanel _SuperTabControlPanel1;
+
+		internal virtual SuperTabItem SuperTabItem1
+		{
+			get
+			{
+				return _SuperTabItem1;
+			}
+
+			set
+			{
+				_SuperTabItem1 = value;
+			}
+		}
+		private SuperTabItem _SuperTabItem1;
+
+		internal virtual SuperTabControlPanel SuperTabControlPanel3
+		{
+			get
+			{
+				return _SuperTabControlPanel3;
+			}
+
+			set
+			{
+				_SuperTabControlPanel3 = value;
+			}
+		}
+		private SuperTabControlPanel _SuperTabControlPanel3;
+
+		internal virtual SuperTabItem SuperTabItem3
+		{
+			get
+			{
+				return _SuperTabItem3;
+			}
+
+			set
+			{
+				_SuperTabItem3 = value;
+			}
+		}
+		private SuperTabItem _SuperTabItem3;
+
+		internal virtual TabItem TabItem2
+		{
+			get
+			{
+				return _TabItem2;
+			}
+
+			set
+			{
+				_TabItem2 = value;
+			}
+		}
+		private TabItem _TabItem2;
+
+		internal virtual TabItem TabItem1
+		{
+			get
+			{
+				return _TabItem1;
+			}
+
+			set
+			{
+				_TabItem1 = value;
+			}
+		}
+		private TabItem _TabItem1;
+
+		internal virtual TabItem TabItem5
+		{
+			get
+			{
+				return _TabItem5;
+			}
+
+			set
+			{
+				_TabItem5 = value;
+			}
+		}
+		private TabItem _TabItem5;
+
+		internal virtual TabItem TabItem3
+		{
+			get
+			{
+				return _TabItem3;
+			}
+
+			set
+			{
+				_TabItem3 = value;
+			}
+		}
+		private TabItem _TabItem3;
+
+		internal virtual System.Windows.Forms.RadioButton RadioButton2
+		{
+			get
+			{
+				return _RadioButton2;
+			}
+
+			set
+			{
+				_RadioButton2 = value;
+			}
+		}
+		private System.Windows.Forms.RadioButton _RadioButton2;
+
+		internal virtual System.Windows.Forms.RadioButton RadioButton1
+		{
+			get
+			{
+				return _RadioButton1;
+			}
+
+			set
+			{
+				_RadioButton1 = value;
+			}
+		}
+		private System.Windows.Forms.RadioButton _RadioButton1;
+
+		internal virtual System.Windows.Forms.Label Label22
+		{
+			get
+			{
+				return _Label22;
+			}
+
+			set
+			{
+				_Label22 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label22;
+
+		internal virtual System.Windows.Forms.TextBox TxtAceptaServer
+		{
+			get
+			{
+				return _TxtAceptaServer;
+			}
+
+			set
+			{
+				_TxtAceptaServer = value;
+			}
+		}
+		private System.Windows.Forms.TextBox _TxtAceptaServer;
+
+		internal virtual System.Windows.Forms.Label Label1
+		{
+			get
+			{
+				return _Label1;
+			}
+
+			set
+			{
+				_Label1 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label1;
+
+		internal virtual System.Windows.Forms.Label Label26
+		{
+			get
+			{
+				return _Label26;
+			}
+
+			set
+			{
+				_Label26 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label26;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtDirectorio3
+		{
+			get
+			{
+				return _TxtDirectorio3;
+			}
+
+			set
+			{
+				_TxtDirectorio3 = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtDirectorio3;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtDirectorio2
+		{
+			get
+			{
+				return _TxtDirectorio2;
+			}
+
+			set
+			{
+				_TxtDirectorio2 = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtDirectorio2;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtDirectorio1
+		{
+			get
+			{
+				return _TxtDirectorio1;
+			}
+
+			set
+			{
+				_TxtDirectorio1 = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtDirectorio1;
+
+		internal virtual System.Windows.Forms.ComboBox Cmb_Imp_Bol
+		{
+			get
+			{
+				return _Cmb_Imp_Bol;
+			}
+
+			set
+			{
+				_Cmb_Imp_Bol = value;
+			}
+		}
+		private System.Windows.Forms.ComboBox _Cmb_Imp_Bol;
+
+		internal virtual System.Windows.Forms.Label Label28
+		{
+			get
+			{
+				return _Label28;
+			}
+
+			set
+			{
+				_Label28 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label28;
+
+		internal virtual System.Windows.Forms.ComboBox Cmb_Imp_Doc
+		{
+			get
+			{
+				return _Cmb_Imp_Doc;
+			}
+
+			set
+			{
+				_Cmb_Imp_Doc = value;
+			}
+		}
+		private System.Windows.Forms.ComboBox _Cmb_Imp_Doc;
+
+		internal virtual System.Windows.Forms.Label Label27
+		{
+			get
+			{
+				return _Label27;
+			}
+
+			set
+			{
+				_Label27 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label27;
+
+		internal virtual System.Windows.Forms.Label Label29
+		{
+			get
+			{
+				return _Label29;
+			}
+
+			set
+			{
+				_Label29 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label29;
+
+		internal virtual DevComponents.Editors.IntegerInput IntegerInput1
+		{
+			get
+			{
+				return _IntegerInput1;
+			}
+
+			set
+			{
+				_IntegerInput1 = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _IntegerInput1;
+
+		internal virtual System.Windows.Forms.ContextMenuStrip ContextMenuStrip1
+		{
+			get
+			{
+				return _ContextMenuStrip1;
+			}
+
+			set
+			{
+				_ContextMenuStrip1 = value;
+			}
+		}
+		private System.Windows.Forms.ContextMenuStrip _ContextMenuStrip1;
+
+		internal virtual System.Windows.Forms.ToolStripMenuItem CódigoDescripciónCantidadUnidadDeMedidaPrecioUnitarioTotalToolStripMenuItem
+		{
+			get
+			{
+				return _CódigoDescripciónCantidadUnidadDeMedidaPrecioUnitarioTotalToolStripMenuItem;
+			}
+
+			set
+			{
+				_CódigoDescripciónCantidadUnidadDeMedidaPrecioUnitarioTotalToolStripMenuItem = value;
+			}
+		}
+		private System.Windows.Forms.ToolStripMenuItem _CódigoDescripciónCantidadUnidadDeMedidaPrecioUnitarioTotalToolStripMenuItem;
+
+		internal virtual System.Windows.Forms.ToolStripMenuItem CantidadDescripciónPrecioUnitarioTotalToolStripMenuItem
+		{
+			get
+			{
+				return _CantidadDescripciónPrecioUnitarioTotalToolStripMenuItem;
+			}
+
+			set
+			{
+				_CantidadDescripciónPrecioUnitarioTotalToolStripMenuItem = value;
+			}
+		}
+		private System.Windows.Forms.ToolStripMenuItem _CantidadDescripciónPrecioUnitarioTotalToolStripMenuItem;
+
+		internal virtual System.Windows.Forms.ToolStripMenuItem CódigoDescripciónCantidadUnidadDeMedidaPrecioUnitarioDescuentoTotalToolStripMenuItem
+		{
+			get
+			{
+				return _CódigoDescripciónCantidadUnidadDeMedidaPrecioUnitarioDescuentoTotalToolStripMenuItem;
+			}
+
+			set
+			{
+				_CódigoDescripciónCantidadUnidadDeMedidaPrecioUnitarioDescuentoTotalToolStripMenuItem = value;
+			}
+		}
+		private System.Windows.Forms.ToolStripMenuItem _CódigoDescripciónCantidadUnidadDeMedidaPrecioUnitarioDescuentoTotalToolStripMenuItem;
+
+		internal virtual System.Windows.Forms.Label Label24
+		{
+			get
+			{
+				return _Label24;
+			}
+
+			set
+			{
+				_Label24 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label24;
+
+		internal virtual System.ComponentModel.BackgroundWorker BackgroundWorker1
+		{
+			get
+			{
+				return _BackgroundWorker1;
+			}
+
+			set
+			{
+				_BackgroundWorker1 = value;
+			}
+		}
+		private System.ComponentModel.BackgroundWorker _BackgroundWorker1;
+
+		internal virtual ButtonX ButtonX1
+		{
+			get
+			{
+				return _ButtonX1;
+			}
+
+			set
+			{
+				_ButtonX1 = value;
+			}
+		}
+		private ButtonX _ButtonX1;
+
+		internal virtual System.Windows.Forms.Button Button1
+		{
+			get
+			{
+				return _Button1;
+			}
+
+			set
+			{
+				_Button1 = value;
+			}
+		}
+		private System.Windows.Forms.Button _Button1;
+
+		internal virtual System.Windows.Forms.Label Label25
+		{
+			get
+			{
+				return _Label25;
+			}
+
+			set
+			{
+				_Label25 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label25;
+
+		internal virtual System.Windows.Forms.Label Label32
+		{
+			get
+			{
+				return _Label32;
+			}
+
+			set
+			{
+				_Label32 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label32;
+
+		internal virtual System.Windows.Forms.Label Label31
+		{
+			get
+			{
+				return _Label31;
+			}
+
+			set
+			{
+				_Label31 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label31;
+
+		internal virtual System.Windows.Forms.Label Label33
+		{
+			get
+			{
+				return _Label33;
+			}
+
+			set
+			{
+				_Label33 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label33;
+
+		internal virtual System.Windows.Forms.Label Label34
+		{
+			get
+			{
+				return _Label34;
+			}
+
+			set
+			{
+				_Label34 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label34;
+
+		internal virtual DevComponents.Editors.DoubleInput TxtMaxDescGlobal
+		{
+			get
+			{
+				return _TxtMaxDescGlobal;
+			}
+
+			set
+			{
+				_TxtMaxDescGlobal = value;
+			}
+		}
+		private DevComponents.Editors.DoubleInput _TxtMaxDescGlobal;
+
+		internal virtual DevComponents.Editors.DoubleInput TxtMaxDescLineal
+		{
+			get
+			{
+				return _TxtMaxDescLineal;
+			}
+
+			set
+			{
+				_TxtMaxDescLineal = value;
+			}
+		}
+		private DevComponents.Editors.DoubleInput _TxtMaxDescLineal;
+
+		internal virtual DevComponents.Editors.DoubleInput TxtMoniva
+		{
+			get
+			{
+				return _TxtMoniva;
+			}
+
+			set
+			{
+				_TxtMoniva = value;
+			}
+		}
+		private DevComponents.Editors.DoubleInput _TxtMoniva;
+
+		internal virtual SuperTabControlPanel SuperTabControlPanel4
+		{
+			get
+			{
+				return _SuperTabControlPanel4;
+			}
+
+			set
+			{
+				_SuperTabControlPanel4 = value;
+			}
+		}
+		private SuperTabControlPanel _SuperTabControlPanel4;
+
+		internal virtual SuperTabItem SuperTabItem4
+		{
+			get
+			{
+				return _SuperTabItem4;
+			}
+
+			set
+			{
+				_SuperTabItem4 = value;
+			}
+		}
+		private SuperTabItem _SuperTabItem4;
+
+		internal virtual GroupPanel GroupPanel2
+		{
+			get
+			{
+				return _GroupPanel2;
+			}
+
+			set
+			{
+				_GroupPanel2 = value;
+			}
+		}
+		private GroupPanel _GroupPanel2;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtUltAct
+		{
+			get
+			{
+				return _TxtUltAct;
+			}
+
+			set
+			{
+				_TxtUltAct = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtUltAct;
+
+		internal virtual GroupPanel GroupPanel4
+		{
+			get
+			{
+				return _GroupPanel4;
+			}
+
+			set
+			{
+				_GroupPanel4 = value;
+			}
+		}
+		private GroupPanel _GroupPanel4;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtObs
+		{
+			get
+			{
+				return _TxtObs;
+			}
+
+			set
+			{
+				_TxtObs = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtObs;
+
+		internal virtual DevComponents.DotNetBar.Controls.CheckBoxX Check_Mod_Not
+		{
+			get
+			{
+				return _Check_Mod_Not;
+			}
+
+			set
+			{
+				_Check_Mod_Not = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.CheckBoxX _Check_Mod_Not;
+
+		internal virtual System.Windows.Forms.Label Label36
+		{
+			get
+			{
+				return _Label36;
+			}
+
+			set
+			{
+				_Label36 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label36;
+
+		internal virtual DevComponents.DotNetBar.Controls.CheckBoxX ChkCambiaPrecio
+		{
+			get
+			{
+				return _ChkCambiaPrecio;
+			}
+
+			set
+			{
+				_ChkCambiaPrecio = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.CheckBoxX _ChkCambiaPrecio;
+
+		internal virtual DevComponents.DotNetBar.Controls.CheckBoxX Check_Cot_Obl
+		{
+			get
+			{
+				return _Check_Cot_Obl;
+			}
+
+			set
+			{
+				_Check_Cot_Obl = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.CheckBoxX _Check_Cot_Obl;
+
+		internal virtual DevComponents.DotNetBar.Controls.Slider Slider2
+		{
+			get
+			{
+				return _Slider2;
+			}
+
+			set
+			{
+				_Slider2 = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.Slider _Slider2;
+
+		internal virtual GroupPanel GroupPanel5
+		{
+			get
+			{
+				return _GroupPanel5;
+			}
+
+			set
+			{
+				_GroupPanel5 = value;
+			}
+		}
+		private GroupPanel _GroupPanel5;
+
+		internal virtual ButtonX ButtonX2
+		{
+			get
+			{
+				return _ButtonX2;
+			}
+
+			set
+			{
+				_ButtonX2 = value;
+			}
+		}
+		private ButtonX _ButtonX2;
+
+		internal virtual PictureBox PicLogoDocumento
+		{
+			get
+			{
+				return _PicLogoDocumento;
+			}
+
+			set
+			{
+				_PicLogoDocumento = value;
+			}
+		}
+		private PictureBox _PicLogoDocumento;
+
+		internal virtual SuperTabControlPanel SuperTabControlPanel5
+		{
+			get
+			{
+				return _SuperTabControlPanel5;
+			}
+
+			set
+			{
+				_SuperTabControlPanel5 = value;
+			}
+		}
+		private SuperTabControlPanel _SuperTabControlPanel5;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtRutaAddon5
+		{
+			get
+			{
+				return _TxtRutaAddon5;
+			}
+
+			set
+			{
+				_TxtRutaAddon5 = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtRutaAddon5;
+
+		internal virtual System.Windows.Forms.Label Label37
+		{
+			get
+			{
+				return _Label37;
+			}
+
+			set
+			{
+				_Label37 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label37;
+
+		internal virtual System.Windows.Forms.TextBox TxtDesc2
+		{
+			get
+			{
+				return _TxtDesc2;
+			}
+
+			set
+			{
+				_TxtDesc2 = value;
+			}
+		}
+		private System.Windows.Forms.TextBox _TxtDesc2;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtRutaAddon4
+		{
+			get
+			{
+				return _TxtRutaAddon4;
+			}
+
+			set
+			{
+				_TxtRutaAddon4 = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtRutaAddon4;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtRutaAddon1
+		{
+			get
+			{
+				return _TxtRutaAddon1;
+			}
+
+			set
+			{
+				_TxtRutaAddon1 = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtRutaAddon1;
+
+		internal virtual System.Windows.Forms.TextBox TxtDesc5
+		{
+			get
+			{
+				return _TxtDesc5;
+			}
+
+			set
+			{
+				_TxtDesc5 = value;
+			}
+		}
+		private System.Windows.Forms.TextBox _TxtDesc5;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtRutaAddon2
+		{
+			get
+			{
+				return _TxtRutaAddon2;
+			}
+
+			set
+			{
+				_TxtRutaAddon2 = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtRutaAddon2;
+
+		internal virtual System.Windows.Forms.Label Label38
+		{
+			get
+			{
+				return _Label38;
+			}
+
+			set
+			{
+				_Label38 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label38;
+
+		internal virtual System.Windows.Forms.TextBox TxtDesc3
+		{
+			get
+			{
+				return _TxtDesc3;
+			}
+
+			set
+			{
+				_TxtDesc3 = value;
+			}
+		}
+		private System.Windows.Forms.TextBox _TxtDesc3;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtRutaAddon3
+		{
+			get
+			{
+				return _TxtRutaAddon3;
+			}
+
+			set
+			{
+				_TxtRutaAddon3 = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtRutaAddon3;
+
+		internal virtual System.Windows.Forms.TextBox TxtDesc1
+		{
+			get
+			{
+				return _TxtDesc1;
+			}
+
+			set
+			{
+				_TxtDesc1 = value;
+			}
+		}
+		private System.Windows.Forms.TextBox _TxtDesc1;
+
+		internal virtual System.Windows.Forms.TextBox TxtDesc4
+		{
+			get
+			{
+				return _TxtDesc4;
+			}
+
+			set
+			{
+				_TxtDesc4 = value;
+			}
+		}
+		private System.Windows.Forms.TextBox _TxtDesc4;
+
+		internal virtual SuperTabItem SuperTabItem5
+		{
+			get
+			{
+				return _SuperTabItem5;
+			}
+
+			set
+			{
+				_SuperTabItem5 = value;
+			}
+		}
+		private SuperTabItem _SuperTabItem5;
+
+		private DevComponents.DotNetBar.ToolTip _ToolTip;
+
+		internal virtual System.Windows.Forms.Label Label35
+		{
+			get
+			{
+				return _Label35;
+			}
+
+			set
+			{
+				_Label35 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label35;
+
+		internal virtual System.Windows.Forms.Label Label30
+		{
+			get
+			{
+				return _Label30;
+			}
+
+			set
+			{
+				_Label30 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label30;
+
+		internal virtual System.Windows.Forms.Label Label23
+		{
+			get
+			{
+				return _Label23;
+			}
+
+			set
+			{
+				_Label23 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label23;
+
+		internal virtual System.Windows.Forms.Label Label3
+		{
+			get
+			{
+				return _Label3;
+			}
+
+			set
+			{
+				_Label3 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label3;
+
+		internal virtual System.Windows.Forms.Label Label2
+		{
+			get
+			{
+				return _Label2;
+			}
+
+			set
+			{
+				_Label2 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label2;
+
+		internal virtual DevComponents.DotNetBar.Controls.Slider Slider1
+		{
+			get
+			{
+				return _Slider1;
+			}
+
+			set
+			{
+				_Slider1 = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.Slider _Slider1;
+
+		internal virtual System.Windows.Forms.CheckBox CheckBoxFolSuc
+		{
+			get
+			{
+				return _CheckBoxFolSuc;
+			}
+
+			set
+			{
+				_CheckBoxFolSuc = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _CheckBoxFolSuc;
+
+		internal virtual System.Windows.Forms.Label LblTamaño
+		{
+			get
+			{
+				return _LblTamaño;
+			}
+
+			set
+			{
+				_LblTamaño = value;
+			}
+		}
+		private System.Windows.Forms.Label _LblTamaño;
+
+		internal virtual DevComponents.Editors.IntegerInput txtLargoImputacion
+		{
+			get
+			{
+				return _txtLargoImputacion;
+			}
+
+			set
+			{
+				_txtLargoImputacion = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _txtLargoImputacion;
+
+		internal virtual DevComponents.Editors.IntegerInput txtLargoSubClase
+		{
+			get
+			{
+				return _txtLargoSubClase;
+			}
+
+			set
+			{
+				_txtLargoSubClase = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _txtLargoSubClase;
+
+		internal virtual DevComponents.Editors.IntegerInput txtLargoClase
+		{
+			get
+			{
+				return _txtLargoClase;
+			}
+
+			set
+			{
+				_txtLargoClase = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _txtLargoClase;
+
+		internal virtual DevComponents.Editors.IntegerInput txtLargoImputacionIFRS
+		{
+			get
+			{
+				return _txtLargoImputacionIFRS;
+			}
+
+			set
+			{
+				_txtLargoImputacionIFRS = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _txtLargoImputacionIFRS;
+
+		internal virtual DevComponents.Editors.IntegerInput txtLargoSubClaseIFRS
+		{
+			get
+			{
+				return _txtLargoSubClaseIFRS;
+			}
+
+			set
+			{
+				_txtLargoSubClaseIFRS = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _txtLargoSubClaseIFRS;
+
+		internal virtual DevComponents.Editors.IntegerInput txtLargoClaseIFRS
+		{
+			get
+			{
+				return _txtLargoClaseIFRS;
+			}
+
+			set
+			{
+				_txtLargoClaseIFRS = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _txtLargoClaseIFRS;
+
+		internal virtual System.Windows.Forms.Label Label41
+		{
+			get
+			{
+				return _Label41;
+			}
+
+			set
+			{
+				_Label41 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label41;
+
+		internal virtual SuperTabControlPanel SuperTabControlPanel10
+		{
+			get
+			{
+				return _SuperTabControlPanel10;
+			}
+
+			set
+			{
+				_SuperTabControlPanel10 = value;
+			}
+		}
+		private SuperTabControlPanel _SuperTabControlPanel10;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtTotDefCompra
+		{
+			get
+			{
+				return _TxtTotDefCompra;
+			}
+
+			set
+			{
+				_TxtTotDefCompra = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtTotDefCompra;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtAfeDefCompra
+		{
+			get
+			{
+				return _TxtAfeDefCompra;
+			}
+
+			set
+			{
+				_TxtAfeDefCompra = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtAfeDefCompra;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtRecDefCompra
+		{
+			get
+			{
+				return _TxtRecDefCompra;
+			}
+
+			set
+			{
+				_TxtRecDefCompra = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtRecDefCompra;
+
+		internal virtual System.Windows.Forms.Label Label62
+		{
+			get
+			{
+				return _Label62;
+			}
+
+			set
+			{
+				_Label62 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label62;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtRetDefCompra
+		{
+			get
+			{
+				return _TxtRetDefCompra;
+			}
+
+			set
+			{
+				_TxtRetDefCompra = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtRetDefCompra;
+
+		internal virtual System.Windows.Forms.Label Label61
+		{
+			get
+			{
+				return _Label61;
+			}
+
+			set
+			{
+				_Label61 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label61;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtEspDefCompra
+		{
+			get
+			{
+				return _TxtEspDefCompra;
+			}
+
+			set
+			{
+				_TxtEspDefCompra = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtEspDefCompra;
+
+		internal virtual System.Windows.Forms.Label Label60
+		{
+			get
+			{
+				return _Label60;
+			}
+
+			set
+			{
+				_Label60 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label60;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtAdiDefCompra
+		{
+			get
+			{
+				return _TxtAdiDefCompra;
+			}
+
+			set
+			{
+				_TxtAdiDefCompra = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtAdiDefCompra;
+
+		internal virtual System.Windows.Forms.Label Label59
+		{
+			get
+			{
+				return _Label59;
+			}
+
+			set
+			{
+				_Label59 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label59;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtIvaDefCompra
+		{
+			get
+			{
+				return _TxtIvaDefCompra;
+			}
+
+			set
+			{
+				_TxtIvaDefCompra = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtIvaDefCompra;
+
+		internal virtual System.Windows.Forms.Label Label58
+		{
+			get
+			{
+				return _Label58;
+			}
+
+			set
+			{
+				_Label58 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label58;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtExeDefCompra
+		{
+			get
+			{
+				return _TxtExeDefCompra;
+			}
+
+			set
+			{
+				_TxtExeDefCompra = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtExeDefCompra;
+
+		internal virtual System.Windows.Forms.Label Label57
+		{
+			get
+			{
+				return _Label57;
+			}
+
+			set
+			{
+				_Label57 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label57;
+
+		internal virtual System.Windows.Forms.Label Label56
+		{
+			get
+			{
+				return _Label56;
+			}
+
+			set
+			{
+				_Label56 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label56;
+
+		internal virtual System.Windows.Forms.Label Label53
+		{
+			get
+			{
+				return _Label53;
+			}
+
+			set
+			{
+				_Label53 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label53;
+
+		internal virtual System.Windows.Forms.Label Label55
+		{
+			get
+			{
+				return _Label55;
+			}
+
+			set
+			{
+				_Label55 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label55;
+
+		internal virtual System.Windows.Forms.Label Label54
+		{
+			get
+			{
+				return _Label54;
+			}
+
+			set
+			{
+				_Label54 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label54;
+
+		internal virtual SuperTabItem SuperTabItem8
+		{
+			get
+			{
+				return _SuperTabItem8;
+			}
+
+			set
+			{
+				_SuperTabItem8 = value;
+			}
+		}
+		private SuperTabItem _SuperTabItem8;
+
+		internal virtual SuperTooltip SuperTooltip1
+		{
+			get
+			{
+				return _SuperTooltip1;
+			}
+
+			set
+			{
+				_SuperTooltip1 = value;
+			}
+		}
+		private SuperTooltip _SuperTooltip1;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtTotDefVenta
+		{
+			get
+			{
+				return _TxtTotDefVenta;
+			}
+
+			set
+			{
+				_TxtTotDefVenta = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtTotDefVenta;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtAfeDefVenta
+		{
+			get
+			{
+				return _TxtAfeDefVenta;
+			}
+
+			set
+			{
+				_TxtAfeDefVenta = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtAfeDefVenta;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtRecDefVenta
+		{
+			get
+			{
+				return _TxtRecDefVenta;
+			}
+
+			set
+			{
+				_TxtRecDefVenta = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtRecDefVenta;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtRetDefVenta
+		{
+			get
+			{
+				return _TxtRetDefVenta;
+			}
+
+			set
+			{
+				_TxtRetDefVenta = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtRetDefVenta;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtEspDefVenta
+		{
+			get
+			{
+				return _TxtEspDefVenta;
+			}
+
+			set
+			{
+				_TxtEspDefVenta = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtEspDefVenta;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtAdiDefVenta
+		{
+			get
+			{
+				return _TxtAdiDefVenta;
+			}
+
+			set
+			{
+				_TxtAdiDefVenta = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtAdiDefVenta;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtIvaDefVenta
+		{
+			get
+			{
+				return _TxtIvaDefVenta;
+			}
+
+			set
+			{
+				_TxtIvaDefVenta = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtIvaDefVenta;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtExeDefVenta
+		{
+			get
+			{
+				return _TxtExeDefVenta;
+			}
+
+			set
+			{
+				_TxtExeDefVenta = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtExeDefVenta;
+
+		internal virtual ButtonX ButtonX3
+		{
+			get
+			{
+				return _ButtonX3;
+			}
+
+			set
+			{
+				_ButtonX3 = value;
+			}
+		}
+		private ButtonX _ButtonX3;
+
+		internal virtual SuperTabControlPanel SuperTabControlPanel6
+		{
+			get
+			{
+				return _SuperTabControlPanel6;
+			}
+
+			set
+			{
+				_SuperTabControlPanel6 = value;
+			}
+		}
+		private SuperTabControlPanel _SuperTabControlPanel6;
+
+		internal virtual System.Windows.Forms.Label Label43
+		{
+			get
+			{
+				return _Label43;
+			}
+
+			set
+			{
+				_Label43 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label43;
+
+		internal virtual System.Windows.Forms.RadioButton RadioButton3
+		{
+			get
+			{
+				return _RadioButton3;
+			}
+
+			set
+			{
+				_RadioButton3 = value;
+			}
+		}
+		private System.Windows.Forms.RadioButton _RadioButton3;
+
+		internal virtual System.Windows.Forms.RadioButton RbtncyvIvaConsolidado
+		{
+			get
+			{
+				return _RbtncyvIvaConsolidado;
+			}
+
+			set
+			{
+				_RbtncyvIvaConsolidado = value;
+			}
+		}
+		private System.Windows.Forms.RadioButton _RbtncyvIvaConsolidado;
+
+		internal virtual SuperTabItem SuperTabItem6
+		{
+			get
+			{
+				return _SuperTabItem6;
+			}
+
+			set
+			{
+				_SuperTabItem6 = value;
+			}
+		}
+		private SuperTabItem _SuperTabItem6;
+
+		internal virtual System.Windows.Forms.Label Label44
+		{
+			get
+			{
+				return _Label44;
+			}
+
+			set
+			{
+				_Label44 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label44;
+
+		internal virtual DevComponents.Editors.IntegerInput IntegerInput3
+		{
+			get
+			{
+				return _IntegerInput3;
+			}
+
+			set
+			{
+				_IntegerInput3 = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _IntegerInput3;
+
+		internal virtual DevComponents.Editors.IntegerInput IntegerInput2
+		{
+			get
+			{
+				return _IntegerInput2;
+			}
+
+			set
+			{
+				_IntegerInput2 = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _IntegerInput2;
+
+		internal virtual System.Windows.Forms.Label Label39
+		{
+			get
+			{
+				return _Label39;
+			}
+
+			set
+			{
+				_Label39 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label39;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtAjusteCentralizacion
+		{
+			get
+			{
+				return _TxtAjusteCentralizacion;
+			}
+
+			set
+			{
+				_TxtAjusteCentralizacion = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtAjusteCentralizacion;
+
+		internal virtual GroupPanel GroupPanel1
+		{
+			get
+			{
+				return _GroupPanel1;
+			}
+
+			set
+			{
+				_GroupPanel1 = value;
+			}
+		}
+		private GroupPanel _GroupPanel1;
+
+		internal virtual System.Windows.Forms.RadioButton RadioButton4
+		{
+			get
+			{
+				return _RadioButton4;
+			}
+
+			set
+			{
+				_RadioButton4 = value;
+			}
+		}
+		private System.Windows.Forms.RadioButton _RadioButton4;
+
+		internal virtual System.Windows.Forms.RadioButton RadioButton5
+		{
+			get
+			{
+				return _RadioButton5;
+			}
+
+			set
+			{
+				_RadioButton5 = value;
+			}
+		}
+		private System.Windows.Forms.RadioButton _RadioButton5;
+
+		internal virtual System.Windows.Forms.Label Label40
+		{
+			get
+			{
+				return _Label40;
+			}
+
+			set
+			{
+				_Label40 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label40;
+
+		internal virtual GroupPanel GroupPanel3
+		{
+			get
+			{
+				return _GroupPanel3;
+			}
+
+			set
+			{
+				_GroupPanel3 = value;
+			}
+		}
+		private GroupPanel _GroupPanel3;
+
+		internal virtual System.Windows.Forms.CheckBox CheckCredProp
+		{
+			get
+			{
+				return _CheckCredProp;
+			}
+
+			set
+			{
+				_CheckCredProp = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _CheckCredProp;
+
+		internal virtual System.Windows.Forms.CheckBox CheckSinDerechoCredito
+		{
+			get
+			{
+				return _CheckSinDerechoCredito;
+			}
+
+			set
+			{
+				_CheckSinDerechoCredito = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _CheckSinDerechoCredito;
+
+		internal virtual System.Windows.Forms.CheckBox CheckCyvCentporDocumento
+		{
+			get
+			{
+				return _CheckCyvCentporDocumento;
+			}
+
+			set
+			{
+				_CheckCyvCentporDocumento = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _CheckCyvCentporDocumento;
+
+		internal virtual SuperTabControlPanel SuperTabControlPanel7
+		{
+			get
+			{
+				return _SuperTabControlPanel7;
+			}
+
+			set
+			{
+				_SuperTabControlPanel7 = value;
+			}
+		}
+		private SuperTabControlPanel _SuperTabControlPanel7;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX Txthonctabruto
+		{
+			get
+			{
+				return _Txthonctabruto;
+			}
+
+			set
+			{
+				_Txthonctabruto = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _Txthonctabruto;
+
+		internal virtual System.Windows.Forms.Label Label47
+		{
+			get
+			{
+				return _Label47;
+			}
+
+			set
+			{
+				_Label47 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label47;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX Txthonctaliquido
+		{
+			get
+			{
+				return _Txthonctaliquido;
+			}
+
+			set
+			{
+				_Txthonctaliquido = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _Txthonctaliquido;
+
+		internal virtual System.Windows.Forms.Label Label49
+		{
+			get
+			{
+				return _Label49;
+			}
+
+			set
+			{
+				_Label49 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label49;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX Txthonctaretencion
+		{
+			get
+			{
+				return _Txthonctaretencion;
+			}
+
+			set
+			{
+				_Txthonctaretencion = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _Txthonctaretencion;
+
+		internal virtual System.Windows.Forms.Label Label51
+		{
+			get
+			{
+				return _Label51;
+			}
+
+			set
+			{
+				_Label51 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label51;
+
+		internal virtual SuperTabItem SuperTabItem7
+		{
+			get
+			{
+				return _SuperTabItem7;
+			}
+
+			set
+			{
+				_SuperTabItem7 = value;
+			}
+		}
+		private SuperTabItem _SuperTabItem7;
+
+		internal virtual ButtonX ButtonX4
+		{
+			get
+			{
+				return _ButtonX4;
+			}
+
+			set
+			{
+				_ButtonX4 = value;
+			}
+		}
+		private ButtonX _ButtonX4;
+
+		internal virtual System.Windows.Forms.Label LblDescCtaLiqui
+		{
+			get
+			{
+				return _LblDescCtaLiqui;
+			}
+
+			set
+			{
+				_LblDescCtaLiqui = value;
+			}
+		}
+		private System.Windows.Forms.Label _LblDescCtaLiqui;
+
+		internal virtual System.Windows.Forms.Label LblDescCuentaRente
+		{
+			get
+			{
+				return _LblDescCuentaRente;
+			}
+
+			set
+			{
+				_LblDescCuentaRente = value;
+			}
+		}
+		private System.Windows.Forms.Label _LblDescCuentaRente;
+
+		internal virtual System.Windows.Forms.Label LblDescCtaBruto
+		{
+			get
+			{
+				return _LblDescCtaBruto;
+			}
+
+			set
+			{
+				_LblDescCtaBruto = value;
+			}
+		}
+		private System.Windows.Forms.Label _LblDescCtaBruto;
+
+		internal virtual ButtonX ButtonX5
+		{
+			get
+			{
+				return _ButtonX5;
+			}
+
+			set
+			{
+				_ButtonX5 = value;
+			}
+		}
+		private ButtonX _ButtonX5;
+
+		internal virtual ButtonX ButtonX6
+		{
+			get
+			{
+				return _ButtonX6;
+			}
+
+			set
+			{
+				_ButtonX6 = value;
+			}
+		}
+		private ButtonX _ButtonX6;
+
+		internal virtual System.Windows.Forms.CheckBox CheckBox1
+		{
+			get
+			{
+				return _CheckBox1;
+			}
+
+			set
+			{
+				_CheckBox1 = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _CheckBox1;
+
+		internal virtual ButtonX ButtonX8
+		{
+			get
+			{
+				return _ButtonX8;
+			}
+
+			set
+			{
+				_ButtonX8 = value;
+			}
+		}
+		private ButtonX _ButtonX8;
+
+		internal virtual ButtonX ButtonX7
+		{
+			get
+			{
+				return _ButtonX7;
+			}
+
+			set
+			{
+				_ButtonX7 = value;
+			}
+		}
+		private ButtonX _ButtonX7;
+
+		internal virtual SuperTabControlPanel SuperTabControlPanel8
+		{
+			get
+			{
+				return _SuperTabControlPanel8;
+			}
+
+			set
+			{
+				_SuperTabControlPanel8 = value;
+			}
+		}
+		private SuperTabControlPanel _SuperTabControlPanel8;
+
+		internal virtual SuperTabItem SuperTabItem9
+		{
+			get
+			{
+				return _SuperTabItem9;
+			}
+
+			set
+			{
+				_SuperTabItem9 = value;
+			}
+		}
+		private SuperTabItem _SuperTabItem9;
+
+		internal virtual ButtonX ButtonX9
+		{
+			get
+			{
+				return _ButtonX9;
+			}
+
+			set
+			{
+				_ButtonX9 = value;
+			}
+		}
+		private ButtonX _ButtonX9;
+
+		internal virtual ButtonItem ButtonItem4
+		{
+			get
+			{
+				return _ButtonItem4;
+			}
+
+			set
+			{
+				_ButtonItem4 = value;
+			}
+		}
+		private ButtonItem _ButtonItem4;
+
+		internal virtual ButtonItem ButtonItem5
+		{
+			get
+			{
+				return _ButtonItem5;
+			}
+
+			set
+			{
+				_ButtonItem5 = value;
+			}
+		}
+		private ButtonItem _ButtonItem5;
+
+		internal virtual ButtonX ButtonX10
+		{
+			get
+			{
+				return _ButtonX10;
+			}
+
+			set
+			{
+				_ButtonX10 = value;
+			}
+		}
+		private ButtonX _ButtonX10;
+
+		internal virtual System.Windows.Forms.CheckBox CheckBoxPreGlosa
+		{
+			get
+			{
+				return _CheckBoxPreGlosa;
+			}
+
+			set
+			{
+				_CheckBoxPreGlosa = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _CheckBoxPreGlosa;
+
+		internal virtual System.Windows.Forms.CheckBox Completa
+		{
+			get
+			{
+				return _Completa;
+			}
+
+			set
+			{
+				_Completa = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _Completa;
+
+		internal virtual Bar Bar2
+		{
+			get
+			{
+				return _Bar2;
+			}
+
+			set
+			{
+				_Bar2 = value;
+			}
+		}
+		private Bar _Bar2;
+
+		internal virtual LabelItem LabelItem2
+		{
+			get
+			{
+				return _LabelItem2;
+			}
+
+			set
+			{
+				_LabelItem2 = value;
+			}
+		}
+		private LabelItem _LabelItem2;
+
+		internal virtual LabelItem lblnombrefantasia
+		{
+			get
+			{
+				return _lblnombrefantasia;
+			}
+
+			set
+			{
+				_lblnombrefantasia = value;
+			}
+		}
+		private LabelItem _lblnombrefantasia;
+
+		internal virtual System.Windows.Forms.CheckBox chkCuentas
+		{
+			get
+			{
+				return _chkCuentas;
+			}
+
+			set
+			{
+				_chkCuentas = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _chkCuentas;
+
+		internal virtual System.Windows.Forms.CheckBox chkCuentasHonorario
+		{
+			get
+			{
+				return _chkCuentasHonorario;
+			}
+
+			set
+			{
+				_chkCuentasHonorario = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _chkCuentasHonorario;
+
+		internal virtual ButtonX btnDiseñoEstadoRes
+		{
+			get
+			{
+				return _btnDiseñoEstadoRes;
+			}
+
+			set
+			{
+				_btnDiseñoEstadoRes = value;
+			}
+		}
+		private ButtonX _btnDiseñoEstadoRes;
+
+		internal virtual ButtonX bntDiseñoBalanceClas
+		{
+			get
+			{
+				return _bntDiseñoBalanceClas;
+			}
+
+			set
+			{
+				_bntDiseñoBalanceClas = value;
+			}
+		}
+		private ButtonX _bntDiseñoBalanceClas;
+
+		internal virtual System.Windows.Forms.CheckBox chkAprobacionesCompras
+		{
+			get
+			{
+				return _chkAprobacionesCompras;
+			}
+
+			set
+			{
+				_chkAprobacionesCompras = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _chkAprobacionesCompras;
+
+		internal virtual System.Windows.Forms.CheckBox chPermitirDecimales
+		{
+			get
+			{
+				return _chPermitirDecimales;
+			}
+
+			set
+			{
+				_chPermitirDecimales = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _chPermitirDecimales;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtTotBolDefVenta
+		{
+			get
+			{
+				return _TxtTotBolDefVenta;
+			}
+
+			set
+			{
+				_TxtTotBolDefVenta = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtTotBolDefVenta;
+
+		internal virtual System.Windows.Forms.Label Label42
+		{
+			get
+			{
+				return _Label42;
+			}
+
+			set
+			{
+				_Label42 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label42;
+
+		internal virtual System.Windows.Forms.TextBox txtClaveSii
+		{
+			get
+			{
+				return _txtClaveSii;
+			}
+
+			set
+			{
+				_txtClaveSii = value;
+			}
+		}
+		private System.Windows.Forms.TextBox _txtClaveSii;
+
+		internal virtual System.Windows.Forms.Label Label45
+		{
+			get
+			{
+				return _Label45;
+			}
+
+			set
+			{
+				_Label45 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label45;
+
+		internal virtual System.Windows.Forms.CheckBox ChkCentralizacionAuto
+		{
+			get
+			{
+				return _ChkCentralizacionAuto;
+			}
+
+			set
+			{
+				_ChkCentralizacionAuto = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _ChkCentralizacionAuto;
+
+		internal virtual DevComponents.Editors.IntegerInput txtLargoImputacionResul
+		{
+			get
+			{
+				return _txtLargoImputacionResul;
+			}
+
+			set
+			{
+				_txtLargoImputacionResul = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _txtLargoImputacionResul;
+
+		internal virtual DevComponents.Editors.IntegerInput txtLargoImputacionClas
+		{
+			get
+			{
+				return _txtLargoImputacionClas;
+			}
+
+			set
+			{
+				_txtLargoImputacionClas = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _txtLargoImputacionClas;
+
+		internal virtual DevComponents.Editors.IntegerInput txtLargoSubClaseResul
+		{
+			get
+			{
+				return _txtLargoSubClaseResul;
+			}
+
+			set
+			{
+				_txtLargoSubClaseResul = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _txtLargoSubClaseResul;
+
+		internal virtual DevComponents.Editors.IntegerInput txtLargoSubClaseClas
+		{
+			get
+			{
+				return _txtLargoSubClaseClas;
+			}
+
+			set
+			{
+				_txtLargoSubClaseClas = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _txtLargoSubClaseClas;
+
+		internal virtual DevComponents.Editors.IntegerInput txtLargoClaseResul
+		{
+			get
+			{
+				return _txtLargoClaseResul;
+			}
+
+			set
+			{
+				_txtLargoClaseResul = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _txtLargoClaseResul;
+
+		internal virtual DevComponents.Editors.IntegerInput txtLargoClaseClas
+		{
+			get
+			{
+				return _txtLargoClaseClas;
+			}
+
+			set
+			{
+				_txtLargoClaseClas = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _txtLargoClaseClas;
+
+		internal virtual DevComponents.Editors.IntegerInput IntegerInput5
+		{
+			get
+			{
+				return _IntegerInput5;
+			}
+
+			set
+			{
+				_IntegerInput5 = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _IntegerInput5;
+
+		internal virtual DevComponents.Editors.IntegerInput IntegerInput4
+		{
+			get
+			{
+				return _IntegerInput4;
+			}
+
+			set
+			{
+				_IntegerInput4 = value;
+			}
+		}
+		private DevComponents.Editors.IntegerInput _IntegerInput4;
+
+		internal virtual System.Windows.Forms.Label Label48
+		{
+			get
+			{
+				return _Label48;
+			}
+
+			set
+			{
+				_Label48 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label48;
+
+		internal virtual System.Windows.Forms.Label Label46
+		{
+			get
+			{
+				return _Label46;
+			}
+
+			set
+			{
+				_Label46 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label46;
+
+		private string[] ds_print = { "RDP", "RD2", "RD3", "CVE", "CVC" };
+		internal virtual System.Windows.Forms.CheckBox chkBloqueoUnegocio
+		{
+			get
+			{
+				return _chkBloqueoUnegocio;
+			}
+
+			set
+			{
+				_chkBloqueoUnegocio = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _chkBloqueoUnegocio;
+
+		internal virtual System.Windows.Forms.Label Label50
+		{
+			get
+			{
+				return _Label50;
+			}
+
+			set
+			{
+				_Label50 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label50;
+
+		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtApiKeySBIF
+		{
+			get
+			{
+				return _TxtApiKeySBIF;
+			}
+
+			set
+			{
+				_TxtApiKeySBIF = value;
+			}
+		}
+		private DevComponents.DotNetBar.Controls.TextBoxX _TxtApiKeySBIF;
+
+		internal virtual SuperTabControlPanel SuperTabControlPanel9
+		{
+			get
+			{
+				return _SuperTabControlPanel9;
+			}
+
+			set
+			{
+				_SuperTabControlPanel9 = value;
+			}
+		}
+		private SuperTabControlPanel _SuperTabControlPanel9;
+
+		internal virtual SuperTabItem StiPanama
+		{
+			get
+			{
+				return _StiPanama;
+			}
+
+			set
+			{
+				_StiPanama = value;
+			}
+		}
+		private SuperTabItem _StiPanama;
+
+		internal virtual GroupPanel GroupPanel6
+		{
+			get
+			{
+				return _GroupPanel6;
+			}
+
+			set
+			{
+				_GroupPanel6 = value;
+			}
+		}
+		private GroupPanel _GroupPanel6;
+
+		internal virtual DevComponents.DotNetBar.LabelX LblIdentificadorUnicoEmp
+		{
+			get
+			{
+				return _LblIdentificadorUnicoEmp;
+			}
+
+			set
+			{
+				_LblIdentificadorUnicoEmp = value;
+			}
+		}
+		private DevComponents.DotNetBar.LabelX _LblIdentificadorUnicoEmp;
+
+		internal virtual TextBoxX TxbIdentificadorUnicoEmp
+		{
+			get
+			{
+				return _TxbIdentificadorUnicoEmp;
+			}
+
+			set
+			{
+				_TxbIdentificadorUnicoEmp = value;
+			}
+		}
+		private TextBoxX _TxbIdentificadorUnicoEmp;
+
+		internal virtual DevComponents.DotNetBar.LabelX LblNombreImpuesto
+		{
+			get
+			{
+				return _LblNombreImpuesto;
+			}
+
+			set
+			{
+				_LblNombreImpuesto = value;
+			}
+		}
+		private DevComponents.DotNetBar.LabelX _LblNombreImpuesto;
+
+		internal virtual DevComponents.DotNetBar.LabelX LblIdentificadorUnicoPer
+		{
+			get
+			{
+				return _LblIdentificadorUnicoPer;
+			}
+
+			set
+			{
+				_LblIdentificadorUnicoPer = value;
+			}
+		}
+		private DevComponents.DotNetBar.LabelX _LblIdentificadorUnicoPer;
+
+		internal virtual DevComponents.DotNetBar.LabelX LabelX1
+		{
+			get
+			{
+				return _LabelX1;
+			}
+
+			set
+			{
+				_LabelX1 = value;
+			}
+		}
+		private DevComponents.DotNetBar.LabelX _LabelX1;
+
+		internal virtual TextBoxX TxbNombreImpuesto
+		{
+			get
+			{
+				return _TxbNombreImpuesto;
+			}
+
+			set
+			{
+				_TxbNombreImpuesto = value;
+			}
+		}
+		private TextBoxX _TxbNombreImpuesto;
+
+		internal virtual TextBoxX TxbIdentificadorUnicoPer
+		{
+			get
+			{
+				return _TxbIdentificadorUnicoPer;
+			}
+
+			set
+			{
+				_TxbIdentificadorUnicoPer = value;
+			}
+		}
+		private TextBoxX _TxbIdentificadorUnicoPer;
+
+		internal virtual System.Windows.Forms.CheckBox ChkBetaCtaCte
+		{
+			get
+			{
+				return _ChkBetaCtaCte;
+			}
+
+			set
+			{
+				_ChkBetaCtaCte = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _ChkBetaCtaCte;
+
+		internal virtual System.Windows.Forms.CheckBox chkNoValidaUniNeg
+		{
+			get
+			{
+				return _chkNoValidaUniNeg;
+			}
+
+			set
+			{
+				_chkNoValidaUniNeg = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _chkNoValidaUniNeg;
+
+		internal virtual ButtonX BtnTestDatos
+		{
+			get
+			{
+				return _BtnTestDatos;
+			}
+
+			set
+			{
+				_BtnTestDatos = value;
+			}
+		}
+		private ButtonX _BtnTestDatos;
+
+		internal virtual System.Windows.Forms.Label Label52
+		{
+			get
+			{
+				return _Label52;
+			}
+
+			set
+			{
+				_Label52 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label52;
+
+		internal virtual System.Windows.Forms.ComboBox CmbPeriodoTest
+		{
+			get
+			{
+				return _CmbPeriodoTest;
+			}
+
+			set
+			{
+				_CmbPeriodoTest = value;
+			}
+		}
+		private System.Windows.Forms.ComboBox _CmbPeriodoTest;
+
+		internal virtual SuperTabControlPanel SuperTabControlPanel11
+		{
+			get
+			{
+				return _SuperTabControlPanel11;
+			}
+
+			set
+			{
+				_SuperTabControlPanel11 = value;
+			}
+		}
+		private SuperTabControlPanel _SuperTabControlPanel11;
+
+		internal virtual SuperTabItem SuperTabItem10
+		{
+			get
+			{
+				return _SuperTabItem10;
+			}
+
+			set
+			{
+				_SuperTabItem10 = value;
+			}
+		}
+		private SuperTabItem _SuperTabItem10;
+
+		internal virtual System.Windows.Forms.Label Label63
+		{
+			get
+			{
+				return _Label63;
+			}
+
+			set
+			{
+				_Label63 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label63;
+
+		internal virtual System.Windows.Forms.ComboBox CmbTipoAprob
+		{
+			get
+			{
+				return _CmbTipoAprob;
+			}
+
+			set
+			{
+				_CmbTipoAprob = value;
+			}
+		}
+		private System.Windows.Forms.ComboBox _CmbTipoAprob;
+
+		internal virtual System.Windows.Forms.CheckBox ChkManejaAprob
+		{
+			get
+			{
+				return _ChkManejaAprob;
+			}
+
+			set
+			{
+				_ChkManejaAprob = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _ChkManejaAprob;
+
+		internal virtual System.Windows.Forms.Label Label64
+		{
+			get
+			{
+				return _Label64;
+			}
+
+			set
+			{
+				_Label64 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label64;
+
+		internal virtual System.Windows.Forms.ComboBox CmbIdUsuarioPagador
+		{
+			get
+			{
+				return _CmbIdUsuarioPagador;
+			}
+
+			set
+			{
+				_CmbIdUsuarioPagador = value;
+			}
+		}
+		private System.Windows.Forms.ComboBox _CmbIdUsuarioPagador;
+
+		internal virtual System.Windows.Forms.CheckBox chkTokenRecapcha
+		{
+			get
+			{
+				return _chkTokenRecapcha;
+			}
+
+			set
+			{
+				_chkTokenRecapcha = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _chkTokenRecapcha;
+
+		internal virtual SuperTabControlPanel SuperTabControlPanel12
+		{
+			get
+			{
+				return _SuperTabControlPanel12;
+			}
+
+			set
+			{
+				_SuperTabControlPanel12 = value;
+			}
+		}
+		private SuperTabControlPanel _SuperTabControlPanel12;
+
+		internal virtual SuperTabItem StiActivoFijo
+		{
+			get
+			{
+				return _StiActivoFijo;
+			}
+
+			set
+			{
+				_StiActivoFijo = value;
+			}
+		}
+		private SuperTabItem _StiActivoFijo;
+
+		internal virtual System.Windows.Forms.CheckBox ChkMineduc
+		{
+			get
+			{
+				return _ChkMineduc;
+			}
+
+			set
+			{
+				_ChkMineduc = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _ChkMineduc;
+
+		internal virtual GroupPanel GroupPanel7
+		{
+			get
+			{
+				return _GroupPanel7;
+			}
+
+			set
+			{
+				_GroupPanel7 = value;
+			}
+		}
+		private GroupPanel _GroupPanel7;
+
+		internal virtual System.Windows.Forms.CheckBox ChkUbiAuto
+		{
+			get
+			{
+				return _ChkUbiAuto;
+			}
+
+			set
+			{
+				_ChkUbiAuto = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _ChkUbiAuto;
+
+		internal virtual System.Windows.Forms.CheckBox ChkGuardaDirectoImp
+		{
+			get
+			{
+				return _ChkGuardaDirectoImp;
+			}
+
+			set
+			{
+				_ChkGuardaDirectoImp = value;
+			}
+		}
+		private System.Windows.Forms.CheckBox _ChkGuardaDirectoImp;
+
+		internal virtual System.Windows.Forms.ComboBox CmbImpEtiqueta
+		{
+			get
+			{
+				return _CmbImpEtiqueta;
+			}
+
+			set
+			{
+				_CmbImpEtiqueta = value;
+			}
+		}
+		private System.Windows.Forms.ComboBox _CmbImpEtiqueta;
+
+		internal virtual System.Windows.Forms.Label Label65
+		{
+			get
+			{
+				return _Label65;
+			}
+
+			set
+			{
+				_Label65 = value;
+			}
+		}
+		private System.Windows.Forms.Label _Label65;
+
+		private ClsConexion oConexion;
+		private ClsParametrosCon ParametrosCon;
+		private ClsParametrosRend ParametrosRend;
+		private ClsPlandeCuentas unacuenta;
+		private ClsPanama unPanama;
+		private CIniClass Ini;
+		private string ex_msg;
+		private string i;
+		public bool datosDescuadre;
+		public bool datosCuenta;
+		public bool datosCtaCte;
+		public bool datosMarcas;
+		public bool datosItem;
+		public bool datosUnineg;
+	}
+}
