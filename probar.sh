@@ -1,0 +1,46 @@
+#!/usr/bin/env bash
+# Builds the solution and runs every test under Mono, with the SQL stand-in and a display.
+# Prints a closing line "N passed, N failed"; exits non-zero when the build or a test fails.
+set -uo pipefail
+cd "$(dirname "$0")"
+export LANG=es_CL.UTF-8 MONO_IOMAP=all
+
+dotnet build Contabilidad.sln -nologo -v q -clp:ErrorsOnly || { echo "0 passed, 1 failed"; exit 1; }
+
+# The database stand-in (PostgreSQL behind a TDS front) and a display for the forms.
+if [ -x stubs/SqlServer/servidor.sh ] || [ -f stubs/SqlServer/servidor.sh ]; then
+  bash stubs/SqlServer/servidor.sh start || { echo "0 passed, 1 failed"; exit 1; }
+  trap 'bash stubs/SqlServer/servidor.sh stop >/dev/null 2>&1' EXIT
+fi
+if [ -z "${DISPLAY:-}" ]; then
+  Xvfb :97 -screen 0 1280x1024x24 >/dev/null 2>&1 &
+  XVFB_PID=$!
+  export DISPLAY=:97
+  trap 'kill $XVFB_PID 2>/dev/null; [ -f stubs/SqlServer/servidor.sh ] && bash stubs/SqlServer/servidor.sh stop >/dev/null 2>&1' EXIT
+fi
+
+PAQUETES=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
+XUNIT="$PAQUETES/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
+mkdir -p .run
+pasaron=0; fallaron=0; estado=0
+for dll in tests/CSharpTests/bin/Debug/CSharpTests.dll tests/VbTests/bin/Debug/VbTests.dll; do
+  [ -f "$dll" ] || continue
+  nombre=$(basename "$dll" .dll)
+  ( cd "$(dirname "$dll")" && mono "$XUNIT" "$(basename "$dll")" -noshadow -parallel none -xml "../../../../.run/$nombre.xml" ) || estado=1
+  if [ -f ".run/$nombre.xml" ]; then
+    read -r p f < <(python3 - ".run/$nombre.xml" <<'PY'
+import sys, xml.etree.ElementTree as ET
+t = ET.parse(sys.argv[1]).getroot()
+p = f = 0
+for a in t.iter('assembly'):
+    p += int(a.get('passed', 0)); f += int(a.get('failed', 0)) + int(a.get('errors', 0))
+print(p, f)
+PY
+)
+    pasaron=$((pasaron + p)); fallaron=$((fallaron + f))
+  else
+    fallaron=$((fallaron + 1))
+  fi
+done
+echo "$pasaron passed, $fallaron failed"
+[ "$estado" -eq 0 ] && [ "$fallaron" -eq 0 ]
