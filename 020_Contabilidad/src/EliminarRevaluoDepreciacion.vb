@@ -235,7 +235,7 @@ Public Class EliminarRevaluoDepreciacion
         Dim strComentario As String = Label4.Text.LastIndexOf("DEPRECIACION")
         If Label4.Text.LastIndexOf("REVALUO") > 0 Then
             If MsgBox("¿Está seguro de eliminar este Asiento?", 36, "Asiento de Cierre") = 6 Then
-                If sentAsientos.EliminarAsiento(TextBox4.Tag, UsuCodigo, EmpCodigo, 0, 1) Then
+                If sentAsientos.EliminarAsiento(TextBox4.Tag, UsuCodigo, EmpCodigo, 0) Then
                     Mensaje("Registro Eliminado")
                     Limpiar()
                 Else
@@ -244,7 +244,7 @@ Public Class EliminarRevaluoDepreciacion
             End If
         ElseIf Label4.Text.LastIndexOf("DEPRECIACION") > 0 Then
             If MsgBox("¿Está seguro de eliminar este Asiento?", 36, "Asiento de Cierre") = 6 Then
-                If sentAsientos.EliminarAsiento(TextBox4.Tag, UsuCodigo, EmpCodigo, 0, 2) Then
+                If sentAsientos.EliminarAsiento(TextBox4.Tag, UsuCodigo, EmpCodigo, 0) Then
                     Mensaje("Registro Eliminado")
                     Limpiar()
                 Else
@@ -253,7 +253,7 @@ Public Class EliminarRevaluoDepreciacion
             End If
         Else
             If MsgBox("¿Está seguro de eliminar este Asiento?", 36, "Asiento de Cierre") = 6 Then
-                If sentAsientos.EliminarAsiento(TextBox4.Tag, UsuCodigo, EmpCodigo, 0, 0) Then
+                If sentAsientos.EliminarAsiento(TextBox4.Tag, UsuCodigo, EmpCodigo, 0) Then
                     Mensaje("Registro Eliminado")
                     Limpiar()
                 Else

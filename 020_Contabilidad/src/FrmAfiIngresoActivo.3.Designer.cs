@@ -303,7 +303,7 @@ namespace Contabilidad
                             var CompromisoEncabezado = new ClscyvEncabezado(MdlVariables.StrCon);
                             CompromisoEncabezado.num_documento = Conversions.ToInteger(TxbDocumentocyv.Text);
                             CompromisoEncabezado.tipo_documento = Conversions.ToInteger(CmbTipoDocumentocyv.SelectedValue);
-                            CompromisoEncabezado.tipo_ingreso = ClscyvEncabezado.enumTipo_Ingreso.INGRESO;
+                            CompromisoEncabezado.tipo_ingreso = 1; // INGRESO (documento de compra)
                             if (CompromisoEncabezado.LeerDocumento())
                             {
                                 DtpFechaDeccyv.Value = CompromisoEncabezado.Fecha_ing;

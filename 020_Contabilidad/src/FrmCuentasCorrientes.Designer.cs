@@ -25,6 +25,7 @@ namespace Contabilidad
             cmbcomcte_L = MdlVariables.cmbcomcte_G;
             txtrutCliente_A = MdlVariables.txtrutCliente_G;
             InitializeComponent();
+            EnlazarEventos();
         }
 
         /// Clean up any resources being used.

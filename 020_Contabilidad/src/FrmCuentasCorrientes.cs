@@ -136,7 +136,6 @@ namespace Contabilidad
 
         private LabelX _LabelX10;
 
-        private ComboBox _cmbTipoCuenta;
 
         private LabelX _LabelX19;
 
@@ -162,7 +161,6 @@ namespace Contabilidad
 
         private LabelX _LabelX7;
 
-        private TextBox _txtNomFantasia;
 
         private CheckBox _chxExento;
 
@@ -170,23 +168,17 @@ namespace Contabilidad
 
         private LabelX _LabelX13;
 
-        private ButtonItem _ButtonItem13;
 
         private ButtonItem _ButtonItem10;
 
-        private ButtonItem _ButtonItem14;
 
         private TabControlPanel _TabControlPanel2;
 
-        private TabItem _TabItem2;
 
         private TabControlPanel _TabControlPanel3;
 
-        private TabItem _TabItem3;
 
-        private DevComponents.Editors.IntegerInput _TxtCodsuc;
 
-        private DevComponents.DotNetBar.Controls.DataGridViewX _dgvContactos;
 
         private LabelX _LabelX18;
 
@@ -194,7 +186,6 @@ namespace Contabilidad
 
         private LabelX _LabelX21;
 
-        private LabelX _LabelX26;
 
         private TextBox _TxtRegionSuc;
 
@@ -206,27 +197,18 @@ namespace Contabilidad
 
         private LabelX _LabelX31;
 
-        private TextBox _TxtNomsuc;
 
-        private TextBox _TxtFonsuc;
 
-        private TextBox _TxtFaxsuc;
 
         private LabelX _LabelX32;
 
-        private TextBox _TxtDirsuc;
 
-        private ComboBox _CmbComDespacho;
 
-        private TextBox _TxtDirDespacho;
 
         private LabelX _LabelX36;
 
-        private ComboBox _CmbCiuDespacho;
 
-        private TextBox _TxtRegionDespacho;
 
-        private TextBox _TxtCodDespacho;
 
         private LabelX _LabelX35;
 
@@ -236,23 +218,15 @@ namespace Contabilidad
 
         private TextBox _TxtCiudadDespacho;
 
-        private DevComponents.DotNetBar.Controls.DataGridViewX _DGVDespachos;
 
         private TextBox _TxtCiudadSuc;
 
-        private ComboBox _CmbComsuc;
 
-        private ButtonX _btnGuardaSuc;
 
-        private ButtonX _btnNuevaDirDesp;
 
-        private ButtonX _btnGuardaDirDesp;
 
-        private ButtonX _btnNuevaSuc;
 
-        private ButtonX _btnEliminaDirDesp;
 
-        private ButtonX _btnEliminaSuc;
 
         private TabControlPanel _TabControlPanel6;
 
@@ -266,7 +240,6 @@ namespace Contabilidad
 
         private ComboBox _CmbTipoPersona;
 
-        private CheckBox _chNacionalidad;
 
         private ComboBox _CmbPais;
 
@@ -274,31 +247,20 @@ namespace Contabilidad
 
         private LabelX _LabelX1;
 
-        private DevComponents.DotNetBar.Controls.TextBoxX _txtCodigoCte;
 
         private LabelX _LabelX2;
 
-        private DevComponents.DotNetBar.Controls.TextBoxX _txtNumLegalCte;
 
-        private DevComponents.DotNetBar.Controls.TextBoxX _txtDigcte;
 
         private LabelX _LabelX3;
 
-        private DateTimePicker _DTPFecing;
 
-        private ButtonItem _btnListadoClientes;
 
-        private ButtonItem _btnListadoProveedores;
 
-        private ButtonItem _btnListadoEmpleados;
 
-        private ButtonItem _btnListadoHonorarios;
 
-        private ButtonItem _btnListadoUniversales;
 
-        private ButtonItem _BtnLimpiar;
 
-        private ComboBox _CmbCorregimiento;
 
         private ClsConexion oConexion;
 

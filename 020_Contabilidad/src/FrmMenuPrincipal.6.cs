@@ -220,9 +220,9 @@ namespace Contabilidad
                         // The external record is tagged with the local report code so the two
                         // systems are linked, and the counter shown in the summary message goes
                         // up.
-                        unRindeOnline.codRendicionPeldarex = unEncabezadoRendicion.codigo;
+                        unRindeOnline.codRendicionPrixus = unEncabezadoRendicion.codigo;
                         unRindeOnline.idSurrender = Conversions.ToString(NewLateBinding.LateIndexGet(r, new object[] { "idRendicion" }, null));
-                        unRindeOnline.actualizaIDPeldarex();
+                        unRindeOnline.actualizaIDPrixus();
                     }
                     else
                     {

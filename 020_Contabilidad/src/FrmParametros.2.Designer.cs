@@ -7,14 +7,6 @@ namespace Contabilidad
 {
     public partial class FrmParametros
     {
-        [System.Diagnostics.DebuggerNonUserCode()]
-        protected override void Dispose(bool disposing)
-        {
-            if (disposing && components is object)
-                components.Dispose();
-            base.Dispose(disposing);
-        }
-
         public FrmParametros()
         {
             this.Load += new EventHandler(FrmParametros_Load);

@@ -847,6 +847,7 @@ Public Class RangoLibroVentasNotaCredito
             Exit Sub
         End If
         ' A new viewer is created each time, so several previews can be open at once.
+        Dim Ver As VerInformes, reporte As InfLibroVentasMIVA_2
         Ver = New VerInformes
         reporte = New InfLibroVentasMIVA_2
         reporte.SetDataSource(talnoTec.InfLibroVentasMIVA_2(Direccion, EmpCodigo, EmpDescripcion, SucCodigo, SucDescripcion, Me.Fecha1.Text.Trim, Me.Fecha2.Text.Trim, _

@@ -218,8 +218,8 @@ namespace Contabilidad
         {
             try
             {
-                string json = "{\"idContrato\":" + Conversions.ToString(CalsarixVariables.idContrato)
-                    + ",\"idEmpresa\":" + Conversions.ToString(CalsarixVariables.idEmpresa)
+                string json = "{\"idContrato\":" + Conversions.ToString(MdlVariables.idContrato)
+                    + ",\"idEmpresa\":" + Conversions.ToString(MdlVariables.idEmpresa)
                     + ",\"codFam\":\"" + ClsSyncMaestros.EscaparJson(_codfam) + "\""
                     + ",\"codSub\":\"" + ClsSyncMaestros.EscaparJson(_codsub) + "\""
                     + ",\"nomSub\":\"" + ClsSyncMaestros.EscaparJson(_nomsub) + "\""

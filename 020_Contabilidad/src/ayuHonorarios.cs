@@ -318,7 +318,7 @@ namespace Contabilidad
 		
 		private void dgvAyuda_KeyPress(object sender, System.Windows.Forms.KeyPressEventArgs e)
 		{
-			if (!Interaction.IsNothing(dgvAyuda.CurrentCell)) {
+			if (!Information.IsNothing(dgvAyuda.CurrentCell)) {
 				// Only printable ASCII (32 to 126) opens the search box. The key pressed becomes
 				// its first character, and putting the caret at position 1 makes the next
 				// keystroke append to it.

@@ -406,7 +406,7 @@ public partial class FrmCuentasCorrientes : DevComponents.DotNetBar.Office2007Ri
 
 	private void ButtonItem4_Click(object sender, EventArgs e)
 	{
-		Grabar(flagmsgbox: true);
+		Grabar(mostrar_mensaje: true);
 	}
 
 	private void ButtonItem13_Click(object sender, EventArgs e)
@@ -604,7 +604,7 @@ public partial class FrmCuentasCorrientes : DevComponents.DotNetBar.Office2007Ri
 	{
 		if (MdlVariables.edicion_rapida)
 		{
-			Grabar(flagmsgbox: false);
+			Grabar(mostrar_mensaje: false);
 		}
 		else
 		{

@@ -2291,1349 +2291,196 @@ namespace Contabilidad
 		}
 		private SuperTabItem _SuperTabItem6;
 
-		internal virtual System.Windows.Forms.Label Label44
-		{
-			get
-			{
-				return _Label44;
-			}
-
-			set
-			{
-				_Label44 = value;
-			}
-		}
 		private System.Windows.Forms.Label _Label44;
 
-		internal virtual DevComponents.Editors.IntegerInput IntegerInput3
-		{
-			get
-			{
-				return _IntegerInput3;
-			}
-
-			set
-			{
-				_IntegerInput3 = value;
-			}
-		}
 		private DevComponents.Editors.IntegerInput _IntegerInput3;
 
-		internal virtual DevComponents.Editors.IntegerInput IntegerInput2
-		{
-			get
-			{
-				return _IntegerInput2;
-			}
-
-			set
-			{
-				_IntegerInput2 = value;
-			}
-		}
 		private DevComponents.Editors.IntegerInput _IntegerInput2;
 
-		internal virtual System.Windows.Forms.Label Label39
-		{
-			get
-			{
-				return _Label39;
-			}
-
-			set
-			{
-				_Label39 = value;
-			}
-		}
 		private System.Windows.Forms.Label _Label39;
 
-		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtAjusteCentralizacion
-		{
-			get
-			{
-				return _TxtAjusteCentralizacion;
-			}
-
-			set
-			{
-				_TxtAjusteCentralizacion = value;
-			}
-		}
 		private DevComponents.DotNetBar.Controls.TextBoxX _TxtAjusteCentralizacion;
 
-		internal virtual GroupPanel GroupPanel1
-		{
-			get
-			{
-				return _GroupPanel1;
-			}
-
-			set
-			{
-				_GroupPanel1 = value;
-			}
-		}
 		private GroupPanel _GroupPanel1;
 
-		internal virtual System.Windows.Forms.RadioButton RadioButton4
-		{
-			get
-			{
-				return _RadioButton4;
-			}
-
-			set
-			{
-				_RadioButton4 = value;
-			}
-		}
 		private System.Windows.Forms.RadioButton _RadioButton4;
 
-		internal virtual System.Windows.Forms.RadioButton RadioButton5
-		{
-			get
-			{
-				return _RadioButton5;
-			}
-
-			set
-			{
-				_RadioButton5 = value;
-			}
-		}
 		private System.Windows.Forms.RadioButton _RadioButton5;
 
-		internal virtual System.Windows.Forms.Label Label40
-		{
-			get
-			{
-				return _Label40;
-			}
-
-			set
-			{
-				_Label40 = value;
-			}
-		}
 		private System.Windows.Forms.Label _Label40;
 
-		internal virtual GroupPanel GroupPanel3
-		{
-			get
-			{
-				return _GroupPanel3;
-			}
-
-			set
-			{
-				_GroupPanel3 = value;
-			}
-		}
 		private GroupPanel _GroupPanel3;
 
-		internal virtual System.Windows.Forms.CheckBox CheckCredProp
-		{
-			get
-			{
-				return _CheckCredProp;
-			}
-
-			set
-			{
-				_CheckCredProp = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _CheckCredProp;
 
-		internal virtual System.Windows.Forms.CheckBox CheckSinDerechoCredito
-		{
-			get
-			{
-				return _CheckSinDerechoCredito;
-			}
-
-			set
-			{
-				_CheckSinDerechoCredito = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _CheckSinDerechoCredito;
 
-		internal virtual System.Windows.Forms.CheckBox CheckCyvCentporDocumento
-		{
-			get
-			{
-				return _CheckCyvCentporDocumento;
-			}
-
-			set
-			{
-				_CheckCyvCentporDocumento = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _CheckCyvCentporDocumento;
 
-		internal virtual SuperTabControlPanel SuperTabControlPanel7
-		{
-			get
-			{
-				return _SuperTabControlPanel7;
-			}
-
-			set
-			{
-				_SuperTabControlPanel7 = value;
-			}
-		}
 		private SuperTabControlPanel _SuperTabControlPanel7;
 
-		internal virtual DevComponents.DotNetBar.Controls.TextBoxX Txthonctabruto
-		{
-			get
-			{
-				return _Txthonctabruto;
-			}
-
-			set
-			{
-				_Txthonctabruto = value;
-			}
-		}
 		private DevComponents.DotNetBar.Controls.TextBoxX _Txthonctabruto;
 
-		internal virtual System.Windows.Forms.Label Label47
-		{
-			get
-			{
-				return _Label47;
-			}
-
-			set
-			{
-				_Label47 = value;
-			}
-		}
 		private System.Windows.Forms.Label _Label47;
 
-		internal virtual DevComponents.DotNetBar.Controls.TextBoxX Txthonctaliquido
-		{
-			get
-			{
-				return _Txthonctaliquido;
-			}
-
-			set
-			{
-				_Txthonctaliquido = value;
-			}
-		}
 		private DevComponents.DotNetBar.Controls.TextBoxX _Txthonctaliquido;
 
-		internal virtual System.Windows.Forms.Label Label49
-		{
-			get
-			{
-				return _Label49;
-			}
-
-			set
-			{
-				_Label49 = value;
-			}
-		}
 		private System.Windows.Forms.Label _Label49;
 
-		internal virtual DevComponents.DotNetBar.Controls.TextBoxX Txthonctaretencion
-		{
-			get
-			{
-				return _Txthonctaretencion;
-			}
-
-			set
-			{
-				_Txthonctaretencion = value;
-			}
-		}
 		private DevComponents.DotNetBar.Controls.TextBoxX _Txthonctaretencion;
 
-		internal virtual System.Windows.Forms.Label Label51
-		{
-			get
-			{
-				return _Label51;
-			}
-
-			set
-			{
-				_Label51 = value;
-			}
-		}
 		private System.Windows.Forms.Label _Label51;
 
-		internal virtual SuperTabItem SuperTabItem7
-		{
-			get
-			{
-				return _SuperTabItem7;
-			}
-
-			set
-			{
-				_SuperTabItem7 = value;
-			}
-		}
 		private SuperTabItem _SuperTabItem7;
 
-		internal virtual ButtonX ButtonX4
-		{
-			get
-			{
-				return _ButtonX4;
-			}
-
-			set
-			{
-				_ButtonX4 = value;
-			}
-		}
 		private ButtonX _ButtonX4;
 
-		internal virtual System.Windows.Forms.Label LblDescCtaLiqui
-		{
-			get
-			{
-				return _LblDescCtaLiqui;
-			}
-
-			set
-			{
-				_LblDescCtaLiqui = value;
-			}
-		}
 		private System.Windows.Forms.Label _LblDescCtaLiqui;
 
-		internal virtual System.Windows.Forms.Label LblDescCuentaRente
-		{
-			get
-			{
-				return _LblDescCuentaRente;
-			}
-
-			set
-			{
-				_LblDescCuentaRente = value;
-			}
-		}
 		private System.Windows.Forms.Label _LblDescCuentaRente;
 
-		internal virtual System.Windows.Forms.Label LblDescCtaBruto
-		{
-			get
-			{
-				return _LblDescCtaBruto;
-			}
-
-			set
-			{
-				_LblDescCtaBruto = value;
-			}
-		}
 		private System.Windows.Forms.Label _LblDescCtaBruto;
 
-		internal virtual ButtonX ButtonX5
-		{
-			get
-			{
-				return _ButtonX5;
-			}
-
-			set
-			{
-				_ButtonX5 = value;
-			}
-		}
 		private ButtonX _ButtonX5;
 
-		internal virtual ButtonX ButtonX6
-		{
-			get
-			{
-				return _ButtonX6;
-			}
-
-			set
-			{
-				_ButtonX6 = value;
-			}
-		}
 		private ButtonX _ButtonX6;
 
-		internal virtual System.Windows.Forms.CheckBox CheckBox1
-		{
-			get
-			{
-				return _CheckBox1;
-			}
-
-			set
-			{
-				_CheckBox1 = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _CheckBox1;
 
-		internal virtual ButtonX ButtonX8
-		{
-			get
-			{
-				return _ButtonX8;
-			}
-
-			set
-			{
-				_ButtonX8 = value;
-			}
-		}
 		private ButtonX _ButtonX8;
 
-		internal virtual ButtonX ButtonX7
-		{
-			get
-			{
-				return _ButtonX7;
-			}
-
-			set
-			{
-				_ButtonX7 = value;
-			}
-		}
 		private ButtonX _ButtonX7;
 
-		internal virtual SuperTabControlPanel SuperTabControlPanel8
-		{
-			get
-			{
-				return _SuperTabControlPanel8;
-			}
-
-			set
-			{
-				_SuperTabControlPanel8 = value;
-			}
-		}
 		private SuperTabControlPanel _SuperTabControlPanel8;
 
-		internal virtual SuperTabItem SuperTabItem9
-		{
-			get
-			{
-				return _SuperTabItem9;
-			}
-
-			set
-			{
-				_SuperTabItem9 = value;
-			}
-		}
 		private SuperTabItem _SuperTabItem9;
 
-		internal virtual ButtonX ButtonX9
-		{
-			get
-			{
-				return _ButtonX9;
-			}
-
-			set
-			{
-				_ButtonX9 = value;
-			}
-		}
 		private ButtonX _ButtonX9;
 
-		internal virtual ButtonItem ButtonItem4
-		{
-			get
-			{
-				return _ButtonItem4;
-			}
-
-			set
-			{
-				_ButtonItem4 = value;
-			}
-		}
 		private ButtonItem _ButtonItem4;
 
-		internal virtual ButtonItem ButtonItem5
-		{
-			get
-			{
-				return _ButtonItem5;
-			}
-
-			set
-			{
-				_ButtonItem5 = value;
-			}
-		}
 		private ButtonItem _ButtonItem5;
 
-		internal virtual ButtonX ButtonX10
-		{
-			get
-			{
-				return _ButtonX10;
-			}
-
-			set
-			{
-				_ButtonX10 = value;
-			}
-		}
 		private ButtonX _ButtonX10;
 
-		internal virtual System.Windows.Forms.CheckBox CheckBoxPreGlosa
-		{
-			get
-			{
-				return _CheckBoxPreGlosa;
-			}
-
-			set
-			{
-				_CheckBoxPreGlosa = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _CheckBoxPreGlosa;
 
-		internal virtual System.Windows.Forms.CheckBox Completa
-		{
-			get
-			{
-				return _Completa;
-			}
-
-			set
-			{
-				_Completa = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _Completa;
 
-		internal virtual Bar Bar2
-		{
-			get
-			{
-				return _Bar2;
-			}
-
-			set
-			{
-				_Bar2 = value;
-			}
-		}
 		private Bar _Bar2;
 
-		internal virtual LabelItem LabelItem2
-		{
-			get
-			{
-				return _LabelItem2;
-			}
-
-			set
-			{
-				_LabelItem2 = value;
-			}
-		}
 		private LabelItem _LabelItem2;
 
-		internal virtual LabelItem lblnombrefantasia
-		{
-			get
-			{
-				return _lblnombrefantasia;
-			}
-
-			set
-			{
-				_lblnombrefantasia = value;
-			}
-		}
 		private LabelItem _lblnombrefantasia;
 
-		internal virtual System.Windows.Forms.CheckBox chkCuentas
-		{
-			get
-			{
-				return _chkCuentas;
-			}
-
-			set
-			{
-				_chkCuentas = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _chkCuentas;
 
-		internal virtual System.Windows.Forms.CheckBox chkCuentasHonorario
-		{
-			get
-			{
-				return _chkCuentasHonorario;
-			}
-
-			set
-			{
-				_chkCuentasHonorario = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _chkCuentasHonorario;
 
-		internal virtual ButtonX btnDiseñoEstadoRes
-		{
-			get
-			{
-				return _btnDiseñoEstadoRes;
-			}
-
-			set
-			{
-				_btnDiseñoEstadoRes = value;
-			}
-		}
 		private ButtonX _btnDiseñoEstadoRes;
 
-		internal virtual ButtonX bntDiseñoBalanceClas
-		{
-			get
-			{
-				return _bntDiseñoBalanceClas;
-			}
-
-			set
-			{
-				_bntDiseñoBalanceClas = value;
-			}
-		}
 		private ButtonX _bntDiseñoBalanceClas;
 
-		internal virtual System.Windows.Forms.CheckBox chkAprobacionesCompras
-		{
-			get
-			{
-				return _chkAprobacionesCompras;
-			}
-
-			set
-			{
-				_chkAprobacionesCompras = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _chkAprobacionesCompras;
 
-		internal virtual System.Windows.Forms.CheckBox chPermitirDecimales
-		{
-			get
-			{
-				return _chPermitirDecimales;
-			}
-
-			set
-			{
-				_chPermitirDecimales = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _chPermitirDecimales;
 
-		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtTotBolDefVenta
-		{
-			get
-			{
-				return _TxtTotBolDefVenta;
-			}
-
-			set
-			{
-				_TxtTotBolDefVenta = value;
-			}
-		}
 		private DevComponents.DotNetBar.Controls.TextBoxX _TxtTotBolDefVenta;
 
-		internal virtual System.Windows.Forms.Label Label42
-		{
-			get
-			{
-				return _Label42;
-			}
-
-			set
-			{
-				_Label42 = value;
-			}
-		}
 		private System.Windows.Forms.Label _Label42;
 
-		internal virtual System.Windows.Forms.TextBox txtClaveSii
-		{
-			get
-			{
-				return _txtClaveSii;
-			}
-
-			set
-			{
-				_txtClaveSii = value;
-			}
-		}
 		private System.Windows.Forms.TextBox _txtClaveSii;
 
-		internal virtual System.Windows.Forms.Label Label45
-		{
-			get
-			{
-				return _Label45;
-			}
-
-			set
-			{
-				_Label45 = value;
-			}
-		}
 		private System.Windows.Forms.Label _Label45;
 
-		internal virtual System.Windows.Forms.CheckBox ChkCentralizacionAuto
-		{
-			get
-			{
-				return _ChkCentralizacionAuto;
-			}
-
-			set
-			{
-				_ChkCentralizacionAuto = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _ChkCentralizacionAuto;
 
-		internal virtual DevComponents.Editors.IntegerInput txtLargoImputacionResul
-		{
-			get
-			{
-				return _txtLargoImputacionResul;
-			}
-
-			set
-			{
-				_txtLargoImputacionResul = value;
-			}
-		}
 		private DevComponents.Editors.IntegerInput _txtLargoImputacionResul;
 
-		internal virtual DevComponents.Editors.IntegerInput txtLargoImputacionClas
-		{
-			get
-			{
-				return _txtLargoImputacionClas;
-			}
-
-			set
-			{
-				_txtLargoImputacionClas = value;
-			}
-		}
 		private DevComponents.Editors.IntegerInput _txtLargoImputacionClas;
 
-		internal virtual DevComponents.Editors.IntegerInput txtLargoSubClaseResul
-		{
-			get
-			{
-				return _txtLargoSubClaseResul;
-			}
-
-			set
-			{
-				_txtLargoSubClaseResul = value;
-			}
-		}
 		private DevComponents.Editors.IntegerInput _txtLargoSubClaseResul;
 
-		internal virtual DevComponents.Editors.IntegerInput txtLargoSubClaseClas
-		{
-			get
-			{
-				return _txtLargoSubClaseClas;
-			}
-
-			set
-			{
-				_txtLargoSubClaseClas = value;
-			}
-		}
 		private DevComponents.Editors.IntegerInput _txtLargoSubClaseClas;
 
-		internal virtual DevComponents.Editors.IntegerInput txtLargoClaseResul
-		{
-			get
-			{
-				return _txtLargoClaseResul;
-			}
-
-			set
-			{
-				_txtLargoClaseResul = value;
-			}
-		}
 		private DevComponents.Editors.IntegerInput _txtLargoClaseResul;
 
-		internal virtual DevComponents.Editors.IntegerInput txtLargoClaseClas
-		{
-			get
-			{
-				return _txtLargoClaseClas;
-			}
-
-			set
-			{
-				_txtLargoClaseClas = value;
-			}
-		}
 		private DevComponents.Editors.IntegerInput _txtLargoClaseClas;
 
-		internal virtual DevComponents.Editors.IntegerInput IntegerInput5
-		{
-			get
-			{
-				return _IntegerInput5;
-			}
-
-			set
-			{
-				_IntegerInput5 = value;
-			}
-		}
 		private DevComponents.Editors.IntegerInput _IntegerInput5;
 
-		internal virtual DevComponents.Editors.IntegerInput IntegerInput4
-		{
-			get
-			{
-				return _IntegerInput4;
-			}
-
-			set
-			{
-				_IntegerInput4 = value;
-			}
-		}
 		private DevComponents.Editors.IntegerInput _IntegerInput4;
 
-		internal virtual System.Windows.Forms.Label Label48
-		{
-			get
-			{
-				return _Label48;
-			}
-
-			set
-			{
-				_Label48 = value;
-			}
-		}
 		private System.Windows.Forms.Label _Label48;
 
-		internal virtual System.Windows.Forms.Label Label46
-		{
-			get
-			{
-				return _Label46;
-			}
-
-			set
-			{
-				_Label46 = value;
-			}
-		}
 		private System.Windows.Forms.Label _Label46;
 
-		private string[] ds_print = { "RDP", "RD2", "RD3", "CVE", "CVC" };
-		internal virtual System.Windows.Forms.CheckBox chkBloqueoUnegocio
-		{
-			get
-			{
-				return _chkBloqueoUnegocio;
-			}
-
-			set
-			{
-				_chkBloqueoUnegocio = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _chkBloqueoUnegocio;
 
-		internal virtual System.Windows.Forms.Label Label50
-		{
-			get
-			{
-				return _Label50;
-			}
-
-			set
-			{
-				_Label50 = value;
-			}
-		}
 		private System.Windows.Forms.Label _Label50;
 
-		internal virtual DevComponents.DotNetBar.Controls.TextBoxX TxtApiKeySBIF
-		{
-			get
-			{
-				return _TxtApiKeySBIF;
-			}
-
-			set
-			{
-				_TxtApiKeySBIF = value;
-			}
-		}
 		private DevComponents.DotNetBar.Controls.TextBoxX _TxtApiKeySBIF;
 
-		internal virtual SuperTabControlPanel SuperTabControlPanel9
-		{
-			get
-			{
-				return _SuperTabControlPanel9;
-			}
-
-			set
-			{
-				_SuperTabControlPanel9 = value;
-			}
-		}
 		private SuperTabControlPanel _SuperTabControlPanel9;
 
-		internal virtual SuperTabItem StiPanama
-		{
-			get
-			{
-				return _StiPanama;
-			}
-
-			set
-			{
-				_StiPanama = value;
-			}
-		}
 		private SuperTabItem _StiPanama;
 
-		internal virtual GroupPanel GroupPanel6
-		{
-			get
-			{
-				return _GroupPanel6;
-			}
-
-			set
-			{
-				_GroupPanel6 = value;
-			}
-		}
 		private GroupPanel _GroupPanel6;
 
-		internal virtual DevComponents.DotNetBar.LabelX LblIdentificadorUnicoEmp
-		{
-			get
-			{
-				return _LblIdentificadorUnicoEmp;
-			}
-
-			set
-			{
-				_LblIdentificadorUnicoEmp = value;
-			}
-		}
 		private DevComponents.DotNetBar.LabelX _LblIdentificadorUnicoEmp;
 
-		internal virtual TextBoxX TxbIdentificadorUnicoEmp
-		{
-			get
-			{
-				return _TxbIdentificadorUnicoEmp;
-			}
-
-			set
-			{
-				_TxbIdentificadorUnicoEmp = value;
-			}
-		}
 		private TextBoxX _TxbIdentificadorUnicoEmp;
 
-		internal virtual DevComponents.DotNetBar.LabelX LblNombreImpuesto
-		{
-			get
-			{
-				return _LblNombreImpuesto;
-			}
-
-			set
-			{
-				_LblNombreImpuesto = value;
-			}
-		}
 		private DevComponents.DotNetBar.LabelX _LblNombreImpuesto;
 
-		internal virtual DevComponents.DotNetBar.LabelX LblIdentificadorUnicoPer
-		{
-			get
-			{
-				return _LblIdentificadorUnicoPer;
-			}
-
-			set
-			{
-				_LblIdentificadorUnicoPer = value;
-			}
-		}
 		private DevComponents.DotNetBar.LabelX _LblIdentificadorUnicoPer;
 
-		internal virtual DevComponents.DotNetBar.LabelX LabelX1
-		{
-			get
-			{
-				return _LabelX1;
-			}
-
-			set
-			{
-				_LabelX1 = value;
-			}
-		}
 		private DevComponents.DotNetBar.LabelX _LabelX1;
 
-		internal virtual TextBoxX TxbNombreImpuesto
-		{
-			get
-			{
-				return _TxbNombreImpuesto;
-			}
-
-			set
-			{
-				_TxbNombreImpuesto = value;
-			}
-		}
 		private TextBoxX _TxbNombreImpuesto;
 
-		internal virtual TextBoxX TxbIdentificadorUnicoPer
-		{
-			get
-			{
-				return _TxbIdentificadorUnicoPer;
-			}
-
-			set
-			{
-				_TxbIdentificadorUnicoPer = value;
-			}
-		}
 		private TextBoxX _TxbIdentificadorUnicoPer;
 
-		internal virtual System.Windows.Forms.CheckBox ChkBetaCtaCte
-		{
-			get
-			{
-				return _ChkBetaCtaCte;
-			}
-
-			set
-			{
-				_ChkBetaCtaCte = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _ChkBetaCtaCte;
 
-		internal virtual System.Windows.Forms.CheckBox chkNoValidaUniNeg
-		{
-			get
-			{
-				return _chkNoValidaUniNeg;
-			}
-
-			set
-			{
-				_chkNoValidaUniNeg = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _chkNoValidaUniNeg;
 
-		internal virtual ButtonX BtnTestDatos
-		{
-			get
-			{
-				return _BtnTestDatos;
-			}
-
-			set
-			{
-				_BtnTestDatos = value;
-			}
-		}
 		private ButtonX _BtnTestDatos;
 
-		internal virtual System.Windows.Forms.Label Label52
-		{
-			get
-			{
-				return _Label52;
-			}
-
-			set
-			{
-				_Label52 = value;
-			}
-		}
 		private System.Windows.Forms.Label _Label52;
 
-		internal virtual System.Windows.Forms.ComboBox CmbPeriodoTest
-		{
-			get
-			{
-				return _CmbPeriodoTest;
-			}
-
-			set
-			{
-				_CmbPeriodoTest = value;
-			}
-		}
 		private System.Windows.Forms.ComboBox _CmbPeriodoTest;
 
-		internal virtual SuperTabControlPanel SuperTabControlPanel11
-		{
-			get
-			{
-				return _SuperTabControlPanel11;
-			}
-
-			set
-			{
-				_SuperTabControlPanel11 = value;
-			}
-		}
 		private SuperTabControlPanel _SuperTabControlPanel11;
 
-		internal virtual SuperTabItem SuperTabItem10
-		{
-			get
-			{
-				return _SuperTabItem10;
-			}
-
-			set
-			{
-				_SuperTabItem10 = value;
-			}
-		}
 		private SuperTabItem _SuperTabItem10;
 
-		internal virtual System.Windows.Forms.Label Label63
-		{
-			get
-			{
-				return _Label63;
-			}
-
-			set
-			{
-				_Label63 = value;
-			}
-		}
 		private System.Windows.Forms.Label _Label63;
 
-		internal virtual System.Windows.Forms.ComboBox CmbTipoAprob
-		{
-			get
-			{
-				return _CmbTipoAprob;
-			}
-
-			set
-			{
-				_CmbTipoAprob = value;
-			}
-		}
 		private System.Windows.Forms.ComboBox _CmbTipoAprob;
 
-		internal virtual System.Windows.Forms.CheckBox ChkManejaAprob
-		{
-			get
-			{
-				return _ChkManejaAprob;
-			}
-
-			set
-			{
-				_ChkManejaAprob = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _ChkManejaAprob;
 
-		internal virtual System.Windows.Forms.Label Label64
-		{
-			get
-			{
-				return _Label64;
-			}
-
-			set
-			{
-				_Label64 = value;
-			}
-		}
 		private System.Windows.Forms.Label _Label64;
 
-		internal virtual System.Windows.Forms.ComboBox CmbIdUsuarioPagador
-		{
-			get
-			{
-				return _CmbIdUsuarioPagador;
-			}
-
-			set
-			{
-				_CmbIdUsuarioPagador = value;
-			}
-		}
 		private System.Windows.Forms.ComboBox _CmbIdUsuarioPagador;
 
-		internal virtual System.Windows.Forms.CheckBox chkTokenRecapcha
-		{
-			get
-			{
-				return _chkTokenRecapcha;
-			}
-
-			set
-			{
-				_chkTokenRecapcha = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _chkTokenRecapcha;
 
-		internal virtual SuperTabControlPanel SuperTabControlPanel12
-		{
-			get
-			{
-				return _SuperTabControlPanel12;
-			}
-
-			set
-			{
-				_SuperTabControlPanel12 = value;
-			}
-		}
 		private SuperTabControlPanel _SuperTabControlPanel12;
 
-		internal virtual SuperTabItem StiActivoFijo
-		{
-			get
-			{
-				return _StiActivoFijo;
-			}
-
-			set
-			{
-				_StiActivoFijo = value;
-			}
-		}
 		private SuperTabItem _StiActivoFijo;
 
-		internal virtual System.Windows.Forms.CheckBox ChkMineduc
-		{
-			get
-			{
-				return _ChkMineduc;
-			}
-
-			set
-			{
-				_ChkMineduc = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _ChkMineduc;
 
-		internal virtual GroupPanel GroupPanel7
-		{
-			get
-			{
-				return _GroupPanel7;
-			}
-
-			set
-			{
-				_GroupPanel7 = value;
-			}
-		}
 		private GroupPanel _GroupPanel7;
 
-		internal virtual System.Windows.Forms.CheckBox ChkUbiAuto
-		{
-			get
-			{
-				return _ChkUbiAuto;
-			}
-
-			set
-			{
-				_ChkUbiAuto = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _ChkUbiAuto;
 
-		internal virtual System.Windows.Forms.CheckBox ChkGuardaDirectoImp
-		{
-			get
-			{
-				return _ChkGuardaDirectoImp;
-			}
-
-			set
-			{
-				_ChkGuardaDirectoImp = value;
-			}
-		}
 		private System.Windows.Forms.CheckBox _ChkGuardaDirectoImp;
 
-		internal virtual System.Windows.Forms.ComboBox CmbImpEtiqueta
-		{
-			get
-			{
-				return _CmbImpEtiqueta;
-			}
-
-			set
-			{
-				_CmbImpEtiqueta = value;
-			}
-		}
 		private System.Windows.Forms.ComboBox _CmbImpEtiqueta;
 
-		internal virtual System.Windows.Forms.Label Label65
-		{
-			get
-			{
-				return _Label65;
-			}
-
-			set
-			{
-				_Label65 = value;
-			}
-		}
 		private System.Windows.Forms.Label _Label65;
 
 		private ClsConexion oConexion;
@@ -3642,7 +2489,6 @@ namespace Contabilidad
 		private ClsPlandeCuentas unacuenta;
 		private ClsPanama unPanama;
 		private CIniClass Ini;
-		private string ex_msg;
 		private string i;
 		public bool datosDescuadre;
 		public bool datosCuenta;

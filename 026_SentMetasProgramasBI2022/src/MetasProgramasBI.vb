@@ -127,14 +127,14 @@ Public Class MetasProgramasBI
 
             For i As Integer = 0 To detalles.Rows.Count - 1
 
-                codcentro = sentFuncion.ExecuteScalar("SELECT CODCentro FROM Centro ")
+                codcentro = detalles.Rows(i).Item("CodCentro")
 
                 codAnho = detalles.Rows(i).Item("CodAnho")
 
                 codigoCentro = detalles.Rows(i).Item("codcentro")
 
 
-                desCentroAuditoria = EscalarConParametro("SELECT desCentro FROM Centro WHERE numcentro = @NumCentro ", "@NumCentro", codigoCentro, cnn, myTrans)
+                desCentroAuditoria = EscalarConParametro("SELECT desCentro FROM Centro WHERE codcentro = @NumCentro ", "@NumCentro", codigoCentro, cnn, myTrans)
 
                 mes = detalles.Rows(i).Item("Mes")
                 desMes = sentFuncion.textomes(detalles.Rows(i).Item("Mes"))

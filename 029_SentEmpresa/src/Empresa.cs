@@ -237,7 +237,6 @@ namespace SentEmpresa
                         sql = "";
                         sql = "UPDATE EMPRESA SET MEMBRETE = @IMAGEN WHERE CODEMPRESA = '" + codEmpresa + "'\r\n";
                         cmd.CommandText = sql;
-                        cmd.Parameters.Add("@IMAGEN", SqlDbType.Image);
                         cmd.Parameters["@IMAGEN"].Value = datos;
 
                         cmd.ExecuteNonQuery();

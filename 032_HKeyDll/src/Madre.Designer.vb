@@ -41,6 +41,8 @@ Partial Class Madre
         Me.Label1 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
         Me.Texto = New System.Windows.Forms.Label
+        Me.TopLeftColor = New LaMarvin.Windows.Forms.ColorPicker
+        Me.BottomRightColor = New LaMarvin.Windows.Forms.ColorPicker
         Me.PanBtn.SuspendLayout()
         Me.SuspendLayout()
         '

@@ -41,7 +41,7 @@ Public Class Madre
 
     Public Sub Configuraciones()
         'Ruta del archivo xml
-        Dim miArchivo As New System.IO.FileInfo(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\ElriVo.xml")
+        Dim miArchivo As New System.IO.FileInfo(System.IO.Path.Combine(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location), "ElriVo.xml"))
 
         'Crear nuevo documento xml
         Dim miDocumento As New System.Xml.XmlDocument

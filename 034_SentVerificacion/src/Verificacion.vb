@@ -8,7 +8,7 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class Verificacion
     Dim sql As String
-    Dim cmd As SqlCommand
+    Dim cmd As New SqlCommand
     Dim dr As SqlDataReader
     Dim da As SqlDataAdapter
     Dim cnn As SqlConnection
@@ -501,10 +501,11 @@ Public Class Verificacion
 
             cmd = New SqlCommand(s, cnn2)
 
-            dr = cmd.ExecuteReader()
+            dr = cmd.ExecuteReader(CommandBehavior.CloseConnection)
             Return dr
-        Finally
+        Catch
             cnn2.Close()
+            Throw
         End Try
     End Function
 

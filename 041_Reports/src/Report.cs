@@ -944,6 +944,9 @@ namespace Reports
             // Page numbering needs the total page count, which exists only after rendering, so
             // Text64 is re-evaluated when rendering ends.
             this.EndRender += new System.EventHandler(this.ReportWordsToEnd__EndRender);
+            Datasp_conAnalisisCtaCte.GetFilter += new Stimulsoft.Report.Events.StiFilterEventHandler(this.Datasp_conAnalisisCtaCte__GetFilter);
+            DataBand1.GetFilter += new Stimulsoft.Report.Events.StiFilterEventHandler(this.DataBand1__GetFilter);
+            DataBand2.GetFilter += new Stimulsoft.Report.Events.StiFilterEventHandler(this.DataBand2__GetFilter);
             PageHeaderBand1.Components.Clear();
             PageHeaderBand1.Components.AddRange(new Stimulsoft.Report.Components.StiComponent[] {
                     Text6,

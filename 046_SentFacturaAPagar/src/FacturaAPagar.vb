@@ -290,7 +290,7 @@ Public Class FacturaAPagar
                 cmd.Parameters.Clear()
                 ' Quantities come from the caller's detalles, not from COMPRASDETALLE. They must
                 ' match what was stored for the stock to return to its earlier level.
-                cmd.Parameters.AddWithValue("@cantidad", Cadenas.Reemplazar(CType(detalles.Rows(x)("Cantidad"), String), ",", "."))
+                cmd.Parameters.AddWithValue("@cantidad", Cadenas.Reemplazar(Cadenas.Reemplazar(CType(detalles.Rows(x)("Cantidad"), String), ".", ""), ",", "."))
                 cmd.Parameters.AddWithValue("@codproducto", detalles.Rows(x)("Codproducto"))
                 cmd.ExecuteNonQuery()
             Next

@@ -245,7 +245,7 @@ Partial Public Class Generar
         Dim cmd As New SqlCommand
         Dim sqlTran As SqlTransaction = cnn.BeginTransaction(IsolationLevel.ReadCommitted, "Actualizar")
 
-        Dim sTemp() As String = New String(1) {}
+        Dim sTemp() As String = New String(3) {}
 
         cmd.Connection = cnn
         cmd.Transaction = sqlTran
@@ -254,7 +254,12 @@ Partial Public Class Generar
 
             cmd.CommandText = sqlGeneral
             cmd.CommandTimeout = 600000000
-            cmd.ExecuteNonQuery()
+            ' The batch ends with "select @codini, @coda": the last row read gives the codes.
+            Dim lector As SqlDataReader = cmd.ExecuteReader()
+            Do
+                If lector.Read() Then sTemp(0) = lector(0) : sTemp(1) = lector(1)
+            Loop While lector.NextResult()
+            lector.Close()
             sqlTran.Commit()
 
             Return sTemp
@@ -288,7 +293,7 @@ Partial Public Class Generar
             cnn.Close()
             cReader.Cerrar(cnn)
 
-            dr.Close()
+            If dr IsNot Nothing Then dr.Close()
         End Try
 
     End Function

@@ -513,8 +513,8 @@ Public Class Revaluo
         Try
             sql = ""
             sql = "update revaluo set " & _
-                    "valorrevaluo = " & valorrevaluo & ", " & _
-                    "depreacu =  " & depreacu & _
+                    "valorrevaluo = " & Funcion.Cadenas.Reemplazar(valorrevaluo, ",", ".") & ", " & _
+                    "depreacu =  " & Funcion.Cadenas.Reemplazar(depreacu, ",", ".") & _
                     " FROM REVALUO R " & _
                     "WHERE  R.INICIO = cast(@fecini as datetime) AND R.FIN = cast(@fecfin as datetime) AND R.CODACTIVO = " & codactivo & " AND R.CODEMPRESA = " & codempresa & "  "
             cmd.CommandText = sql

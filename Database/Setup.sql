@@ -1,0 +1,43 @@
+-- Setup.sql: data for tries, standing in for the separate sign-in program: the try company (rut 760000000),
+-- its user and a session row in PELDAREX.DBO.UsrSesion. Loaded last by stubs/SqlServer.
+-- Rows need the central tables (Empresas, Usuarios, UsrSesion) from PELDAREX.sql; they are added here
+-- by the part that defines those tables. Batches are separated by GO.
+USE PELDAREX
+GO
+
+-- 020_Contabilidad (inicio de FrmMenuPrincipal): la empresa de prueba, su usuario con todos los permisos del
+-- menu, la sesion que el programa recibe en la linea de comandos (ID 'SESION-PRUEBA') y el token del usuario.
+-- ObusToken.host es el equipo donde el usuario tiene la sesion: el inicio lo debe dejar con el nombre de
+-- este equipo (la vigilancia de sesion unica cierra el programa si el token esta en otro equipo).
+USE PELDAREX
+GO
+INSERT INTO Empresas (rut, dv, empresa, nombre_fantasia, id_contrato, id_empresa, pais, rut_rep, dv_rep, fecha_resol, numero_resol)
+VALUES ('760000000', '9', 'EMPRESA DE PRUEBA', 'EMPRESA DE PRUEBA', 1, 1, 56, '11111111', '1', '01/01/2020', '0')
+GO
+INSERT INTO Usuarios (idUsuario, login, nombre, rutcliente, perfilPostventa, administrador, unidad, solopropios, solopropiosnodo)
+VALUES (1, 'admin', 'ADMINISTRADOR', '760000000', 1, 1, '', 0, 0)
+GO
+INSERT INTO UsrSesion (ID, rutempresa, login, valor, fecha) VALUES ('SESION-PRUEBA', '760000000', 'admin', '', GETDATE())
+GO
+INSERT INTO ObusToken (contrato, usuario, token, host) VALUES (1, 'admin', 'TOKEN-PRUEBA', HOST_NAME())
+GO
+USE PELDAREX_760000000
+GO
+INSERT INTO conParametros (largo_Cla, largo_Sub, largo_Cta, largo_Cla_IFRS, largo_Sub_IFRS, largo_Cta_IFRS,
+    largo_cla_Resul, largo_sub_Resul, largo_cta_Resul, largo_cla_Clas, largo_sub_Clas, largo_cta_Clas,
+    foliacion, fecha, fechaFija, periodo, mes, version, completa, corrUsuario, cuentas_unegocio, imphonorario,
+    noValidaUniNeg, aprobacionescompras, centralizarAuto, betaCtaCte, ubiAutomatico, activaMINEDUC,
+    guardaDirectoImpCV, permitirDecimales, bloqueoUnegocio)
+VALUES (1, 2, 4, 1, 2, 4, 1, 2, 4, 1, 2, 4, 0, '01/01/2026', 0, 2026, 1, '1.0', 'N', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0)
+GO
+INSERT INTO ConPeriodos (año, mes01, mes02, mes03, mes04, mes05, mes06, mes07, mes08, mes09, mes10, mes11, mes12)
+VALUES ('2026', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0)
+GO
+INSERT INTO conPermisosUsuario (login, nodo, permiso)
+SELECT 'admin', n.nodo, 1 FROM (VALUES ('003'), ('004'), ('007'), ('010'), ('011'), ('013'), ('014'), ('015'), ('016'), ('017'),
+    ('019'), ('020'), ('021'), ('022'), ('024'), ('025'), ('028'), ('033'), ('034'), ('035'), ('036'), ('037'), ('041'), ('042'),
+    ('043'), ('045'), ('046'), ('047'), ('048'), ('049'), ('050'), ('051'), ('052'), ('053'), ('054'), ('055'), ('056'), ('057'),
+    ('058'), ('059'), ('060'), ('061'), ('062'), ('063'), ('064'), ('065'), ('066'), ('067'), ('068'), ('069'), ('070'), ('071'),
+    ('077'), ('078'), ('079'), ('080'), ('081'), ('102'), ('103'), ('104'), ('105'), ('106'), ('107'), ('108'), ('109'), ('110'),
+    ('111'), ('112'), ('113'), ('114'), ('115'), ('116'), ('117'), ('118'), ('119')) AS n(nodo)
+GO

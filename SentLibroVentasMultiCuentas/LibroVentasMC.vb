@@ -1,0 +1,6 @@
+''' <summary>
+''' Libro de ventas multicuenta. Los informes de 049 solo lo crean (ningún miembro se llama).
+''' </summary>
+Public Class LibroVentasMC
+
+End Class

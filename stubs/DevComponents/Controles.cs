@@ -1,0 +1,267 @@
+// Stands in for the DevComponents DotNetBar control suite: its plain controls (DevComponents.DotNetBar and
+// DevComponents.DotNetBar.Controls) as the WinForms controls they extend. Style properties are kept and
+// change nothing visible.
+using System;
+using System.ComponentModel;
+using System.Drawing;
+using System.Windows.Forms;
+using DevComponents.Editors;
+
+namespace DevComponents.DotNetBar
+{
+    public class ButtonX : Button
+    {
+        private eImagePosition posicionImagen;
+        private eButtonTextAlignment alineacion;
+        private string textoMarcado;
+
+        /// <summary>The text as set (it may carry markup); the button shows it without the tags.</summary>
+        public override string Text
+        {
+            get => textoMarcado ?? base.Text;
+            set { textoMarcado = value; base.Text = Marcado.Quitar(value); }
+        }
+
+        public eButtonColor ColorTable { get; set; }
+        public eDotNetBarStyle Style { get; set; }
+        public Size ImageFixedSize { get; set; }
+
+        /// <summary>Where the image stands beside the text.</summary>
+        public eImagePosition ImagePosition
+        {
+            get => posicionImagen;
+            set
+            {
+                posicionImagen = value;
+                switch (value)
+                {
+                    case eImagePosition.Right: TextImageRelation = TextImageRelation.TextBeforeImage; break;
+                    case eImagePosition.Top: TextImageRelation = TextImageRelation.ImageAboveText; break;
+                    case eImagePosition.Bottom: TextImageRelation = TextImageRelation.TextAboveImage; break;
+                    default: TextImageRelation = TextImageRelation.ImageBeforeText; break;
+                }
+            }
+        }
+
+        public eButtonTextAlignment TextAlignment
+        {
+            get => alineacion;
+            set
+            {
+                alineacion = value;
+                TextAlign = value == eButtonTextAlignment.Left ? ContentAlignment.MiddleLeft
+                          : value == eButtonTextAlignment.Right ? ContentAlignment.MiddleRight
+                          : ContentAlignment.MiddleCenter;
+            }
+        }
+    }
+
+    public class LabelX : Label
+    {
+        private StringAlignment alineacion;
+
+        public ElementStyle BackgroundStyle { get; } = new ElementStyle();
+        public bool WordWrap { get; set; }
+
+        /// <summary>Horizontal alignment of the text.</summary>
+        public StringAlignment TextAlignment
+        {
+            get => alineacion;
+            set
+            {
+                alineacion = value;
+                TextAlign = value == StringAlignment.Far ? ContentAlignment.MiddleRight
+                          : value == StringAlignment.Center ? ContentAlignment.MiddleCenter
+                          : ContentAlignment.MiddleLeft;
+            }
+        }
+    }
+}
+
+namespace DevComponents.DotNetBar.Controls
+{
+    /// <summary>A text box that can show a button at its right (ButtonCustom) raising ButtonCustomClick.</summary>
+    public class TextBoxX : TextBox
+    {
+        private readonly Button botonCustom;
+
+        public TextBoxX()
+        {
+            botonCustom = new Button { Dock = DockStyle.Right, Width = 22, Visible = false, TabStop = false, Cursor = Cursors.Default, Text = "..." };
+            botonCustom.Click += (s, e) => OnButtonCustomClick(EventArgs.Empty);
+            Controls.Add(botonCustom);
+            ButtonCustom = new InputButtonSettings(() => ButtonCustom.Mostrar(botonCustom));
+        }
+
+        public ElementStyle Border { get; } = new ElementStyle();
+        public InputButtonSettings ButtonCustom { get; }
+
+        public event EventHandler ButtonCustomClick;
+
+        protected virtual void OnButtonCustomClick(EventArgs e) => ButtonCustomClick?.Invoke(this, e);
+
+        protected override void OnKeyDown(KeyEventArgs e)
+        {
+            if (ButtonCustom.Responde(e.KeyData))
+            {
+                e.Handled = true;
+                OnButtonCustomClick(EventArgs.Empty);
+                return;
+            }
+            base.OnKeyDown(e);
+        }
+    }
+
+    public class ComboBoxEx : ComboBox
+    {
+        public eDotNetBarStyle Style { get; set; }
+
+        // Owner-drawn lists (as the designer leaves them) still show each item's text.
+        protected override void OnDrawItem(DrawItemEventArgs e)
+        {
+            e.DrawBackground();
+            if (e.Index >= 0 && e.Index < Items.Count)
+            {
+                var color = (e.State & DrawItemState.Selected) != 0 ? SystemColors.HighlightText : ForeColor;
+                TextRenderer.DrawText(e.Graphics, GetItemText(Items[e.Index]), e.Font ?? Font, e.Bounds, color,
+                    TextFormatFlags.Left | TextFormatFlags.VerticalCenter | TextFormatFlags.NoPrefix);
+            }
+            e.DrawFocusRectangle();
+            base.OnDrawItem(e);
+        }
+    }
+
+    public class CheckBoxX : CheckBox
+    {
+        public ElementStyle BackgroundStyle { get; } = new ElementStyle();
+        public eDotNetBarStyle Style { get; set; }
+    }
+
+    /// <summary>A panel framed by its style.</summary>
+    public class GroupPanel : Panel
+    {
+        public Color CanvasColor { get; set; }
+        public eDotNetBarStyle ColorSchemeStyle { get; set; }
+        public bool IsShadowEnabled { get; set; }
+        public ElementStyle Style { get; } = new ElementStyle();
+        public ElementStyle StyleMouseDown { get; } = new ElementStyle();
+        public ElementStyle StyleMouseOver { get; } = new ElementStyle();
+    }
+
+    public class ProgressBarX : ProgressBar
+    {
+        private eProgressItemType tipo;
+
+        public ElementStyle BackgroundStyle { get; } = new ElementStyle();
+        public bool TextVisible { get; set; }
+
+        /// <summary>Standard shows the value, Marquee a running bar.</summary>
+        public eProgressItemType ProgressType
+        {
+            get => tipo;
+            set
+            {
+                tipo = value;
+                Style = value == eProgressItemType.Marquee ? ProgressBarStyle.Marquee : ProgressBarStyle.Blocks;
+            }
+        }
+    }
+
+    public class Slider : TrackBar
+    {
+    }
+
+    public class RichTextBoxEx : RichTextBox
+    {
+        public ElementStyle BackgroundStyle { get; } = new ElementStyle();
+    }
+
+    public class DataGridViewX : DataGridView
+    {
+    }
+
+    /// <summary>Arguments of BeforeCellPaint: the cell about to be painted.</summary>
+    public class BeforeCellPaintEventArgs : EventArgs
+    {
+        public BeforeCellPaintEventArgs(int rowIndex, int columnIndex)
+        {
+            RowIndex = rowIndex;
+            ColumnIndex = columnIndex;
+        }
+
+        public int RowIndex { get; }
+        public int ColumnIndex { get; }
+    }
+
+    /// <summary>
+    /// A button column whose cells raise BeforeCellPaint before each is painted; the handler sets the
+    /// column's Enabled (or image) for that cell, and a disabled cell is painted greyed.
+    /// </summary>
+    public class DataGridViewButtonXColumn : DataGridViewButtonColumn
+    {
+        public DataGridViewButtonXColumn()
+        {
+            CellTemplate = new DataGridViewButtonXCell();
+        }
+
+        public bool Enabled { get; set; } = true;
+        public Image Image { get; set; }
+        public Size ImageFixedSize { get; set; }
+        public eButtonColor ColorTable { get; set; }
+
+        public event EventHandler<BeforeCellPaintEventArgs> BeforeCellPaint;
+
+        internal void AntesDePintar(int fila, int columna)
+        {
+            BeforeCellPaint?.Invoke(this, new BeforeCellPaintEventArgs(fila, columna));
+        }
+
+        public override object Clone()
+        {
+            var c = (DataGridViewButtonXColumn)base.Clone();
+            c.Enabled = Enabled;
+            c.Image = Image;
+            c.ImageFixedSize = ImageFixedSize;
+            c.ColorTable = ColorTable;
+            c.BeforeCellPaint = BeforeCellPaint;
+            return c;
+        }
+    }
+
+    internal class DataGridViewButtonXCell : DataGridViewButtonCell
+    {
+        protected override void Paint(Graphics graphics, Rectangle clipBounds, Rectangle cellBounds, int rowIndex,
+            DataGridViewElementStates elementState, object value, object formattedValue, string errorText,
+            DataGridViewCellStyle cellStyle, DataGridViewAdvancedBorderStyle advancedBorderStyle, DataGridViewPaintParts paintParts)
+        {
+            var columna = OwningColumn as DataGridViewButtonXColumn;
+            if (columna != null && rowIndex >= 0) columna.AntesDePintar(rowIndex, ColumnIndex);
+            if (columna != null && rowIndex >= 0 && !columna.Enabled)
+            {
+                using (var fondo = new SolidBrush(cellStyle.BackColor))
+                    graphics.FillRectangle(fondo, cellBounds);
+                var boton = Rectangle.Inflate(cellBounds, -2, -2);
+                if (boton.Width > 0 && boton.Height > 0)
+                    ControlPaint.DrawButton(graphics, boton, ButtonState.Inactive);
+                TextRenderer.DrawText(graphics, formattedValue as string ?? "", cellStyle.Font, boton, SystemColors.GrayText,
+                    TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
+                PaintBorder(graphics, clipBounds, cellBounds, cellStyle, advancedBorderStyle);
+                return;
+            }
+            base.Paint(graphics, clipBounds, cellBounds, rowIndex, elementState, value, formattedValue, errorText,
+                cellStyle, advancedBorderStyle, paintParts);
+            if (columna?.Image != null && rowIndex >= 0)
+            {
+                var img = columna.Image;
+                var tam = columna.ImageFixedSize.IsEmpty ? img.Size : columna.ImageFixedSize;
+                tam = new Size(Math.Min(tam.Width, cellBounds.Width - 4), Math.Min(tam.Height, cellBounds.Height - 4));
+                if (tam.Width > 0 && tam.Height > 0)
+                    graphics.DrawImage(img, cellBounds.X + (cellBounds.Width - tam.Width) / 2, cellBounds.Y + (cellBounds.Height - tam.Height) / 2, tam.Width, tam.Height);
+            }
+        }
+    }
+
+    public class DataGridViewCheckBoxXColumn : DataGridViewCheckBoxColumn
+    {
+    }
+}

@@ -1,0 +1,724 @@
+// Stand-in for Microsoft SQL Server: turns T-SQL syntax trees (ScriptDom) into PostgreSQL text.
+// A SQL Server database is a PostgreSQL schema; identifiers fold to lower case; variables become $n parameters.
+using System.Globalization;
+using System.Text;
+using Microsoft.SqlServer.TransactSql.ScriptDom;
+
+namespace SqlServerStandIn;
+
+public sealed class TranslateException : Exception { public TranslateException(string m) : base(m) { } }
+
+/// <summary>Translates one statement; collects the parameters (variable values) it uses.</summary>
+public sealed class Translator
+{
+    readonly Frame frame;
+    readonly Session session;
+    public readonly List<(object Value, string PgType)> Params = new();
+    readonly Dictionary<string, string> paramOfVar = new(StringComparer.OrdinalIgnoreCase);
+
+    public Translator(Session s, Frame f) { session = s; frame = f; }
+
+    public static string Q(string name) => "\"" + name.ToLowerInvariant().Replace("\"", "\"\"") + "\"";
+    public static string Lit(string s) => "'" + s.Replace("'", "''") + "'";
+
+    // ---------- names ----------
+    public string Table(SchemaObjectName n)
+    {
+        string baseName = n.BaseIdentifier.Value;
+        string db = n.DatabaseIdentifier?.Value;
+        string schema = n.SchemaIdentifier?.Value;
+        if (baseName.StartsWith("#")) return Q(baseName);
+        string lb = baseName.ToLowerInvariant();
+        if (lb == "sysdatabases" || (schema != null && schema.Equals("sys", StringComparison.OrdinalIgnoreCase) && lb == "databases"))
+            return "(SELECT nspname::public.citext AS name, oid::int AS dbid, oid::int AS database_id FROM pg_namespace WHERE nspname NOT LIKE 'pg\\_%' AND nspname NOT IN ('information_schema','public'))";
+        if (lb == "sysobjects" || (schema != null && schema.Equals("sys", StringComparison.OrdinalIgnoreCase) && (lb == "objects" || lb == "tables" || lb == "views" || lb == "procedures")))
+        {
+            string sch = db != null ? Lit(db.ToLowerInvariant()) : "current_schema()";
+            return "(SELECT c.relname::public.citext AS name, c.oid::int AS id, c.oid::int AS object_id, (CASE c.relkind WHEN 'v' THEN 'V' ELSE 'U' END)::text AS type, (CASE c.relkind WHEN 'v' THEN 'V' ELSE 'U' END)::text AS xtype FROM pg_class c JOIN pg_namespace s ON s.oid = c.relnamespace WHERE s.nspname = " + sch + " AND c.relkind IN ('r','v')"
+                + " UNION ALL SELECT name::public.citext, 0, 0, 'P', 'P' FROM public.__procs WHERE db = " + sch + ")";
+        }
+        if (lb == "syscolumns" || (schema != null && schema.Equals("sys", StringComparison.OrdinalIgnoreCase) && lb == "columns"))
+            return "(SELECT a.attname::public.citext AS name, a.attrelid::int AS object_id, a.attrelid::int AS id, a.attnum::int AS column_id FROM pg_attribute a WHERE a.attnum > 0 AND NOT a.attisdropped)";
+        if (lb == "syscolumns" || (schema != null && schema.Equals("sys", StringComparison.OrdinalIgnoreCase) && lb == "columns"))
+            return "(SELECT a.attname::public.citext AS name, a.attrelid::int AS object_id, a.attrelid::int AS id, a.attnum::int AS column_id FROM pg_attribute a WHERE a.attnum > 0 AND NOT a.attisdropped)";
+        if (schema != null && schema.Equals("INFORMATION_SCHEMA", StringComparison.OrdinalIgnoreCase))
+            return "information_schema." + Q(baseName);
+        if (db != null) return Q(db) + "." + Q(baseName);
+        return Q(baseName);
+    }
+
+    // ---------- expressions ----------
+    public Dictionary<string, string> Substitute;
+    /// <summary>Text variables as typed text (where PostgreSQL can't infer the type of a bare parameter).</summary>
+    public bool TypeTextParams;
+
+    public string Var(string name)
+    {
+        if (Substitute != null && Substitute.TryGetValue(name, out var sx)) return sx;
+        if (paramOfVar.TryGetValue(name, out var p)) return p;
+        var v = frame.Get(name);
+        string r;
+        if (v.IsTable) r = Q(v.TableName);
+        else if (v.Value == null) r = Types.IsText(v.PgType) ? "NULL" : "CAST(NULL AS " + v.PgType + ")";
+        else
+        {
+            Params.Add((v.Value, v.PgType));
+            r = Types.IsText(v.PgType) && !TypeTextParams ? "$" + Params.Count : "CAST($" + Params.Count + " AS " + v.PgType + ")";
+        }
+        paramOfVar[name] = r;
+        return r;
+    }
+
+    public string Value(object value, string pgType)
+    {
+        if (value == null) return "CAST(NULL AS " + pgType + ")";
+        Params.Add((value, pgType));
+        return Types.IsText(pgType) ? "$" + Params.Count : "CAST($" + Params.Count + " AS " + pgType + ")";
+    }
+
+    public string Expr(ScalarExpression e)
+    {
+        switch (e)
+        {
+            case null: return "NULL";
+            case VariableReference v: return Var(v.Name);
+            case GlobalVariableExpression g: return Global(g.Name);
+            case IntegerLiteral i:
+                return long.TryParse(i.Value, out var lv) && (lv > int.MaxValue || lv < int.MinValue) ? i.Value + "::bigint" : i.Value;
+            case NumericLiteral n: return n.Value + "::numeric";
+            case RealLiteral r: return r.Value + "::float8";
+            case MoneyLiteral m: return m.Value.TrimStart('$') + "::numeric(19,4)";
+            case StringLiteral s: return Lit(s.Value);
+            case NullLiteral: return "NULL";
+            case BinaryLiteral b: return "'\\x" + b.Value.Substring(2) + "'::bytea";
+            case DefaultLiteral: return "DEFAULT";
+            case ColumnReferenceExpression c: return Column(c);
+            case ParenthesisExpression p: return "(" + Expr(p.Expression) + ")";
+            case UnaryExpression u:
+                return (u.UnaryExpressionType == UnaryExpressionType.Negative ? "-" : u.UnaryExpressionType == UnaryExpressionType.BitwiseNot ? "~" : "+") + Expr(u.Expression);
+            case BinaryExpression b:
+                {
+                    string op = b.BinaryExpressionType switch
+                    {
+                        BinaryExpressionType.Add => "+",
+                        BinaryExpressionType.Subtract => "-",
+                        BinaryExpressionType.Multiply => "*",
+                        BinaryExpressionType.Divide => "/",
+                        BinaryExpressionType.Modulo => "%",
+                        BinaryExpressionType.BitwiseAnd => "&",
+                        BinaryExpressionType.BitwiseOr => "|",
+                        _ => "#"
+                    };
+                    return Expr(b.FirstExpression) + " " + op + " " + Expr(b.SecondExpression);
+                }
+            case CastCall c: return Cast(c.Parameter, c.DataType, null);
+            case TryCastCall c: return Cast(c.Parameter, c.DataType, null);
+            case ConvertCall c: return Cast(c.Parameter, c.DataType, c.Style);
+            case TryConvertCall c: return Cast(c.Parameter, c.DataType, c.Style);
+            case CoalesceExpression c: return "COALESCE(" + Expr(c.Expressions[0]) + string.Concat(c.Expressions.Skip(1).Select(x => ", " + Fallback(c.Expressions[0], x))) + ")";
+            case NullIfExpression n: return "NULLIF(" + Expr(n.FirstExpression) + ", " + Expr(n.SecondExpression) + ")";
+            case IIfCall i: return "(CASE WHEN " + Pred(i.Predicate) + " THEN " + Expr(i.ThenExpression) + " ELSE " + Expr(i.ElseExpression) + " END)";
+            case SearchedCaseExpression c:
+                {
+                    var sb = new StringBuilder("(CASE");
+                    foreach (var w in c.WhenClauses) sb.Append(" WHEN ").Append(Pred(w.WhenExpression)).Append(" THEN ").Append(Expr(w.ThenExpression));
+                    if (c.ElseExpression != null) sb.Append(" ELSE ").Append(Expr(c.ElseExpression));
+                    return sb.Append(" END)").ToString();
+                }
+            case SimpleCaseExpression c:
+                {
+                    var sb = new StringBuilder("(CASE ").Append(Expr(c.InputExpression));
+                    foreach (var w in c.WhenClauses) sb.Append(" WHEN ").Append(Expr(w.WhenExpression)).Append(" THEN ").Append(Expr(w.ThenExpression));
+                    if (c.ElseExpression != null) sb.Append(" ELSE ").Append(Expr(c.ElseExpression));
+                    return sb.Append(" END)").ToString();
+                }
+            case ScalarSubquery s: return "(" + Query(s.QueryExpression, null) + ")";
+            case LeftFunctionCall l: return "left(CAST(" + Expr(l.Parameters[0]) + " AS text), " + Expr(l.Parameters[1]) + ")";
+            case RightFunctionCall r: return "right(CAST(" + Expr(r.Parameters[0]) + " AS text), " + Expr(r.Parameters[1]) + ")";
+            case ParameterlessCall p:
+                return p.ParameterlessCallType == ParameterlessCallType.CurrentTimestamp ? "statement_timestamp()::timestamp(3)" : "'sa'";
+            case FunctionCall f: return Function(f);
+            default: throw new TranslateException("Expresión T-SQL no soportada: " + e.GetType().Name);
+        }
+    }
+
+    /// <summary>A number given as the replacement of ISNULL/COALESCE takes the type of the first value (as SQL Server converts it).</summary>
+    string Fallback(ScalarExpression first, ScalarExpression alt)
+    {
+        if (first is Literal) return Expr(alt);
+        string num = alt switch
+        {
+            IntegerLiteral i => i.Value,
+            NumericLiteral n => n.Value,
+            UnaryExpression { UnaryExpressionType: UnaryExpressionType.Negative, Expression: IntegerLiteral i2 } => "-" + i2.Value,
+            UnaryExpression { UnaryExpressionType: UnaryExpressionType.Negative, Expression: NumericLiteral n2 } => "-" + n2.Value,
+            _ => null
+        };
+        return num != null ? Lit(num) : Expr(alt);
+    }
+
+    string Global(string name)
+    {
+        switch (name.ToUpperInvariant())
+        {
+            case "@@ROWCOUNT": return session.RowCount.ToString();
+            case "@@ERROR": return session.LastError.ToString();
+            case "@@TRANCOUNT": return session.TranCount.ToString();
+            case "@@FETCH_STATUS": return session.FetchStatus.ToString();
+            case "@@IDENTITY": return "public.__lastval()";
+            case "@@SPID": return "pg_backend_pid()";
+            case "@@SERVERNAME": return "'SQLSTANDIN'";
+            case "@@VERSION": return "'Microsoft SQL Server (stand-in on PostgreSQL)'";
+            case "@@DATEFIRST": return "7";
+            default: throw new TranslateException("Variable global no soportada: " + name);
+        }
+    }
+
+    string Column(ColumnReferenceExpression c)
+    {
+        if (c.ColumnType == ColumnType.Wildcard)
+        {
+            if (c.MultiPartIdentifier == null || c.MultiPartIdentifier.Count == 0) return "*";
+            return string.Join(".", c.MultiPartIdentifier.Identifiers.Select(i => Q(i.Value))) + ".*";
+        }
+        var ids = c.MultiPartIdentifier.Identifiers.Select(i => i.Value).ToList();
+        if (ids.Count == 3) ids.RemoveAt(0);                 // dbo.T.col -> T.col
+        else if (ids.Count == 4) ids.RemoveRange(0, 2);      // DB.dbo.T.col -> T.col (the FROM entry is aliased T)
+        return string.Join(".", ids.Select(Q));
+    }
+
+    static string DatePartName(ScalarExpression e)
+    {
+        string p = e is StringLiteral sl ? sl.Value : e.ScriptTokenStream[e.FirstTokenIndex].Text.Trim('[', ']');
+        return p.ToLowerInvariant() switch
+        {
+            "yy" or "yyyy" or "year" => "year",
+            "qq" or "q" or "quarter" => "quarter",
+            "mm" or "m" or "month" => "month",
+            "dy" or "y" or "dayofyear" => "dayofyear",
+            "dd" or "d" or "day" => "day",
+            "wk" or "ww" or "week" => "week",
+            "dw" or "w" or "weekday" => "weekday",
+            "hh" or "hour" => "hour",
+            "mi" or "n" or "minute" => "minute",
+            "ss" or "s" or "second" => "second",
+            "ms" or "millisecond" => "millisecond",
+            _ => p.ToLowerInvariant()
+        };
+    }
+
+    string Args(FunctionCall f, int from = 0) => string.Join(", ", f.Parameters.Skip(from).Select(Expr));
+    string A(FunctionCall f, int i) => Expr(f.Parameters[i]);
+    string T(FunctionCall f, int i) => "CAST(" + Expr(f.Parameters[i]) + " AS text)";
+
+    string Function(FunctionCall f)
+    {
+        string name = f.FunctionName.Value.ToUpperInvariant();
+        string over = f.OverClause != null ? Over(f.OverClause) : "";
+        string distinct = f.UniqueRowFilter == UniqueRowFilter.Distinct ? "DISTINCT " : "";
+        if (f.CallTarget is MultiPartIdentifierCallTarget mt)
+        {
+            // user function dbo.fn(...) or DB.dbo.fn(...)
+            var ids = mt.MultiPartIdentifier.Identifiers.Select(i => i.Value).ToList();
+            string sch = ids.Count >= 2 ? Q(ids[0]) + "." : "";
+            return sch + Q(f.FunctionName.Value) + "(" + Args(f) + ")";
+        }
+        switch (name)
+        {
+            case "ISNULL": return "COALESCE(" + A(f, 0) + ", " + Fallback(f.Parameters[0], f.Parameters[1]) + ")";
+            case "GETDATE": case "SYSDATETIME": case "CURRENT_TIMESTAMP": return "statement_timestamp()::timestamp(3)";
+            case "GETUTCDATE": return "(statement_timestamp() AT TIME ZONE 'UTC')::timestamp(3)";
+            case "LEN": return "length(rtrim(" + T(f, 0) + "))";
+            case "DATALENGTH": return "octet_length(" + T(f, 0) + ")";
+            case "LTRIM": return "ltrim(" + T(f, 0) + ")";
+            case "RTRIM": return "rtrim(" + T(f, 0) + ")";
+            case "TRIM": return "btrim(" + T(f, 0) + ")";
+            case "UPPER": return "upper(" + T(f, 0) + ")";
+            case "LOWER": return "lower(" + T(f, 0) + ")";
+            case "SUBSTRING": return "substr(" + T(f, 0) + ", " + A(f, 1) + ", " + A(f, 2) + ")";
+            case "REPLACE": return "replace(" + T(f, 0) + ", " + T(f, 1) + ", " + T(f, 2) + ")";
+            case "REPLICATE": return "repeat(" + T(f, 0) + ", " + A(f, 1) + ")";
+            case "SPACE": return "repeat(' ', " + A(f, 0) + ")";
+            case "REVERSE": return "reverse(" + T(f, 0) + ")";
+            case "CHARINDEX": return "public.__charindex(" + T(f, 0) + ", " + T(f, 1) + (f.Parameters.Count > 2 ? ", " + A(f, 2) : "") + ")";
+            case "PATINDEX": return "public.__patindex(" + T(f, 0) + ", " + T(f, 1) + ")";
+            case "STR": return "public.__str(CAST(" + A(f, 0) + " AS float8)" + (f.Parameters.Count > 1 ? ", " + A(f, 1) : "") + (f.Parameters.Count > 2 ? ", " + A(f, 2) : "") + ")";
+            case "CONCAT": return "concat(" + Args(f) + ")";
+            case "CHAR": return "chr(" + A(f, 0) + ")";
+            case "ASCII": return "ascii(" + T(f, 0) + ")";
+            case "YEAR": return "public.__datepart('year', " + A(f, 0) + ")";
+            case "MONTH": return "public.__datepart('month', " + A(f, 0) + ")";
+            case "DAY": return "public.__datepart('day', " + A(f, 0) + ")";
+            case "DATEPART": return "public.__datepart('" + DatePartName(f.Parameters[0]) + "', " + A(f, 1) + ")";
+            case "DATENAME": return "public.__datename('" + DatePartName(f.Parameters[0]) + "', " + A(f, 1) + ")";
+            case "DATEADD": return "public.__dateadd('" + DatePartName(f.Parameters[0]) + "', " + A(f, 1) + ", " + A(f, 2) + ")";
+            case "DATEDIFF": return "public.__datediff('" + DatePartName(f.Parameters[0]) + "', " + A(f, 1) + ", " + A(f, 2) + ")";
+            case "EOMONTH": return "public.__eomonth(" + A(f, 0) + ")";
+            case "DATEFROMPARTS": return "make_date(" + Args(f) + ")::timestamp";
+            case "ISDATE": return "public.__isdate(" + T(f, 0) + ")";
+            case "ISNUMERIC": return "public.__isnumeric(" + T(f, 0) + ")";
+            case "ROUND":
+                if (f.Parameters.Count > 2) return "(CASE WHEN " + A(f, 2) + " <> 0 THEN trunc(CAST(" + A(f, 0) + " AS numeric), " + A(f, 1) + ") ELSE round(CAST(" + A(f, 0) + " AS numeric), " + A(f, 1) + ") END)";
+                return "round(CAST(" + A(f, 0) + " AS numeric), " + A(f, 1) + ")";
+            case "CEILING": return "ceil(" + A(f, 0) + ")";
+            case "FLOOR": case "ABS": case "SQRT": case "POWER": case "SIGN": case "EXP": case "LOG10": case "PI":
+                return name.ToLowerInvariant() + "(" + Args(f) + ")";
+            case "LOG": return "ln(" + A(f, 0) + ")";
+            case "RAND": return "random()";
+            case "NEWID": return "gen_random_uuid()";
+            case "SCOPE_IDENTITY": case "IDENT_CURRENT": return "public.__lastval()";
+            case "OBJECT_ID": return "public.__object_id(" + T(f, 0) + ")";
+            case "DB_NAME": return f.Parameters.Count == 0 ? Lit(session.Db) : "(SELECT nspname::text FROM pg_namespace WHERE oid = " + A(f, 0) + ")";
+            case "DB_ID": return "(SELECT oid::int FROM pg_namespace WHERE nspname = lower(" + (f.Parameters.Count > 0 ? T(f, 0) : "current_schema()") + "))";
+            case "USER_NAME": case "SUSER_SNAME": case "SUSER_NAME": case "CURRENT_USER": case "SYSTEM_USER": return "'sa'";
+            case "HOST_NAME": return "'localhost'";
+            case "APP_NAME": return "''";
+            case "ERROR_MESSAGE": return Value(frame.ErrorMessage, "text");
+            case "ERROR_NUMBER": return Value(frame.ErrorNumber, "integer");
+            case "ERROR_SEVERITY": return Value(frame.ErrorMessage == null ? null : 16, "integer");
+            case "ERROR_STATE": return Value(frame.ErrorMessage == null ? null : 1, "integer");
+            case "ERROR_LINE": return Value(frame.ErrorMessage == null ? null : 1, "integer");
+            case "ERROR_PROCEDURE": return "CAST(NULL AS text)";
+            case "XACT_STATE": return session.TranCount > 0 ? "1" : "0";
+            case "COUNT":
+                if (f.Parameters.Count == 1 && f.Parameters[0] is ColumnReferenceExpression cs && cs.ColumnType == ColumnType.Wildcard)
+                    return "CAST(count(*)" + over + " AS integer)";
+                return "CAST(count(" + distinct + Args(f) + ")" + over + " AS integer)";
+            case "COUNT_BIG":
+                if (f.Parameters.Count == 1 && f.Parameters[0] is ColumnReferenceExpression cb && cb.ColumnType == ColumnType.Wildcard)
+                    return "count(*)" + over;
+                return "count(" + distinct + Args(f) + ")" + over;
+            case "SUM": return "public.__sum(" + distinct + Args(f) + ")" + over;
+            case "AVG": return "public.__avg(" + distinct + Args(f) + ")" + over;
+            case "MAX": case "MIN": case "STDEV": case "VAR":
+                return (name == "STDEV" ? "stddev" : name == "VAR" ? "variance" : name.ToLowerInvariant()) + "(" + distinct + Args(f) + ")" + over;
+            case "ROW_NUMBER": case "RANK": case "DENSE_RANK": case "NTILE": case "LAG": case "LEAD": case "FIRST_VALUE": case "LAST_VALUE":
+                return name.ToLowerInvariant() + "(" + Args(f) + ")" + over;
+            case "FORMAT": return "public.__format(" + A(f, 0) + ", " + T(f, 1) + ")";
+            default:
+                return Q(f.FunctionName.Value) + "(" + Args(f) + ")" + over;
+        }
+    }
+
+    string Over(OverClause o)
+    {
+        var parts = new List<string>();
+        if (o.Partitions.Count > 0) parts.Add("PARTITION BY " + string.Join(", ", o.Partitions.Select(Expr)));
+        if (o.OrderByClause != null) parts.Add(OrderBy(o.OrderByClause));
+        return " OVER (" + string.Join(" ", parts) + ")";
+    }
+
+    string Cast(ScalarExpression arg, DataTypeReference dt, ScalarExpression style)
+    {
+        string pg = Types.PgType(dt, false);
+        string a = Expr(arg);
+        string st = style != null ? Expr(style) : null;
+        if (Types.IsText(pg))
+        {
+            if (st != null) return "public.__fmt(" + a + ", " + st + ")" + (pg.StartsWith("varchar(") ? "::" + pg : "");
+            return "CAST(" + a + " AS " + pg + ")";
+        }
+        if (pg.StartsWith("timestamp") || pg == "date")
+        {
+            if (st != null) return "public.__todate(" + a + ", " + st + ")" + (pg == "date" ? "::date" : "");
+            return "CAST(" + a + " AS " + pg + ")";
+        }
+        if (pg == "boolean") return "CAST(CAST(" + a + " AS integer) AS boolean)";
+        if (pg == "integer" || pg == "bigint" || pg == "smallint") return "CAST(public.__toint(" + a + ") AS " + pg + ")";
+        return "CAST(" + a + " AS " + pg + ")";
+    }
+
+    // ---------- predicates ----------
+    public string Pred(BooleanExpression b)
+    {
+        switch (b)
+        {
+            case BooleanComparisonExpression c:
+                {
+                    string op = c.ComparisonType switch
+                    {
+                        BooleanComparisonType.Equals => "=",
+                        BooleanComparisonType.GreaterThan => ">",
+                        BooleanComparisonType.LessThan => "<",
+                        BooleanComparisonType.GreaterThanOrEqualTo => ">=",
+                        BooleanComparisonType.LessThanOrEqualTo => "<=",
+                        BooleanComparisonType.NotEqualToBrackets => "<>",
+                        BooleanComparisonType.NotEqualToExclamation => "<>",
+                        BooleanComparisonType.NotLessThan => ">=",
+                        BooleanComparisonType.NotGreaterThan => "<=",
+                        _ => "="
+                    };
+                    return Expr(c.FirstExpression) + " " + op + " " + Expr(c.SecondExpression);
+                }
+            case BooleanBinaryExpression bb:
+                return Pred(bb.FirstExpression) + (bb.BinaryExpressionType == BooleanBinaryExpressionType.And ? " AND " : " OR ") + Pred(bb.SecondExpression);
+            case BooleanNotExpression n: return "NOT (" + Pred(n.Expression) + ")";
+            case BooleanParenthesisExpression p: return "(" + Pred(p.Expression) + ")";
+            case BooleanIsNullExpression n: return Expr(n.Expression) + (n.IsNot ? " IS NOT NULL" : " IS NULL");
+            case LikePredicate l:
+                return "CAST(" + Expr(l.FirstExpression) + " AS text)" + (l.NotDefined ? " NOT ILIKE " : " ILIKE ") + "CAST(" + Expr(l.SecondExpression) + " AS text)"
+                    + (l.EscapeExpression != null ? " ESCAPE " + Expr(l.EscapeExpression) : "");
+            case InPredicate i:
+                return Expr(i.Expression) + (i.NotDefined ? " NOT IN (" : " IN (") + (i.Subquery != null ? Query(i.Subquery.QueryExpression, null) : string.Join(", ", i.Values.Select(Expr))) + ")";
+            case ExistsPredicate e: return "EXISTS (" + Query(e.Subquery.QueryExpression, null) + ")";
+            case BooleanTernaryExpression t:
+                return Expr(t.FirstExpression) + (t.TernaryExpressionType == BooleanTernaryExpressionType.NotBetween ? " NOT BETWEEN " : " BETWEEN ") + Expr(t.SecondExpression) + " AND " + Expr(t.ThirdExpression);
+            case SubqueryComparisonPredicate s:
+                {
+                    string op = s.ComparisonType switch { BooleanComparisonType.Equals => "=", BooleanComparisonType.GreaterThan => ">", BooleanComparisonType.LessThan => "<", BooleanComparisonType.GreaterThanOrEqualTo => ">=", BooleanComparisonType.LessThanOrEqualTo => "<=", _ => "<>" };
+                    return Expr(s.Expression) + " " + op + (s.SubqueryComparisonPredicateType == SubqueryComparisonPredicateType.All ? " ALL (" : " ANY (") + Query(s.Subquery.QueryExpression, null) + ")";
+                }
+            default: throw new TranslateException("Condición T-SQL no soportada: " + b.GetType().Name);
+        }
+    }
+
+    // ---------- queries ----------
+    /// <summary>Translates a query. names (if not null) gets the result column names as written (null entry = from PostgreSQL).</summary>
+    public string Query(QueryExpression q, List<string> names, string limitOverride = null)
+    {
+        switch (q)
+        {
+            case QuerySpecification s: return Spec(s, names);
+            case QueryParenthesisExpression p: return "(" + Query(p.QueryExpression, names) + ")";
+            case BinaryQueryExpression b:
+                {
+                    string op = b.BinaryQueryExpressionType switch { BinaryQueryExpressionType.Union => "UNION", BinaryQueryExpressionType.Except => "EXCEPT", _ => "INTERSECT" };
+                    if (b.All) op += " ALL";
+                    string l = Branch(b.FirstQueryExpression, names), r = Branch(b.SecondQueryExpression, null);
+                    string sql = l + " " + op + " " + r;
+                    if (b.OrderByClause != null) sql += " " + OrderBy(b.OrderByClause, true);
+                    return sql;
+                }
+            default: throw new TranslateException("Consulta no soportada: " + q.GetType().Name);
+        }
+    }
+
+    string Branch(QueryExpression q, List<string> names)
+    {
+        string s = Query(q, names);
+        if (q is QuerySpecification qs && (qs.OrderByClause != null || qs.TopRowFilter != null)) return "(" + s + ")";
+        return s;
+    }
+
+    public List<SelectSetVariable> Assignments;
+
+    string Spec(QuerySpecification s, List<string> names)
+    {
+        var sb = new StringBuilder("SELECT ");
+        if (s.UniqueRowFilter == UniqueRowFilter.Distinct) sb.Append("DISTINCT ");
+        var els = new List<string>();
+        foreach (var el in s.SelectElements)
+        {
+            switch (el)
+            {
+                case SelectStarExpression st:
+                    els.Add(st.Qualifier == null ? "*" : string.Join(".", st.Qualifier.Identifiers.Skip(Math.Max(0, st.Qualifier.Count - 2)).Select(i => Q(i.Value))) + ".*");
+                    names?.Add("*");
+                    break;
+                case SelectScalarExpression se:
+                    {
+                        string alias = se.ColumnName?.Value ?? se.ColumnName?.Identifier?.Value;
+                        string x = Expr(se.Expression);
+                        if (se.Expression is VariableReference vb && Substitute == null && frame.Get(vb.Name).Kind == TdsKind.Bit && !frame.Get(vb.Name).IsTable)
+                            x = "CAST(CAST(" + x + " AS integer) AS boolean)";
+                        if (alias != null) { els.Add(x + " AS " + Q(alias)); names?.Add(alias); Session.ColumnNames.TryAdd(alias.ToLowerInvariant(), alias); }
+                        else if (se.Expression is ColumnReferenceExpression cr && cr.ColumnType == ColumnType.Regular)
+                        { els.Add(x); names?.Add(cr.MultiPartIdentifier.Identifiers.Last().Value); }
+                        else { els.Add(x); names?.Add(""); }
+                        break;
+                    }
+                case SelectSetVariable sv:
+                    (Assignments ??= new()).Add(sv);
+                    els.Add(Expr(sv.Expression));
+                    break;
+                default: throw new TranslateException("Elemento de SELECT no soportado: " + el.GetType().Name);
+            }
+        }
+        sb.Append(string.Join(", ", els));
+        if (s.FromClause != null) sb.Append(" FROM ").Append(string.Join(", ", s.FromClause.TableReferences.Select(TableRef)));
+        if (s.WhereClause?.SearchCondition != null) sb.Append(" WHERE ").Append(Pred(s.WhereClause.SearchCondition));
+        if (s.GroupByClause != null)
+            sb.Append(" GROUP BY ").Append(string.Join(", ", s.GroupByClause.GroupingSpecifications.Select(g =>
+                g is ExpressionGroupingSpecification eg ? Expr(eg.Expression) : throw new TranslateException("GROUP BY no soportado"))));
+        if (s.HavingClause != null) sb.Append(" HAVING ").Append(Pred(s.HavingClause.SearchCondition));
+        if (s.OrderByClause != null) sb.Append(' ').Append(OrderBy(s.OrderByClause));
+        if (s.OffsetClause != null) sb.Append(" OFFSET ").Append(Expr(s.OffsetClause.OffsetExpression)).Append(" LIMIT ").Append(Expr(s.OffsetClause.FetchExpression));
+        if (s.TopRowFilter != null && !s.TopRowFilter.Percent) sb.Append(" LIMIT ").Append(Expr(s.TopRowFilter.Expression));
+        return sb.ToString();
+    }
+
+    /// <summary>ORDER BY; after a UNION a qualified column (C.COL) names the result column COL.</summary>
+    public string OrderBy(OrderByClause o, bool union = false) =>
+        "ORDER BY " + string.Join(", ", o.OrderByElements.Select(e =>
+            (union && e.Expression is ColumnReferenceExpression cr && cr.ColumnType == ColumnType.Regular ? Q(cr.MultiPartIdentifier.Identifiers.Last().Value) : Expr(e.Expression)) + (e.SortOrder == SortOrder.Descending ? " DESC NULLS LAST" : " NULLS FIRST")));
+
+    public string TableRef(TableReference t)
+    {
+        switch (t)
+        {
+            case NamedTableReference n:
+                return Table(n.SchemaObject) + (n.Alias != null ? " AS " + Q(n.Alias.Value) : (n.SchemaObject.DatabaseIdentifier != null || Table(n.SchemaObject).StartsWith("(") ? " AS " + Q(n.SchemaObject.BaseIdentifier.Value) : ""));
+            case QualifiedJoin j:
+                {
+                    string kind = j.QualifiedJoinType switch
+                    {
+                        QualifiedJoinType.Inner => "INNER JOIN",
+                        QualifiedJoinType.LeftOuter => "LEFT JOIN",
+                        QualifiedJoinType.RightOuter => "RIGHT JOIN",
+                        _ => "FULL JOIN"
+                    };
+                    return TableRef(j.FirstTableReference) + " " + kind + " " + TableRef(j.SecondTableReference) + " ON " + Pred(j.SearchCondition);
+                }
+            case UnqualifiedJoin u:
+                return u.UnqualifiedJoinType switch
+                {
+                    UnqualifiedJoinType.CrossJoin => TableRef(u.FirstTableReference) + " CROSS JOIN " + TableRef(u.SecondTableReference),
+                    UnqualifiedJoinType.CrossApply => TableRef(u.FirstTableReference) + " CROSS JOIN LATERAL " + TableRef(u.SecondTableReference),
+                    _ => TableRef(u.FirstTableReference) + " LEFT JOIN LATERAL " + TableRef(u.SecondTableReference) + " ON true"
+                };
+            case QueryDerivedTable d:
+                return "(" + Query(d.QueryExpression, null) + ") AS " + Q(d.Alias?.Value ?? "t")
+                    + (d.Columns.Count > 0 ? "(" + string.Join(", ", d.Columns.Select(c => Q(c.Value))) + ")" : "");
+            case JoinParenthesisTableReference p: return "(" + TableRef(p.Join) + ")";
+            case InlineDerivedTable iv:
+                return "(VALUES " + string.Join(", ", iv.RowValues.Select(r => "(" + string.Join(", ", r.ColumnValues.Select(Expr)) + ")")) + ") AS " + Q(iv.Alias?.Value ?? "v")
+                    + (iv.Columns.Count > 0 ? "(" + string.Join(", ", iv.Columns.Select(c => Q(c.Value))) + ")" : "");
+            case VariableTableReference v: return Var(v.Variable.Name) + (v.Alias != null ? " AS " + Q(v.Alias.Value) : " AS " + Q(v.Variable.Name));
+            case SchemaObjectFunctionTableReference f:
+                return Table(f.SchemaObject) + "(" + string.Join(", ", f.Parameters.Select(Expr)) + ")" + (f.Alias != null ? " AS " + Q(f.Alias.Value) : "");
+            default: throw new TranslateException("Tabla no soportada: " + t.GetType().Name);
+        }
+    }
+
+    // ---------- data modification ----------
+    string Target(TableReference t) => t switch
+    {
+        NamedTableReference n => Table(n.SchemaObject),
+        VariableTableReference v => Var(v.Variable.Name),
+        _ => throw new TranslateException("Destino no soportado: " + t.GetType().Name)
+    };
+
+    public string Insert(InsertSpecification s, Func<ExecuteInsertSource, string> execSource)
+    {
+        var sb = new StringBuilder("INSERT INTO ").Append(Target(s.Target));
+        if (s.Columns.Count > 0) sb.Append(" (").Append(string.Join(", ", s.Columns.Select(c => Q(c.MultiPartIdentifier.Identifiers.Last().Value)))).Append(')');
+        switch (s.InsertSource)
+        {
+            case ValuesInsertSource v when v.IsDefaultValues: sb.Append(" DEFAULT VALUES"); break;
+            case ValuesInsertSource v:
+                sb.Append(" VALUES ").Append(string.Join(", ", v.RowValues.Select(r => "(" + string.Join(", ", r.ColumnValues.Select(Expr)) + ")")));
+                break;
+            case SelectInsertSource sel: sb.Append(' ').Append(Query(sel.Select, null)); break;
+            case ExecuteInsertSource ex: sb.Append(' ').Append(execSource(ex)); break;
+            default: throw new TranslateException("INSERT no soportado");
+        }
+        return sb.ToString();
+    }
+
+    /// <summary>Finds the FROM entry an UPDATE/DELETE target names (alias or table), for the ctid self-join.</summary>
+    static string FindTargetInFrom(string target, IList<TableReference> refs)
+    {
+        foreach (var r in refs)
+        {
+            switch (r)
+            {
+                case NamedTableReference n:
+                    if (n.Alias != null && n.Alias.Value.Equals(target, StringComparison.OrdinalIgnoreCase)) return n.Alias.Value;
+                    if (n.Alias == null && n.SchemaObject.BaseIdentifier.Value.Equals(target, StringComparison.OrdinalIgnoreCase)) return n.SchemaObject.BaseIdentifier.Value;
+                    break;
+                case QualifiedJoin j: { var x = FindTargetInFrom(target, new[] { j.FirstTableReference, j.SecondTableReference }); if (x != null) return x; break; }
+                case UnqualifiedJoin u: { var x = FindTargetInFrom(target, new[] { u.FirstTableReference, u.SecondTableReference }); if (x != null) return x; break; }
+                case JoinParenthesisTableReference p: { var x = FindTargetInFrom(target, new[] { p.Join }); if (x != null) return x; break; }
+            }
+        }
+        return null;
+    }
+
+    static SchemaObjectName FindTableOfAlias(string alias, IList<TableReference> refs)
+    {
+        foreach (var r in refs)
+        {
+            switch (r)
+            {
+                case NamedTableReference n when n.Alias != null && n.Alias.Value.Equals(alias, StringComparison.OrdinalIgnoreCase): return n.SchemaObject;
+                case QualifiedJoin j: { var x = FindTableOfAlias(alias, new[] { j.FirstTableReference, j.SecondTableReference }); if (x != null) return x; break; }
+                case UnqualifiedJoin u: { var x = FindTableOfAlias(alias, new[] { u.FirstTableReference, u.SecondTableReference }); if (x != null) return x; break; }
+                case JoinParenthesisTableReference p: { var x = FindTableOfAlias(alias, new[] { p.Join }); if (x != null) return x; break; }
+            }
+        }
+        return null;
+    }
+
+    (string target, string fromPart, string joinCond) DmlTarget(TableReference target, FromClause from)
+    {
+        if (from == null) return (Target(target), null, null);
+        string tname = (target as NamedTableReference)?.SchemaObject.BaseIdentifier.Value;
+        string inFrom = tname != null && (target as NamedTableReference).SchemaObject.SchemaIdentifier == null ? FindTargetInFrom(tname, from.TableReferences) : null;
+        string fromSql = string.Join(", ", from.TableReferences.Select(TableRef));
+        if (inFrom == null) return (Target(target), fromSql, null);
+        var real = FindTableOfAlias(tname, from.TableReferences) ?? ((NamedTableReference)target).SchemaObject;
+        return (Table(real) + " AS \"__t\"", fromSql, "\"__t\".ctid = " + Q(inFrom) + ".ctid");
+    }
+
+    public string Update(UpdateSpecification u)
+    {
+        var (target, fromSql, join) = DmlTarget(u.Target, u.FromClause);
+        var sets = new List<string>();
+        foreach (var sc in u.SetClauses)
+        {
+            if (sc is AssignmentSetClause a && a.Column != null)
+            {
+                string col = Q(a.Column.MultiPartIdentifier.Identifiers.Last().Value);
+                string val = Expr(a.NewValue);
+                string qualified = join != null ? "\"__t\"." + col : col;
+                val = a.AssignmentKind switch
+                {
+                    AssignmentKind.AddEquals => qualified + " + " + val,
+                    AssignmentKind.SubtractEquals => qualified + " - " + val,
+                    AssignmentKind.MultiplyEquals => qualified + " * " + val,
+                    AssignmentKind.DivideEquals => qualified + " / " + val,
+                    _ => val
+                };
+                sets.Add(col + " = " + val);
+            }
+            else throw new TranslateException("SET de UPDATE no soportado");
+        }
+        var sb = new StringBuilder("UPDATE ").Append(target).Append(" SET ").Append(string.Join(", ", sets));
+        if (fromSql != null) sb.Append(" FROM ").Append(fromSql);
+        var conds = new List<string>();
+        if (join != null) conds.Add(join);
+        if (u.WhereClause?.SearchCondition != null) conds.Add("(" + Pred(u.WhereClause.SearchCondition) + ")");
+        if (conds.Count > 0) sb.Append(" WHERE ").Append(string.Join(" AND ", conds));
+        return sb.ToString();
+    }
+
+    public string Delete(DeleteSpecification d)
+    {
+        var (target, fromSql, join) = DmlTarget(d.Target, d.FromClause);
+        var sb = new StringBuilder("DELETE FROM ").Append(target);
+        if (fromSql != null) sb.Append(" USING ").Append(fromSql);
+        var conds = new List<string>();
+        if (join != null) conds.Add(join);
+        if (d.WhereClause?.SearchCondition != null) conds.Add("(" + Pred(d.WhereClause.SearchCondition) + ")");
+        if (conds.Count > 0) sb.Append(" WHERE ").Append(string.Join(" AND ", conds));
+        return sb.ToString();
+    }
+
+    // ---------- DDL ----------
+    public string ColumnDef(ColumnDefinition c, IDictionary<string, string> names)
+    {
+        names[c.ColumnIdentifier.Value.ToLowerInvariant()] = c.ColumnIdentifier.Value;
+        if (c.ComputedColumnExpression != null)
+            return Q(c.ColumnIdentifier.Value) + " " + "numeric GENERATED ALWAYS AS (" + Expr(c.ComputedColumnExpression) + ") STORED";
+        string type = Types.PgType(c.DataType, true);
+        if (c.IdentityOptions != null && type != "integer" && type != "smallint" && type != "bigint") type = type == "public.tsqltinyint" ? "smallint" : "bigint";
+        var sb = new StringBuilder(Q(c.ColumnIdentifier.Value)).Append(' ').Append(type);
+        if (c.IdentityOptions != null)
+        {
+            string seed = c.IdentityOptions.IdentitySeed != null ? Expr(c.IdentityOptions.IdentitySeed) : "1";
+            string inc = c.IdentityOptions.IdentityIncrement != null ? Expr(c.IdentityOptions.IdentityIncrement) : "1";
+            sb.Append(" GENERATED BY DEFAULT AS IDENTITY (START WITH ").Append(seed).Append(" INCREMENT BY ").Append(inc).Append(')');
+        }
+        if (c.DefaultConstraint != null) sb.Append(" DEFAULT ").Append(Expr(c.DefaultConstraint.Expression));
+        foreach (var k in c.Constraints)
+        {
+            switch (k)
+            {
+                case NullableConstraintDefinition n: sb.Append(n.Nullable ? " NULL" : " NOT NULL"); break;
+                case UniqueConstraintDefinition u: sb.Append(u.IsPrimaryKey ? " PRIMARY KEY" : " UNIQUE"); break;
+                case DefaultConstraintDefinition dc: sb.Append(" DEFAULT ").Append(Expr(dc.Expression)); break;
+            }
+        }
+        return sb.ToString();
+    }
+
+    public string TableConstraint(ConstraintDefinition k) => k switch
+    {
+        UniqueConstraintDefinition u => (u.IsPrimaryKey ? "PRIMARY KEY (" : "UNIQUE (") + string.Join(", ", u.Columns.Select(c => Q(c.Column.MultiPartIdentifier.Identifiers.Last().Value))) + ")",
+        _ => null
+    };
+}
+
+/// <summary>T-SQL type names to PostgreSQL types.</summary>
+public static class Types
+{
+    public static bool IsText(string pg) => pg == "text" || pg == "public.citext" || pg.StartsWith("varchar") || pg.StartsWith("char");
+
+    public static string PgType(DataTypeReference dt, bool column)
+    {
+        string name; IList<Literal> ps;
+        if (dt is SqlDataTypeReference s) { name = s.SqlDataTypeOption.ToString().ToLowerInvariant(); ps = s.Parameters; }
+        else if (dt is UserDataTypeReference u) { name = u.Name.BaseIdentifier.Value.ToLowerInvariant(); ps = u.Parameters; }
+        else if (dt is XmlDataTypeReference) return "text";
+        else throw new TranslateException("Tipo no soportado: " + dt.GetType().Name);
+        string P(int i) => ps.Count > i ? ps[i].Value : null;
+        switch (name)
+        {
+            case "int": return "integer";
+            case "bigint": return "bigint";
+            case "smallint": return "smallint";
+            case "tinyint": return column ? "public.tsqltinyint" : "smallint";
+            case "bit": return column ? "public.tsqlbit" : "boolean";
+            case "decimal": case "numeric":
+                return ps.Count > 0 ? "numeric(" + P(0) + "," + (P(1) ?? "0") + ")" : "numeric(18,0)";
+            case "money": return "numeric(19,4)";
+            case "smallmoney": return "numeric(10,4)";
+            case "float": return ps.Count > 0 && int.TryParse(P(0), out var fp) && fp <= 24 ? "real" : "float8";
+            case "real": return "real";
+            case "char": case "varchar": case "nchar": case "nvarchar": case "text": case "ntext": case "sysname":
+                if (column) return "public.citext";
+                if (ps.Count > 0 && !P(0).Equals("max", StringComparison.OrdinalIgnoreCase) && (name.EndsWith("char"))) return "varchar(" + P(0) + ")";
+                return "text";
+            case "datetime": case "smalldatetime": case "datetime2": case "datetimeoffset": return "timestamp(3)";
+            case "date": return "date";
+            case "time": return "time";
+            case "image": case "varbinary": case "binary": case "timestamp": case "rowversion": return "bytea";
+            case "uniqueidentifier": return "uuid";
+            case "sql_variant": case "xml": return "text";
+            default: throw new TranslateException("Tipo T-SQL no soportado: " + name);
+        }
+    }
+
+    public static string PgOfKind(TdsKind k, byte p, byte s) => k switch
+    {
+        TdsKind.Int => "integer",
+        TdsKind.BigInt => "bigint",
+        TdsKind.SmallInt => "smallint",
+        TdsKind.TinyInt => "smallint",
+        TdsKind.Bit => "boolean",
+        TdsKind.Decimal => p > 0 ? $"numeric({p},{s})" : "numeric",
+        TdsKind.Float => "float8",
+        TdsKind.Real => "real",
+        TdsKind.DateTime => "timestamp(3)",
+        TdsKind.VarBinary => "bytea",
+        TdsKind.Guid => "uuid",
+        _ => "text"
+    };
+
+    public static TdsKind KindOfPg(string pg)
+    {
+        pg = pg.ToLowerInvariant();
+        if (pg == "integer") return TdsKind.Int;
+        if (pg == "bigint") return TdsKind.BigInt;
+        if (pg == "smallint" || pg == "public.tsqltinyint") return TdsKind.SmallInt;
+        if (pg == "boolean" || pg == "public.tsqlbit") return TdsKind.Bit;
+        if (pg.StartsWith("numeric")) return TdsKind.Decimal;
+        if (pg == "float8") return TdsKind.Float;
+        if (pg == "real") return TdsKind.Real;
+        if (pg.StartsWith("timestamp") || pg == "date" || pg == "time") return TdsKind.DateTime;
+        if (pg == "bytea") return TdsKind.VarBinary;
+        if (pg == "uuid") return TdsKind.Guid;
+        return TdsKind.NVarChar;
+    }
+
+    /// <summary>Text form of a value for a $n parameter (sent untyped, cast in the SQL).</summary>
+    public static string ToText(object v) => v switch
+    {
+        string s => s,
+        bool b => b ? "1" : "0",
+        DateTime d => d.ToString("yyyy-MM-dd HH:mm:ss.fff", CultureInfo.InvariantCulture),
+        byte[] bytes => "\\x" + Convert.ToHexString(bytes),
+        IFormattable f => f.ToString(null, CultureInfo.InvariantCulture),
+        _ => v.ToString()
+    };
+}

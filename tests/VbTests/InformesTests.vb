@@ -1,0 +1,85 @@
+Imports TalnoTec
+
+''' <summary>
+''' Informes de TalnoTec.Informes sobre el esquema DsBalance.xsd (tablas Cabecera y Detalle) con
+''' filas que escribe cada prueba: un libro, formularios impositivos, un mayor y un balance.
+''' </summary>
+<Collection("SentBaseDatos")>
+Public Class InformesTests
+
+    Const Emp As Long = 9049
+    Private ReadOnly Esquema As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DsBalance.xsd")
+
+    Public Sub New()
+        Preparar()
+        For Each t As String In {"DETASIENTO WHERE CODASIENTO IN (SELECT CODASIENTO FROM ASIENTOS WHERE CODEMPRESA = @p0)", "ASIENTOS WHERE CODEMPRESA = @p0",
+                                 "MAGICIVA WHERE CODIVA = @p0", "CONCOMPRAS WHERE CODEMPRESA = @p0", "PROVEEDOR WHERE CODEMPRESA = @p0", "TIPOCOMPROBANTE WHERE CODEMPRESA = @p0",
+                                 "IVA WHERE CODEMPRESA = @p0", "PLANCUENTAS WHERE CODEMPRESA = @p0", "CONPARAMETRO WHERE CODEMPRESA = @p0", "EMPRESA WHERE CODEMPRESA = @p0"}
+            Ejecutar("DELETE FROM " & t, Emp)
+        Next
+        Ejecutar("INSERT INTO EMPRESA(CODEMPRESA, NOMCONTRIBUYENTE, RUCCONTRIBUYENTE) VALUES (@p0, 'Empresa de prueba', '80000005-6')", Emp)
+        Ejecutar("INSERT INTO CONPARAMETRO(CODEMPRESA, INICIO, FIN) VALUES (@p0, @p1, @p2)", Emp, New Date(2024, 1, 1), New Date(2024, 12, 31))
+        Ejecutar("INSERT INTO TIPOCOMPROBANTE(CODCOMPROBANTE, CODEMPRESA, NUMTIPOCOMPRO, DESCOMPROBANTE, OTROS) VALUES (@p0, @p0, 'FAC', 'Factura', 0)", Emp)
+        Ejecutar("INSERT INTO IVA(CODIVA, CODEMPRESA, NUMIVA, DESIVA, PORCENTAJEIVA, COHEFICIENTE, CUENTADEBE, CUENTAHABER) VALUES (@p0, @p0, '10', 'IVA 10%', 10, 1.1, 11, 22)", Emp)
+    End Sub
+
+    Private Sub Proveedor(ByVal cod As Long, ByVal ruc As String)
+        Ejecutar("INSERT INTO PROVEEDOR(CODPROVEEDOR, CODEMPRESA, NUMPROVEEDOR, APELLIDO, NOMBRE, RUC) VALUES (@p0, @p1, @p0, 'Proveedor', @p0, @p2)", cod, Emp, ruc)
+    End Sub
+
+    ''' <summary>Compra con el IVA 10% detallado en MAGICIVA: base y su IVA.</summary>
+    Private Sub Compra(ByVal cod As Long, ByVal proveedor As Long, ByVal base As Decimal, Optional ByVal timbrado As String = "12345678")
+        Ejecutar("INSERT INTO CONCOMPRAS(CODCONCOMPRA, CODEMPRESA, CODPROVEEDOR, CODCOMPROBANTE, CODCENTRO, CODSUCURSAL, CODMONEDA, NUMCOMPRA, NUMCOMPROBANTE, FECCOMPROBANTE, ACCION, " &
+                 "COTIZACION1, COTIZACION2, CUENTAD, CUENTAH, IMPORTEEXENTA, IMPORTEGRABADA, IMPORTEBASEIMPO, IMPORTEIVA, NROTIMBRADO) " &
+                 "VALUES (@p0, @p1, @p2, @p1, 1, 1, 1, @p0, @p3, @p4, 0, 1, 1, 51, 21, 0, @p5, @p6, @p7, @p8)",
+                 cod, Emp, proveedor, "001-001-" & cod, New Date(2024, 3, 10), base * 1.1D, base, base / 10, timbrado)
+        Ejecutar("INSERT INTO MAGICIVA(CODCONCOMPRA, CODIVA, IMPORTE, IMPUESTO) VALUES (@p0, @p1, @p2, @p3)", cod, Emp, base * 1.1D, base / 10)
+    End Sub
+
+    <Fact>
+    Public Sub LibroDeComprasConVariosIva()
+        Proveedor(1, "80012345-0")
+        Compra(904901, 1, 1000)
+        Dim ds As DataSet = New Informes().InfLibroCompraMIVA(Esquema, Emp, "Empresa de prueba", 1, "Central", "01/03/2024", "31/03/2024", 0, True, 1, False, 0, 0, 0, 0, "10", 0, 0, 1, 1, 1, 1)
+        Dim fila As DataRow = ds.Tables("Detalle").Rows(0)
+        Assert.Equal(1, ds.Tables("Detalle").Rows.Count)
+        Assert.Equal("001-001-904901", fila("Campo2"))
+        Assert.Equal(1000D, fila("Numero6"))
+        Assert.Equal(100D, fila("Numero2"))
+        Assert.Equal(1100D, fila("Numero4"))
+        Assert.Equal(1, ds.Tables("Cabecera").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub CoaSumaPorProveedorYSeparaLosMenoresDeQuinientosMil()
+        Proveedor(1, "80012345-0")
+        Proveedor(2, "1234567-9")
+        Compra(904911, 1, 1000)
+        Compra(904912, 1, 2000)
+        Compra(904913, 2, 500000)
+        Dim ds As DataSet = New Informes().InfCoa(Esquema, Emp, "Empresa de prueba", "01/03/2024", "31/03/2024")
+        Dim filas As DataRow() = ds.Tables("Detalle").Select("", "Numero1")
+        Assert.Equal(2, filas.Length)
+        Assert.Equal({3000D, 300D, 3300D, 1D}, {filas(0)("Numero1"), filas(0)("Numero2"), filas(0)("Numero4"), filas(0)("Numero5")})
+        Assert.Equal(0D, filas(1)("Numero5"))
+        Assert.Equal("MARZO", ds.Tables("Cabecera").Rows(0)("Campo6"))
+    End Sub
+
+    <Fact>
+    Public Sub IcListaLosErroresDeRucYDeTimbrado()
+        Proveedor(1, "80012345-0")
+        Proveedor(2, "80012345-6")
+        Proveedor(3, "80012345")
+        Compra(904921, 1, 1000, "1234567")
+        Compra(904922, 2, 1000)
+        Compra(904923, 3, 1000)
+        Dim ruc As DataSet = New Informes().InfIc(Esquema, Emp, "Empresa de prueba", 1, 0, 1, 0, "01/03/2024", "31/03/2024")
+        Assert.Equal({"Dígito verificador incorrecto", "RUC sin dígito verificador"},
+                     ruc.Tables("Detalle").Select("", "Campo2").Select(Function(f) CStr(f("Campo6"))).ToArray())
+        Dim timbrado As DataSet = New Informes().InfIc(Esquema, Emp, "Empresa de prueba", 0, 1, 1, 0, "01/03/2024", "31/03/2024")
+        Assert.Equal(1, timbrado.Tables("Detalle").Rows.Count)
+        Assert.Equal("Timbrado incorrecto", timbrado.Tables("Detalle").Rows(0)("Campo6"))
+        Assert.Equal(1D, timbrado.Tables("Cabecera").Rows(0)("Numero1"))
+    End Sub
+
+End Class

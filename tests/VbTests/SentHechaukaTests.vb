@@ -1,0 +1,45 @@
+Imports SentHechauka
+
+<Collection("SentBaseDatos")>
+Public Class SentHechaukaTests
+
+    Const Emp As Long = 9035
+
+    Public Sub New()
+        Preparar()
+        Ejecutar("DELETE FROM MAGICIVA WHERE CODCONCOMPRA = @p0", Emp)
+        For Each t As String In {"EMPRESA", "PROVEEDOR", "CONCOMPRAS", "TIPOCOMPROBANTE", "IVA"}
+            Ejecutar("DELETE FROM " & t & " WHERE CODEMPRESA = @p0", Emp)
+        Next
+        Ejecutar("INSERT INTO EMPRESA(CODEMPRESA, NOMFANTASIA, NOMCONTRIBUYENTE, RUCCONTRIBUYENTE, NOMREPRESENTANTE, RUCREPRESENTANTE) VALUES (@p0, 'Sent', 'Comercial SA', '80012345-6', 'Ana Pérez', '1234567-8')", Emp)
+        Ejecutar("INSERT INTO PROVEEDOR(CODPROVEEDOR, CODEMPRESA, NUMPROVEEDOR, NOMBRE, APELLIDO, RUC) VALUES (@p0, @p0, 'P1', 'Juan', 'Gómez', '4567890-1')", Emp)
+        Ejecutar("INSERT INTO TIPOCOMPROBANTE(CODCOMPROBANTE, CODEMPRESA, NUMTIPOCOMPRO, DESCOMPROBANTE, OTROS) VALUES (@p0, @p0, 'FC', 'Factura', 0)", Emp)
+        Ejecutar("INSERT INTO IVA(CODIVA, CODEMPRESA, NUMIVA, DESIVA, PORCENTAJEIVA, COHEFICIENTE) VALUES (@p0, @p0, '10', 'IVA 10', 10, 11)", Emp)
+        Ejecutar("INSERT INTO CONCOMPRAS(CODCONCOMPRA, CODEMPRESA, CODPROVEEDOR, CODCOMPROBANTE, NUMCOMPROBANTE, FECCOMPROBANTE, ACCION, IMPORTEGRABADA, IMPORTEEXENTA, IMPORTEBASEIMPO, IMPORTEIVA, COTIZACION1, NROTIMBRADO, TIPODOCUMENTO) " &
+                 "VALUES (@p0, @p0, @p0, @p0, '0010010000123', @p1, 0, 110000, 0, 100000, 10000, 1, '12345678', 1)", Emp, New Date(2024, 3, 10))
+        Ejecutar("INSERT INTO MAGICIVA(CODCONCOMPRA, CODIVA, IMPORTE) VALUES (@p0, @p0, 110000)", Emp)
+    End Sub
+
+    <Fact>
+    Public Sub LibroCompras211ListaLasComprasDelMes()
+        Dim dt As DataTable = New Hechauka2().CargarLibroCompras211(Emp, 1, "01/03/2024", "31/03/2024")
+        Dim cabecera As DataRow = dt.Select("TIPO = 1")(0)
+        Assert.Equal("80012345", cabecera("RUC"))
+        Assert.Equal(1, CInt(cabecera("CANTIDADREGISTROS")))
+        Dim compra As DataRow = dt.Select("TIPO = 2")(0)
+        Assert.Equal("4567890", compra("RUC"))
+        Assert.Equal("1", compra("DIGITOVERIFICADOR"))
+        Assert.Equal("001-001-0000123", compra("NUMCOMPRA"))
+        Assert.Equal("100000", compra("TOTALCOMPRA10"))
+        Assert.Equal("10000", compra("TOTALIVA10"))
+        Assert.Equal("10/03/2024", compra("FECHACOMPRA"))
+    End Sub
+
+    <Fact>
+    Public Sub CompraFueraDelMesNoSeLista()
+        Dim dt As DataTable = New Hechauka2().CargarLibroCompras211(Emp, 1, "01/04/2024", "30/04/2024")
+        Assert.Empty(dt.Select("TIPO = 2"))
+        Assert.Equal(0, CInt(dt.Select("TIPO = 1")(0)("CANTIDADREGISTROS")))
+    End Sub
+
+End Class

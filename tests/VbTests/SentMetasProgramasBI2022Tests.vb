@@ -1,0 +1,46 @@
+Imports SentMetasProgramasBI2022
+
+<Collection("SentBaseDatos")>
+Public Class SentMetasProgramasBI2022Tests
+
+    Const Emp As Long = 9026
+
+    Public Sub New()
+        Preparar()
+        For Each t As String In {"METAPROGRAMAS_BI", "CENTRO", "CENTROCOSTO", "USUARIO"}
+            Ejecutar("DELETE FROM " & t & " WHERE CODEMPRESA = @p0", Emp)
+        Next
+        Ejecutar("DELETE FROM AUDITORIATABLAS WHERE EMPRESA = @p0", Emp)
+        Ejecutar("INSERT INTO CENTRO(CODCENTRO, CODEMPRESA, NUMCENTRO, DESCENTRO) VALUES (@p0, @p0, '1', 'Ventas')", Emp)
+        Ejecutar("INSERT INTO CENTROCOSTO(CODCENTRO, CODEMPRESA, NUMCENTRO, DESCENTRO) VALUES (@p0, @p0, '1', 'Ventas')", Emp)
+        Ejecutar("INSERT INTO USUARIO(CODUSUARIO, CODEMPRESA, DESUSUARIO, NIVELCUENTA) VALUES (1, @p0, 'Ana', 2)", Emp)
+    End Sub
+
+    Private Function Metas() As DataTable
+        Dim dt As New DataTable
+        For Each c As String In {"CodAnho", "CodCentro", "Mes", "DesMEs", "VERDE", "AMARILLO", "ROJO"}
+            dt.Columns.Add(c)
+        Next
+        dt.Rows.Add("2024", CStr(Emp), "1", "Enero", "1.500,5", "1.000", "500")
+        dt.Rows.Add("2024", CStr(Emp), "2", "Febrero", "2.000", "1.000", "500")
+        Return dt
+    End Function
+
+    <Fact>
+    Public Sub InsertaLeeYEliminaMetasConAuditoria()
+        Dim m As New MetasProgramasBI
+        Assert.Equal(1L, m.Insertar(Metas(), CStr(Emp), 1, Emp))
+        Dim filas As DataTable = m.DsRecorrerDescripcion(2024, Emp, "").Tables(0)
+        Assert.Equal(2, filas.Rows.Count)
+        Assert.Equal(1500.5D, CDec(filas.Select("MES = 1")(0)("VERDE")))
+        Dim cambio As DataTable = Metas()
+        cambio.Rows(0)("VERDE") = "1.800"
+        Assert.Equal(-1L, m.Modificar(cambio, CStr(Emp), 1, Emp))
+        Assert.Equal(1800D, CDec(m.DsRecorrerDescripcion(2024, Emp, "").Tables(0).Select("MES = 1")(0)("VERDE")))
+        Assert.True(m.Eliminar(Metas(), "2024", CStr(Emp), 1, Emp))
+        Assert.Equal(0, m.DsRecorrerCodigo(Emp).Tables(0).Rows.Count)
+        Assert.Equal("Supervisor", Ejecutar("SELECT MAX(NIVEL) FROM AUDITORIATABLAS WHERE EMPRESA = @p0 AND ELIMINAR = 1 AND USUARIO = 'Ana'", Emp))
+        Assert.Equal(4, CInt(Ejecutar("SELECT COUNT(*) FROM AUDITORIATABLAS WHERE EMPRESA = @p0", Emp)))
+    End Sub
+
+End Class
