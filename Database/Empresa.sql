@@ -1199,3 +1199,606 @@ BEGIN
       AND (@unegocio <= 0 OR c.uni_negocio = @unegocio)
 END
 GO
+
+-- 030_Reports / 017_Reports (issue 11, Libro de Ventas / Libro de Compras): the purchase and sales documents as
+-- ClscyvEncabezado.Grabar (sp_cyvGrabar_Encabezado) and Leer write and read them (tipo_ingreso 1 compras, 2 ventas),
+-- the SII document types (venDocumentosSii), the customers/suppliers (conCtacte), business units and branches.
+CREATE TABLE cyvEncabezado (
+    tipo_ingreso INT NOT NULL, mes INT NOT NULL, periodo INT NOT NULL, tipo_documento INT NOT NULL, correlativo BIGINT NOT NULL,
+    num_documento BIGINT NULL, num_documento_fin BIGINT NULL, rut INT NULL, ag_ret INT NULL, Activo_Fijo INT NULL, sucursal INT NULL,
+    fecha_ing DATETIME NULL, fecha_rec DATETIME NULL, fecha_vto DATETIME NULL, orden_compra BIGINT NULL, doc_ref INT NULL,
+    num_doc_ref BIGINT NULL, glosa VARCHAR(200) NULL, unidad_negocio INT NULL, monto_afecto DECIMAL(18,2) NULL,
+    monto_exento DECIMAL(18,2) NULL, iva DECIMAL(18,2) NULL, monto_iva DECIMAL(18,2) NULL, imp_especifico DECIMAL(18,2) NULL,
+    iva_ret DECIMAL(18,2) NULL, iva_rec DECIMAL(18,2) NULL, monto_adicional DECIMAL(18,2) NULL, monto_total DECIMAL(18,2) NULL,
+    creditoproporcional INT NULL, SinDerechoCredito INT NULL, loging VARCHAR(50) NULL, fecing DATETIME NULL, logmod VARCHAR(50) NULL,
+    fecmod DATETIME NULL, nulo INT NULL, origen DECIMAL(18,0) NULL, importacion INT NULL, url VARCHAR(300) NULL, importacionsii INT NULL,
+    aprobacion INT NULL, publicaSII INT NULL, Tipo_Compra VARCHAR(50) NULL, origen_cyv INT NULL, agno_compro INT NULL, tc INT NULL,
+    num_compro INT NULL)
+GO
+CREATE TABLE venDocumentosSii (codsii INT NOT NULL PRIMARY KEY, Desdocsii VARCHAR(100) NULL, marcacyv INT NULL)
+GO
+CREATE TABLE conCtacte (
+    rutcte INT NOT NULL PRIMARY KEY, digcte VARCHAR(1) NULL, nomcte VARCHAR(100) NULL, codcte VARCHAR(20) NULL, dircte VARCHAR(200) NULL,
+    comcte VARCHAR(50) NULL, ciucte VARCHAR(50) NULL, regcte INT NULL, foncte1 VARCHAR(30) NULL, foncte2 VARCHAR(30) NULL,
+    faxcte1 VARCHAR(30) NULL, tipo INT NULL)
+GO
+CREATE TABLE conUnidadNegocio (idUniNeg INT NOT NULL PRIMARY KEY, descripcion VARCHAR(100) NULL)
+GO
+CREATE TABLE priSucursales (codsuc INT NOT NULL PRIMARY KEY, nomsuc VARCHAR(100) NULL)
+GO
+-- Libro de Ventas (ConLibro_Venta.dll): the sales documents (tipo_ingreso 2) booked in the months from @fechai to @fechaf,
+-- not voided, of the business units @codunidesde to @codunihasta (-1: all). Credit notes (60, 61) subtract.
+CREATE PROCEDURE sp_conLibro_Venta @fechai DATETIME, @fechaf DATETIME, @codunidesde INT, @codunihasta INT
+AS
+BEGIN
+    SELECT c.tipo_documento, CONVERT(VARCHAR(10), c.tipo_documento) AS alias_doc, d.Desdocsii AS nomdoc, 'VENTAS' AS libro,
+           CASE WHEN ISNULL(c.num_documento_fin, 0) > c.num_documento
+                THEN CONVERT(VARCHAR(20), c.num_documento) + ' - ' + CONVERT(VARCHAR(20), c.num_documento_fin)
+                ELSE CONVERT(VARCHAR(20), c.num_documento) END AS numero,
+           c.num_documento, ISNULL(c.num_documento_fin, 0) AS num_documento_fin, c.fecha_ing, c.rut AS rutcte, t.digcte, t.nomcte,
+           CASE WHEN c.tipo_documento IN (60, 61) THEN -1 ELSE 1 END * ISNULL(c.monto_afecto, 0) AS Neto,
+           CASE WHEN c.tipo_documento IN (60, 61) THEN -1 ELSE 1 END * ISNULL(c.monto_exento, 0) AS Exento,
+           CASE WHEN c.tipo_documento IN (60, 61) THEN -1 ELSE 1 END * (ISNULL(c.monto_afecto, 0) + ISNULL(c.monto_exento, 0)) AS Subtotal,
+           CASE WHEN c.tipo_documento IN (60, 61) THEN -1 ELSE 1 END * ISNULL(c.monto_iva, 0) AS Iva,
+           CASE WHEN c.tipo_documento IN (60, 61) THEN -1 ELSE 1 END * ISNULL(c.monto_total, 0) AS Total
+    FROM cyvEncabezado c
+    LEFT JOIN venDocumentosSii d ON d.codsii = c.tipo_documento
+    LEFT JOIN conCtacte t ON t.rutcte = c.rut
+    WHERE c.tipo_ingreso = 2 AND ISNULL(c.nulo, 0) = 0
+      AND c.periodo * 100 + c.mes BETWEEN YEAR(@fechai) * 100 + MONTH(@fechai) AND YEAR(@fechaf) * 100 + MONTH(@fechaf)
+      AND (@codunidesde < 0 OR ISNULL(c.unidad_negocio, 0) BETWEEN @codunidesde AND @codunihasta)
+    ORDER BY c.tipo_documento, c.fecha_ing, c.num_documento
+END
+GO
+
+-- 017_Reports (issue 11, Libro de Compras Extendido, ConLibro_CompraExtendido.dll): the purchase documents
+-- (cyvEncabezado tipo_ingreso 1) of period @periodo (month @mes, 0 all) or, with @periodo 0, booked in the months from
+-- @fechai to @fechaf; not voided, of the business units @codunidesde to @codunihasta (-1: all). Credit notes (60, 61) subtract.
+CREATE PROCEDURE sp_conLibro_Compra @fechai DATETIME, @fechaf DATETIME, @codunidesde INT, @codunihasta INT, @periodo INT, @mes INT
+AS
+BEGIN
+    SELECT c.tipo_documento, CONVERT(VARCHAR(10), c.tipo_documento) AS alias_doc, d.Desdocsii AS nomdoc, 'COMPRAS' AS libro,
+           c.num_documento, c.fecha_ing, c.rut AS rutcte, t.digcte, t.nomcte,
+           CASE WHEN c.tipo_documento IN (60, 61) THEN -1 ELSE 1 END * ISNULL(c.monto_afecto, 0) AS Neto,
+           CASE WHEN c.tipo_documento IN (60, 61) THEN -1 ELSE 1 END * ISNULL(c.monto_exento, 0) AS Exento,
+           CASE WHEN c.tipo_documento IN (60, 61) THEN -1 ELSE 1 END * (ISNULL(c.monto_afecto, 0) + ISNULL(c.monto_exento, 0)) AS Subtotal,
+           CASE WHEN c.tipo_documento IN (60, 61) THEN -1 ELSE 1 END * ISNULL(c.monto_iva, 0) AS Iva,
+           CASE WHEN c.tipo_documento IN (60, 61) THEN -1 ELSE 1 END * ISNULL(c.monto_total, 0) AS Total,
+           CASE WHEN c.tipo_documento IN (60, 61) THEN -1 ELSE 1 END * ISNULL(c.monto_adicional, 0) AS monto_adicional,
+           CASE WHEN c.tipo_documento IN (60, 61) THEN -1 ELSE 1 END * ISNULL(c.monto_adicional, 0) AS monto_adicional1,
+           CASE WHEN c.tipo_documento IN (60, 61) THEN -1 ELSE 1 END * ISNULL(c.imp_especifico, 0) AS imp_especifico,
+           CASE WHEN c.tipo_documento IN (60, 61) THEN -1 ELSE 1 END * ISNULL(c.iva_ret, 0) AS iva_ret,
+           CASE WHEN c.tipo_documento IN (60, 61) THEN -1 ELSE 1 END * ISNULL(c.iva_rec, 0) AS iva_rec,
+           c.correlativo, ISNULL(c.SinDerechoCredito, 0) AS sinderechocredito
+    FROM cyvEncabezado c
+    LEFT JOIN venDocumentosSii d ON d.codsii = c.tipo_documento
+    LEFT JOIN conCtacte t ON t.rutcte = c.rut
+    WHERE c.tipo_ingreso = 1 AND ISNULL(c.nulo, 0) = 0
+      AND ((@periodo > 0 AND c.periodo = @periodo AND (@mes = 0 OR c.mes = @mes))
+        OR (@periodo <= 0 AND c.periodo * 100 + c.mes BETWEEN YEAR(@fechai) * 100 + MONTH(@fechai) AND YEAR(@fechaf) * 100 + MONTH(@fechaf)))
+      AND (@codunidesde < 0 OR ISNULL(c.unidad_negocio, 0) BETWEEN @codunidesde AND @codunihasta)
+    ORDER BY c.tipo_documento, c.fecha_ing, c.num_documento
+END
+GO
+-- 042/043_Reports (issue 11, Presupuesto Anual / Informe Comparativo): the budget groups (preGrupos, as
+-- ClsPresupuesto.LeerGrupo reads them: a group of the period on one account), the items (conItem, as
+-- ClsPresupuesto.Grabar writes them), the monthly budget of each group, item and business unit (preValores, the
+-- rows FrmrealupuestoValoresReales keys on periodo, grupo, item, unineg) and sp_preInformeAnual.
+CREATE TABLE conItem (
+    codigo INT NOT NULL PRIMARY KEY, descripcion VARCHAR(100) NULL, cuenta VARCHAR(20) NULL, activo INT NULL,
+    loging VARCHAR(50) NULL, fecing DATETIME NULL, logmod VARCHAR(50) NULL, fecmod DATETIME NULL)
+GO
+CREATE TABLE preGrupos (
+    periodo INT NOT NULL, codigo INT NOT NULL, descripcion VARCHAR(100) NULL, cuenta VARCHAR(20) NULL, activo INT NULL,
+    item INT NULL, unineg INT NULL, loging VARCHAR(50) NULL, fecing DATETIME NULL, logmod VARCHAR(50) NULL, fecmod DATETIME NULL)
+GO
+CREATE TABLE preValores (
+    periodo INT NOT NULL, grupo INT NOT NULL, item INT NOT NULL, unineg INT NOT NULL,
+    enepres DECIMAL(18,2) NULL, febpres DECIMAL(18,2) NULL, marpres DECIMAL(18,2) NULL, abrpres DECIMAL(18,2) NULL,
+    maypres DECIMAL(18,2) NULL, junpres DECIMAL(18,2) NULL, julpres DECIMAL(18,2) NULL, agopres DECIMAL(18,2) NULL,
+    seppres DECIMAL(18,2) NULL, octpres DECIMAL(18,2) NULL, novpres DECIMAL(18,2) NULL, dicpres DECIMAL(18,2) NULL,
+    enereal DECIMAL(18,2) NULL, febreal DECIMAL(18,2) NULL, marreal DECIMAL(18,2) NULL, abrreal DECIMAL(18,2) NULL,
+    mayreal DECIMAL(18,2) NULL, junreal DECIMAL(18,2) NULL, julreal DECIMAL(18,2) NULL, agoreal DECIMAL(18,2) NULL,
+    sepreal DECIMAL(18,2) NULL, octreal DECIMAL(18,2) NULL, novreal DECIMAL(18,2) NULL, dicreal DECIMAL(18,2) NULL)
+GO
+-- sp_preInformeAnual: for the groups @grupoini to @grupofin of @periodo, one row per group, item and business unit
+-- (@item / @unineg 0: all) with the monthly budget (preValores) and the monthly actual, the debe - haber of the
+-- vouchers (conComprobantes) on the group's account. presupuesto / real are those of month @mes, the acumulado
+-- columns those of months 1 to @mes (@acumulado 1); a @mes outside 1-12 gives the year's.
+CREATE PROCEDURE sp_preInformeAnual @periodo INT, @grupoini INT, @grupofin INT, @item INT, @unineg INT, @mes INT, @acumulado INT
+AS
+BEGIN
+    SELECT v.periodo, v.grupo, v.item,
+           SUM(v.enepres) AS enepres, SUM(v.enereal) AS enereal, SUM(v.febpres) AS febpres, SUM(v.febreal) AS febreal,
+           SUM(v.marpres) AS marpres, SUM(v.marreal) AS marreal, SUM(v.abrpres) AS abrpres, SUM(v.abrreal) AS abrreal,
+           SUM(v.maypres) AS maypres, SUM(v.mayreal) AS mayreal, SUM(v.junpres) AS junpres, SUM(v.junreal) AS junreal,
+           SUM(v.julpres) AS julpres, SUM(v.julreal) AS julreal, SUM(v.agopres) AS agopres, SUM(v.agoreal) AS agoreal,
+           SUM(v.seppres) AS seppres, SUM(v.sepreal) AS sepreal, SUM(v.octpres) AS octpres, SUM(v.octreal) AS octreal,
+           SUM(v.novpres) AS novpres, SUM(v.novreal) AS novreal, SUM(v.dicpres) AS dicpres, SUM(v.dicreal) AS dicreal,
+           v.unineg
+    INTO #valores
+    FROM (SELECT p.periodo, p.grupo, p.item, p.unineg,
+                 ISNULL(p.enepres, 0) AS enepres, ISNULL(p.febpres, 0) AS febpres, ISNULL(p.marpres, 0) AS marpres,
+                 ISNULL(p.abrpres, 0) AS abrpres, ISNULL(p.maypres, 0) AS maypres, ISNULL(p.junpres, 0) AS junpres,
+                 ISNULL(p.julpres, 0) AS julpres, ISNULL(p.agopres, 0) AS agopres, ISNULL(p.seppres, 0) AS seppres,
+                 ISNULL(p.octpres, 0) AS octpres, ISNULL(p.novpres, 0) AS novpres, ISNULL(p.dicpres, 0) AS dicpres,
+                 0 AS enereal, 0 AS febreal, 0 AS marreal, 0 AS abrreal, 0 AS mayreal, 0 AS junreal,
+                 0 AS julreal, 0 AS agoreal, 0 AS sepreal, 0 AS octreal, 0 AS novreal, 0 AS dicreal
+          FROM preValores p
+          WHERE p.periodo = @periodo AND p.grupo BETWEEN @grupoini AND @grupofin
+          UNION ALL
+          SELECT c.periodo, g.codigo, ISNULL(c.item, 0), ISNULL(c.uni_negocio, 0),
+                 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0,
+                 CASE WHEN c.mes = 1 THEN ISNULL(c.debe, 0) - ISNULL(c.haber, 0) ELSE 0 END,
+                 CASE WHEN c.mes = 2 THEN ISNULL(c.debe, 0) - ISNULL(c.haber, 0) ELSE 0 END,
+                 CASE WHEN c.mes = 3 THEN ISNULL(c.debe, 0) - ISNULL(c.haber, 0) ELSE 0 END,
+                 CASE WHEN c.mes = 4 THEN ISNULL(c.debe, 0) - ISNULL(c.haber, 0) ELSE 0 END,
+                 CASE WHEN c.mes = 5 THEN ISNULL(c.debe, 0) - ISNULL(c.haber, 0) ELSE 0 END,
+                 CASE WHEN c.mes = 6 THEN ISNULL(c.debe, 0) - ISNULL(c.haber, 0) ELSE 0 END,
+                 CASE WHEN c.mes = 7 THEN ISNULL(c.debe, 0) - ISNULL(c.haber, 0) ELSE 0 END,
+                 CASE WHEN c.mes = 8 THEN ISNULL(c.debe, 0) - ISNULL(c.haber, 0) ELSE 0 END,
+                 CASE WHEN c.mes = 9 THEN ISNULL(c.debe, 0) - ISNULL(c.haber, 0) ELSE 0 END,
+                 CASE WHEN c.mes = 10 THEN ISNULL(c.debe, 0) - ISNULL(c.haber, 0) ELSE 0 END,
+                 CASE WHEN c.mes = 11 THEN ISNULL(c.debe, 0) - ISNULL(c.haber, 0) ELSE 0 END,
+                 CASE WHEN c.mes = 12 THEN ISNULL(c.debe, 0) - ISNULL(c.haber, 0) ELSE 0 END
+          FROM conComprobantes c
+          INNER JOIN preGrupos g ON g.cuenta = c.cuenta AND g.periodo = c.periodo
+          WHERE c.periodo = @periodo AND g.codigo BETWEEN @grupoini AND @grupofin) v
+    WHERE (@item = 0 OR v.item = @item) AND (@unineg = 0 OR v.unineg = @unineg)
+    GROUP BY v.periodo, v.grupo, v.item, v.unineg
+
+    SELECT v.periodo, v.grupo, v.item,
+           v.enepres, v.enereal, v.febpres, v.febreal, v.marpres, v.marreal, v.abrpres, v.abrreal, v.maypres, v.mayreal,
+           v.junpres, v.junreal, v.julpres, v.julreal, v.agopres, v.agoreal, v.seppres, v.sepreal, v.octpres, v.octreal,
+           v.novpres, v.novreal, v.dicpres, v.dicreal, v.unineg,
+           CASE WHEN v.item = 0 THEN 'SIN ITEM' ELSE i.descripcion END AS nom_item,
+           CASE WHEN v.unineg = 0 THEN 'SIN UNIDAD DE NEGOCIO' ELSE u.descripcion END AS nom_unineg,
+           g.descripcion,
+           CASE @mes WHEN 1 THEN v.enepres WHEN 2 THEN v.febpres WHEN 3 THEN v.marpres WHEN 4 THEN v.abrpres
+                     WHEN 5 THEN v.maypres WHEN 6 THEN v.junpres WHEN 7 THEN v.julpres WHEN 8 THEN v.agopres
+                     WHEN 9 THEN v.seppres WHEN 10 THEN v.octpres WHEN 11 THEN v.novpres WHEN 12 THEN v.dicpres
+                     ELSE v.enepres + v.febpres + v.marpres + v.abrpres + v.maypres + v.junpres + v.julpres + v.agopres
+                          + v.seppres + v.octpres + v.novpres + v.dicpres END AS presupuesto,
+           CASE @mes WHEN 1 THEN v.enereal WHEN 2 THEN v.febreal WHEN 3 THEN v.marreal WHEN 4 THEN v.abrreal
+                     WHEN 5 THEN v.mayreal WHEN 6 THEN v.junreal WHEN 7 THEN v.julreal WHEN 8 THEN v.agoreal
+                     WHEN 9 THEN v.sepreal WHEN 10 THEN v.octreal WHEN 11 THEN v.novreal WHEN 12 THEN v.dicreal
+                     ELSE v.enereal + v.febreal + v.marreal + v.abrreal + v.mayreal + v.junreal + v.julreal + v.agoreal
+                          + v.sepreal + v.octreal + v.novreal + v.dicreal END AS real,
+           g.cuenta, pc.descripcion AS desc_cuenta, g.descripcion AS nomgrupo,
+           v.enepres + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 2 THEN v.febpres ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 3 THEN v.marpres ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 4 THEN v.abrpres ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 5 THEN v.maypres ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 6 THEN v.junpres ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 7 THEN v.julpres ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 8 THEN v.agopres ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 9 THEN v.seppres ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 10 THEN v.octpres ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 11 THEN v.novpres ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 12 THEN v.dicpres ELSE 0 END AS presupuestoacumulado,
+           v.enereal + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 2 THEN v.febreal ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 3 THEN v.marreal ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 4 THEN v.abrreal ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 5 THEN v.mayreal ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 6 THEN v.junreal ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 7 THEN v.julreal ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 8 THEN v.agoreal ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 9 THEN v.sepreal ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 10 THEN v.octreal ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 11 THEN v.novreal ELSE 0 END
+                     + CASE WHEN @acumulado <> 1 OR @mes NOT BETWEEN 1 AND 12 OR @mes >= 12 THEN v.dicreal ELSE 0 END AS realacumulado
+    FROM #valores v
+    INNER JOIN preGrupos g ON g.periodo = v.periodo AND g.codigo = v.grupo
+    LEFT JOIN conItem i ON i.codigo = v.item
+    LEFT JOIN conUnidadNegocio u ON u.idUniNeg = v.unineg
+    LEFT JOIN conPlanCuentas pc ON pc.periodo = g.periodo AND pc.cuenta = g.cuenta
+    ORDER BY v.unineg, v.item, v.grupo
+END
+GO
+
+-- 019_Reports / 040_Reports (issue 11, Libro de Honorarios, certificate 1879): the fee receipts as ClsHonEncabezado.Grabar
+-- (sp_honGrabar_Encabezado) and Leer write and read them (tipo 1 manual, 2 electronic; tipohonorario 1 fees).
+CREATE TABLE honEncabezado (
+    origen INT NULL, rut INT NOT NULL, tipo INT NOT NULL, numero BIGINT NOT NULL, mes INT NULL, periodo INT NULL,
+    tipohonorario INT NULL, ag_ret INT NULL, Activo_Fijo INT NULL, sucursal INT NULL, fecha_ing DATETIME NULL,
+    fecha_rec DATETIME NULL, fecha_vto DATETIME NULL, orden_compra BIGINT NULL, doc_ref INT NULL, num_doc_ref BIGINT NULL,
+    glosa VARCHAR(200) NULL, unidad_negocio INT NULL, monto_afecto DECIMAL(18,2) NULL, monto_exento DECIMAL(18,2) NULL,
+    iva DECIMAL(18,2) NULL, monto_iva DECIMAL(18,2) NULL, imp_especifico DECIMAL(18,2) NULL, iva_ret DECIMAL(18,2) NULL,
+    iva_rec DECIMAL(18,2) NULL, monto_adicional DECIMAL(18,2) NULL, monto_total DECIMAL(18,2) NULL,
+    monto_retencion DECIMAL(18,2) NULL, creditoproporcional INT NULL, SinDerechoCredito INT NULL, loging VARCHAR(50) NULL,
+    fecing DATETIME NULL, logmod VARCHAR(50) NULL, fecmod DATETIME NULL, tc INT NULL, num_compro INT NULL,
+    fec_compro DATETIME NULL, Contabilizado INT NULL, Estado INT NULL)
+GO
+-- Libro de Honorarios (ConLibroHonorarios.dll): the fee receipts of period @periodo ('0': all), month @mes (0: all), payee
+-- @rut ('0': all) and business unit @unidad (-1: all); liquid = gross - withholding.
+CREATE PROCEDURE sp_conLibro_Honorarios @periodo VARCHAR(10), @mes INT, @rut VARCHAR(20), @unidad INT
+AS
+BEGIN
+    SELECT h.numero, h.fecha_ing, h.fecha_rec, h.fecha_vto, h.glosa, ISNULL(h.monto_total, 0) AS monto_total,
+           ISNULL(h.monto_retencion, 0) AS monto_retencion, ISNULL(h.monto_total, 0) - ISNULL(h.monto_retencion, 0) AS monto_liquido,
+           h.rut AS rutcte, t.digcte, t.nomcte, CONVERT(VARCHAR(12), h.rut) + '-' + ISNULL(t.digcte, '') AS rut, h.tipo, h.mes,
+           h.periodo, h.sucursal, h.tc, h.num_compro, h.tipohonorario AS Expr1, h.fec_compro
+    FROM honEncabezado h
+    LEFT JOIN conCtacte t ON t.rutcte = h.rut
+    WHERE (@periodo = '0' OR h.periodo = CONVERT(INT, @periodo))
+      AND (@mes = 0 OR h.mes = @mes)
+      AND (@rut = '0' OR h.rut = CONVERT(INT, @rut))
+      AND (@unidad < 0 OR ISNULL(h.unidad_negocio, 0) = @unidad)
+    ORDER BY h.periodo, h.mes, h.tipo, h.numero
+END
+GO
+
+-- 022/024_Reports (issue 11): income statement (EstadodeResultadosDetallado/Resumido). Each result account of the
+-- plan of @periodo carries in estadoResul the code of its line of ConPlanEstadoResultados (cuentaER); the line's Clase
+-- is the statement section (codTipoTotal: 1-2 operating, 3-4 non-operating, 5 income tax) and the section's own row
+-- (same Naturaleza and Clase, Subclase 0) names it (descTipoTotal). Amounts are haber - debe (income positive):
+-- saldoMes the movement of month @mes, saldoAcumulado that of months 0 to @mes; @unegocio 0 (or less) takes every unit.
+CREATE PROCEDURE sp_conEstadoResultadoDetallado @mes INT, @periodo INT, @unegocio INT
+AS
+BEGIN
+    SELECT p.cuenta, p.descripcion, p.estadoResul AS EERR, r.descripcion AS descripcionEERR,
+           SUM(CASE WHEN c.mes = @mes THEN c.haber - c.debe ELSE 0 END) AS saldoMes,
+           SUM(c.haber - c.debe) AS saldoAcumulado,
+           p.estadoResul AS cuentaER, r.descripcion AS descripcionER, r.Clase AS codTipoTotal, t.descripcion AS descTipoTotal
+    FROM conPlanCuentas p
+    INNER JOIN ConPlanEstadoResultados r ON r.periodo = p.periodo AND r.cuenta = p.estadoResul
+    LEFT JOIN ConPlanEstadoResultados t ON t.periodo = r.periodo AND t.Naturaleza = r.Naturaleza AND t.Clase = r.Clase
+                                       AND t.Subclase = 0 AND t.Imputacion = 0
+    INNER JOIN conComprobantes c ON c.periodo = p.periodo AND c.cuenta = p.cuenta
+    WHERE p.periodo = @periodo AND c.mes <= @mes AND (@unegocio <= 0 OR c.uni_negocio = @unegocio)
+    GROUP BY p.cuenta, p.descripcion, p.estadoResul, r.descripcion, r.Clase, t.descripcion
+    ORDER BY r.Clase, p.estadoResul, p.cuenta
+END
+GO
+CREATE PROCEDURE sp_conEstadoResultadoResumido @mes INT, @periodo INT, @unegocio INT
+AS
+BEGIN
+    SELECT r.cuenta AS EERR, r.descripcion AS descripcionEERR,
+           SUM(CASE WHEN c.mes = @mes THEN c.haber - c.debe ELSE 0 END) AS saldoMes,
+           SUM(c.haber - c.debe) AS saldoAcumulado,
+           r.cuenta AS cuentaER, r.descripcion AS descripcionER, r.Clase AS codTipoTotal, t.descripcion AS descTipoTotal
+    FROM conPlanCuentas p
+    INNER JOIN ConPlanEstadoResultados r ON r.periodo = p.periodo AND r.cuenta = p.estadoResul
+    LEFT JOIN ConPlanEstadoResultados t ON t.periodo = r.periodo AND t.Naturaleza = r.Naturaleza AND t.Clase = r.Clase
+                                       AND t.Subclase = 0 AND t.Imputacion = 0
+    INNER JOIN conComprobantes c ON c.periodo = p.periodo AND c.cuenta = p.cuenta
+    WHERE p.periodo = @periodo AND c.mes <= @mes AND (@unegocio <= 0 OR c.uni_negocio = @unegocio)
+    GROUP BY r.cuenta, r.descripcion, r.Clase, t.descripcion
+    ORDER BY r.Clase, r.cuenta
+END
+GO
+
+-- 013_Reports (issue 11): the general balance (ConBalanceGeneral, "Balance General"): one row per posting account of
+-- the plan of @fecini's year with movements between @fecini and @fecfin: Debitos/Creditos the sums of debe/haber,
+-- Deudor/Acreedor the balance on its side, Activo/Pasivo that balance for the balance accounts (Naturaleza 1 and 2),
+-- Perdida/Ganancia for the result accounts (the others). @solosaldo 1 leaves out the accounts with no balance,
+-- @solomov 1 those with no movement.
+CREATE PROCEDURE sp_ConBalanceGeneral @fecini DATETIME, @fecfin DATETIME, @solosaldo INT, @solomov INT
+AS
+BEGIN
+    SELECT p.cuenta, p.descripcion,
+           SUM(c.debe) AS Debitos, SUM(c.haber) AS Creditos,
+           CASE WHEN SUM(c.debe - c.haber) > 0 THEN SUM(c.debe - c.haber) ELSE 0 END AS Deudor,
+           CASE WHEN SUM(c.haber - c.debe) > 0 THEN SUM(c.haber - c.debe) ELSE 0 END AS Acreedor,
+           CASE WHEN p.Naturaleza IN (1, 2) AND SUM(c.debe - c.haber) > 0 THEN SUM(c.debe - c.haber) ELSE 0 END AS Activo,
+           CASE WHEN p.Naturaleza IN (1, 2) AND SUM(c.haber - c.debe) > 0 THEN SUM(c.haber - c.debe) ELSE 0 END AS Pasivo,
+           CASE WHEN p.Naturaleza NOT IN (1, 2) AND SUM(c.debe - c.haber) > 0 THEN SUM(c.debe - c.haber) ELSE 0 END AS Perdida,
+           CASE WHEN p.Naturaleza NOT IN (1, 2) AND SUM(c.haber - c.debe) > 0 THEN SUM(c.haber - c.debe) ELSE 0 END AS Ganancia,
+           ISNULL(p.tipoNaturaleza, 0) AS TipoNaturaleza, p.Naturaleza AS naturaleza, p.Clase AS clase,
+           p.Subclase AS subclase, p.Imputacion AS imputacion
+    FROM conPlanCuentas p
+    INNER JOIN conComprobantes c ON c.periodo = p.periodo AND c.cuenta = p.cuenta
+    WHERE p.periodo = YEAR(@fecini) AND c.fecha >= @fecini AND c.fecha <= @fecfin
+    GROUP BY p.cuenta, p.descripcion, p.tipoNaturaleza, p.Naturaleza, p.Clase, p.Subclase, p.Imputacion
+    HAVING (@solosaldo = 0 OR SUM(c.debe - c.haber) <> 0) AND (@solomov = 0 OR SUM(c.debe) + SUM(c.haber) <> 0)
+    ORDER BY p.Naturaleza, p.Clase, p.Subclase, p.cuenta
+END
+GO
+
+-- 048_sentGenerar (issue 10): the depreciation account that GenerarAsientoDepreciacion reads beside CUENTADEPREACUMULADA.
+ALTER TABLE CONPARAMETRO ADD CUENTADEPRECIACION NUMERIC(18,0) NULL
+GO
+
+-- 004-007_Reports (issue 11, Análisis de Cuentas Corrientes, ConAnalisisCtaCte.dll): the voucher lines (conComprobantes) that
+-- carry a current account (ctacte) between @fecini and @fecfin, of the accounts @ctaini to @ctafin, the current accounts
+-- @ctacteini to @ctactefin, business unit @unineg (-1: all) and classification @clasificacion (0: all). saldo_docto is the
+-- document's balance (debe - haber of every line of the same account, current account and document up to @fecfin);
+-- @solosaldo 'True' (or '1') keeps only the documents with a balance.
+CREATE PROCEDURE sp_conAnalisisCtaCte @fecini DATETIME, @fecfin DATETIME, @ctacteini VARCHAR(10), @ctactefin VARCHAR(10),
+    @ctaini VARCHAR(10), @ctafin VARCHAR(10), @solosaldo VARCHAR(5), @unineg INT, @clasificacion INT, @betaCtaCte VARCHAR(5)
+AS
+BEGIN
+    SELECT CASE c.tipo WHEN 1 THEN 'INGRESO' WHEN 2 THEN 'EGRESO' WHEN 3 THEN 'TRASPASO' ELSE '' END AS TipoComprobante,
+           c.numero, c.cuenta, c.linea, p.descripcion AS NombreCuenta, ISNULL(c.clasificacion, 0) AS clasificacion, c.fecha,
+           ISNULL(c.debe, 0) AS debe, ISNULL(c.haber, 0) AS haber, c.glosa_linea, c.ctacte, t.digcte, t.nomcte,
+           ISNULL(c.tipo_docto, 0) AS tipo_docto, ISNULL(c.num_docto, 0) AS num_docto, c.vencimiento,
+           ISNULL(p.tipoAnalisis, 0) AS tipoAnalisis, ISNULL(c.analisis, 0) AS analisis, '' AS descanalisis, c.tipo,
+           ISNULL(c.uni_negocio, 0) AS uni_negocio, u.descripcion, ISNULL(c.sistema, '') AS sistema, s.saldo_docto,
+           CONVERT(VARCHAR(10), ISNULL(c.tipo_docto, 0)) AS alias_doc,
+           ISNULL(d.Desdocsii, '') + ' N° ' + CONVERT(VARCHAR(20), ISNULL(c.num_docto, 0)) AS tooltipdoc,
+           ISNULL(c.debe, 0) - ISNULL(c.haber, 0) AS saldo
+    FROM conComprobantes c
+    INNER JOIN (SELECT cuenta, ctacte, ISNULL(tipo_docto, 0) AS tipo_docto, ISNULL(num_docto, 0) AS num_docto,
+                       SUM(ISNULL(debe, 0) - ISNULL(haber, 0)) AS saldo_docto
+                FROM conComprobantes WHERE fecha <= @fecfin
+                GROUP BY cuenta, ctacte, ISNULL(tipo_docto, 0), ISNULL(num_docto, 0)) s
+            ON s.cuenta = c.cuenta AND s.ctacte = c.ctacte AND s.tipo_docto = ISNULL(c.tipo_docto, 0) AND s.num_docto = ISNULL(c.num_docto, 0)
+    LEFT JOIN conPlanCuentas p ON p.periodo = c.periodo AND p.cuenta = c.cuenta
+    LEFT JOIN conCtacte t ON t.rutcte = c.ctacte
+    LEFT JOIN conUnidadNegocio u ON u.idUniNeg = c.uni_negocio
+    LEFT JOIN venDocumentosSii d ON d.codsii = c.tipo_docto
+    WHERE ISNULL(c.ctacte, 0) <> 0 AND c.fecha >= @fecini AND c.fecha <= @fecfin
+      AND c.cuenta BETWEEN @ctaini AND @ctafin
+      AND c.ctacte BETWEEN CONVERT(INT, @ctacteini) AND CONVERT(INT, @ctactefin)
+      AND (@unineg < 0 OR ISNULL(c.uni_negocio, 0) = @unineg)
+      AND (@clasificacion = 0 OR ISNULL(c.clasificacion, 0) = @clasificacion)
+      AND (@solosaldo NOT IN ('True', '1') OR s.saldo_docto <> 0)
+    ORDER BY c.cuenta, c.ctacte, c.tipo_docto, c.num_docto, c.fecha, c.numero, c.linea
+END
+GO
+
+-- 048_sentGenerar (issue 10): the cash register of a sale (VENTAS.NUMCAJA) and its number (CAJA.NUMEROCAJA) for the
+-- entries per day, branch and register.
+ALTER TABLE VENTAS ADD NUMCAJA NUMERIC(18,0) NULL
+GO
+CREATE TABLE CAJA (
+    NUMCAJA NUMERIC(18,0) NOT NULL,
+    CODEMPRESA NUMERIC(18,0) NULL,
+    NUMEROCAJA VARCHAR(20) NULL
+)
+GO
+
+-- 040_Reports (issue 11, CERTIFICADO SOBRE HONORARIOS N° 1879, CertificadoHonorarios1879.dll): the monthly updating factors
+-- (conFactores tipo 1: mes01..mes12 of a period) and the certificate rows: per payee and month of @periodo the gross fees and
+-- the tax withheld of honEncabezado, the month's factor and the updated amounts; correlativo numbers the payees by rut.
+-- No column records the 3% loan withholding, so monto_prestamo is 0.
+CREATE TABLE conFactores (
+    tipo INT NOT NULL, periodo INT NOT NULL, mes01 DECIMAL(18,4) NULL, mes02 DECIMAL(18,4) NULL, mes03 DECIMAL(18,4) NULL,
+    mes04 DECIMAL(18,4) NULL, mes05 DECIMAL(18,4) NULL, mes06 DECIMAL(18,4) NULL, mes07 DECIMAL(18,4) NULL, mes08 DECIMAL(18,4) NULL,
+    mes09 DECIMAL(18,4) NULL, mes10 DECIMAL(18,4) NULL, mes11 DECIMAL(18,4) NULL, mes12 DECIMAL(18,4) NULL,
+    loging VARCHAR(50) NULL, fecing DATETIME NULL, logmod VARCHAR(50) NULL, fecmod DATETIME NULL)
+GO
+CREATE PROCEDURE sp_HonCertificado1879 @periodo INT
+AS
+BEGIN
+    SELECT x.periodo, x.mes, x.rut, x.tipohonorario, x.monto_total, x.monto_retencion,
+           (SELECT COUNT(DISTINCT r.rut) FROM honEncabezado r WHERE r.periodo = @periodo AND r.rut <= x.rut) AS correlativo,
+           x.factor, x.monto_total * x.factor AS monto_totalfactor, t.nomcte, t.digcte,
+           CONVERT(VARCHAR(12), x.rut) + '-' + ISNULL(t.digcte, '') AS rutcompleto, 0 AS monto_prestamo,
+           x.monto_retencion * x.factor AS monto_retencionfactor, 0 AS monto_prestamofactor
+    FROM (SELECT h.periodo, h.mes, h.rut, ISNULL(h.tipohonorario, 1) AS tipohonorario,
+                 SUM(ISNULL(h.monto_total, 0)) AS monto_total, SUM(ISNULL(h.monto_retencion, 0)) AS monto_retencion,
+                 ISNULL(CASE h.mes WHEN 1 THEN f.mes01 WHEN 2 THEN f.mes02 WHEN 3 THEN f.mes03 WHEN 4 THEN f.mes04
+                                   WHEN 5 THEN f.mes05 WHEN 6 THEN f.mes06 WHEN 7 THEN f.mes07 WHEN 8 THEN f.mes08
+                                   WHEN 9 THEN f.mes09 WHEN 10 THEN f.mes10 WHEN 11 THEN f.mes11 WHEN 12 THEN f.mes12 END, 1) AS factor
+          FROM honEncabezado h
+          LEFT JOIN conFactores f ON f.tipo = 1 AND f.periodo = h.periodo
+          WHERE h.periodo = @periodo
+          GROUP BY h.periodo, h.mes, h.rut, ISNULL(h.tipohonorario, 1), f.mes01, f.mes02, f.mes03, f.mes04, f.mes05, f.mes06,
+                   f.mes07, f.mes08, f.mes09, f.mes10, f.mes11, f.mes12) x
+    LEFT JOIN conCtacte t ON t.rutcte = x.rut
+    ORDER BY x.rut, x.mes
+END
+GO
+-- The certificate's leftover TablaGrupo source (SELECT tipo, codigo, descripcion FROM ConResultadoIfrsEnc ...).
+CREATE TABLE ConResultadoIfrsEnc (tipo INT NOT NULL, codigo INT NOT NULL, descripcion VARCHAR(100) NULL)
+GO
+-- 021_Reports (issue 11, Test de Datos, conTestDatos.dll): the consistency checks of the vouchers (conComprobantes) of
+-- @PERIODO against the plan of accounts of the period (conPlanCuentas and its marca* flags), the current accounts
+-- (conCtacte), the items (conItem) and the business units (conUnidadNegocio). Each lists the offending lines.
+CREATE PROCEDURE sp_conTestDatosComprobanteDescuadrado @PERIODO INT
+AS
+BEGIN
+    SELECT c.periodo, c.mes, c.tipo, c.numero, SUM(ISNULL(c.debe, 0)) AS debe, SUM(ISNULL(c.haber, 0)) AS haber,
+           SUM(ISNULL(c.debe, 0)) - SUM(ISNULL(c.haber, 0)) AS diferencia
+    FROM conComprobantes c
+    WHERE c.periodo = @PERIODO
+    GROUP BY c.periodo, c.mes, c.tipo, c.numero
+    HAVING SUM(ISNULL(c.debe, 0)) <> SUM(ISNULL(c.haber, 0))
+    ORDER BY c.mes, c.tipo, c.numero
+END
+GO
+-- Lines on an account that the plan of the period does not hold.
+CREATE PROCEDURE sp_conTestDatosCuentasComprobantes @PERIODO INT
+AS
+BEGIN
+    SELECT c.periodo, c.mes, c.tipo, c.numero, c.linea, c.cuenta
+    FROM conComprobantes c
+    LEFT JOIN conPlanCuentas p ON p.periodo = c.periodo AND p.cuenta = c.cuenta
+    WHERE c.periodo = @PERIODO AND p.cuenta IS NULL
+    ORDER BY c.mes, c.tipo, c.numero, c.linea
+END
+GO
+-- Lines whose current account (rut) is not in conCtacte.
+CREATE PROCEDURE sp_conTestDatosCtacteComprobantes @PERIODO INT
+AS
+BEGIN
+    SELECT c.periodo, c.mes, c.tipo, c.numero, c.linea, c.cuenta, c.ctacte, 'NO EXISTE' AS ctacteExist
+    FROM conComprobantes c
+    LEFT JOIN conCtacte t ON t.rutcte = c.ctacte
+    WHERE c.periodo = @PERIODO AND ISNULL(c.ctacte, 0) <> 0 AND t.rutcte IS NULL
+    ORDER BY c.mes, c.tipo, c.numero, c.linea
+END
+GO
+-- Lines whose data do not follow the marks of their account: a marked account (1) needs the current account,
+-- document, currency, analysis or flow on the line (error 1 where the line lacks it).
+CREATE PROCEDURE sp_conTestDatosMarcasComprobante @PERIODO INT
+AS
+BEGIN
+    SELECT m.periodo, m.mes, m.tipo, m.numero, m.linea, m.cuenta, m.ctacte, m.marcaCtacte, m.errorCtacte,
+           m.num_docto, m.marcaDocumento, m.errorDocumento, m.moneda, m.marcaMoneda, m.errorMoneda,
+           m.analisis, m.marcaAnalisis, m.errorAnalisis, m.flujo, m.marcaFlujo, m.errorFlujo
+    FROM (SELECT c.periodo, c.mes, c.tipo, c.numero, c.linea, c.cuenta,
+                 ISNULL(c.ctacte, 0) AS ctacte, ISNULL(p.marcaCtacte, 0) AS marcaCtacte,
+                 CASE WHEN ISNULL(p.marcaCtacte, 0) = 1 AND ISNULL(c.ctacte, 0) = 0 THEN 1 ELSE 0 END AS errorCtacte,
+                 ISNULL(c.num_docto, 0) AS num_docto, ISNULL(p.marcaDocumento, 0) AS marcaDocumento,
+                 CASE WHEN ISNULL(p.marcaDocumento, 0) = 1 AND ISNULL(c.num_docto, 0) = 0 THEN 1 ELSE 0 END AS errorDocumento,
+                 ISNULL(c.moneda, 0) AS moneda, ISNULL(p.marcaMoneda, 0) AS marcaMoneda,
+                 CASE WHEN ISNULL(p.marcaMoneda, 0) = 1 AND ISNULL(c.moneda, 0) = 0 THEN 1 ELSE 0 END AS errorMoneda,
+                 ISNULL(c.analisis, 0) AS analisis, ISNULL(p.marcaAnalisis, 0) AS marcaAnalisis,
+                 CASE WHEN ISNULL(p.marcaAnalisis, 0) = 1 AND ISNULL(c.analisis, 0) = 0 THEN 1 ELSE 0 END AS errorAnalisis,
+                 ISNULL(c.flujo, 0) AS flujo, ISNULL(p.marcaFlujo, 0) AS marcaFlujo,
+                 CASE WHEN ISNULL(p.marcaFlujo, 0) = 1 AND ISNULL(c.flujo, 0) = 0 THEN 1 ELSE 0 END AS errorFlujo
+          FROM conComprobantes c
+          INNER JOIN conPlanCuentas p ON p.periodo = c.periodo AND p.cuenta = c.cuenta
+          WHERE c.periodo = @PERIODO) m
+    WHERE m.errorCtacte + m.errorDocumento + m.errorMoneda + m.errorAnalisis + m.errorFlujo > 0
+    ORDER BY m.mes, m.tipo, m.numero, m.linea
+END
+GO
+-- Lines of an account marked for items (marcaItem 1) with no item, or with an item conItem does not hold.
+CREATE PROCEDURE sp_conTestDatosItemComprobantes @PERIODO INT
+AS
+BEGIN
+    SELECT c.periodo, c.mes, c.tipo, c.numero, c.linea, c.cuenta, ISNULL(c.item, 0) AS item, ISNULL(p.marcaItem, 0) AS marca,
+           CASE WHEN ISNULL(c.item, 0) = 0 THEN 'SIN ITEM' ELSE 'NO EXISTE' END AS itemExist
+    FROM conComprobantes c
+    INNER JOIN conPlanCuentas p ON p.periodo = c.periodo AND p.cuenta = c.cuenta
+    LEFT JOIN conItem i ON i.codigo = c.item
+    WHERE c.periodo = @PERIODO
+      AND ((ISNULL(p.marcaItem, 0) = 1 AND ISNULL(c.item, 0) = 0) OR (ISNULL(c.item, 0) <> 0 AND i.codigo IS NULL))
+    ORDER BY c.mes, c.tipo, c.numero, c.linea
+END
+GO
+-- Lines of an account marked for business units (marcaNegocio 1) with no unit, or with a unit not in conUnidadNegocio.
+CREATE PROCEDURE sp_conTestDatosUninegPlanCuentas @PERIODO INT
+AS
+BEGIN
+    SELECT c.periodo, c.mes, c.tipo, c.numero, c.linea, c.cuenta, ISNULL(c.uni_negocio, 0) AS uni_negocio,
+           ISNULL(p.marcaNegocio, 0) AS marca,
+           CASE WHEN ISNULL(c.uni_negocio, 0) = 0 THEN 'SIN UNIDAD' ELSE 'NO EXISTE' END AS uninegExist
+    FROM conComprobantes c
+    INNER JOIN conPlanCuentas p ON p.periodo = c.periodo AND p.cuenta = c.cuenta
+    LEFT JOIN conUnidadNegocio u ON u.idUniNeg = c.uni_negocio
+    WHERE c.periodo = @PERIODO
+      AND ((ISNULL(p.marcaNegocio, 0) = 1 AND ISNULL(c.uni_negocio, 0) = 0) OR (ISNULL(c.uni_negocio, 0) <> 0 AND u.idUniNeg IS NULL))
+    ORDER BY c.mes, c.tipo, c.numero, c.linea
+END
+GO
+
+-- 049_TalnoTec (issue 10): F801, the SET form 800/801 rows that Informes.Inf800a prints.
+CREATE TABLE F801 (
+    ORDEN801 NUMERIC(18,0) NOT NULL,
+    CODEMPRESA NUMERIC(18,0) NULL,
+    CODSUCURSAL NUMERIC(18,0) NULL,
+    CODUSUARIO NUMERIC(18,0) NULL,
+    NOMBRE VARCHAR(100) NULL,
+    APELLIDO VARCHAR(100) NULL,
+    RAZONSOCIAL VARCHAR(100) NULL,
+    ORIGINAL VARCHAR(100) NULL,
+    RECTIFICADA VARCHAR(100) NULL,
+    RECTIFICACION VARCHAR(100) NULL,
+    MES VARCHAR(100) NULL,
+    ANHO VARCHAR(100) NULL,
+    CHEQUE VARCHAR(100) NULL,
+    BANCO VARCHAR(100) NULL,
+    SUCURSAL VARCHAR(100) NULL,
+    PEFECT VARCHAR(100) NULL,
+    PCJECO VARCHAR(100) NULL,
+    PCHEOT VARCHAR(100) NULL,
+    ANTIC VARCHAR(100) NULL,
+    BDIA VARCHAR(100) NULL,
+    BMES VARCHAR(100) NULL,
+    BANHO VARCHAR(100) NULL,
+    CMES VARCHAR(100) NULL,
+    A1 NUMERIC(18,2) NULL,
+    B1 NUMERIC(18,2) NULL,
+    C1 NUMERIC(18,2) NULL,
+    D1 NUMERIC(18,2) NULL,
+    E1 NUMERIC(18,2) NULL,
+    BA1 NUMERIC(18,2) NULL,
+    BB1 NUMERIC(18,2) NULL,
+    BC1 NUMERIC(18,2) NULL,
+    BD1 NUMERIC(18,2) NULL,
+    BE1 NUMERIC(18,2) NULL,
+    A2 NUMERIC(18,2) NULL,
+    BA2 NUMERIC(18,2) NULL,
+    B2 NUMERIC(18,2) NULL,
+    BB2 NUMERIC(18,2) NULL,
+    C2 NUMERIC(18,2) NULL,
+    BC2 NUMERIC(18,2) NULL,
+    D2 NUMERIC(18,2) NULL,
+    BD2 NUMERIC(18,2) NULL,
+    E2 NUMERIC(18,2) NULL,
+    F2 NUMERIC(18,2) NULL,
+    G2 NUMERIC(18,2) NULL,
+    BG2 NUMERIC(18,2) NULL,
+    I90 NUMERIC(18,2) NULL,
+    I91 NUMERIC(18,2) NULL,
+    I95 NUMERIC(18,2) NULL,
+    A3 NUMERIC(18,2) NULL,
+    B3 NUMERIC(18,2) NULL,
+    C3 NUMERIC(18,2) NULL
+)
+GO
+-- 020_Contabilidad (RangoConInventario, con TalnoTec.InfLibroConInventario): las lineas del libro inventario de la
+-- empresa, con su descripcion y tres importes.
+CREATE TABLE CONINVENTARIO (
+    CODEMPRESA NUMERIC(18,0) NOT NULL,
+    DESCONINVENTARIO VARCHAR(150) NULL,
+    NUMERO1 NUMERIC(18,5) NULL,
+    NUMERO2 NUMERIC(18,5) NULL,
+    NUMERO3 NUMERIC(18,5) NULL
+)
+GO
+-- 018_Reports (issue 11, Libro de Caja, LibroDeCaja.dll): the cash book from the purchase and sales documents as
+-- ClscyvEncabezado writes them (cyvEncabezado: tipo_ingreso 2 ventas = ingresos, 1 compras = egresos), not voided, dated
+-- (fecha_ing) from @fecini to @fecfin, of the customer/supplier @proveedor (0: all). A document due (fecha_vto) after
+-- @fecfin is still to be collected / paid.
+CREATE PROCEDURE sp_conLibroDeCaja @fecini DATETIME, @fecfin DATETIME, @proveedor INT
+AS
+BEGIN
+    SELECT ROW_NUMBER() OVER (ORDER BY c.fecha_ing, c.tipo_ingreso DESC, c.num_documento) AS correlativo,
+           c.periodo, CASE WHEN c.tipo_ingreso = 2 THEN 'Ingreso' ELSE 'Egreso' END AS tipo_operacion,
+           c.num_documento AS FOLIO, d.Desdocsii AS tipo_docto,
+           CONVERT(VARCHAR(20), c.rut) + '-' + ISNULL(t.digcte, '') AS [rut proveedor],
+           c.fecha_ing AS [fecha operacion], c.glosa AS glosa_linea,
+           ISNULL(c.monto_total, 0) AS monto_total, ISNULL(c.monto_afecto, 0) AS monto_afecto,
+           CASE WHEN c.tipo_ingreso = 2 THEN ISNULL(c.monto_total, 0) ELSE 0 END AS Monto_Ingreso,
+           CASE WHEN c.tipo_ingreso = 1 THEN ISNULL(c.monto_total, 0) ELSE 0 END AS Monto_Egreso
+    FROM cyvEncabezado c
+    LEFT JOIN venDocumentosSii d ON d.codsii = c.tipo_documento
+    LEFT JOIN conCtacte t ON t.rutcte = c.rut
+    WHERE c.tipo_ingreso IN (1, 2) AND ISNULL(c.nulo, 0) = 0
+      AND c.fecha_ing >= @fecini AND c.fecha_ing < DATEADD(DAY, 1, @fecfin)
+      AND (@proveedor = 0 OR c.rut = @proveedor)
+    ORDER BY c.fecha_ing, c.tipo_ingreso DESC, c.num_documento
+END
+GO
+-- Libro de Ingreso: the sales documents of the range.
+CREATE PROCEDURE sp_conLibro_Caja @fecini DATETIME, @fecfin DATETIME, @proveedor INT
+AS
+BEGIN
+    SELECT ROW_NUMBER() OVER (ORDER BY c.fecha_ing, c.num_documento) AS correlativo,
+           c.num_documento AS [n de documento], d.Desdocsii,
+           CONVERT(VARCHAR(20), c.rut) + '-' + ISNULL(t.digcte, '') AS [rut receptor], t.nomcte AS [razon social],
+           c.fecha_ing AS [fecha operacion],
+           CASE WHEN c.fecha_vto > @fecfin THEN 'POR COBRAR' ELSE 'PERCIBIDO' END AS [percibos/por cobrar],
+           ISNULL(c.monto_total, 0) AS monto, c.glosa AS glosa_linea, c.Tipo_Compra
+    FROM cyvEncabezado c
+    LEFT JOIN venDocumentosSii d ON d.codsii = c.tipo_documento
+    LEFT JOIN conCtacte t ON t.rutcte = c.rut
+    WHERE c.tipo_ingreso = 2 AND ISNULL(c.nulo, 0) = 0
+      AND c.fecha_ing >= @fecini AND c.fecha_ing < DATEADD(DAY, 1, @fecfin)
+      AND (@proveedor = 0 OR c.rut = @proveedor)
+    ORDER BY c.fecha_ing, c.num_documento
+END
+GO
+-- Libro de Egreso: the purchase documents of the range.
+CREATE PROCEDURE sp_conLibroDeCaja_Egreso @fecini DATETIME, @fecfin DATETIME, @proveedor INT
+AS
+BEGIN
+    SELECT ROW_NUMBER() OVER (ORDER BY c.fecha_ing, c.num_documento) AS correlativo,
+           c.num_documento AS num_docto, c.tipo_documento AS tipo_docto,
+           CONVERT(VARCHAR(20), c.rut) + '-' + ISNULL(t.digcte, '') AS [rut emisor], t.nomcte AS [razon social],
+           c.fecha_ing AS [fecha operacion], ISNULL(c.monto_total, 0) AS monto, c.glosa AS glosa_linea, d.Desdocsii,
+           CASE WHEN c.fecha_vto > @fecfin THEN 'ADEUDADO' ELSE 'PAGADO' END AS Saldo
+    FROM cyvEncabezado c
+    LEFT JOIN venDocumentosSii d ON d.codsii = c.tipo_documento
+    LEFT JOIN conCtacte t ON t.rutcte = c.rut
+    WHERE c.tipo_ingreso = 1 AND ISNULL(c.nulo, 0) = 0
+      AND c.fecha_ing >= @fecini AND c.fecha_ing < DATEADD(DAY, 1, @fecfin)
+      AND (@proveedor = 0 OR c.rut = @proveedor)
+    ORDER BY c.fecha_ing, c.num_documento
+END
+GO

@@ -43,7 +43,7 @@ Public Class PlanCuentas
             myTrans.Commit()
             Return True
         Catch ex As Exception
-            myTrans.Rollback()
+            myTrans.Rollback("PlanCuentas")
             Return False
         Finally
             ser.Cerrar(cnn)
@@ -70,7 +70,7 @@ Public Class PlanCuentas
             cmd.Parameters.AddWithValue("@CODPLANCUENTA", codigo)
             cmd.Parameters.AddWithValue("@CODEMPRESA", codigo_empresa)
             If cmd.ExecuteNonQuery() = 0 Then
-                myTrans.Rollback()
+                myTrans.Rollback("PlanCuentas")
                 Return False
             End If
             BorrarDetalle(codigo)
@@ -78,7 +78,7 @@ Public Class PlanCuentas
             myTrans.Commit()
             Return True
         Catch ex As Exception
-            myTrans.Rollback()
+            myTrans.Rollback("PlanCuentas")
             Return False
         Finally
             ser.Cerrar(cnn)
@@ -97,13 +97,13 @@ Public Class PlanCuentas
             cmd.Parameters.AddWithValue("@CODPLANCUENTA", codigo)
             cmd.Parameters.AddWithValue("@CODEMPRESA", codigo_empresa)
             If cmd.ExecuteNonQuery() = 0 Then
-                myTrans.Rollback()
+                myTrans.Rollback("PlanCuentas")
                 Return False
             End If
             myTrans.Commit()
             Return True
         Catch ex As Exception
-            myTrans.Rollback()
+            myTrans.Rollback("PlanCuentas")
             Return False
         Finally
             ser.Cerrar(cnn)

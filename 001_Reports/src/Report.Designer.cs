@@ -371,6 +371,7 @@ namespace Reports
             Text21 = new Stimulsoft.Report.Components.StiText();
             Text21.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.55, 4.6, 0.4);
             Text21.Name = "Text21";
+            Text21.BeforePrint += new System.EventHandler(this.Text21_Conditions);
             Text21.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Text21.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text21.Font = new System.Drawing.Font("Arial", 8F);
@@ -406,6 +407,7 @@ namespace Reports
             Text56 = new Stimulsoft.Report.Components.StiText();
             Text56.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.05, 4.6, 0.4);
             Text56.Name = "Text56";
+            Text56.BeforePrint += new System.EventHandler(this.Text56_Conditions);
             Text56.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Text56.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text56.Font = new System.Drawing.Font("Arial", 8F);
@@ -430,6 +432,7 @@ namespace Reports
             Text75.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 3, 0.4);
             Text75.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text75.Name = "Text75";
+            Text75.BeforePrint += new System.EventHandler(this.Text75_Conditions);
             Text75.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text75__GetValue);
             Text75.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
             Text75.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
@@ -448,6 +451,7 @@ namespace Reports
             GroupHeaderBand3.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             DataBand3 = new Stimulsoft.Report.Components.StiDataBand();
             DataBand3.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 7.2, 19, 0.5);
+            DataBand3.BeforePrint += new System.EventHandler(this.DataBand3_Conditions);
             DataBand3.GetFilter += new Stimulsoft.Report.Events.StiFilterEventHandler(this.DataBand3__GetFilter);
             DataBand3.DataSourceName = "sp_conBalanceClasDetActivos";
             DataBand3.Name = "DataBand3";
@@ -486,6 +490,7 @@ namespace Reports
             Text62.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9, 0.05, 3, 0.4);
             Text62.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text62.Name = "Text62";
+            Text62.BeforePrint += new System.EventHandler(this.Text62_Conditions);
             Text62.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text62__GetValue);
             Text62.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
             Text62.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
@@ -575,6 +580,7 @@ namespace Reports
             Text69 = new Stimulsoft.Report.Components.StiText();
             Text69.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.55, 4.6, 0.4);
             Text69.Name = "Text69";
+            Text69.BeforePrint += new System.EventHandler(this.Text69_Conditions);
             Text69.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Text69.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text69.Font = new System.Drawing.Font("Arial", 8F);
@@ -610,6 +616,7 @@ namespace Reports
             Text72 = new Stimulsoft.Report.Components.StiText();
             Text72.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.05, 4.6, 0.4);
             Text72.Name = "Text72";
+            Text72.BeforePrint += new System.EventHandler(this.Text72_Conditions);
             Text72.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Text72.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text72.Font = new System.Drawing.Font("Arial", 8F);
@@ -680,6 +687,7 @@ namespace Reports
             Text14.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.6, 0.05, 3, 0.4);
             Text14.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text14.Name = "Text14";
+            Text14.BeforePrint += new System.EventHandler(this.Text14_Conditions);
             Text14.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text14__GetValue);
             Text14.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
             Text14.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
@@ -703,6 +711,7 @@ namespace Reports
             Text36 = new Stimulsoft.Report.Components.StiText();
             Text36.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 4.6, 0.4);
             Text36.Name = "Text36";
+            Text36.BeforePrint += new System.EventHandler(this.Text36_Conditions);
             Text36.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Text36.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text36.Font = new System.Drawing.Font("Arial", 8F);

@@ -18,35 +18,6 @@ namespace Reports
     public partial class Report : Stimulsoft.Report.StiReport
     {
         #region StiReportResource
-        public Stimulsoft.Report.Components.StiText Text1;
-        public  int acumulado;
-        public Stimulsoft.Report.Components.StiText Text10;
-        public Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService Text10_Sum;
-        public Stimulsoft.Report.Components.StiText Text12;
-        public Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService Text12_Sum;
-        public Stimulsoft.Report.Components.StiText Text13;
-        public Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService Text13_Sum;
-        public Stimulsoft.Report.Components.StiText Text14;
-        public Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService Text14_Sum;
-        public Stimulsoft.Report.Components.StiText Text51;
-        public Stimulsoft.Report.Components.StiGroupHeaderBand GroupHeaderBand2;
-        public Stimulsoft.Report.Components.StiDataBand DataBand2;
-        public Stimulsoft.Report.Components.StiText Text42;
-        public Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService Text42_Sum;
-        public Stimulsoft.Report.Components.StiText Text40;
-        public Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService Text40_Sum;
-        public Stimulsoft.Report.Components.StiDataBand DataBand3;
-        public Stimulsoft.Report.Components.StiText Text32;
-        public Stimulsoft.Report.Components.StiText Text33;
-        public Stimulsoft.Report.Components.StiText Text58;
-        public Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService Text58_Sum1;
-        public Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService Text58_Sum2;
-        public Stimulsoft.Report.Components.StiText Text59;
-        public Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService Text59_Sum1;
-        public Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService Text59_Sum2;
-        public sp_conBalanceClasResActivosDataSource sp_conBalanceClasResActivos;
-        public sp_conBalanceClasResPasivosDataSource sp_conBalanceClasResPasivos;
-        public sp_conBalanceClasResResultadoDataSource sp_conBalanceClasResResultado;
         private void Text28_Conditions(object sender, System.EventArgs e)
         {
             

@@ -21,8 +21,6 @@ namespace Reports
         /// Text34 shows the GroupHeaderBand1 total of Neto. Text34_Sum holds the running sum
         /// between the reset in BeginRender and the binding in EndRender.
         /// </summary>
-        public StiText Text34;
-        public StiSumDecimalFunctionService Text34_Sum;
         /// <summary>
         /// The value starts as a marker expression, and the real total is filled in later by
         /// Text31_GetValue_End once EndRender binds it. The printed total comes from Text31_Count,

@@ -47,7 +47,7 @@ namespace Contabilidad
             // those setters attach the Click, KeyDown and CheckedChanged handlers. Assigning the
             // backing fields directly would leave those controls unwired.
             InitializeComponent();
-            System.Threading.Thread.CurrentThread.SetApartmentState(System.Threading.ApartmentState.STA);
+            if (System.Threading.Thread.CurrentThread.GetApartmentState() != System.Threading.ApartmentState.STA) System.Threading.Thread.CurrentThread.SetApartmentState(System.Threading.ApartmentState.STA);
 
             // Application.ThreadException is a static event, so this handler covers unhandled
             // exceptions from every form's message loop on the UI thread, not only this form.

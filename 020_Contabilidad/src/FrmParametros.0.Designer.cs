@@ -1375,6 +1375,8 @@ namespace Contabilidad
             this.ContextMenuStrip1.Items.Add(this.CantidadDescripciónPrecioUnitarioTotalToolStripMenuItem);
             this.CódigoDescripciónCantidadUnidadDeMedidaPrecioUnitarioDescuentoTotalToolStripMenuItem.Text = "Código Descripción Cantidad Unidad De Medida Precio Unitario Descuento Total";
             this.ContextMenuStrip1.Items.Add(this.CódigoDescripciónCantidadUnidadDeMedidaPrecioUnitarioDescuentoTotalToolStripMenuItem);
+            this.CmbMes.Items.AddRange(new object[] { "Enero", "Febrero", "Marzo", "Abril", "Mayo", "Junio", "Julio", "Agosto", "Septiembre", "Octubre", "Noviembre", "Diciembre" });
+            this.CmbTipoAprob.Items.AddRange(new object[] { "Tipo 0", "Tipo 1", "Tipo 2" });
             this.ClientSize = new System.Drawing.Size(1000, 620);
             this.Controls.Add(this.SuperTabControl1);
             this.Controls.Add(this.Bar2);

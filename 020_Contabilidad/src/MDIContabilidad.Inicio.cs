@@ -29,10 +29,12 @@ namespace Contabilidad
                 return;
             }
             LeerConfiguracion();
-            string sesion = args != null && args.Length > 0 ? args[0] : "";
+            // The session ID is the first argument, as for the main start (Main without arguments: the command line).
+            if (args == null) args = System.Linq.Enumerable.ToArray(System.Linq.Enumerable.Skip(Environment.GetCommandLineArgs(), 1));
+            string sesion = args.Length > 0 ? args[0] : "";
             if (!LeerSesion(sesion))
             {
-                Interaction.MsgBox("No se encontró la sesión " + sesion, MsgBoxStyle.Critical, "Contabilidad");
+                Interaction.MsgBox("No hay una sesión abierta para este equipo. Ingrese al sistema desde el programa de ingreso.", MsgBoxStyle.Critical, "Sesión");
                 return;
             }
             MdlVariables.bdempresa = "PELDAREX_" + MdlVariables.rutempresa;

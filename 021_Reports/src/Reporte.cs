@@ -67,7 +67,7 @@ namespace Reports
             /// refer to it by that name.
             /// </summary>
             public sp_conTestDatosCuentasComprobantesDataSource()
-                : base("ConexiónPrixusAlremex", "sp_conTestDatosCuentasComprobantes", "sp_conTestDatosCuentasComprobantes", "", true, false, 30)
+                : base("ConexiónPeldarexAlremex", "sp_conTestDatosCuentasComprobantes", "sp_conTestDatosCuentasComprobantes", "", true, false, 30)
             {
             }
             /// <summary>
@@ -135,7 +135,7 @@ namespace Reports
         public class sp_conTestDatosItemComprobantesDataSource : Stimulsoft.Report.Dictionary.StiSqlSource
         {
             public sp_conTestDatosItemComprobantesDataSource()
-                : base("ConexiónPrixusAlremex", "sp_conTestDatosItemComprobantes", "sp_conTestDatosItemComprobantes", "", true, false, 30)
+                : base("ConexiónPeldarexAlremex", "sp_conTestDatosItemComprobantes", "sp_conTestDatosItemComprobantes", "", true, false, 30)
             {
             }
             public virtual int periodo
@@ -227,7 +227,7 @@ namespace Reports
         public class sp_conTestDatosUninegPlanCuentasDataSource : Stimulsoft.Report.Dictionary.StiSqlSource
         {
             public sp_conTestDatosUninegPlanCuentasDataSource()
-                : base("ConexiónPrixusAlremex", "sp_conTestDatosUninegPlanCuentas", "sp_conTestDatosUninegPlanCuentas", "", true, false, 30)
+                : base("ConexiónPeldarexAlremex", "sp_conTestDatosUninegPlanCuentas", "sp_conTestDatosUninegPlanCuentas", "", true, false, 30)
             {
             }
             public virtual int periodo
@@ -314,7 +314,7 @@ namespace Reports
             /// them without the others would unbind the source from report expressions.
             /// </summary>
             public VerdaderoDataSource()
-                : base("Verdadero", "Verdadero", "Verdadero", "", true, false, 30)
+                : base("ConexiónPeldarexAlremex", "Verdadero", "Verdadero", "", true, false, 30)
             {
             }
             public virtual int response
@@ -333,7 +333,7 @@ namespace Reports
         public class sp_conTestDatosComprobanteDescuadradoDataSource : Stimulsoft.Report.Dictionary.StiSqlSource
         {
             public sp_conTestDatosComprobanteDescuadradoDataSource()
-                : base("ConexiónPrixusAlremex", "sp_conTestDatosComprobanteDescuadrado", "sp_conTestDatosComprobanteDescuadrado", "", true, false, 30)
+                : base("ConexiónPeldarexAlremex", "sp_conTestDatosComprobanteDescuadrado", "sp_conTestDatosComprobanteDescuadrado", "", true, false, 30)
             {
             }
             public virtual int periodo
@@ -409,7 +409,7 @@ namespace Reports
         public class sp_conTestDatosMarcasComprobanteDataSource : Stimulsoft.Report.Dictionary.StiSqlSource
         {
             public sp_conTestDatosMarcasComprobanteDataSource()
-                : base("ConexiónPrixusAlremex", "sp_conTestDatosMarcasComprobante", "sp_conTestDatosMarcasComprobante", "", true, false, 30)
+                : base("ConexiónPeldarexAlremex", "sp_conTestDatosMarcasComprobante", "sp_conTestDatosMarcasComprobante", "", true, false, 30)
             {
             }
             public virtual int periodo
@@ -599,7 +599,7 @@ namespace Reports
         public class sp_conTestDatosCtacteComprobantesDataSource : Stimulsoft.Report.Dictionary.StiSqlSource
         {
             public sp_conTestDatosCtacteComprobantesDataSource()
-                : base("ConexiónPrixusAlremex", "sp_conTestDatosCtacteComprobantes", "sp_conTestDatosCtacteComprobantes", "", true, false, 30)
+                : base("ConexiónPeldarexAlremex", "sp_conTestDatosCtacteComprobantes", "sp_conTestDatosCtacteComprobantes", "", true, false, 30)
             {
             }
             public virtual int periodo

@@ -611,7 +611,7 @@ namespace Reports
 
         public void Text170__GetValue(System.Object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
-            e.Value = ToString(sender, StiFunctionsProgrammingShortcut.Switch(sp_conTestDatosCtacteComprobantes.numero == 1, "INGRESO",sp_conTestDatosCtacteComprobantes.numero == 2,"EGRESO",sp_conTestDatosCtacteComprobantes.numero == 3, "TRASPASO"), true);
+            e.Value = ToString(sender, StiFunctionsProgrammingShortcut.Switch(sp_conTestDatosCtacteComprobantes.tipo == 1, "INGRESO",sp_conTestDatosCtacteComprobantes.tipo == 2,"EGRESO",sp_conTestDatosCtacteComprobantes.tipo == 3, "TRASPASO"), true);
         }
 
         public void Text171__GetValue(System.Object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)

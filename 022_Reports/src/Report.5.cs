@@ -571,6 +571,7 @@ namespace Reports
             this.DataBand3 = new global::Stimulsoft.Report.Components.StiDataBand();
             this.DataBand3.ClientRectangle = new global::Stimulsoft.Base.Drawing.RectangleD(0, 8.4, 19, 0.4);
             this.DataBand3.BeforePrint += new System.EventHandler(this.DataBand3_Conditions);
+            this.DataBand3.GetFilter += new global::Stimulsoft.Report.Events.StiFilterEventHandler(this.DataBand3__GetFilter);
             this.DataBand3.DataSourceName = "sp_conEstadoResultadoDetallado";
             this.DataBand3.Guid = "b561f4a75ec34b1e83eab8ddf330bb30";
             this.DataBand3.Name = "DataBand3";

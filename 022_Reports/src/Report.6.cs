@@ -61,6 +61,7 @@ namespace Reports
             DataBand4 = new Stimulsoft.Report.Components.StiDataBand();
             DataBand4.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 16.6, 19, 0.4);
             DataBand4.BeforePrint += new System.EventHandler(DataBand4_Conditions);
+            DataBand4.GetFilter += new StiFilterEventHandler(DataBand4__GetFilter);
             DataBand4.DataSourceName = "sp_conEstadoResultadoDetallado";
             DataBand4.Guid = "81633209b66348c685ecaa9efee65060";
             DataBand4.Name = "DataBand4";
@@ -521,6 +522,7 @@ namespace Reports
             DataBand6 = new Stimulsoft.Report.Components.StiDataBand();
             DataBand6.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 26.6, 19, 0.4);
             DataBand6.BeforePrint += new System.EventHandler(DataBand6_Conditions);
+            DataBand6.GetFilter += new StiFilterEventHandler(DataBand6__GetFilter);
             DataBand6.DataSourceName = "sp_conEstadoResultadoDetallado";
             DataBand6.Guid = "66797b342ee147779dbcb15d59f757f7";
             DataBand6.Name = "DataBand6";
@@ -875,6 +877,7 @@ namespace Reports
             DataBand5 = new Stimulsoft.Report.Components.StiDataBand();
             DataBand5.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 3.8, 19, 0.4);
             DataBand5.BeforePrint += new System.EventHandler(DataBand5_Conditions);
+            DataBand5.GetFilter += new StiFilterEventHandler(DataBand5__GetFilter);
             DataBand5.DataSourceName = "sp_conEstadoResultadoDetallado";
             DataBand5.Guid = "4332579543bb49aa83aec17402eb3bd3";
             DataBand5.Name = "DataBand5";

@@ -538,9 +538,5 @@ namespace Reports
             e.StoreToPrinted = true;
         }
 
-        public string Text116_GetValue_End(Stimulsoft.Report.Components.StiComponent sender)
-        {
-            return Text116.TextFormat.Format(this.CheckExcelValue(sender, ((decimal)(StiReport.ChangeType(this.Text116_Sum.GetValue(), typeof(decimal), true)))));
-        }
     }
 }

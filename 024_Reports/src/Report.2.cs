@@ -15,7 +15,7 @@ public partial class Report : Stimulsoft.Report.StiReport
         // Grand accumulated balance across DataBand1, DataBand2 and DataBand3 only; DataBand4 has
         // no Text104 partial sum. Each partial is converted to decimal before adding, so partials
         // of 100, 250 and -50 give 300.
-        return Text104.TextFormat.Format((object) this.CheckExcelValue((object) sender, (object) (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text104_Sum1.GetValue(), typeof (decimal), true) + (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text104_Sum2.GetValue(), typeof (decimal), true) + (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text104_Sum3.GetValue(), typeof (decimal), true)));
+        return Text104.TextFormat.Format((object) this.CheckExcelValue((object) sender, (object) ((decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text104_Sum1.GetValue(), typeof (decimal), true) + (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text104_Sum2.GetValue(), typeof (decimal), true) + (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text104_Sum3.GetValue(), typeof (decimal), true))));
     }
 
     private void Text106_Conditions(object sender, System.EventArgs e)
@@ -179,7 +179,7 @@ public partial class Report : Stimulsoft.Report.StiReport
     {
         // Monthly grand total over all four data bands, one partial sum per band. Partials of 100,
         // 250, -50 and 0 give 300, which is then formatted with Text54's format.
-        return Text54.TextFormat.Format((object) this.CheckExcelValue((object) sender, (object) (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text54_Sum1.GetValue(), typeof (decimal), true) + (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text54_Sum2.GetValue(), typeof (decimal), true) + (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text54_Sum3.GetValue(), typeof (decimal), true) + (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text54_Sum4.GetValue(), typeof (decimal), true)));
+        return Text54.TextFormat.Format((object) this.CheckExcelValue((object) sender, (object) ((decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text54_Sum1.GetValue(), typeof (decimal), true) + (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text54_Sum2.GetValue(), typeof (decimal), true) + (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text54_Sum3.GetValue(), typeof (decimal), true) + (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text54_Sum4.GetValue(), typeof (decimal), true))));
     }
 
     private void Text55_Conditions(object sender, System.EventArgs e)
@@ -206,7 +206,7 @@ public partial class Report : Stimulsoft.Report.StiReport
     {
         // Same four-part sum as Text54, but over saldoAcumulado, so this is the accumulated grand
         // total.
-        return Text55.TextFormat.Format((object) this.CheckExcelValue((object) sender, (object) (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text55_Sum1.GetValue(), typeof (decimal), true) + (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text55_Sum2.GetValue(), typeof (decimal), true) + (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text55_Sum3.GetValue(), typeof (decimal), true) + (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text55_Sum4.GetValue(), typeof (decimal), true)));
+        return Text55.TextFormat.Format((object) this.CheckExcelValue((object) sender, (object) ((decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text55_Sum1.GetValue(), typeof (decimal), true) + (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text55_Sum2.GetValue(), typeof (decimal), true) + (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text55_Sum3.GetValue(), typeof (decimal), true) + (decimal) Stimulsoft.Report.StiReport.ChangeType((object) this.Text55_Sum4.GetValue(), typeof (decimal), true))));
     }
 
     private void Text56_Conditions(object sender, System.EventArgs e)

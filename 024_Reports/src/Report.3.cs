@@ -16,23 +16,8 @@ namespace Reports {
     /// report's inputs, and the two nested sources read the statement rows and the company header
     /// row.
     /// </summary>
-    public class Report : Stimulsoft.Report.StiReport {
+    public partial class Report : Stimulsoft.Report.StiReport {
         
-        public int mes;
-        
-        public int periodo;
-        
-        public int unegocio;
-        
-        /// <summary>
-        /// Company RUT used to select the header row. It is embedded as text, not bound as a
-        /// parameter.
-        /// </summary>
-        public string RutEmpresa;
-        
-        public Report.sp_conEstadoResultadoResumidoDataSource sp_conEstadoResultadoResumido;
-        
-        public Report.sp_Registro_SelDataSource sp_Registro_Sel;
         
         /// <summary>
         /// Binds the three report inputs to the statement procedure just before it is queried.

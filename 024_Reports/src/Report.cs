@@ -319,7 +319,7 @@ namespace Reports
             // <year>" otherwise. For example, mes = 3, acumulado = 1 and periodo = 2024 give
             // "ENERO a MARZO, 2024". Switch has no case for a month outside 1..12, so no month
             // name is produced for such a value.
-            e.Value = ToString(sender,IIF(acumulado == 1,"ENERO a ",""),true) + ToString(sender,Switch(mes == 1, "ENERO",mes == 2, "FEBRERO",mes == 3, "MARZO",mes == 4, "ABRIL",mes == 5, "MAYO",mes == 6, "JUNIO",mes == 7, "JULIO",mes == 8, "AGOSTO",mes == 9, "SEPTIEMBRE",mes == 10, "OCTUBRE",mes == 11, "NOVIEMBRE",mes == 12, "DICIEMBRE"),true) + ", " + ToString(sender,periodo,true);
+            e.Value = ToString(sender,IIF(acumulado == 1,"ENERO a ",""),true) + ToString(sender,Stimulsoft.Report.Dictionary.StiFunctionsProgrammingShortcut.Switch(mes == 1, "ENERO",mes == 2, "FEBRERO",mes == 3, "MARZO",mes == 4, "ABRIL",mes == 5, "MAYO",mes == 6, "JUNIO",mes == 7, "JULIO",mes == 8, "AGOSTO",mes == 9, "SEPTIEMBRE",mes == 10, "OCTUBRE",mes == 11, "NOVIEMBRE",mes == 12, "DICIEMBRE"),true) + ", " + ToString(sender,periodo,true);
         }
         public void Text21__GetValue(object sender, StiGetValueEventArgs e)
         {

@@ -41,7 +41,7 @@ Partial Class frmMensaje
         Me.cmdSi.Name = "cmdSi"
         Me.cmdSi.Size = New System.Drawing.Size(75, 23)
         Me.cmdSi.TabIndex = 1
-        Me.cmdSi.Text = "&Si"
+        Me.cmdSi.Text = "&Sí"
         '
         'cmdNo
         '

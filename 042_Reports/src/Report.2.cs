@@ -150,14 +150,14 @@ namespace Reports
                 /// </summary>
                 private void Text99_Conditions(object sender, System.EventArgs e)
                 {
-                if (preCargaValores.junpres == 0)
+                if (preCargaValores.junpres != 0)
                 {
                     ((Stimulsoft.Report.Components.IStiTextBrush)sender).TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
                     ((Stimulsoft.Report.Components.IStiBrush)sender).Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
                     Stimulsoft.Report.Components.StiConditionHelper.ApplyFont(sender, new System.Drawing.Font("Arial", 8, ((System.Drawing.FontStyle)(System.Drawing.FontStyle.Regular))), Stimulsoft.Report.Components.StiConditionPermissions.All);
                     ((Stimulsoft.Report.Components.IStiBorder)sender).Border = (Stimulsoft.Base.Drawing.StiBorder)((Stimulsoft.Report.Components.IStiBorder)sender).Border.Clone();
                     ((Stimulsoft.Report.Components.IStiBorder)sender).Border.Side = Stimulsoft.Base.Drawing.StiBorderSides.None;
-                    ((Stimulsoft.Report.Components.StiComponent)sender).Enabled = true;
+                    ((Stimulsoft.Report.Components.StiComponent)sender).Enabled = false;
                 }
                 }
                 #endregion Conditions.Text99

@@ -796,10 +796,10 @@ namespace Reports
                 new Stimulsoft.Report.Dictionary.StiDataColumn("descripcion", "descripcion", "descripcion", typeof(string)),
                 new Stimulsoft.Report.Dictionary.StiDataColumn("codigo", "codigo", "codigo", typeof(int))});
             this.Dictionary.DataSources.Add(this.GrupoiNFO);
-            // Every SQL data source resolves its connection through the name "CONECCIONAPRIXUS".
+            // Every SQL data source resolves its connection through the name "CONECCIONPELVINEX".
             // Renaming the database entry without renaming the sources' references leaves them
             // with no connection.
-            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("CONECCIONAPRIXUS", "CONECCIONAPRIXUS", "Initial Catalog=PELDAREX_7;Integrated Security=False;Password=<password>;User ID=sa;Data Source=reports-db.example,47945;Persist Security Info=False", false));
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("CONECCIONPELVINEX", "CONECCIONPELVINEX", "Initial Catalog=PELDAREX_7;Integrated Security=False;Password=<password>;User ID=sa;Data Source=reports-db.example,47945;Persist Security Info=False", false));
             // Each data source's Connecting event runs a Get..._SqlCommand handler just before its
             // query opens. That lets the command text be built at run time, for example from
             // report variables, instead of being fixed at design time.

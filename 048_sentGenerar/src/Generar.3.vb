@@ -305,7 +305,7 @@ Partial Public Class Generar
                     ' Collects the still-unposted REVALUO rows of this asset account for the same
                     ' period. Each row is tagged with the current entry index, so UpdateRevaluo
                     ' can later stamp them with the saved entry code.
-                    sql = "SELECT R.CODREVALUO from REVALUO R, ACTIVOFIJO A, CONCOMPRAS C " & vbCrLf & _
+                    sql = "SELECT R.CODREVALUO from REVALUO R, ACTIVOFIJO A " & vbCrLf & _
                           "WHERE A.CUENTAACTIVO = " & cuentaactivo & " AND R.CODASIENTO IS NULL "
 
                     If agruparCC = True Then

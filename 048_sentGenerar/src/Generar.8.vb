@@ -115,7 +115,7 @@ Partial Public Class Generar
 
                         sqlGeneral = " DECLARE @INICIO CHAR(30), @FIN CHAR(20), @EMP NUMERIC(9), @NUEVO AS NUMERIC(9), @CODA AS NUMERIC(18), @CODINI AS NUMERIC(18)  " & vbCrLf & _
                                      " SET @EMP    = " & EmpCodigo & " " & vbCrLf & _
-                                     " SET @CODA   = (SELECT ISNULL(MAX(CODASIENTO),0) FROM ASIENTOS) " & vbCrLf & _
+                                     " SET @CODA   = (SELECT ISNULL(MAX(CODASIENTO),0) + 1 FROM ASIENTOS) " & vbCrLf & _
                                      " SET @INICIO = (SELECT PA.INICIO FROM CONPARAMETRO PA WHERE CODEMPRESA = @EMP)   " & vbCrLf & _
                                      " SET @FIN    = (SELECT PA.FIN FROM CONPARAMETRO PA WHERE CODEMPRESA = @EMP)  " & vbTab & "  " & vbCrLf & _
                                      " SET @NUEVO  = (SELECT ISNULL(MAX(NUMASIENTO),0) AS MAXIMO FROM ASIENTOS " & vbCrLf & _
@@ -257,7 +257,7 @@ Partial Public Class Generar
             ' The batch ends with "select @codini, @coda": the last row read gives the codes.
             Dim lector As SqlDataReader = cmd.ExecuteReader()
             Do
-                If lector.Read() Then sTemp(0) = lector(0) : sTemp(1) = lector(1)
+                If lector.Read() Then sTemp(0) = lector(0).ToString : sTemp(1) = lector(1).ToString
             Loop While lector.NextResult()
             lector.Close()
             sqlTran.Commit()

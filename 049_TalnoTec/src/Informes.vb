@@ -176,7 +176,7 @@ Partial Public Class Informes
                     dr("Campo18") = LETRA3
                     dr("Campo19") = dar("CHEQUE")
                     dr("Campo20") = dar("BANCO")
-                    dr("Campo20") = dar("SUCURSAL")
+                    dr("Campo21") = dar("SUCURSAL")
 
                     ds.Tables("Detalle").Rows.Add(dr)
 

@@ -99,6 +99,7 @@ namespace DevComponents.DotNetBar.Controls
         public event EventHandler ButtonCustomClick;
 
         protected virtual void OnButtonCustomClick(EventArgs e) => ButtonCustomClick?.Invoke(this, e);
+        public void PerformButtonCustomClick() => OnButtonCustomClick(EventArgs.Empty);
 
         protected override void OnKeyDown(KeyEventArgs e)
         {
@@ -165,6 +166,12 @@ namespace DevComponents.DotNetBar.Controls
                 Style = value == eProgressItemType.Marquee ? ProgressBarStyle.Marquee : ProgressBarStyle.Blocks;
             }
         }
+    }
+
+    /// <summary>A round progress indicator; here a progress bar that also shows its text.</summary>
+    public class CircularProgress : ProgressBar
+    {
+        public string ProgressText { get => Text; set => Text = value; }
     }
 
     public class Slider : TrackBar

@@ -15,6 +15,7 @@ namespace DevComponents.DotNetBar
         public eCornerType CornerType { get; set; }
         public int CornerDiameter { get; set; }
         public Color BackColor { get; set; } = Color.Empty;
+        public Color BackColor2 { get; set; } = Color.Empty;
         public int BackColorGradientAngle { get; set; }
         public eColorSchemePart BackColorSchemePart { get; set; }
         public eColorSchemePart BackColor2SchemePart { get; set; }

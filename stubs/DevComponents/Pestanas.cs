@@ -90,6 +90,10 @@ namespace DevComponents.DotNetBar
         }
 
         internal TabControl Dueno;
+
+        /// <summary>Raised when the user clicks this tab.</summary>
+        public event EventHandler Click;
+        internal void OnClick() => Click?.Invoke(this, EventArgs.Empty);
     }
 
     public class TabControlPanel : Panel
@@ -119,7 +123,7 @@ namespace DevComponents.DotNetBar
         {
             Tabs = new TabItemCollection(this);
             fila = new FilaPestanas(() => { var l = new List<(string, bool)>(); foreach (var t in Tabs) l.Add((t.Text, t.Visible)); return l; },
-                                    () => elegida, i => SelectedTabIndex = i);
+                                    () => elegida, i => { SelectedTabIndex = i; Tabs[i].OnClick(); });
             Controls.Add(fila);
         }
 

@@ -9,7 +9,35 @@ namespace SqlServerStandIn;
 
 public sealed partial class Session
 {
+    /// <summary>Runs one statement. Where PostgreSQL refuses a CASE, ISNULL/COALESCE or UNION that mixes numbers or
+    /// dates with text (SQL Server converts by type precedence), the conversion is learnt and the statement run again.</summary>
     public void Exec(TSqlStatement s, Frame f)
+    {
+        for (int attempt = 0; ; attempt++)
+        {
+            try { ExecOne(s, f); return; }
+            catch (PostgresException pe) when (attempt < 12 && LearnFix(pe)) { }
+            catch (Exception ex) when (tryDepth == 0 && Tds != null && capture == null && StatementLevel(ex)
+                && s is not (BeginEndBlockStatement or IfStatement or WhileStatement or TryCatchStatement))
+            {
+                Error(ex);      // the statement ends, the batch goes on (outside TRY, as the server does)
+                return;
+            }
+        }
+    }
+
+    int tryDepth;
+
+    /// <summary>Errors that end only the statement (constraints, divide by zero, truncation, RAISERROR);
+    /// the others (conversion, unknown names, syntax) end the batch.</summary>
+    static bool StatementLevel(Exception ex) => ex switch
+    {
+        SqlError se => se.StatementLevel,
+        PostgresException pe => pe.SqlState is "23505" or "23503" or "23502" or "23514" or "22012" or "22001" or "22003",
+        _ => false
+    };
+
+    void ExecOne(TSqlStatement s, Frame f)
     {
         switch (s)
         {
@@ -76,15 +104,19 @@ public sealed partial class Session
             case ContinueStatement: throw new ContinueSignal();
             case BeginEndBlockStatement b: foreach (var x in b.StatementList.Statements) Exec(x, f); break;
             case TryCatchStatement tc:
-                try { foreach (var x in tc.TryStatements.Statements) Exec(x, f); }
-                catch (Exception ex) when (ex is SqlError || ex is PostgresException || ex is TranslateException)
                 {
+                    Exception ex = null;
+                    tryDepth++;
+                    try { foreach (var x in tc.TryStatements.Statements) Exec(x, f); }
+                    catch (Exception e) when (e is SqlError || e is PostgresException || e is TranslateException) { ex = e; }
+                    finally { tryDepth--; }
+                    if (ex == null) break;
                     f.ErrorMessage = ex is PostgresException pe ? MapPg(pe).Item2 : ex.Message;
                     f.ErrorNumber = ex is SqlError se ? se.Number : ex is PostgresException pe2 ? MapPg(pe2).Item1 : 50000;
                     LastError = f.ErrorNumber.Value;
                     foreach (var x in tc.CatchStatements.Statements) Exec(x, f);
+                    break;
                 }
-                break;
             case ReturnStatement r:
                 throw new ReturnSignal(r.Expression == null ? 0 : Convert.ToInt32(Eval(r.Expression, f, "integer") ?? 0));
             case ExecuteStatement ex: ExecExecute(ex.ExecuteSpecification, f, null); break;
@@ -106,7 +138,7 @@ public sealed partial class Session
                     msg = Regex.Replace(msg, @"%[-+ 0#]*\d*[sdiuxX]", m => ai < args.Count ? Convert.ToString(args[ai++]) : m.Value);
                     int sev = Convert.ToInt32(Eval(re.SecondParameter, f) ?? 16);
                     if (sev <= 10) { Tds?.Message(false, 50000, 1, (byte)sev, msg); break; }
-                    throw new SqlError(50000, msg, (byte)sev);
+                    throw new SqlError(50000, msg, (byte)sev) { StatementLevel = sev <= 18 };
                 }
             case ThrowStatement th:
                 if (th.ErrorNumber == null) throw new SqlError(f.ErrorNumber ?? 50000, f.ErrorMessage ?? "");
@@ -278,68 +310,7 @@ public sealed partial class Session
             if (temp && procDepth > 0) f.TableVars.Add(sel.Into.BaseIdentifier.Value);
             return;
         }
-        ResultSet res;
-        try { res = Query(sql, t, names); }
-        catch (PostgresException pe) when (pe.SqlState == "42804" && sel.QueryExpression is BinaryQueryExpression bq && sel.WithCtesAndXmlNamespaces == null)
-        {
-            // UNION of a number (or date) with text: SQL Server converts the text; cast each branch to the common type.
-            var t2 = new Translator(this, f) { TypeTextParams = true };
-            string fixedSql = UnionWithCommonTypes(bq, t2, names, f);
-            res = Query(fixedSql, t2, names);
-        }
-        Send(res);
-    }
-
-    static readonly string[] numericOrder = { "smallint", "integer", "bigint", "numeric", "real", "double precision" };
-
-    string UnionWithCommonTypes(BinaryQueryExpression top, Translator t, List<string> names, Frame f)
-    {
-        var branches = new List<QueryExpression>(); var ops = new List<string>();
-        void Collect(QueryExpression q)
-        {
-            if (q is BinaryQueryExpression b && b.OrderByClause == null)
-            {
-                Collect(b.FirstQueryExpression);
-                ops.Add((b.BinaryQueryExpressionType == BinaryQueryExpressionType.Union ? "UNION" : b.BinaryQueryExpressionType == BinaryQueryExpressionType.Except ? "EXCEPT" : "INTERSECT") + (b.All ? " ALL" : ""));
-                Collect(b.SecondQueryExpression);
-            }
-            else branches.Add(q);
-        }
-        Collect(top.OrderByClause == null ? top : new BinaryQueryExpression { FirstQueryExpression = top.FirstQueryExpression, SecondQueryExpression = top.SecondQueryExpression, BinaryQueryExpressionType = top.BinaryQueryExpressionType, All = top.All });
-        var sqls = branches.Select(b => t.Query(b, null)).ToList();
-        var types = new List<List<string>>();
-        foreach (var br in branches)
-        {
-            var tp = new Translator(this, f) { TypeTextParams = true };
-            string b = tp.Query(br, null);
-            using var c = Command("SELECT * FROM (" + b + ") AS q LIMIT 0", tp);
-            using var r = c.ExecuteReader();
-            types.Add(Enumerable.Range(0, r.FieldCount).Select(i => Regex.Replace(r.GetDataTypeName(i), @"\(.*?\)", "")).ToList());
-        }
-        int n = types[0].Count;
-        var target = new string[n];
-        for (int i = 0; i < n; i++)
-        {
-            var col = types.Select(x => i < x.Count ? x[i] : "text").ToList();
-            int best = col.Select(x => Array.IndexOf(numericOrder, x)).Max();
-            if (best >= 0) target[i] = numericOrder[best] == "double precision" ? "float8" : numericOrder[best];
-            else if (col.Any(x => x.StartsWith("timestamp") || x == "date")) target[i] = "timestamp(3)";
-        }
-        var colNames = Enumerable.Range(0, n).Select(i => "c" + i).ToList();
-        string Wrap(string b, int k) =>
-            "SELECT " + string.Join(", ", Enumerable.Range(0, n).Select(i =>
-            {
-                string x = "q." + colNames[i];
-                if (target[i] != null && types[k][i] is "text" or "citext" or "character varying" or "unknown")
-                    x = target[i].StartsWith("timestamp") ? "CAST(" + x + " AS " + target[i] + ")" : "CAST(public.__toint0(" + x + ") AS " + target[i] + ")";
-                else if (target[i] != null) x = "CAST(" + x + " AS " + target[i] + ")";
-                string alias = names != null && i < names.Count && names[i].Length > 0 && names[i] != "*" ? Translator.Q(names[i]) : colNames[i];
-                return x + " AS " + alias;
-            })) + " FROM (" + b + ") AS q(" + string.Join(", ", colNames) + ")";
-        var sb = new StringBuilder(Wrap(sqls[0], 0));
-        for (int k = 1; k < sqls.Count; k++) sb.Append(' ').Append(ops[k - 1]).Append(' ').Append(Wrap(sqls[k], k));
-        if (top.OrderByClause != null) sb.Append(' ').Append(t.OrderBy(top.OrderByClause, true));
-        return sb.ToString();
+        Send(Query(sql, t, names));
     }
 
     /// <summary>INSERT ... EXEC: runs the procedure, keeps its first result set and gives it as a VALUES list.</summary>
@@ -387,6 +358,7 @@ public sealed partial class Session
             if (ep.ParameterValue is DefaultLiteral) continue;
             if (ep.ParameterValue is ColumnReferenceExpression cr && cr.MultiPartIdentifier.Count == 1)
                 p.Value = cr.MultiPartIdentifier.Identifiers[0].Value;      // EXEC p @x = palabra
+            else if (ep.ParameterValue is IdentifierLiteral il) p.Value = il.Value;
             else if (ep.ParameterValue is VariableReference vr)
             {
                 var v = f.Get(vr.Name); p.Value = v.Value; p.Kind = v.Kind; p.Precision = v.Precision; p.Scale = v.Scale;

@@ -305,6 +305,43 @@ CREATE OR REPLACE FUNCTION public.__format(numeric, text) RETURNS text LANGUAGE 
   'SELECT CASE WHEN $2 IN (''N0'',''n0'',''#,##0'') THEN replace(to_char(round($1), ''FM999G999G999G999G990''), '','', ''.'') ELSE $1::text END';
 CREATE OR REPLACE FUNCTION public.__format(timestamp, text) RETURNS text LANGUAGE sql IMMUTABLE AS
   'SELECT to_char($1, replace(replace(replace(replace($2, ''yyyy'', ''YYYY''), ''dd'', ''DD''), ''HH'', ''HH24''), ''mm'', ''MI''))';
+DO $$ DECLARE f text[]; t text; BEGIN
+  -- branches of a CASE/COALESCE/UNION brought to the type SQL Server gives them (text is converted, numbers stay)
+  FOREACH f SLICE 1 IN ARRAY ARRAY[['__cint','integer'],['__cbig','bigint'],['__cnum','numeric'],['__cflt','float8']] LOOP
+    EXECUTE format('CREATE OR REPLACE FUNCTION public.%s(text) RETURNS %s LANGUAGE sql IMMUTABLE AS %L', f[1], f[2],
+      format('SELECT CASE WHEN btrim($1) = '''' THEN 0 ELSE CAST(CAST(btrim($1) AS numeric) AS %s) END', f[2]));
+    EXECUTE format('CREATE OR REPLACE FUNCTION public.%s(boolean) RETURNS %s LANGUAGE sql IMMUTABLE AS %L', f[1], f[2],
+      format('SELECT CAST(CAST($1 AS integer) AS %s)', f[2]));
+    FOREACH t IN ARRAY ARRAY['smallint','integer','bigint','numeric','real','float8'] LOOP
+      EXECUTE format('CREATE OR REPLACE FUNCTION public.%s(%s) RETURNS %s LANGUAGE sql IMMUTABLE AS ''SELECT $1''', f[1], t, t);
+    END LOOP;
+  END LOOP;
+END $$;
+CREATE OR REPLACE FUNCTION public.__cts(text) RETURNS timestamp LANGUAGE sql STABLE AS
+  'SELECT CASE WHEN btrim($1) = '''' THEN timestamp ''1900-01-01'' WHEN btrim($1) ~ ''^\d{1,2}:\d{2}'' THEN timestamp ''1900-01-01'' + CAST(btrim($1) AS time)
+   ELSE CAST($1 AS timestamp(3)) END';
+-- datetime + 'text': the text is converted to datetime (days since 1900-01-01) and added, as the server does
+CREATE OR REPLACE FUNCTION public.__tsaddtxt(timestamp, text) RETURNS timestamp LANGUAGE sql STABLE STRICT AS 'SELECT $1 + (public.__cts($2) - timestamp ''1900-01-01'')';
+CREATE OR REPLACE FUNCTION public.__txtaddts(text, timestamp) RETURNS timestamp LANGUAGE sql STABLE STRICT AS 'SELECT $2 + (public.__cts($1) - timestamp ''1900-01-01'')';
+DO $$ BEGIN CREATE OPERATOR public.+ (LEFTARG = timestamp, RIGHTARG = text, FUNCTION = public.__tsaddtxt); EXCEPTION WHEN duplicate_function THEN NULL; END $$;
+DO $$ BEGIN CREATE OPERATOR public.+ (LEFTARG = text, RIGHTARG = timestamp, FUNCTION = public.__txtaddts); EXCEPTION WHEN duplicate_function THEN NULL; END $$;
+CREATE OR REPLACE FUNCTION public.__cts(timestamp) RETURNS timestamp LANGUAGE sql IMMUTABLE AS 'SELECT $1';
+CREATE OR REPLACE FUNCTION public.__cts(date) RETURNS timestamp LANGUAGE sql IMMUTABLE AS 'SELECT CAST($1 AS timestamp)';
+CREATE OR REPLACE FUNCTION public.__cts(numeric) RETURNS timestamp LANGUAGE sql IMMUTABLE AS 'SELECT timestamp ''1900-01-01'' + $1 * interval ''1 day''';
+CREATE OR REPLACE FUNCTION public.__cts(float8) RETURNS timestamp LANGUAGE sql IMMUTABLE AS 'SELECT timestamp ''1900-01-01'' + $1 * interval ''1 day''';
+-- ISNULL(x, ''): the empty string as SQL Server converts it to the type of x
+CREATE OR REPLACE FUNCTION public.__blank(text) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT ''''::text';
+CREATE OR REPLACE FUNCTION public.__blank(public.citext) RETURNS public.citext LANGUAGE sql IMMUTABLE AS 'SELECT ''''::public.citext';
+CREATE OR REPLACE FUNCTION public.__blank(smallint) RETURNS smallint LANGUAGE sql IMMUTABLE AS 'SELECT 0::smallint';
+CREATE OR REPLACE FUNCTION public.__blank(integer) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT 0';
+CREATE OR REPLACE FUNCTION public.__blank(bigint) RETURNS bigint LANGUAGE sql IMMUTABLE AS 'SELECT 0::bigint';
+CREATE OR REPLACE FUNCTION public.__blank(numeric) RETURNS numeric LANGUAGE sql IMMUTABLE AS 'SELECT 0::numeric';
+CREATE OR REPLACE FUNCTION public.__blank(real) RETURNS real LANGUAGE sql IMMUTABLE AS 'SELECT 0::real';
+CREATE OR REPLACE FUNCTION public.__blank(float8) RETURNS float8 LANGUAGE sql IMMUTABLE AS 'SELECT 0::float8';
+CREATE OR REPLACE FUNCTION public.__blank(boolean) RETURNS boolean LANGUAGE sql IMMUTABLE AS 'SELECT false';
+CREATE OR REPLACE FUNCTION public.__blank(timestamp) RETURNS timestamp LANGUAGE sql IMMUTABLE AS 'SELECT timestamp ''1900-01-01''';
+CREATE OR REPLACE FUNCTION public.__blank(date) RETURNS date LANGUAGE sql IMMUTABLE AS 'SELECT date ''1900-01-01''';
+CREATE OR REPLACE FUNCTION public.__blank(bytea) RETURNS bytea LANGUAGE sql IMMUTABLE AS 'SELECT ''''::bytea';
 CREATE OR REPLACE FUNCTION public.__object_id(text) RETURNS integer LANGUAGE plpgsql STABLE AS $$
 DECLARE parts text[]; sch text; obj text; r integer;
 BEGIN

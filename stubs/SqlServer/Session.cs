@@ -13,6 +13,8 @@ namespace SqlServerStandIn;
 public sealed class SqlError : Exception
 {
     public int Number; public byte Class;
+    /// <summary>Ends the statement only (the batch goes on), like RAISERROR.</summary>
+    public bool StatementLevel;
     public SqlError(int number, string msg, byte cls = 16) : base(msg) { Number = number; Class = cls; }
 }
 
@@ -61,6 +63,8 @@ public sealed partial class Session
     public static readonly ConcurrentDictionary<string, StoredProc> Procs = new();
     /// <summary>Column names as written in CREATE TABLE (lower case -> as written), for SELECT * results.</summary>
     public static readonly ConcurrentDictionary<string, string> ColumnNames = new();
+    /// <summary>Names of the columns declared bit, so that ISNULL(bitcolumn, 0) is answered as bit.</summary>
+    public static readonly ConcurrentDictionary<string, bool> BitColumnNames = new();
     static volatile HashSet<(uint, short)> bitCols, tinyCols;
 
     public NpgsqlConnection Pg;
@@ -286,9 +290,11 @@ public sealed partial class Session
     // ================= PostgreSQL execution =================
     string lastPgSql;
 
+    Translator lastTranslator;
+
     NpgsqlCommand Command(string sql, Translator t)
     {
-        lastPgSql = sql;
+        lastPgSql = sql; lastTranslator = t;
         var c = new NpgsqlCommand(sql, Pg, tx);
         if (t != null)
             foreach (var (v, _) in t.Params)     // sent as text of unknown type: the SQL casts what is not text
@@ -313,6 +319,52 @@ public sealed partial class Session
         }
     }
 
+    /// <summary>Learns from a PostgreSQL type error ("CASE types integer and text cannot be matched") which CASE,
+    /// ISNULL/COALESCE or UNION of the last statement mixes types, and how SQL Server converts it. False when
+    /// there is nothing new to learn.</summary>
+    bool LearnFix(PostgresException pe)
+    {
+        if (pe.SqlState != "42804" || pe.Position <= 0 || lastTranslator == null || lastPgSql == null) return false;
+        var m = Regex.Match(pe.MessageText, @"^(CASE|COALESCE|UNION|INTERSECT|EXCEPT) types (.+) and (.+) cannot be matched$");
+        if (!m.Success) return false;
+        string kind = m.Groups[1].Value, a = m.Groups[2].Value, b = m.Groups[3].Value;
+        int pos = pe.Position - 1;
+        TSqlFragment node; string conv;
+        if (kind == "CASE")
+        {
+            node = lastTranslator.NodeAt(lastPgSql, pos, x => x is SearchedCaseExpression || x is SimpleCaseExpression || x is IIfCall);
+            conv = Translator.ConvOf(Translator.Higher(a, b));
+        }
+        else if (kind == "COALESCE")
+        {
+            node = lastTranslator.NodeAt(lastPgSql, pos, x => x is CoalesceExpression || x is FunctionCall);
+            conv = Translator.ConvOf(node is FunctionCall ? a : Translator.Higher(a, b));      // ISNULL takes the type of its first value
+        }
+        else
+        {
+            node = lastTranslator.NodeAt(lastPgSql, pos, x => x is BinaryQueryExpression);
+            conv = "union";
+        }
+        if (node == null || conv == null || Translator.Fixes.TryGetValue(node, out _)) return false;
+        Translator.Fixes.Add(node, conv);
+        return true;
+    }
+
+    /// <summary>The PostgreSQL types of the columns of a query (null when it can't be run alone).</summary>
+    public List<string> ProbeTypes(string sql, Translator t)
+    {
+        try
+        {
+            return Guarded(() =>
+            {
+                using var c = Command("SELECT * FROM (" + sql + ") AS q LIMIT 0", t);
+                using var r = c.ExecuteReader();
+                return Enumerable.Range(0, r.FieldCount).Select(i => Regex.Replace(r.GetDataTypeName(i), @"\(.*?\)", "")).ToList();
+            });
+        }
+        catch (PostgresException) { return null; }
+    }
+
     public int NonQuery(string sql, Translator t) => Guarded(() => { using var c = Command(sql, t); return c.ExecuteNonQuery(); });
 
     ResultSet Query(string sql, Translator t, List<string> names) => Guarded(() =>
@@ -320,10 +372,10 @@ public sealed partial class Session
         LoadDomainColumns();
         using var c = Command(sql, t);
         using var r = c.ExecuteReader();
-        return Read(r, names);
+        return Read(r, names, t?.BitHints);
     });
 
-    ResultSet Read(NpgsqlDataReader r, List<string> names)
+    ResultSet Read(NpgsqlDataReader r, List<string> names, HashSet<int> bitHints = null)
     {
         var rs = new ResultSet();
         int n = r.FieldCount;
@@ -351,7 +403,7 @@ public sealed partial class Session
             rs.Cols.Add(new TdsColumn
             {
                 Name = name,
-                Kind = bits.Contains(i) ? TdsKind.Bit : tinies.Contains(i) ? TdsKind.TinyInt : dt switch
+                Kind = bits.Contains(i) || (dt == "smallint" && useNames && bitHints != null && bitHints.Contains(i)) ? TdsKind.Bit : tinies.Contains(i) ? TdsKind.TinyInt : dt switch
                 {
                     "integer" => TdsKind.Int,
                     "bigint" => TdsKind.BigInt,
@@ -395,7 +447,7 @@ public sealed partial class Session
                         scale = Math.Max(scale, d.Scale);
                         intDigits = Math.Max(intDigits, Math.Truncate(Math.Abs(d)).ToString(System.Globalization.CultureInfo.InvariantCulture).Length);
                     }
-                scale = Math.Min(scale, Math.Min(28, 38 - intDigits));
+                scale = Math.Max(0, Math.Min(scale, 28 - intDigits));     // the client reads it into a 96-bit decimal
                 c.Precision = 38; c.Scale = (byte)scale;
             }
             else if (c.Kind == TdsKind.NVarChar) c.Max = rs.Rows.Any(row => row[i] is string s && s.Length > 4000);

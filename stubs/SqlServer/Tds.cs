@@ -205,10 +205,13 @@ public sealed class TdsStream
             case TdsKind.Real: Write(4); { Span<byte> b = stackalloc byte[4]; BinaryPrimitives.WriteSingleLittleEndian(b, Convert.ToSingle(v)); Write(b); } break;
             case TdsKind.Decimal:
                 {
-                    decimal d = Convert.ToDecimal(v);
-                    d = Math.Round(d, c.Scale);
-                    var bi = new BigInteger(Math.Abs(d) * Pow10(c.Scale));
-                    Write(17); Write((byte)(d < 0 ? 0 : 1));
+                    decimal d = Math.Round(Convert.ToDecimal(v), Math.Min((int)c.Scale, 28));
+                    int[] bits = decimal.GetBits(d);
+                    int sc = (bits[3] >> 16) & 0xFF;
+                    var bi = new BigInteger((uint)bits[0]) | (new BigInteger((uint)bits[1]) << 32) | (new BigInteger((uint)bits[2]) << 64);
+                    if (c.Scale > sc) bi *= BigInteger.Pow(10, c.Scale - sc);
+                    else if (c.Scale < sc) bi /= BigInteger.Pow(10, sc - c.Scale);
+                    Write(17); Write((byte)(bits[3] < 0 ? 0 : 1));
                     var mag = new byte[16]; var bb = bi.ToByteArray(true, false);
                     Buffer.BlockCopy(bb, 0, mag, 0, Math.Min(16, bb.Length)); Write(mag);
                     break;
@@ -236,8 +239,6 @@ public sealed class TdsStream
                 }
         }
     }
-
-    static decimal Pow10(int n) { decimal r = 1; for (int i = 0; i < n; i++) r *= 10; return r; }
 
     static DateTime ToDateTime(object v) => v switch
     {

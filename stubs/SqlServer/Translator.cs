@@ -2,6 +2,7 @@
 // A SQL Server database is a PostgreSQL schema; identifiers fold to lower case; variables become $n parameters.
 using System.Globalization;
 using System.Text;
+using System.Text.RegularExpressions;
 using Microsoft.SqlServer.TransactSql.ScriptDom;
 
 namespace SqlServerStandIn;
@@ -39,10 +40,27 @@ public sealed class Translator
         }
         if (lb == "syscolumns" || (schema != null && schema.Equals("sys", StringComparison.OrdinalIgnoreCase) && lb == "columns"))
             return "(SELECT a.attname::public.citext AS name, a.attrelid::int AS object_id, a.attrelid::int AS id, a.attnum::int AS column_id FROM pg_attribute a WHERE a.attnum > 0 AND NOT a.attisdropped)";
-        if (lb == "syscolumns" || (schema != null && schema.Equals("sys", StringComparison.OrdinalIgnoreCase) && lb == "columns"))
-            return "(SELECT a.attname::public.citext AS name, a.attrelid::int AS object_id, a.attrelid::int AS id, a.attnum::int AS column_id FROM pg_attribute a WHERE a.attnum > 0 AND NOT a.attisdropped)";
         if (schema != null && schema.Equals("INFORMATION_SCHEMA", StringComparison.OrdinalIgnoreCase))
+        {
+            // names compared as the server's CI collation does; TABLE_CATALOG is the database, TABLE_SCHEMA dbo
+            string sch = db != null ? Lit(db.ToLowerInvariant()) : "current_schema()";
+            string common = "table_schema::public.citext AS table_catalog, 'dbo'::public.citext AS table_schema, table_name::public.citext AS table_name";
+            switch (lb)
+            {
+                case "tables":
+                    return "(SELECT " + common + ", (CASE table_type WHEN 'VIEW' THEN 'VIEW' ELSE 'BASE TABLE' END)::public.citext AS table_type FROM information_schema.tables WHERE table_schema = " + sch + ")";
+                case "views":
+                    return "(SELECT " + common + ", view_definition::text AS view_definition FROM information_schema.views WHERE table_schema = " + sch + ")";
+                case "columns":
+                    return "(SELECT " + common + ", column_name::public.citext AS column_name, ordinal_position::int AS ordinal_position, column_default::text AS column_default, is_nullable::public.citext AS is_nullable, "
+                        + "(CASE WHEN domain_name = 'citext' OR udt_name = 'citext' THEN 'varchar' WHEN domain_name = 'tsqlbit' THEN 'bit' WHEN domain_name = 'tsqltinyint' THEN 'tinyint' WHEN data_type = 'timestamp without time zone' THEN 'datetime' ELSE data_type END)::public.citext AS data_type, "
+                        + "character_maximum_length::int AS character_maximum_length, numeric_precision::smallint AS numeric_precision, numeric_scale::int AS numeric_scale FROM information_schema.columns WHERE table_schema = " + sch + ")";
+                case "routines":
+                    return "(SELECT " + sch + "::public.citext AS routine_catalog, 'dbo'::public.citext AS routine_schema, name::public.citext AS routine_name, 'PROCEDURE'::public.citext AS routine_type FROM public.__procs WHERE db = " + sch
+                        + " UNION ALL SELECT " + sch + "::public.citext, 'dbo'::public.citext, p.proname::public.citext, 'FUNCTION'::public.citext FROM pg_proc p JOIN pg_namespace n ON n.oid = p.pronamespace WHERE n.nspname = " + sch + ")";
+            }
             return "information_schema." + Q(baseName);
+        }
         if (db != null) return Q(db) + "." + Q(baseName);
         return Q(baseName);
     }
@@ -115,22 +133,32 @@ public sealed class Translator
             case TryCastCall c: return Cast(c.Parameter, c.DataType, null);
             case ConvertCall c: return Cast(c.Parameter, c.DataType, c.Style);
             case TryConvertCall c: return Cast(c.Parameter, c.DataType, c.Style);
-            case CoalesceExpression c: return "COALESCE(" + Expr(c.Expressions[0]) + string.Concat(c.Expressions.Skip(1).Select(x => ", " + Fallback(c.Expressions[0], x))) + ")";
+            case CoalesceExpression c:
+                {
+                    string conv = Fix(c);
+                    return Mark(c, "COALESCE(" + Conv(c.Expressions[0], conv) + string.Concat(c.Expressions.Skip(1).Select(x => ", " + (conv != null ? Conv(x, conv) : Fallback(c.Expressions[0], x)))) + ")");
+                }
             case NullIfExpression n: return "NULLIF(" + Expr(n.FirstExpression) + ", " + Expr(n.SecondExpression) + ")";
-            case IIfCall i: return "(CASE WHEN " + Pred(i.Predicate) + " THEN " + Expr(i.ThenExpression) + " ELSE " + Expr(i.ElseExpression) + " END)";
+            case IIfCall i:
+                {
+                    string conv = Fix(i);
+                    return Mark(i, "(CASE WHEN " + Pred(i.Predicate) + " THEN " + Conv(i.ThenExpression, conv) + " ELSE " + Conv(i.ElseExpression, conv) + " END)");
+                }
             case SearchedCaseExpression c:
                 {
+                    string conv = Fix(c);
                     var sb = new StringBuilder("(CASE");
-                    foreach (var w in c.WhenClauses) sb.Append(" WHEN ").Append(Pred(w.WhenExpression)).Append(" THEN ").Append(Expr(w.ThenExpression));
-                    if (c.ElseExpression != null) sb.Append(" ELSE ").Append(Expr(c.ElseExpression));
-                    return sb.Append(" END)").ToString();
+                    foreach (var w in c.WhenClauses) sb.Append(" WHEN ").Append(Pred(w.WhenExpression)).Append(" THEN ").Append(Conv(w.ThenExpression, conv));
+                    if (c.ElseExpression != null) sb.Append(" ELSE ").Append(Conv(c.ElseExpression, conv));
+                    return Mark(c, sb.Append(" END)").ToString());
                 }
             case SimpleCaseExpression c:
                 {
+                    string conv = Fix(c);
                     var sb = new StringBuilder("(CASE ").Append(Expr(c.InputExpression));
-                    foreach (var w in c.WhenClauses) sb.Append(" WHEN ").Append(Expr(w.WhenExpression)).Append(" THEN ").Append(Expr(w.ThenExpression));
-                    if (c.ElseExpression != null) sb.Append(" ELSE ").Append(Expr(c.ElseExpression));
-                    return sb.Append(" END)").ToString();
+                    foreach (var w in c.WhenClauses) sb.Append(" WHEN ").Append(Expr(w.WhenExpression)).Append(" THEN ").Append(Conv(w.ThenExpression, conv));
+                    if (c.ElseExpression != null) sb.Append(" ELSE ").Append(Conv(c.ElseExpression, conv));
+                    return Mark(c, sb.Append(" END)").ToString());
                 }
             case ScalarSubquery s: return "(" + Query(s.QueryExpression, null) + ")";
             case LeftFunctionCall l: return "left(CAST(" + Expr(l.Parameters[0]) + " AS text), " + Expr(l.Parameters[1]) + ")";
@@ -146,6 +174,7 @@ public sealed class Translator
     string Fallback(ScalarExpression first, ScalarExpression alt)
     {
         if (first is Literal) return Expr(alt);
+        if (IsBlank(alt)) return "public.__blank(" + Expr(first) + ")";     // '' as 0, 1900-01-01 ... for the type of the first
         string num = alt switch
         {
             IntegerLiteral i => i.Value,
@@ -156,6 +185,64 @@ public sealed class Translator
         };
         return num != null ? Lit(num) : Expr(alt);
     }
+
+    static bool IsBlank(ScalarExpression e) => e is StringLiteral sl && sl.Value.Trim().Length == 0;
+
+    // ---------- mixed types (CASE, ISNULL/COALESCE, UNION) ----------
+    /// <summary>Nodes whose translation is marked in the SQL text (/*&lt;k*/ ... /*&gt;k*/), so that a PostgreSQL
+    /// type error at a position can be traced back to the CASE, COALESCE or UNION that caused it.</summary>
+    public readonly List<TSqlFragment> Marked = new();
+
+    string Mark(TSqlFragment node, string sql)
+    {
+        int k = Marked.Count; Marked.Add(node);
+        return "/*<" + k + "*/" + sql + "/*>" + k + "*/";
+    }
+
+    /// <summary>The innermost marked node of the given kind around a (0-based) position of the SQL text.</summary>
+    public TSqlFragment NodeAt(string sql, int pos, Func<TSqlFragment, bool> kind)
+    {
+        var starts = new Dictionary<int, int>();
+        TSqlFragment best = null; int bestStart = -1;
+        foreach (Match m in Regex.Matches(sql, @"/\*([<>])(\d+)\*/"))
+        {
+            int k = int.Parse(m.Groups[2].Value);
+            if (m.Groups[1].Value == "<") { starts[k] = m.Index; continue; }
+            if (!starts.TryGetValue(k, out int st) || k >= Marked.Count) continue;
+            if (st <= pos && pos < m.Index && st > bestStart && kind(Marked[k])) { best = Marked[k]; bestStart = st; }
+        }
+        return best;
+    }
+
+    /// <summary>Conversions learnt from PostgreSQL's type errors: node -> function that brings each branch to the
+    /// type SQL Server would give (by type precedence; for ISNULL the type of the first value).</summary>
+    public static readonly System.Runtime.CompilerServices.ConditionalWeakTable<TSqlFragment, string> Fixes = new();
+
+    static string Fix(TSqlFragment node) => Fixes.TryGetValue(node, out var v) ? v : null;
+
+    string Conv(ScalarExpression e, string conv)
+    {
+        if (conv == null || e is NullLiteral) return Expr(e);
+        if (conv == "text") return "CAST(" + Expr(e) + " AS text)";
+        return "public." + conv + "(" + Expr(e) + ")";
+    }
+
+    /// <summary>The conversion function towards a PostgreSQL type (as named in its error messages).</summary>
+    public static string ConvOf(string pgType) => pgType switch
+    {
+        "timestamp without time zone" or "timestamp" or "date" or "timestamp with time zone" => "__cts",
+        "double precision" or "real" => "__cflt",
+        "numeric" => "__cnum",
+        "bigint" => "__cbig",
+        "integer" or "smallint" or "tsqlbit" or "tsqltinyint" => "__cint",
+        "text" or "citext" or "public.citext" or "character varying" or "character" => "text",
+        _ => null
+    };
+
+    static readonly string[] precedence = { "text", "citext", "public.citext", "character varying", "character", "boolean", "tsqlbit", "tsqltinyint", "smallint", "integer", "bigint", "numeric", "real", "double precision", "date", "timestamp without time zone", "timestamp with time zone" };
+
+    /// <summary>Of two types, the one SQL Server converts to (higher precedence).</summary>
+    public static string Higher(string a, string b) => Array.IndexOf(precedence, a) >= Array.IndexOf(precedence, b) ? a : b;
 
     string Global(string name)
     {
@@ -225,7 +312,11 @@ public sealed class Translator
         }
         switch (name)
         {
-            case "ISNULL": return "COALESCE(" + A(f, 0) + ", " + Fallback(f.Parameters[0], f.Parameters[1]) + ")";
+            case "ISNULL":
+                {
+                    string conv = Fix(f);
+                    return Mark(f, "COALESCE(" + Conv(f.Parameters[0], conv) + ", " + (conv != null ? Conv(f.Parameters[1], conv) : Fallback(f.Parameters[0], f.Parameters[1])) + ")");
+                }
             case "GETDATE": case "SYSDATETIME": case "CURRENT_TIMESTAMP": return "statement_timestamp()::timestamp(3)";
             case "GETUTCDATE": return "(statement_timestamp() AT TIME ZONE 'UTC')::timestamp(3)";
             case "LEN": return "length(rtrim(" + T(f, 0) + "))";
@@ -321,7 +412,7 @@ public sealed class Translator
         if (pg.StartsWith("timestamp") || pg == "date")
         {
             if (st != null) return "public.__todate(" + a + ", " + st + ")" + (pg == "date" ? "::date" : "");
-            return "CAST(" + a + " AS " + pg + ")";
+            return "CAST(public.__cts(" + a + ") AS " + pg + ")";      // '' is 1900-01-01, a time alone is on 1900-01-01
         }
         if (pg == "boolean") return "CAST(CAST(" + a + " AS integer) AS boolean)";
         if (pg == "integer" || pg == "bigint" || pg == "smallint") return "CAST(public.__toint(" + a + ") AS " + pg + ")";
@@ -348,6 +439,9 @@ public sealed class Translator
                         BooleanComparisonType.NotGreaterThan => "<=",
                         _ => "="
                     };
+                    // x = '': the empty string is converted to the type of x (0 for numbers, 1900-01-01 for dates)
+                    if (IsBlank(c.SecondExpression) && c.FirstExpression is not Literal) return Expr(c.FirstExpression) + " " + op + " public.__blank(" + Expr(c.FirstExpression) + ")";
+                    if (IsBlank(c.FirstExpression) && c.SecondExpression is not Literal) return "public.__blank(" + Expr(c.SecondExpression) + ") " + op + " " + Expr(c.SecondExpression);
                     return Expr(c.FirstExpression) + " " + op + " " + Expr(c.SecondExpression);
                 }
             case BooleanBinaryExpression bb:
@@ -384,13 +478,74 @@ public sealed class Translator
                 {
                     string op = b.BinaryQueryExpressionType switch { BinaryQueryExpressionType.Union => "UNION", BinaryQueryExpressionType.Except => "EXCEPT", _ => "INTERSECT" };
                     if (b.All) op += " ALL";
+                    if (Fix(b) != null && FixedUnion(b, names) is string fixedSql) return Mark(b, fixedSql);
                     string l = Branch(b.FirstQueryExpression, names), r = Branch(b.SecondQueryExpression, null);
                     string sql = l + " " + op + " " + r;
                     if (b.OrderByClause != null) sql += " " + OrderBy(b.OrderByClause, true);
-                    return sql;
+                    return Mark(b, sql);
                 }
             default: throw new TranslateException("Consulta no soportada: " + q.GetType().Name);
         }
+    }
+
+    static string OpOf(BinaryQueryExpression b) =>
+        (b.BinaryQueryExpressionType == BinaryQueryExpressionType.Union ? "UNION" : b.BinaryQueryExpressionType == BinaryQueryExpressionType.Except ? "EXCEPT" : "INTERSECT") + (b.All ? " ALL" : "");
+
+    /// <summary>Conversions of the columns of a UNION branch (function per column, null = as it is).</summary>
+    readonly Dictionary<QuerySpecification, string[]> branchConv = new();
+
+    /// <summary>A UNION whose branches mix numbers or dates with text (in any column): each branch's columns are
+    /// probed on PostgreSQL and brought to the type SQL Server gives the column (the higher precedence).</summary>
+    string FixedUnion(BinaryQueryExpression top, List<string> names)
+    {
+        if (Substitute != null) return null;
+        var leaves = new List<QueryExpression>(); var ops = new List<string>();
+        void Collect(QueryExpression q)
+        {
+            if (q is BinaryQueryExpression b && (b == top || b.OrderByClause == null))
+            {
+                Collect(b.FirstQueryExpression); ops.Add(OpOf(b)); Collect(b.SecondQueryExpression);
+            }
+            else leaves.Add(q);
+        }
+        Collect(top);
+        var specs = new List<QuerySpecification>();
+        var types = new List<List<string>>();
+        foreach (var leaf in leaves)
+        {
+            var q = leaf; while (q is QueryParenthesisExpression qp) q = qp.QueryExpression;
+            if (q is not QuerySpecification spec || spec.SelectElements.Any(e => e is not SelectScalarExpression)) return null;
+            specs.Add(spec);
+            var sub = new Translator(session, frame) { TypeTextParams = true };
+            var tl = session.ProbeTypes(sub.Query(leaf, null), sub);
+            if (tl == null) return null;
+            types.Add(tl);
+        }
+        int n = types[0].Count;
+        for (int k = 0; k < leaves.Count; k++)
+        {
+            var conv = new string[n];
+            for (int i = 0; i < n && i < types[k].Count; i++)
+            {
+                string target = types.Where(x => i < x.Count).Select(x => x[i]).Aggregate(Higher);
+                if (types[k][i] != target && types[k][i] != "unknown") conv[i] = ConvOf(target) ?? target;
+                else if (types[k][i] == "unknown" && ConvOf(target) is string c0 && c0 != "text") conv[i] = c0;
+            }
+            branchConv[specs[k]] = conv;
+        }
+        bool saved = TypeTextParams; TypeTextParams = true;
+        var sb = new StringBuilder();
+        try
+        {
+            for (int k = 0; k < leaves.Count; k++)
+            {
+                if (k > 0) sb.Append(' ').Append(ops[k - 1]).Append(' ');
+                sb.Append(Branch(leaves[k], k == 0 ? names : null));
+            }
+        }
+        finally { TypeTextParams = saved; }
+        if (top.OrderByClause != null) sb.Append(' ').Append(OrderBy(top.OrderByClause, true));
+        return sb.ToString();
     }
 
     string Branch(QueryExpression q, List<string> names)
@@ -419,10 +574,16 @@ public sealed class Translator
                     {
                         string alias = se.ColumnName?.Value ?? se.ColumnName?.Identifier?.Value;
                         string x = Expr(se.Expression);
+                        if (branchConv.TryGetValue(s, out var bconv) && els.Count < bconv.Length && bconv[els.Count] is string cv)
+                        {
+                            x = cv == "text" ? "CAST(" + x + " AS text)" : cv.StartsWith("__") ? "public." + cv + "(" + x + ")" : "CAST(" + x + " AS " + cv + ")";
+                            if (alias == null && Unwrap(se.Expression) is ColumnReferenceExpression cr0 && cr0.ColumnType == ColumnType.Regular) alias = cr0.MultiPartIdentifier.Identifiers.Last().Value;
+                        }
                         if (se.Expression is VariableReference vb && Substitute == null && frame.Get(vb.Name).Kind == TdsKind.Bit && !frame.Get(vb.Name).IsTable)
                             x = "CAST(CAST(" + x + " AS integer) AS boolean)";
+                        if (names != null && IsBitExpression(se.Expression)) (BitHints ??= new()).Add(els.Count);
                         if (alias != null) { els.Add(x + " AS " + Q(alias)); names?.Add(alias); Session.ColumnNames.TryAdd(alias.ToLowerInvariant(), alias); }
-                        else if (se.Expression is ColumnReferenceExpression cr && cr.ColumnType == ColumnType.Regular)
+                        else if (Unwrap(se.Expression) is ColumnReferenceExpression cr && cr.ColumnType == ColumnType.Regular)
                         { els.Add(x); names?.Add(cr.MultiPartIdentifier.Identifiers.Last().Value); }
                         else { els.Add(x); names?.Add(""); }
                         break;
@@ -448,6 +609,23 @@ public sealed class Translator
     }
 
     /// <summary>ORDER BY; after a UNION a qualified column (C.COL) names the result column COL.</summary>
+    public HashSet<int> BitHints;
+
+    static bool IsBitExpression(ScalarExpression e)
+    {
+        e = Unwrap(e);
+        ScalarExpression first = e switch
+        {
+            FunctionCall f when f.FunctionName.Value.Equals("ISNULL", StringComparison.OrdinalIgnoreCase) && f.Parameters.Count > 0 => f.Parameters[0],
+            CoalesceExpression c => c.Expressions[0],
+            _ => null
+        };
+        return first != null && Unwrap(first) is ColumnReferenceExpression cr && cr.ColumnType == ColumnType.Regular
+            && Session.BitColumnNames.ContainsKey(cr.MultiPartIdentifier.Identifiers.Last().Value.ToLowerInvariant());
+    }
+
+    static ScalarExpression Unwrap(ScalarExpression e) { while (e is ParenthesisExpression p) e = p.Expression; return e; }
+
     public string OrderBy(OrderByClause o, bool union = false) =>
         "ORDER BY " + string.Join(", ", o.OrderByElements.Select(e =>
             (union && e.Expression is ColumnReferenceExpression cr && cr.ColumnType == ColumnType.Regular ? Q(cr.MultiPartIdentifier.Identifiers.Last().Value) : Expr(e.Expression)) + (e.SortOrder == SortOrder.Descending ? " DESC NULLS LAST" : " NULLS FIRST")));
@@ -611,6 +789,7 @@ public sealed class Translator
         if (c.ComputedColumnExpression != null)
             return Q(c.ColumnIdentifier.Value) + " " + "numeric GENERATED ALWAYS AS (" + Expr(c.ComputedColumnExpression) + ") STORED";
         string type = Types.PgType(c.DataType, true);
+        if (type == "public.tsqlbit") Session.BitColumnNames[c.ColumnIdentifier.Value.ToLowerInvariant()] = true;
         if (c.IdentityOptions != null && type != "integer" && type != "smallint" && type != "bigint") type = type == "public.tsqltinyint" ? "smallint" : "bigint";
         var sb = new StringBuilder(Q(c.ColumnIdentifier.Value)).Append(' ').Append(type);
         if (c.IdentityOptions != null)

@@ -1,13 +1,14 @@
 #!/usr/bin/env bash
 # Starts and stops the SQL Server stand-in (stubs/SqlServer) and the PostgreSQL cluster behind it.
-#   bash stubs/SqlServer/servidor.sh start   # PostgreSQL on 127.0.0.1:54329, stand-in on 127.0.0.1:${SQLSERVER_PORT:-14330}
+#   bash stubs/SqlServer/servidor.sh start   # PostgreSQL on 127.0.0.1:${PG_PORT:-54329}, stand-in on 127.0.0.1:${SQLSERVER_PORT:-14330}
 #   bash stubs/SqlServer/servidor.sh stop
+#   bash stubs/SqlServer/servidor.sh restart # stand-in only (fresh database, Database/ reloaded); PostgreSQL keeps running
 # Each start gives a fresh database and loads Database/Master.sql, PELDAREX.sql, Empresa.sql, Setup.sql.
 set -euo pipefail
 
 REPO="$(cd "$(dirname "${BASH_SOURCE[0]}")/../.." && pwd)"
 RUN="$REPO/.run"
-PGPORT=54329
+PGPORT="${PG_PORT:-54329}"
 PORT="${SQLSERVER_PORT:-14330}"
 PGDB=sqlserver
 PGBIN="$(ls -d /usr/lib/postgresql/*/bin 2>/dev/null | sort -V | tail -1)"
@@ -50,13 +51,16 @@ start() {
             -o "-c listen_addresses=127.0.0.1 -p $PGPORT -c unix_socket_directories='' -c fsync=off" start >/dev/null
     fi
     head -1 "$data/postmaster.pid" >"$RUN/pg.pid"
+    PGPORT="$(sed -n 4p "$data/postmaster.pid")"     # the port the cluster really listens on
     PGOPTIONS="-c client_min_messages=warning" "$PGBIN/psql" -h 127.0.0.1 -p $PGPORT -U postgres -d postgres -q -v ON_ERROR_STOP=1 \
         -c "DROP DATABASE IF EXISTS $PGDB WITH (FORCE)" -c "CREATE DATABASE $PGDB" >/dev/null
 
     dotnet build "$REPO/stubs/SqlServer/SqlServer.csproj" -c Release -nologo -v q >"$RUN/sqlserver-build.log" 2>&1 \
         || { cat "$RUN/sqlserver-build.log" >&2; exit 1; }
+    # runs from a copy, so that a later build of bin/Release does not touch the running program's files
+    rm -rf "$RUN/sqlserver-bin" && cp -r "$REPO/stubs/SqlServer/bin/Release" "$RUN/sqlserver-bin"
     cd "$REPO"
-    nohup dotnet "stubs/SqlServer/bin/Release/SqlServer.dll" --port "$PORT" \
+    nohup dotnet "$RUN/sqlserver-bin/SqlServer.dll" --port "$PORT" \
         --pg "Host=127.0.0.1;Port=$PGPORT;Username=postgres;Database=$PGDB" --user sa --password peldarex \
         --load Database/Master.sql --load Database/PELDAREX.sql --load Database/Empresa.sql --load Database/Setup.sql \
         >"$RUN/sqlserver.log" 2>&1 &
@@ -73,12 +77,16 @@ start() {
     echo "el sustituto no abrió el puerto $PORT" >&2; cat "$RUN/sqlserver.log" >&2; exit 1
 }
 
-stop() {
+stop_standin() {
     if alive "$RUN/sqlserver.pid"; then
         kill "$(cat "$RUN/sqlserver.pid")" 2>/dev/null || true
         for _ in $(seq 1 20); do alive "$RUN/sqlserver.pid" || break; sleep 0.25; done
     fi
     rm -f "$RUN/sqlserver.pid"
+}
+
+stop() {
+    stop_standin
     if [ -e "$RUN/pg" ] && [ -n "$PGBIN" ]; then
         local data; data="$(readlink -f "$RUN/pg")"
         if [ -f "$data/postmaster.pid" ]; then as_pg "$PGBIN/pg_ctl" -D "$data" -m fast -w stop >/dev/null 2>&1 || true; fi
@@ -90,5 +98,6 @@ stop() {
 case "${1:-}" in
     start) start ;;
     stop) stop ;;
-    *) echo "uso: $0 start|stop" >&2; exit 2 ;;
+    restart) stop_standin; start ;;      # reloads Database/ and the stand-in; PostgreSQL keeps running
+    *) echo "uso: $0 start|stop|restart" >&2; exit 2 ;;
 esac

@@ -159,8 +159,12 @@ namespace Stimulsoft.Report
             var filas = FilasDe(datos, informe);
             if (filas.Count == 0)
             {
+                datos.FilasActuales = filas;
+                datos.InvokeBeginRender();
                 foreach (var h in encabezados)
                     if (h is StiHeaderBand hb && hb.PrintIfEmpty) ImprimirBanda(h);
+                datos.InvokeEndRender();
+                datos.FilasActuales = null;
                 return;
             }
 

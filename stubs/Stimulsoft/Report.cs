@@ -48,6 +48,7 @@ namespace Stimulsoft.Report
     {
         private readonly Dictionary<string, object> valoresSueltos = new Dictionary<string, object>(StringComparer.Ordinal);
         private readonly Dictionary<StiSimpleText, List<StiSimpleText>> pendientes = new Dictionary<StiSimpleText, List<StiSimpleText>>();
+        private readonly Dictionary<StiSimpleText, string> resueltos = new Dictionary<StiSimpleText, string>();
         private byte[] plantilla;
         private int numeroPagina;
         private int totalPaginas;
@@ -307,6 +308,7 @@ namespace Stimulsoft.Report
         public void Render(bool showProgress)
         {
             pendientes.Clear();
+            resueltos.Clear();
             RenderedPages.Clear();
             numeroPagina = 0;
             totalPaginas = 0;
@@ -320,8 +322,14 @@ namespace Stimulsoft.Report
             totalPaginas = total;
         }
 
+        /// <summary>
+        /// A copy printed as a placeholder waits for the next SetText of its text; meanwhile it shows the
+        /// value the last SetText gave (a total whose band ended before the copy was printed).
+        /// </summary>
         internal void AgregarPendiente(StiSimpleText plantillaTexto, StiSimpleText copia)
         {
+            if (resueltos.TryGetValue(plantillaTexto, out string ultimo))
+                copia.Text = ultimo;
             if (!pendientes.TryGetValue(plantillaTexto, out var lista))
                 pendientes[plantillaTexto] = lista = new List<StiSimpleText>();
             lista.Add(copia);
@@ -330,12 +338,8 @@ namespace Stimulsoft.Report
         /// <summary>SetText: the printed copies of this text still waiting for their value get it now.</summary>
         internal void ResolverPendientes(StiSimpleText texto, StiGetValue getValue)
         {
-            if (!pendientes.TryGetValue(texto, out var lista))
-            {
-                foreach (var par in pendientes)
-                    if (par.Value.Contains(texto)) { lista = par.Value; break; }
-            }
-            if (lista == null) return;
+            resueltos[texto] = getValue(texto);
+            if (!pendientes.TryGetValue(texto, out var lista)) return;
             int guardaNumero = numeroPagina, guardaTotal = totalPaginas;
             foreach (var copia in lista.ToArray())
             {

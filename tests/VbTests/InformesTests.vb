@@ -38,13 +38,13 @@ Public Class InformesTests
 
     <Fact>
     Public Sub LibroDeComprasConVariosIva()
-        Proveedor(1, "80012345-0")
-        Compra(904901, 1, 1000)
+        Proveedor(904901, "80012345-0")
+        Compra(904901, 904901, 1000)
         Dim ds As DataSet = New Informes().InfLibroCompraMIVA(Esquema, Emp, "Empresa de prueba", 1, "Central", "01/03/2024", "31/03/2024", 0, True, 1, False, 0, 0, 0, 0, "10", 0, 0, 1, 1, 1, 1)
         Dim fila As DataRow = ds.Tables("Detalle").Rows(0)
         Assert.Equal(1, ds.Tables("Detalle").Rows.Count)
         Assert.Equal("001-001-904901", fila("Campo2"))
-        Assert.Equal(1000D, fila("Numero6"))
+        Assert.Equal(1000D, fila("Numero1"))
         Assert.Equal(100D, fila("Numero2"))
         Assert.Equal(1100D, fila("Numero4"))
         Assert.Equal(1, ds.Tables("Cabecera").Rows.Count)
@@ -52,11 +52,11 @@ Public Class InformesTests
 
     <Fact>
     Public Sub CoaSumaPorProveedorYSeparaLosMenoresDeQuinientosMil()
-        Proveedor(1, "80012345-0")
-        Proveedor(2, "1234567-9")
-        Compra(904911, 1, 1000)
-        Compra(904912, 1, 2000)
-        Compra(904913, 2, 500000)
+        Proveedor(904901, "80012345-0")
+        Proveedor(904902, "1234567-9")
+        Compra(904911, 904901, 1000)
+        Compra(904912, 904901, 2000)
+        Compra(904913, 904902, 500000)
         Dim ds As DataSet = New Informes().InfCoa(Esquema, Emp, "Empresa de prueba", "01/03/2024", "31/03/2024")
         Dim filas As DataRow() = ds.Tables("Detalle").Select("", "Numero1")
         Assert.Equal(2, filas.Length)
@@ -67,12 +67,12 @@ Public Class InformesTests
 
     <Fact>
     Public Sub IcListaLosErroresDeRucYDeTimbrado()
-        Proveedor(1, "80012345-0")
-        Proveedor(2, "80012345-6")
-        Proveedor(3, "80012345")
-        Compra(904921, 1, 1000, "1234567")
-        Compra(904922, 2, 1000)
-        Compra(904923, 3, 1000)
+        Proveedor(904901, "80012345-0")
+        Proveedor(904902, "80012345-6")
+        Proveedor(904903, "80012345")
+        Compra(904921, 904901, 1000, "1234567")
+        Compra(904922, 904902, 1000)
+        Compra(904923, 904903, 1000)
         Dim ruc As DataSet = New Informes().InfIc(Esquema, Emp, "Empresa de prueba", 1, 0, 1, 0, "01/03/2024", "31/03/2024")
         Assert.Equal({"Dígito verificador incorrecto", "RUC sin dígito verificador"},
                      ruc.Tables("Detalle").Select("", "Campo2").Select(Function(f) CStr(f("Campo6"))).ToArray())
@@ -80,6 +80,57 @@ Public Class InformesTests
         Assert.Equal(1, timbrado.Tables("Detalle").Rows.Count)
         Assert.Equal("Timbrado incorrecto", timbrado.Tables("Detalle").Rows(0)("Campo6"))
         Assert.Equal(1D, timbrado.Tables("Cabecera").Rows(0)("Numero1"))
+    End Sub
+
+    ''' <summary>Caja (1010101001) al debe y Proveedores (2010101001) al haber, 500, el 15/03/2024.</summary>
+    Private Sub Asiento()
+        Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (904901, @p0, '1010101001', 'Caja', 1, 5)", Emp)
+        Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (904902, @p0, '2010101001', 'Proveedores', 1, 5)", Emp)
+        Ejecutar("INSERT INTO ASIENTOS(CODASIENTO, CODMONEDA, CODUSUARIO, CODCENTRO, CODSUCURSAL, NUMASIENTO, CODEMPRESA, FECHAASIENTO, COTIZACION1, COTIZACION2, MARCACIERRE, GENERADO, HISTORICO, ELIMINADO) " &
+                 "VALUES (904901, 1, 1, 1, 1, 7, @p0, @p1, 1, 1, 0, 0, 0, 0)", Emp, New Date(2024, 3, 15))
+        Ejecutar("INSERT INTO DETASIENTO(CODDETASIENTO, CODASIENTO, CODPLANCUENTA, IMPORTED, IMPORTEH, COMENTARIO, ELIMINADO) VALUES (1, 904901, 904901, 500, 0, 'Pago', 0)")
+        Ejecutar("INSERT INTO DETASIENTO(CODDETASIENTO, CODASIENTO, CODPLANCUENTA, IMPORTED, IMPORTEH, COMENTARIO, ELIMINADO) VALUES (2, 904901, 904902, 0, 500, 'Pago', 0)")
+    End Sub
+
+    <Fact>
+    Public Sub LibroMayorDeUnaCuenta()
+        Asiento()
+        Dim ds As DataSet = New Informes().InfLibroMayor(False, "1", Esquema, Emp, "Empresa de prueba", 1, "Central", "01/03/2024", "31/03/2024", "1", "2", "4", "5", "3", "3", "0", "0",
+                                                         "1", "2", "01/01/2024", "31/12/2024", 0, 0, 0, 0, "12", 0, 0, True, True, True, 1, 1, 1, 1, 0, True)
+        Dim filas As DataRow() = ds.Tables("Detalle").Select("Numero1 = 7")
+        Assert.Equal(1, filas.Length)
+        Assert.Equal({"1010101001", "15/03/2024"}, {CStr(filas(0)("Campo1")), CStr(filas(0)("Campo3"))})
+        ' Debe del movimiento y saldo acumulado de la cuenta.
+        Assert.Equal({500D, 500D}, {filas(0)("Numero3"), filas(0)("Numero11")})
+    End Sub
+
+    <Fact>
+    Public Sub BalanceDeSumasYSaldos()
+        Asiento()
+        Dim ds As DataSet = New Informes().InfBalanceSumasSaldo(Esquema, Emp, "Empresa de prueba", 1, "Central", "01/01/2024", "31/12/2024", "1", "2", "4", "5", "3", "3", 0, 0, 0, 0, "12", 1, 1, 1, 1, 0)
+        ' Sumas al debe (Numero3) y al haber (Numero4), saldos deudor (Numero5) y acreedor (Numero6).
+        Dim caja As DataRow = ds.Tables("Detalle").Select("Campo2 = '1010101001'")(0)
+        Dim proveedores As DataRow = ds.Tables("Detalle").Select("Campo2 = '2010101001'")(0)
+        Assert.Equal({500D, 500D}, {caja("Numero3"), caja("Numero5")})
+        Assert.Equal({500D, 500D}, {proveedores("Numero4"), proveedores("Numero6")})
+    End Sub
+
+    <Fact>
+    Public Sub Formulario800ConLosDatosDelPago()
+        Ejecutar("DELETE FROM F801 WHERE CODEMPRESA = @p0", Emp)
+        Ejecutar("DELETE FROM SUCURSAL WHERE CODEMPRESA = @p0", Emp)
+        Ejecutar("DELETE FROM USUARIO WHERE CODEMPRESA = @p0", Emp)
+        Ejecutar("INSERT INTO SUCURSAL(CODSUCURSAL, CODEMPRESA, NUMSUCURSAL, DESSUCURSAL) VALUES (@p0, @p0, '1', 'Central')", Emp)
+        Ejecutar("INSERT INTO USUARIO(CODUSUARIO, CODEMPRESA, DESUSUARIO) VALUES (@p0, @p0, 'prueba')", Emp)
+        Ejecutar("INSERT INTO F801(ORDEN801, CODEMPRESA, CODSUCURSAL, CODUSUARIO, RAZONSOCIAL, MES, ANHO, CHEQUE, BANCO, SUCURSAL, A1, I95) " &
+                 "VALUES (1, @p0, @p0, @p0, 'Empresa de prueba', '03', '2024', '123', 'Banco Uno', 'Casa Central', 1500, 700)", Emp)
+        Dim vacios As String() = Enumerable.Repeat("", 31).ToArray()
+        Dim fila As DataRow = New Informes().Inf800a(Esquema, 1, 0, "", "", "", "", "", "", vacios(0), vacios(1), vacios(2), vacios(3), vacios(4), vacios(5), vacios(6), vacios(7),
+                                                     vacios(8), vacios(9), vacios(10), vacios(11), vacios(12), vacios(13), vacios(14), vacios(15), vacios(16), vacios(17), vacios(18), vacios(19), vacios(20),
+                                                     vacios(21), vacios(22), vacios(23), vacios(24), vacios(25), vacios(26), vacios(27), "Mil", "quinientos", "", Emp, Emp).Tables("Detalle").Rows(0)
+        Assert.Equal({1500D, 700D}, {fila("Numero1"), fila("Numero28")})
+        ' Cheque, banco y sucursal del pago, también en Campo19 a Campo21.
+        Assert.Equal({"123", "Banco Uno", "Casa Central"}, {CStr(fila("Campo19")), CStr(fila("Campo20")), CStr(fila("Campo21"))})
     End Sub
 
 End Class

@@ -1,0 +1,1700 @@
+// Creation of the report's pages, bands, texts and data sources (the Stimulsoft generator's InitializeComponent,
+// absent from the first commit), with the handlers of Report_ConLibro_Venta.cs, Report.cs and Report.2.cs wired.
+namespace Reports
+{
+    public partial class Report : Stimulsoft.Report.StiReport
+    {
+        #region StiReport Designer generated code - do not modify
+        private void InitializeComponent()
+        {
+            this.sp_Registro_Sel = new sp_Registro_SelDataSource();
+            this.DatosUnidadIni = new DatosUnidadIniDataSource();
+            this.DatosUnidadFin = new DatosUnidadFinDataSource();
+            this.venUnidad = new venUnidadDataSource();
+            this.priSucursales = new priSucursalesDataSource();
+            this.DatosSucursal = new DatosSucursalDataSource();
+            this.sp_conLibro_Venta = new sp_conLibro_VentaDataSource();
+            this.Dictionary.Variables.Add(new Stimulsoft.Report.Dictionary.StiVariable("", "UnidadIni", "UnidadIni", "", typeof(System.Int32), "-1", false, Stimulsoft.Report.Dictionary.StiVariableInitBy.Value, false));
+            this.Dictionary.Variables.Add(new Stimulsoft.Report.Dictionary.StiVariable("", "FECINI", "FECINI", "", typeof(System.DateTime), "Today", false, Stimulsoft.Report.Dictionary.StiVariableInitBy.Expression, false));
+            this.Dictionary.Variables.Add(new Stimulsoft.Report.Dictionary.StiVariable("", "FECFIN", "FECFIN", "", typeof(System.DateTime), "Today", false, Stimulsoft.Report.Dictionary.StiVariableInitBy.Expression, false));
+            this.Dictionary.Variables.Add(new Stimulsoft.Report.Dictionary.StiVariable("", "Sucursales", "Sucursales", "", typeof(System.Int32), "0", false, Stimulsoft.Report.Dictionary.StiVariableInitBy.Value, false));
+            this.Dictionary.Variables.Add(new Stimulsoft.Report.Dictionary.StiVariable("", "UnidadFin", "UnidadFin", "", typeof(System.Int32), "-1", false, Stimulsoft.Report.Dictionary.StiVariableInitBy.Value, false));
+            this.Dictionary.Variables.Add(new Stimulsoft.Report.Dictionary.StiVariable("", "RutEmpresa", "RutEmpresa", "", typeof(System.String), "", false, Stimulsoft.Report.Dictionary.StiVariableInitBy.Value, false));
+            this.Dictionary.Variables.Add(new Stimulsoft.Report.Dictionary.StiVariable("", "Coddoc", "Coddoc", "", typeof(System.Int32), "0", false, Stimulsoft.Report.Dictionary.StiVariableInitBy.Value, false));
+            this.Dictionary.Variables.Add(new Stimulsoft.Report.Dictionary.StiVariable("", "identificadorEmp", "identificadorEmp", "", typeof(System.String), "Rut", false, Stimulsoft.Report.Dictionary.StiVariableInitBy.Value, false));
+            this.Dictionary.Variables.Add(new Stimulsoft.Report.Dictionary.StiVariable("", "nombreImpuesto", "nombreImpuesto", "", typeof(System.String), "IVA", false, Stimulsoft.Report.Dictionary.StiVariableInitBy.Value, false));
+            this.Dictionary.Variables.Add(new Stimulsoft.Report.Dictionary.StiVariable("", "membrete", "membrete", "", typeof(System.Boolean), "false", false, Stimulsoft.Report.Dictionary.StiVariableInitBy.Value, false));
+            this.NeedsCompiling = false;
+            this.UnidadIni = -1;
+            this.FECINI = this.Today;
+            this.FECFIN = this.Today;
+            this.Sucursales = 0;
+            this.UnidadFin = -1;
+            this.RutEmpresa = "";
+            this.Coddoc = 0;
+            this.identificadorEmp = "Rut";
+            this.nombreImpuesto = "IVA";
+            this.membrete = false;
+            this.EngineVersion = Stimulsoft.Report.Engine.StiEngineVersion.EngineV2;
+            this.ReferencedAssemblies = new System.String[] {
+                    "System.Dll",
+                    "System.Drawing.Dll",
+                    "System.Windows.Forms.Dll",
+                    "System.Data.Dll",
+                    "System.Xml.Dll",
+                    "Stimulsoft.Controls.Dll",
+                    "Stimulsoft.Base.Dll",
+                    "Stimulsoft.Report.Dll"};
+            this.ReportAlias = "Report";
+            this.ReportName = "Report";
+            this.ReportUnit = Stimulsoft.Report.StiReportUnitType.Centimeters;
+            this.ScriptLanguage = Stimulsoft.Report.StiReportLanguageType.CSharp;
+            Principal = new Stimulsoft.Report.Components.StiPage();
+            Principal.Guid = null;
+            Principal.Name = "Principal";
+            Principal.PageHeight = 27.94;
+            Principal.PageWidth = 21.59;
+            Principal.PaperSize = System.Drawing.Printing.PaperKind.Letter;
+            Principal.Margins = new Stimulsoft.Report.Components.StiMargins(1, 1, 1, 1);
+            Principal.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 2, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Principal.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            PageHeaderBand1 = new Stimulsoft.Report.Components.StiPageHeaderBand();
+            PageHeaderBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.0, 19.6, 1.0);
+            PageHeaderBand1.Name = "PageHeaderBand1";
+            PageHeaderBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            PageHeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text5 = new Stimulsoft.Report.Components.StiText();
+            Text5.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 2.45, 0.4);
+            Text5.Name = "Text5";
+            Text5.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text5__GetValue);
+            Text5.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text5.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text5.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text5.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text5.Font = new System.Drawing.Font("Arial", 7F);
+            Text5.Guid = null;
+            Text5.Indicator = null;
+            Text5.Interaction = null;
+            Text5.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text5.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text5.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text22 = new Stimulsoft.Report.Components.StiText();
+            Text22.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.05, 2.45, 0.4);
+            Text22.Name = "Text22";
+            Text22.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text22__GetValue);
+            Text22.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text22.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text22.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text22.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text22.Font = new System.Drawing.Font("Arial", 7F);
+            Text22.Guid = null;
+            Text22.Indicator = null;
+            Text22.Interaction = null;
+            Text22.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text22.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text22.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text23 = new Stimulsoft.Report.Components.StiText();
+            Text23.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.05, 2.45, 0.4);
+            Text23.Name = "Text23";
+            Text23.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text23__GetValue);
+            Text23.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text23.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text23.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text23.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text23.Font = new System.Drawing.Font("Arial", 7F);
+            Text23.Guid = null;
+            Text23.Indicator = null;
+            Text23.Interaction = null;
+            Text23.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text23.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text23.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text29 = new Stimulsoft.Report.Components.StiText();
+            Text29.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.05, 2.45, 0.4);
+            Text29.Name = "Text29";
+            Text29.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text29__GetValue);
+            Text29.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text29.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text29.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text29.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text29.Font = new System.Drawing.Font("Arial", 7F);
+            Text29.Guid = null;
+            Text29.Indicator = null;
+            Text29.Interaction = null;
+            Text29.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text29.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text29.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
+            Text29.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text27 = new Stimulsoft.Report.Components.StiText();
+            Text27.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 2.45, 0.4);
+            Text27.Name = "Text27";
+            Text27.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text27__GetValue);
+            Text27.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text27.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text27.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text27.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text27.Font = new System.Drawing.Font("Arial", 7F);
+            Text27.Guid = null;
+            Text27.Indicator = null;
+            Text27.Interaction = null;
+            Text27.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text27.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text27.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
+            Text27.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text1 = new Stimulsoft.Report.Components.StiText();
+            Text1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 0.05, 2.45, 0.4);
+            Text1.Name = "Text1";
+            Text1.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text1__GetValue);
+            Text1.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text1.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text1.Font = new System.Drawing.Font("Arial", 7F);
+            Text1.Guid = null;
+            Text1.Indicator = null;
+            Text1.Interaction = null;
+            Text1.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text1.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text1.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text6 = new Stimulsoft.Report.Components.StiText();
+            Text6.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.05, 2.45, 0.4);
+            Text6.Name = "Text6";
+            Text6.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text6__GetValue);
+            Text6.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text6.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text6.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text6.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text6.Font = new System.Drawing.Font("Arial", 7F);
+            Text6.Guid = null;
+            Text6.Indicator = null;
+            Text6.Interaction = null;
+            Text6.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text6.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text6.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
+            Text6.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text201 = new Stimulsoft.Report.Components.StiText();
+            Text201.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 0.05, 2.45, 0.4);
+            Text201.Name = "Text201";
+            Text201.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text201__GetValue);
+            Text201.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text201.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text201.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text201.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text201.Font = new System.Drawing.Font("Arial", 7F);
+            Text201.Guid = null;
+            Text201.Indicator = null;
+            Text201.Interaction = null;
+            Text201.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text201.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text201.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text202 = new Stimulsoft.Report.Components.StiText();
+            Text202.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.5, 2.45, 0.4);
+            Text202.Name = "Text202";
+            Text202.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text202__GetValue);
+            Text202.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text202.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text202.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text202.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text202.Font = new System.Drawing.Font("Arial", 7F);
+            Text202.Guid = null;
+            Text202.Indicator = null;
+            Text202.Interaction = null;
+            Text202.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text202.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text202.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text203 = new Stimulsoft.Report.Components.StiText();
+            Text203.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.5, 2.45, 0.4);
+            Text203.Name = "Text203";
+            Text203.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text203__GetValue);
+            Text203.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text203.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text203.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text203.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text203.Font = new System.Drawing.Font("Arial", 7F);
+            Text203.Guid = null;
+            Text203.Indicator = null;
+            Text203.Interaction = null;
+            Text203.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text203.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text203.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text204 = new Stimulsoft.Report.Components.StiText();
+            Text204.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.5, 2.45, 0.4);
+            Text204.Name = "Text204";
+            Text204.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text204__GetValue);
+            Text204.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text204.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text204.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text204.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text204.Font = new System.Drawing.Font("Arial", 7F);
+            Text204.Guid = null;
+            Text204.Indicator = null;
+            Text204.Interaction = null;
+            Text204.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text204.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text204.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text209 = new Stimulsoft.Report.Components.StiText();
+            Text209.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.5, 2.45, 0.4);
+            Text209.Name = "Text209";
+            Text209.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text209__GetValue);
+            Text209.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text209.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text209.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text209.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text209.Font = new System.Drawing.Font("Arial", 7F);
+            Text209.Guid = null;
+            Text209.Indicator = null;
+            Text209.Interaction = null;
+            Text209.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text209.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text209.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text210 = new Stimulsoft.Report.Components.StiText();
+            Text210.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.5, 2.45, 0.4);
+            Text210.Name = "Text210";
+            Text210.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text210__GetValue);
+            Text210.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text210.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text210.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text210.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text210.Font = new System.Drawing.Font("Arial", 7F);
+            Text210.Guid = null;
+            Text210.Indicator = null;
+            Text210.Interaction = null;
+            Text210.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text210.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text210.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            PageFooterBand1 = new Stimulsoft.Report.Components.StiPageFooterBand();
+            PageFooterBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.2, 19.6, 0.55);
+            PageFooterBand1.Name = "PageFooterBand1";
+            PageFooterBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            PageFooterBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text36 = new Stimulsoft.Report.Components.StiText();
+            Text36.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 9.8, 0.4);
+            Text36.Name = "Text36";
+            Text36.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text36__GetValue);
+            Text36.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text36.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text36.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text36.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text36.Font = new System.Drawing.Font("Arial", 7F);
+            Text36.Guid = null;
+            Text36.Indicator = null;
+            Text36.Interaction = null;
+            Text36.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text36.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text36.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiTimeFormatService("HH:mm");
+            Text36.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text26 = new Stimulsoft.Report.Components.StiText();
+            Text26.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 9.8, 0.4);
+            Text26.Name = "Text26";
+            Text26.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text26__GetValue);
+            Text26.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
+            Text26.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text26.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text26.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text26.Font = new System.Drawing.Font("Arial", 7F);
+            Text26.Guid = null;
+            Text26.Indicator = null;
+            Text26.Interaction = null;
+            Text26.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text26.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text26.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            GroupHeaderBand1 = new Stimulsoft.Report.Components.StiGroupHeaderBand();
+            GroupHeaderBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.95, 19.6, 0.55);
+            GroupHeaderBand1.Name = "GroupHeaderBand1";
+            GroupHeaderBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            GroupHeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text24 = new Stimulsoft.Report.Components.StiText();
+            Text24.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 19.6, 0.4);
+            Text24.Name = "Text24";
+            Text24.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text24__GetValue);
+            Text24.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text24.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text24.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text24.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text24.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text24.Guid = null;
+            Text24.Indicator = null;
+            Text24.Interaction = null;
+            Text24.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text24.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text24.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            HeaderBand1 = new Stimulsoft.Report.Components.StiHeaderBand();
+            HeaderBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 2.7, 19.6, 1.0);
+            HeaderBand1.Name = "HeaderBand1";
+            HeaderBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            HeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text11 = new Stimulsoft.Report.Components.StiText();
+            Text11.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 2.45, 0.4);
+            Text11.Name = "Text11";
+            Text11.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text11__GetValue);
+            Text11.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text11.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text11.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text11.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text11.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text11.Guid = null;
+            Text11.Indicator = null;
+            Text11.Interaction = null;
+            Text11.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text11.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text11.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text4 = new Stimulsoft.Report.Components.StiText();
+            Text4.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.05, 2.45, 0.4);
+            Text4.Name = "Text4";
+            Text4.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text4__GetValue);
+            Text4.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text4.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text4.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text4.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text4.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text4.Guid = null;
+            Text4.Indicator = null;
+            Text4.Interaction = null;
+            Text4.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text4.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text4.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text7 = new Stimulsoft.Report.Components.StiText();
+            Text7.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.05, 2.45, 0.4);
+            Text7.Name = "Text7";
+            Text7.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text7__GetValue);
+            Text7.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text7.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text7.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text7.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text7.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text7.Guid = null;
+            Text7.Indicator = null;
+            Text7.Interaction = null;
+            Text7.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text7.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text7.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text2 = new Stimulsoft.Report.Components.StiText();
+            Text2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.05, 2.45, 0.4);
+            Text2.Name = "Text2";
+            Text2.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text2__GetValue);
+            Text2.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text2.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text2.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text2.Guid = null;
+            Text2.Indicator = null;
+            Text2.Interaction = null;
+            Text2.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text2.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text2.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text3 = new Stimulsoft.Report.Components.StiText();
+            Text3.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 2.45, 0.4);
+            Text3.Name = "Text3";
+            Text3.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text3__GetValue);
+            Text3.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text3.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text3.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text3.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text3.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text3.Guid = null;
+            Text3.Indicator = null;
+            Text3.Interaction = null;
+            Text3.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text3.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text3.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text8 = new Stimulsoft.Report.Components.StiText();
+            Text8.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 0.05, 2.45, 0.4);
+            Text8.Name = "Text8";
+            Text8.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text8__GetValue);
+            Text8.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text8.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text8.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text8.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text8.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text8.Guid = null;
+            Text8.Indicator = null;
+            Text8.Interaction = null;
+            Text8.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text8.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text8.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text13 = new Stimulsoft.Report.Components.StiText();
+            Text13.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.05, 2.45, 0.4);
+            Text13.Name = "Text13";
+            Text13.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text13__GetValue);
+            Text13.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text13.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text13.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text13.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text13.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text13.Guid = null;
+            Text13.Indicator = null;
+            Text13.Interaction = null;
+            Text13.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text13.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text13.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text28 = new Stimulsoft.Report.Components.StiText();
+            Text28.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 0.05, 2.45, 0.4);
+            Text28.Name = "Text28";
+            Text28.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text28__GetValue);
+            Text28.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text28.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text28.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text28.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text28.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text28.Guid = null;
+            Text28.Indicator = null;
+            Text28.Interaction = null;
+            Text28.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text28.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text28.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text48 = new Stimulsoft.Report.Components.StiText();
+            Text48.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.5, 2.45, 0.4);
+            Text48.Name = "Text48";
+            Text48.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text48__GetValue);
+            Text48.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text48.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text48.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text48.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text48.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text48.Guid = null;
+            Text48.Indicator = null;
+            Text48.Interaction = null;
+            Text48.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text48.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text48.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Datasp_venLibro_Venta = new Stimulsoft.Report.Components.StiDataBand();
+            Datasp_venLibro_Venta.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 3.9, 19.6, 1.0);
+            Datasp_venLibro_Venta.DataSourceName = "sp_conLibro_Venta";
+            Datasp_venLibro_Venta.Name = "Datasp_venLibro_Venta";
+            Datasp_venLibro_Venta.Sort = new string[] {
+                    "ASC",
+                    "tipo_documento",
+                    "ASC",
+                    "fecha_ing",
+                    "ASC",
+                    "num_documento"};
+            Datasp_venLibro_Venta.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Datasp_venLibro_Venta.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text52 = new Stimulsoft.Report.Components.StiText();
+            Text52.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 2.45, 0.4);
+            Text52.Name = "Text52";
+            Text52.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text52__GetValue);
+            Text52.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text52.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text52.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text52.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text52.Font = new System.Drawing.Font("Arial", 7F);
+            Text52.Guid = null;
+            Text52.Indicator = null;
+            Text52.Interaction = null;
+            Text52.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text52.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text52.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text54 = new Stimulsoft.Report.Components.StiText();
+            Text54.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.05, 2.45, 0.4);
+            Text54.Name = "Text54";
+            Text54.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text54__GetValue);
+            Text54.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text54.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text54.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text54.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text54.Font = new System.Drawing.Font("Arial", 7F);
+            Text54.Guid = null;
+            Text54.Indicator = null;
+            Text54.Interaction = null;
+            Text54.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text54.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text54.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text55 = new Stimulsoft.Report.Components.StiText();
+            Text55.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.05, 2.45, 0.4);
+            Text55.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text55.Name = "Text55";
+            Text55.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text55__GetValue);
+            Text55.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text55.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text55.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text55.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text55.Font = new System.Drawing.Font("Arial", 7F);
+            Text55.Guid = null;
+            Text55.Indicator = null;
+            Text55.Interaction = null;
+            Text55.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text55.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text55.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
+            Text55.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text56 = new Stimulsoft.Report.Components.StiText();
+            Text56.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.05, 2.45, 0.4);
+            Text56.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text56.Name = "Text56";
+            Text56.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text56__GetValue);
+            Text56.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text56.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text56.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text56.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text56.Font = new System.Drawing.Font("Arial", 7F);
+            Text56.Guid = null;
+            Text56.Indicator = null;
+            Text56.Interaction = null;
+            Text56.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text56.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text56.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
+            Text56.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text58 = new Stimulsoft.Report.Components.StiText();
+            Text58.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 2.45, 0.4);
+            Text58.Name = "Text58";
+            Text58.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text58__GetValue);
+            Text58.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text58.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text58.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text58.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text58.Font = new System.Drawing.Font("Arial", 7F);
+            Text58.Guid = null;
+            Text58.Indicator = null;
+            Text58.Interaction = null;
+            Text58.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text58.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text58.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
+            Text58.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text50 = new Stimulsoft.Report.Components.StiText();
+            Text50.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 0.05, 2.45, 0.4);
+            Text50.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text50.Name = "Text50";
+            Text50.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text50__GetValue);
+            Text50.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text50.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text50.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text50.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text50.Font = new System.Drawing.Font("Arial", 7F);
+            Text50.Guid = null;
+            Text50.Indicator = null;
+            Text50.Interaction = null;
+            Text50.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text50.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text50.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
+            Text50.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text51 = new Stimulsoft.Report.Components.StiText();
+            Text51.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.05, 2.45, 0.4);
+            Text51.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text51.Name = "Text51";
+            Text51.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text51__GetValue);
+            Text51.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text51.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text51.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text51.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text51.Font = new System.Drawing.Font("Arial", 7F);
+            Text51.Guid = null;
+            Text51.Indicator = null;
+            Text51.Interaction = null;
+            Text51.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text51.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text51.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
+            Text51.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text67 = new Stimulsoft.Report.Components.StiText();
+            Text67.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 0.05, 2.45, 0.4);
+            Text67.Name = "Text67";
+            Text67.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text67__GetValue);
+            Text67.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text67.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text67.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text67.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text67.Font = new System.Drawing.Font("Arial", 7F);
+            Text67.Guid = null;
+            Text67.Indicator = null;
+            Text67.Interaction = null;
+            Text67.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text67.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text67.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text10 = new Stimulsoft.Report.Components.StiText();
+            Text10.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.5, 2.45, 0.4);
+            Text10.Name = "Text10";
+            Text10.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text10__GetValue);
+            Text10.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text10.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text10.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text10.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text10.Font = new System.Drawing.Font("Arial", 7F);
+            Text10.Guid = null;
+            Text10.Indicator = null;
+            Text10.Interaction = null;
+            Text10.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text10.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text10.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            GroupFooterBand1 = new Stimulsoft.Report.Components.StiGroupFooterBand();
+            GroupFooterBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 5.1, 19.6, 0.55);
+            GroupFooterBand1.Name = "GroupFooterBand1";
+            GroupFooterBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            GroupFooterBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text78 = new Stimulsoft.Report.Components.StiText();
+            Text78.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 3.92, 0.4);
+            Text78.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text78.Name = "Text78";
+            Text78.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text78__GetValue);
+            Text78.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
+            Text78.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text78.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text78.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text78.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text78.Guid = null;
+            Text78.Indicator = null;
+            Text78.Interaction = null;
+            Text78.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text78.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text78.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
+            Text78.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text79 = new Stimulsoft.Report.Components.StiText();
+            Text79.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.92, 0.05, 3.92, 0.4);
+            Text79.Name = "Text79";
+            Text79.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text79__GetValue);
+            Text79.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text79.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text79.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text79.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text79.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text79.Guid = null;
+            Text79.Indicator = null;
+            Text79.Interaction = null;
+            Text79.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text79.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text79.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text34 = new Stimulsoft.Report.Components.StiText();
+            Text34.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.84, 0.05, 3.92, 0.4);
+            Text34.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text34.Name = "Text34";
+            Text34.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text34__GetValue);
+            Text34.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
+            Text34.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text34.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text34.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text34.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text34.Guid = null;
+            Text34.Indicator = null;
+            Text34.Interaction = null;
+            Text34.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text34.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text34.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
+            Text34.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text71 = new Stimulsoft.Report.Components.StiText();
+            Text71.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.76, 0.05, 3.92, 0.4);
+            Text71.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text71.Name = "Text71";
+            Text71.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text71__GetValue);
+            Text71.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
+            Text71.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text71.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text71.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text71.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text71.Guid = null;
+            Text71.Indicator = null;
+            Text71.Interaction = null;
+            Text71.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text71.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text71.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
+            Text71.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text72 = new Stimulsoft.Report.Components.StiText();
+            Text72.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.68, 0.05, 3.92, 0.4);
+            Text72.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text72.Name = "Text72";
+            Text72.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text72__GetValue);
+            Text72.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
+            Text72.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text72.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text72.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text72.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text72.Guid = null;
+            Text72.Indicator = null;
+            Text72.Interaction = null;
+            Text72.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text72.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text72.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
+            Text72.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Principal_Watermark = new Stimulsoft.Report.Components.StiWatermark();
+            Principal_Watermark.Font = new System.Drawing.Font("Arial", 100F);
+            Principal_Watermark.Image = null;
+            Principal_Watermark.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.FromArgb(((System.Byte)(50)), ((System.Byte)(0)), ((System.Byte)(0)), ((System.Byte)(0))));
+            Resumen = new Stimulsoft.Report.Components.StiPage();
+            Resumen.Guid = null;
+            Resumen.Name = "Resumen";
+            Resumen.PageHeight = 27.94;
+            Resumen.PageWidth = 21.59;
+            Resumen.PaperSize = System.Drawing.Printing.PaperKind.Letter;
+            Resumen.Margins = new Stimulsoft.Report.Components.StiMargins(1, 1, 1, 1);
+            Resumen.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 2, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Resumen.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            PageHeaderBand2 = new Stimulsoft.Report.Components.StiPageHeaderBand();
+            PageHeaderBand2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.0, 19.6, 1.45);
+            PageHeaderBand2.Name = "PageHeaderBand2";
+            PageHeaderBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            PageHeaderBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text32 = new Stimulsoft.Report.Components.StiText();
+            Text32.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 2.45, 0.4);
+            Text32.Name = "Text32";
+            Text32.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text32__GetValue);
+            Text32.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text32.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text32.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text32.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text32.Font = new System.Drawing.Font("Arial", 7F);
+            Text32.Guid = null;
+            Text32.Indicator = null;
+            Text32.Interaction = null;
+            Text32.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text32.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text32.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text60 = new Stimulsoft.Report.Components.StiText();
+            Text60.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.05, 2.45, 0.4);
+            Text60.Name = "Text60";
+            Text60.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text60__GetValue);
+            Text60.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text60.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text60.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text60.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text60.Font = new System.Drawing.Font("Arial", 7F);
+            Text60.Guid = null;
+            Text60.Indicator = null;
+            Text60.Interaction = null;
+            Text60.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text60.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text60.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text21 = new Stimulsoft.Report.Components.StiText();
+            Text21.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.05, 2.45, 0.4);
+            Text21.Name = "Text21";
+            Text21.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text21__GetValue);
+            Text21.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text21.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text21.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text21.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text21.Font = new System.Drawing.Font("Arial", 7F);
+            Text21.Guid = null;
+            Text21.Indicator = null;
+            Text21.Interaction = null;
+            Text21.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text21.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text21.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text41 = new Stimulsoft.Report.Components.StiText();
+            Text41.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.05, 2.45, 0.4);
+            Text41.Name = "Text41";
+            Text41.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text41__GetValue);
+            Text41.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text41.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text41.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text41.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text41.Font = new System.Drawing.Font("Arial", 7F);
+            Text41.Guid = null;
+            Text41.Indicator = null;
+            Text41.Interaction = null;
+            Text41.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text41.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text41.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text42 = new Stimulsoft.Report.Components.StiText();
+            Text42.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 2.45, 0.4);
+            Text42.Name = "Text42";
+            Text42.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text42__GetValue);
+            Text42.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text42.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text42.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text42.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text42.Font = new System.Drawing.Font("Arial", 7F);
+            Text42.Guid = null;
+            Text42.Indicator = null;
+            Text42.Interaction = null;
+            Text42.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text42.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text42.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text44 = new Stimulsoft.Report.Components.StiText();
+            Text44.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 0.05, 2.45, 0.4);
+            Text44.Name = "Text44";
+            Text44.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text44__GetValue);
+            Text44.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text44.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text44.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text44.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text44.Font = new System.Drawing.Font("Arial", 7F);
+            Text44.Guid = null;
+            Text44.Indicator = null;
+            Text44.Interaction = null;
+            Text44.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text44.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text44.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text46 = new Stimulsoft.Report.Components.StiText();
+            Text46.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.05, 2.45, 0.4);
+            Text46.Name = "Text46";
+            Text46.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text46__GetValue);
+            Text46.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text46.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text46.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text46.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text46.Font = new System.Drawing.Font("Arial", 7F);
+            Text46.Guid = null;
+            Text46.Indicator = null;
+            Text46.Interaction = null;
+            Text46.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text46.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text46.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text15 = new Stimulsoft.Report.Components.StiText();
+            Text15.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 0.05, 2.45, 0.4);
+            Text15.Name = "Text15";
+            Text15.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text15__GetValue);
+            Text15.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text15.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text15.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text15.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text15.Font = new System.Drawing.Font("Arial", 7F);
+            Text15.Guid = null;
+            Text15.Indicator = null;
+            Text15.Interaction = null;
+            Text15.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text15.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text15.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text40 = new Stimulsoft.Report.Components.StiText();
+            Text40.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.5, 2.45, 0.4);
+            Text40.Name = "Text40";
+            Text40.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text40__GetValue);
+            Text40.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text40.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text40.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text40.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text40.Font = new System.Drawing.Font("Arial", 7F);
+            Text40.Guid = null;
+            Text40.Indicator = null;
+            Text40.Interaction = null;
+            Text40.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text40.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text40.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text14 = new Stimulsoft.Report.Components.StiText();
+            Text14.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.5, 2.45, 0.4);
+            Text14.Name = "Text14";
+            Text14.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text14__GetValue);
+            Text14.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text14.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text14.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text14.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text14.Font = new System.Drawing.Font("Arial", 7F);
+            Text14.Guid = null;
+            Text14.Indicator = null;
+            Text14.Interaction = null;
+            Text14.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text14.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text14.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text16 = new Stimulsoft.Report.Components.StiText();
+            Text16.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.5, 2.45, 0.4);
+            Text16.Name = "Text16";
+            Text16.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text16__GetValue);
+            Text16.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text16.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text16.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text16.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text16.Font = new System.Drawing.Font("Arial", 7F);
+            Text16.Guid = null;
+            Text16.Indicator = null;
+            Text16.Interaction = null;
+            Text16.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text16.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text16.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text17 = new Stimulsoft.Report.Components.StiText();
+            Text17.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.5, 2.45, 0.4);
+            Text17.Name = "Text17";
+            Text17.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text17__GetValue);
+            Text17.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text17.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text17.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text17.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text17.Font = new System.Drawing.Font("Arial", 7F);
+            Text17.Guid = null;
+            Text17.Indicator = null;
+            Text17.Interaction = null;
+            Text17.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text17.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text17.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
+            Text17.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text18 = new Stimulsoft.Report.Components.StiText();
+            Text18.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.5, 2.45, 0.4);
+            Text18.Name = "Text18";
+            Text18.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text18__GetValue);
+            Text18.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text18.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text18.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text18.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text18.Font = new System.Drawing.Font("Arial", 7F);
+            Text18.Guid = null;
+            Text18.Indicator = null;
+            Text18.Interaction = null;
+            Text18.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text18.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text18.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
+            Text18.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text20 = new Stimulsoft.Report.Components.StiText();
+            Text20.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 0.5, 2.45, 0.4);
+            Text20.Name = "Text20";
+            Text20.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text20__GetValue);
+            Text20.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text20.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text20.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text20.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text20.Font = new System.Drawing.Font("Arial", 7F);
+            Text20.Guid = null;
+            Text20.Indicator = null;
+            Text20.Interaction = null;
+            Text20.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text20.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text20.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
+            Text20.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text205 = new Stimulsoft.Report.Components.StiText();
+            Text205.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.5, 2.45, 0.4);
+            Text205.Name = "Text205";
+            Text205.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text205__GetValue);
+            Text205.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text205.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text205.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text205.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text205.Font = new System.Drawing.Font("Arial", 7F);
+            Text205.Guid = null;
+            Text205.Indicator = null;
+            Text205.Interaction = null;
+            Text205.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text205.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text205.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text206 = new Stimulsoft.Report.Components.StiText();
+            Text206.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 0.5, 2.45, 0.4);
+            Text206.Name = "Text206";
+            Text206.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text206__GetValue);
+            Text206.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text206.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text206.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text206.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text206.Font = new System.Drawing.Font("Arial", 7F);
+            Text206.Guid = null;
+            Text206.Indicator = null;
+            Text206.Interaction = null;
+            Text206.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text206.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text206.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text207 = new Stimulsoft.Report.Components.StiText();
+            Text207.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.95, 2.45, 0.4);
+            Text207.Name = "Text207";
+            Text207.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text207__GetValue);
+            Text207.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text207.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text207.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text207.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text207.Font = new System.Drawing.Font("Arial", 7F);
+            Text207.Guid = null;
+            Text207.Indicator = null;
+            Text207.Interaction = null;
+            Text207.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text207.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text207.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text208 = new Stimulsoft.Report.Components.StiText();
+            Text208.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.95, 2.45, 0.4);
+            Text208.Name = "Text208";
+            Text208.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text208__GetValue);
+            Text208.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text208.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text208.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text208.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text208.Font = new System.Drawing.Font("Arial", 7F);
+            Text208.Guid = null;
+            Text208.Indicator = null;
+            Text208.Interaction = null;
+            Text208.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text208.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text208.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text211 = new Stimulsoft.Report.Components.StiText();
+            Text211.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.95, 2.45, 0.4);
+            Text211.Name = "Text211";
+            Text211.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text211__GetValue);
+            Text211.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text211.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text211.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text211.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text211.Font = new System.Drawing.Font("Arial", 7F);
+            Text211.Guid = null;
+            Text211.Indicator = null;
+            Text211.Interaction = null;
+            Text211.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text211.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text211.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text212 = new Stimulsoft.Report.Components.StiText();
+            Text212.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.95, 2.45, 0.4);
+            Text212.Name = "Text212";
+            Text212.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text212__GetValue);
+            Text212.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text212.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text212.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text212.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text212.Font = new System.Drawing.Font("Arial", 7F);
+            Text212.Guid = null;
+            Text212.Indicator = null;
+            Text212.Interaction = null;
+            Text212.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text212.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text212.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            PageFooterBand2 = new Stimulsoft.Report.Components.StiPageFooterBand();
+            PageFooterBand2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.65, 19.6, 0.55);
+            PageFooterBand2.Name = "PageFooterBand2";
+            PageFooterBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            PageFooterBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text9 = new Stimulsoft.Report.Components.StiText();
+            Text9.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 9.8, 0.4);
+            Text9.Name = "Text9";
+            Text9.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text9__GetValue);
+            Text9.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text9.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text9.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text9.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text9.Font = new System.Drawing.Font("Arial", 7F);
+            Text9.Guid = null;
+            Text9.Indicator = null;
+            Text9.Interaction = null;
+            Text9.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text9.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text9.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiTimeFormatService("HH:mm");
+            Text9.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text12 = new Stimulsoft.Report.Components.StiText();
+            Text12.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 9.8, 0.4);
+            Text12.Name = "Text12";
+            Text12.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text12__GetValue);
+            Text12.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
+            Text12.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text12.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text12.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text12.Font = new System.Drawing.Font("Arial", 7F);
+            Text12.Guid = null;
+            Text12.Indicator = null;
+            Text12.Interaction = null;
+            Text12.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text12.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text12.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            GroupHeaderBand2 = new Stimulsoft.Report.Components.StiGroupHeaderBand();
+            GroupHeaderBand2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 2.4, 19.6, 0.2);
+            GroupHeaderBand2.Name = "GroupHeaderBand2";
+            GroupHeaderBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            GroupHeaderBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            DataBand1 = new Stimulsoft.Report.Components.StiDataBand();
+            DataBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 2.8, 19.6, 0.2);
+            DataBand1.DataSourceName = "sp_conLibro_Venta";
+            DataBand1.Name = "DataBand1";
+            DataBand1.Sort = new string[] {
+                    "ASC",
+                    "tipo_documento"};
+            DataBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            DataBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            GroupFooterBand2 = new Stimulsoft.Report.Components.StiGroupFooterBand();
+            GroupFooterBand2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 3.2, 19.6, 0.55);
+            GroupFooterBand2.Name = "GroupFooterBand2";
+            GroupFooterBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            GroupFooterBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text35 = new Stimulsoft.Report.Components.StiText();
+            Text35.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 3.27, 0.4);
+            Text35.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text35.Name = "Text35";
+            Text35.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text35__GetValue);
+            Text35.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
+            Text35.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text35.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text35.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text35.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text35.Guid = null;
+            Text35.Indicator = null;
+            Text35.Interaction = null;
+            Text35.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text35.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text35.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
+            Text35.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text39 = new Stimulsoft.Report.Components.StiText();
+            Text39.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.27, 0.05, 3.27, 0.4);
+            Text39.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text39.Name = "Text39";
+            Text39.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text39__GetValue);
+            Text39.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
+            Text39.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text39.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text39.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text39.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text39.Guid = null;
+            Text39.Indicator = null;
+            Text39.Interaction = null;
+            Text39.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text39.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text39.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
+            Text39.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text45 = new Stimulsoft.Report.Components.StiText();
+            Text45.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.54, 0.05, 3.27, 0.4);
+            Text45.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text45.Name = "Text45";
+            Text45.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text45__GetValue);
+            Text45.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
+            Text45.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text45.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text45.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text45.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text45.Guid = null;
+            Text45.Indicator = null;
+            Text45.Interaction = null;
+            Text45.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text45.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text45.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
+            Text45.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text30 = new Stimulsoft.Report.Components.StiText();
+            Text30.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.81, 0.05, 3.27, 0.4);
+            Text30.Name = "Text30";
+            Text30.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text30__GetValue);
+            Text30.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
+            Text30.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text30.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text30.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text30.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text30.Guid = null;
+            Text30.Indicator = null;
+            Text30.Interaction = null;
+            Text30.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text30.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text30.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text31 = new Stimulsoft.Report.Components.StiText();
+            Text31.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.08, 0.05, 3.27, 0.4);
+            Text31.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text31.Name = "Text31";
+            Text31.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text31__GetValue);
+            Text31.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
+            Text31.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text31.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text31.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text31.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text31.Guid = null;
+            Text31.Indicator = null;
+            Text31.Interaction = null;
+            Text31.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text31.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text31.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
+            Text31.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text33 = new Stimulsoft.Report.Components.StiText();
+            Text33.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.35, 0.05, 3.27, 0.4);
+            Text33.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text33.Name = "Text33";
+            Text33.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text33__GetValue);
+            Text33.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
+            Text33.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text33.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text33.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text33.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text33.Guid = null;
+            Text33.Indicator = null;
+            Text33.Interaction = null;
+            Text33.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text33.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text33.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
+            Text33.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            FooterBand2 = new Stimulsoft.Report.Components.StiFooterBand();
+            FooterBand2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 3.95, 19.6, 0.55);
+            FooterBand2.Name = "FooterBand2";
+            FooterBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            FooterBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text49 = new Stimulsoft.Report.Components.StiText();
+            Text49.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 3.27, 0.4);
+            Text49.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text49.Name = "Text49";
+            Text49.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text49__GetValue);
+            Text49.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
+            Text49.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text49.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text49.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text49.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text49.Guid = null;
+            Text49.Indicator = null;
+            Text49.Interaction = null;
+            Text49.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text49.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text49.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
+            Text49.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text53 = new Stimulsoft.Report.Components.StiText();
+            Text53.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.27, 0.05, 3.27, 0.4);
+            Text53.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text53.Name = "Text53";
+            Text53.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text53__GetValue);
+            Text53.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
+            Text53.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text53.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text53.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text53.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text53.Guid = null;
+            Text53.Indicator = null;
+            Text53.Interaction = null;
+            Text53.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text53.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text53.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
+            Text53.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text43 = new Stimulsoft.Report.Components.StiText();
+            Text43.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.54, 0.05, 3.27, 0.4);
+            Text43.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text43.Name = "Text43";
+            Text43.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text43__GetValue);
+            Text43.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
+            Text43.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text43.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text43.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text43.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text43.Guid = null;
+            Text43.Indicator = null;
+            Text43.Interaction = null;
+            Text43.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text43.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text43.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
+            Text43.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text47 = new Stimulsoft.Report.Components.StiText();
+            Text47.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.81, 0.05, 3.27, 0.4);
+            Text47.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text47.Name = "Text47";
+            Text47.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text47__GetValue);
+            Text47.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
+            Text47.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text47.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text47.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text47.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text47.Guid = null;
+            Text47.Indicator = null;
+            Text47.Interaction = null;
+            Text47.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text47.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text47.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
+            Text47.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text84 = new Stimulsoft.Report.Components.StiText();
+            Text84.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.08, 0.05, 3.27, 0.4);
+            Text84.Name = "Text84";
+            Text84.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text84__GetValue);
+            Text84.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
+            Text84.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text84.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text84.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text84.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text84.Guid = null;
+            Text84.Indicator = null;
+            Text84.Interaction = null;
+            Text84.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text84.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text84.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text85 = new Stimulsoft.Report.Components.StiText();
+            Text85.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.35, 0.05, 3.27, 0.4);
+            Text85.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text85.Name = "Text85";
+            Text85.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text85__GetValue);
+            Text85.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
+            Text85.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text85.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
+            Text85.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
+            Text85.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            Text85.Guid = null;
+            Text85.Indicator = null;
+            Text85.Interaction = null;
+            Text85.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
+            Text85.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
+            Text85.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
+            Text85.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Resumen_Watermark = new Stimulsoft.Report.Components.StiWatermark();
+            Resumen_Watermark.Font = new System.Drawing.Font("Arial", 100F);
+            Resumen_Watermark.Image = null;
+            Resumen_Watermark.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.FromArgb(((System.Byte)(50)), ((System.Byte)(0)), ((System.Byte)(0)), ((System.Byte)(0))));
+            Text78_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
+            Text34_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
+            Text71_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
+            Text72_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
+            Text35_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
+            Text39_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
+            Text45_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
+            Text31_Count = new Stimulsoft.Report.Dictionary.StiCountFunctionService();
+            Text33_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
+            Text49_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
+            Text53_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
+            Text43_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
+            Text47_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
+            Text85_Count = new Stimulsoft.Report.Dictionary.StiCountFunctionService();
+            this.AggregateFunctions = new object[] {
+                    this.Text78_Sum,
+                    this.Text34_Sum,
+                    this.Text71_Sum,
+                    this.Text72_Sum,
+                    this.Text35_Sum,
+                    this.Text39_Sum,
+                    this.Text45_Sum,
+                    this.Text31_Count,
+                    this.Text33_Sum,
+                    this.Text49_Sum,
+                    this.Text53_Sum,
+                    this.Text43_Sum,
+                    this.Text47_Sum,
+                    this.Text85_Count};
+            Report_PrinterSettings = new Stimulsoft.Report.Print.StiPrinterSettings();
+            this.PrinterSettings = Report_PrinterSettings;
+            Principal.Report = this;
+            Principal.Watermark = Principal_Watermark;
+            PageHeaderBand1.Page = Principal;
+            PageHeaderBand1.Parent = Principal;
+            Text5.Page = Principal;
+            Text5.Parent = PageHeaderBand1;
+            Text22.Page = Principal;
+            Text22.Parent = PageHeaderBand1;
+            Text23.Page = Principal;
+            Text23.Parent = PageHeaderBand1;
+            Text29.Page = Principal;
+            Text29.Parent = PageHeaderBand1;
+            Text27.Page = Principal;
+            Text27.Parent = PageHeaderBand1;
+            Text1.Page = Principal;
+            Text1.Parent = PageHeaderBand1;
+            Text6.Page = Principal;
+            Text6.Parent = PageHeaderBand1;
+            Text201.Page = Principal;
+            Text201.Parent = PageHeaderBand1;
+            Text202.Page = Principal;
+            Text202.Parent = PageHeaderBand1;
+            Text203.Page = Principal;
+            Text203.Parent = PageHeaderBand1;
+            Text204.Page = Principal;
+            Text204.Parent = PageHeaderBand1;
+            Text209.Page = Principal;
+            Text209.Parent = PageHeaderBand1;
+            Text210.Page = Principal;
+            Text210.Parent = PageHeaderBand1;
+            PageFooterBand1.Page = Principal;
+            PageFooterBand1.Parent = Principal;
+            Text36.Page = Principal;
+            Text36.Parent = PageFooterBand1;
+            Text26.Page = Principal;
+            Text26.Parent = PageFooterBand1;
+            GroupHeaderBand1.Page = Principal;
+            GroupHeaderBand1.Parent = Principal;
+            Text24.Page = Principal;
+            Text24.Parent = GroupHeaderBand1;
+            HeaderBand1.Page = Principal;
+            HeaderBand1.Parent = Principal;
+            Text11.Page = Principal;
+            Text11.Parent = HeaderBand1;
+            Text4.Page = Principal;
+            Text4.Parent = HeaderBand1;
+            Text7.Page = Principal;
+            Text7.Parent = HeaderBand1;
+            Text2.Page = Principal;
+            Text2.Parent = HeaderBand1;
+            Text3.Page = Principal;
+            Text3.Parent = HeaderBand1;
+            Text8.Page = Principal;
+            Text8.Parent = HeaderBand1;
+            Text13.Page = Principal;
+            Text13.Parent = HeaderBand1;
+            Text28.Page = Principal;
+            Text28.Parent = HeaderBand1;
+            Text48.Page = Principal;
+            Text48.Parent = HeaderBand1;
+            Datasp_venLibro_Venta.Page = Principal;
+            Datasp_venLibro_Venta.Parent = Principal;
+            Text52.Page = Principal;
+            Text52.Parent = Datasp_venLibro_Venta;
+            Text54.Page = Principal;
+            Text54.Parent = Datasp_venLibro_Venta;
+            Text55.Page = Principal;
+            Text55.Parent = Datasp_venLibro_Venta;
+            Text56.Page = Principal;
+            Text56.Parent = Datasp_venLibro_Venta;
+            Text58.Page = Principal;
+            Text58.Parent = Datasp_venLibro_Venta;
+            Text50.Page = Principal;
+            Text50.Parent = Datasp_venLibro_Venta;
+            Text51.Page = Principal;
+            Text51.Parent = Datasp_venLibro_Venta;
+            Text67.Page = Principal;
+            Text67.Parent = Datasp_venLibro_Venta;
+            Text10.Page = Principal;
+            Text10.Parent = Datasp_venLibro_Venta;
+            GroupFooterBand1.Page = Principal;
+            GroupFooterBand1.Parent = Principal;
+            Text78.Page = Principal;
+            Text78.Parent = GroupFooterBand1;
+            Text79.Page = Principal;
+            Text79.Parent = GroupFooterBand1;
+            Text34.Page = Principal;
+            Text34.Parent = GroupFooterBand1;
+            Text71.Page = Principal;
+            Text71.Parent = GroupFooterBand1;
+            Text72.Page = Principal;
+            Text72.Parent = GroupFooterBand1;
+            Resumen.Report = this;
+            Resumen.Watermark = Resumen_Watermark;
+            PageHeaderBand2.Page = Resumen;
+            PageHeaderBand2.Parent = Resumen;
+            Text32.Page = Resumen;
+            Text32.Parent = PageHeaderBand2;
+            Text60.Page = Resumen;
+            Text60.Parent = PageHeaderBand2;
+            Text21.Page = Resumen;
+            Text21.Parent = PageHeaderBand2;
+            Text41.Page = Resumen;
+            Text41.Parent = PageHeaderBand2;
+            Text42.Page = Resumen;
+            Text42.Parent = PageHeaderBand2;
+            Text44.Page = Resumen;
+            Text44.Parent = PageHeaderBand2;
+            Text46.Page = Resumen;
+            Text46.Parent = PageHeaderBand2;
+            Text15.Page = Resumen;
+            Text15.Parent = PageHeaderBand2;
+            Text40.Page = Resumen;
+            Text40.Parent = PageHeaderBand2;
+            Text14.Page = Resumen;
+            Text14.Parent = PageHeaderBand2;
+            Text16.Page = Resumen;
+            Text16.Parent = PageHeaderBand2;
+            Text17.Page = Resumen;
+            Text17.Parent = PageHeaderBand2;
+            Text18.Page = Resumen;
+            Text18.Parent = PageHeaderBand2;
+            Text20.Page = Resumen;
+            Text20.Parent = PageHeaderBand2;
+            Text205.Page = Resumen;
+            Text205.Parent = PageHeaderBand2;
+            Text206.Page = Resumen;
+            Text206.Parent = PageHeaderBand2;
+            Text207.Page = Resumen;
+            Text207.Parent = PageHeaderBand2;
+            Text208.Page = Resumen;
+            Text208.Parent = PageHeaderBand2;
+            Text211.Page = Resumen;
+            Text211.Parent = PageHeaderBand2;
+            Text212.Page = Resumen;
+            Text212.Parent = PageHeaderBand2;
+            PageFooterBand2.Page = Resumen;
+            PageFooterBand2.Parent = Resumen;
+            Text9.Page = Resumen;
+            Text9.Parent = PageFooterBand2;
+            Text12.Page = Resumen;
+            Text12.Parent = PageFooterBand2;
+            GroupHeaderBand2.Page = Resumen;
+            GroupHeaderBand2.Parent = Resumen;
+            DataBand1.Page = Resumen;
+            DataBand1.Parent = Resumen;
+            GroupFooterBand2.Page = Resumen;
+            GroupFooterBand2.Parent = Resumen;
+            Text35.Page = Resumen;
+            Text35.Parent = GroupFooterBand2;
+            Text39.Page = Resumen;
+            Text39.Parent = GroupFooterBand2;
+            Text45.Page = Resumen;
+            Text45.Parent = GroupFooterBand2;
+            Text30.Page = Resumen;
+            Text30.Parent = GroupFooterBand2;
+            Text31.Page = Resumen;
+            Text31.Parent = GroupFooterBand2;
+            Text33.Page = Resumen;
+            Text33.Parent = GroupFooterBand2;
+            FooterBand2.Page = Resumen;
+            FooterBand2.Parent = Resumen;
+            Text49.Page = Resumen;
+            Text49.Parent = FooterBand2;
+            Text53.Page = Resumen;
+            Text53.Parent = FooterBand2;
+            Text43.Page = Resumen;
+            Text43.Parent = FooterBand2;
+            Text47.Page = Resumen;
+            Text47.Parent = FooterBand2;
+            Text84.Page = Resumen;
+            Text84.Parent = FooterBand2;
+            Text85.Page = Resumen;
+            Text85.Parent = FooterBand2;
+            GroupHeaderBand1.GetValue += new Stimulsoft.Report.Events.StiValueEventHandler(this.GroupHeaderBand1__GetValue);
+            GroupHeaderBand1.BeginRender += new System.EventHandler(this.GroupHeaderBand1__BeginRender);
+            GroupHeaderBand1.EndRender += new System.EventHandler(this.GroupHeaderBand1__EndRender);
+            GroupHeaderBand1.Rendering += new System.EventHandler(this.GroupHeaderBand1__Rendering);
+            GroupHeaderBand2.GetValue += new Stimulsoft.Report.Events.StiValueEventHandler(this.GroupHeaderBand2__GetValue);
+            GroupHeaderBand2.BeginRender += new System.EventHandler(this.GroupHeaderBand2__BeginRender);
+            GroupHeaderBand2.EndRender += new System.EventHandler(this.GroupHeaderBand2__EndRender);
+            GroupHeaderBand2.Rendering += new System.EventHandler(this.GroupHeaderBand2__Rendering);
+            DataBand1.BeginRender += new System.EventHandler(this.DataBand1__BeginRender);
+            DataBand1.EndRender += new System.EventHandler(this.DataBand1__EndRender);
+            DataBand1.Rendering += new System.EventHandler(this.DataBand1__Rendering);
+            this.EndRender += new System.EventHandler(this.ReportWordsToEnd__EndRender);
+            PageHeaderBand1.Components.Clear();
+            PageHeaderBand1.Components.AddRange(new Stimulsoft.Report.Components.StiComponent[] {
+                    Text5,
+                    Text22,
+                    Text23,
+                    Text29,
+                    Text27,
+                    Text1,
+                    Text6,
+                    Text201,
+                    Text202,
+                    Text203,
+                    Text204,
+                    Text209,
+                    Text210});
+            PageFooterBand1.Components.Clear();
+            PageFooterBand1.Components.AddRange(new Stimulsoft.Report.Components.StiComponent[] {
+                    Text36,
+                    Text26});
+            GroupHeaderBand1.Components.Clear();
+            GroupHeaderBand1.Components.AddRange(new Stimulsoft.Report.Components.StiComponent[] {
+                    Text24});
+            HeaderBand1.Components.Clear();
+            HeaderBand1.Components.AddRange(new Stimulsoft.Report.Components.StiComponent[] {
+                    Text11,
+                    Text4,
+                    Text7,
+                    Text2,
+                    Text3,
+                    Text8,
+                    Text13,
+                    Text28,
+                    Text48});
+            Datasp_venLibro_Venta.Components.Clear();
+            Datasp_venLibro_Venta.Components.AddRange(new Stimulsoft.Report.Components.StiComponent[] {
+                    Text52,
+                    Text54,
+                    Text55,
+                    Text56,
+                    Text58,
+                    Text50,
+                    Text51,
+                    Text67,
+                    Text10});
+            GroupFooterBand1.Components.Clear();
+            GroupFooterBand1.Components.AddRange(new Stimulsoft.Report.Components.StiComponent[] {
+                    Text78,
+                    Text79,
+                    Text34,
+                    Text71,
+                    Text72});
+            Principal.Components.Clear();
+            Principal.Components.AddRange(new Stimulsoft.Report.Components.StiComponent[] {
+                    PageHeaderBand1,
+                    PageFooterBand1,
+                    GroupHeaderBand1,
+                    HeaderBand1,
+                    Datasp_venLibro_Venta,
+                    GroupFooterBand1});
+            PageHeaderBand2.Components.Clear();
+            PageHeaderBand2.Components.AddRange(new Stimulsoft.Report.Components.StiComponent[] {
+                    Text32,
+                    Text60,
+                    Text21,
+                    Text41,
+                    Text42,
+                    Text44,
+                    Text46,
+                    Text15,
+                    Text40,
+                    Text14,
+                    Text16,
+                    Text17,
+                    Text18,
+                    Text20,
+                    Text205,
+                    Text206,
+                    Text207,
+                    Text208,
+                    Text211,
+                    Text212});
+            PageFooterBand2.Components.Clear();
+            PageFooterBand2.Components.AddRange(new Stimulsoft.Report.Components.StiComponent[] {
+                    Text9,
+                    Text12});
+            GroupFooterBand2.Components.Clear();
+            GroupFooterBand2.Components.AddRange(new Stimulsoft.Report.Components.StiComponent[] {
+                    Text35,
+                    Text39,
+                    Text45,
+                    Text30,
+                    Text31,
+                    Text33});
+            FooterBand2.Components.Clear();
+            FooterBand2.Components.AddRange(new Stimulsoft.Report.Components.StiComponent[] {
+                    Text49,
+                    Text53,
+                    Text43,
+                    Text47,
+                    Text84,
+                    Text85});
+            Resumen.Components.Clear();
+            Resumen.Components.AddRange(new Stimulsoft.Report.Components.StiComponent[] {
+                    PageHeaderBand2,
+                    PageFooterBand2,
+                    GroupHeaderBand2,
+                    DataBand1,
+                    GroupFooterBand2,
+                    FooterBand2});
+            this.Pages.Clear();
+            this.Pages.AddRange(new Stimulsoft.Report.Components.StiPage[] {
+                    Principal,
+                    Resumen});
+            sp_Registro_Sel.Columns.AddRange(new Stimulsoft.Report.Dictionary.StiDataColumn[] {
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("idcomuna", "idcomuna", "idcomuna", typeof(System.Int32)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("empresa", "empresa", "empresa", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("rutemp", "rutemp", "rutemp", typeof(System.Int32)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("digemp", "digemp", "digemp", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("diremp", "diremp", "diremp", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("regemp", "regemp", "regemp", typeof(System.Int32)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("ciudad", "ciudad", "ciudad", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("fonemp1", "fonemp1", "fonemp1", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("faxemp1", "faxemp1", "faxemp1", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("emaemp", "emaemp", "emaemp", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("giremp", "giremp", "giremp", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("Comuna", "Comuna", "Comuna", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("imagen1", "imagen1", "imagen1", typeof(System.Byte[])),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("codigo_postal", "codigo_postal", "codigo_postal", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("codigo_actividad", "codigo_actividad", "codigo_actividad", typeof(System.Int32)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("nombre_rep", "nombre_rep", "nombre_rep", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("rut_rep", "rut_rep", "rut_rep", typeof(System.Int32)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("dv_rep", "dv_rep", "dv_rep", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("giro", "giro", "giro", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("oficina_sii", "oficina_sii", "oficina_sii", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("fecha_resol", "fecha_resol", "fecha_resol", typeof(System.DateTime)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("numero_resol", "numero_resol", "numero_resol", typeof(System.Int32)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("observaciones", "observaciones", "observaciones", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("nombre_fantasia", "nombre_fantasia", "nombre_fantasia", typeof(System.String))});
+            this.DataSources.Add(sp_Registro_Sel);
+            DatosUnidadIni.Columns.AddRange(new Stimulsoft.Report.Dictionary.StiDataColumn[] {
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("idUniNeg", "idUniNeg", "idUniNeg", typeof(System.Int32)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("descripcion", "descripcion", "descripcion", typeof(System.String))});
+            this.DataSources.Add(DatosUnidadIni);
+            DatosUnidadFin.Columns.AddRange(new Stimulsoft.Report.Dictionary.StiDataColumn[] {
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("idUniNeg", "idUniNeg", "idUniNeg", typeof(System.Int32)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("descripcion", "descripcion", "descripcion", typeof(System.String))});
+            this.DataSources.Add(DatosUnidadFin);
+            venUnidad.Columns.AddRange(new Stimulsoft.Report.Dictionary.StiDataColumn[] {
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("idUniNeg", "idUniNeg", "idUniNeg", typeof(System.Int32)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("descripcion", "descripcion", "descripcion", typeof(System.String))});
+            this.DataSources.Add(venUnidad);
+            priSucursales.Columns.AddRange(new Stimulsoft.Report.Dictionary.StiDataColumn[] {
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("codsuc", "codsuc", "codsuc", typeof(System.Int64)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("nomsuc", "nomsuc", "nomsuc", typeof(System.String))});
+            this.DataSources.Add(priSucursales);
+            DatosSucursal.Columns.AddRange(new Stimulsoft.Report.Dictionary.StiDataColumn[] {
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("codsuc", "codsuc", "codsuc", typeof(System.Int64)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("nomsuc", "nomsuc", "nomsuc", typeof(System.String))});
+            this.DataSources.Add(DatosSucursal);
+            sp_conLibro_Venta.Columns.AddRange(new Stimulsoft.Report.Dictionary.StiDataColumn[] {
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("tipo_documento", "tipo_documento", "tipo_documento", typeof(System.Int32)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("alias_doc", "alias_doc", "alias_doc", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("nomdoc", "nomdoc", "nomdoc", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("libro", "libro", "libro", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("numero", "numero", "numero", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("num_documento", "num_documento", "num_documento", typeof(System.Int64)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("num_documento_fin", "num_documento_fin", "num_documento_fin", typeof(System.Int64)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("fecha_ing", "fecha_ing", "fecha_ing", typeof(System.DateTime)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("rutcte", "rutcte", "rutcte", typeof(System.Decimal)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("digcte", "digcte", "digcte", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("nomcte", "nomcte", "nomcte", typeof(System.String)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("Neto", "Neto", "Neto", typeof(System.Decimal)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("Exento", "Exento", "Exento", typeof(System.Decimal)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("Subtotal", "Subtotal", "Subtotal", typeof(System.Decimal)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("Iva", "Iva", "Iva", typeof(System.Decimal)),
+                    new Stimulsoft.Report.Dictionary.StiDataColumn("Total", "Total", "Total", typeof(System.Decimal))});
+            sp_conLibro_Venta.Parameters.AddRange(new Stimulsoft.Report.Dictionary.StiDataParameter[] {
+                    new Stimulsoft.Report.Dictionary.StiDataParameter("@fechai", 4, 0),
+                    new Stimulsoft.Report.Dictionary.StiDataParameter("@fechaf", 4, 0),
+                    new Stimulsoft.Report.Dictionary.StiDataParameter("@codunidesde", 8, 0),
+                    new Stimulsoft.Report.Dictionary.StiDataParameter("@codunihasta", 8, 0)});
+            this.DataSources.Add(sp_conLibro_Venta);
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("CONECCIONAPRIXUS", "CONECCIONAPRIXUS", "Data Source=127.0.0.1,14330;Initial Catalog=PELDAREX_760000000;Integrated Security=False;User ID=sa;Password=<password>;Connect Timeout=40", false));
+            sp_Registro_Sel.Connecting += new System.EventHandler(this.Getsp_Registro_Sel_SqlCommand);
+            DatosUnidadIni.Connecting += new System.EventHandler(this.GetDatosUnidadIni_SqlCommand);
+            DatosUnidadFin.Connecting += new System.EventHandler(this.GetDatosUnidadFin_SqlCommand);
+            venUnidad.Connecting += new System.EventHandler(this.GetvenUnidad_SqlCommand);
+            priSucursales.Connecting += new System.EventHandler(this.GetpriSucursales_SqlCommand);
+            DatosSucursal.Connecting += new System.EventHandler(this.GetDatosSucursal_SqlCommand);
+            sp_conLibro_Venta.Connecting += new System.EventHandler(this.Getsp_conLibro_Venta_SqlCommand);
+        }
+        #endregion StiReport Designer generated code - do not modify
+    }
+}

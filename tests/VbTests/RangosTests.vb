@@ -1,0 +1,163 @@
+Imports Contabilidad
+
+''' <summary>
+''' Los formularios de rango del menu de MDIContabilidad: cada uno arma su informe de TalnoTec con lo
+''' que tiene cargado, sobre las filas que escribe la prueba (empresa 9018, ejercicio 2024).
+''' </summary>
+<Collection("SentBaseDatos")>
+Public Class RangosTests
+
+    Const Emp As Long = 9018
+
+    Public Sub New()
+        Preparar()
+        For Each t As String In {"DETASIENTO WHERE CODASIENTO IN (SELECT CODASIENTO FROM ASIENTOS WHERE CODEMPRESA = @p0)", "ASIENTOS WHERE CODEMPRESA = @p0",
+                                 "MAGICIVA WHERE CODIVA = @p0", "CONCOMPRAS WHERE CODEMPRESA = @p0", "PROVEEDOR WHERE CODEMPRESA = @p0", "TIPOCOMPROBANTE WHERE CODEMPRESA = @p0",
+                                 "IVA WHERE CODEMPRESA = @p0", "PLANCUENTAS WHERE CODEMPRESA = @p0", "CONPARAMETRO WHERE CODEMPRESA = @p0", "CONINVENTARIO WHERE CODEMPRESA = @p0",
+                                 "PLANES WHERE CODMODELO = @p0", "EMPRESA WHERE CODEMPRESA = @p0"}
+            Ejecutar("DELETE FROM " & t, Emp)
+        Next
+        Ejecutar("INSERT INTO EMPRESA(CODEMPRESA, NOMCONTRIBUYENTE, RUCCONTRIBUYENTE) VALUES (@p0, 'Empresa de prueba', '80000005-6')", Emp)
+        Ejecutar("INSERT INTO CONPARAMETRO(CODEMPRESA, INICIO, FIN) VALUES (@p0, @p1, @p2)", Emp, New Date(2024, 1, 1), New Date(2024, 12, 31))
+        Principal.EmpCodigo = Emp
+        Principal.EmpDescripcion = "Empresa de prueba"
+    End Sub
+
+    ''' <summary>Caja (1010101001) al debe y Proveedores (2010101001) al haber, 500, asiento 7 del 15/03/2024.</summary>
+    Private Sub Asiento()
+        Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (901801, @p0, '1010101001', 'Caja', 1, 5)", Emp)
+        Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (901802, @p0, '2010101001', 'Proveedores', 1, 5)", Emp)
+        Ejecutar("INSERT INTO ASIENTOS(CODASIENTO, CODMONEDA, CODUSUARIO, CODCENTRO, CODSUCURSAL, NUMASIENTO, CODEMPRESA, FECHAASIENTO, COTIZACION1, COTIZACION2, MARCACIERRE, GENERADO, HISTORICO, FECGRA, ELIMINADO) " &
+                 "VALUES (901801, 1, 1, 1, 1, 7, @p0, @p1, 1, 1, 0, 0, 0, @p1, 0)", Emp, New Date(2024, 3, 15))
+        Ejecutar("INSERT INTO DETASIENTO(CODDETASIENTO, CODASIENTO, CODPLANCUENTA, IMPORTED, IMPORTEH, COMENTARIO, ELIMINADO) VALUES (901801, 901801, 901801, 500, 0, 'Pago', 0)")
+        Ejecutar("INSERT INTO DETASIENTO(CODDETASIENTO, CODASIENTO, CODPLANCUENTA, IMPORTED, IMPORTEH, COMENTARIO, ELIMINADO) VALUES (901802, 901801, 901802, 0, 500, 'Pago', 0)")
+    End Sub
+
+    ''' <summary>Compra 001-001-901801 del 10/03/2024: base 1000 con IVA 10%.</summary>
+    Private Sub Compra()
+        Ejecutar("INSERT INTO TIPOCOMPROBANTE(CODCOMPROBANTE, CODEMPRESA, NUMTIPOCOMPRO, DESCOMPROBANTE, OTROS) VALUES (@p0, @p0, 'FAC', 'Factura', 0)", Emp)
+        Ejecutar("INSERT INTO IVA(CODIVA, CODEMPRESA, NUMIVA, DESIVA, PORCENTAJEIVA, COHEFICIENTE, CUENTADEBE, CUENTAHABER) VALUES (@p0, @p0, '10', 'IVA 10%', 10, 1.1, 11, 22)", Emp)
+        Ejecutar("INSERT INTO PROVEEDOR(CODPROVEEDOR, CODEMPRESA, NUMPROVEEDOR, APELLIDO, NOMBRE, RUC) VALUES (901801, @p0, '15', 'Proveedor', 'Uno', '80012345-0')", Emp)
+        Ejecutar("INSERT INTO CONCOMPRAS(CODCONCOMPRA, CODEMPRESA, CODPROVEEDOR, CODCOMPROBANTE, CODCENTRO, CODSUCURSAL, CODMONEDA, NUMCOMPRA, NUMCOMPROBANTE, FECCOMPROBANTE, ACCION, " &
+                 "COTIZACION1, COTIZACION2, CUENTAD, CUENTAH, IMPORTEEXENTA, IMPORTEGRABADA, IMPORTEBASEIMPO, IMPORTEIVA, NROTIMBRADO) " &
+                 "VALUES (901801, @p0, 901801, @p0, 1, 1, 1, 31, '001-001-901801', @p1, 0, 1, 1, 51, 21, 0, 1100, 1000, 100, '12345678')", Emp, New Date(2024, 3, 10))
+        Ejecutar("INSERT INTO MAGICIVA(CODCONCOMPRA, CODIVA, IMPORTE, IMPUESTO) VALUES (901801, @p0, 1100, 100)", Emp)
+    End Sub
+
+    <Fact>
+    Public Sub LibroMayorMuestraElMovimientoConSuSaldo()
+        Asiento()
+        Using frm As New RangoLibroMayor
+            frm.Fecha1.Text = "01/03/2024"
+            frm.Fecha2.Text = "31/03/2024"
+            frm.TextBox3.Text = "1"
+            frm.TextBox4.Text = "1"
+            Dim filas As DataRow() = frm.Informe().Tables("Detalle").Select("Numero1 = 7")
+            Assert.Equal(1, filas.Length)
+            Assert.Equal("1010101001", CStr(filas(0)("Campo1")))
+            Assert.Equal(500D, filas(0)("Numero11"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LibroDiarioPorFechaDeAsiento()
+        Asiento()
+        Using frm As New RangoLibroDiario
+            frm.ComboBox1.SelectedIndex = 1
+            frm.TextBox3.Text = "01/03/2024"
+            frm.TextBox4.Text = "31/03/2024"
+            Dim filas As DataRow() = frm.Informe().Tables("Detalle").Select("", "Codigo")
+            Assert.Equal({"1010101001", "2010101001"}, filas.Select(Function(f) CStr(f("Codigo")).Trim).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ControlDeAsientosPorNumeroDentroDelPeriodo()
+        Asiento()
+        Using frm As New RangoControlDeAsientos
+            frm.CheckedListBox1.SetItemChecked(0, True)
+            frm.TextBox1.Text = "7"
+            frm.TextBox2.Text = "7"
+            frm.Fecha1.Text = "01/03/2024"
+            frm.Fecha2.Text = "31/03/2024"
+            Assert.Equal(2, frm.Informe().Tables("Detalle").Rows.Count)
+            frm.Fecha1.Text = "01/04/2024"
+            frm.Fecha2.Text = "30/04/2024"
+            Assert.Equal(0, frm.Informe().Tables("Detalle").Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LibroDeComprasMivaPorTitulo()
+        Compra()
+        Using frm As New RangoLibroCompras
+            frm.Text = "Libro de Compras MIVA"
+            frm.ComboBox1.SelectedIndex = 0
+            frm.ComboBox3.SelectedIndex = 0
+            frm.Fecha1.Text = "01/03/2024"
+            frm.Fecha2.Text = "31/03/2024"
+            Dim fila As DataRow = frm.Informe().Tables("Detalle").Rows(0)
+            Assert.Equal("001-001-901801", fila("Campo2"))
+            Assert.Equal({1000D, 100D}, {fila("Numero1"), fila("Numero2")})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LibroDeComprasIvaFiltraPorFechaYComprobante()
+        Compra()
+        Using frm As New RangoLibroComprasIva
+            frm.Fecha1.Text = "01/03/2024"
+            frm.Fecha2.Text = "31/03/2024"
+            Assert.Equal("001-001-901801", frm.Informe().Tables("Detalle").Rows(0)("Campo2"))
+            frm.TextBox3.Text = "001-001-901802"
+            Assert.Equal(0, frm.Informe().Tables("Detalle").Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SubDiarioDeComprasPorProveedor()
+        Compra()
+        Using frm As New RangoSubDiarioCompra
+            frm.ComboBox1.SelectedIndex = 0
+            frm.ComboBox2.SelectedIndex = 3
+            frm.ComboBox3.SelectedIndex = 0
+            frm.TextBox7.Text = "15"
+            frm.Fecha1.Text = "01/03/2024"
+            frm.Fecha2.Text = "31/03/2024"
+            Assert.True(frm.Informe().Tables("Detalle").Select("Campo2 = '001-001-901801'").Length > 0)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BalanceDeSumasYSaldos()
+        Asiento()
+        Using frm As New RangoBalances
+            frm.ComboBox1.SelectedIndex = 0
+            frm.Fecha1.Text = "01/01/2024"
+            frm.Fecha2.Text = "31/12/2024"
+            Dim caja As DataRow = frm.Informe().Tables("Detalle").Select("Campo2 = '1010101001'")(0)
+            Assert.Equal({500D, 500D}, {caja("Numero3"), caja("Numero5")})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LibroInventarioDeLaEmpresa()
+        Ejecutar("INSERT INTO CONINVENTARIO(CODEMPRESA, DESCONINVENTARIO, NUMERO1, NUMERO2, NUMERO3) VALUES (@p0, 'Mercaderias', 10, 20, 200)", Emp)
+        Using frm As New RangoConInventario
+            frm.CheckBox3.Checked = True
+            Dim fila As DataRow = frm.Informe().Tables("Detalle").Rows(0)
+            Assert.Equal("Mercaderias", fila("Campo1"))
+            Assert.Equal(200D, CDec(fila("Numero3")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImportadorCopiaElPlanAlModelo()
+        Asiento()
+        Using frm As New Importador
+            Assert.Equal(2, frm.Importar(CInt(Emp)))
+        End Using
+        Assert.Equal("Proveedores", CStr(Ejecutar("SELECT DESPLANCUENTAMOD FROM PLANES WHERE CODMODELO = @p0 AND NUMPLANCUENTAMOD = '2010101001'", Emp)).Trim)
+    End Sub
+
+End Class
