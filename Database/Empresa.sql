@@ -1802,3 +1802,1137 @@ BEGIN
     ORDER BY c.fecha_ing, c.num_documento
 END
 GO
+-- 008/009_Reports (issue 11, Análisis de Item de Gasto, AnalisisItemGasto.dll): the voucher lines (conComprobantes) with an
+-- item (conItem) from @itemini to @itemfin, on the accounts @ctaini to @ctafin of the plan of their period, dated from
+-- @fecini to @fecfin; line by line, and summed by account and by item.
+CREATE PROCEDURE sp_conAnalisisItem @fecini DATETIME, @fecfin DATETIME, @ctaini VARCHAR(20), @ctafin VARCHAR(20), @itemini INT, @itemfin INT
+AS
+BEGIN
+    SELECT i.descripcion AS Item, c.item AS codItem, c.cuenta, p.descripcion AS NombreCuenta,
+           CASE c.tipo WHEN 1 THEN 'INGRESO' WHEN 2 THEN 'EGRESO' WHEN 3 THEN 'TRASPASO' ELSE '' END AS TipoComprobante,
+           c.numero, c.linea, c.tipo, c.fecha, ISNULL(c.debe, 0) AS debe, ISNULL(c.haber, 0) AS haber, c.glosa_linea
+    FROM conComprobantes c
+    INNER JOIN conItem i ON i.codigo = c.item
+    LEFT JOIN conPlanCuentas p ON p.periodo = c.periodo AND p.cuenta = c.cuenta
+    WHERE c.fecha >= @fecini AND c.fecha < DATEADD(DAY, 1, @fecfin)
+      AND c.cuenta BETWEEN @ctaini AND @ctafin AND c.item BETWEEN @itemini AND @itemfin
+    ORDER BY c.item, c.cuenta, c.fecha, c.numero, c.linea
+END
+GO
+CREATE PROCEDURE sp_conAnalisisItem_Cuenta @fecini DATETIME, @fecfin DATETIME, @ctaini VARCHAR(20), @ctafin VARCHAR(20), @itemini INT, @itemfin INT
+AS
+BEGIN
+    SELECT c.cuenta, MAX(p.descripcion) AS NombreCuenta, SUM(ISNULL(c.debe, 0)) AS debe, SUM(ISNULL(c.haber, 0)) AS haber
+    FROM conComprobantes c
+    INNER JOIN conItem i ON i.codigo = c.item
+    LEFT JOIN conPlanCuentas p ON p.periodo = c.periodo AND p.cuenta = c.cuenta
+    WHERE c.fecha >= @fecini AND c.fecha < DATEADD(DAY, 1, @fecfin)
+      AND c.cuenta BETWEEN @ctaini AND @ctafin AND c.item BETWEEN @itemini AND @itemfin
+    GROUP BY c.cuenta
+    ORDER BY c.cuenta
+END
+GO
+CREATE PROCEDURE sp_conAnalisisItem_Item @fecini DATETIME, @fecfin DATETIME, @ctaini VARCHAR(20), @ctafin VARCHAR(20), @itemini INT, @itemfin INT
+AS
+BEGIN
+    SELECT c.item AS codItem, MAX(i.descripcion) AS Item, SUM(ISNULL(c.debe, 0)) AS debe, SUM(ISNULL(c.haber, 0)) AS haber
+    FROM conComprobantes c
+    INNER JOIN conItem i ON i.codigo = c.item
+    WHERE c.fecha >= @fecini AND c.fecha < DATEADD(DAY, 1, @fecfin)
+      AND c.cuenta BETWEEN @ctaini AND @ctafin AND c.item BETWEEN @itemini AND @itemfin
+    GROUP BY c.item
+    ORDER BY c.item
+END
+GO
+-- 011/027_Reports (issue 11, Análisis por U. de Negocio / Item and Análisis por Unidad de Negocio): the voucher lines
+-- (conComprobantes) dated from @fecini to @fecfin, of the business units @uninegini to @uninegfin and the accounts @ctaini to
+-- @ctafin, with the names of their account (plan of their period), unit (conUnidadNegocio), item (conItem) and additional
+-- analysis (conAnalisis of the account's tipoAnalisis, contipoAnalisis, as Analisis.cs and TipoAnalisis.cs write them).
+CREATE TABLE conAnalisis (tipoAnalisis INT NOT NULL, codigoAnalisis INT NOT NULL, descripcion VARCHAR(100) NULL)
+GO
+CREATE TABLE contipoAnalisis (tipoAnalisis INT NOT NULL PRIMARY KEY, descripcion VARCHAR(100) NULL)
+GO
+CREATE PROCEDURE sp_conAnalisisUnidadItem @fecini DATETIME, @fecfin DATETIME, @uninegini INT, @uninegfin INT, @ctaini VARCHAR(20), @ctafin VARCHAR(20), @itemini INT, @itemfin INT
+AS
+BEGIN
+    SELECT CASE c.tipo WHEN 1 THEN 'INGRESO' WHEN 2 THEN 'EGRESO' WHEN 3 THEN 'TRASPASO' ELSE '' END AS TipoComprobante,
+           c.numero, c.cuenta, c.linea, p.descripcion AS NombreCuenta, c.clasificacion, c.fecha,
+           ISNULL(c.debe, 0) AS debe, ISNULL(c.haber, 0) AS haber, c.glosa_linea, c.ctacte, c.tipo_docto, c.num_docto,
+           c.vencimiento, ISNULL(c.uni_negocio, 0) AS uni_negocio,
+           CASE WHEN ISNULL(c.uni_negocio, 0) = 0 THEN 'SIN UNIDAD DE NEGOCIO' ELSE u.descripcion END AS UnidadNegocio,
+           CASE WHEN ISNULL(c.item, 0) = 0 THEN 'SIN ITEM' ELSE i.descripcion END AS item,
+           CONVERT(VARCHAR(10), ISNULL(c.item, 0)) AS coditem, c.tipo
+    FROM conComprobantes c
+    LEFT JOIN conPlanCuentas p ON p.periodo = c.periodo AND p.cuenta = c.cuenta
+    LEFT JOIN conUnidadNegocio u ON u.idUniNeg = c.uni_negocio
+    LEFT JOIN conItem i ON i.codigo = c.item
+    WHERE c.fecha >= @fecini AND c.fecha < DATEADD(DAY, 1, @fecfin)
+      AND ISNULL(c.uni_negocio, 0) BETWEEN @uninegini AND @uninegfin
+      AND c.cuenta BETWEEN @ctaini AND @ctafin AND ISNULL(c.item, 0) BETWEEN @itemini AND @itemfin
+    ORDER BY c.uni_negocio, c.cuenta, c.item, c.fecha, c.numero, c.linea
+END
+GO
+CREATE PROCEDURE sp_conAnalisisUnidad @fecini DATETIME, @fecfin DATETIME, @uninegini INT, @uninegfin INT, @ctaini VARCHAR(20), @ctafin VARCHAR(20)
+AS
+BEGIN
+    SELECT CASE c.tipo WHEN 1 THEN 'INGRESO' WHEN 2 THEN 'EGRESO' WHEN 3 THEN 'TRASPASO' ELSE '' END AS TipoComprobante,
+           c.numero, c.cuenta, c.linea, p.descripcion AS NombreCuenta, c.clasificacion, c.fecha,
+           ISNULL(c.debe, 0) AS debe, ISNULL(c.haber, 0) AS haber, c.glosa_linea, c.ctacte, c.tipo_docto, c.num_docto,
+           c.vencimiento, ISNULL(c.uni_negocio, 0) AS uni_negocio,
+           CASE WHEN ISNULL(c.uni_negocio, 0) = 0 THEN 'SIN UNIDAD DE NEGOCIO' ELSE u.descripcion END AS UnidadNegocio, c.tipo,
+           ISNULL(p.tipoAnalisis, 0) AS tipoAnalisis, ISNULL(c.analisis, 0) AS analisis, a.codigoAnalisis,
+           CASE WHEN ISNULL(c.analisis, 0) = 0 THEN 'SIN ANALISIS' ELSE a.descripcion END AS DescripAnalisis,
+           a.tipoAnalisis AS tipoAnalisis1, ta.tipoAnalisis AS tipoAnalisis2, ta.descripcion AS DescripTipoAnalisis
+    FROM conComprobantes c
+    LEFT JOIN conPlanCuentas p ON p.periodo = c.periodo AND p.cuenta = c.cuenta
+    LEFT JOIN conUnidadNegocio u ON u.idUniNeg = c.uni_negocio
+    LEFT JOIN conAnalisis a ON a.tipoAnalisis = p.tipoAnalisis AND a.codigoAnalisis = c.analisis
+    LEFT JOIN contipoAnalisis ta ON ta.tipoAnalisis = p.tipoAnalisis
+    WHERE c.fecha >= @fecini AND c.fecha < DATEADD(DAY, 1, @fecfin)
+      AND ISNULL(c.uni_negocio, 0) BETWEEN @uninegini AND @uninegfin
+      AND c.cuenta BETWEEN @ctaini AND @ctafin
+    ORDER BY c.uni_negocio, c.cuenta, c.fecha, c.numero, c.linea
+END
+GO
+
+-- 020_Contabilidad (issue 15, FrmDocumentoscyv / FrmActualizaSaldosDoc / FrmLibrosElectronico / FrmFormulario29): the
+-- pending copy of the purchase and sales documents (cyvEncabezadoTemp, same columns as cyvEncabezado plus the
+-- source), the balance of each purchase document (conSaldoDocumento, ClscyvEncabezado.ActualizarSaldoDocumentoReferenciado),
+-- the per-user folio ranges (cyvCorrelativos), the payments against documents (FinPago / FinPagoDetalle as
+-- PagosDoctos and the balance read them), and the procedures ClscyvEncabezado calls.
+CREATE TABLE cyvEncabezadoTemp (
+    tipo_ingreso INT NOT NULL, mes INT NOT NULL, periodo INT NOT NULL, tipo_documento INT NOT NULL, correlativo BIGINT NOT NULL,
+    num_documento BIGINT NULL, num_documento_fin BIGINT NULL, rut INT NULL, ag_ret INT NULL, Activo_Fijo INT NULL, sucursal INT NULL,
+    fecha_ing DATETIME NULL, fecha_rec DATETIME NULL, fecha_vto DATETIME NULL, orden_compra BIGINT NULL, doc_ref INT NULL,
+    num_doc_ref BIGINT NULL, glosa VARCHAR(200) NULL, unidad_negocio INT NULL, monto_afecto DECIMAL(18,2) NULL,
+    monto_exento DECIMAL(18,2) NULL, iva DECIMAL(18,2) NULL, monto_iva DECIMAL(18,2) NULL, imp_especifico DECIMAL(18,2) NULL,
+    iva_ret DECIMAL(18,2) NULL, iva_rec DECIMAL(18,2) NULL, monto_adicional DECIMAL(18,2) NULL, monto_total DECIMAL(18,2) NULL,
+    creditoproporcional INT NULL, SinDerechoCredito INT NULL, loging VARCHAR(50) NULL, fecing DATETIME NULL, logmod VARCHAR(50) NULL,
+    fecmod DATETIME NULL, nulo INT NULL, origen DECIMAL(18,0) NULL, importacion INT NULL, url VARCHAR(300) NULL, importacionsii INT NULL,
+    aprobacion INT NULL, publicaSII INT NULL, Tipo_Compra VARCHAR(50) NULL, origen_cyv INT NULL, agno_compro INT NULL, tc INT NULL,
+    num_compro INT NULL)
+GO
+CREATE TABLE conSaldoDocumento (rut INT NOT NULL, tipodocto INT NOT NULL, numdocto BIGINT NOT NULL, saldo DECIMAL(18,2) NULL)
+GO
+CREATE TABLE cyvCorrelativos (
+    periodo INT NOT NULL, mes INT NOT NULL, tipo_ingreso INT NULL, tipo_docto INT NULL, usuario VARCHAR(50) NOT NULL,
+    corrinicial BIGINT NULL, corrfinal BIGINT NULL, correlativo BIGINT NULL,
+    loging VARCHAR(50) NULL, fecing DATETIME NULL, logmod VARCHAR(50) NULL, fecmod DATETIME NULL)
+GO
+CREATE TABLE FinPago (
+    IDPAGO INT NOT NULL PRIMARY KEY, RUT INT NULL, FECHA DATETIME NULL, GLOSA VARCHAR(200) NULL, Tipo INT NULL,
+    IDBANCO INT NULL, CONCEPTO INT NULL, TOTPAGO DECIMAL(18,2) NULL)
+GO
+CREATE TABLE FinPagoDetalle (
+    IDDETALLE INT NOT NULL PRIMARY KEY, IDPAGO INT NOT NULL, TIPODOCTO INT NULL, NUMDOCTO BIGINT NULL, MONTOPAGO DECIMAL(18,2) NULL)
+GO
+-- sp_cyvGrabar_Encabezado: the arguments in ClscyvEncabezado.Grabar's order. @nuevo 1 adds the header, 0 rewrites the
+-- header it names: a purchase (tipo_ingreso 1) by period, month and correlativo, a sale by document type and correlativo.
+-- The dates come as dd/MM/yyyy text in the program's culture (dd-MM-yyyy in es-CL): style 103 reads both.
+CREATE PROCEDURE sp_cyvGrabar_Encabezado @tipo_ingreso INT, @mes INT, @periodo INT, @tipo_documento INT, @correlativo BIGINT,
+    @num_documento BIGINT, @num_documento_fin BIGINT, @rut INT, @ag_ret INT, @Activo_Fijo INT, @sucursal INT,
+    @fecha_ing VARCHAR(30), @fecha_rec VARCHAR(30), @fecha_vto VARCHAR(30), @orden_compra BIGINT, @doc_ref INT, @num_doc_ref BIGINT,
+    @glosa VARCHAR(200), @unidad_negocio INT, @monto_afecto DECIMAL(18,2), @monto_exento DECIMAL(18,2), @iva DECIMAL(18,2),
+    @monto_iva DECIMAL(18,2), @imp_especifico DECIMAL(18,2), @iva_ret DECIMAL(18,2), @iva_rec DECIMAL(18,2),
+    @monto_adicional DECIMAL(18,2), @monto_total DECIMAL(18,2), @creditoproporcional INT, @SinDerechoCredito INT,
+    @loging VARCHAR(50), @fecing VARCHAR(30), @logmod VARCHAR(50), @fecmod VARCHAR(30), @nulo INT, @nuevo INT, @origen DECIMAL(18,0),
+    @importacion INT, @url VARCHAR(300), @importacionsii INT, @aprobacion INT, @publicaSII INT, @Tipo_Compra VARCHAR(50),
+    @origen_cyv INT
+AS
+BEGIN
+    DECLARE @fing DATETIME, @frec DATETIME, @fvto DATETIME
+    SET @fing = CONVERT(DATETIME, @fecha_ing, 103)
+    SET @frec = CONVERT(DATETIME, @fecha_rec, 103)
+    SET @fvto = CONVERT(DATETIME, @fecha_vto, 103)
+    IF @nuevo = 1
+        INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, num_documento_fin, rut,
+            ag_ret, Activo_Fijo, sucursal, fecha_ing, fecha_rec, fecha_vto, orden_compra, doc_ref, num_doc_ref, glosa,
+            unidad_negocio, monto_afecto, monto_exento, iva, monto_iva, imp_especifico, iva_ret, iva_rec, monto_adicional,
+            monto_total, creditoproporcional, SinDerechoCredito, loging, fecing, logmod, fecmod, nulo, origen, importacion, url,
+            importacionsii, aprobacion, publicaSII, Tipo_Compra, origen_cyv)
+        VALUES (@tipo_ingreso, @mes, @periodo, @tipo_documento, @correlativo, @num_documento, @num_documento_fin, @rut,
+            @ag_ret, @Activo_Fijo, @sucursal, @fing, @frec, @fvto, @orden_compra, @doc_ref, @num_doc_ref, @glosa,
+            @unidad_negocio, @monto_afecto, @monto_exento, @iva, @monto_iva, @imp_especifico, @iva_ret, @iva_rec, @monto_adicional,
+            @monto_total, @creditoproporcional, @SinDerechoCredito, @loging, GETDATE(), @logmod, GETDATE(), @nulo, @origen,
+            @importacion, @url, @importacionsii, @aprobacion, @publicaSII, @Tipo_Compra, @origen_cyv)
+    ELSE
+        UPDATE cyvEncabezado SET tipo_documento = @tipo_documento, num_documento = @num_documento,
+            num_documento_fin = @num_documento_fin, rut = @rut, ag_ret = @ag_ret, Activo_Fijo = @Activo_Fijo, sucursal = @sucursal,
+            fecha_ing = @fing, fecha_rec = @frec, fecha_vto = @fvto, orden_compra = @orden_compra,
+            doc_ref = @doc_ref, num_doc_ref = @num_doc_ref, glosa = @glosa, unidad_negocio = @unidad_negocio,
+            monto_afecto = @monto_afecto, monto_exento = @monto_exento, iva = @iva, monto_iva = @monto_iva,
+            imp_especifico = @imp_especifico, iva_ret = @iva_ret, iva_rec = @iva_rec, monto_adicional = @monto_adicional,
+            monto_total = @monto_total, creditoproporcional = @creditoproporcional, SinDerechoCredito = @SinDerechoCredito,
+            logmod = @logmod, fecmod = GETDATE(), nulo = @nulo, url = @url, aprobacion = @aprobacion, publicaSII = @publicaSII,
+            Tipo_Compra = @Tipo_Compra, origen_cyv = @origen_cyv
+        WHERE tipo_ingreso = @tipo_ingreso AND correlativo = @correlativo
+          AND ((@tipo_ingreso = 1 AND periodo = @periodo AND mes = @mes) OR (@tipo_ingreso <> 1 AND tipo_documento = @tipo_documento))
+END
+GO
+-- sp_cyvDocumento_del (ClscyvEncabezado.Borrar / BorrarTemporal): @temporal 1 removes the pending copy of the document
+-- (by number; BorrarTemporal sends the number in @correlativo and 0 in @num_documento), 0 the booked header.
+CREATE PROCEDURE sp_cyvDocumento_del @tipo_ingreso INT, @mes INT, @periodo INT, @correlativo BIGINT, @tipo_documento INT,
+    @temporal INT, @rut INT, @num_documento BIGINT
+AS
+BEGIN
+    IF @temporal = 1
+        DELETE FROM cyvEncabezadoTemp
+        WHERE tipo_ingreso = @tipo_ingreso AND tipo_documento = @tipo_documento AND rut = @rut
+          AND num_documento = CASE WHEN @num_documento = 0 THEN @correlativo ELSE @num_documento END
+    ELSE
+        DELETE FROM cyvEncabezado
+        WHERE tipo_ingreso = @tipo_ingreso AND tipo_documento = @tipo_documento AND rut = @rut AND correlativo = @correlativo
+          AND ((@tipo_ingreso = 1 AND periodo = @periodo AND mes = @mes) OR @tipo_ingreso <> 1)
+END
+GO
+-- sp_conListadoCompraVentas (ClsComprobante.ListadoCompraVentas, the purchases/sales grid of FrmMenuPrincipal): the
+-- purchase (@tipo 1) or sales (2) documents of @periodo/@mes, or with @porfecdoc 1 those whose date is from @fecini to
+-- @fecfin; @contabilizado 1 only those with a voucher, 2 only those without; @unineg, @usuario ('0'), @rut, @codsii,
+-- @numdoc 0 take all; @pendientes 1 lists the pending copies (cyvEncabezadoTemp); @parametroAprobacion 1 keeps the
+-- approval state @estadoAprobacion; @diferencia 1 only the documents whose parts do not add up to the total.
+CREATE PROCEDURE sp_conListadoCompraVentas @tipo INT, @periodo INT, @mes INT, @fecini VARCHAR(20), @fecfin VARCHAR(20),
+    @estado INT, @contabilizado INT, @porfecdoc INT, @unineg INT, @usuario VARCHAR(50), @rut INT, @codsii INT,
+    @pendientes INT, @parametroAprobacion INT, @estadoAprobacion INT, @diferencia INT, @numdoc BIGINT
+AS
+BEGIN
+    SELECT * FROM (
+        SELECT c.mes, c.mes AS mesnum, c.periodo, c.correlativo, CONVERT(VARCHAR(10), c.tipo_documento) AS alias_doc,
+               c.tipo_documento, c.tipo_ingreso, c.num_documento, c.num_documento AS numero, c.num_documento AS ORDENNUM,
+               c.rut, t.nomcte, c.fecha_ing, c.fecing, c.fecha_vto, c.glosa, ISNULL(c.num_compro, 0) AS comprobante,
+               ISNULL(c.num_compro, 0) AS num_compro,
+               CASE WHEN ISNULL((SELECT SUM(fd.MONTOPAGO) FROM FinPagoDetalle fd INNER JOIN FinPago fp ON fd.IDPAGO = fp.IDPAGO
+                                 WHERE fd.TIPODOCTO = c.tipo_documento AND fd.NUMDOCTO = c.num_documento AND fp.RUT = c.rut), 0)
+                         >= ISNULL(c.monto_total, 0) THEN 'PAGADO' ELSE 'NO PAGADO' END AS estadoPago,
+               ISNULL(c.origen, 0) AS origen, ISNULL(c.monto_afecto, 0) AS monto_afecto, ISNULL(c.monto_exento, 0) AS monto_exento,
+               ISNULL(c.monto_iva, 0) AS monto_iva, ISNULL(c.monto_adicional, 0) AS monto_adicional,
+               ISNULL(c.imp_especifico, 0) AS imp_especifico, ISNULL(c.iva_ret, 0) AS iva_ret, ISNULL(c.iva_rec, 0) AS iva_rec,
+               ISNULL(c.monto_total, 0) AS monto_total,
+               ISNULL(c.monto_total, 0) - (ISNULL(c.monto_afecto, 0) + ISNULL(c.monto_exento, 0) + ISNULL(c.monto_iva, 0)
+                   + ISNULL(c.monto_adicional, 0) + ISNULL(c.imp_especifico, 0) - ISNULL(c.iva_ret, 0)) AS diferencia,
+               CASE WHEN c.tipo_documento IN (60, 61) THEN '-' ELSE '+' END AS libro, ISNULL(c.url, '') AS url,
+               ISNULL(c.aprobacion, 0) AS estadoapro, '' AS estado, c.unidad_negocio, c.loging, c.nulo
+        FROM cyvEncabezado c LEFT JOIN conCtacte t ON t.rutcte = c.rut
+        WHERE @pendientes <> 1
+        UNION ALL
+        SELECT c.mes, c.mes, c.periodo, c.correlativo, CONVERT(VARCHAR(10), c.tipo_documento), c.tipo_documento, c.tipo_ingreso,
+               c.num_documento, c.num_documento, c.num_documento, c.rut, t.nomcte, c.fecha_ing, c.fecing, c.fecha_vto, c.glosa, 0, 0,
+               'NO PAGADO', ISNULL(c.origen, 0), ISNULL(c.monto_afecto, 0), ISNULL(c.monto_exento, 0), ISNULL(c.monto_iva, 0),
+               ISNULL(c.monto_adicional, 0), ISNULL(c.imp_especifico, 0), ISNULL(c.iva_ret, 0), ISNULL(c.iva_rec, 0),
+               ISNULL(c.monto_total, 0),
+               ISNULL(c.monto_total, 0) - (ISNULL(c.monto_afecto, 0) + ISNULL(c.monto_exento, 0) + ISNULL(c.monto_iva, 0)
+                   + ISNULL(c.monto_adicional, 0) + ISNULL(c.imp_especifico, 0) - ISNULL(c.iva_ret, 0)),
+               CASE WHEN c.tipo_documento IN (60, 61) THEN '-' ELSE '+' END, ISNULL(c.url, ''), ISNULL(c.aprobacion, 0), '',
+               c.unidad_negocio, c.loging, c.nulo
+        FROM cyvEncabezadoTemp c LEFT JOIN conCtacte t ON t.rutcte = c.rut
+        WHERE @pendientes = 1
+    ) d
+    WHERE d.tipo_ingreso = @tipo
+      AND ((@porfecdoc = 1 AND d.fecha_ing >= CONVERT(DATETIME, @fecini, 103) AND d.fecha_ing < DATEADD(DAY, 1, CONVERT(DATETIME, @fecfin, 103)))
+        OR (@porfecdoc <> 1 AND d.periodo = @periodo AND d.mes = @mes))
+      AND (@contabilizado = 0 OR (@contabilizado = 1 AND d.num_compro > 0) OR (@contabilizado = 2 AND d.num_compro = 0))
+      AND (@unineg = 0 OR ISNULL(d.unidad_negocio, 0) = @unineg)
+      AND (@usuario = '0' OR d.loging = @usuario)
+      AND (@rut = 0 OR d.rut = @rut)
+      AND (@codsii = 0 OR d.tipo_documento = @codsii)
+      AND (@numdoc = 0 OR d.num_documento = @numdoc)
+      AND (@parametroAprobacion <> 1 OR @estadoAprobacion < 0 OR d.estadoapro = @estadoAprobacion)
+      AND (@diferencia <> 1 OR d.diferencia <> 0)
+    ORDER BY d.periodo, d.mes, d.correlativo
+END
+GO
+-- sp_ConLibro_ElectronicoCompraVenta (ClsLibroCompraConta / ClsLibroVentaConta, the SII electronic books): the purchase
+-- (@tipo 1) or sales (2) documents of @periodo/@mes, not voided, in four result sets: the documents, the summary per
+-- document type, the other taxes per document and per type (no column of cyvEncabezado names a tax code, so these are
+-- empty). Amounts are whole pesos; poriva is the VAT rate of the document.
+CREATE PROCEDURE sp_ConLibro_ElectronicoCompraVenta @mes INT, @periodo INT, @tipo INT, @formato INT = 1
+AS
+BEGIN
+    SELECT c.tipo_documento AS codsii, c.num_documento AS numinv, CONVERT(DECIMAL(18,4), ISNULL(c.iva, 0)) AS poriva,
+           c.fecha_ing AS fecdoc, c.rut AS rutcte, ISNULL(t.digcte, '') AS digcte, ISNULL(t.nomcte, '') AS nomcte,
+           CONVERT(BIGINT, ROUND(ISNULL(c.monto_exento, 0), 0)) AS exento, CONVERT(BIGINT, ROUND(ISNULL(c.monto_afecto, 0), 0)) AS neto,
+           CONVERT(BIGINT, ROUND(ISNULL(c.monto_iva, 0), 0)) AS iva, CONVERT(BIGINT, ROUND(ISNULL(c.monto_total, 0), 0)) AS total,
+           CONVERT(BIGINT, ROUND(ISNULL(c.monto_afecto, 0) + ISNULL(c.monto_exento, 0), 0)) AS subtotal,
+           CONVERT(BIGINT, ROUND(ISNULL(c.iva_ret, 0), 0)) AS ivaret, ISNULL(c.doc_ref, 0) AS tipref1,
+           ISNULL(c.num_doc_ref, 0) AS docref1, CASE WHEN ISNULL(c.doc_ref, 0) > 0 THEN 1 ELSE 0 END AS motivo
+    FROM cyvEncabezado c LEFT JOIN conCtacte t ON t.rutcte = c.rut
+    WHERE c.tipo_ingreso = @tipo AND c.periodo = @periodo AND c.mes = @mes AND ISNULL(c.nulo, 0) = 0
+    ORDER BY c.tipo_documento, c.num_documento
+
+    SELECT c.tipo_documento AS codsii, COUNT(*) AS cantidad,
+           CONVERT(BIGINT, ROUND(SUM(ISNULL(c.monto_exento, 0)), 0)) AS exento, CONVERT(BIGINT, ROUND(SUM(ISNULL(c.monto_afecto, 0)), 0)) AS neto,
+           CONVERT(BIGINT, ROUND(SUM(ISNULL(c.monto_iva, 0)), 0)) AS iva, CONVERT(BIGINT, ROUND(SUM(ISNULL(c.monto_total, 0)), 0)) AS total,
+           CONVERT(BIGINT, ROUND(SUM(ISNULL(c.iva_ret, 0)), 0)) AS ivaret
+    FROM cyvEncabezado c
+    WHERE c.tipo_ingreso = @tipo AND c.periodo = @periodo AND c.mes = @mes AND ISNULL(c.nulo, 0) = 0
+    GROUP BY c.tipo_documento
+    ORDER BY c.tipo_documento
+
+    SELECT c.tipo_documento AS codsii, c.num_documento AS numinv, 0 AS codigo_impuesto, 0 AS tasa, CONVERT(BIGINT, 0) AS monto
+    FROM cyvEncabezado c WHERE 1 = 0
+
+    SELECT c.tipo_documento AS codsii, 0 AS codigo_impuesto, 0 AS tasa, CONVERT(BIGINT, 0) AS monto
+    FROM cyvEncabezado c WHERE 1 = 0
+END
+GO
+-- sp_ConFormulario29 (FrmFormulario29, the monthly VAT return): four result sets read by position: the purchases and
+-- the sales of @periodo/@mes (not voided; monto_rec is the VAT without credit right), the withholdings of the fee
+-- receipts of the month (honEncabezado) and the payroll details (no table of the program holds payroll: empty).
+CREATE PROCEDURE sp_ConFormulario29 @periodo INT, @mes INT
+AS
+BEGIN
+    SELECT c.correlativo, c.tipo_documento, ISNULL(c.monto_afecto, 0) AS monto_afecto, ISNULL(c.monto_exento, 0) AS monto_exento,
+           ISNULL(c.monto_iva, 0) AS monto_iva, ISNULL(c.iva_rec, 0) AS monto_rec, ISNULL(c.iva_ret, 0) AS iva_ret,
+           ISNULL(c.SinDerechoCredito, 0) AS sinderechocredito
+    FROM cyvEncabezado c
+    WHERE c.tipo_ingreso = 1 AND c.periodo = @periodo AND c.mes = @mes AND ISNULL(c.nulo, 0) = 0
+
+    SELECT c.correlativo, c.tipo_documento, ISNULL(c.monto_afecto, 0) AS monto_afecto, ISNULL(c.monto_exento, 0) AS monto_exento,
+           ISNULL(c.monto_iva, 0) AS monto_iva
+    FROM cyvEncabezado c
+    WHERE c.tipo_ingreso = 2 AND c.periodo = @periodo AND c.mes = @mes AND ISNULL(c.nulo, 0) = 0
+
+    SELECT h.rut, h.numero, ISNULL(h.monto_retencion, 0) AS monto
+    FROM honEncabezado h
+    WHERE h.periodo = @periodo AND h.mes = @mes
+
+    SELECT 0 AS rut, CONVERT(DECIMAL(18,2), 0) AS monto
+    FROM cyvEncabezado c WHERE 1 = 0
+END
+GO
+-- 020_Contabilidad (issue 14: frmComprobante, FrmCentralizacion, FrmCentralizacionPagos, FrmAbreCierraMes, the vouchers
+-- grid of FrmMenuPrincipal): ClsComprobante's two-phase save (sp_conComprobante_Ins writes the lines of an idinsert to
+-- conComprobantesTmp, sp_conComprobante_Confirmar moves them into conComprobantes), the reads, the deletion into
+-- (dates come as the program writes them, dd-mm-yyyy or dd/mm/yyyy, and are read with CONVERT style 103)
+-- conComprobantesBorrados, the vouchers list and the centralisation marks; the audit columns that Grabar_Periodo and
+-- LeerComprobante name; the cash-register closings that ayuCierres lists.
+ALTER TABLE conComprobantes ADD logmod VARCHAR(50) NULL, fecmod DATETIME NULL
+GO
+ALTER TABLE ConPeriodos ADD loging VARCHAR(50) NULL, fecing DATETIME NULL, logmod VARCHAR(50) NULL, fecmod DATETIME NULL
+GO
+CREATE TABLE conComprobantesTmp (
+    idinsert VARCHAR(50) NOT NULL, tipo INT NOT NULL, clasificacion INT NULL, numero INT NOT NULL, fecha DATETIME NULL,
+    glosa VARCHAR(200) NULL, linea INT NOT NULL, cuenta VARCHAR(20) NULL, debe DECIMAL(18,2) NULL, haber DECIMAL(18,2) NULL,
+    glosa_linea VARCHAR(200) NULL, ctacte INT NULL, item INT NULL, tipo_docto INT NULL, num_docto INT NULL,
+    vencimiento VARCHAR(30) NULL, analisis INT NULL, uni_negocio INT NULL, moneda INT NULL, tasa_cambio DECIMAL(18,4) NULL,
+    grupo INT NULL, flujo INT NULL, logmod VARCHAR(50) NULL, loging VARCHAR(50) NULL, sistema VARCHAR(20) NULL, nuevo INT NULL)
+GO
+CREATE TABLE conComprobantesBorrados (
+    periodo INT NOT NULL, tipo INT NOT NULL, numero INT NOT NULL, linea INT NOT NULL, mes INT NULL,
+    clasificacion INT NULL, fecha DATETIME NULL, glosa VARCHAR(200) NULL, cuenta VARCHAR(20) NULL,
+    debe DECIMAL(18,2) NULL, haber DECIMAL(18,2) NULL, glosa_linea VARCHAR(200) NULL, ctacte INT NULL,
+    item INT NULL, tipo_docto INT NULL, num_docto INT NULL, vencimiento DATETIME NULL, analisis INT NULL,
+    uni_negocio INT NULL, moneda INT NULL, tasa_cambio DECIMAL(18,4) NULL, grupo INT NULL, flujo INT NULL,
+    sistema VARCHAR(20) NULL, loging VARCHAR(50) NULL, fecing DATETIME NULL, logmod VARCHAR(50) NULL, fecmod DATETIME NULL,
+    total_adicional DECIMAL(18,2) NULL, fechaeliminacion DATETIME NULL, logineliminacion VARCHAR(50) NULL,
+    recuperado VARCHAR(200) NULL)
+GO
+-- One line of a voucher being saved (GrabarComprobante): @encabezado 1 starts the idinsert again.
+CREATE PROCEDURE sp_conComprobante_Ins @tipo INT, @clasificacion INT, @numero INT, @fecha VARCHAR(30), @glosa VARCHAR(200),
+    @linea INT, @cuenta VARCHAR(20), @debe DECIMAL(18,2), @haber DECIMAL(18,2), @glosa_linea VARCHAR(200), @ctacte INT,
+    @item INT, @tipo_docto INT, @num_docto INT, @vencimiento VARCHAR(30), @analisis INT, @uni_negocio INT, @moneda INT,
+    @tasa_cambio DECIMAL(18,4), @grupo INT, @flujo INT, @login VARCHAR(50), @loging VARCHAR(50), @fecing VARCHAR(30),
+    @sistema VARCHAR(20), @nuevo INT, @encabezado INT, @idinsert VARCHAR(50)
+AS
+BEGIN
+    IF @encabezado = 1
+        DELETE FROM conComprobantesTmp WHERE idinsert = @idinsert
+    INSERT INTO conComprobantesTmp (idinsert, tipo, clasificacion, numero, fecha, glosa, linea, cuenta, debe, haber, glosa_linea,
+        ctacte, item, tipo_docto, num_docto, vencimiento, analisis, uni_negocio, moneda, tasa_cambio, grupo, flujo, logmod,
+        loging, sistema, nuevo)
+    VALUES (@idinsert, @tipo, @clasificacion, @numero, CONVERT(DATETIME, @fecha, 103), @glosa, @linea, @cuenta, @debe, @haber, @glosa_linea,
+        @ctacte, @item, @tipo_docto, @num_docto, @vencimiento, @analisis, @uni_negocio, @moneda, @tasa_cambio, @grupo, @flujo,
+        @login, @loging, @sistema, @nuevo)
+END
+GO
+-- Confirmar: the lines of @idinsert replace those of their voucher (periodo = year of the date; mes 0 for the opening
+-- voucher, sistema 'A'); a voucher already saved keeps who and when it was first entered and gets logmod/fecmod.
+CREATE PROCEDURE sp_conComprobante_Confirmar @idinsert VARCHAR(50)
+AS
+BEGIN
+    DECLARE @tipo INT, @numero INT, @fecha DATETIME, @sistema VARCHAR(20), @periodo INT, @mes INT
+    DECLARE @loging VARCHAR(50), @fecing DATETIME
+    SELECT TOP 1 @tipo = tipo, @numero = numero, @fecha = fecha, @sistema = sistema
+    FROM conComprobantesTmp WHERE idinsert = @idinsert ORDER BY linea
+    IF @tipo IS NULL
+        RETURN
+    SET @periodo = YEAR(@fecha)
+    SET @mes = MONTH(@fecha)
+    IF ISNULL(@sistema, '') = 'A'
+        SET @mes = 0
+    SELECT @loging = MIN(loging), @fecing = MIN(fecing) FROM conComprobantes
+    WHERE periodo = @periodo AND tipo = @tipo AND numero = @numero
+    BEGIN TRAN
+    DELETE FROM conComprobantes WHERE periodo = @periodo AND tipo = @tipo AND numero = @numero
+    INSERT INTO conComprobantes (periodo, tipo, numero, linea, mes, clasificacion, fecha, glosa, cuenta, debe, haber, glosa_linea,
+        ctacte, item, tipo_docto, num_docto, vencimiento, analisis, uni_negocio, moneda, tasa_cambio, grupo, flujo, sistema,
+        loging, fecing, logmod, fecmod, total_adicional)
+    SELECT @periodo, tipo, numero, linea, @mes, clasificacion, fecha, glosa, cuenta, debe, haber, glosa_linea,
+        ctacte, item, tipo_docto, num_docto, CASE WHEN ISNULL(vencimiento, '') = '' THEN NULL ELSE vencimiento END,
+        analisis, uni_negocio, moneda, tasa_cambio, grupo, flujo, sistema,
+        ISNULL(@loging, ISNULL(loging, logmod)), ISNULL(@fecing, GETDATE()),
+        CASE WHEN @fecing IS NULL THEN NULL ELSE logmod END, CASE WHEN @fecing IS NULL THEN NULL ELSE GETDATE() END, 0
+    FROM conComprobantesTmp WHERE idinsert = @idinsert
+    DELETE FROM conComprobantesTmp WHERE idinsert = @idinsert
+    COMMIT TRAN
+END
+GO
+-- The lines of a voucher (tipo, numero, periodo) with the description of each account.
+CREATE PROCEDURE sp_conComprobantes_Sel @tipo INT, @numero INT, @periodo INT
+AS
+BEGIN
+    SELECT c.tipo, c.numero, c.periodo, c.fecha, c.glosa, c.linea, c.cuenta, p.descripcion, c.debe, c.haber, c.glosa_linea,
+           c.ctacte, c.item, c.tipo_docto, c.num_docto, c.vencimiento, c.analisis, c.uni_negocio, c.moneda, c.tasa_cambio,
+           c.clasificacion, c.sistema, c.loging, c.fecing, c.logmod, c.fecmod, c.total_adicional
+    FROM conComprobantes c
+    LEFT JOIN conPlanCuentas p ON p.periodo = c.periodo AND p.cuenta = c.cuenta
+    WHERE c.tipo = @tipo AND c.numero = @numero AND c.periodo = @periodo
+    ORDER BY c.linea
+END
+GO
+-- The lines of the last deletion of a voucher.
+CREATE PROCEDURE sp_conComprobantesDeleted_Sel @tipo INT, @numero INT, @periodo INT
+AS
+BEGIN
+    DECLARE @eliminado DATETIME
+    SELECT @eliminado = MAX(fechaeliminacion) FROM conComprobantesBorrados
+    WHERE tipo = @tipo AND numero = @numero AND periodo = @periodo
+    SELECT c.tipo, c.numero, c.periodo, c.fecha, c.glosa, c.linea, c.cuenta, p.descripcion, c.debe, c.haber, c.glosa_linea,
+           c.ctacte, c.item, c.tipo_docto, c.num_docto, c.vencimiento, c.analisis, c.uni_negocio, c.moneda, c.tasa_cambio,
+           c.clasificacion, c.sistema, c.loging, c.fecing, c.logmod, c.fecmod, c.total_adicional, c.fechaeliminacion,
+           c.logineliminacion, c.recuperado
+    FROM conComprobantesBorrados c
+    LEFT JOIN conPlanCuentas p ON p.periodo = c.periodo AND p.cuenta = c.cuenta
+    WHERE c.tipo = @tipo AND c.numero = @numero AND c.periodo = @periodo AND c.fechaeliminacion = @eliminado
+    ORDER BY c.linea
+END
+GO
+-- Borrar: the voucher's lines go to conComprobantesBorrados (who and when) and leave conComprobantes.
+CREATE PROCEDURE sp_conComprobante_Del @tipo INT, @numero INT, @fecha VARCHAR(30), @sistema VARCHAR(10), @login VARCHAR(50)
+AS
+BEGIN
+    DECLARE @ahora DATETIME, @periodo INT
+    SET @ahora = GETDATE()
+    SET @periodo = YEAR(CONVERT(DATETIME, @fecha, 103))
+    BEGIN TRAN
+    INSERT INTO conComprobantesBorrados (periodo, tipo, numero, linea, mes, clasificacion, fecha, glosa, cuenta, debe, haber,
+        glosa_linea, ctacte, item, tipo_docto, num_docto, vencimiento, analisis, uni_negocio, moneda, tasa_cambio, grupo, flujo,
+        sistema, loging, fecing, logmod, fecmod, total_adicional, fechaeliminacion, logineliminacion)
+    SELECT periodo, tipo, numero, linea, mes, clasificacion, fecha, glosa, cuenta, debe, haber,
+        glosa_linea, ctacte, item, tipo_docto, num_docto, vencimiento, analisis, uni_negocio, moneda, tasa_cambio, grupo, flujo,
+        sistema, loging, fecing, logmod, fecmod, total_adicional, @ahora, @login
+    FROM conComprobantes WHERE tipo = @tipo AND numero = @numero AND periodo = @periodo
+    DELETE FROM conComprobantes WHERE tipo = @tipo AND numero = @numero AND periodo = @periodo
+    COMMIT TRAN
+END
+GO
+-- BorrarEliminado: the deleted voucher leaves conComprobantesBorrados for good.
+CREATE PROCEDURE sp_conComprobanteDeleted_Del @tipo INT, @numero INT, @fecha VARCHAR(30)
+AS
+BEGIN
+    DELETE FROM conComprobantesBorrados WHERE tipo = @tipo AND numero = @numero AND periodo = YEAR(CONVERT(DATETIME, @fecha, 103))
+END
+GO
+-- The vouchers grid (ListadoComprobantes): one row per voucher of type @tipo dated @FecIni to @FecFin (dd/mm/yyyy; a
+-- year before 1900 is no limit), number @num ('0' all), classification @Clasificacion (0 all), origin (sistema) @Origen
+-- ('ALL' all) and user @usuario ('All' all); @eliminados 1 lists the deleted ones with who deleted and recovered them.
+CREATE PROCEDURE sp_conListadoComprobantes @num VARCHAR(20), @FecIni VARCHAR(30), @FecFin VARCHAR(30), @tipo VARCHAR(5),
+    @Estado VARCHAR(5), @Clasificacion INT, @Origen VARCHAR(10), @usuario VARCHAR(50), @eliminados INT
+AS
+BEGIN
+    DECLARE @ini DATETIME, @fin DATETIME, @numero INT
+    SET @ini = '01/01/1900'
+    SET @fin = '31/12/9999'
+    IF RIGHT(RTRIM(LEFT(@FecIni, 10)), 4) >= '1900'
+        SET @ini = CONVERT(DATETIME, LEFT(@FecIni, 10), 103)
+    IF RIGHT(RTRIM(LEFT(@FecFin, 10)), 4) >= '1900'
+        SET @fin = CONVERT(DATETIME, LEFT(@FecFin, 10), 103)
+    SET @numero = CONVERT(INT, ISNULL(NULLIF(@num, ''), '0'))
+    IF @eliminados = 1
+        SELECT tipo, numero, fecha, clasificacion, glosa, SUM(debe) AS debe, SUM(haber) AS haber, sistema AS origen, periodo,
+               logineliminacion + ' ' + CONVERT(VARCHAR(10), fechaeliminacion, 103) AS Eliminado, recuperado, fechaeliminacion
+        FROM conComprobantesBorrados
+        WHERE tipo = CONVERT(INT, @tipo) AND fecha >= @ini AND fecha <= @fin
+          AND (@numero = 0 OR numero = @numero) AND (@Clasificacion = 0 OR clasificacion = @Clasificacion)
+          AND (@Origen = 'ALL' OR sistema = @Origen) AND (@usuario = 'All' OR loging = @usuario)
+        GROUP BY tipo, numero, fecha, clasificacion, glosa, sistema, periodo, logineliminacion, fechaeliminacion, recuperado
+        ORDER BY fecha, numero
+    ELSE
+        SELECT tipo, numero, fecha, clasificacion, glosa, SUM(debe) AS debe, SUM(haber) AS haber, sistema AS origen, periodo
+        FROM conComprobantes
+        WHERE tipo = CONVERT(INT, @tipo) AND fecha >= @ini AND fecha <= @fin
+          AND (@numero = 0 OR numero = @numero) AND (@Clasificacion = 0 OR clasificacion = @Clasificacion)
+          AND (@Origen = 'ALL' OR sistema = @Origen) AND (@usuario = 'All' OR loging = @usuario)
+        GROUP BY tipo, numero, fecha, clasificacion, glosa, sistema, periodo
+        ORDER BY fecha, numero
+END
+GO
+-- MarcaCentralizadoCYV: the purchase (@tiping 1) or sales (2) documents of @periodo/@mes, correlatives @corini to @corfin
+-- (@corfin 0: all), business unit @unidad (0 or less: all), not voided and not yet centralised, get the voucher
+-- (@tipcom, @numcom, year of @fecha) that centralises them.
+CREATE PROCEDURE sp_cyvMarcaCentralizacion @fecini VARCHAR(30), @fecfin VARCHAR(30), @corini BIGINT, @corfin BIGINT,
+    @tiping INT, @tipcom INT, @numcom INT, @fecha VARCHAR(30), @periodo INT, @mes INT, @unidad INT
+AS
+BEGIN
+    UPDATE cyvEncabezado SET tc = @tipcom, num_compro = @numcom, agno_compro = YEAR(CONVERT(DATETIME, @fecha, 103))
+    WHERE tipo_ingreso = @tiping AND periodo = @periodo AND mes = @mes
+      AND (@corfin = 0 OR correlativo BETWEEN @corini AND @corfin)
+      AND (@unidad <= 0 OR ISNULL(unidad_negocio, 0) = @unidad)
+      AND ISNULL(nulo, 0) = 0 AND ISNULL(num_compro, 0) = 0
+END
+GO
+-- Cash-register closings (ayuCierres) and MarcaCentralizacion: the closing @idCierre (of register @idCaja, 0 any) gets
+-- the voucher that centralises its payments.
+CREATE TABLE pvtCajas (codigo INT NOT NULL PRIMARY KEY, descripcion VARCHAR(100) NULL)
+GO
+CREATE TABLE pvtMovCajaEnc (
+    correlativocierre INT NOT NULL, caja INT NOT NULL, estado INT NULL, fechacierre DATETIME NULL,
+    tipocomprobante INT NULL, numerocomprobante INT NULL)
+GO
+CREATE PROCEDURE sp_conMarcaCentralizacion @tipo VARCHAR(20), @fecini VARCHAR(30), @fecfin VARCHAR(30), @ticom INT, @nucom INT,
+    @fecom VARCHAR(30), @sucursal INT, @unineg INT, @idCaja INT, @idCierre INT
+AS
+BEGIN
+    IF @idCierre > 0
+        UPDATE pvtMovCajaEnc SET tipocomprobante = @ticom, numerocomprobante = @nucom
+        WHERE correlativocierre = @idCierre AND (@idCaja = 0 OR caja = @idCaja)
+END
+GO
+-- 020_Contabilidad, master-table screens (FrmPlandeCuentas, FrmTipoComprobante, FrmBancos, FrmFormaPago, FrmMaestroAnalisis,
+-- FrmUnidadNegocio, FrmSucursalesCliente, FrmDirDespacho) and their lookups: the tables and procedures of ClsPlandeCuentas,
+-- TiposComprobantes, Bancos/ayuBancos, FormaPago/ClsDatosPago, Analisis, UniNeg and the Clientes branch/delivery blocks.
+CREATE TABLE conPlanIFRS (
+    periodo INT NOT NULL, cuenta VARCHAR(20) NOT NULL, descripcion VARCHAR(100) NULL,
+    marcaCtacte INT NULL, marcaDocumento INT NULL, marcaItem INT NULL, marcaMoneda INT NULL, marcaNegocio INT NULL,
+    tipoAnalisis INT NULL, Ifrs VARCHAR(20) NULL, ClasForm1847 VARCHAR(20) NULL, CodForm22 VARCHAR(20) NULL,
+    Naturaleza INT NULL, Clase INT NULL, Subclase INT NULL, Imputacion INT NULL,
+    loging VARCHAR(50) NULL, fecing DATETIME NULL, logmod VARCHAR(50) NULL, fecmod DATETIME NULL)
+GO
+CREATE TABLE conTipoComprobante (codigo INT NOT NULL PRIMARY KEY, descripcion VARCHAR(100) NULL, codsbif VARCHAR(20) NULL)
+GO
+CREATE TABLE ConBancos (idbanco INT NOT NULL PRIMARY KEY, nombre VARCHAR(100) NULL)
+GO
+CREATE TABLE cobMisBancos (
+    id_MisBancos INT IDENTITY(1,1) NOT NULL, codban INT NOT NULL, ctacorriente VARCHAR(30) NOT NULL, nomban VARCHAR(100) NULL,
+    ndepositos INT NULL, ctacontable BIGINT NULL, nomejecutivo VARCHAR(100) NULL, fonoejecutivo VARCHAR(30) NULL,
+    saldoInicial DECIMAL(18,2) NULL, mes INT NULL, agno INT NULL, cuentaafecha BIGINT NULL, unineg INT NULL,
+    itemgasto INT NULL, tipodocto INT NULL)
+GO
+CREATE TABLE VenCondicionPago (
+    codpag INT NOT NULL PRIMARY KEY, nompag VARCHAR(100) NULL, candia INT NULL, tippag INT NULL, coment VARCHAR(200) NULL,
+    loging VARCHAR(50) NULL, fecing VARCHAR(30) NULL, logmod VARCHAR(50) NULL, fecmod VARCHAR(30) NULL,
+    cuentacontable VARCHAR(20) NULL, cuentacontable2 VARCHAR(20) NULL, depositable INT NULL)
+GO
+ALTER TABLE conAnalisis ADD ctacontable BIGINT NULL
+GO
+ALTER TABLE conUnidadNegocio ADD comentario VARCHAR(200) NULL, ctacontable VARCHAR(20) NULL, activo VARCHAR(5) NULL,
+    tipoAnalisis VARCHAR(10) NULL, Analisis VARCHAR(10) NULL, idUniNegRindeOnline INT NULL,
+    loging VARCHAR(50) NULL, fecing DATETIME NULL, logmod VARCHAR(50) NULL, fecmod DATETIME NULL
+GO
+CREATE TABLE ConSucursales (
+    rutcte NUMERIC(18,0) NOT NULL, codsuc NUMERIC(18,0) NOT NULL, nomsuc VARCHAR(100) NULL, dirdes VARCHAR(200) NULL,
+    dirsuc VARCHAR(200) NULL, comsuc INT NULL, ciusuc INT NULL, regsuc INT NULL, fonsuc VARCHAR(30) NULL, faxsuc VARCHAR(30) NULL,
+    loging VARCHAR(50) NULL, fecing DATETIME NULL, logmod VARCHAR(50) NULL, fecmod DATETIME NULL, ciudad VARCHAR(100) NULL,
+    PRIMARY KEY (rutcte, codsuc))
+GO
+CREATE TABLE condirecciones (
+    rutcte NUMERIC(18,0) NOT NULL, coddes INT IDENTITY(1,1) NOT NULL, dirdes VARCHAR(200) NULL, comdes VARCHAR(50) NULL,
+    ciudes VARCHAR(50) NULL, regdes VARCHAR(50) NULL)
+GO
+-- The *_uso procedures answer the three module counts the classes read (TOTVEN, TOTCOT, TOTINV). The quotes and inventory
+-- modules keep no tables in this catalog; the purchase and sales book (cyvEncabezado) counts as the sales side where it
+-- carries the code.
+CREATE PROCEDURE sp_venPago_uso @codpag VARCHAR(20)
+AS
+BEGIN
+    SELECT 0 AS TOTVEN, 0 AS TOTCOT, 0 AS TOTINV
+END
+GO
+CREATE PROCEDURE sp_ConAnalisis_uso @codigo INT
+AS
+BEGIN
+    SELECT 0 AS TOTVEN, 0 AS TOTCOT, 0 AS TOTINV
+END
+GO
+CREATE PROCEDURE sp_conUnidadNegocio_uso @codigo VARCHAR(20)
+AS
+BEGIN
+    SELECT (SELECT COUNT(*) FROM cyvEncabezado WHERE unidad_negocio = CONVERT(INT, @codigo)) AS TOTVEN, 0 AS TOTCOT, 0 AS TOTINV
+END
+GO
+CREATE PROCEDURE sp_conSucursal_uso @rutcte NUMERIC(18,0), @codsuc NUMERIC(18,0)
+AS
+BEGIN
+    SELECT (SELECT COUNT(*) FROM cyvEncabezado WHERE rut = @rutcte AND sucursal = @codsuc) AS TOTVEN, 0 AS TOTCOT, 0 AS TOTINV
+END
+GO
+-- The pickers ayuIFRS, ayuEstadoResultado and ayuBalanceClasificado: the code of the row of the period at those levels.
+CREATE PROCEDURE sp_conBuscarCuentaIFRS @Naturaleza INT, @Clase INT, @Subclase INT, @imputacion INT, @Periodo INT
+AS
+BEGIN
+    SELECT cuenta FROM conPlanIFRS
+    WHERE Naturaleza = @Naturaleza AND Clase = @Clase AND Subclase = @Subclase AND Imputacion = @imputacion AND periodo = @Periodo
+END
+GO
+CREATE PROCEDURE sp_conCuentaEstadoResul @Naturaleza INT, @Clase INT, @Subclase INT, @imputacion INT, @Periodo INT
+AS
+BEGIN
+    SELECT cuenta FROM ConPlanEstadoResultados
+    WHERE Naturaleza = @Naturaleza AND Clase = @Clase AND Subclase = @Subclase AND Imputacion = @imputacion AND periodo = @Periodo
+END
+GO
+CREATE PROCEDURE sp_conCuentaBalanceClas @Naturaleza INT, @Clase INT, @Subclase INT, @imputacion INT, @Periodo INT
+AS
+BEGIN
+    SELECT cuenta FROM ConPlanBalanceClasificado
+    WHERE Naturaleza = @Naturaleza AND Clase = @Clase AND Subclase = @Subclase AND Imputacion = @imputacion AND periodo = @Periodo
+END
+GO
+
+-- 020_Contabilidad (issue 17, activo fijo: FrmAfiEstados, FrmAfiGrupos, FrmAfiSubGrupos, FrmAfiResponsables,
+-- FrmAfiUbicaciones and their ayuAfi* lookups): the asset master tables as ClsAfiEstados, ClsAfiGrupo, ClsAfiSubGrupo,
+-- ClsAfiResponsables, ClsAfiUbicaciones and ClsAfiTipoUbicacion read and write them (sub-groups are numbered per group;
+-- remDepartamentos is what ayuAfiDepartamentos lists for a responsible's department).
+CREATE TABLE afiEstados (id INT NOT NULL PRIMARY KEY, nombre VARCHAR(100) NULL, descripcion VARCHAR(200) NULL)
+GO
+CREATE TABLE afiGrupo (id INT NOT NULL PRIMARY KEY, nombre VARCHAR(100) NULL, descripcion VARCHAR(200) NULL)
+GO
+CREATE TABLE afiSubGrupo (id INT NOT NULL, idGrupo INT NOT NULL, nombre VARCHAR(100) NULL, descripcion VARCHAR(200) NULL,
+    PRIMARY KEY (idGrupo, id))
+GO
+CREATE TABLE afiResponsables (id INT NOT NULL PRIMARY KEY, nombre VARCHAR(100) NULL, correo VARCHAR(100) NULL,
+    telefono VARCHAR(50) NULL, departamento VARCHAR(50) NULL, rut VARCHAR(12) NULL, dv VARCHAR(1) NULL)
+GO
+CREATE TABLE afiTipoUbicacion (id INT NOT NULL PRIMARY KEY, nombre VARCHAR(100) NULL, descripcion VARCHAR(200) NULL)
+GO
+CREATE TABLE afiUbicaciones (id INT NOT NULL PRIMARY KEY, nombre VARCHAR(100) NULL, direccion VARCHAR(200) NULL,
+    ciudad VARCHAR(100) NULL, pais VARCHAR(100) NULL, sucursal INT NULL, tipoUbicacion INT NULL)
+GO
+CREATE TABLE remDepartamentos (idDepartamento INT NOT NULL PRIMARY KEY, descripcion VARCHAR(100) NULL)
+GO
+CREATE PROCEDURE sp_AfiEstados_Sel @id INT
+AS
+BEGIN
+    SELECT id, nombre, descripcion FROM afiEstados WHERE id = @id
+END
+GO
+CREATE PROCEDURE sp_afiEstados_Upsert @id INT, @nombre VARCHAR(100), @descripcion VARCHAR(200)
+AS
+BEGIN
+    UPDATE afiEstados SET nombre = @nombre, descripcion = @descripcion WHERE id = @id
+    IF NOT EXISTS (SELECT 1 FROM afiEstados WHERE id = @id)
+        INSERT INTO afiEstados (id, nombre, descripcion) VALUES (@id, @nombre, @descripcion)
+END
+GO
+CREATE PROCEDURE sp_AfiEstados_Del @id INT
+AS
+BEGIN
+    DELETE FROM afiEstados WHERE id = @id
+END
+GO
+CREATE PROCEDURE sp_AfiGrupo_Sel @id INT
+AS
+BEGIN
+    SELECT id, nombre, descripcion FROM afiGrupo WHERE id = @id
+END
+GO
+CREATE PROCEDURE sp_afiGrupo_Upsert @id INT, @nombre VARCHAR(100), @descripcion VARCHAR(200)
+AS
+BEGIN
+    UPDATE afiGrupo SET nombre = @nombre, descripcion = @descripcion WHERE id = @id
+    IF NOT EXISTS (SELECT 1 FROM afiGrupo WHERE id = @id)
+        INSERT INTO afiGrupo (id, nombre, descripcion) VALUES (@id, @nombre, @descripcion)
+END
+GO
+CREATE PROCEDURE sp_AfiGrupo_Del @id INT
+AS
+BEGIN
+    DELETE FROM afiGrupo WHERE id = @id
+END
+GO
+CREATE PROCEDURE sp_AfiSubGrupo_Sel @id INT, @idGrupo INT
+AS
+BEGIN
+    SELECT id, idGrupo, nombre, descripcion FROM afiSubGrupo WHERE id = @id AND idGrupo = @idGrupo
+END
+GO
+CREATE PROCEDURE sp_afiSubGrupo_Upsert @id INT, @idGrupo INT, @nombre VARCHAR(100), @descripcion VARCHAR(200)
+AS
+BEGIN
+    UPDATE afiSubGrupo SET nombre = @nombre, descripcion = @descripcion WHERE id = @id AND idGrupo = @idGrupo
+    IF NOT EXISTS (SELECT 1 FROM afiSubGrupo WHERE id = @id AND idGrupo = @idGrupo)
+        INSERT INTO afiSubGrupo (id, idGrupo, nombre, descripcion) VALUES (@id, @idGrupo, @nombre, @descripcion)
+END
+GO
+CREATE PROCEDURE sp_AfiSubGrupo_Del @id INT, @idGrupo INT
+AS
+BEGIN
+    DELETE FROM afiSubGrupo WHERE id = @id AND idGrupo = @idGrupo
+END
+GO
+CREATE PROCEDURE sp_AfiResponsables_Sel @id INT
+AS
+BEGIN
+    SELECT id, nombre, correo, telefono, departamento, rut, dv FROM afiResponsables WHERE id = @id
+END
+GO
+CREATE PROCEDURE sp_afiResponsables_Upsert @id INT, @nombre VARCHAR(100), @correo VARCHAR(100), @telefono VARCHAR(50),
+    @departamento VARCHAR(50), @rut VARCHAR(12), @dv VARCHAR(1)
+AS
+BEGIN
+    UPDATE afiResponsables SET nombre = @nombre, correo = @correo, telefono = @telefono, departamento = @departamento,
+        rut = @rut, dv = @dv WHERE id = @id
+    IF NOT EXISTS (SELECT 1 FROM afiResponsables WHERE id = @id)
+        INSERT INTO afiResponsables (id, nombre, correo, telefono, departamento, rut, dv)
+        VALUES (@id, @nombre, @correo, @telefono, @departamento, @rut, @dv)
+END
+GO
+CREATE PROCEDURE sp_AfiResponsables_Del @id INT
+AS
+BEGIN
+    DELETE FROM afiResponsables WHERE id = @id
+END
+GO
+CREATE PROCEDURE sp_AfiTipoUbicacion_Sel @id INT
+AS
+BEGIN
+    SELECT id, nombre, descripcion FROM afiTipoUbicacion WHERE id = @id
+END
+GO
+CREATE PROCEDURE sp_afiTipoUbicacion_Upsert @id INT, @nombre VARCHAR(100), @descripcion VARCHAR(200)
+AS
+BEGIN
+    UPDATE afiTipoUbicacion SET nombre = @nombre, descripcion = @descripcion WHERE id = @id
+    IF NOT EXISTS (SELECT 1 FROM afiTipoUbicacion WHERE id = @id)
+        INSERT INTO afiTipoUbicacion (id, nombre, descripcion) VALUES (@id, @nombre, @descripcion)
+END
+GO
+CREATE PROCEDURE sp_AfiTipoUbicacion_Del @id INT
+AS
+BEGIN
+    DELETE FROM afiTipoUbicacion WHERE id = @id
+END
+GO
+CREATE PROCEDURE sp_AfiUbicaciones_Sel @id INT
+AS
+BEGIN
+    SELECT id, nombre, direccion, ciudad, pais, sucursal, tipoUbicacion FROM afiUbicaciones WHERE id = @id
+END
+GO
+CREATE PROCEDURE sp_afiUbicaciones_Upsert @id INT, @nombre VARCHAR(100), @direccion VARCHAR(200), @ciudad VARCHAR(100),
+    @pais VARCHAR(100), @sucursal INT, @tipoUbicacion INT
+AS
+BEGIN
+    UPDATE afiUbicaciones SET nombre = @nombre, direccion = @direccion, ciudad = @ciudad, pais = @pais,
+        sucursal = @sucursal, tipoUbicacion = @tipoUbicacion WHERE id = @id
+    IF NOT EXISTS (SELECT 1 FROM afiUbicaciones WHERE id = @id)
+        INSERT INTO afiUbicaciones (id, nombre, direccion, ciudad, pais, sucursal, tipoUbicacion)
+        VALUES (@id, @nombre, @direccion, @ciudad, @pais, @sucursal, @tipoUbicacion)
+END
+GO
+CREATE PROCEDURE sp_AfiUbicaciones_Del @id INT
+AS
+BEGIN
+    DELETE FROM afiUbicaciones WHERE id = @id
+END
+GO
+
+-- 020 FrmGruposIfrs, FrmNotasIfrs, FrmIfrsInformeResultado (issue 16): the IFRS statement groups of ConResultadoIfrsEnc
+-- (ClsFormula.Leer: idConcepto is the group's note, flujo), the IFRS accounts each group adds up (ConResultadoIfrsDet,
+-- the detail of that header; a company account reaches its IFRS account through conPlanCuentas.Ifrs), the group totals
+-- that FrmGruposIfrs.TotalGrupo writes and ClsComprobante.Ds_PlantillaEstadoResultado reads (ConResultadoIfrValores:
+-- valor the year to the month, valor2 the same months of the year before), the notes (ConResultadoIfrsNotas,
+-- ClsFormula.LeerNota) with their attached files (<catalog>_ARCHIVOS.dbo.ConArchivosNotas, ficha = note, read by
+-- ClsComprobante.CargaDocumentacion) and the statement templates (VenFormatos, saved by FrmDiseñadorDocumentos).
+ALTER TABLE ConResultadoIfrsEnc ADD idConcepto INT NULL
+GO
+ALTER TABLE ConResultadoIfrsEnc ADD flujo INT NULL
+GO
+CREATE TABLE ConResultadoIfrsDet (tipo INT NOT NULL, codigo INT NOT NULL, cuenta VARCHAR(20) NOT NULL)
+GO
+CREATE TABLE ConResultadoIfrValores (tipoConcepto INT NOT NULL, idConcepto INT NOT NULL, valor DECIMAL(18,2) NULL, valor2 DECIMAL(18,2) NULL)
+GO
+CREATE TABLE ConResultadoIfrsNotas (codigo INT NOT NULL PRIMARY KEY, descripcion VARCHAR(4000) NULL, idConcepto INT NULL)
+GO
+CREATE DATABASE PELDAREX_760000000_ARCHIVOS
+GO
+CREATE TABLE PELDAREX_760000000_ARCHIVOS.dbo.ConArchivosNotas (
+    id INT IDENTITY(1,1) NOT NULL PRIMARY KEY, ficha INT NULL, tipo INT NULL, nombre_archivo VARCHAR(200) NULL,
+    tipo_archivo VARCHAR(20) NULL, fecha_creacion DATETIME NULL, size INT NULL, archivo VARBINARY(MAX) NULL,
+    glosa VARCHAR(200) NULL, loging VARCHAR(50) NULL, fecing DATETIME NULL, logmod VARCHAR(50) NULL, fecmod DATETIME NULL)
+GO
+CREATE TABLE VenFormatos (nombre_archivo VARCHAR(100) NOT NULL, archivo VARBINARY(MAX) NULL)
+GO
+-- Company header of the IFRS statement templates (the "Empresa" table of their data).
+CREATE PROCEDURE sp_cotPlantilla_Empresa @rut VARCHAR(20)
+AS
+BEGIN
+    SELECT rut AS rutemp, dv AS digemp, empresa, nombre_fantasia, rut_rep, dv_rep
+    FROM PELDAREX.dbo.Empresas WHERE rut = @rut
+END
+GO
+-- The statement totals ("Totales"): per tipo (1 resultado, 2 patrimonio, 3 flujo) the sum of its groups' IFRS accounts
+-- over the vouchers of months 0 to @mes of @periodo (total) and of @periodo - 1 (total2); results as haber - debe,
+-- the others as debe - haber; @clasificacion 0 takes every voucher, 1/2 the tax or IFRS ones and those of both (0).
+CREATE PROCEDURE sp_conIfrsEstadoResultado @periodo INT, @mes INT, @clasificacion INT
+AS
+BEGIN
+    SELECT e.tipo,
+           ISNULL(SUM(CASE WHEN c.periodo = @periodo THEN CASE WHEN e.tipo = 1 THEN c.haber - c.debe ELSE c.debe - c.haber END ELSE 0 END), 0) AS total,
+           ISNULL(SUM(CASE WHEN c.periodo = @periodo - 1 THEN CASE WHEN e.tipo = 1 THEN c.haber - c.debe ELSE c.debe - c.haber END ELSE 0 END), 0) AS total2
+    FROM ConResultadoIfrsEnc e
+    INNER JOIN ConResultadoIfrsDet d ON d.tipo = e.tipo AND d.codigo = e.codigo
+    INNER JOIN conPlanCuentas p ON p.Ifrs = d.cuenta AND p.periodo IN (@periodo, @periodo - 1)
+    INNER JOIN conComprobantes c ON c.periodo = p.periodo AND c.cuenta = p.cuenta
+    WHERE c.mes <= @mes AND (@clasificacion = 0 OR ISNULL(c.clasificacion, 0) IN (0, @clasificacion))
+    GROUP BY e.tipo
+END
+GO
+
+-- 020_Contabilidad (issue 17, honorarios: FrmHonorarios, the fees grid of FrmMenuPrincipal, ayuHonorarios and
+-- FrmCentralizacionHonorarios): ClsHonEncabezado.Grabar (sp_honGrabar_Encabezado, positional; a document is keyed by
+-- origen 1 emitted / 2 received, rut, tipo 1 manual / 2 electronic and numero; @origenActualizado is the origin it keeps),
+-- Borrar (also honDetalle), Honorarios (sp_HonListadoHonorarios: monto_bruto gross, monto_total liquid), the document
+-- lookup and the centralisation marks (ClsComprobante.MarcaCentralizadoHON[PorDoc]: voucher type, number and date).
+CREATE TABLE honDetalle (origen INT NOT NULL, rut INT NOT NULL, tipo INT NOT NULL, numero BIGINT NOT NULL)
+GO
+CREATE PROCEDURE sp_honGrabar_Encabezado @origen INT, @rut INT, @tipo INT, @numero BIGINT, @mes INT, @periodo INT,
+    @tipohonorario INT, @ag_ret INT, @Activo_Fijo INT, @sucursal INT, @fecha_ing DATETIME, @fecha_rec DATETIME,
+    @fecha_vto DATETIME, @orden_compra BIGINT, @doc_ref INT, @num_doc_ref BIGINT, @glosa VARCHAR(200), @unidad_negocio INT,
+    @monto_afecto DECIMAL(18,2), @monto_exento DECIMAL(18,2), @iva DECIMAL(18,2), @monto_iva DECIMAL(18,2),
+    @imp_especifico DECIMAL(18,2), @iva_ret DECIMAL(18,2), @iva_rec DECIMAL(18,2), @monto_adicional DECIMAL(18,2),
+    @monto_total DECIMAL(18,2), @monto_retencion DECIMAL(18,2), @creditoproporcional INT, @SinDerechoCredito INT,
+    @loging VARCHAR(50), @fecing DATETIME, @logmod VARCHAR(50), @fecmod DATETIME, @origenActualizado INT
+AS
+BEGIN
+    IF EXISTS (SELECT 1 FROM honEncabezado WHERE origen = @origen AND rut = @rut AND tipo = @tipo AND numero = @numero)
+        UPDATE honEncabezado SET origen = @origenActualizado, mes = @mes, periodo = @periodo, tipohonorario = @tipohonorario,
+            ag_ret = @ag_ret, Activo_Fijo = @Activo_Fijo, sucursal = @sucursal, fecha_ing = @fecha_ing, fecha_rec = @fecha_rec,
+            fecha_vto = @fecha_vto, orden_compra = @orden_compra, doc_ref = @doc_ref, num_doc_ref = @num_doc_ref, glosa = @glosa,
+            unidad_negocio = @unidad_negocio, monto_afecto = @monto_afecto, monto_exento = @monto_exento, iva = @iva,
+            monto_iva = @monto_iva, imp_especifico = @imp_especifico, iva_ret = @iva_ret, iva_rec = @iva_rec,
+            monto_adicional = @monto_adicional, monto_total = @monto_total, monto_retencion = @monto_retencion,
+            creditoproporcional = @creditoproporcional, SinDerechoCredito = @SinDerechoCredito, logmod = @logmod, fecmod = @fecmod
+        WHERE origen = @origen AND rut = @rut AND tipo = @tipo AND numero = @numero
+    ELSE
+        INSERT INTO honEncabezado (origen, rut, tipo, numero, mes, periodo, tipohonorario, ag_ret, Activo_Fijo, sucursal,
+            fecha_ing, fecha_rec, fecha_vto, orden_compra, doc_ref, num_doc_ref, glosa, unidad_negocio, monto_afecto,
+            monto_exento, iva, monto_iva, imp_especifico, iva_ret, iva_rec, monto_adicional, monto_total, monto_retencion,
+            creditoproporcional, SinDerechoCredito, loging, fecing, logmod, fecmod, Contabilizado, Estado)
+        VALUES (@origenActualizado, @rut, @tipo, @numero, @mes, @periodo, @tipohonorario, @ag_ret, @Activo_Fijo, @sucursal,
+            @fecha_ing, @fecha_rec, @fecha_vto, @orden_compra, @doc_ref, @num_doc_ref, @glosa, @unidad_negocio, @monto_afecto,
+            @monto_exento, @iva, @monto_iva, @imp_especifico, @iva_ret, @iva_rec, @monto_adicional, @monto_total,
+            @monto_retencion, @creditoproporcional, @SinDerechoCredito, @loging, @fecing, @logmod, @fecmod, 0, 1)
+END
+GO
+-- The fees grid: tipohonorario @tipo; period @periodo and month @mes, or (@porfecdoc 1) entry dates @FecIni to @FecFin
+-- (dd-mm-yyyy); @Contabilizado 0 all, 1 centralised, 2 not yet; @unineg 0 and @origen 0 take all.
+CREATE PROCEDURE sp_HonListadoHonorarios @tipo INT, @periodo VARCHAR(10), @mes VARCHAR(5), @FecIni VARCHAR(30),
+    @FecFin VARCHAR(30), @Estado INT, @Contabilizado INT, @porfecdoc INT, @unineg INT, @origen INT
+AS
+BEGIN
+    DECLARE @ini DATETIME, @fin DATETIME
+    SET @ini = CONVERT(DATETIME, REPLACE(LEFT(@FecIni, 10), '-', '/'), 103)
+    SET @fin = CONVERT(DATETIME, REPLACE(LEFT(@FecFin, 10), '-', '/'), 103)
+    SELECT h.origen, CASE h.origen WHEN 1 THEN 'EMITIDA' WHEN 2 THEN 'RECIBIDA' ELSE '' END AS origendesc, h.tipo,
+           CASE h.tipo WHEN 1 THEN 'MANUAL' WHEN 2 THEN 'ELECTRONICA' ELSE '' END AS tipodesc, h.rut, t.nomcte, h.numero,
+           h.periodo, h.mes,
+           CASE h.mes WHEN 1 THEN 'ENERO' WHEN 2 THEN 'FEBRERO' WHEN 3 THEN 'MARZO' WHEN 4 THEN 'ABRIL' WHEN 5 THEN 'MAYO'
+                      WHEN 6 THEN 'JUNIO' WHEN 7 THEN 'JULIO' WHEN 8 THEN 'AGOSTO' WHEN 9 THEN 'SEPTIEMBRE'
+                      WHEN 10 THEN 'OCTUBRE' WHEN 11 THEN 'NOVIEMBRE' WHEN 12 THEN 'DICIEMBRE' ELSE '' END AS nommes,
+           h.fecha_ing, h.fecha_vto, h.glosa, ISNULL(h.monto_total, 0) AS monto_bruto, ISNULL(h.monto_retencion, 0) AS monto_retencion,
+           ISNULL(h.monto_total, 0) - ISNULL(h.monto_retencion, 0) AS monto_total, h.unidad_negocio AS unineg, h.tc,
+           h.num_compro, h.fec_compro
+    FROM honEncabezado h
+    LEFT JOIN conCtacte t ON t.rutcte = h.rut
+    WHERE ISNULL(h.tipohonorario, 1) = @tipo AND ISNULL(h.Estado, 1) = @Estado
+      AND ((@porfecdoc = 1 AND h.fecha_ing >= @ini AND h.fecha_ing <= @fin)
+           OR (@porfecdoc <> 1 AND h.periodo = CONVERT(INT, @periodo) AND h.mes = CONVERT(INT, @mes)))
+      AND (@Contabilizado = 0 OR (@Contabilizado = 1 AND ISNULL(h.Contabilizado, 0) = 1)
+           OR (@Contabilizado = 2 AND ISNULL(h.Contabilizado, 0) = 0))
+      AND (@unineg = 0 OR ISNULL(h.unidad_negocio, 0) = @unineg)
+      AND (@origen = 0 OR h.origen = @origen)
+    ORDER BY h.fecha_ing, h.numero
+END
+GO
+-- ayuHonorarios: the documents of an origin, type, month and period (and payee @rut, '0' all; number @texto, 0 all).
+CREATE PROCEDURE sp_HonDocumento_Sel_All @origen INT, @tipo_documento VARCHAR(5), @mes VARCHAR(5), @periodo VARCHAR(10),
+    @rut VARCHAR(20), @texto VARCHAR(30)
+AS
+BEGIN
+    SELECT h.numero, h.numero AS numinv, h.rut AS rutcte, h.rut, t.nomcte, h.fecha_ing, h.glosa, ISNULL(h.monto_total, 0) AS monto_total,
+           ISNULL(h.monto_retencion, 0) AS monto_retencion, ISNULL(h.monto_total, 0) - ISNULL(h.monto_retencion, 0) AS monto_liquido
+    FROM honEncabezado h
+    LEFT JOIN conCtacte t ON t.rutcte = h.rut
+    WHERE h.origen = @origen AND h.tipo = CONVERT(INT, @tipo_documento) AND h.mes = CONVERT(INT, @mes)
+      AND h.periodo = CONVERT(INT, @periodo) AND (@rut = '0' OR h.rut = CONVERT(INT, @rut))
+      AND (ISNULL(@texto, '') IN ('', '0') OR CONVERT(VARCHAR(30), h.numero) LIKE '%' + @texto + '%')
+    ORDER BY h.numero
+END
+GO
+CREATE PROCEDURE sp_honMarcaCentralizacion @tipcom INT, @numcom INT, @fecha VARCHAR(30), @periodo INT, @mes INT
+AS
+BEGIN
+    UPDATE honEncabezado SET tc = @tipcom, num_compro = @numcom, fec_compro = CONVERT(DATETIME, REPLACE(LEFT(@fecha, 10), '-', '/'), 103),
+        Contabilizado = 1
+    WHERE periodo = @periodo AND mes = @mes AND ISNULL(Contabilizado, 0) = 0 AND ISNULL(Estado, 1) = 1
+END
+GO
+CREATE PROCEDURE sp_honMarcaCentralizacion_porDoc @tipcom INT, @numcom INT, @fecha VARCHAR(30), @periodo INT, @mes INT,
+    @numero BIGINT, @origen INT, @tipoHonorario INT, @rut INT
+AS
+BEGIN
+    UPDATE honEncabezado SET tc = @tipcom, num_compro = @numcom, fec_compro = CONVERT(DATETIME, REPLACE(LEFT(@fecha, 10), '-', '/'), 103),
+        Contabilizado = 1
+    WHERE periodo = @periodo AND mes = @mes AND numero = @numero AND origen = @origen AND tipo = @tipoHonorario AND rut = @rut
+END
+GO
+-- 020_Contabilidad (issue 14): the movements that a deleted traspaso voucher takes with it (ClsComprobante
+-- ValidarExisteMovimiento / EliminarComprobanteMov), with the columns their SQL names.
+CREATE TABLE arrMovimientos (numComprobante INT NULL, tipoComprobante INT NULL, fecha DATETIME NULL)
+GO
+
+-- 020_Contabilidad (issue 17, fondos y rendiciones: FrmFondos, FrmTipoFondos, FrmConceptosRendicion, FrmRendicion and the
+-- rendiciones grid of FrmMenuPrincipal): the funds handed to a collaborator (ClsFondos: sp_rendFondo_Ins, sp_rendFondos_Sel,
+-- sp_rendFondo_ActualizaSaldoEstado: saldo = monto - the totals of its reports, estado 1 when nothing is left), the fund
+-- types and expense concepts with their accounts (ClsTipoFondos, ClsConceptosRendicion), the expense reports and their
+-- lines (ClsRendEncabezado / ClsRendDetalle: positional inserts, @nuevo 1 a new row, else the row is rewritten; estado 1
+-- reimbursed, as FrmMenuPrincipal's BtnReembolsar writes it) and the two grids (grilla_Encabezado / grilla_Detalle: dates
+-- dd-mm-yyyy, a year before 1900 is no limit; '0' / -1 take all).
+CREATE TABLE rendTipoFondo (codigo INT NOT NULL PRIMARY KEY, descripcion VARCHAR(100) NULL, cuenta VARCHAR(20) NULL,
+    uni_negocio VARCHAR(10) NULL, item VARCHAR(10) NULL, tipodoc VARCHAR(10) NULL, loging VARCHAR(50) NULL, fecing DATETIME NULL,
+    logmod VARCHAR(50) NULL, fecmod DATETIME NULL)
+GO
+CREATE TABLE rendConceptos (codigo INT NOT NULL PRIMARY KEY, descripcion VARCHAR(100) NULL, cuenta VARCHAR(20) NULL,
+    uni_negocio VARCHAR(10) NULL, item VARCHAR(10) NULL, concepto_rindeonline VARCHAR(50) NULL, loging VARCHAR(50) NULL,
+    fecing DATETIME NULL, logmod VARCHAR(50) NULL, fecmod DATETIME NULL)
+GO
+CREATE TABLE rendFondos (codigoFondo VARCHAR(20) NOT NULL PRIMARY KEY, fecha DATETIME NULL, descripcionFondo VARCHAR(200) NULL,
+    colaborador VARCHAR(20) NULL, codigoTipoFondo VARCHAR(10) NULL, monto DECIMAL(18,2) NULL, estado VARCHAR(5) NULL,
+    saldo DECIMAL(18,2) NULL, uninegocio INT NULL, rindeOnline INT NULL, permiteExcedente BIT NULL, usuarioidasignado INT NULL,
+    loging VARCHAR(50) NULL, fecing DATETIME NULL, logmod VARCHAR(50) NULL, fecmod DATETIME NULL)
+GO
+CREATE TABLE rendEncabezado (codigo INT NOT NULL PRIMARY KEY, fecha DATETIME NULL, descripcion VARCHAR(200) NULL,
+    fondo VARCHAR(20) NULL, rutcolaborador VARCHAR(20) NULL, tipofondo VARCHAR(10) NULL, saldoporrendir DECIMAL(18,2) NULL,
+    totalrendicion DECIMAL(18,2) NULL, diferencia DECIMAL(18,2) NULL, estado INT NULL, tipcom INT NULL, numcom INT NULL,
+    feccom DATETIME NULL, contabilizado INT NULL, idrindeonline VARCHAR(50) NULL, loging VARCHAR(50) NULL, fecing DATETIME NULL,
+    logmod VARCHAR(50) NULL, fecmod DATETIME NULL)
+GO
+CREATE TABLE rendDetalle (codigorendicion INT NOT NULL, linea INT NOT NULL, tipodoc INT NULL, numdoc BIGINT NULL, concepto INT NULL,
+    uninegocio VARCHAR(10) NULL, item VARCHAR(10) NULL, monto DECIMAL(18,2) NULL, cuenta VARCHAR(20) NULL, nomcuenta VARCHAR(100) NULL,
+    idlinea VARCHAR(20) NULL, loging VARCHAR(50) NULL, fecing DATETIME NULL, logmod VARCHAR(50) NULL, fecmod DATETIME NULL,
+    rutdoc INT NULL, urlImagen VARCHAR(300) NULL, numot INT NULL, reembolsable BIT NULL, titulo VARCHAR(200) NULL,
+    PRIMARY KEY (codigorendicion, linea))
+GO
+CREATE PROCEDURE sp_rendTipoFondos_Sel @codigo VARCHAR(10)
+AS
+BEGIN
+    SELECT r.codigo AS codTipoFondo, r.descripcion AS descTipoFondo, r.cuenta AS cuentaTipoFondo,
+           (SELECT TOP 1 p.descripcion FROM conPlanCuentas p WHERE p.cuenta = r.cuenta ORDER BY p.periodo DESC) AS descCuenta,
+           r.uni_negocio AS uninegocioTipoFondo, u.descripcion AS nomUninegocio, r.item AS itemTipoFondo, i.descripcion AS nomItem,
+           r.tipodoc
+    FROM rendTipoFondo r
+    LEFT JOIN conUnidadNegocio u ON CONVERT(VARCHAR(10), u.idUniNeg) = r.uni_negocio
+    LEFT JOIN conItem i ON CONVERT(VARCHAR(10), i.codigo) = r.item
+    WHERE r.codigo = CONVERT(INT, @codigo)
+END
+GO
+CREATE PROCEDURE sp_rendTipoFondo_Ins @codigo VARCHAR(10), @descripcion VARCHAR(100), @fecing VARCHAR(30), @loging VARCHAR(50),
+    @fecmod VARCHAR(30), @nuevo INT, @cuenta VARCHAR(20), @uninegocio VARCHAR(10), @item VARCHAR(10), @tipodoc VARCHAR(10)
+AS
+BEGIN
+    IF @nuevo = 1
+        INSERT INTO rendTipoFondo (codigo, descripcion, cuenta, uni_negocio, item, tipodoc, loging, fecing, logmod, fecmod)
+        VALUES (CONVERT(INT, @codigo), @descripcion, @cuenta, @uninegocio, @item, @tipodoc, @loging, GETDATE(), @loging, GETDATE())
+    ELSE
+        UPDATE rendTipoFondo SET descripcion = @descripcion, cuenta = @cuenta, uni_negocio = @uninegocio, item = @item,
+            tipodoc = @tipodoc, logmod = @loging, fecmod = GETDATE()
+        WHERE codigo = CONVERT(INT, @codigo)
+END
+GO
+CREATE PROCEDURE sp_rendConceptos_Sel @codigo VARCHAR(10)
+AS
+BEGIN
+    SELECT r.codigo AS codConcepto, r.descripcion AS descConcepto, r.cuenta AS cuentaConcepto,
+           (SELECT TOP 1 p.descripcion FROM conPlanCuentas p WHERE p.cuenta = r.cuenta ORDER BY p.periodo DESC) AS descCuenta,
+           r.uni_negocio AS uninegocioConcepto, u.descripcion AS nomUninegocio, r.item AS itemConcepto, i.descripcion AS nomItem,
+           r.concepto_rindeonline
+    FROM rendConceptos r
+    LEFT JOIN conUnidadNegocio u ON CONVERT(VARCHAR(10), u.idUniNeg) = r.uni_negocio
+    LEFT JOIN conItem i ON CONVERT(VARCHAR(10), i.codigo) = r.item
+    WHERE r.codigo = CONVERT(INT, @codigo)
+END
+GO
+CREATE PROCEDURE sp_rendConceptos_Ins @codigo VARCHAR(10), @descripcion VARCHAR(100), @cuenta VARCHAR(20), @uninegocio VARCHAR(10),
+    @item VARCHAR(10), @concepto_rindeonline VARCHAR(50), @fecing VARCHAR(30), @loging VARCHAR(50), @fecmod VARCHAR(30), @nuevo INT
+AS
+BEGIN
+    IF @nuevo = 1
+        INSERT INTO rendConceptos (codigo, descripcion, cuenta, uni_negocio, item, concepto_rindeonline, loging, fecing, logmod, fecmod)
+        VALUES (CONVERT(INT, @codigo), @descripcion, @cuenta, @uninegocio, @item, @concepto_rindeonline, @loging, GETDATE(), @loging, GETDATE())
+    ELSE
+        UPDATE rendConceptos SET descripcion = @descripcion, cuenta = @cuenta, uni_negocio = @uninegocio, item = @item,
+            concepto_rindeonline = @concepto_rindeonline, logmod = @loging, fecmod = GETDATE()
+        WHERE codigo = CONVERT(INT, @codigo)
+END
+GO
+CREATE PROCEDURE sp_rendFondos_Sel @codigo VARCHAR(20)
+AS
+BEGIN
+    SELECT f.codigoFondo, f.fecha, f.descripcionFondo, f.colaborador, t.nomcte AS nomColaborador, f.codigoTipoFondo, f.monto,
+           f.estado, f.saldo, f.uninegocio, f.rindeOnline, f.permiteExcedente,
+           ISNULL((SELECT SUM(e.totalrendicion) FROM rendEncabezado e WHERE e.fondo = f.codigoFondo), 0) AS rendicionesPrevias
+    FROM rendFondos f
+    LEFT JOIN conCtacte t ON CONVERT(VARCHAR(20), t.rutcte) = f.colaborador
+    WHERE f.codigoFondo = @codigo
+END
+GO
+CREATE PROCEDURE sp_rendFondo_Ins @codigoFondo VARCHAR(20), @fecha DATETIME, @descripcionFondo VARCHAR(200), @colaborador VARCHAR(20),
+    @codigoTipoFondo VARCHAR(10), @monto DECIMAL(18,2), @estado VARCHAR(5), @saldo DECIMAL(18,2), @fecing DATETIME,
+    @loging VARCHAR(50), @fecmod DATETIME, @nuevo INT, @uninegocio INT, @permiteExcedente BIT, @usuarioidasignado INT
+AS
+BEGIN
+    IF @nuevo = 1
+        INSERT INTO rendFondos (codigoFondo, fecha, descripcionFondo, colaborador, codigoTipoFondo, monto, estado, saldo,
+            uninegocio, rindeOnline, permiteExcedente, usuarioidasignado, loging, fecing, logmod, fecmod)
+        VALUES (@codigoFondo, @fecha, @descripcionFondo, @colaborador, @codigoTipoFondo, @monto, @estado, @saldo, @uninegocio, 0,
+            @permiteExcedente, @usuarioidasignado, @loging, @fecing, @loging, @fecmod)
+    ELSE
+        UPDATE rendFondos SET fecha = @fecha, descripcionFondo = @descripcionFondo, colaborador = @colaborador,
+            codigoTipoFondo = @codigoTipoFondo, monto = @monto, estado = @estado, saldo = @saldo, uninegocio = @uninegocio,
+            permiteExcedente = @permiteExcedente, usuarioidasignado = @usuarioidasignado, logmod = @loging, fecmod = @fecmod
+        WHERE codigoFondo = @codigoFondo
+END
+GO
+CREATE PROCEDURE sp_rendFondo_ActualizaSaldoEstado @codigoFondo VARCHAR(20)
+AS
+BEGIN
+    UPDATE rendFondos SET saldo = ISNULL(monto, 0) - ISNULL((SELECT SUM(e.totalrendicion) FROM rendEncabezado e WHERE e.fondo = @codigoFondo), 0)
+    WHERE codigoFondo = @codigoFondo
+    UPDATE rendFondos SET estado = CASE WHEN ISNULL(saldo, 0) <= 0 THEN '1' ELSE '0' END WHERE codigoFondo = @codigoFondo
+END
+GO
+CREATE PROCEDURE sp_rendEncabezado_Ins @codigo INT, @fecha DATETIME, @descripcion VARCHAR(200), @fondo VARCHAR(20),
+    @rutcolaborador VARCHAR(20), @tipofondo VARCHAR(10), @saldoporrendir DECIMAL(18,2), @totalrendicion DECIMAL(18,2),
+    @diferencia DECIMAL(18,2), @fecing DATETIME, @loging VARCHAR(50), @fecmod DATETIME, @nuevo INT, @estado INT,
+    @idrindeonline VARCHAR(50)
+AS
+BEGIN
+    IF @nuevo = 1
+        INSERT INTO rendEncabezado (codigo, fecha, descripcion, fondo, rutcolaborador, tipofondo, saldoporrendir, totalrendicion,
+            diferencia, estado, contabilizado, idrindeonline, loging, fecing, logmod, fecmod)
+        VALUES (@codigo, @fecha, @descripcion, @fondo, @rutcolaborador, @tipofondo, @saldoporrendir, @totalrendicion, @diferencia,
+            @estado, 0, @idrindeonline, @loging, @fecing, @loging, @fecmod)
+    ELSE
+        UPDATE rendEncabezado SET fecha = @fecha, descripcion = @descripcion, fondo = @fondo, rutcolaborador = @rutcolaborador,
+            tipofondo = @tipofondo, saldoporrendir = @saldoporrendir, totalrendicion = @totalrendicion, diferencia = @diferencia,
+            estado = @estado, logmod = @loging, fecmod = @fecmod
+        WHERE codigo = @codigo
+END
+GO
+CREATE PROCEDURE sp_rendEncabezado_del @codigo INT
+AS
+BEGIN
+    DELETE FROM rendDetalle WHERE codigorendicion = @codigo
+    DELETE FROM rendEncabezado WHERE codigo = @codigo
+END
+GO
+CREATE PROCEDURE sp_rendDetalle_Ins @codigorendicion INT, @linea INT, @tipodoc INT, @numdoc BIGINT, @concepto INT,
+    @uninegocio VARCHAR(10), @item VARCHAR(10), @monto DECIMAL(18,2), @cuenta VARCHAR(20), @nomcuenta VARCHAR(100),
+    @idlinea VARCHAR(20), @fecing DATETIME, @loging VARCHAR(50), @fecmod DATETIME, @nuevo INT, @rutdoc INT,
+    @urlImagen VARCHAR(300), @numot INT, @reembolsable BIT, @titulo VARCHAR(200)
+AS
+BEGIN
+    DELETE FROM rendDetalle WHERE codigorendicion = @codigorendicion AND linea = @linea
+    INSERT INTO rendDetalle (codigorendicion, linea, tipodoc, numdoc, concepto, uninegocio, item, monto, cuenta, nomcuenta, idlinea,
+        loging, fecing, logmod, fecmod, rutdoc, urlImagen, numot, reembolsable, titulo)
+    VALUES (@codigorendicion, @linea, @tipodoc, @numdoc, @concepto, @uninegocio, @item, @monto, @cuenta, @nomcuenta, @idlinea,
+        @loging, @fecing, @loging, @fecmod, @rutdoc, @urlImagen, @numot, @reembolsable, @titulo)
+END
+GO
+CREATE PROCEDURE sp_rendDetalle_sel @codigo INT
+AS
+BEGIN
+    SELECT d.codigorendicion, d.linea, d.tipodoc, d.numdoc, d.rutdoc, d.concepto, c.descripcion AS nomConcepto, d.uninegocio,
+           d.item, d.monto, d.cuenta, d.nomcuenta, d.titulo, d.reembolsable, d.numot, d.idlinea, d.urlImagen
+    FROM rendDetalle d
+    LEFT JOIN rendConceptos c ON c.codigo = d.concepto
+    WHERE d.codigorendicion = @codigo
+    ORDER BY d.linea
+END
+GO
+CREATE PROCEDURE sp_rend_grillaRendicionEnc @fecIni VARCHAR(30), @FecFin VARCHAR(30), @rut VARCHAR(20), @fondo VARCHAR(20),
+    @tipofondo VARCHAR(10), @estadoConta VARCHAR(5), @estado VARCHAR(5), @cuenta VARCHAR(20), @uninegocio VARCHAR(10), @item VARCHAR(10)
+AS
+BEGIN
+    DECLARE @ini DATETIME, @fin DATETIME
+    SET @ini = '01/01/1900'
+    SET @fin = '31/12/9999'
+    IF RIGHT(RTRIM(LEFT(@fecIni, 10)), 4) >= '1900'
+        SET @ini = CONVERT(DATETIME, REPLACE(LEFT(@fecIni, 10), '-', '/'), 103)
+    IF RIGHT(RTRIM(LEFT(@FecFin, 10)), 4) >= '1900'
+        SET @fin = CONVERT(DATETIME, REPLACE(LEFT(@FecFin, 10), '-', '/'), 103)
+    SELECT e.codigo, e.fecha, e.descripcion, e.fondo, f.descripcionFondo, e.rutcolaborador, t.nomcte, e.tipofondo,
+           tf.descripcion AS nomTipoFondo, e.saldoporrendir, e.totalrendicion, e.diferencia, e.estado,
+           CASE ISNULL(e.estado, 0) WHEN 1 THEN 'REEMBOLSADA' ELSE 'PENDIENTE' END AS tipoestado, e.contabilizado, e.tipcom,
+           e.numcom, e.loging
+    FROM rendEncabezado e
+    LEFT JOIN rendFondos f ON f.codigoFondo = e.fondo
+    LEFT JOIN conCtacte t ON CONVERT(VARCHAR(20), t.rutcte) = e.rutcolaborador
+    LEFT JOIN rendTipoFondo tf ON CONVERT(VARCHAR(10), tf.codigo) = e.tipofondo
+    WHERE e.fecha >= @ini AND e.fecha <= @fin
+      AND (@rut = '0' OR e.rutcolaborador = @rut) AND (@fondo = '0' OR e.fondo = @fondo)
+      AND (@tipofondo = '0' OR e.tipofondo = @tipofondo)
+      AND (@estadoConta = '0' OR (@estadoConta = '1' AND ISNULL(e.contabilizado, 0) = 1) OR (@estadoConta = '2' AND ISNULL(e.contabilizado, 0) = 0))
+      AND (@estado = '-1' OR ISNULL(e.estado, 0) = CONVERT(INT, @estado))
+    ORDER BY e.codigo
+END
+GO
+CREATE PROCEDURE sp_rend_grillaRendicionDet @fecIni VARCHAR(30), @FecFin VARCHAR(30), @rut VARCHAR(20), @fondo VARCHAR(20),
+    @tipofondo VARCHAR(10), @estadoConta VARCHAR(5), @estado VARCHAR(5), @cuenta VARCHAR(20), @uninegocio VARCHAR(10), @item VARCHAR(10)
+AS
+BEGIN
+    DECLARE @ini DATETIME, @fin DATETIME
+    SET @ini = '01/01/1900'
+    SET @fin = '31/12/9999'
+    IF RIGHT(RTRIM(LEFT(@fecIni, 10)), 4) >= '1900'
+        SET @ini = CONVERT(DATETIME, REPLACE(LEFT(@fecIni, 10), '-', '/'), 103)
+    IF RIGHT(RTRIM(LEFT(@FecFin, 10)), 4) >= '1900'
+        SET @fin = CONVERT(DATETIME, REPLACE(LEFT(@FecFin, 10), '-', '/'), 103)
+    SELECT e.codigo, d.linea, CONVERT(VARCHAR(10), d.tipodoc) AS nomTipoDoc, e.fecha, d.numdoc, d.rutdoc, t.nomcte,
+           c.descripcion AS nomConcepto, u.descripcion AS nomUninegocio, i.descripcion AS nomItem, d.monto, d.cuenta,
+           d.nomcuenta AS descripcioncuenta, CASE ISNULL(e.estado, 0) WHEN 1 THEN 'REEMBOLSADA' ELSE 'PENDIENTE' END AS tipoestado,
+           e.estado, d.tipodoc, d.concepto, d.uninegocio, d.item, d.loging
+    FROM rendDetalle d
+    INNER JOIN rendEncabezado e ON e.codigo = d.codigorendicion
+    LEFT JOIN conCtacte t ON t.rutcte = d.rutdoc
+    LEFT JOIN rendConceptos c ON c.codigo = d.concepto
+    LEFT JOIN conUnidadNegocio u ON CONVERT(VARCHAR(10), u.idUniNeg) = d.uninegocio
+    LEFT JOIN conItem i ON CONVERT(VARCHAR(10), i.codigo) = d.item
+    WHERE e.fecha >= @ini AND e.fecha <= @fin
+      AND (@rut = '0' OR e.rutcolaborador = @rut) AND (@fondo = '0' OR e.fondo = @fondo)
+      AND (@tipofondo = '0' OR e.tipofondo = @tipofondo)
+      AND (@estadoConta = '0' OR (@estadoConta = '1' AND ISNULL(e.contabilizado, 0) = 1) OR (@estadoConta = '2' AND ISNULL(e.contabilizado, 0) = 0))
+      AND (@estado = '-1' OR ISNULL(e.estado, 0) = CONVERT(INT, @estado))
+      AND (@cuenta = '0' OR d.cuenta = @cuenta) AND (@uninegocio = '0' OR d.uninegocio = @uninegocio)
+      AND (@item = '0' OR d.item = @item)
+    ORDER BY e.codigo, d.linea
+END
+GO
+-- 020_Contabilidad (issue 14, FrmDiseñaComprobante and the voucher print of FrmMenuPrincipal, ClsComprobante.Ds_Plantilla
+-- tipoInforme 1): the lines of voucher @tipo/@numero of @periodo for the 'plantillacomprobante' template, with the account
+-- and current account names; @diseno 1 with no voucher given takes the first voucher of the period as sample data.
+CREATE PROCEDURE sp_conPlantillaComprobante @diseno INT, @periodo INT, @tipo INT, @numero INT
+AS
+BEGIN
+    IF @diseno = 1 AND @numero = 0
+        SELECT TOP 1 @tipo = tipo, @numero = numero FROM conComprobantes WHERE periodo = @periodo ORDER BY tipo, numero
+    SELECT c.tipo, CASE c.tipo WHEN 1 THEN 'INGRESO' WHEN 2 THEN 'EGRESO' ELSE 'TRASPASO' END AS desTipo, c.numero, c.periodo,
+           c.fecha, c.glosa, c.linea, c.cuenta, p.descripcion, c.debe, c.haber, c.glosa_linea, c.ctacte, t.nomcte,
+           c.tipo_docto, c.num_docto, c.vencimiento, c.uni_negocio, c.loging
+    FROM conComprobantes c
+    LEFT JOIN conPlanCuentas p ON p.periodo = c.periodo AND p.cuenta = c.cuenta
+    LEFT JOIN conCtacte t ON t.rutcte = c.ctacte
+    WHERE c.periodo = @periodo AND c.tipo = @tipo AND c.numero = @numero
+    ORDER BY c.linea
+END
+GO

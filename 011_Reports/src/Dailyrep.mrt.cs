@@ -13,7 +13,7 @@ namespace Reports
 	///<summary>
 	///Report Class
 	///</summary>
-	public class Informe : Stimulsoft.Report.StiReport
+	public partial class Informe : Stimulsoft.Report.StiReport
 	{
 		#region Variables
 
@@ -21,25 +21,14 @@ namespace Reports
 		/// These are the report variables that feed the ledger query. The unit and item bounds are
 		/// ints, the account bounds are strings and the dates are DateTime.
 		/// </summary>
-		public DateTime FECINI;
-		public DateTime FECFIN;
-		public string CTAINI;
-		public string CTAFIN;
-		public int UNIDADINI;
-		public int UNIDADFIN;
 		/// <summary>
 		/// This is the company key passed to sp_Registro_Sel. The heading data comes from that
 		/// procedure.
 		/// </summary>
-		public string RutEmpresa;
-		public int ITEMINI;
-		public int ITEMFIN;
 
 		#endregion Variables
 
 		#region DataSources Getters
-		public sp_Registro_SelDataSource sp_Registro_Sel;
-		public sp_conAnalisisUnidadDataSource sp_conAnalisisUnidad;
 		#endregion DataSources Getters
 		#region Class sp_Registro_SelDataSource
 		public class sp_Registro_SelDataSource : Stimulsoft.Report.Dictionary.StiSqlSource

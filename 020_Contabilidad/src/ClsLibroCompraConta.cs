@@ -52,7 +52,7 @@ namespace Contabilidad
             // If our directory is not there, try to create it
             if (Strings.Len(FileSystem.Dir(sDirPath, FileAttribute.Directory)) == 0)
             {
-                MakeSureDirectoryPathExists(ref sDirPath);
+                System.IO.Directory.CreateDirectory(sDirPath);
                 Create_Directory = Strings.Len(FileSystem.Dir(sDirPath, FileAttribute.Directory)) == 0;
             }
 

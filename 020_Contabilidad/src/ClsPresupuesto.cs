@@ -34,6 +34,13 @@ namespace Contabilidad
             return "'" + valor.Replace("'", "''") + "'";
         }
 
+        // La clase no trae lector de conItem: FrmItem marca aqui el item elegido de su lista para que Grabar actualice.
+        public bool isondatabase
+        {
+            get => _isondatabase;
+            set => _isondatabase = value;
+        }
+
         public string coditem
         {
             get

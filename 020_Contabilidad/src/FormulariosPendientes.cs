@@ -18,26 +18,6 @@ namespace Contabilidad
         }
     }
 
-    public partial class FrmAbreCierraMes : Form
-    {
-
-        public FrmAbreCierraMes()
-        {
-            Name = "FrmAbreCierraMes";
-            Text = "Abre Cierra Mes";
-        }
-    }
-
-    public partial class FrmActualizaSaldosDoc : Form
-    {
-
-        public FrmActualizaSaldosDoc()
-        {
-            Name = "FrmActualizaSaldosDoc";
-            Text = "Actualiza Saldos Doc";
-        }
-    }
-
     public partial class FrmAfiCierreAnio : Form
     {
 
@@ -45,26 +25,6 @@ namespace Contabilidad
         {
             Name = "FrmAfiCierreAnio";
             Text = "Afi Cierre Anio";
-        }
-    }
-
-    public partial class FrmAfiEstados : Form
-    {
-
-        public FrmAfiEstados()
-        {
-            Name = "FrmAfiEstados";
-            Text = "Afi Estados";
-        }
-    }
-
-    public partial class FrmAfiGrupos : Form
-    {
-
-        public FrmAfiGrupos()
-        {
-            Name = "FrmAfiGrupos";
-            Text = "Afi Grupos";
         }
     }
 
@@ -79,46 +39,6 @@ namespace Contabilidad
         }
     }
 
-    public partial class FrmAfiResponsables : Form
-    {
-
-        public FrmAfiResponsables()
-        {
-            Name = "FrmAfiResponsables";
-            Text = "Afi Responsables";
-        }
-    }
-
-    public partial class FrmAfiSubGrupos : Form
-    {
-
-        public FrmAfiSubGrupos()
-        {
-            Name = "FrmAfiSubGrupos";
-            Text = "Afi Sub Grupos";
-        }
-    }
-
-    public partial class FrmAfiUbicaciones : Form
-    {
-
-        public FrmAfiUbicaciones()
-        {
-            Name = "FrmAfiUbicaciones";
-            Text = "Afi Ubicaciones";
-        }
-    }
-
-    public partial class FrmAnalisis : Form
-    {
-
-        public FrmAnalisis()
-        {
-            Name = "FrmAnalisis";
-            Text = "Analisis";
-        }
-    }
-
     public partial class FrmArchivo1879 : Form
     {
 
@@ -129,56 +49,6 @@ namespace Contabilidad
         }
     }
 
-    public partial class FrmBalanceGeneral : Form
-    {
-
-        public FrmBalanceGeneral()
-        {
-            Name = "FrmBalanceGeneral";
-            Text = "Balance General";
-        }
-    }
-
-    public partial class FrmBancos : Form
-    {
-
-        public FrmBancos()
-        {
-            Name = "FrmBancos";
-            Text = "Bancos";
-        }
-    }
-
-    public partial class FrmCentralizacion : Form
-    {
-
-        public FrmCentralizacion()
-        {
-            Name = "FrmCentralizacion";
-            Text = "Centralizacion";
-        }
-    }
-
-    public partial class FrmCentralizacionHonorarios : Form
-    {
-
-        public FrmCentralizacionHonorarios()
-        {
-            Name = "FrmCentralizacionHonorarios";
-            Text = "Centralizacion Honorarios";
-        }
-    }
-
-    public partial class FrmCentralizacionPagos : Form
-    {
-
-        public FrmCentralizacionPagos()
-        {
-            Name = "FrmCentralizacionPagos";
-            Text = "Centralizacion Pagos";
-        }
-    }
-
     public partial class FrmCertificado1879 : Form
     {
 
@@ -186,82 +56,6 @@ namespace Contabilidad
         {
             Name = "FrmCertificado1879";
             Text = "Certificado1879";
-        }
-    }
-
-    public partial class FrmComprobanteApertura : Form
-    {
-
-        public FrmComprobanteApertura()
-        {
-            Name = "FrmComprobanteApertura";
-            Text = "Comprobante Apertura";
-        }
-    }
-
-    public partial class FrmConteo : Form
-    {
-        public DevComponents.DotNetBar.Controls.CircularProgress CircularProgress1 = new DevComponents.DotNetBar.Controls.CircularProgress();
-
-        public FrmConteo()
-        {
-            Name = "FrmConteo";
-            Text = "Conteo";
-        }
-    }
-
-    public partial class FrmDirDespacho : Form
-    {
-
-        public FrmDirDespacho()
-        {
-            Name = "FrmDirDespacho";
-            Text = "Dir Despacho";
-        }
-    }
-
-    public partial class FrmDiseñaComprobante : Form
-    {
-        public int tipo;
-
-        public FrmDiseñaComprobante()
-        {
-            Name = "FrmDiseñaComprobante";
-            Text = "Diseña Comprobante";
-        }
-    }
-
-    public partial class FrmDocumentoscyv : Form
-    {
-        public ComboBox Cmb_TipoIngreso = new ComboBox();
-        public ComboBox Cmb_TipoDocto = new ComboBox();
-        public bool ImprimiendoDTE;
-        public TextBox txtNuminv = new TextBox();
-        public TextBox txtRutcte = new TextBox();
-        public int grillatemporal;
-        public int origentemporal;
-        public NumericUpDown TxtPeriodo = new NumericUpDown();
-        public ComboBox CmbMes = new ComboBox();
-        public void ConsultaRecargaDatos()
-        {
-        }
-
-        public FrmDocumentoscyv()
-        {
-            Name = "FrmDocumentoscyv";
-            Text = "Documentoscyv";
-        }
-    }
-
-    public partial class FrmExportar : Form
-    {
-        public string archivo = "";
-        public DataGridView dgv;
-
-        public FrmExportar()
-        {
-            Name = "FrmExportar";
-            Text = "Exportar";
         }
     }
 
@@ -285,16 +79,6 @@ namespace Contabilidad
         }
     }
 
-    public partial class FrmFormaPago : Form
-    {
-
-        public FrmFormaPago()
-        {
-            Name = "FrmFormaPago";
-            Text = "Forma Pago";
-        }
-    }
-
     public partial class FrmFormulario43 : Form
     {
 
@@ -302,73 +86,6 @@ namespace Contabilidad
         {
             Name = "FrmFormulario43";
             Text = "Formulario43";
-        }
-    }
-
-    public partial class FrmFondos : Form
-    {
-
-        public FrmFondos()
-        {
-            Name = "FrmFondos";
-            Text = "Fondos";
-        }
-    }
-
-    public partial class FrmConceptosRendicion : Form
-    {
-
-        public FrmConceptosRendicion()
-        {
-            Name = "FrmConceptosRendicion";
-            Text = "Conceptos Rendicion";
-        }
-    }
-
-    public partial class FrmTipoFondos : Form
-    {
-
-        public FrmTipoFondos()
-        {
-            Name = "FrmTipoFondos";
-            Text = "Tipo Fondos";
-        }
-    }
-
-    public partial class FrmGruposIfrs : Form
-    {
-        public decimal TotalGrupo(int tipo, int periodo, int mes, int clasificacion)
-        {
-            return 0;
-        }
-
-        public FrmGruposIfrs()
-        {
-            Name = "FrmGruposIfrs";
-            Text = "Grupos Ifrs";
-        }
-    }
-
-    public partial class FrmHonorarios : Form
-    {
-        public ComboBox Cmb_TipoIngreso = new ComboBox();
-        public TextBox txtRutcte = new TextBox();
-        public TextBox txtNuminv = new TextBox();
-
-        public FrmHonorarios()
-        {
-            Name = "FrmHonorarios";
-            Text = "Honorarios";
-        }
-    }
-
-    public partial class FrmIfrsInformeResultado : Form
-    {
-
-        public FrmIfrsInformeResultado()
-        {
-            Name = "FrmIfrsInformeResultado";
-            Text = "Ifrs Informe Resultado";
         }
     }
 
@@ -392,16 +109,6 @@ namespace Contabilidad
         }
     }
 
-    public partial class FrmImpComprobante : Form
-    {
-
-        public FrmImpComprobante()
-        {
-            Name = "FrmImpComprobante";
-            Text = "Imp Comprobante";
-        }
-    }
-
     public partial class FrmImpHonorarios : Form
     {
 
@@ -422,46 +129,6 @@ namespace Contabilidad
         }
     }
 
-    public partial class FrmImpresoras : Form
-    {
-
-        public FrmImpresoras()
-        {
-            Name = "FrmImpresoras";
-            Text = "Impresoras";
-        }
-    }
-
-    public partial class FrmInfDoctosVencto : Form
-    {
-
-        public FrmInfDoctosVencto()
-        {
-            Name = "FrmInfDoctosVencto";
-            Text = "Inf Doctos Vencto";
-        }
-    }
-
-    public partial class FrmInfFlujoVencto : Form
-    {
-
-        public FrmInfFlujoVencto()
-        {
-            Name = "FrmInfFlujoVencto";
-            Text = "Inf Flujo Vencto";
-        }
-    }
-
-    public partial class FrmInformeCtaCtes : Form
-    {
-
-        public FrmInformeCtaCtes()
-        {
-            Name = "FrmInformeCtaCtes";
-            Text = "Informe Cta Ctes";
-        }
-    }
-
     public partial class FrmInformeGestionDeCliente : Form
     {
 
@@ -472,64 +139,6 @@ namespace Contabilidad
         }
     }
 
-    public partial class FrmInformeItem : Form
-    {
-
-        public FrmInformeItem()
-        {
-            Name = "FrmInformeItem";
-            Text = "Informe Item";
-        }
-    }
-
-    public partial class FrmInformePresupuesto : Form
-    {
-        public ComboBox CmbCodUniNeg = new ComboBox();
-        public ComboBox CmbItem = new ComboBox();
-        public ComboBox CmbMes = new ComboBox();
-        public NumericUpDown TxtPeriodo = new NumericUpDown();
-        public TextBox txtNumero = new TextBox();
-        public TextBox txtNumero2 = new TextBox();
-        public TextBox txtdescripcion = new TextBox();
-        public TextBox txtdescripcion2 = new TextBox();
-
-        public FrmInformePresupuesto()
-        {
-            Name = "FrmInformePresupuesto";
-            Text = "Informe Presupuesto";
-        }
-    }
-
-    public partial class FrmInformeResultadoAnual : Form
-    {
-
-        public FrmInformeResultadoAnual()
-        {
-            Name = "FrmInformeResultadoAnual";
-            Text = "Informe Resultado Anual";
-        }
-    }
-
-    public partial class FrmInformeUnidadItem : Form
-    {
-
-        public FrmInformeUnidadItem()
-        {
-            Name = "FrmInformeUnidadItem";
-            Text = "Informe Unidad Item";
-        }
-    }
-
-    public partial class FrmInformeUnidadNegocio : Form
-    {
-
-        public FrmInformeUnidadNegocio()
-        {
-            Name = "FrmInformeUnidadNegocio";
-            Text = "Informe Unidad Negocio";
-        }
-    }
-
     public partial class FrmIngresarBienes : Form
     {
 
@@ -537,16 +146,6 @@ namespace Contabilidad
         {
             Name = "FrmIngresarBienes";
             Text = "Ingresar Bienes";
-        }
-    }
-
-    public partial class FrmItem : Form
-    {
-
-        public FrmItem()
-        {
-            Name = "FrmItem";
-            Text = "Item";
         }
     }
 
@@ -570,30 +169,6 @@ namespace Contabilidad
         }
     }
 
-    public partial class FrmLibroMayor : Form
-    {
-        public void Imprimir(string[] datos)
-        {
-        }
-
-        public FrmLibroMayor()
-        {
-            Name = "FrmLibroMayor";
-            Text = "Libro Mayor";
-        }
-    }
-
-    public partial class FrmLibrosElectronico : Form
-    {
-        public DevComponents.DotNetBar.LabelX LblInfo = new DevComponents.DotNetBar.LabelX();
-
-        public FrmLibrosElectronico()
-        {
-            Name = "FrmLibrosElectronico";
-            Text = "Libros Electronico";
-        }
-    }
-
     public partial class FrmLibrosMiPyme : Form
     {
 
@@ -601,16 +176,6 @@ namespace Contabilidad
         {
             Name = "FrmLibrosMiPyme";
             Text = "Libros Mi Pyme";
-        }
-    }
-
-    public partial class FrmMaestroAnalisis : Form
-    {
-
-        public FrmMaestroAnalisis()
-        {
-            Name = "FrmMaestroAnalisis";
-            Text = "Maestro Analisis";
         }
     }
 
@@ -624,22 +189,6 @@ namespace Contabilidad
         }
     }
 
-    public partial class FrmNotasIfrs : Form
-    {
-        public DevComponents.Editors.IntegerInput TxtCodigo = new DevComponents.Editors.IntegerInput();
-        public DevComponents.Editors.IntegerInput TxtPeriodo = new DevComponents.Editors.IntegerInput();
-        public ComboBox CmbMes = new ComboBox();
-        public void Leer_Archivo(bool ver, bool editar, int codigo)
-        {
-        }
-
-        public FrmNotasIfrs()
-        {
-            Name = "FrmNotasIfrs";
-            Text = "Notas Ifrs";
-        }
-    }
-
     public partial class FrmPerfiles : Form
     {
 
@@ -647,36 +196,6 @@ namespace Contabilidad
         {
             Name = "FrmPerfiles";
             Text = "Perfiles";
-        }
-    }
-
-    public partial class FrmPlandeCuentas : Form
-    {
-
-        public FrmPlandeCuentas()
-        {
-            Name = "FrmPlandeCuentas";
-            Text = "Plande Cuentas";
-        }
-    }
-
-    public partial class FrmPresupuestoGrupo : Form
-    {
-
-        public FrmPresupuestoGrupo()
-        {
-            Name = "FrmPresupuestoGrupo";
-            Text = "Presupuesto Grupo";
-        }
-    }
-
-    public partial class FrmPresupuestoValores : Form
-    {
-
-        public FrmPresupuestoValores()
-        {
-            Name = "FrmPresupuestoValores";
-            Text = "Presupuesto Valores";
         }
     }
 
@@ -690,19 +209,6 @@ namespace Contabilidad
         }
     }
 
-    public partial class FrmRendicion : Form
-    {
-        public TextBox txtCodigoRendicion = new TextBox();
-        public int grillatemporal;
-        public int origentemporal;
-
-        public FrmRendicion()
-        {
-            Name = "FrmRendicion";
-            Text = "Rendicion";
-        }
-    }
-
     public partial class FrmReporteIVA : Form
     {
 
@@ -710,144 +216,6 @@ namespace Contabilidad
         {
             Name = "FrmReporteIVA";
             Text = "Reporte IVA";
-        }
-    }
-
-    public partial class FrmSucursalesCliente : Form
-    {
-
-        public FrmSucursalesCliente()
-        {
-            Name = "FrmSucursalesCliente";
-            Text = "Sucursales Cliente";
-        }
-    }
-
-    public partial class FrmTipoComprobante : Form
-    {
-
-        public FrmTipoComprobante()
-        {
-            Name = "FrmTipoComprobante";
-            Text = "Tipo Comprobante";
-        }
-    }
-
-    public partial class FrmUnidadNegocio : Form
-    {
-
-        public FrmUnidadNegocio()
-        {
-            Name = "FrmUnidadNegocio";
-            Text = "Unidad Negocio";
-        }
-    }
-
-    public partial class FrmWait2 : Form
-    {
-
-        public FrmWait2()
-        {
-            Name = "FrmWait2";
-            Text = "Wait2";
-        }
-    }
-
-    public partial class FrmWait3 : Form
-    {
-        public Label Label1 = new Label();
-
-        public FrmWait3()
-        {
-            Name = "FrmWait3";
-            Text = "Wait3";
-        }
-    }
-
-    public partial class ayuAfiBienes : Form
-    {
-
-        public ayuAfiBienes()
-        {
-            Name = "ayuAfiBienes";
-            Text = "Ayuda Afi Bienes";
-        }
-    }
-
-    public partial class ayuAfiBienesMov : Form
-    {
-        public int activo;
-        public bool movimiento;
-        public bool movimientoBaja;
-
-        public ayuAfiBienesMov()
-        {
-            Name = "ayuAfiBienesMov";
-            Text = "Ayuda Afi Bienes Mov";
-        }
-    }
-
-    public partial class ayuCentroCosto : Form
-    {
-
-        public ayuCentroCosto()
-        {
-            Name = "ayuCentroCosto";
-            Text = "Ayuda Centro Costo";
-        }
-    }
-
-    public partial class ayuDocDoctos : Form
-    {
-        public string rutCte = "";
-
-        public ayuDocDoctos()
-        {
-            Name = "ayuDocDoctos";
-            Text = "Ayuda Doc Doctos";
-        }
-    }
-
-    public partial class ayuFondos : Form
-    {
-
-        public ayuFondos()
-        {
-            Name = "ayuFondos";
-            Text = "Ayuda Fondos";
-        }
-    }
-
-    public partial class ayuPlandeCuenta : Form
-    {
-
-        public ayuPlandeCuenta()
-        {
-            Name = "ayuPlandeCuenta";
-            Text = "Ayuda Plande Cuenta";
-        }
-    }
-
-    public partial class frmComprobante : Form
-    {
-        public bool eliminado;
-        public bool generacentralizacion;
-        public string tipocentralizacion = "";
-
-        public frmComprobante()
-        {
-            Name = "frmComprobante";
-            Text = "Comprobante";
-        }
-    }
-
-    public partial class frmLibroCaja : Form
-    {
-
-        public frmLibroCaja()
-        {
-            Name = "frmLibroCaja";
-            Text = "Libro Caja";
         }
     }
 }

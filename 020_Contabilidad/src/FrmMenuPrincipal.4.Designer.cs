@@ -264,7 +264,7 @@ namespace Contabilidad
 
         private void BtnProveedores_Click(object sender, EventArgs e)
         {
-            My.MyProject.Forms.FrmProveedores.Show();
+            My.MyProject.Forms.FrmCuentasCorrientes.Show();
         }
 
         private void SuperTabControl1_SelectedTabChanged(object sender, DevComponents.DotNetBar.SuperTabStripSelectedTabChangedEventArgs e)
@@ -491,6 +491,55 @@ namespace Contabilidad
                             wtitulo = "Test de Datos";
                             break;
                         }
+
+                    case 22:
+                        {
+                            strinforme = "ConBalanceGeneral.dll";
+                            wtitulo = "Balance General";
+                            break;
+                        }
+
+                    case 23:
+                        {
+                            strinforme = "LibroDeCaja.dll";
+                            wtitulo = "Libro de Caja";
+                            break;
+                        }
+
+                    case 24:
+                        {
+                            strinforme = "ConAnalisisDocumentosPorVencimiento.dll";
+                            wtitulo = "Análisis de Documentos por Vencimiento";
+                            break;
+                        }
+
+                    case 25:
+                        {
+                            strinforme = "ConFlujoVencimientos.dll";
+                            wtitulo = "Flujo de Vencimientos de Documentos";
+                            break;
+                        }
+
+                    case 26:
+                        {
+                            strinforme = "ConAnalisisUnidadNegocioDec.dll";
+                            wtitulo = "Análisis por Unidad de Negocio";
+                            break;
+                        }
+
+                    case 27:
+                        {
+                            strinforme = "AnalisisItemGasto.dll";
+                            wtitulo = "Análisis de Item de Gasto";
+                            break;
+                        }
+
+                    case 28:
+                        {
+                            strinforme = "AnalisisUnidadItem.dll";
+                            wtitulo = "Análisis por U. de Negocio/Item";
+                            break;
+                        }
                 }
 
                 var wreport = new Stimulsoft.Report.StiReport();
@@ -668,6 +717,110 @@ namespace Contabilidad
                                 wreport.Pages["Unineg"].Enabled = false;
                             break;
                         }
+
+                    case 22:
+                        {
+                            wreport["FECINI"] = ((FrmBalanceGeneral)formulario).DtpDesde.Value.Date;
+                            wreport["FECFIN"] = ((FrmBalanceGeneral)formulario).DtpHasta.Value.Date;
+                            wreport["UnidadIni"] = Conversions.ToInteger(((FrmBalanceGeneral)formulario).CmbUnidadIni.SelectedValue);
+                            wreport["UnidadFin"] = Conversions.ToInteger(((FrmBalanceGeneral)formulario).CmbUnidadFin.SelectedValue);
+                            wreport["Sucursales"] = Conversions.ToInteger(((FrmBalanceGeneral)formulario).CmbSucursal.SelectedValue);
+                            break;
+                        }
+
+                    case 23:
+                        {
+                            wreport["fecini"] = ((frmLibroCaja)formulario).DtpDesde.Value.Date;
+                            wreport["fecfin"] = ((frmLibroCaja)formulario).DtpHasta.Value.Date;
+                            wreport["proveedor"] = ((frmLibroCaja)formulario).TxtRut.Value;
+                            wreport["Condicion"] = ((frmLibroCaja)formulario).CmbLibro.SelectedIndex;
+                            wreport["membrete"] = ((frmLibroCaja)formulario).ChkMembrete.Checked ? 1 : 0;
+                            wreport["folio"] = ((frmLibroCaja)formulario).ChkFolio.Checked ? 1 : 0;
+                            wreport["desde"] = Convert.ToDecimal(((frmLibroCaja)formulario).TxtFolioDesde.Value);
+                            wreport["identificadorEmp"] = MdlVariables.panama ? wpanama.IdentificadorUnicoEmp : "Rut";
+                            break;
+                        }
+
+                    case 5:
+                        {
+                            wreport["FECINI"] = ((FrmInformeCtaCtes)formulario).DtpFecIni.Value.Date;
+                            wreport["FECFIN"] = ((FrmInformeCtaCtes)formulario).DtpFecFin.Value.Date;
+                            wreport["CTAINI"] = ((FrmInformeCtaCtes)formulario).TxtCtaIni.Text.Trim();
+                            wreport["CTAFIN"] = ((FrmInformeCtaCtes)formulario).TxtCtaFin.Text.Trim();
+                            wreport["RUTINI"] = ((FrmInformeCtaCtes)formulario).TxtRutIni.Text.Trim();
+                            wreport["RUTFIN"] = ((FrmInformeCtaCtes)formulario).TxtRutFin.Text.Trim();
+                            wreport["UNINEGINI"] = Conversions.ToInteger(((FrmInformeCtaCtes)formulario).CmbUniNeg.SelectedValue);
+                            wreport["descunineg"] = ((FrmInformeCtaCtes)formulario).CmbUniNeg.Text;
+                            wreport["clasificacion"] = ((FrmInformeCtaCtes)formulario).CmbClasificacion.SelectedIndex;
+                            wreport["SoloSaldo"] = ((FrmInformeCtaCtes)formulario).ChkSoloSaldo.Checked;
+                            wreport["Resumen"] = ((FrmInformeCtaCtes)formulario).ChkResumen.Checked ? 1 : 0;
+                            wreport["Condicion"] = ((FrmInformeCtaCtes)formulario).CmbCondicion.SelectedIndex;
+                            wreport["titulo"] = ((FrmInformeCtaCtes)formulario).CmbCondicion.Text;
+                            wreport["betaCtaCte"] = Parametros.betaCtaCte;
+                            wreport["identificadorEmp"] = MdlVariables.panama ? wpanama.IdentificadorUnicoEmp : "Rut";
+                            break;
+                        }
+
+                    case 24:
+                        {
+                            wreport["FECINI"] = ((FrmInfDoctosVencto)formulario).DtpFecIni.Value.Date;
+                            wreport["FECFIN"] = ((FrmInfDoctosVencto)formulario).DtpFecFin.Value.Date;
+                            wreport["CTAINI"] = ((FrmInfDoctosVencto)formulario).TxtCtaIni.Text.Trim();
+                            wreport["CTAFIN"] = ((FrmInfDoctosVencto)formulario).TxtCtaFin.Text.Trim();
+                            wreport["RUTINI"] = ((FrmInfDoctosVencto)formulario).TxtRutIni.Text.Trim();
+                            wreport["RUTFIN"] = ((FrmInfDoctosVencto)formulario).TxtRutFin.Text.Trim();
+                            wreport["UNINEGINI"] = Conversions.ToInteger(((FrmInfDoctosVencto)formulario).CmbUniNeg.SelectedValue);
+                            wreport["descunineg"] = ((FrmInfDoctosVencto)formulario).CmbUniNeg.Text;
+                            wreport["clasificacion"] = ((FrmInfDoctosVencto)formulario).CmbClasificacion.SelectedIndex;
+                            wreport["SoloSaldo"] = ((FrmInfDoctosVencto)formulario).ChkSoloSaldo.Checked;
+                            wreport["Resumen"] = ((FrmInfDoctosVencto)formulario).ChkResumen.Checked ? 1 : 0;
+                            wreport["Condicion"] = ((FrmInfDoctosVencto)formulario).CmbCondicion.SelectedIndex;
+                            wreport["betaCtaCte"] = Parametros.betaCtaCte;
+                            wreport["identificadorEmp"] = MdlVariables.panama ? wpanama.IdentificadorUnicoEmp : "Rut";
+                            break;
+                        }
+
+                    case 25:
+                        {
+                            wreport["FECINI"] = ((FrmInfFlujoVencto)formulario).DtpFecIni.Value.Date;
+                            wreport["CTAINI"] = ((FrmInfFlujoVencto)formulario).TxtCtaIni.Text.Trim();
+                            wreport["CTAFIN"] = ((FrmInfFlujoVencto)formulario).TxtCtaFin.Text.Trim();
+                            wreport["RUTINI"] = ((FrmInfFlujoVencto)formulario).TxtRutIni.Text.Trim();
+                            wreport["RUTFIN"] = ((FrmInfFlujoVencto)formulario).TxtRutFin.Text.Trim();
+                            wreport["Condicion"] = ((FrmInfFlujoVencto)formulario).CmbCondicion.SelectedIndex + 2;
+                            wreport["T1"] = ((FrmInfFlujoVencto)formulario).TxtT1.Value;
+                            wreport["T2"] = ((FrmInfFlujoVencto)formulario).TxtT2.Value;
+                            wreport["T3"] = ((FrmInfFlujoVencto)formulario).TxtT3.Value;
+                            wreport["T4"] = ((FrmInfFlujoVencto)formulario).TxtT4.Value;
+                            wreport["T5"] = ((FrmInfFlujoVencto)formulario).TxtT5.Value;
+                            break;
+                        }
+
+                    case 26:
+                    case 27:
+                    case 28:
+                        {
+                            // datos: fechas, cuentas, unidades, items, Condicion y SoloSaldo del formulario del analisis
+                            wreport["FECINI"] = Convert.ToDateTime(datos[0]);
+                            wreport["FECFIN"] = Convert.ToDateTime(datos[1]);
+                            wreport["CTAINI"] = datos[2];
+                            wreport["CTAFIN"] = datos[3];
+                            if (informe != 27)
+                            {
+                                wreport["UNIDADINI"] = Conversions.ToInteger(datos[4]);
+                                wreport["UNIDADFIN"] = Conversions.ToInteger(datos[5]);
+                            }
+
+                            if (informe != 26)
+                            {
+                                wreport["ITEMINI"] = Conversions.ToInteger(datos[6]);
+                                wreport["ITEMFIN"] = Conversions.ToInteger(datos[7]);
+                            }
+
+                            wreport["Condicion"] = Conversions.ToInteger(datos[8]);
+                            wreport["SoloSaldo"] = Conversions.ToBoolean(datos[9]);
+                            break;
+                        }
                 }
 
                 wreport.ReportName = wtitulo;
@@ -744,7 +897,7 @@ namespace Contabilidad
                 }
             }
 
-            FrmMaestroAnalisis frmparam = new FrmMaestroAnalisis();
+            FrmAnalisis frmparam = new FrmAnalisis();
             frmparam.Show();
         }
 

@@ -384,8 +384,9 @@ namespace Contabilidad
 
         private void BtnReporteIVA_Click(object sender, EventArgs e)
         {
-            MyProject.Forms.FrmReporteIVA.Show();
-            MyProject.Forms.FrmReporteIVA.Activate();
+            var frm = new FrmFormulario29();
+            frm.Show();
+            frm.Activate();
         }
 
         private void BtnFormulario43_Click(object sender, EventArgs e)

@@ -121,6 +121,7 @@ namespace DevComponents.DotNetBar
 
         public TabControl()
         {
+            SetStyle(ControlStyles.SupportsTransparentBackColor, true);
             Tabs = new TabItemCollection(this);
             fila = new FilaPestanas(() => { var l = new List<(string, bool)>(); foreach (var t in Tabs) l.Add((t.Text, t.Visible)); return l; },
                                     () => elegida, i => { SelectedTabIndex = i; Tabs[i].OnClick(); });

@@ -584,6 +584,7 @@ public sealed partial class Session
     public static object ConvertTo(Variable v, object val)
     {
         if (val == null || val is DBNull) return null;
+        if (val is string blank && blank.Trim().Length == 0 && v.Kind is TdsKind.Int or TdsKind.BigInt or TdsKind.SmallInt or TdsKind.TinyInt or TdsKind.Bit) val = 0;     // '' is 0
         try
         {
             var ci = System.Globalization.CultureInfo.InvariantCulture;
@@ -596,12 +597,38 @@ public sealed partial class Session
                 TdsKind.Decimal => Math.Round(Convert.ToDecimal(val, ci), v.Scale),
                 TdsKind.Float => Convert.ToDouble(val, ci),
                 TdsKind.Real => Convert.ToSingle(val, ci),
-                TdsKind.DateTime => val is DateTime ? val : Convert.ToDateTime(val),
+                TdsKind.DateTime => val is DateTime ? val : val is string str ? ParseDate(str) : Convert.ToDateTime(val, ci),
                 TdsKind.NVarChar => val is string ? val : Types.ToText(val),
                 _ => val
             };
         }
-        catch (FormatException) { throw new SqlError(245, $"Conversion failed when converting the value '{val}' to data type {v.PgType}."); }
+        catch (Exception e) when (e is FormatException || e is ArgumentOutOfRangeException) { throw new SqlError(245, $"Conversion failed when converting the value '{val}' to data type {v.PgType}."); }
+    }
+
+    static readonly Regex ymd = new(@"^\s*(\d{4})-?(\d{1,2})-?(\d{1,2})(?:[ T]+(\d{1,2}):(\d{2})(?::(\d{2})(?:[.:](\d{1,3}))?)?)?\s*$");
+    static readonly Regex dmy = new(@"^\s*(\d{1,2})[/.-](\d{1,2})[/.-](\d{2,4})(?:\s+(\d{1,2}):(\d{2})(?::(\d{2})(?:[.:](\d{1,3}))?)?\s*([AaPp][Mm])?)?\s*$");
+    static readonly Regex timeOnly = new(@"^\s*(\d{1,2}):(\d{2})(?::(\d{2})(?:[.:](\d{1,3}))?)?\s*$");
+
+    /// <summary>Text to datetime as the server reads it with day-first dates (dd/mm/yyyy, dd-mm-yyyy), ISO dates,
+    /// yyyymmdd, a time alone (on 1900-01-01) and '' (1900-01-01).</summary>
+    public static DateTime ParseDate(string s)
+    {
+        if (s.Trim().Length == 0) return new DateTime(1900, 1, 1);
+        static int G(Match m, int i) => m.Groups[i].Success && m.Groups[i].Value.Length > 0 ? int.Parse(m.Groups[i].Value) : 0;
+        static int Ms(Match m, int i) => m.Groups[i].Success && m.Groups[i].Value.Length > 0 ? int.Parse(m.Groups[i].Value.PadRight(3, '0')) : 0;
+        var m = ymd.Match(s);
+        if (m.Success) return new DateTime(G(m, 1), G(m, 2), G(m, 3), G(m, 4), G(m, 5), G(m, 6), Ms(m, 7));
+        m = dmy.Match(s);
+        if (m.Success)
+        {
+            int y = G(m, 3); if (m.Groups[3].Value.Length == 2) y += y < 50 ? 2000 : 1900;
+            int h = G(m, 4);
+            if (m.Groups[8].Success) { bool pm = char.ToUpperInvariant(m.Groups[8].Value[0]) == 'P'; if (pm && h < 12) h += 12; if (!pm && h == 12) h = 0; }
+            return new DateTime(y, G(m, 2), G(m, 1), h, G(m, 5), G(m, 6), Ms(m, 7));
+        }
+        m = timeOnly.Match(s);
+        if (m.Success) return new DateTime(1900, 1, 1, G(m, 1), G(m, 2), G(m, 3), Ms(m, 4));
+        return Convert.ToDateTime(s, System.Globalization.CultureInfo.InvariantCulture);
     }
 
     void Assign(Variable v, ScalarExpression e, Frame f)

@@ -362,7 +362,8 @@ public sealed class Translator
             case "DB_NAME": return f.Parameters.Count == 0 ? Lit(session.Db) : "(SELECT nspname::text FROM pg_namespace WHERE oid = " + A(f, 0) + ")";
             case "DB_ID": return "(SELECT oid::int FROM pg_namespace WHERE nspname = lower(" + (f.Parameters.Count > 0 ? T(f, 0) : "current_schema()") + "))";
             case "USER_NAME": case "SUSER_SNAME": case "SUSER_NAME": case "CURRENT_USER": case "SYSTEM_USER": return "'sa'";
-            case "HOST_NAME": return "'localhost'";
+            // The client's workstation: clients run on this machine (127.0.0.1 only).
+            case "HOST_NAME": return Lit(Environment.MachineName);
             case "APP_NAME": return "''";
             case "ERROR_MESSAGE": return Value(frame.ErrorMessage, "text");
             case "ERROR_NUMBER": return Value(frame.ErrorNumber, "integer");

@@ -6,7 +6,7 @@ namespace CSharpTests
     [Collection("SentBaseDatos")]
     public class InformeLibroCajaTests
     {
-        private const int Periodo = 2095;
+        private const int Periodo = 2106;
 
         private static void Documento(int tipoIngreso, int numero, int rut, int dia, decimal afecto, decimal total)
         {

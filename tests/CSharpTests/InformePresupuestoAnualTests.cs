@@ -6,7 +6,7 @@ namespace CSharpTests
     [Collection("SentBaseDatos")]
     public class InformePresupuestoAnualTests
     {
-        private const int Periodo = 2093;
+        private const int Periodo = 2101;
 
         /// <summary>
         /// Un grupo de presupuesto (ventas, cuenta 4101001) con presupuesto de enero 1.000, febrero 500 y junio 100

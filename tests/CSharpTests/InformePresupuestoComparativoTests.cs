@@ -11,7 +11,7 @@ namespace CSharpTests
         {
             InformePresupuestoAnualTests.PresupuestoDePrueba();
             var informe = InformesContables.Cargar("PreInformeComparativo.dll");
-            informe["periodo"] = 2093;
+            informe["periodo"] = 2101;
             informe["Mes"] = 2;
             informe["mes"] = 2;
             informe["@item"] = 0;

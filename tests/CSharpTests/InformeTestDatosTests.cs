@@ -6,7 +6,7 @@ namespace CSharpTests
     [Collection("SentBaseDatos")]
     public class InformeTestDatosTests
     {
-        private const int Periodo = 2094;
+        private const int Periodo = 2102;
 
         private static void Linea(int tipo, int numero, int linea, string cuenta, decimal debe, decimal haber, int ctacte, int item, int unineg)
         {

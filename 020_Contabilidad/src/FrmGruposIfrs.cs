@@ -1,0 +1,163 @@
+using System;
+using System.Data;
+using System.Data.SqlClient;
+using System.Windows.Forms;
+using Microsoft.VisualBasic.CompilerServices;
+
+namespace Contabilidad
+{
+    /// <summary>
+    /// Grupos de los estados IFRS (ConResultadoIfrsEnc) de un tipo (1 resultado, 2 patrimonio, 3 flujo de efectivo):
+    /// codigo, descripcion, nota (idConcepto) y flujo, con las cuentas IFRS que suma cada grupo (ConResultadoIfrsDet).
+    /// TotalGrupo calcula los totales de los grupos desde los comprobantes (ConResultadoIfrValores), que
+    /// ClsComprobante.Ds_PlantillaEstadoResultado entrega a la plantilla del estado.
+    /// </summary>
+    public partial class FrmGruposIfrs : DevComponents.DotNetBar.Office2007Form
+    {
+        private DataTable grupos;
+        private DataTable cuentas;
+
+        public FrmGruposIfrs()
+        {
+            Load += FrmGruposIfrs_Load;
+            InitializeComponent();
+        }
+
+        private void FrmGruposIfrs_Load(object sender, EventArgs e)
+        {
+            CmbTipo.Items.AddRange(new object[] { "Estado de Resultados", "Estado de Patrimonio", "Flujo de Efectivo" });
+            CmbTipo.SelectedIndex = 0;
+        }
+
+        private int Tipo()
+        {
+            return CmbTipo.SelectedIndex + 1;
+        }
+
+        private DataTable Consultar(string sql, SqlConnection cnn)
+        {
+            var tabla = new DataTable();
+            var da = new SqlDataAdapter(sql, cnn);
+            da.SelectCommand.Parameters.AddWithValue("@tipo", Tipo());
+            da.Fill(tabla);
+            return tabla;
+        }
+
+        private void CmbTipo_SelectedIndexChanged(object sender, EventArgs e)
+        {
+            using (var cnn = new SqlConnection(MdlVariables.StrCon))
+            {
+                cnn.Open();
+                grupos = Consultar("SELECT codigo, descripcion, ISNULL(idConcepto, 0) AS idConcepto, ISNULL(flujo, 0) AS flujo FROM ConResultadoIfrsEnc WHERE tipo = @tipo ORDER BY codigo", cnn);
+                cuentas = Consultar("SELECT d.codigo, d.cuenta, i.descripcion FROM ConResultadoIfrsDet d LEFT JOIN conPlanIFRS i ON i.cuenta = d.cuenta AND i.periodo = (SELECT MAX(periodo) FROM conPlanIFRS) WHERE d.tipo = @tipo ORDER BY d.codigo, d.cuenta", cnn);
+            }
+
+            DgvGrupos.DataSource = grupos;
+            DgvGrupos.Columns["idConcepto"].HeaderText = "Nota";
+            DgvCuentas.DataSource = new DataView(cuentas, "codigo = -1", "cuenta", DataViewRowState.CurrentRows);
+            DgvCuentas.Columns["codigo"].Visible = false;
+            DgvCuentas.Columns["descripcion"].ReadOnly = true;
+        }
+
+        private void DgvGrupos_SelectionChanged(object sender, EventArgs e)
+        {
+            var vista = DgvCuentas.DataSource as DataView;
+            if (vista == null || DgvGrupos.CurrentRow == null || DgvGrupos.CurrentRow.IsNewRow || !Versioned.IsNumeric(DgvGrupos.CurrentRow.Cells["codigo"].Value))
+                return;
+            int codigo = Conversions.ToInteger(DgvGrupos.CurrentRow.Cells["codigo"].Value);
+            vista.RowFilter = "codigo = " + codigo.ToString();
+            vista.Table.Columns["codigo"].DefaultValue = codigo;
+        }
+
+        /// <summary>Reemplaza los grupos del tipo y sus cuentas por los de las grillas.</summary>
+        public bool Grabar()
+        {
+            DgvGrupos.EndEdit();
+            DgvCuentas.EndEdit();
+            SqlTransaction tran = null;
+            try
+            {
+                using (var cnn = new SqlConnection(MdlVariables.StrCon))
+                {
+                    cnn.Open();
+                    tran = cnn.BeginTransaction();
+                    foreach (string sql in new[] { "DELETE FROM ConResultadoIfrsEnc WHERE tipo = @tipo", "DELETE FROM ConResultadoIfrsDet WHERE tipo = @tipo" })
+                    {
+                        var cmd = new SqlCommand(sql, cnn, tran);
+                        cmd.Parameters.AddWithValue("@tipo", Tipo());
+                        cmd.ExecuteNonQuery();
+                    }
+
+                    foreach (DataRow fila in grupos.Select("", "", DataViewRowState.CurrentRows))
+                    {
+                        var cmd = new SqlCommand("INSERT INTO ConResultadoIfrsEnc (tipo, codigo, descripcion, idConcepto, flujo) VALUES (@tipo, @codigo, @descripcion, @idConcepto, @flujo)", cnn, tran);
+                        cmd.Parameters.AddWithValue("@tipo", Tipo());
+                        cmd.Parameters.AddWithValue("@codigo", Conversions.ToInteger(fila["codigo"]));
+                        cmd.Parameters.AddWithValue("@descripcion", Conversions.ToString(fila["descripcion"]));
+                        cmd.Parameters.AddWithValue("@idConcepto", Convert.IsDBNull(fila["idConcepto"]) ? 0 : Conversions.ToInteger(fila["idConcepto"]));
+                        cmd.Parameters.AddWithValue("@flujo", Convert.IsDBNull(fila["flujo"]) ? 0 : Conversions.ToInteger(fila["flujo"]));
+                        cmd.ExecuteNonQuery();
+                    }
+
+                    foreach (DataRow fila in cuentas.Select("", "", DataViewRowState.CurrentRows))
+                    {
+                        var cmd = new SqlCommand("INSERT INTO ConResultadoIfrsDet (tipo, codigo, cuenta) VALUES (@tipo, @codigo, @cuenta)", cnn, tran);
+                        cmd.Parameters.AddWithValue("@tipo", Tipo());
+                        cmd.Parameters.AddWithValue("@codigo", Conversions.ToInteger(fila["codigo"]));
+                        cmd.Parameters.AddWithValue("@cuenta", Conversions.ToString(fila["cuenta"]).Trim());
+                        cmd.ExecuteNonQuery();
+                    }
+
+                    tran.Commit();
+                }
+
+                return true;
+            }
+            catch (Exception ex)
+            {
+                if (tran != null && tran.Connection != null)
+                    tran.Rollback();
+                MdlVariables.Alerta_Msgbox(ex.Message, "Alerta");
+                return false;
+            }
+        }
+
+        private void BtnGuardar_Click(object sender, EventArgs e)
+        {
+            if (Grabar())
+                MdlVariables.Info_Msgbox("Grupos guardados", "Información");
+        }
+
+        /// <summary>
+        /// Totales de los grupos del tipo: lo movido en las cuentas de la empresa cuya cuenta IFRS (conPlanCuentas.Ifrs)
+        /// es del grupo, de los meses 0 a mes del periodo (valor) y del periodo anterior (valor2); los resultados como
+        /// haber - debe, los demas como debe - haber. Clasificacion 0 toma todos los comprobantes, 1 o 2 los tributarios
+        /// o IFRS y los de ambas (0).
+        /// </summary>
+        public void TotalGrupo(int tipo, int periodo, int mes, int clasificacion)
+        {
+            string signo = tipo == 1 ? "c.haber - c.debe" : "c.debe - c.haber";
+            string consulta = "DELETE FROM ConResultadoIfrValores WHERE tipoConcepto = @tipo;";
+            consulta += " INSERT INTO ConResultadoIfrValores (tipoConcepto, idConcepto, valor, valor2)";
+            consulta += " SELECT e.tipo, e.codigo,";
+            consulta += " ISNULL(SUM(CASE WHEN c.periodo = @periodo THEN " + signo + " ELSE 0 END), 0),";
+            consulta += " ISNULL(SUM(CASE WHEN c.periodo = @periodo - 1 THEN " + signo + " ELSE 0 END), 0)";
+            consulta += " FROM ConResultadoIfrsEnc e";
+            consulta += " LEFT JOIN ConResultadoIfrsDet d ON d.tipo = e.tipo AND d.codigo = e.codigo";
+            consulta += " LEFT JOIN conPlanCuentas p ON p.Ifrs = d.cuenta AND p.periodo IN (@periodo, @periodo - 1)";
+            consulta += " LEFT JOIN conComprobantes c ON c.periodo = p.periodo AND c.cuenta = p.cuenta AND c.mes <= @mes";
+            consulta += " AND (@clasificacion = 0 OR ISNULL(c.clasificacion, 0) IN (0, @clasificacion))";
+            consulta += " WHERE e.tipo = @tipo GROUP BY e.tipo, e.codigo";
+            using (var cnn = new SqlConnection(MdlVariables.StrCon))
+            {
+                cnn.Open();
+                var cmd = new SqlCommand(consulta, cnn);
+                cmd.Parameters.AddWithValue("@tipo", tipo);
+                cmd.Parameters.AddWithValue("@periodo", periodo);
+                cmd.Parameters.AddWithValue("@mes", mes);
+                cmd.Parameters.AddWithValue("@clasificacion", clasificacion);
+                cmd.ExecuteNonQuery();
+            }
+        }
+    }
+}

@@ -1,0 +1,99 @@
+using System;
+using System.IO;
+using System.Reflection;
+using System.Runtime.Serialization;
+using Contabilidad;
+using Xunit;
+
+namespace CSharpTests
+{
+    /// <summary>
+    /// El inicio del programa (FrmMenuPrincipal): CONFIG.INI y la sesion llenan MdlVariables, y
+    /// Confirma_Menu habilita u oculta las opciones del menu segun los permisos del usuario.
+    /// </summary>
+    [Collection("SentBaseDatos")]
+    public class InicioTests
+    {
+        private static string Puerto()
+        {
+            string puerto = Environment.GetEnvironmentVariable("SQLSERVER_PORT");
+            return string.IsNullOrEmpty(puerto) ? "14330" : puerto;
+        }
+
+        private static object Llamar(object objeto, string metodo, params object[] argumentos)
+        {
+            return objeto.GetType().GetMethod(metodo, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).Invoke(objeto, argumentos);
+        }
+
+        private static T Campo<T>(object objeto, string nombre)
+        {
+            return (T)objeto.GetType().GetField(nombre, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).GetValue(objeto);
+        }
+
+        [Fact]
+        public void ConfigIniYSesionLlenanLasVariables()
+        {
+            // La clave va cifrada como la guarda el sistema (TripleDES de Cls_Utiles).
+            string ini = Path.Combine(Path.GetTempPath(), "CONFIG_" + Guid.NewGuid().ToString("N") + ".INI");
+            File.WriteAllText(ini, "[CONEXION]\r\nSERVIDOR=127.0.0.1\r\nUSER=sa\r\nPASS=" + new Cls_Utiles().GenerateHashMD5("peldarex") + "\r\nPUERTO=" + Puerto() + "\r\n");
+            MdlVariables.dirini = ini;
+            MdlVariables.rutempresa = "";
+            MdlVariables.login_id = "";
+            var menu = (FrmMenuPrincipal)FormatterServices.GetUninitializedObject(typeof(FrmMenuPrincipal));
+
+            Llamar(menu, "carga_variables_config");
+            Assert.Equal("127.0.0.1," + Puerto(), MdlVariables.mi_Servidor);
+            Assert.Equal("peldarex", MdlVariables.pass);
+
+            Assert.True((bool)Llamar(menu, "leer_tablatemp2", "SESION-PRUEBA"));
+            Assert.Equal("760000000", MdlVariables.rutempresa);
+            Assert.Equal("admin", MdlVariables.login_id);
+            File.Delete(ini);
+        }
+
+        [Fact]
+        public void ConfirmaMenuHabilitaYOcultaPorPermiso()
+        {
+            MdlVariables.StrCon = "Data Source=127.0.0.1," + Puerto() + ";Initial Catalog=PELDAREX_760000000;User ID=sa;Password=peldarex";
+            // El formulario pide un hilo STA, como el del programa.
+            Exception error = null;
+            var hilo = new System.Threading.Thread(() =>
+            {
+                try
+                {
+                    using (var menu = new FrmMenuPrincipal())
+                    {
+                        MdlVariables.login_id = "admin";
+                        menu.Confirma_Menu();
+                        Assert.True(Campo<DevComponents.DotNetBar.ButtonItem>(menu, "BtnOpciones").Enabled);
+                        Assert.True(Campo<DevComponents.DotNetBar.RibbonTabItem>(menu, "RtiActivoFijo").Visible);
+
+                        // Un usuario sin filas de permiso no tiene ninguna opcion.
+                        MdlVariables.login_id = "sinpermisos";
+                        menu.Confirma_Menu();
+                        Assert.False(Campo<DevComponents.DotNetBar.ButtonItem>(menu, "BtnOpciones").Enabled);
+                        Assert.False(Campo<DevComponents.DotNetBar.RibbonTabItem>(menu, "RtiActivoFijo").Visible);
+                    }
+                }
+                catch (Exception ex)
+                {
+                    error = ex;
+                }
+            });
+            hilo.SetApartmentState(System.Threading.ApartmentState.STA);
+            hilo.Start();
+            hilo.Join();
+            if (error != null)
+                throw new Exception(error.Message, error);
+        }
+
+        [Fact]
+        public void DigitoVerificadorDelRut()
+        {
+            var menu = (FrmMenuPrincipal)FormatterServices.GetUninitializedObject(typeof(FrmMenuPrincipal));
+            Assert.Equal("5", menu.dv("12.345.678"));
+            Assert.Equal("K", menu.dv("10000013"));
+            Assert.Equal("", menu.dv("0"));
+        }
+    }
+}

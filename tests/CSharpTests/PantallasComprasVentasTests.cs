@@ -1,0 +1,202 @@
+using System;
+using System.Collections.Generic;
+using System.Data;
+using System.IO;
+using System.Windows.Forms;
+using Contabilidad;
+using Xunit;
+
+namespace CSharpTests
+{
+    /// <summary>
+    /// Pantallas de compras y ventas (issue 15): documentos ingresados por FrmDocumentoscyv, listados en la grilla
+    /// de compras y ventas (ClsComprobante.ListadoCompraVentas) y abiertos desde ella; saldos de los documentos
+    /// referenciados y libros electronicos del mes.
+    /// </summary>
+    [Collection("SentBaseDatos")]
+    public class PantallasComprasVentasTests
+    {
+        private const int Periodo = 2097;
+        private const int Mes = 4;
+
+        private static void Preparar()
+        {
+            string puerto = Environment.GetEnvironmentVariable("SQLSERVER_PORT");
+            if (string.IsNullOrEmpty(puerto)) puerto = "14330";
+            MdlVariables.mi_Servidor = "127.0.0.1," + puerto;
+            MdlVariables.bdempresa = "PELDAREX_760000000";
+            MdlVariables.usuario = "sa";
+            MdlVariables.pass = "peldarex";
+            MdlVariables.rutempresa = "760000000";
+            MdlVariables.login_id = "admin";
+            MdlVariables.StrCon = InformesContables.Conexion;
+            SentBaseDatos.Preparar();
+            foreach (string t in new[] { "cyvEncabezado", "cyvEncabezadoTemp" })
+                InformesContables.Ejecutar("DELETE FROM " + t + " WHERE periodo = @p0", Periodo);
+            InformesContables.Ejecutar("DELETE FROM conSaldoDocumento WHERE rut = 96000001");
+            InformesContables.Ejecutar("DELETE FROM venDocumentosSii WHERE codsii IN (33, 61)");
+            InformesContables.Ejecutar("INSERT INTO venDocumentosSii (codsii, Desdocsii) VALUES (33, 'FACTURA ELECTRONICA')");
+            InformesContables.Ejecutar("INSERT INTO venDocumentosSii (codsii, Desdocsii) VALUES (61, 'NOTA DE CREDITO ELECTRONICA')");
+        }
+
+        /// <summary>Corre la prueba en un hilo STA (el de los formularios) y cierra los mensajes que la pantalla muestre.</summary>
+        private static void EnPantalla(Action prueba)
+        {
+            Exception error = null;
+            var hilo = new System.Threading.Thread(() =>
+            {
+                var cierre = new Timer { Interval = 300 };
+                cierre.Tick += (s, e) =>
+                {
+                    foreach (Form f in new List<Form>(Application.OpenForms.Count > 0 ? ToList(Application.OpenForms) : new List<Form>()))
+                        if (f.Modal) f.Close();
+                };
+                cierre.Start();
+                try { prueba(); }
+                catch (Exception ex) { error = ex; }
+                cierre.Stop();
+            });
+            hilo.SetApartmentState(System.Threading.ApartmentState.STA);
+            hilo.Start();
+            hilo.Join();
+            if (error != null) throw new Exception(error.ToString());
+        }
+
+        private static List<Form> ToList(FormCollection formularios)
+        {
+            var lista = new List<Form>();
+            foreach (Form f in formularios) lista.Add(f);
+            return lista;
+        }
+
+        private static FrmDocumentoscyv Documento(int tipoIngreso, int tipoDocto, int rut, long numero, double afecto, int docRef = 0, int numRef = 0)
+        {
+            var frm = new FrmDocumentoscyv();
+            frm.Show();
+            frm.Cmb_TipoIngreso.SelectedIndex = tipoIngreso - 1;
+            frm.TxtPeriodo.Value = Periodo;
+            frm.CmbMes.SelectedIndex = Mes - 1;
+            frm.Cmb_TipoDocto.SelectedValue = tipoDocto;
+            frm.txtRutcte.Text = rut.ToString();
+            frm.txtNuminv.Text = numero.ToString();
+            frm.DtpFechaDocto.Value = new DateTime(Periodo, Mes, 10);
+            frm.TxtDocRef.Value = docRef;
+            frm.TxtNumDocRef.Value = numRef;
+            frm.TxtAfecto.Value = afecto;
+            Assert.True(frm.Grabar());
+            return frm;
+        }
+
+        private static DataTable Grilla(int tipo)
+        {
+            var filtro = new Dictionary<string, string>
+            {
+                ["tipo"] = tipo.ToString(), ["periodo"] = Periodo.ToString(), ["mes"] = Mes.ToString(), ["FecIni"] = "01-01-2097",
+                ["FecFin"] = "31-12-2097", ["Estado"] = "1", ["Contabilizado"] = "0", ["porfecdoc"] = "0", ["unineg"] = "0",
+                ["usuario"] = "0", ["rut"] = "0", ["codsii"] = "0", ["pendientes"] = "0", ["ParametroAprobacion"] = "0",
+                ["EstadoAprobacion"] = "-1", ["diferencia"] = "0", ["numdoc"] = "0"
+            };
+            return new ClsComprobante(MdlVariables.StrCon).ListadoCompraVentas(filtro).Tables[0];
+        }
+
+        private static object Llamar(object objeto, string metodo, params object[] argumentos)
+        {
+            return objeto.GetType().GetMethod(metodo, System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(objeto, argumentos);
+        }
+
+        private static T Campo<T>(object objeto, string nombre)
+        {
+            return (T)objeto.GetType().GetField(nombre, System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Public).GetValue(objeto);
+        }
+
+        [Fact]
+        public void CompraYVentaSeIngresanListanYAbrenDesdeLaGrilla()
+        {
+            Preparar();
+            EnPantalla(() =>
+            {
+                Documento(1, 33, 96000001, 501, 1000).Close();
+                Documento(2, 33, 96000002, 9001, 2000).Close();
+                using (var menu = new FrmMenuPrincipal())
+                {
+                    var parametros = new ClsParametrosCon(MdlVariables.StrCon);
+                    parametros.Leer();
+                    // Lo que el inicio del programa deja en la ventana principal.
+                    menu.GetType().GetField("Parametros", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).SetValue(menu, parametros);
+                    menu.GetType().GetField("Comprobantes", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).SetValue(menu, new ClsComprobante(MdlVariables.StrCon));
+                    foreach (int tipo in new[] { 1, 2 })
+                    {
+                        // Como los botones de compras y ventas de la cinta: la pestaña dice el libro y se filtra el mes.
+                        var pestaña = Campo<DevComponents.DotNetBar.SuperTabItem>(menu, "SuperTabItemCompraVenta");
+                        pestaña.Tag = tipo;
+                        pestaña.Visible = true;
+                        Campo<NumericUpDown>(menu, "TxtAño").Maximum = 9999;
+                        Campo<NumericUpDown>(menu, "TxtAño").Value = Periodo;
+                        Campo<ComboBox>(menu, "CmbMes").SelectedIndex = Mes - 1;
+                        Llamar(menu, "Filtrar_CompraVentas");
+                        var grilla = Campo<DataGridView>(menu, "DgvListadoCompraVentas");
+                        Assert.Equal(1, grilla.RowCount);
+                        Assert.Equal(tipo == 1 ? 1190m : 2380m, Convert.ToDecimal(grilla.Rows[0].Cells["monto_total"].Value));
+
+                        Llamar(menu, "DgvListadoCompraVentas_CellDoubleClick", grilla, new DataGridViewCellEventArgs(1, 0));
+                        var abierto = (FrmDocumentoscyv)ToList(Application.OpenForms).Find(f => f is FrmDocumentoscyv);
+                        Assert.Equal(tipo == 1 ? "501" : "9001", abierto.txtNuminv.Text);
+                        Assert.Equal(tipo == 1 ? 190d : 380d, abierto.TxtIva.Value);
+                        abierto.Close();
+                    }
+                }
+            });
+        }
+
+        [Fact]
+        public void NotaDeCreditoYPagoRebajanElSaldoDelDocumento()
+        {
+            Preparar();
+            InformesContables.Ejecutar("DELETE FROM FinPagoDetalle WHERE IDPAGO = 97001");
+            InformesContables.Ejecutar("DELETE FROM FinPago WHERE IDPAGO = 97001");
+            EnPantalla(() =>
+            {
+                Documento(1, 33, 96000001, 777, 1000).Close();
+                var nota = Documento(1, 61, 96000001, 12, 100, 33, 777);
+                Assert.Equal(1071m, Convert.ToDecimal(SentBaseDatos.Ejecutar("SELECT saldo FROM conSaldoDocumento WHERE rut = 96000001 AND tipodocto = 33 AND numdocto = 777")));
+
+                InformesContables.Ejecutar("INSERT INTO FinPago (IDPAGO, RUT, TOTPAGO) VALUES (97001, 96000001, 500)");
+                InformesContables.Ejecutar("INSERT INTO FinPagoDetalle (IDDETALLE, IDPAGO, TIPODOCTO, NUMDOCTO, MONTOPAGO) VALUES (97001, 97001, 33, 777, 500)");
+                var saldos = new FrmActualizaSaldosDoc();
+                Assert.Equal(1, saldos.Actualizar(Periodo, Mes));
+                Assert.Equal(571m, Convert.ToDecimal(SentBaseDatos.Ejecutar("SELECT saldo FROM conSaldoDocumento WHERE rut = 96000001 AND tipodocto = 33 AND numdocto = 777")));
+
+                // Eliminada la nota, el documento ya no la descuenta.
+                Assert.True(nota.Eliminar());
+                nota.Close();
+                Assert.Equal(0, saldos.Actualizar(Periodo, Mes));
+            });
+        }
+
+        [Fact]
+        public void LibrosElectronicosDelMesSeEscribenEnSusArchivos()
+        {
+            Preparar();
+            string carpeta = Path.Combine(Path.GetTempPath(), "libros_" + Guid.NewGuid().ToString("N"));
+            Directory.CreateDirectory(carpeta);
+            InformesContables.Ejecutar("DELETE FROM VenParametros");
+            InformesContables.Ejecutar("INSERT INTO VenParametros (directorio3, año) VALUES (@p0, @p1)", carpeta, Periodo);
+            EnPantalla(() =>
+            {
+                Documento(1, 33, 96000001, 501, 1000).Close();
+                Documento(2, 33, 96000002, 9001, 2000).Close();
+                var libros = new FrmLibrosElectronico();
+                libros.Show();
+                Assert.True(libros.Generar(0, 0, Periodo, Mes));
+                libros.Generar(1, 0, Periodo, Mes);
+                libros.Close();
+            });
+            string compras = File.ReadAllText(Path.Combine(carpeta, "LCOMPRA04" + Periodo + ".TXT"));
+            string ventas = File.ReadAllText(Path.Combine(carpeta, "LVENTA04" + Periodo + ".TXT"));
+            Assert.Contains("33|501|", compras);
+            Assert.Contains("|1190|", compras);
+            Assert.Contains("33|9001|", ventas);
+            Directory.Delete(carpeta, true);
+        }
+    }
+}

@@ -1,0 +1,223 @@
+using System;
+using System.Collections.Generic;
+using System.Data;
+using System.Data.SqlClient;
+using System.Reflection;
+using System.Windows.Forms;
+using Contabilidad;
+using Xunit;
+
+namespace CSharpTests
+{
+    /// <summary>
+    /// Pantallas de honorarios, fondos y rendiciones y maestros de activo fijo (issue 17): boletas
+    /// (FrmHonorarios) listadas y centralizadas (FrmCentralizacionHonorarios), fondo y rendicion de
+    /// dos lineas (FrmFondos, FrmRendicion) y los maestros de activo (FrmAfi*). Usan el año 2032.
+    /// </summary>
+    [Collection("SentBaseDatos")]
+    public class PantallasHonorariosRendicionesActivoTests
+    {
+        private static string Conexion()
+        {
+            string puerto = Environment.GetEnvironmentVariable("SQLSERVER_PORT");
+            return "Data Source=127.0.0.1," + (string.IsNullOrEmpty(puerto) ? "14330" : puerto) + ";Initial Catalog=PELDAREX_760000000;User ID=sa;Password=peldarex";
+        }
+
+        private static object Ejecutar(string sql, params object[] valores)
+        {
+            using (var cnn = new SqlConnection(Conexion()))
+            {
+                cnn.Open();
+                var cmd = new SqlCommand(sql, cnn);
+                for (int i = 0; i < valores.Length; i++) cmd.Parameters.AddWithValue("@p" + i, valores[i]);
+                return cmd.ExecuteScalar();
+            }
+        }
+
+        private static T Campo<T>(object objeto, string nombre)
+        {
+            return (T)objeto.GetType().GetField(nombre, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).GetValue(objeto);
+        }
+
+        private static object Llamar(object objeto, string metodo, params object[] argumentos)
+        {
+            return objeto.GetType().GetMethod(metodo, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).Invoke(objeto, argumentos);
+        }
+
+        private static T Abrir<T>(object tag = null) where T : Form, new()
+        {
+            var frm = new T { Tag = tag };
+            Llamar(frm, typeof(T).Name + "_Load", null, EventArgs.Empty);
+            return frm;
+        }
+
+        private static void EnPantalla(Action prueba)
+        {
+            MdlVariables.StrCon = Conexion();
+            MdlVariables.login_id = "admin";
+            Exception error = null;
+            var hilo = new System.Threading.Thread(() =>
+            {
+                try { prueba(); }
+                catch (Exception ex) { error = ex; }
+            });
+            hilo.SetApartmentState(System.Threading.ApartmentState.STA);
+            hilo.Start();
+            hilo.Join();
+            if (error != null)
+                throw new Exception(error.Message, error);
+        }
+
+        [Fact]
+        public void BoletaSeIngresaListaYCentralizaEnUnComprobante()
+        {
+            EnPantalla(() =>
+            {
+                Ejecutar("DELETE FROM honEncabezado WHERE periodo = 2032; DELETE FROM conComprobantes WHERE periodo = 2032; DELETE FROM conPlanCuentas WHERE periodo = 2032;" +
+                         " DELETE FROM conCtacte WHERE rutcte IN (77100100, 77100200)");
+                Ejecutar("INSERT INTO conCtacte (rutcte, digcte, nomcte) VALUES (77100100, '1', 'PRESTADOR UNO'), (77100200, '2', 'PRESTADOR DOS')");
+                foreach (string cta in new[] { "4201001", "2105001", "2105002" })
+                    Ejecutar("INSERT INTO conPlanCuentas (periodo, cuenta, descripcion, Naturaleza, Clase, Subclase, Imputacion) VALUES (2032, @p0, @p0, 1, 1, 1, 1)", cta);
+                object[] cuentas = { Ejecutar("SELECT honctabruto FROM conParametros"), Ejecutar("SELECT honctaretencion FROM conParametros"), Ejecutar("SELECT honctaliquido FROM conParametros") };
+                Ejecutar("UPDATE conParametros SET honctabruto = '4201001', honctaretencion = '2105001', honctaliquido = '2105002'");
+                try
+                {
+                    foreach (var boleta in new[] { new[] { "77100100", "15", "100000", "13750" }, new[] { "77100200", "16", "200000", "27500" } })
+                    {
+                        var frm = Abrir<FrmHonorarios>();
+                        Campo<TextBox>(frm, "txtRutcte").Text = boleta[0];
+                        Campo<TextBox>(frm, "txtNuminv").Text = boleta[1];
+                        Campo<DevComponents.Editors.IntegerInput>(frm, "TxtPeriodo").Value = 2032;
+                        Campo<ComboBox>(frm, "CmbMes").SelectedIndex = 2;
+                        Campo<DateTimePicker>(frm, "DtpFechaIng").Value = new DateTime(2032, 3, 10);
+                        Campo<TextBox>(frm, "TxtBruto").Text = boleta[2];
+                        Campo<TextBox>(frm, "TxtRetencion").Text = boleta[3];
+                        Assert.True(frm.Grabar());
+                    }
+
+                    // La grilla de honorarios del menu (sin contabilizar) las lista con el liquido
+                    var filtro = new Dictionary<string, string> { { "tipo", "1" }, { "periodo", "2032" }, { "mes", "3" }, { "FecIni", "01-03-2032" },
+                        { "FecFin", "31-03-2032" }, { "Estado", "1" }, { "Contabilizado", "2" }, { "porfecdoc", "0" }, { "unineg", "0" }, { "origen", "0" } };
+                    DataTable lista = new ClsHonEncabezado(MdlVariables.StrCon).Honorarios(filtro).Tables[0];
+                    Assert.Equal(2, lista.Rows.Count);
+                    Assert.Equal(86250m, Convert.ToDecimal(lista.Rows[0]["monto_total"]));
+
+                    // y la abre con su Tag {origen, tipo, rut, numero}
+                    var fila = lista.Rows[1];
+                    var abierta = Abrir<FrmHonorarios>(new[] { fila["origen"].ToString(), fila["tipo"].ToString(), fila["rut"].ToString(), fila["numero"].ToString() });
+                    Assert.Equal("172500", Campo<TextBox>(abierta, "TxtLiquido").Text);
+
+                    var cen = Abrir<FrmCentralizacionHonorarios>();
+                    int numero = cen.Centralizar(2032, 3, new DateTime(2032, 3, 31), "HONORARIOS MARZO", true);
+                    Assert.True(numero > 0);
+                    Assert.Equal(300000m, Convert.ToDecimal(Ejecutar("SELECT SUM(debe) FROM conComprobantes WHERE periodo = 2032 AND numero = @p0 AND cuenta = '4201001'", numero)));
+                    Assert.Equal(41250m, Convert.ToDecimal(Ejecutar("SELECT SUM(haber) FROM conComprobantes WHERE periodo = 2032 AND numero = @p0 AND cuenta = '2105001'", numero)));
+                    Assert.Equal(2, Convert.ToInt32(Ejecutar("SELECT COUNT(*) FROM conComprobantes WHERE periodo = 2032 AND numero = @p0 AND cuenta = '2105002'", numero)));
+                    Assert.Equal(2, Convert.ToInt32(Ejecutar("SELECT COUNT(*) FROM honEncabezado WHERE periodo = 2032 AND Contabilizado = 1 AND num_compro = @p0", numero)));
+                    Assert.Empty(new ClsHonEncabezado(MdlVariables.StrCon).Honorarios(filtro).Tables[0].Rows);
+                }
+                finally
+                {
+                    Ejecutar("UPDATE conParametros SET honctabruto = @p0, honctaretencion = @p1, honctaliquido = @p2", cuentas);
+                }
+            });
+        }
+
+        [Fact]
+        public void FondoYRendicionDeDosLineasRebajanElSaldo()
+        {
+            EnPantalla(() =>
+            {
+                Ejecutar("DELETE FROM rendDetalle; DELETE FROM rendEncabezado; DELETE FROM rendFondos; DELETE FROM rendConceptos; DELETE FROM rendTipoFondo;" +
+                         " DELETE FROM conPlanCuentas WHERE periodo = 2032 AND cuenta IN ('1102001', '4202001')");
+                foreach (string cta in new[] { "1102001", "4202001" })
+                    Ejecutar("INSERT INTO conPlanCuentas (periodo, cuenta, descripcion, Naturaleza, Clase, Subclase, Imputacion) VALUES (2032, @p0, @p0, 1, 1, 1, 1)", cta);
+                var tipo = Abrir<FrmTipoFondos>();
+                Campo<TextBox>(tipo, "TxtDescripcion").Text = "FONDO FIJO";
+                Campo<TextBox>(tipo, "TxtCuenta").Text = "1102001";
+                Assert.True(tipo.Grabar());
+                var concepto = Abrir<FrmConceptosRendicion>();
+                Campo<TextBox>(concepto, "TxtDescripcion").Text = "MOVILIZACION";
+                Campo<TextBox>(concepto, "TxtCuenta").Text = "4202001";
+                Assert.True(concepto.Grabar());
+
+                var fondo = Abrir<FrmFondos>();
+                string codigoFondo = Campo<TextBox>(fondo, "TxtCodigo").Text;
+                Campo<TextBox>(fondo, "TxtColaborador").Text = "77100100";
+                Campo<TextBox>(fondo, "TxtTipoFondo").Text = Campo<TextBox>(tipo, "TxtCodigo").Text;
+                Campo<TextBox>(fondo, "TxtMonto").Text = "50000";
+                Assert.True(fondo.Grabar());
+
+                var rend = Abrir<FrmRendicion>();
+                string codigo = Campo<TextBox>(rend, "txtCodigoRendicion").Text;
+                Campo<TextBox>(rend, "TxtFondo").Text = codigoFondo;
+                var lineas = Campo<DataGridView>(rend, "DgvDetalle");
+                string cod = Campo<TextBox>(concepto, "TxtCodigo").Text;
+                lineas.Rows.Add(cod, "", "33", "101", "77100200", "TAXI", "12000");
+                lineas.Rows.Add(cod, "", "33", "102", "77100200", "BUS", "8000");
+                Assert.True(rend.Grabar());
+                Assert.Equal(30000m, Convert.ToDecimal(Ejecutar("SELECT saldo FROM rendFondos WHERE codigoFondo = @p0", codigoFondo)));
+
+                // Abierta desde la grilla de rendiciones (Tag {codigo}) trae sus dos lineas y la diferencia
+                var abierta = Abrir<FrmRendicion>(new[] { codigo });
+                Assert.Equal(2, Campo<DataGridView>(abierta, "DgvDetalle").Rows.Count - 1);
+                Assert.Equal("30000", Campo<TextBox>(abierta, "TxtDiferencia").Text);
+                var filtro = new Dictionary<string, string> { { "fecIni", "01-01-0001" }, { "FecFin", "01-01-0001" }, { "rut", "0" }, { "fondo", "0" },
+                    { "tipofondo", "0" }, { "estadoConta", "0" }, { "estado", "0" }, { "cuenta", "0" }, { "uninegocio", "0" }, { "item", "0" } };
+                Assert.Single(new ClsRendEncabezado(MdlVariables.StrCon).grilla_Encabezado(filtro).Tables[0].Rows);
+
+                // Eliminada, el fondo recupera su saldo
+                Assert.True(abierta.Eliminar());
+                Assert.Equal(50000m, Convert.ToDecimal(Ejecutar("SELECT saldo FROM rendFondos WHERE codigoFondo = @p0", codigoFondo)));
+            });
+        }
+
+        [Fact]
+        public void MaestrosDeActivoSeGrabanYLeen()
+        {
+            EnPantalla(() =>
+            {
+                Ejecutar("DELETE FROM afiSubGrupo; DELETE FROM afiGrupo; DELETE FROM afiEstados; DELETE FROM afiResponsables; DELETE FROM afiUbicaciones; DELETE FROM afiTipoUbicacion");
+                Ejecutar("INSERT INTO afiTipoUbicacion (id, nombre) VALUES (1, 'OFICINA')");
+                var grupo = Abrir<FrmAfiGrupos>();
+                Assert.Equal("1", Campo<TextBox>(grupo, "TxtId").Text);
+                Campo<TextBox>(grupo, "TxtNombre").Text = "MUEBLES";
+                Assert.True((bool)Llamar(grupo, "Grabar"));
+
+                var sub = Abrir<FrmAfiSubGrupos>();
+                Campo<TextBox>(sub, "TxtGrupo").Text = "1";
+                Llamar(sub, "Nuevo");
+                Campo<TextBox>(sub, "TxtNombre").Text = "ESCRITORIOS";
+                Assert.True((bool)Llamar(sub, "Grabar"));
+                Assert.Equal("MUEBLES", Campo<Label>(sub, "LblGrupo").Text);
+
+                var estado = Abrir<FrmAfiEstados>();
+                Campo<TextBox>(estado, "TxtNombre").Text = "NUEVO";
+                Assert.True((bool)Llamar(estado, "Grabar"));
+
+                var resp = Abrir<FrmAfiResponsables>();
+                Campo<TextBox>(resp, "TxtNombre").Text = "JUAN PEREZ";
+                Campo<TextBox>(resp, "TxtRut").Text = "11111111";
+                Campo<TextBox>(resp, "TxtDv").Text = "1";
+                Assert.True((bool)Llamar(resp, "Grabar"));
+
+                var ubi = Abrir<FrmAfiUbicaciones>();
+                Campo<TextBox>(ubi, "TxtNombre").Text = "BODEGA";
+                Campo<TextBox>(ubi, "TxtTipoUbicacion").Text = "1";
+                Assert.True((bool)Llamar(ubi, "Grabar"));
+
+                // Releidos por su codigo
+                var otra = Abrir<FrmAfiSubGrupos>();
+                Campo<TextBox>(otra, "TxtGrupo").Text = "1";
+                Campo<TextBox>(otra, "TxtId").Text = "1";
+                Assert.True((bool)Llamar(otra, "Leer"));
+                Assert.Equal("ESCRITORIOS", Campo<TextBox>(otra, "TxtNombre").Text);
+                var r2 = Abrir<FrmAfiResponsables>();
+                Campo<TextBox>(r2, "TxtId").Text = "1";
+                Assert.True((bool)Llamar(r2, "Leer"));
+                Assert.Equal("11111111", Campo<TextBox>(r2, "TxtRut").Text);
+                Assert.Equal(1, Convert.ToInt32(Ejecutar("SELECT tipoUbicacion FROM afiUbicaciones WHERE id = 1")));
+            });
+        }
+    }
+}

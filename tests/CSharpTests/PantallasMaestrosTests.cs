@@ -1,0 +1,247 @@
+using System;
+using System.Collections.Generic;
+using System.Data;
+using System.Reflection;
+using Contabilidad;
+using Xunit;
+
+namespace CSharpTests
+{
+    /// <summary>
+    /// Las pantallas de las tablas maestras (issue 13): cada una crea, cambia y elimina una fila por la clase que
+    /// llama, con el control de uso donde la clase lo tiene; las reglas del plan de cuentas y una ayuda.
+    /// </summary>
+    [Collection("SentBaseDatos")]
+    public class PantallasMaestrosTests
+    {
+        public PantallasMaestrosTests()
+        {
+            MdlVariables.StrCon = InformesContables.Conexion;
+        }
+
+        private static object Valor(string sql, params object[] valores)
+        {
+            using (var cnn = new System.Data.SqlClient.SqlConnection(InformesContables.Conexion))
+            {
+                cnn.Open();
+                var cmd = new System.Data.SqlClient.SqlCommand(sql, cnn);
+                for (int i = 0; i < valores.Length; i++) cmd.Parameters.AddWithValue("@p" + i, valores[i]);
+                return cmd.ExecuteScalar();
+            }
+        }
+
+        [Fact]
+        public void PlanDeCuentasCreaCambiaYNoEliminaUnaCuentaConComprobantes()
+        {
+            InformesContables.Limpiar(2091);
+            var cuenta = new ClsPlandeCuentas(MdlVariables.StrCon) { Periodo = 2091, Cuenta = "1010001", Descripcion = "CAJA", Naturaleza = 1, Clase = 1, Subclase = 1, Imputacion = 1 };
+            Assert.False(cuenta.Leer());
+            Assert.True(cuenta.Grabar());
+            var leida = new ClsPlandeCuentas(MdlVariables.StrCon) { Periodo = 2091, Cuenta = "1010001" };
+            Assert.True(leida.Leer());
+            leida.Descripcion = "CAJA CHICA";
+            leida.Ifrs = "1010000";
+            Assert.True(leida.Grabar());
+            Assert.Equal("CAJA CHICA", Valor("SELECT descripcion FROM conPlanCuentas WHERE periodo = 2091 AND cuenta = '1010001'"));
+
+            var plan = new DataTable();
+            foreach (string c in new[] { "cuenta", "Naturaleza", "Clase", "Subclase", "Imputacion" }) plan.Columns.Add(c, c == "cuenta" ? typeof(string) : typeof(int));
+            plan.Rows.Add("1000000", 1, 0, 0, 0);
+            plan.Rows.Add("1010001", 1, 1, 1, 1);
+            Assert.Null(FrmPlandeCuentas.CuentaEnUso(plan, 2091, 1, 1, 0, 0, "1000000"));
+            InformesContables.Comprobante(2091, 1, 1, "1010001", "1010001", 10m);
+            // La naturaleza no se elimina si una cuenta de ella tiene comprobantes.
+            Assert.Equal("1010001", FrmPlandeCuentas.CuentaEnUso(plan, 2091, 1, 1, 0, 0, "1000000"));
+            InformesContables.Limpiar(2091);
+        }
+
+        [Fact]
+        public void PlanDeCuentasProponeElCodigoSiguienteDeCadaNivel()
+        {
+            var plan = new DataTable();
+            foreach (string c in new[] { "Naturaleza", "Clase", "Subclase", "Imputacion" }) plan.Columns.Add(c, typeof(int));
+            plan.Rows.Add(1, 0, 0, 0);
+            plan.Rows.Add(1, 2, 0, 0);
+            plan.Rows.Add(1, 2, 3, 0);
+            plan.Rows.Add(1, 2, 3, 7);
+            plan.Rows.Add(2, 5, 3, 9);
+            Assert.Equal(2, FrmPlandeCuentas.UltimoCodigo(plan, 1, 0, 0, 0));
+            Assert.Equal(2, FrmPlandeCuentas.UltimoCodigo(plan, 2, 1, 0, 0));
+            Assert.Equal(7, FrmPlandeCuentas.UltimoCodigo(plan, 4, 1, 2, 3));
+            Assert.Equal(3, FrmPlandeCuentas.NivelCuenta(2, 3, 0));
+            Assert.Equal(4, FrmPlandeCuentas.NivelCuenta(2, 3, 7));
+        }
+
+        [Fact]
+        public void TipoDeComprobanteSeCreaCambiaYElimina()
+        {
+            var tipos = new TiposComprobantes(MdlVariables.StrCon);
+            int codigo = 991;
+            tipos.Borrar(ref codigo);
+            string descripcion = "AJUSTE";
+            bool existe = tipos.Leer(ref codigo);
+            tipos.Grabar(ref codigo, ref descripcion, ref existe);
+            descripcion = "AJUSTE ANUAL";
+            existe = tipos.Leer(ref codigo);
+            Assert.True(existe);
+            tipos.Grabar(ref codigo, ref descripcion, ref existe);
+            Assert.True(tipos.Leer(ref codigo));
+            Assert.Equal("AJUSTE ANUAL", tipos.descripcion);
+            tipos.Borrar(ref codigo);
+            Assert.False(tipos.Leer(ref codigo));
+        }
+
+        [Fact]
+        public void BancoSeCreaCambiaYElimina()
+        {
+            InformesContables.Ejecutar("DELETE FROM cobMisBancos WHERE codban = 991");
+            var banco = new Bancos(MdlVariables.StrCon) { codban = "991", ctacorriente = "00-123" };
+            Assert.False(banco.Leer());
+            banco.nomban = "BANCO PRUEBA"; banco.cuenta = "1010002"; banco.cuentaafecha = "0"; banco.mes = "1"; banco.agno = "2026";
+            banco.itemgasto = "0"; banco.tipodocto = "0"; banco.SaldoInicial = 1500.5m;
+            Assert.True(banco.Grabar());
+            var leido = new Bancos(MdlVariables.StrCon) { codban = "991", ctacorriente = "00-123" };
+            Assert.True(leido.Leer());
+            Assert.Equal(1500.5m, leido.SaldoInicial);
+            leido.nomban = "BANCO CAMBIADO";
+            Assert.True(leido.Grabar());
+            Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM cobMisBancos WHERE codban = 991 AND nomban = 'BANCO CAMBIADO'")));
+            Assert.True(leido.Borrar());
+            Assert.False(new Bancos(MdlVariables.StrCon) { codban = "991", ctacorriente = "00-123" }.Leer());
+        }
+
+        [Fact]
+        public void FormaDePagoSinUsoSeElimina()
+        {
+            InformesContables.Ejecutar("DELETE FROM VenCondicionPago WHERE codpag = 991");
+            var pago = new FormaPago(MdlVariables.StrCon) { codpag = "991" };
+            Assert.False(pago.Leer());
+            pago.nompag = "30 DIAS"; pago.candia = "30"; pago.tippag = "2";
+            Assert.True(pago.Grabar());
+            var datos = new ClsDatosPago(MdlVariables.StrCon) { codpag = 991 };
+            Assert.True(datos.Leer());
+            Assert.Equal(2, datos.tippag);
+            var leido = new FormaPago(MdlVariables.StrCon) { codpag = "991" };
+            Assert.True(leido.Leer());
+            leido.nompag = "30 DIAS FECHA FACTURA";
+            leido.Grabar();
+            Assert.Equal("", leido.Uso());
+            Assert.True(leido.Borrar());
+            Assert.False(new FormaPago(MdlVariables.StrCon) { codpag = "991" }.Leer());
+        }
+
+        [Fact]
+        public void ItemSeCambiaPorLaMarcaYNoSeEliminaSiLoUsaUnComprobante()
+        {
+            InformesContables.Ejecutar("DELETE FROM conItem WHERE codigo = 991");
+            InformesContables.Ejecutar("DELETE FROM conComprobantes WHERE item = 991");
+            var item = new ClsPresupuesto(MdlVariables.StrCon) { coditem = "991", nomgrupo = "ARRIENDOS", ctaitem = "", activo = "1" };
+            Assert.True(item.Grabar());
+            // FrmItem elige el item de su lista: la marca hace que Grabar actualice.
+            var elegido = new ClsPresupuesto(MdlVariables.StrCon) { coditem = "991", nomgrupo = "ARRIENDOS OFICINA", ctaitem = "", activo = "1", isondatabase = true };
+            Assert.True(elegido.Grabar());
+            Assert.Equal("ARRIENDOS OFICINA", Valor("SELECT descripcion FROM conItem WHERE codigo = 991"));
+            Assert.False(elegido.Uso());
+            InformesContables.Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, item) VALUES (2091, 1, 991, 1, 991)");
+            Assert.True(new ClsPresupuesto(MdlVariables.StrCon) { coditem = "991" }.Uso());
+            InformesContables.Ejecutar("DELETE FROM conComprobantes WHERE item = 991");
+            Assert.True(elegido.Borrar());
+            Assert.Null(Valor("SELECT descripcion FROM conItem WHERE codigo = 991"));
+        }
+
+        [Fact]
+        public void AnalisisYSuTipoSeCreanCambianYEliminan()
+        {
+            InformesContables.Ejecutar("DELETE FROM conAnalisis WHERE codigoAnalisis = 991");
+            InformesContables.Ejecutar("DELETE FROM conTipoAnalisis WHERE tipoAnalisis = 99");
+            var tipo = new Analisis(MdlVariables.StrCon) { tipo = "99" };
+            Assert.False(tipo.LeerTipo());
+            tipo.nomana = "PROYECTOS";
+            tipo.GrabarTipo();
+            var analisis = new Analisis(MdlVariables.StrCon) { tipo = "99", codana = "991" };
+            Assert.False(analisis.Leer());
+            analisis.nomana = "PROYECTO A"; analisis.ctacontable = "1010001";
+            analisis.Grabar();
+            var leido = new Analisis(MdlVariables.StrCon) { tipo = "99", codana = "991" };
+            Assert.True(leido.Leer());
+            leido.nomana = "PROYECTO B";
+            leido.Grabar();
+            Assert.Equal("PROYECTO B", Valor("SELECT descripcion FROM conAnalisis WHERE codigoAnalisis = 991"));
+            Assert.Equal("", leido.Uso());
+            Assert.True(leido.Borrar());
+            Assert.False(new Analisis(MdlVariables.StrCon) { tipo = "99", codana = "991" }.Leer());
+            Assert.True(new Analisis(MdlVariables.StrCon) { tipo = "99" }.LeerTipo());
+        }
+
+        [Fact]
+        public void UnidadDeNegocioConDocumentosEstaEnUso()
+        {
+            InformesContables.Ejecutar("DELETE FROM conUnidadNegocio WHERE idunineg = 991");
+            InformesContables.Ejecutar("DELETE FROM cyvEncabezado WHERE unidad_negocio = 991");
+            var unidad = new UniNeg(MdlVariables.StrCon) { codcen = "991" };
+            Assert.False(unidad.Leer());
+            unidad.nomcen = "SUCURSAL NORTE"; unidad.coment = ""; unidad.activo = "1"; unidad.tipoAnalisis = "0"; unidad.Analisis = "0";
+            Assert.True(unidad.Grabar());
+            var leida = new UniNeg(MdlVariables.StrCon) { codcen = "991" };
+            Assert.True(leida.Leer());
+            leida.nomcen = "SUCURSAL NORTE 2";
+            Assert.True(leida.Grabar());
+            Assert.Equal("", leida.Uso());
+            InformesContables.Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, unidad_negocio) VALUES (2, 1, 2091, 33, 99101, 991)");
+            Assert.Contains("Ventas", leida.Uso());
+            InformesContables.Ejecutar("DELETE FROM cyvEncabezado WHERE unidad_negocio = 991");
+            Assert.True(leida.Borrar());
+            Assert.False(new UniNeg(MdlVariables.StrCon) { codcen = "991" }.Leer());
+        }
+
+        [Fact]
+        public void SucursalYDespachoDelClienteSeCreanCambianYEliminan()
+        {
+            InformesContables.Ejecutar("DELETE FROM ConSucursales WHERE rutcte = 99100100");
+            InformesContables.Ejecutar("DELETE FROM condirecciones WHERE rutcte = 99100100");
+            var sucursal = new Clientes(MdlVariables.StrCon) { rutcte = "99100100", codsuc = "1" };
+            Assert.False(sucursal.LeerSucursal());
+            sucursal.nomsuc = "CASA MATRIZ"; sucursal.dirsuc = "CALLE 1"; sucursal.dirdes = "CALLE 1"; sucursal.comsuc = "0"; sucursal.ciusuc = "0"; sucursal.regsuc = "0";
+            Assert.True(sucursal.GrabarSucursal());
+            var leida = new Clientes(MdlVariables.StrCon) { rutcte = "99100100", codsuc = "1" };
+            Assert.True(leida.LeerSucursal());
+            leida.nomsuc = "MATRIZ";
+            Assert.True(leida.GrabarSucursal());
+            Assert.Equal("", leida.Sucursal_Uso());
+            Assert.True(leida.BorrarSucursal());
+            Assert.False(new Clientes(MdlVariables.StrCon) { rutcte = "99100100", codsuc = "1" }.LeerSucursal());
+
+            var despacho = new Clientes(MdlVariables.StrCon) { rutcte = "99100100", coddes = "" };
+            Assert.False(despacho.LeerDespacho());
+            despacho.dirdes = "BODEGA 5"; despacho.comdes = "CERRILLOS"; despacho.ciudes = "SANTIAGO"; despacho.regdes = "RM";
+            despacho.GrabarDespacho();
+            var porNombre = new Clientes(MdlVariables.StrCon);
+            Assert.True(porNombre.LeerDespachoNombre(99100100, "BODEGA 5"));
+            var elegida = new Clientes(MdlVariables.StrCon) { rutcte = "99100100", coddes = porNombre.coddes };
+            Assert.True(elegida.LeerDespacho());
+            Assert.True(elegida.BorrarDespacho());
+            Assert.False(new Clientes(MdlVariables.StrCon).LeerDespachoNombre(99100100, "BODEGA 5"));
+        }
+
+        [Fact]
+        public void AyudaDeDocumentosDevuelveElDocumentoElegido()
+        {
+            InformesContables.Ejecutar("DELETE FROM cyvEncabezado WHERE rut = 99100100");
+            InformesContables.Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, rut) VALUES (1, 3, 2091, 33, 99102, 4455, 99100100)");
+            InformesContables.Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, rut) VALUES (2, 3, 2091, 33, 99103, 7788, 99100100)");
+            var filtro = new Dictionary<string, string> { { "Tipo_Ingreso", "1" }, { "Periodo", "0" }, { "Mes", "0" }, { "TipoDocto", "33" }, { "Desde", "2" }, { "Tipo_Filtro", "4" } };
+            MdlVariables.retornoInteger = 0;
+            using (var ayuda = new ayuDocDoctos { Tag = filtro, rutCte = "99100100" })
+            {
+                ayuda.Show();
+                var grilla = (System.Windows.Forms.DataGridView)ayuda.GetType().GetField("dgvAyuda", BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).GetValue(ayuda);
+                Assert.Equal(1, grilla.Rows.Count);
+                grilla.CurrentCell = grilla.Rows[0].Cells[0];
+                ayuda.GetType().GetMethod("Elegir", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(ayuda, null);
+            }
+            Assert.Equal("4455", filtro["Numero_Docto"]);
+            Assert.Equal(99102L, MdlVariables.retornoInteger);
+            InformesContables.Ejecutar("DELETE FROM cyvEncabezado WHERE rut = 99100100");
+        }
+    }
+}
