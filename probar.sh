@@ -19,6 +19,22 @@ if [ -z "${DISPLAY:-}" ]; then
   trap 'kill $XVFB_PID 2>/dev/null; [ -f stubs/SqlServer/servidor.sh ] && bash stubs/SqlServer/servidor.sh stop >/dev/null 2>&1' EXIT
 fi
 
+# A message box that the code under test opens would wait for a click forever: a window still open at the
+# next look (8 s later) gets Return, and its name is written to .run/dialogos.log.
+mkdir -p .run
+( vistos=""
+  while sleep 8; do
+    ahora=$(xdotool search --onlyvisible --name '.*' 2>/dev/null | sort)
+    for w in $ahora; do
+      nombre=$(xdotool getwindowname "$w" 2>/dev/null)
+      [ -n "$nombre" ] || continue
+      case " $vistos " in *" $w "*) echo "$(date +%T) $nombre" >> .run/dialogos.log
+                                    xdotool key --window "$w" Return 2>/dev/null ;; esac
+    done
+    vistos=$(echo $ahora)
+  done ) &
+CERRADOR=$!
+
 PAQUETES=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 XUNIT="$PAQUETES/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 mkdir -p .run
@@ -42,5 +58,6 @@ PY
     fallaron=$((fallaron + 1))
   fi
 done
+kill $CERRADOR 2>/dev/null
 echo "$pasaron passed, $fallaron failed"
 [ "$estado" -eq 0 ] && [ "$fallaron" -eq 0 ]

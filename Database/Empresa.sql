@@ -2936,3 +2936,75 @@ BEGIN
     ORDER BY c.linea
 END
 GO
+-- 020_Contabilidad (RangoLibroComprasIva, con TalnoTec.InfRangoLibroComprasIvaConDevolucionVentas): las devoluciones
+-- de ventas del libro de compras leen tambien la segunda cotizacion y los totales gravado, de IVA y de descuento.
+ALTER TABLE DEVOLUCION ADD COTIZACION2 NUMERIC(18,5) NULL, TOTALGRAVADA NUMERIC(18,5) NULL, TOTALIVA NUMERIC(18,5) NULL, TOTALDESCUENTO NUMERIC(18,5) NULL
+GO
+-- 020_Contabilidad (RangoLibroDiario, RangoConInventario: cabecera de TalnoTec.InfLibroDiario e InfLibroConInventario):
+-- los datos del contador y del formulario que la cabecera lee de los parametros de la empresa.
+ALTER TABLE CONPARAMETRO ADD NOMCONTADOR VARCHAR(100) NULL, RUCCONTADOR VARCHAR(20) NULL, FORMULARIONRO VARCHAR(20) NULL, NROORDEN2 VARCHAR(20) NULL
+GO
+
+-- 041_Reports IfrsDetalleCuentas.dll (Informe 10, the viewer's drill from a group of an IFRS statement; issue 16 defines
+-- the groups): the detail of group @codigo of statement @tipo, months 0 to @mes of @periodo, vouchers of classification
+-- @cla (0 all). tipo 1 rows: each company account of the group (debitos/creditos its movements, debe/haber its balance
+-- on each side, SALDO debe - haber); tipo 2 rows: the same accounts under their IFRS account (cuentaifrs, ifrs its
+-- description); tipo 3 row: the group with its total (as FrmGruposIfrs.TotalGrupo computes it).
+CREATE PROCEDURE sp_conIfrsDetalleGrupo @periodo INT, @mes INT, @tipo INT, @codigo INT, @cla INT
+AS
+BEGIN
+    SELECT x.tipo, x.cuenta, x.descripcion, x.debitos, x.creditos, x.debitos - x.creditos AS SALDO,
+           CASE WHEN x.debitos > x.creditos THEN x.debitos - x.creditos ELSE 0 END AS debe,
+           CASE WHEN x.creditos > x.debitos THEN x.creditos - x.debitos ELSE 0 END AS haber,
+           x.ifrs, x.cuentaifrs, CASE WHEN @tipo = 1 THEN x.creditos - x.debitos ELSE x.debitos - x.creditos END AS total
+    FROM (SELECT t.tipo, CASE WHEN t.tipo = 3 THEN CONVERT(VARCHAR(20), e.codigo) ELSE p.cuenta END AS cuenta,
+                 CASE WHEN t.tipo = 3 THEN e.descripcion ELSE p.descripcion END AS descripcion,
+                 ISNULL(SUM(c.debe), 0) AS debitos, ISNULL(SUM(c.haber), 0) AS creditos,
+                 CASE WHEN t.tipo = 3 THEN '' ELSE i.descripcion END AS ifrs, CASE WHEN t.tipo = 3 THEN '' ELSE d.cuenta END AS cuentaifrs
+          FROM ConResultadoIfrsEnc e
+          INNER JOIN ConResultadoIfrsDet d ON d.tipo = e.tipo AND d.codigo = e.codigo
+          INNER JOIN conPlanCuentas p ON p.Ifrs = d.cuenta AND p.periodo = @periodo
+          LEFT JOIN conPlanIFRS i ON i.periodo = p.periodo AND i.cuenta = d.cuenta
+          INNER JOIN conComprobantes c ON c.periodo = p.periodo AND c.cuenta = p.cuenta AND c.mes <= @mes
+                                      AND (@cla = 0 OR ISNULL(c.clasificacion, 0) IN (0, @cla))
+          CROSS JOIN (SELECT 1 AS tipo UNION ALL SELECT 2 UNION ALL SELECT 3) t
+          WHERE e.tipo = @tipo AND e.codigo = @codigo
+          GROUP BY t.tipo, CASE WHEN t.tipo = 3 THEN CONVERT(VARCHAR(20), e.codigo) ELSE p.cuenta END,
+                   CASE WHEN t.tipo = 3 THEN e.descripcion ELSE p.descripcion END,
+                   CASE WHEN t.tipo = 3 THEN '' ELSE i.descripcion END, CASE WHEN t.tipo = 3 THEN '' ELSE d.cuenta END) x
+    ORDER BY x.tipo, x.cuentaifrs, x.cuenta
+END
+GO
+-- 020_Contabilidad FrmCuentasCorrientes (opened by the ribbon's Proveedores button too): the communes and countries its
+-- Load (CargaComuna) lists in its combos; Clientes reads the commune by IdComuna.
+CREATE TABLE PriComuna (IdComuna INT NOT NULL PRIMARY KEY, descripcion VARCHAR(100) NULL, comuna VARCHAR(100) NULL)
+GO
+CREATE TABLE PriPaises (id INT NOT NULL PRIMARY KEY, iso VARCHAR(5) NULL, descripcion VARCHAR(100) NULL, orden INT NULL)
+GO
+-- 020_Contabilidad FrmParametros (BtnOpciones): the sale documents its Load lists (CargarDocumentos; coddoc/grudoc/codsii
+-- as Cls_MDocumentos and clsImpresionDTE read them), the expense-report approval settings (ClsParametrosRend.Leer reads
+-- tipoAprobacion as 'GENERAL' / 'POR USUARIO', Grabar sends it as 0 / 1 to sp_rendParametros_Ins), and the flags that
+-- ClsParametrosCon.Grabar writes as 'True' / 'False' (bit columns, as SQL Server converts that text).
+CREATE TABLE VenDocumentos (
+    grudoc INT NOT NULL, coddoc INT NOT NULL, nomdoc VARCHAR(100) NULL, codsii INT NULL, copias INT NULL,
+    PRIMARY KEY (grudoc, coddoc)
+)
+GO
+CREATE TABLE rendParametros (
+    manejoAprobacion BIT NULL, tipoAprobacion VARCHAR(20) NULL, idUsuarioPagador INT NULL
+)
+GO
+CREATE PROCEDURE sp_rendParametros_Ins @manejoAprobacion BIT, @tipoAprobacion VARCHAR(20), @idUsuarioPagador INT
+AS
+BEGIN
+    DELETE FROM rendParametros
+    INSERT INTO rendParametros (manejoAprobacion, tipoAprobacion, idUsuarioPagador)
+    VALUES (@manejoAprobacion, CASE WHEN @tipoAprobacion = '1' THEN 'POR USUARIO' ELSE 'GENERAL' END, @idUsuarioPagador)
+END
+GO
+ALTER TABLE conParametros ALTER COLUMN permitirDecimales BIT NULL
+GO
+ALTER TABLE conParametros ALTER COLUMN betaCtaCte BIT NULL
+GO
+ALTER TABLE conParametros ALTER COLUMN guardaDirectoImpCV BIT NULL
+GO

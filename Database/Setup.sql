@@ -28,7 +28,7 @@ INSERT INTO conParametros (largo_Cla, largo_Sub, largo_Cta, largo_Cla_IFRS, larg
     foliacion, fecha, fechaFija, periodo, mes, version, completa, corrUsuario, cuentas_unegocio, imphonorario,
     noValidaUniNeg, aprobacionescompras, centralizarAuto, betaCtaCte, ubiAutomatico, activaMINEDUC,
     guardaDirectoImpCV, permitirDecimales, bloqueoUnegocio)
-VALUES (1, 2, 4, 1, 2, 4, 1, 2, 4, 1, 2, 4, 0, '01/01/2026', 0, 2026, 1, '1.0', 'N', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0)
+VALUES (1, 2, 4, 1, 2, 4, 1, 2, 4, 1, 2, 4, 0, '01/01/2026', 0, 2026, 1, '1.0', '0', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0)
 GO
 INSERT INTO ConPeriodos (año, mes01, mes02, mes03, mes04, mes05, mes06, mes07, mes08, mes09, mes10, mes11, mes12)
 VALUES ('2026', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0)
@@ -42,14 +42,14 @@ SELECT 'admin', n.nodo, 1 FROM (VALUES ('003'), ('004'), ('007'), ('010'), ('011
     ('111'), ('112'), ('113'), ('114'), ('115'), ('116'), ('117'), ('118'), ('119')) AS n(nodo)
 GO
 -- 020_Contabilidad, MDIContabilidad's start (issue 9): the try company as the older (VB) forms see it in its own
--- catalog: EMPRESA by RUC = the session's rut, the user whose DESUSUARIO is the session's login ('prueba'), its
+-- catalog: EMPRESA by RUC = the session's rut, the user whose DESUSUARIO is the session's login ('admin'), its
 -- branch, cost centre and currencies (MONEDA1/MONEDA2 by PRIORIDAD), the system CONTABILIDAD and the modules of
 -- MDIContabilidad's menu, with every permission for that user.
 USE PELDAREX_760000000
 GO
 IF NOT EXISTS (SELECT 1 FROM EMPRESA WHERE CODEMPRESA = 1) INSERT INTO EMPRESA (CODEMPRESA, RUCCONTRIBUYENTE, NOMCONTRIBUYENTE, DESEMPRESA, NOMFANTASIA, FECGRA) VALUES (1, '760000000', 'EMPRESA DE PRUEBA', 'EMPRESA DE PRUEBA', 'EMPRESA DE PRUEBA', GETDATE())
 GO
-IF NOT EXISTS (SELECT 1 FROM USUARIO WHERE CODUSUARIO = 1 AND CODEMPRESA = 1) INSERT INTO USUARIO (CODUSUARIO, CODEMPRESA, DESUSUARIO, NIVELCUENTA) VALUES (1, 1, 'prueba', 1)
+IF NOT EXISTS (SELECT 1 FROM USUARIO WHERE CODUSUARIO = 1 AND CODEMPRESA = 1) INSERT INTO USUARIO (CODUSUARIO, CODEMPRESA, DESUSUARIO, NIVELCUENTA) VALUES (1, 1, 'admin', 1)
 GO
 IF NOT EXISTS (SELECT 1 FROM SUCURSAL WHERE CODSUCURSAL = 1) INSERT INTO SUCURSAL (CODSUCURSAL, CODEMPRESA, NUMSUCURSAL, DESSUCURSAL) VALUES (1, 1, '1', 'CASA MATRIZ')
 GO
@@ -84,4 +84,10 @@ GO
 INSERT INTO MODULOS (CODMODULO, CODEMPRESA, CODSISTEMAS, DESMODULO) VALUES (911, 1, 901, 'Balances')
 GO
 INSERT INTO MODULOUSUARIO (CODMODULO, CODUSUARIO, CODEMPRESA, INSERTAR, MODIFICAR, ELIMINAR, CONSULTAR, REPORTE) SELECT CODMODULO, 1, 1, 1, 1, 1, 1, 1 FROM MODULOS WHERE CODSISTEMAS = 901
+GO
+-- 020_Contabilidad FrmParametros: the try company's sale document (the Load selects the first one; 33 is the
+-- document the settings file names by default).
+USE PELDAREX_760000000
+GO
+INSERT INTO VenDocumentos (grudoc, coddoc, nomdoc, codsii, copias) VALUES (2, 33, 'FACTURA ELECTRONICA', 33, 1)
 GO

@@ -424,6 +424,7 @@ namespace Reports
             DataFuenteDeDatos1_cuenta.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 2, 0.4);
             DataFuenteDeDatos1_cuenta.Name = "DataFuenteDeDatos1_cuenta";
             DataFuenteDeDatos1_cuenta.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.DataFuenteDeDatos1_cuenta__GetValue);
+            DataFuenteDeDatos1_cuenta.GetTag += new Stimulsoft.Report.Events.StiValueEventHandler(this.DataFuenteDeDatos1_cuenta__GetTag);
             DataFuenteDeDatos1_cuenta.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
             DataFuenteDeDatos1_cuenta.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             DataFuenteDeDatos1_cuenta.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
@@ -628,5 +629,11 @@ namespace Reports
         }
 
         #endregion StiReport Designer generated code - do not modify
+    
+        // The viewer (FrmVisorStimulsoft) opens the ledger of the clicked account: cuenta-desde-hasta.
+        public void DataFuenteDeDatos1_cuenta__GetTag(object sender, Stimulsoft.Report.Events.StiValueEventArgs e)
+        {
+            e.Value = this.ToString(sender, this.sp_ConBalanceGeneral.cuenta, false) + "-" + FECINI.ToString("dd/MM/yyyy") + "-" + FECFIN.ToString("dd/MM/yyyy");
+        }
     }
 }

@@ -199,16 +199,6 @@ namespace Contabilidad
         }
     }
 
-    public partial class FrmProveedores : Form
-    {
-
-        public FrmProveedores()
-        {
-            Name = "FrmProveedores";
-            Text = "Proveedores";
-        }
-    }
-
     public partial class FrmReporteIVA : Form
     {
 

@@ -43,7 +43,7 @@ namespace Contabilidad
             foreach (DataGridViewColumn c in dgv.Columns)
                 if (c.Visible)
                     columnas.Add(c);
-            columnas.Sort((a, b) => a.DisplayIndex.CompareTo(b.DisplayIndex));
+            columnas.Sort((a, b) => a.DisplayIndex != b.DisplayIndex ? a.DisplayIndex.CompareTo(b.DisplayIndex) : a.Index.CompareTo(b.Index));
             using (StreamWriter writer = new StreamWriter(ruta, false, new UTF8Encoding(true)))
             {
                 List<string> linea = new List<string>();

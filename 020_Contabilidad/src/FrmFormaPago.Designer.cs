@@ -160,7 +160,6 @@ namespace Contabilidad
             this.ChkDepositable.Name = "ChkDepositable";
             this.ChkDepositable.Size = new System.Drawing.Size(120, 23);
             this.ChkDepositable.TabIndex = 15;
-            this.ChkDepositable.Text = "Depositable";
             //
             // BtnNuevo
             //

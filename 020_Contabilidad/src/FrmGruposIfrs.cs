@@ -57,14 +57,16 @@ namespace Contabilidad
             DgvCuentas.DataSource = new DataView(cuentas, "codigo = -1", "cuenta", DataViewRowState.CurrentRows);
             DgvCuentas.Columns["codigo"].Visible = false;
             DgvCuentas.Columns["descripcion"].ReadOnly = true;
+            DgvGrupos_SelectionChanged(sender, e);
         }
 
         private void DgvGrupos_SelectionChanged(object sender, EventArgs e)
         {
             var vista = DgvCuentas.DataSource as DataView;
-            if (vista == null || DgvGrupos.CurrentRow == null || DgvGrupos.CurrentRow.IsNewRow || !Versioned.IsNumeric(DgvGrupos.CurrentRow.Cells["codigo"].Value))
+            object valor = DgvGrupos.CurrentRow != null ? DgvGrupos.CurrentRow.Cells["codigo"].Value : (grupos != null && grupos.Rows.Count > 0 ? grupos.Rows[0]["codigo"] : null);
+            if (vista == null || !Versioned.IsNumeric(valor))
                 return;
-            int codigo = Conversions.ToInteger(DgvGrupos.CurrentRow.Cells["codigo"].Value);
+            int codigo = Conversions.ToInteger(valor);
             vista.RowFilter = "codigo = " + codigo.ToString();
             vista.Table.Columns["codigo"].DefaultValue = codigo;
         }

@@ -90,7 +90,6 @@ namespace Contabilidad
             this.ChkActivo.Name = "ChkActivo";
             this.ChkActivo.Size = new System.Drawing.Size(120, 23);
             this.ChkActivo.TabIndex = 7;
-            this.ChkActivo.Text = "Activo";
             //
             // dgvItem
             //

@@ -73,6 +73,14 @@ namespace Contabilidad
         private void Consultar()
         {
             DgvMayor.DataSource = Mayor(TxtCuenta.Text.Trim(), DtpDesde.Value.Date, DtpHasta.Value.Date);
+            var parametros = new ClsParametrosCon(MdlVariables.StrCon);
+            parametros.Leer();
+            string[] titulos = { "Fecha", "Tipo", "Número", "Línea", "Glosa", "Debe", "Haber", "Saldo" };
+            for (int i = 0; i < titulos.Length; i++)
+                DgvMayor.Columns[i].HeaderText = titulos[i];
+            foreach (string columna in new[] { "debe", "haber", "saldo" })
+                DgvMayor.Columns[columna].DefaultCellStyle.Format = parametros.PermitirDecimales ? "N2" : "N0";
+            DgvMayor.Columns["glosa_linea"].Width = 260;
             Text = "Libro Mayor " + TxtCuenta.Text.Trim() + " " + LblDescripcion.Text;
         }
 

@@ -1628,6 +1628,8 @@ namespace Contabilidad
             this.CmbClasificacion.Name = "CmbClasificacion";
             this.CmbClasificacion.Location = new System.Drawing.Point(996, 6);
             this.CmbClasificacion.Size = new System.Drawing.Size(104, 22);
+            this.CmbClasificacion.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList;
+            this.CmbClasificacion.Items.AddRange(new object[] { "TODAS", "TRIBUTARIA", "IFRS" });
             this.SuperTabControlPanelComprobantes.Controls.Add(this.CmbClasificacion);
             this.CmbMes.Name = "CmbMes";
             this.CmbMes.Location = new System.Drawing.Point(6, 32);

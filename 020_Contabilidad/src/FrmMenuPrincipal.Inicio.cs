@@ -446,19 +446,16 @@ namespace Contabilidad
         #endregion
 
         #region Informes y activo fijo
-        private string[] DatosMesPeriodo()
-        {
-            return new string[] { Conversions.ToString(Parametros.Mes), Conversions.ToString(Parametros.Periodo), "0", "0" };
-        }
-
+        // Mes, periodo, unidad de negocio y acumulado los pide FrmInformeResultadoAnual (Tag 1: balance clasificado).
         private void BtnBalanceClasificado_Click(object sender, EventArgs e)
         {
-            Informe(Parametros.PermitirDecimales ? 17 : 19, null, DatosMesPeriodo());
+            new FrmInformeResultadoAnual { Tag = 1 }.Show();
         }
 
         private void BtnEstadoResultado_Click(object sender, EventArgs e)
         {
-            Informe(Parametros.PermitirDecimales ? 13 : 15, null, DatosMesPeriodo());
+            MyProject.Forms.FrmInformeResultadoAnual.Show();
+            MyProject.Forms.FrmInformeResultadoAnual.Activate();
         }
 
         private void BtnSuperEduc_Click(object sender, EventArgs e)

@@ -381,6 +381,8 @@ namespace Contabilidad
             this.ChkCenxdetalle.Size = new System.Drawing.Size(230, 24);
             this.SuperTabControlPanel2.Controls.Add(this.ChkCenxdetalle);
             this.DTPFecha.Name = "DTPFecha";
+            this.DTPFecha.Format = System.Windows.Forms.DateTimePickerFormat.Short;
+            this.DTPFecha.ShowCheckBox = true;
             this.DTPFecha.Location = new System.Drawing.Point(488, 8);
             this.DTPFecha.Size = new System.Drawing.Size(230, 24);
             this.SuperTabControlPanel2.Controls.Add(this.DTPFecha);
@@ -468,6 +470,7 @@ namespace Contabilidad
             this.TxtComent.Size = new System.Drawing.Size(230, 24);
             this.SuperTabControlPanel1.Controls.Add(this.TxtComent);
             this.CmbMes.Name = "CmbMes";
+            this.CmbMes.Items.AddRange(new object[] { "ENERO", "FEBRERO", "MARZO", "ABRIL", "MAYO", "JUNIO", "JULIO", "AGOSTO", "SEPTIEMBRE", "OCTUBRE", "NOVIEMBRE", "DICIEMBRE" });
             this.CmbMes.Location = new System.Drawing.Point(728, 8);
             this.CmbMes.Size = new System.Drawing.Size(230, 24);
             this.SuperTabControlPanel1.Controls.Add(this.CmbMes);
@@ -1301,6 +1304,7 @@ namespace Contabilidad
             this.Label63.Size = new System.Drawing.Size(230, 24);
             this.SuperTabControlPanel12.Controls.Add(this.Label63);
             this.CmbTipoAprob.Name = "CmbTipoAprob";
+            this.CmbTipoAprob.Items.AddRange(new object[] { "GENERAL", "POR USUARIO" });
             this.CmbTipoAprob.Location = new System.Drawing.Point(248, 38);
             this.CmbTipoAprob.Size = new System.Drawing.Size(230, 24);
             this.SuperTabControlPanel12.Controls.Add(this.CmbTipoAprob);

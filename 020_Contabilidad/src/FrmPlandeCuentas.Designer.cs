@@ -115,7 +115,6 @@ namespace Contabilidad
             this.ChkCtacte.Name = "ChkCtacte";
             this.ChkCtacte.Size = new System.Drawing.Size(140, 23);
             this.ChkCtacte.TabIndex = 7;
-            this.ChkCtacte.Text = "Cuenta Corriente";
             //
             // LblDocumento
             //
@@ -131,7 +130,6 @@ namespace Contabilidad
             this.ChkDocumento.Name = "ChkDocumento";
             this.ChkDocumento.Size = new System.Drawing.Size(140, 23);
             this.ChkDocumento.TabIndex = 9;
-            this.ChkDocumento.Text = "Documento";
             //
             // LblItem
             //
@@ -147,7 +145,6 @@ namespace Contabilidad
             this.ChkItem.Name = "ChkItem";
             this.ChkItem.Size = new System.Drawing.Size(140, 23);
             this.ChkItem.TabIndex = 11;
-            this.ChkItem.Text = "Item";
             //
             // LblMoneda
             //
@@ -163,7 +160,6 @@ namespace Contabilidad
             this.ChkMoneda.Name = "ChkMoneda";
             this.ChkMoneda.Size = new System.Drawing.Size(140, 23);
             this.ChkMoneda.TabIndex = 13;
-            this.ChkMoneda.Text = "Moneda";
             //
             // LblNegocio
             //
@@ -179,7 +175,6 @@ namespace Contabilidad
             this.ChkNegocio.Name = "ChkNegocio";
             this.ChkNegocio.Size = new System.Drawing.Size(140, 23);
             this.ChkNegocio.TabIndex = 15;
-            this.ChkNegocio.Text = "Unidad Negocio";
             //
             // LblFlujo
             //
@@ -195,7 +190,6 @@ namespace Contabilidad
             this.ChkFlujo.Name = "ChkFlujo";
             this.ChkFlujo.Size = new System.Drawing.Size(140, 23);
             this.ChkFlujo.TabIndex = 17;
-            this.ChkFlujo.Text = "Flujo";
             //
             // LblAnalisis
             //
@@ -211,7 +205,6 @@ namespace Contabilidad
             this.ChkAnalisis.Name = "ChkAnalisis";
             this.ChkAnalisis.Size = new System.Drawing.Size(140, 23);
             this.ChkAnalisis.TabIndex = 19;
-            this.ChkAnalisis.Text = "Análisis";
             //
             // LblTipoAnalisis
             //

@@ -143,7 +143,6 @@ namespace Contabilidad
             this.ChkActivo.Name = "ChkActivo";
             this.ChkActivo.Size = new System.Drawing.Size(120, 23);
             this.ChkActivo.TabIndex = 13;
-            this.ChkActivo.Text = "Activo";
             //
             // BtnNuevo
             //

@@ -14,18 +14,18 @@ namespace Contabilidad
 
         private void InitializeComponent()
         {
-            this.LbltxtBuscar = new DevComponents.DotNetBar.LabelX();
+            this.LblBuscar = new DevComponents.DotNetBar.LabelX();
             this.txtBuscar = new DevComponents.DotNetBar.Controls.TextBoxX();
             this.dgvAyuda = new System.Windows.Forms.DataGridView();
             this.SuspendLayout();
             //
-            // LbltxtBuscar
+            // LblBuscar
             //
-            this.LbltxtBuscar.Location = new System.Drawing.Point(12, 12);
-            this.LbltxtBuscar.Name = "LbltxtBuscar";
-            this.LbltxtBuscar.Size = new System.Drawing.Size(60, 23);
-            this.LbltxtBuscar.TabIndex = 0;
-            this.LbltxtBuscar.Text = "Buscar";
+            this.LblBuscar.Location = new System.Drawing.Point(12, 12);
+            this.LblBuscar.Name = "LblBuscar";
+            this.LblBuscar.Size = new System.Drawing.Size(60, 23);
+            this.LblBuscar.TabIndex = 0;
+            this.LblBuscar.Text = "Buscar";
             //
             // txtBuscar
             //
@@ -57,7 +57,7 @@ namespace Contabilidad
             this.AutoScaleDimensions = new System.Drawing.SizeF(6F, 13F);
             this.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font;
             this.ClientSize = new System.Drawing.Size(520, 395);
-            this.Controls.Add(this.LbltxtBuscar);
+            this.Controls.Add(this.LblBuscar);
             this.Controls.Add(this.txtBuscar);
             this.Controls.Add(this.dgvAyuda);
             this.KeyPreview = true;
@@ -68,7 +68,7 @@ namespace Contabilidad
             this.PerformLayout();
         }
 
-        internal DevComponents.DotNetBar.LabelX LbltxtBuscar;
+        internal DevComponents.DotNetBar.LabelX LblBuscar;
         internal DevComponents.DotNetBar.Controls.TextBoxX txtBuscar;
         internal System.Windows.Forms.DataGridView dgvAyuda;
     }

@@ -627,8 +627,12 @@ public sealed partial class Session
         }
         else throw new SqlError(40000, "Función de tabla con varias instrucciones no soportada por el sustituto");
         if (fb is not CreateFunctionStatement) NonQuery("DROP FUNCTION IF EXISTS " + fname + "(" + string.Join(", ", args) + ")", null);
-        NonQuery("CREATE OR REPLACE FUNCTION " + fname + "(" + string.Join(", ", args) + ") RETURNS " + returns + " LANGUAGE " + language + " STABLE SET search_path TO "
+        try
+        {
+            NonQuery("CREATE OR REPLACE FUNCTION " + fname + "(" + string.Join(", ", args) + ") RETURNS " + returns + " LANGUAGE " + language + " STABLE SET search_path TO "
             + (name.DatabaseIdentifier != null ? Translator.Q(name.DatabaseIdentifier.Value) : Translator.Q(Db)) + ", public AS $fn$ " + body + " $fn$", null);
+        }
+        catch (PostgresException) { lastTranslator = t.Tr; throw; }     // a type error in the body is learnt from its marks
     }
 
     List<string> InferColumns(string query, FunctionTranslator t, List<string> args)

@@ -324,30 +324,45 @@ public sealed partial class Session
     /// there is nothing new to learn.</summary>
     bool LearnFix(PostgresException pe)
     {
-        if (pe.SqlState != "42804" || pe.Position <= 0 || lastTranslator == null || lastPgSql == null) return false;
+        string sql = pe.Position > 0 ? lastPgSql : pe.InternalQuery;      // a function's body reports its own text
+        int at = pe.Position > 0 ? pe.Position : pe.InternalPosition;
+        if (pe.SqlState != "42804" || at <= 0 || lastTranslator == null || sql == null) return false;
         var m = Regex.Match(pe.MessageText, @"^(CASE|COALESCE|UNION|INTERSECT|EXCEPT) types (.+) and (.+) cannot be matched$");
         if (!m.Success) return false;
         string kind = m.Groups[1].Value, a = m.Groups[2].Value, b = m.Groups[3].Value;
-        int pos = pe.Position - 1;
+        int pos = at - 1;
         TSqlFragment node; string conv;
         if (kind == "CASE")
         {
-            node = lastTranslator.NodeAt(lastPgSql, pos, x => x is SearchedCaseExpression || x is SimpleCaseExpression || x is IIfCall);
+            node = lastTranslator.NodeAt(sql, pos, x => x is SearchedCaseExpression || x is SimpleCaseExpression || x is IIfCall);
             conv = Translator.ConvOf(Translator.Higher(a, b));
         }
         else if (kind == "COALESCE")
         {
-            node = lastTranslator.NodeAt(lastPgSql, pos, x => x is CoalesceExpression || x is FunctionCall);
+            node = lastTranslator.NodeAt(sql, pos, x => x is CoalesceExpression || x is FunctionCall);
             conv = Translator.ConvOf(node is FunctionCall ? a : Translator.Higher(a, b));      // ISNULL takes the type of its first value
         }
         else
         {
-            node = lastTranslator.NodeAt(lastPgSql, pos, x => x is BinaryQueryExpression);
+            node = lastTranslator.NodeAt(sql, pos, x => x is BinaryQueryExpression);
             conv = "union";
         }
         if (node == null || conv == null || Translator.Fixes.TryGetValue(node, out _)) return false;
         Translator.Fixes.Add(node, conv);
         return true;
+    }
+
+    /// <summary>Columns of a table (lower-case name -> type name, domains by their own name), in order.</summary>
+    public Dictionary<string, string> ColumnTypes(string table)
+    {
+        var d = new Dictionary<string, string>();
+        if (table.StartsWith("(")) return d;
+        using var c = new NpgsqlCommand("SELECT a.attname::text, CASE WHEN t.typtype = 'd' THEN t.typname::text ELSE format_type(a.atttypid, NULL) END FROM pg_attribute a JOIN pg_type t ON t.oid = a.atttypid "
+            + "WHERE a.attrelid = to_regclass($1) AND a.attnum > 0 AND NOT a.attisdropped ORDER BY a.attnum", Pg, tx);
+        c.Parameters.Add(new NpgsqlParameter { Value = table });
+        using var r = c.ExecuteReader();
+        while (r.Read()) d[r.GetString(0)] = r.GetString(1);
+        return d;
     }
 
     /// <summary>The PostgreSQL types of the columns of a query (null when it can't be run alone).</summary>
@@ -593,7 +608,7 @@ public sealed partial class Session
                 TdsKind.Int => Convert.ToInt32(val is decimal d ? Math.Truncate(d) : val, ci),
                 TdsKind.BigInt => Convert.ToInt64(val is decimal d2 ? Math.Truncate(d2) : val, ci),
                 TdsKind.SmallInt or TdsKind.TinyInt => Convert.ToInt16(val, ci),
-                TdsKind.Bit => val is bool b ? b : Convert.ToInt32(val, ci) != 0,
+                TdsKind.Bit => val is bool b ? b : val is string sb && bool.TryParse(sb.Trim(), out var tf) ? tf : Convert.ToDecimal(val, ci) != 0,     // 'TRUE'/'FALSE' too
                 TdsKind.Decimal => Math.Round(Convert.ToDecimal(val, ci), v.Scale),
                 TdsKind.Float => Convert.ToDouble(val, ci),
                 TdsKind.Real => Convert.ToSingle(val, ci),

@@ -155,7 +155,7 @@ public sealed class Translator
             case SimpleCaseExpression c:
                 {
                     string conv = Fix(c);
-                    var sb = new StringBuilder("(CASE ").Append(Expr(c.InputExpression));
+                    var sb = new StringBuilder("(CASE ").Append(IsTextVar(c.InputExpression) ? "CAST(" + Expr(c.InputExpression) + " AS public.citext)" : Expr(c.InputExpression));
                     foreach (var w in c.WhenClauses) sb.Append(" WHEN ").Append(Expr(w.WhenExpression)).Append(" THEN ").Append(Conv(w.ThenExpression, conv));
                     if (c.ElseExpression != null) sb.Append(" ELSE ").Append(Conv(c.ElseExpression, conv));
                     return Mark(c, sb.Append(" END)").ToString());
@@ -185,6 +185,17 @@ public sealed class Translator
         };
         return num != null ? Lit(num) : Expr(alt);
     }
+
+    bool IsTextVar(ScalarExpression e) =>
+        Unwrap(e) is VariableReference v && Substitute == null && frame.Vars.TryGetValue(v.Name, out var x) && !x.IsTable && Types.IsText(x.PgType);
+
+    /// <summary>What '' becomes in a column of this PostgreSQL type (null: as it is).</summary>
+    static string BlankOf(string pgType) => pgType switch
+    {
+        "integer" or "bigint" or "smallint" or "tsqlbit" or "tsqltinyint" or "double precision" or "real" => "0",
+        "timestamp without time zone" or "date" => "timestamp '1900-01-01'",
+        _ => null
+    };
 
     static bool IsBlank(ScalarExpression e) => e is StringLiteral sl && sl.Value.Trim().Length == 0;
 
@@ -443,6 +454,10 @@ public sealed class Translator
                     // x = '': the empty string is converted to the type of x (0 for numbers, 1900-01-01 for dates)
                     if (IsBlank(c.SecondExpression) && c.FirstExpression is not Literal) return Expr(c.FirstExpression) + " " + op + " public.__blank(" + Expr(c.FirstExpression) + ")";
                     if (IsBlank(c.FirstExpression) && c.SecondExpression is not Literal) return "public.__blank(" + Expr(c.SecondExpression) + ") " + op + " " + Expr(c.SecondExpression);
+                    // a text variable against a text literal or variable compares ignoring case, as the CI collation does
+                    if ((IsTextVar(c.FirstExpression) && (c.SecondExpression is StringLiteral || IsTextVar(c.SecondExpression)))
+                        || (IsTextVar(c.SecondExpression) && c.FirstExpression is StringLiteral))
+                        return "CAST(" + Expr(c.FirstExpression) + " AS public.citext) " + op + " CAST(" + Expr(c.SecondExpression) + " AS public.citext)";
                     return Expr(c.FirstExpression) + " " + op + " " + Expr(c.SecondExpression);
                 }
             case BooleanBinaryExpression bb:
@@ -685,8 +700,18 @@ public sealed class Translator
         {
             case ValuesInsertSource v when v.IsDefaultValues: sb.Append(" DEFAULT VALUES"); break;
             case ValuesInsertSource v:
-                sb.Append(" VALUES ").Append(string.Join(", ", v.RowValues.Select(r => "(" + string.Join(", ", r.ColumnValues.Select(Expr)) + ")")));
-                break;
+                {
+                    // '' for a number or date column is 0 / 1900-01-01 (the server converts it)
+                    List<string> cols = null; Dictionary<string, string> types = null;
+                    if (v.RowValues.Any(r => r.ColumnValues.Any(IsBlank)))
+                    {
+                        types = session.ColumnTypes(Target(s.Target));
+                        cols = s.Columns.Count > 0 ? s.Columns.Select(c => c.MultiPartIdentifier.Identifiers.Last().Value.ToLowerInvariant()).ToList() : types.Keys.ToList();
+                    }
+                    sb.Append(" VALUES ").Append(string.Join(", ", v.RowValues.Select(r => "(" + string.Join(", ", r.ColumnValues.Select((x, i) =>
+                        IsBlank(x) && cols != null && i < cols.Count && types.TryGetValue(cols[i], out var ty) && BlankOf(ty) is string b ? b : Expr(x))) + ")")));
+                    break;
+                }
             case SelectInsertSource sel: sb.Append(' ').Append(Query(sel.Select, null)); break;
             case ExecuteInsertSource ex: sb.Append(' ').Append(execSource(ex)); break;
             default: throw new TranslateException("INSERT no soportado");
@@ -748,7 +773,8 @@ public sealed class Translator
             if (sc is AssignmentSetClause a && a.Column != null)
             {
                 string col = Q(a.Column.MultiPartIdentifier.Identifiers.Last().Value);
-                string val = Expr(a.NewValue);
+                string val = IsBlank(a.NewValue) && session.ColumnTypes(Target(u.Target)).TryGetValue(a.Column.MultiPartIdentifier.Identifiers.Last().Value.ToLowerInvariant(), out var ty) && BlankOf(ty) is string b
+                    ? b : Expr(a.NewValue);
                 string qualified = join != null ? "\"__t\"." + col : col;
                 val = a.AssignmentKind switch
                 {

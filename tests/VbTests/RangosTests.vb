@@ -48,13 +48,13 @@ Public Class RangosTests
     Public Sub LibroMayorMuestraElMovimientoConSuSaldo()
         Asiento()
         Using frm As New RangoLibroMayor
+            frm.Limpiar()
             frm.Fecha1.Text = "01/03/2024"
             frm.Fecha2.Text = "31/03/2024"
             frm.TextBox3.Text = "1"
-            frm.TextBox4.Text = "1"
+            frm.TextBox4.Text = "19"
             Dim filas As DataRow() = frm.Informe().Tables("Detalle").Select("Numero1 = 7")
-            Assert.Equal(1, filas.Length)
-            Assert.Equal("1010101001", CStr(filas(0)("Campo1")))
+            Assert.Equal("1010101001", CStr(filas.Single()("Campo1")))
             Assert.Equal(500D, filas(0)("Numero11"))
         End Using
     End Sub
@@ -106,6 +106,7 @@ Public Class RangosTests
     Public Sub LibroDeComprasIvaFiltraPorFechaYComprobante()
         Compra()
         Using frm As New RangoLibroComprasIva
+            frm.Limpiar()
             frm.Fecha1.Text = "01/03/2024"
             frm.Fecha2.Text = "31/03/2024"
             Assert.Equal("001-001-901801", frm.Informe().Tables("Detalle").Rows(0)("Campo2"))
@@ -118,6 +119,7 @@ Public Class RangosTests
     Public Sub SubDiarioDeComprasPorProveedor()
         Compra()
         Using frm As New RangoSubDiarioCompra
+            frm.Limpiar()
             frm.ComboBox1.SelectedIndex = 0
             frm.ComboBox2.SelectedIndex = 3
             frm.ComboBox3.SelectedIndex = 0

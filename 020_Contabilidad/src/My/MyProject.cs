@@ -213,8 +213,6 @@ namespace Contabilidad.My
             public FrmPresupuestoGrupo FrmPresupuestoGrupo { get { return Crear(ref _FrmPresupuestoGrupo); } set { Fijar(ref _FrmPresupuestoGrupo, value); } }
             private FrmPresupuestoValores _FrmPresupuestoValores;
             public FrmPresupuestoValores FrmPresupuestoValores { get { return Crear(ref _FrmPresupuestoValores); } set { Fijar(ref _FrmPresupuestoValores, value); } }
-            private FrmProveedores _FrmProveedores;
-            public FrmProveedores FrmProveedores { get { return Crear(ref _FrmProveedores); } set { Fijar(ref _FrmProveedores, value); } }
             private FrmReporteIVA _FrmReporteIVA;
             public FrmReporteIVA FrmReporteIVA { get { return Crear(ref _FrmReporteIVA); } set { Fijar(ref _FrmReporteIVA, value); } }
             private FrmSucursalesCliente _FrmSucursalesCliente;
