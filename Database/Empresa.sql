@@ -3008,3 +3008,335 @@ ALTER TABLE conParametros ALTER COLUMN betaCtaCte BIT NULL
 GO
 ALTER TABLE conParametros ALTER COLUMN guardaDirectoImpCV BIT NULL
 GO
+-- 020_Contabilidad FrmCuentasCorrientes (Tablas: Proveedores / Tabla Ctas Corrientes): the current account as Clientes
+-- reads it (Leer: SELECT *) and writes it (Grabar / Grabar_Cliente), the regions and communes of its dispatch and branch
+-- combos (Region RIGHT OUTER JOIN Comuna, as ObtenerRegion reads them) and the region of a commune
+-- (Clientes.Region_PorComuna).
+ALTER TABLE conCtacte ADD gircte VARCHAR(100) NULL, emacte VARCHAR(100) NULL, coment VARCHAR(250) NULL, codpag INT NULL,
+    plapag INT NULL, plapagProv INT NULL, cuentapago VARCHAR(30) NULL, cuentaclientes BIGINT NULL, status INT NULL,
+    fecsta DATETIME NULL, motivo VARCHAR(200) NULL, maxcred BIGINT NULL, uticred BIGINT NULL,
+    discred BIGINT NULL, ingcte DATETIME NULL, codlis INT NULL, codcen INT NULL, codven INT NULL, cobrador INT NULL,
+    medpag INT NULL, ciudad VARCHAR(100) NULL, ctacontable VARCHAR(20) NULL, fantasia VARCHAR(100) NULL,
+    norequiereaprobacion INT NULL, exento BIT NULL, postResponsable VARCHAR(50) NULL, pais INT NULL, tipoPersona INT NULL,
+    loging VARCHAR(50) NULL, fecing DATETIME NULL, logmod VARCHAR(50) NULL, fecmod DATETIME NULL
+GO
+CREATE TABLE Region (Id INT NOT NULL PRIMARY KEY, Region VARCHAR(100) NULL)
+GO
+CREATE TABLE Comuna (Id INT NOT NULL PRIMARY KEY, Comuna VARCHAR(100) NULL, Id_region INT NULL)
+GO
+CREATE PROCEDURE sp_SolRegion_Sel_Por_Comuna @idcomuna INT
+AS
+BEGIN
+    SELECT UPPER(Region.Region) AS Region FROM Comuna LEFT JOIN Region ON Region.Id = Comuna.Id_region WHERE Comuna.Id = @idcomuna
+END
+GO
+
+-- 020_Contabilidad (issue 17, activo fijo: FrmAfiIngresoActivo, FrmAfiMovimientos, the assets and movements grids of
+-- FrmMenuPrincipal and FrmAfiInformeMINEDUC): the assets (ClsAfiBienes, sp_afiBienes_Upsert: a known id is rewritten,
+-- a new one inserted), their stock per location (ClsAfiStock) and their movements between locations (ClsAfiMovimientos;
+-- the entry movement carries notas 'Entrada'), the two grids (0 / '0' / -1 take all, estado 999 the assets taken off;
+-- dates before 1900 no limit) and the MINEDUC inventory sheet (sp_afiListarInventarioMINEDUC: the assets bought up to
+-- the end of @periodo, of group @grupo and unit @unineg, 0 all, with their location and quantity).
+CREATE TABLE afiBienes (id INT NOT NULL PRIMARY KEY, nombre VARCHAR(100) NULL, descripcion VARCHAR(200) NULL,
+    numeroSerie VARCHAR(50) NULL, codigoBarra VARCHAR(50) NULL, codigoInterno VARCHAR(50) NULL, uniNeg INT NULL,
+    fechaCompra DATETIME NULL, costoCompra DECIMAL(18,2) NULL, vidaUtil INT NULL, valorResidual DECIMAL(18,2) NULL,
+    metodoDepreciacion INT NULL, grupo INT NULL, subgrupo INT NULL, ubicacion INT NULL, responsable INT NULL, estado INT NULL,
+    fechaUltimaDepreciacion DATETIME NULL, manejaMantencion BIT NULL, permiteMovimiento BIT NULL, cuentaContable VARCHAR(20) NULL,
+    rutCyV INT NULL, tipoDocCyV INT NULL, numDocCyV INT NULL, codbus VARCHAR(50) NULL, orderCompra INT NULL,
+    enMantenimiento INT NULL, departamento INT NULL, deBaja BIT NULL, fechaIngreso DATETIME NULL, loging VARCHAR(50) NULL)
+GO
+CREATE TABLE afiStock (id INT NOT NULL PRIMARY KEY, idActivo INT NOT NULL, ubicacion INT NOT NULL, cantidadDisponible INT NULL,
+    cantidadMovida INT NULL, fechaUltimaActualizacion DATETIME NULL)
+GO
+CREATE TABLE afiMovimientos (id INT NOT NULL PRIMARY KEY, idActivo INT NOT NULL, ubicacionOrigen INT NULL, ubicacionDestino INT NULL,
+    fechaMovimiento DATETIME NULL, cantidadMovida INT NULL, responsable INT NULL, notas VARCHAR(300) NULL, stock INT NULL,
+    motivo INT NULL)
+GO
+CREATE PROCEDURE sp_AfiBienes_Sel @id INT
+AS
+BEGIN
+    SELECT * FROM afiBienes WHERE id = @id
+END
+GO
+CREATE PROCEDURE sp_afiBienes_Upsert @id INT, @nombre VARCHAR(100), @descripcion VARCHAR(200), @numeroSerie VARCHAR(50),
+    @codigoBarra VARCHAR(50), @codigoInterno VARCHAR(50), @uniNeg INT, @fechaCompra DATETIME, @costoCompra DECIMAL(18,2),
+    @vidaUtil INT, @valorResidual DECIMAL(18,2), @metodoDepreciacion INT, @grupo INT, @subgrupo INT, @ubicacion INT,
+    @responsable INT, @estado INT, @fechaUltimaDepreciacion DATETIME, @manejaMantencion BIT, @permiteMovimiento BIT,
+    @cuentaContable VARCHAR(20), @rutCyV INT, @tipoDocCyV INT, @numDocCyV INT, @codbus VARCHAR(50), @orderCompra INT,
+    @enMantenimiento INT, @departamento INT, @deBaja BIT, @fechaIngreso DATETIME, @loging VARCHAR(50)
+AS
+BEGIN
+    IF EXISTS (SELECT 1 FROM afiBienes WHERE id = @id)
+        UPDATE afiBienes SET nombre = @nombre, descripcion = @descripcion, numeroSerie = @numeroSerie, codigoBarra = @codigoBarra,
+            codigoInterno = @codigoInterno, uniNeg = @uniNeg, fechaCompra = @fechaCompra, costoCompra = @costoCompra,
+            vidaUtil = @vidaUtil, valorResidual = @valorResidual, metodoDepreciacion = @metodoDepreciacion, grupo = @grupo,
+            subgrupo = @subgrupo, ubicacion = @ubicacion, responsable = @responsable, estado = @estado,
+            fechaUltimaDepreciacion = @fechaUltimaDepreciacion, manejaMantencion = @manejaMantencion,
+            permiteMovimiento = @permiteMovimiento, cuentaContable = @cuentaContable, rutCyV = @rutCyV, tipoDocCyV = @tipoDocCyV,
+            numDocCyV = @numDocCyV, codbus = @codbus, orderCompra = @orderCompra, enMantenimiento = @enMantenimiento,
+            departamento = @departamento, deBaja = @deBaja, fechaIngreso = @fechaIngreso
+        WHERE id = @id
+    ELSE
+        INSERT INTO afiBienes (id, nombre, descripcion, numeroSerie, codigoBarra, codigoInterno, uniNeg, fechaCompra, costoCompra,
+            vidaUtil, valorResidual, metodoDepreciacion, grupo, subgrupo, ubicacion, responsable, estado, fechaUltimaDepreciacion,
+            manejaMantencion, permiteMovimiento, cuentaContable, rutCyV, tipoDocCyV, numDocCyV, codbus, orderCompra,
+            enMantenimiento, departamento, deBaja, fechaIngreso, loging)
+        VALUES (@id, @nombre, @descripcion, @numeroSerie, @codigoBarra, @codigoInterno, @uniNeg, @fechaCompra, @costoCompra,
+            @vidaUtil, @valorResidual, @metodoDepreciacion, @grupo, @subgrupo, @ubicacion, @responsable, @estado,
+            @fechaUltimaDepreciacion, @manejaMantencion, @permiteMovimiento, @cuentaContable, @rutCyV, @tipoDocCyV, @numDocCyV,
+            @codbus, @orderCompra, @enMantenimiento, @departamento, @deBaja, @fechaIngreso, @loging)
+END
+GO
+CREATE PROCEDURE sp_AfiBienes_Del @id INT
+AS
+BEGIN
+    DELETE FROM afiBienes WHERE id = @id
+END
+GO
+CREATE PROCEDURE sp_AfiStock_Sel @id INT, @idActivo INT, @ubicacion INT
+AS
+BEGIN
+    SELECT id, idActivo, ubicacion, cantidadDisponible, cantidadMovida, fechaUltimaActualizacion
+    FROM afiStock WHERE id = @id OR (idActivo = @idActivo AND ubicacion = @ubicacion)
+END
+GO
+CREATE PROCEDURE sp_afiStock_Upsert @id INT, @idActivo INT, @ubicacion INT, @cantidad INT, @fechaUltimaAct DATETIME
+AS
+BEGIN
+    IF EXISTS (SELECT 1 FROM afiStock WHERE id = @id)
+        UPDATE afiStock SET idActivo = @idActivo, ubicacion = @ubicacion, cantidadDisponible = @cantidad,
+            fechaUltimaActualizacion = @fechaUltimaAct
+        WHERE id = @id
+    ELSE
+        INSERT INTO afiStock (id, idActivo, ubicacion, cantidadDisponible, cantidadMovida, fechaUltimaActualizacion)
+        VALUES (@id, @idActivo, @ubicacion, @cantidad, 0, @fechaUltimaAct)
+END
+GO
+CREATE PROCEDURE sp_AfiMovimientos_Sel @id INT, @idActivo INT
+AS
+BEGIN
+    SELECT id, idActivo, ubicacionOrigen, ubicacionDestino, fechaMovimiento, cantidadMovida, responsable, notas, stock, motivo
+    FROM afiMovimientos WHERE id = @id AND (@idActivo = 0 OR idActivo = @idActivo)
+END
+GO
+CREATE PROCEDURE sp_afiMovimientos_Upsert @id INT, @idActivo INT, @ubicacinOrigen INT, @ubicacionDestino INT,
+    @fechaMovimiento DATETIME, @responsable INT, @cantidadMov INT, @notas VARCHAR(300), @stock INT, @motivo INT
+AS
+BEGIN
+    IF EXISTS (SELECT 1 FROM afiMovimientos WHERE id = @id)
+        UPDATE afiMovimientos SET idActivo = @idActivo, ubicacionOrigen = @ubicacinOrigen, ubicacionDestino = @ubicacionDestino,
+            fechaMovimiento = @fechaMovimiento, responsable = @responsable, cantidadMovida = @cantidadMov, notas = @notas,
+            stock = @stock, motivo = @motivo
+        WHERE id = @id
+    ELSE
+        INSERT INTO afiMovimientos (id, idActivo, ubicacionOrigen, ubicacionDestino, fechaMovimiento, cantidadMovida, responsable,
+            notas, stock, motivo)
+        VALUES (@id, @idActivo, @ubicacinOrigen, @ubicacionDestino, @fechaMovimiento, @cantidadMov, @responsable, @notas, @stock,
+            @motivo)
+END
+GO
+CREATE PROCEDURE sp_AfiMovimientos_Del @id INT
+AS
+BEGIN
+    DELETE FROM afiMovimientos WHERE id = @id
+END
+GO
+CREATE PROCEDURE sp_AfiBienesGrilla_Sel @id INT, @codigoBarra VARCHAR(50), @codigoInterno VARCHAR(50), @grupo INT, @subGrupo INT,
+    @responsable INT, @ubicaciones INT, @estado INT, @uniNeg INT, @loging VARCHAR(50), @fechaIni DATETIME, @fechaFin DATETIME
+AS
+BEGIN
+    SELECT b.id, b.nombre, b.descripcion, b.codigoInterno, b.codigoBarra, b.fechaCompra, b.costoCompra, b.grupo,
+           g.nombre AS grupoDesc, b.subgrupo, sg.nombre AS subgrupoDesc, b.ubicacion, u.nombre AS ubicacionDesc, s.nomsuc,
+           b.responsable, r.nombre AS responsableDesc, b.estado, e.nombre AS estadoDesc, b.uniNeg, un.descripcion AS uninegDesc,
+           b.departamento, d.descripcion AS departamentoDesc, b.rutCyV, b.tipoDocCyV, b.numDocCyV, b.orderCompra, c.fecha_ing,
+           c.monto_total, ISNULL((SELECT SUM(st.cantidadDisponible) FROM afiStock st WHERE st.idActivo = b.id), 0) AS cantidadMovida,
+           b.manejaMantencion, b.permiteMovimiento, b.enMantenimiento, b.deBaja, b.fechaIngreso, b.loging
+    FROM afiBienes b
+    LEFT JOIN afiGrupo g ON g.id = b.grupo
+    LEFT JOIN afiSubGrupo sg ON sg.idGrupo = b.grupo AND sg.id = b.subgrupo
+    LEFT JOIN afiUbicaciones u ON u.id = b.ubicacion
+    LEFT JOIN priSucursales s ON s.codsuc = u.sucursal
+    LEFT JOIN afiResponsables r ON r.id = b.responsable
+    LEFT JOIN afiEstados e ON e.id = b.estado
+    LEFT JOIN conUnidadNegocio un ON un.idUniNeg = b.uniNeg
+    LEFT JOIN remDepartamentos d ON d.idDepartamento = b.departamento
+    LEFT JOIN cyvEncabezado c ON c.tipo_ingreso = 1 AND c.rut = b.rutCyV AND c.tipo_documento = b.tipoDocCyV AND c.num_documento = b.numDocCyV
+    WHERE (@id = 0 OR b.id = @id) AND (@codigoBarra = '0' OR b.codigoBarra = @codigoBarra)
+      AND (@codigoInterno = '0' OR b.codigoInterno = @codigoInterno) AND (@grupo = 0 OR b.grupo = @grupo)
+      AND (@subGrupo = 0 OR b.subgrupo = @subGrupo) AND (@responsable = 0 OR b.responsable = @responsable)
+      AND (@ubicaciones = 0 OR b.ubicacion = @ubicaciones)
+      AND ((@estado = 999 AND ISNULL(b.deBaja, 0) = 1) OR (@estado <> 999 AND ISNULL(b.deBaja, 0) = 0 AND (@estado = -1 OR b.estado = @estado)))
+      AND (@uniNeg = 0 OR b.uniNeg = @uniNeg) AND (@loging = '(All)' OR b.loging = @loging)
+      AND (YEAR(@fechaIni) < 1900 OR b.fechaIngreso >= @fechaIni) AND (YEAR(@fechaFin) < 1900 OR b.fechaIngreso < DATEADD(day, 1, @fechaFin))
+    ORDER BY b.id
+END
+GO
+CREATE PROCEDURE sp_AfiMovimientosGrilla_Sel @fechaIni DATETIME, @fechaFin DATETIME, @idActivo INT, @ubicacionOrigen INT,
+    @ubicacionDestino INT, @responsable INT
+AS
+BEGIN
+    SELECT m.id, m.idActivo, b.nombre AS nombreActivo, m.fechaMovimiento, m.ubicacionOrigen, o.nombre AS nombreOrigen,
+           m.ubicacionDestino, d.nombre AS nombreDestino, m.cantidadMovida, m.responsable, r.nombre AS nombreResp, m.notas, m.stock,
+           m.motivo
+    FROM afiMovimientos m
+    LEFT JOIN afiBienes b ON b.id = m.idActivo
+    LEFT JOIN afiUbicaciones o ON o.id = m.ubicacionOrigen
+    LEFT JOIN afiUbicaciones d ON d.id = m.ubicacionDestino
+    LEFT JOIN afiResponsables r ON r.id = m.responsable
+    WHERE (YEAR(@fechaIni) < 1900 OR m.fechaMovimiento >= @fechaIni) AND (YEAR(@fechaFin) < 1900 OR m.fechaMovimiento < DATEADD(day, 1, @fechaFin))
+      AND (@idActivo = 0 OR m.idActivo = @idActivo) AND (@ubicacionOrigen = 0 OR m.ubicacionOrigen = @ubicacionOrigen)
+      AND (@ubicacionDestino = 0 OR m.ubicacionDestino = @ubicacionDestino) AND (@responsable = 0 OR m.responsable = @responsable)
+    ORDER BY m.fechaMovimiento, m.id
+END
+GO
+CREATE PROCEDURE sp_afiListarInventarioMINEDUC @id INT, @periodo INT, @grupo INT, @unineg INT
+AS
+BEGIN
+    SELECT b.id, b.nombre, b.descripcion, b.codigoInterno, b.codigoBarra, b.numeroSerie, b.fechaCompra, b.costoCompra,
+           g.nombre AS grupoDesc, sg.nombre AS subgrupoDesc, st.ubicacion, u.nombre AS ubicacionDesc, r.nombre AS responsableDesc,
+           e.nombre AS estadoDesc, un.descripcion AS uninegDesc, ISNULL(st.cantidadDisponible, 0) AS cantidad
+    FROM afiBienes b
+    LEFT JOIN afiStock st ON st.idActivo = b.id AND ISNULL(st.cantidadDisponible, 0) > 0
+    LEFT JOIN afiGrupo g ON g.id = b.grupo
+    LEFT JOIN afiSubGrupo sg ON sg.idGrupo = b.grupo AND sg.id = b.subgrupo
+    LEFT JOIN afiUbicaciones u ON u.id = ISNULL(st.ubicacion, b.ubicacion)
+    LEFT JOIN afiResponsables r ON r.id = b.responsable
+    LEFT JOIN afiEstados e ON e.id = b.estado
+    LEFT JOIN conUnidadNegocio un ON un.idUniNeg = b.uniNeg
+    WHERE (@id = 0 OR b.id = @id) AND YEAR(b.fechaCompra) <= @periodo AND ISNULL(b.deBaja, 0) = 0
+      AND (@grupo = 0 OR b.grupo = @grupo) AND (@unineg = 0 OR b.uniNeg = @unineg)
+    ORDER BY b.grupo, b.subgrupo, b.id
+END
+GO
+
+-- 020_Contabilidad (issue 17, bienes: FrmIngresarBienes, ayuBienes, FrmGeneraDepreciacion and the "Ver Bienes" and
+-- "Depreciaciones" grids of FrmMenuPrincipal): the goods register that ClsBienes reads and writes through sp_arrBienes_*
+-- and ayuBienes lists from acfBienes (sp_arrbienes_ins_upd is positional: @nuevo 1 a new row, else the row is rewritten;
+-- fecing is the day it was entered, the date the "Ver Bienes" grid filters on), and the monthly depreciation that
+-- ClsBienes.GeneraDepreciacion asks for (sp_conGeneraDepreciacion: for each good @desde..@hasta with a useful life, one
+-- row per period and month: the value over the useful life in years times 12, the accelerated value and life when
+-- tipoDepreciacion is 2; a repeated run rewrites the month). The goods carry no business unit, so @uninegocio takes all.
+CREATE TABLE acfBienes (id INT NOT NULL PRIMARY KEY, descripcion VARCHAR(200) NULL, idTipoBien INT NULL, tipoActivo INT NULL,
+    condicion INT NULL, contribuciones INT NULL, fecContribuciones VARCHAR(30) NULL, montoContribuciones DECIMAL(18,2) NULL,
+    tipoDepreciacion INT NULL, vidaUtil DECIMAL(18,2) NULL, valorBien DECIMAL(18,2) NULL, vidaUtilAcelerada DECIMAL(18,2) NULL,
+    valorBienAcelerada DECIMAL(18,2) NULL, direccion VARCHAR(200) NULL, idComuna INT NULL, idRegion INT NULL, rutPropietario INT NULL,
+    nombrePropietario VARCHAR(100) NULL, valorPropiedad DECIMAL(18,2) NULL, monedaPropiedad INT NULL, valorArriendo DECIMAL(18,2) NULL,
+    monedaArriendo INT NULL, comision DECIMAL(18,2) NULL, estado INT NULL, fecing DATETIME NULL)
+GO
+CREATE TABLE acfDepreciacion (idBien INT NOT NULL, periodo INT NOT NULL, mes INT NOT NULL, valorBien DECIMAL(18,2) NULL,
+    vidaUtil DECIMAL(18,2) NULL, depreciacion DECIMAL(18,2) NULL, fecing DATETIME NULL, PRIMARY KEY (idBien, periodo, mes))
+GO
+CREATE PROCEDURE sp_arrBienes_sel @id INT
+AS
+BEGIN
+    SELECT id, descripcion, idTipoBien, CAST(NULL AS VARCHAR(100)) AS descripcionTipoBien, tipoActivo, condicion, contribuciones,
+           fecContribuciones, montoContribuciones, tipoDepreciacion, vidaUtil, valorBien, vidaUtilAcelerada, valorBienAcelerada,
+           direccion, idComuna, CAST(NULL AS VARCHAR(100)) AS comuna, idRegion, CAST(NULL AS VARCHAR(100)) AS region, rutPropietario,
+           nombrePropietario, valorPropiedad, monedaPropiedad, valorArriendo, monedaArriendo, comision, estado
+    FROM acfBienes WHERE id = @id
+END
+GO
+CREATE PROCEDURE sp_arrbienes_ins_upd @nuevo INT, @id INT, @descripcion VARCHAR(200), @idTipoBien INT, @tipoActivo INT,
+    @condicion INT, @contribuciones INT, @fecContribuciones VARCHAR(30), @montoContribuciones DECIMAL(18,2), @tipoDepreciacion INT,
+    @vidaUtil DECIMAL(18,2), @valorBien DECIMAL(18,2), @vidaUtilAcelerada DECIMAL(18,2), @valorBienAcelerada DECIMAL(18,2),
+    @direccion VARCHAR(200), @idComuna INT, @idRegion INT, @rutPropietario INT, @nombrePropietario VARCHAR(100),
+    @valorPropiedad DECIMAL(18,2), @monedaPropiedad INT, @valorArriendo DECIMAL(18,2), @monedaArriendo INT, @comision DECIMAL(18,2),
+    @estado INT
+AS
+BEGIN
+    IF @nuevo = 1
+        INSERT INTO acfBienes (id, descripcion, idTipoBien, tipoActivo, condicion, contribuciones, fecContribuciones, montoContribuciones,
+            tipoDepreciacion, vidaUtil, valorBien, vidaUtilAcelerada, valorBienAcelerada, direccion, idComuna, idRegion, rutPropietario,
+            nombrePropietario, valorPropiedad, monedaPropiedad, valorArriendo, monedaArriendo, comision, estado, fecing)
+        VALUES (@id, @descripcion, @idTipoBien, @tipoActivo, @condicion, @contribuciones, @fecContribuciones, @montoContribuciones,
+            @tipoDepreciacion, @vidaUtil, @valorBien, @vidaUtilAcelerada, @valorBienAcelerada, @direccion, @idComuna, @idRegion,
+            @rutPropietario, @nombrePropietario, @valorPropiedad, @monedaPropiedad, @valorArriendo, @monedaArriendo, @comision, @estado,
+            GETDATE())
+    ELSE
+        UPDATE acfBienes SET descripcion = @descripcion, idTipoBien = @idTipoBien, tipoActivo = @tipoActivo, condicion = @condicion,
+            contribuciones = @contribuciones, fecContribuciones = @fecContribuciones, montoContribuciones = @montoContribuciones,
+            tipoDepreciacion = @tipoDepreciacion, vidaUtil = @vidaUtil, valorBien = @valorBien, vidaUtilAcelerada = @vidaUtilAcelerada,
+            valorBienAcelerada = @valorBienAcelerada, direccion = @direccion, idComuna = @idComuna, idRegion = @idRegion,
+            rutPropietario = @rutPropietario, nombrePropietario = @nombrePropietario, valorPropiedad = @valorPropiedad,
+            monedaPropiedad = @monedaPropiedad, valorArriendo = @valorArriendo, monedaArriendo = @monedaArriendo, comision = @comision
+        WHERE id = @id
+END
+GO
+CREATE PROCEDURE sp_arrBienes_del @id INT
+AS
+BEGIN
+    DELETE FROM acfDepreciacion WHERE idBien = @id
+    DELETE FROM acfBienes WHERE id = @id
+END
+GO
+CREATE PROCEDURE sp_conGeneraDepreciacion @periodo INT, @mes INT, @desde INT, @hasta INT, @uninegocio INT
+AS
+BEGIN
+    DELETE FROM acfDepreciacion WHERE periodo = @periodo AND mes = @mes AND idBien >= @desde AND idBien <= @hasta
+    INSERT INTO acfDepreciacion (idBien, periodo, mes, valorBien, vidaUtil, depreciacion, fecing)
+    SELECT b.id, @periodo, @mes,
+           CASE WHEN ISNULL(b.tipoDepreciacion, 1) = 2 THEN b.valorBienAcelerada ELSE b.valorBien END,
+           CASE WHEN ISNULL(b.tipoDepreciacion, 1) = 2 THEN b.vidaUtilAcelerada ELSE b.vidaUtil END,
+           ROUND(CASE WHEN ISNULL(b.tipoDepreciacion, 1) = 2 THEN b.valorBienAcelerada / (b.vidaUtilAcelerada * 12)
+                      ELSE b.valorBien / (b.vidaUtil * 12) END, 0),
+           GETDATE()
+    FROM acfBienes b
+    WHERE b.id >= @desde AND b.id <= @hasta
+      AND ((ISNULL(b.tipoDepreciacion, 1) = 2 AND ISNULL(b.vidaUtilAcelerada, 0) > 0)
+           OR (ISNULL(b.tipoDepreciacion, 1) <> 2 AND ISNULL(b.vidaUtil, 0) > 0))
+END
+GO
+CREATE PROCEDURE sp_rend_grillabienes @fecIni VARCHAR(30), @FecFin VARCHAR(30), @uninegocio VARCHAR(10), @idbien VARCHAR(10)
+AS
+BEGIN
+    DECLARE @ini DATETIME, @fin DATETIME
+    SET @ini = '01/01/1900'
+    SET @fin = '31/12/9999'
+    IF RIGHT(RTRIM(LEFT(@fecIni, 10)), 4) >= '1900'
+        SET @ini = CONVERT(DATETIME, REPLACE(LEFT(@fecIni, 10), '-', '/'), 103)
+    IF RIGHT(RTRIM(LEFT(@FecFin, 10)), 4) >= '1900'
+        SET @fin = DATEADD(day, 1, CONVERT(DATETIME, REPLACE(LEFT(@FecFin, 10), '-', '/'), 103))
+    SELECT b.id, b.descripcion, b.tipoActivo, b.tipoDepreciacion, b.vidaUtil, b.valorBien, b.vidaUtilAcelerada, b.valorBienAcelerada,
+           b.direccion, b.rutPropietario, b.nombrePropietario, b.valorPropiedad, b.valorArriendo, b.comision, b.estado, b.fecing
+    FROM acfBienes b
+    WHERE b.fecing >= @ini AND b.fecing < @fin AND (ISNULL(@idbien, '') IN ('', '0') OR b.id = CONVERT(INT, @idbien))
+    ORDER BY b.id
+END
+GO
+CREATE PROCEDURE sp_rend_grillaDepreciacion @uninegocio VARCHAR(10), @idbien VARCHAR(10), @periodo VARCHAR(10), @mes VARCHAR(5)
+AS
+BEGIN
+    SELECT d.idBien, b.descripcion, d.periodo, d.mes, d.valorBien, d.vidaUtil, d.depreciacion,
+           (SELECT SUM(a.depreciacion) FROM acfDepreciacion a
+            WHERE a.idBien = d.idBien AND (a.periodo < d.periodo OR (a.periodo = d.periodo AND a.mes <= d.mes))) AS depreciacionAcumulada
+    FROM acfDepreciacion d
+    INNER JOIN acfBienes b ON b.id = d.idBien
+    WHERE (ISNULL(@idbien, '') IN ('', '0') OR d.idBien = CONVERT(INT, @idbien))
+      AND (ISNULL(@periodo, '') IN ('', '0') OR d.periodo = CONVERT(INT, @periodo))
+      AND (ISNULL(@mes, '') IN ('', '0') OR d.mes = CONVERT(INT, @mes))
+    ORDER BY d.idBien, d.periodo, d.mes
+END
+GO
+-- 020_Contabilidad (RangoLibroMayor, con TalnoTec.InfLibroMayor): el mayor muestra por linea la orden de pago de la
+-- compra, del cheque, del deposito o del recibo: las ordenes de pago (numero y cotizacion), sus cheques (debito e
+-- importe), las facturas que afecta cada pago, y el numero de orden de compras y creditos.
+CREATE TABLE ORDENPAGO (
+    NROORDEN NUMERIC(18,0) NOT NULL,
+    COTIZACION1 NUMERIC(18,5) NULL
+)
+GO
+CREATE TABLE ORDENPAGOCHEQUE (
+    NROORDEN NUMERIC(18,0) NOT NULL,
+    CODDEBITO NUMERIC(18,0) NULL,
+    IMPORTE NUMERIC(18,5) NULL
+)
+GO
+CREATE TABLE FACTURAPAGOAFECTADA (
+    CODPAGANZAS NUMERIC(18,0) NOT NULL,
+    CODCOMPRA NUMERIC(18,0) NOT NULL
+)
+GO
+ALTER TABLE COMPRAS ADD NROORDEN NUMERIC(18,0) NULL
+GO
+ALTER TABLE CREDITOS ADD NROORDEN NUMERIC(18,0) NULL
+GO

@@ -91,3 +91,26 @@ USE PELDAREX_760000000
 GO
 INSERT INTO VenDocumentos (grudoc, coddoc, nomdoc, codsii, copias) VALUES (2, 33, 'FACTURA ELECTRONICA', 33, 1)
 GO
+-- 020_Contabilidad FrmCuentasCorrientes: the try company's commune, region and country for its combos (a current account
+-- needs a commune to be saved).
+USE PELDAREX_760000000
+GO
+INSERT INTO PriComuna (IdComuna, descripcion, comuna) VALUES (1, 'SANTIAGO', 'SANTIAGO')
+GO
+INSERT INTO Region (Id, Region) VALUES (13, 'METROPOLITANA')
+GO
+INSERT INTO Comuna (Id, Comuna, Id_region) VALUES (1, 'SANTIAGO', 13)
+GO
+INSERT INTO PriPaises (id, iso, descripcion, orden) VALUES (56, 'CL', 'CHILE', 1)
+GO
+-- 020_Contabilidad (compras y ventas, issue 15): the SII document types the purchase and sales screens list
+-- (marcacyv = 1) and the code names.
+USE PELDAREX_760000000
+GO
+INSERT INTO venDocumentosSii (codsii, Desdocsii, marcacyv) VALUES
+    (30, 'Factura', 1), (32, 'Factura no afecta o exenta', 1), (33, 'Factura electronica', 1),
+    (34, 'Factura no afecta o exenta electronica', 1), (35, 'Boleta', 1), (39, 'Boleta electronica', 1),
+    (45, 'Factura de compra', 1), (46, 'Factura de compra electronica', 1), (55, 'Nota de debito', 1),
+    (56, 'Nota de debito electronica', 1), (60, 'Nota de credito', 1), (61, 'Nota de credito electronica', 1),
+    (101, 'Factura de exportacion', 1)
+GO

@@ -28,17 +28,6 @@ namespace Contabilidad
         }
     }
 
-    public partial class FrmAfiInformeMINEDUC : Form
-    {
-        public ComboBox CmbUninegActivo = new ComboBox();
-
-        public FrmAfiInformeMINEDUC()
-        {
-            Name = "FrmAfiInformeMINEDUC";
-            Text = "Afi Informe MINEDUC";
-        }
-    }
-
     public partial class FrmArchivo1879 : Form
     {
 
@@ -46,26 +35,6 @@ namespace Contabilidad
         {
             Name = "FrmArchivo1879";
             Text = "Archivo1879";
-        }
-    }
-
-    public partial class FrmCertificado1879 : Form
-    {
-
-        public FrmCertificado1879()
-        {
-            Name = "FrmCertificado1879";
-            Text = "Certificado1879";
-        }
-    }
-
-    public partial class FrmFactores1879 : Form
-    {
-
-        public FrmFactores1879()
-        {
-            Name = "FrmFactores1879";
-            Text = "Factores1879";
         }
     }
 
@@ -139,16 +108,6 @@ namespace Contabilidad
         }
     }
 
-    public partial class FrmIngresarBienes : Form
-    {
-
-        public FrmIngresarBienes()
-        {
-            Name = "FrmIngresarBienes";
-            Text = "Ingresar Bienes";
-        }
-    }
-
     public partial class FrmLibroDiario : Form
     {
 
@@ -199,13 +158,4 @@ namespace Contabilidad
         }
     }
 
-    public partial class FrmReporteIVA : Form
-    {
-
-        public FrmReporteIVA()
-        {
-            Name = "FrmReporteIVA";
-            Text = "Reporte IVA";
-        }
-    }
 }

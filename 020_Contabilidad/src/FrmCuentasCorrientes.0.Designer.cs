@@ -81,6 +81,11 @@ namespace Contabilidad
             this.TxtCiudad.PreviewKeyDown += this.TxtCiudad_PreviewKeyDown;
             this.ButtonItem11.Click += this.ButtonItem11_Click_1;
             this.ButtonItem12.Click += this.ButtonItem12_Click;
+            // El menu File: Nuevo, Guardar, Eliminar y Salir.
+            this.ButtonItem3.Click += this.btn_Nuevo_Click;
+            this.ButtonItem8.Click += this.btn_Grabar_Click;
+            this.ButtonItem9.Click += this.btn_Elimina_Click;
+            this.ButtonItem18.Click += this.btn_Cancelar_Click;
         }
     }
 }

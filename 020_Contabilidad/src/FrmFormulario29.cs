@@ -210,7 +210,7 @@ namespace Contabilidad
             TxtAño.BackgroundStyle.CornerType = eCornerType.Square;
             TxtAño.InputHorizontalAlignment = DevComponents.Editors.eHorizontalAlignment.Center;
             TxtAño.Location = new System.Drawing.Point(120, 12);
-            TxtAño.MaxValue = 2020;
+            TxtAño.MaxValue = 2100;
             TxtAño.MinValue = 1901;
             TxtAño.Name = "TxtAño";
             TxtAño.ShowUpDown = true;

@@ -1786,6 +1786,8 @@ namespace Contabilidad
             this.TxtAño.Name = "TxtAño";
             this.TxtAño.Location = new System.Drawing.Point(116, 110);
             this.TxtAño.Size = new System.Drawing.Size(104, 22);
+            this.TxtAño.Minimum = 1900;
+            this.TxtAño.Maximum = 2100;
             this.SuperTabControlPanelComprobantes.Controls.Add(this.TxtAño);
             this.TxtTotal_Haber.Name = "TxtTotal_Haber";
             this.TxtTotal_Haber.Location = new System.Drawing.Point(226, 110);
@@ -1901,6 +1903,8 @@ namespace Contabilidad
             this.CmbEstadoPagoCyV.Name = "CmbEstadoPagoCyV";
             this.CmbEstadoPagoCyV.Location = new System.Drawing.Point(446, 32);
             this.CmbEstadoPagoCyV.Size = new System.Drawing.Size(104, 22);
+            this.CmbEstadoPagoCyV.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList;
+            this.CmbEstadoPagoCyV.Items.AddRange(new object[] { "TODOS", "NO PAGADO", "PAGADO" });
             this.SuperTabControlPanelCompraVenta.Controls.Add(this.CmbEstadoPagoCyV);
             this.CmbMotivo.Name = "CmbMotivo";
             this.CmbMotivo.Location = new System.Drawing.Point(556, 32);
@@ -2947,6 +2951,8 @@ namespace Contabilidad
             this.cmbEstadoAprobacionOrden.Name = "cmbEstadoAprobacionOrden";
             this.cmbEstadoAprobacionOrden.Location = new System.Drawing.Point(6, 6);
             this.cmbEstadoAprobacionOrden.Size = new System.Drawing.Size(104, 22);
+            this.cmbEstadoAprobacionOrden.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList;
+            this.cmbEstadoAprobacionOrden.Items.AddRange(new object[] { "TODOS", "PENDIENTE", "APROBADO" });
             this.SuperTabControlPanelSol.Controls.Add(this.cmbEstadoAprobacionOrden);
             this.lblEstadoAprobacionOrden.Name = "lblEstadoAprobacionOrden";
             this.lblEstadoAprobacionOrden.Text = "Estado Aprobacion Orden";

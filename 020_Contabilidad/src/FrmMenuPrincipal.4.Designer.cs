@@ -540,6 +540,13 @@ namespace Contabilidad
                             wtitulo = "Análisis por U. de Negocio/Item";
                             break;
                         }
+
+                    case 29:
+                        {
+                            strinforme = "CertificadoHonorarios1879.dll";
+                            wtitulo = "Certificado de Honorarios N° 1879";
+                            break;
+                        }
                 }
 
                 var wreport = new Stimulsoft.Report.StiReport();
@@ -819,6 +826,12 @@ namespace Contabilidad
 
                             wreport["Condicion"] = Conversions.ToInteger(datos[8]);
                             wreport["SoloSaldo"] = Conversions.ToBoolean(datos[9]);
+                            break;
+                        }
+
+                    case 29:
+                        {
+                            wreport["periodo"] = ((FrmCertificado1879)formulario).TxtPeriodo.Value;
                             break;
                         }
                 }

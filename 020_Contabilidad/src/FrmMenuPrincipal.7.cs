@@ -384,9 +384,8 @@ namespace Contabilidad
 
         private void BtnReporteIVA_Click(object sender, EventArgs e)
         {
-            var frm = new FrmFormulario29();
-            frm.Show();
-            frm.Activate();
+            MyProject.Forms.FrmFormulario29.Show();
+            MyProject.Forms.FrmFormulario29.Activate();
         }
 
         private void BtnFormulario43_Click(object sender, EventArgs e)

@@ -202,6 +202,9 @@ namespace Contabilidad
             if (ds.Tables.Count > 0)
             {
                 dgvRendiciones.DataSource = ds.Tables[0];
+                // La columna de seleccion que lee BtnReembolsar_Click, como en el listado de comprobantes.
+                if (!dgvRendiciones.Columns.Contains("check"))
+                    dgvRendiciones.Columns.Add(new DataGridViewCheckBoxColumn { HeaderText = "Selección", Name = "check", Width = 80, DisplayIndex = 0 });
                 SuperTabControl1.SelectedTab = SuperTabItemRendiciones;
             }
         }

@@ -157,6 +157,9 @@ public sealed partial class Session
                     var parts = at.Definition.ColumnDefinitions.Select(c => "ADD COLUMN IF NOT EXISTS " + t.ColumnDef(c, ColumnNames)).ToList();
                     parts.AddRange(at.Definition.TableConstraints.Select(t.TableConstraint).Where(x => x != null).Select(x => "ADD " + x));
                     if (parts.Count > 0) NonQuery("ALTER TABLE " + table + " " + string.Join(", ", parts), t);
+                    if (TableColumns.TryGetValue(TableKey(at.SchemaObjectName), out var known))
+                        TableColumns[TableKey(at.SchemaObjectName)] = known.Concat(at.Definition.ColumnDefinitions.Select(c => c.ColumnIdentifier.Value)
+                            .Where(c => !known.Contains(c, StringComparer.OrdinalIgnoreCase))).ToList();
                     DomainsChanged();
                     break;
                 }
@@ -179,7 +182,12 @@ public sealed partial class Session
                 {
                     var t = new Translator(this, f);
                     foreach (var el in adrop.AlterTableDropTableElements.Where(e => e.TableElementType == TableElementType.Column))
+                    {
                         NonQuery("ALTER TABLE " + t.Table(adrop.SchemaObjectName) + " DROP COLUMN IF EXISTS " + Translator.Q(el.Name.Value), t);
+                        if (TableColumns.TryGetValue(TableKey(adrop.SchemaObjectName), out var known))
+                            TableColumns[TableKey(adrop.SchemaObjectName)] = known.Where(c => !c.Equals(el.Name.Value, StringComparison.OrdinalIgnoreCase)).ToList();
+                    }
+                    DomainsChanged();
                     break;
                 }
             case CreateIndexStatement ci:
@@ -191,10 +199,11 @@ public sealed partial class Session
                 }
             case TruncateTableStatement tt: { var t = new Translator(this, f); NonQuery("TRUNCATE TABLE " + t.Table(tt.TableName), t); break; }
             case DropTableStatement dtb:
-                foreach (var o in dtb.Objects) { var t = new Translator(this, f); NonQuery("DROP TABLE " + (dtb.IsIfExists ? "IF EXISTS " : "") + t.Table(o), t); }
+                foreach (var o in dtb.Objects) { var t = new Translator(this, f); NonQuery("DROP TABLE " + (dtb.IsIfExists ? "IF EXISTS " : "") + t.Table(o), t); TableColumns.TryRemove(TableKey(o), out _); }
+                DomainsChanged();
                 break;
             case DropViewStatement dv:
-                foreach (var o in dv.Objects) { var t = new Translator(this, f); NonQuery("DROP VIEW " + (dv.IsIfExists ? "IF EXISTS " : "") + t.Table(o), t); }
+                foreach (var o in dv.Objects) { var t = new Translator(this, f); NonQuery("DROP VIEW " + (dv.IsIfExists ? "IF EXISTS " : "") + t.Table(o), t); TableColumns.TryRemove(TableKey(o), out _); }
                 break;
             case DropProcedureStatement dp:
                 foreach (var o in dp.Objects)
@@ -307,6 +316,7 @@ public sealed partial class Session
             string target = t.Table(sel.Into);
             bool temp = sel.Into.BaseIdentifier.Value.StartsWith("#");
             Count(NonQuery("CREATE " + (temp ? "TEMP " : "") + "TABLE " + target + " AS " + sql, t), 0xC3);
+            if (!temp) DomainsChanged();
             if (temp && procDepth > 0) f.TableVars.Add(sel.Into.BaseIdentifier.Value);
             return;
         }
@@ -575,6 +585,7 @@ public sealed partial class Session
         cols.AddRange(ct.Definition.TableConstraints.Select(t.TableConstraint).Where(x => x != null));
         bool temp = ct.SchemaObjectName.BaseIdentifier.Value.StartsWith("#");
         NonQuery("CREATE " + (temp ? "TEMP " : "") + "TABLE " + table + " (" + string.Join(", ", cols) + ")", t);
+        TableColumns[TableKey(ct.SchemaObjectName)] = ct.Definition.ColumnDefinitions.Select(c => c.ColumnIdentifier.Value).ToList();
         if (temp && procDepth > 0) f.TableVars.Add(ct.SchemaObjectName.BaseIdentifier.Value);   // dropped when the procedure ends
         DomainsChanged();
     }
@@ -583,10 +594,14 @@ public sealed partial class Session
     {
         var t = new Translator(this, f);
         string name = t.Table(vb.SchemaObjectName);
-        string q = t.Query(vb.SelectStatement.QueryExpression, null);
+        var names = new List<string>();
+        string q = t.Query(vb.SelectStatement.QueryExpression, names);
         string cols = vb.Columns.Count > 0 ? " (" + string.Join(", ", vb.Columns.Select(c => Translator.Q(c.Value))) + ")" : "";
         if (vb is not CreateViewStatement) NonQuery("DROP VIEW IF EXISTS " + name, null);
         NonQuery("CREATE VIEW " + name + cols + " AS " + q, t);
+        if (vb.Columns.Count > 0) TableColumns[TableKey(vb.SchemaObjectName)] = vb.Columns.Select(c => c.Value).ToList();
+        else if (!names.Contains("*") && names.All(x => x.Length > 0)) TableColumns[TableKey(vb.SchemaObjectName)] = names;
+        else TableColumns.TryRemove(TableKey(vb.SchemaObjectName), out _);
     }
 
     /// <summary>CREATE FUNCTION: a scalar function whose body is RETURN expr (after DECLARE/SET of locals that are

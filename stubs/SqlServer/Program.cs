@@ -329,6 +329,15 @@ CREATE OR REPLACE FUNCTION public.__cts(timestamp) RETURNS timestamp LANGUAGE sq
 CREATE OR REPLACE FUNCTION public.__cts(date) RETURNS timestamp LANGUAGE sql IMMUTABLE AS 'SELECT CAST($1 AS timestamp)';
 CREATE OR REPLACE FUNCTION public.__cts(numeric) RETURNS timestamp LANGUAGE sql IMMUTABLE AS 'SELECT timestamp ''1900-01-01'' + $1 * interval ''1 day''';
 CREATE OR REPLACE FUNCTION public.__cts(float8) RETURNS timestamp LANGUAGE sql IMMUTABLE AS 'SELECT timestamp ''1900-01-01'' + $1 * interval ''1 day''';
+-- ROUND(x, n[, truncate]) keeping the type of x
+DO $$ DECLARE t text; BEGIN
+  FOREACH t IN ARRAY ARRAY['smallint','integer','bigint','real','float8'] LOOP
+    EXECUTE format('CREATE OR REPLACE FUNCTION public.__round(%s, integer, integer DEFAULT 0) RETURNS %s LANGUAGE sql IMMUTABLE AS %L', t, t,
+      format('SELECT CAST(CASE WHEN $3 <> 0 THEN trunc(CAST($1 AS numeric), $2) ELSE round(CAST($1 AS numeric), $2) END AS %s)', t));
+  END LOOP;
+END $$;
+CREATE OR REPLACE FUNCTION public.__round(numeric, integer, integer DEFAULT 0) RETURNS numeric LANGUAGE sql IMMUTABLE AS
+  'SELECT CASE WHEN $3 <> 0 THEN trunc($1, $2) ELSE round($1, $2) END';
 -- ISNULL(x, ''): the empty string as SQL Server converts it to the type of x
 CREATE OR REPLACE FUNCTION public.__blank(text) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT ''''::text';
 CREATE OR REPLACE FUNCTION public.__blank(public.citext) RETURNS public.citext LANGUAGE sql IMMUTABLE AS 'SELECT ''''::public.citext';

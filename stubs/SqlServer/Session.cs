@@ -63,6 +63,12 @@ public sealed partial class Session
     public static readonly ConcurrentDictionary<string, StoredProc> Procs = new();
     /// <summary>Column names as written in CREATE TABLE (lower case -> as written), for SELECT * results.</summary>
     public static readonly ConcurrentDictionary<string, string> ColumnNames = new();
+    /// <summary>Columns of each table as written in CREATE TABLE / ALTER TABLE ADD, in order (for the names of SELECT *).</summary>
+    public static readonly ConcurrentDictionary<string, List<string>> TableColumns = new();
+
+    public string TableKey(SchemaObjectName n) =>
+        n.BaseIdentifier.Value.StartsWith("#") ? n.BaseIdentifier.Value.ToLowerInvariant() : (n.DatabaseIdentifier?.Value ?? Db).ToLowerInvariant() + "." + n.BaseIdentifier.Value.ToLowerInvariant();
+
     /// <summary>Names of the columns declared bit, so that ISNULL(bitcolumn, 0) is answered as bit.</summary>
     public static readonly ConcurrentDictionary<string, bool> BitColumnNames = new();
     static volatile HashSet<(uint, short)> bitCols, tinyCols;
@@ -357,13 +363,19 @@ public sealed partial class Session
     {
         var d = new Dictionary<string, string>();
         if (table.StartsWith("(")) return d;
+        bool temp = table.StartsWith("\"#") || table.StartsWith("\"@");
+        string key = Db.ToLowerInvariant() + "|" + table;
+        if (!temp && columnTypes.TryGetValue(key, out var known)) return known;
         using var c = new NpgsqlCommand("SELECT a.attname::text, CASE WHEN t.typtype = 'd' THEN t.typname::text ELSE format_type(a.atttypid, NULL) END FROM pg_attribute a JOIN pg_type t ON t.oid = a.atttypid "
             + "WHERE a.attrelid = to_regclass($1) AND a.attnum > 0 AND NOT a.attisdropped ORDER BY a.attnum", Pg, tx);
         c.Parameters.Add(new NpgsqlParameter { Value = table });
         using var r = c.ExecuteReader();
         while (r.Read()) d[r.GetString(0)] = r.GetString(1);
+        if (!temp && d.Count > 0) columnTypes[key] = d;
         return d;
     }
+
+    static readonly ConcurrentDictionary<string, Dictionary<string, string>> columnTypes = new();
 
     /// <summary>The PostgreSQL types of the columns of a query (null when it can't be run alone).</summary>
     public List<string> ProbeTypes(string sql, Translator t)
@@ -471,7 +483,7 @@ public sealed partial class Session
         return rs;
     }
 
-    public static void DomainsChanged() { bitCols = null; tinyCols = null; }
+    public static void DomainsChanged() { bitCols = null; tinyCols = null; columnTypes.Clear(); }
 
     void LoadDomainColumns()
     {

@@ -155,7 +155,7 @@ public sealed class Translator
             case SimpleCaseExpression c:
                 {
                     string conv = Fix(c);
-                    var sb = new StringBuilder("(CASE ").Append(IsTextVar(c.InputExpression) ? "CAST(" + Expr(c.InputExpression) + " AS public.citext)" : Expr(c.InputExpression));
+                    var sb = new StringBuilder("(CASE ").Append(IsTextish(c.InputExpression) && c.WhenClauses.All(w => w.WhenExpression is StringLiteral) ? "CAST(" + Expr(c.InputExpression) + " AS public.citext)" : Expr(c.InputExpression));
                     foreach (var w in c.WhenClauses) sb.Append(" WHEN ").Append(Expr(w.WhenExpression)).Append(" THEN ").Append(Conv(w.ThenExpression, conv));
                     if (c.ElseExpression != null) sb.Append(" ELSE ").Append(Conv(c.ElseExpression, conv));
                     return Mark(c, sb.Append(" END)").ToString());
@@ -186,6 +186,22 @@ public sealed class Translator
         return num != null ? Lit(num) : Expr(alt);
     }
 
+    static readonly HashSet<string> textFunctions = new(StringComparer.OrdinalIgnoreCase) { "LTRIM", "RTRIM", "TRIM", "SUBSTRING", "REPLACE", "UPPER", "LOWER", "REPLICATE", "STR", "CONCAT" };
+
+    /// <summary>A text value that is no column (variable, string function, concatenation, CAST to char types):
+    /// compared with text, it is compared ignoring case (columns are citext already).</summary>
+    bool IsTextish(ScalarExpression e)
+    {
+        e = Unwrap(e);
+        return IsTextVar(e)
+            || e is FunctionCall f && f.CallTarget == null && textFunctions.Contains(f.FunctionName.Value)
+            || e is LeftFunctionCall || e is RightFunctionCall
+            || e is CastCall cc && Types.IsText(Types.PgType(cc.DataType, false))
+            || e is ConvertCall cv && Types.IsText(Types.PgType(cv.DataType, false))
+            || e is BinaryExpression { BinaryExpressionType: BinaryExpressionType.Add } b
+                && (Unwrap(b.FirstExpression) is StringLiteral || Unwrap(b.SecondExpression) is StringLiteral || IsTextish(b.FirstExpression) || IsTextish(b.SecondExpression));
+    }
+
     bool IsTextVar(ScalarExpression e) =>
         Unwrap(e) is VariableReference v && Substitute == null && frame.Vars.TryGetValue(v.Name, out var x) && !x.IsTable && Types.IsText(x.PgType);
 
@@ -196,6 +212,15 @@ public sealed class Translator
         "timestamp without time zone" or "date" => "timestamp '1900-01-01'",
         _ => null
     };
+
+    /// <summary>A value written to a column of the given type: a text literal is read as the server reads it
+    /// ('' as 0 or 1900-01-01, a time alone on 1900-01-01).</summary>
+    string TextInto(ScalarExpression x, string pgType)
+    {
+        if (x is not StringLiteral sl) return Expr(x);
+        if (pgType is "timestamp without time zone" or "date") return "public.__cts(" + Lit(sl.Value) + ")";
+        return IsBlank(x) && BlankOf(pgType) is string b ? b : Expr(x);
+    }
 
     static bool IsBlank(ScalarExpression e) => e is StringLiteral sl && sl.Value.Trim().Length == 0;
 
@@ -360,8 +385,8 @@ public sealed class Translator
             case "ISDATE": return "public.__isdate(" + T(f, 0) + ")";
             case "ISNUMERIC": return "public.__isnumeric(" + T(f, 0) + ")";
             case "ROUND":
-                if (f.Parameters.Count > 2) return "(CASE WHEN " + A(f, 2) + " <> 0 THEN trunc(CAST(" + A(f, 0) + " AS numeric), " + A(f, 1) + ") ELSE round(CAST(" + A(f, 0) + " AS numeric), " + A(f, 1) + ") END)";
-                return "round(CAST(" + A(f, 0) + " AS numeric), " + A(f, 1) + ")";
+                // the result keeps the type of the value (float stays float, int stays int), as the server gives it
+                return "public.__round(" + A(f, 0) + ", " + A(f, 1) + (f.Parameters.Count > 2 ? ", " + A(f, 2) : "") + ")";
             case "CEILING": return "ceil(" + A(f, 0) + ")";
             case "FLOOR": case "ABS": case "SQRT": case "POWER": case "SIGN": case "EXP": case "LOG10": case "PI":
                 return name.ToLowerInvariant() + "(" + Args(f) + ")";
@@ -455,8 +480,8 @@ public sealed class Translator
                     if (IsBlank(c.SecondExpression) && c.FirstExpression is not Literal) return Expr(c.FirstExpression) + " " + op + " public.__blank(" + Expr(c.FirstExpression) + ")";
                     if (IsBlank(c.FirstExpression) && c.SecondExpression is not Literal) return "public.__blank(" + Expr(c.SecondExpression) + ") " + op + " " + Expr(c.SecondExpression);
                     // a text variable against a text literal or variable compares ignoring case, as the CI collation does
-                    if ((IsTextVar(c.FirstExpression) && (c.SecondExpression is StringLiteral || IsTextVar(c.SecondExpression)))
-                        || (IsTextVar(c.SecondExpression) && c.FirstExpression is StringLiteral))
+                    if ((IsTextish(c.FirstExpression) && (c.SecondExpression is StringLiteral || IsTextish(c.SecondExpression)))
+                        || (IsTextish(c.SecondExpression) && c.FirstExpression is StringLiteral))
                         return "CAST(" + Expr(c.FirstExpression) + " AS public.citext) " + op + " CAST(" + Expr(c.SecondExpression) + " AS public.citext)";
                     return Expr(c.FirstExpression) + " " + op + " " + Expr(c.SecondExpression);
                 }
@@ -468,6 +493,8 @@ public sealed class Translator
             case LikePredicate l:
                 return "CAST(" + Expr(l.FirstExpression) + " AS text)" + (l.NotDefined ? " NOT ILIKE " : " ILIKE ") + "CAST(" + Expr(l.SecondExpression) + " AS text)"
                     + (l.EscapeExpression != null ? " ESCAPE " + Expr(l.EscapeExpression) : "");
+            case InPredicate i when i.Subquery == null && IsTextish(i.Expression) && i.Values.All(v => v is StringLiteral):
+                return "CAST(" + Expr(i.Expression) + " AS public.citext)" + (i.NotDefined ? " NOT IN (" : " IN (") + string.Join(", ", i.Values.Select(Expr)) + ")";
             case InPredicate i:
                 return Expr(i.Expression) + (i.NotDefined ? " NOT IN (" : " IN (") + (i.Subquery != null ? Query(i.Subquery.QueryExpression, null) : string.Join(", ", i.Values.Select(Expr))) + ")";
             case ExistsPredicate e: return "EXISTS (" + Query(e.Subquery.QueryExpression, null) + ")";
@@ -573,18 +600,74 @@ public sealed class Translator
 
     public List<SelectSetVariable> Assignments;
 
+    /// <summary>The columns (names as written) that * gives for a FROM entry, or null where they are not known.</summary>
+    List<string> StarNames(TableReference r)
+    {
+        switch (r)
+        {
+            case null: return null;
+            case QueryDerivedTable d: return derivedNames.TryGetValue(d, out var dn) ? dn : null;
+            case NamedTableReference n:
+                {
+                    var so = n.SchemaObject;
+                    if (so.SchemaIdentifier != null && !so.SchemaIdentifier.Value.Equals("dbo", StringComparison.OrdinalIgnoreCase)) return null;
+                    return Session.TableColumns.TryGetValue(session.TableKey(so), out var tc) ? tc : null;
+                }
+            case QualifiedJoin j: { var a = StarNames(j.FirstTableReference); var b = StarNames(j.SecondTableReference); return a != null && b != null ? a.Concat(b).ToList() : null; }
+            case UnqualifiedJoin u: { var a = StarNames(u.FirstTableReference); var b = StarNames(u.SecondTableReference); return a != null && b != null ? a.Concat(b).ToList() : null; }
+            case JoinParenthesisTableReference p: return StarNames(p.Join);
+            default: return null;
+        }
+    }
+
+    /// <summary>The FROM entry an alias (or table name) names.</summary>
+    static TableReference FindSource(string name, IEnumerable<TableReference> refs)
+    {
+        foreach (var r in refs)
+        {
+            switch (r)
+            {
+                case QueryDerivedTable d when d.Alias != null && d.Alias.Value.Equals(name, StringComparison.OrdinalIgnoreCase): return d;
+                case NamedTableReference n when (n.Alias?.Value ?? n.SchemaObject.BaseIdentifier.Value).Equals(name, StringComparison.OrdinalIgnoreCase): return n;
+                case QualifiedJoin j: { var x = FindSource(name, new[] { j.FirstTableReference, j.SecondTableReference }); if (x != null) return x; break; }
+                case UnqualifiedJoin u: { var x = FindSource(name, new[] { u.FirstTableReference, u.SecondTableReference }); if (x != null) return x; break; }
+                case JoinParenthesisTableReference p: { var x = FindSource(name, new[] { p.Join }); if (x != null) return x; break; }
+            }
+        }
+        return null;
+    }
+
+    /// <summary>Column names (as written) of the derived tables translated so far.</summary>
+    readonly Dictionary<QueryDerivedTable, List<string>> derivedNames = new();
+
     string Spec(QuerySpecification s, List<string> names)
     {
         var sb = new StringBuilder("SELECT ");
         if (s.UniqueRowFilter == UniqueRowFilter.Distinct) sb.Append("DISTINCT ");
         var els = new List<string>();
+        // FROM first, so that * over derived tables gives their column names as written
+        var fromRefs = s.FromClause?.TableReferences;
+        string fromSql = fromRefs != null ? string.Join(", ", fromRefs.Select(TableRef)) : null;
         foreach (var el in s.SelectElements)
         {
             switch (el)
             {
                 case SelectStarExpression st:
                     els.Add(st.Qualifier == null ? "*" : string.Join(".", st.Qualifier.Identifiers.Skip(Math.Max(0, st.Qualifier.Count - 2)).Select(i => Q(i.Value))) + ".*");
-                    names?.Add("*");
+                    if (names != null)
+                    {
+                        List<string> known = null;
+                        if (fromRefs != null)
+                        {
+                            if (st.Qualifier == null)
+                            {
+                                var parts = fromRefs.Select(StarNames).ToList();
+                                if (parts.All(x => x != null)) known = parts.SelectMany(x => x).ToList();
+                            }
+                            else known = StarNames(FindSource(st.Qualifier.Identifiers.Last().Value, fromRefs));
+                        }
+                        if (known != null) names.AddRange(known); else names.Add("*");
+                    }
                     break;
                 case SelectScalarExpression se:
                     {
@@ -612,7 +695,7 @@ public sealed class Translator
             }
         }
         sb.Append(string.Join(", ", els));
-        if (s.FromClause != null) sb.Append(" FROM ").Append(string.Join(", ", s.FromClause.TableReferences.Select(TableRef)));
+        if (fromSql != null) sb.Append(" FROM ").Append(fromSql);
         if (s.WhereClause?.SearchCondition != null) sb.Append(" WHERE ").Append(Pred(s.WhereClause.SearchCondition));
         if (s.GroupByClause != null)
             sb.Append(" GROUP BY ").Append(string.Join(", ", s.GroupByClause.GroupingSpecifications.Select(g =>
@@ -671,8 +754,14 @@ public sealed class Translator
                     _ => TableRef(u.FirstTableReference) + " LEFT JOIN LATERAL " + TableRef(u.SecondTableReference) + " ON true"
                 };
             case QueryDerivedTable d:
-                return "(" + Query(d.QueryExpression, null) + ") AS " + Q(d.Alias?.Value ?? "t")
-                    + (d.Columns.Count > 0 ? "(" + string.Join(", ", d.Columns.Select(c => Q(c.Value))) + ")" : "");
+                {
+                    var inner = new List<string>();
+                    string q = Query(d.QueryExpression, inner);
+                    if (d.Columns.Count > 0) derivedNames[d] = d.Columns.Select(c => c.Value).ToList();
+                    else if (!inner.Contains("*") && inner.All(x => x.Length > 0)) derivedNames[d] = inner;
+                    return "(" + q + ") AS " + Q(d.Alias?.Value ?? "t")
+                        + (d.Columns.Count > 0 ? "(" + string.Join(", ", d.Columns.Select(c => Q(c.Value))) + ")" : "");
+                }
             case JoinParenthesisTableReference p: return "(" + TableRef(p.Join) + ")";
             case InlineDerivedTable iv:
                 return "(VALUES " + string.Join(", ", iv.RowValues.Select(r => "(" + string.Join(", ", r.ColumnValues.Select(Expr)) + ")")) + ") AS " + Q(iv.Alias?.Value ?? "v")
@@ -703,13 +792,13 @@ public sealed class Translator
                 {
                     // '' for a number or date column is 0 / 1900-01-01 (the server converts it)
                     List<string> cols = null; Dictionary<string, string> types = null;
-                    if (v.RowValues.Any(r => r.ColumnValues.Any(IsBlank)))
+                    if (v.RowValues.Any(r => r.ColumnValues.Any(x => x is StringLiteral)))
                     {
                         types = session.ColumnTypes(Target(s.Target));
                         cols = s.Columns.Count > 0 ? s.Columns.Select(c => c.MultiPartIdentifier.Identifiers.Last().Value.ToLowerInvariant()).ToList() : types.Keys.ToList();
                     }
                     sb.Append(" VALUES ").Append(string.Join(", ", v.RowValues.Select(r => "(" + string.Join(", ", r.ColumnValues.Select((x, i) =>
-                        IsBlank(x) && cols != null && i < cols.Count && types.TryGetValue(cols[i], out var ty) && BlankOf(ty) is string b ? b : Expr(x))) + ")")));
+                        cols != null && i < cols.Count && types.TryGetValue(cols[i], out var ty) ? TextInto(x, ty) : Expr(x))) + ")")));
                     break;
                 }
             case SelectInsertSource sel: sb.Append(' ').Append(Query(sel.Select, null)); break;
@@ -773,8 +862,8 @@ public sealed class Translator
             if (sc is AssignmentSetClause a && a.Column != null)
             {
                 string col = Q(a.Column.MultiPartIdentifier.Identifiers.Last().Value);
-                string val = IsBlank(a.NewValue) && session.ColumnTypes(Target(u.Target)).TryGetValue(a.Column.MultiPartIdentifier.Identifiers.Last().Value.ToLowerInvariant(), out var ty) && BlankOf(ty) is string b
-                    ? b : Expr(a.NewValue);
+                string val = a.NewValue is StringLiteral && session.ColumnTypes(Target(u.Target)).TryGetValue(a.Column.MultiPartIdentifier.Identifiers.Last().Value.ToLowerInvariant(), out var ty)
+                    ? TextInto(a.NewValue, ty) : Expr(a.NewValue);
                 string qualified = join != null ? "\"__t\"." + col : col;
                 val = a.AssignmentKind switch
                 {

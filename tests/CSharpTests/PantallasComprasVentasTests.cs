@@ -1,6 +1,5 @@
 using System;
 using System.Collections.Generic;
-using System.Data;
 using System.IO;
 using System.Windows.Forms;
 using Contabilidad;
@@ -10,8 +9,8 @@ namespace CSharpTests
 {
     /// <summary>
     /// Pantallas de compras y ventas (issue 15): documentos ingresados por FrmDocumentoscyv, listados en la grilla
-    /// de compras y ventas (ClsComprobante.ListadoCompraVentas) y abiertos desde ella; saldos de los documentos
-    /// referenciados y libros electronicos del mes.
+    /// de compras y ventas de FrmMenuPrincipal (sp_conListadoCompraVentas) y abiertos desde ella; saldos de los
+    /// documentos referenciados (FrmActualizaSaldosDoc) y libros electronicos del mes (FrmLibrosElectronico).
     /// </summary>
     [Collection("SentBaseDatos")]
     public class PantallasComprasVentasTests
@@ -48,7 +47,7 @@ namespace CSharpTests
                 var cierre = new Timer { Interval = 300 };
                 cierre.Tick += (s, e) =>
                 {
-                    foreach (Form f in new List<Form>(Application.OpenForms.Count > 0 ? ToList(Application.OpenForms) : new List<Form>()))
+                    foreach (Form f in ToList(Application.OpenForms))
                         if (f.Modal) f.Close();
                 };
                 cierre.Start();
@@ -85,18 +84,6 @@ namespace CSharpTests
             frm.TxtAfecto.Value = afecto;
             Assert.True(frm.Grabar());
             return frm;
-        }
-
-        private static DataTable Grilla(int tipo)
-        {
-            var filtro = new Dictionary<string, string>
-            {
-                ["tipo"] = tipo.ToString(), ["periodo"] = Periodo.ToString(), ["mes"] = Mes.ToString(), ["FecIni"] = "01-01-2097",
-                ["FecFin"] = "31-12-2097", ["Estado"] = "1", ["Contabilizado"] = "0", ["porfecdoc"] = "0", ["unineg"] = "0",
-                ["usuario"] = "0", ["rut"] = "0", ["codsii"] = "0", ["pendientes"] = "0", ["ParametroAprobacion"] = "0",
-                ["EstadoAprobacion"] = "-1", ["diferencia"] = "0", ["numdoc"] = "0"
-            };
-            return new ClsComprobante(MdlVariables.StrCon).ListadoCompraVentas(filtro).Tables[0];
         }
 
         private static object Llamar(object objeto, string metodo, params object[] argumentos)
@@ -196,6 +183,7 @@ namespace CSharpTests
             Assert.Contains("33|501|", compras);
             Assert.Contains("|1190|", compras);
             Assert.Contains("33|9001|", ventas);
+            InformesContables.Ejecutar("DELETE FROM VenParametros");
             Directory.Delete(carpeta, true);
         }
     }

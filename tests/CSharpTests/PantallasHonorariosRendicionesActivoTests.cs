@@ -219,5 +219,86 @@ namespace CSharpTests
                 Assert.Equal(1, Convert.ToInt32(Ejecutar("SELECT tipoUbicacion FROM afiUbicaciones WHERE id = 1")));
             });
         }
+        [Fact]
+        public void ActivoSeIngresaSeMueveYSaleEnLaPlanillaMineduc()
+        {
+            EnPantalla(() =>
+            {
+                Ejecutar("DELETE FROM afiMovimientos; DELETE FROM afiStock; DELETE FROM afiBienes; DELETE FROM afiUbicaciones WHERE id IN (81, 82)");
+                Ejecutar("INSERT INTO afiUbicaciones (id, nombre, sucursal, tipoUbicacion) VALUES (81, 'SALA 1', 0, 0), (82, 'SALA 2', 0, 0)");
+                // Como FrmAfiIngresoActivo.Grabar: el bien, su stock en la ubicacion y el movimiento de entrada
+                var bien = new ClsAfiBienes { Nombre = "PIZARRA", Descripcion = "PIZARRA BLANCA", NumeroSerie = "", CodigoBarra = "B1",
+                    CodigoInterno = "P-1", FechaCompra = new DateTime(2032, 2, 1), CostoCompra = 90000m, VidaUtil = 36, Grupo = 1, Subgrupo = 1,
+                    Ubicacion = 81, Responsable = 1, Estado = 1, FechaUltimaDepreciacion = new DateTime(2032, 2, 1), PermiteMovimiento = true,
+                    CuentaContable = "", Codbus = "", FechaIngreso = new DateTime(2032, 2, 1), Loging = "admin" };
+                bien.Id = bien.ObtenerUltimoId();
+                Assert.True(bien.Grabar());
+                var stock = new ClsAfiStock { IdActivo = bien.Id, Ubicacion = 81, CantidadDisponible = 2, FechaUltimaActualizacion = DateTime.Now };
+                stock.Id = stock.ObtenerUltimoId();
+                Assert.True(stock.Grabar());
+                // Como FrmAfiMovimientos: el movimiento y el stock de origen y de destino
+                var mov = new ClsAfiMovimientos { IdActivo = bien.Id, UbicacionOrigen = 81, UbicacionDestino = 82, FechaMovimiento = new DateTime(2032, 3, 1),
+                    Cantidad = 1, Responsable = 1, Notas = "TRASLADO", Motivo = 0 };
+                mov.Id = mov.ObtenerUltimoId();
+                Assert.True(mov.Grabar());
+                var origen = new ClsAfiStock { Id = 0, IdActivo = bien.Id, Ubicacion = 81 };
+                Assert.True(origen.Leer());
+                origen.CantidadDisponible -= 1;
+                Assert.True(origen.Grabar());
+                var destino = new ClsAfiStock { Id = 0, IdActivo = bien.Id, Ubicacion = 82, CantidadDisponible = 1, FechaUltimaActualizacion = DateTime.Now };
+                Assert.False(destino.Leer());
+                destino.Id = destino.ObtenerUltimoId();
+                Assert.True(destino.Grabar());
+
+                MdlVariables.grupoInforme = 1;
+                MdlVariables.rutempresa = "760000000";
+                DataTable planilla = bien.DS_PlanillaInventarioMINEDUC(2032, 0).Tables["Bien"];
+                Assert.Equal(new[] { 81, 82 }, new[] { Convert.ToInt32(planilla.Rows[0]["ubicacion"]), Convert.ToInt32(planilla.Rows[1]["ubicacion"]) });
+                Assert.Equal(1, Convert.ToInt32(Ejecutar("SELECT COUNT(*) FROM afiMovimientos WHERE idActivo = @p0 AND ubicacionDestino = 82", bien.Id)));
+            });
+        }
+        [Fact]
+        public void BienSeIngresaYSeDepreciaPorMes()
+        {
+            EnPantalla(() =>
+            {
+                Ejecutar("DELETE FROM acfDepreciacion; DELETE FROM acfBienes");
+                var frm = Abrir<FrmIngresarBienes>();
+                Assert.Equal("1", Campo<TextBox>(frm, "TxtId").Text);
+                Campo<TextBox>(frm, "TxtDescripcion").Text = "LOCAL COMERCIAL";
+                Campo<TextBox>(frm, "TxtVidaUtil").Text = "5";
+                Campo<TextBox>(frm, "TxtValorBien").Text = "6000000";
+                Campo<TextBox>(frm, "TxtValorArriendo").Text = "350000";
+                Assert.True(frm.Grabar());
+                var leido = Abrir<FrmIngresarBienes>();
+                Campo<TextBox>(leido, "TxtId").Text = "1";
+                Assert.True(leido.Leer());
+                Assert.Equal("6000000", Campo<TextBox>(leido, "TxtValorBien").Text);
+
+                // Como FrmGeneraDepreciacion.procesar: periodo, mes y rango de bienes
+                var bien = new ClsBienes(MdlVariables.StrCon) { Periodo = 2032, Mes = 4, BienDesde = 1, BienHasta = 99999, UniNegocio = 0 };
+                Assert.True(bien.GeneraDepreciacion());
+                var filtro = new Dictionary<string, string> { { "uninegocio", "0" }, { "idbien", "1" }, { "periodo", "2032" }, { "mes", "4" } };
+                DataTable dep = new ClsFondos(MdlVariables.StrCon).grilla_Depreciaciones(filtro).Tables[0];
+                Assert.Equal(100000m, Convert.ToDecimal(dep.Rows[0]["depreciacion"]));
+            });
+        }
+        [Fact]
+        public void FactoresDelCertificadoSeGrabanPorPeriodo()
+        {
+            EnPantalla(() =>
+            {
+                Ejecutar("DELETE FROM conFactores WHERE periodo IN (2032, 2033)");
+                var frm = Abrir<FrmFactores1879>();
+                Campo<DevComponents.Editors.IntegerInput>(frm, "TxtPeriodo").Value = 2032;
+                Campo<DevComponents.Editors.DoubleInput>(frm, "TxtMes03").Value = 1.023;
+                Assert.True(frm.Grabar());
+                Campo<DevComponents.Editors.IntegerInput>(frm, "TxtPeriodo").Value = 2033;
+                Assert.Equal(1d, Campo<DevComponents.Editors.DoubleInput>(frm, "TxtMes03").Value);
+                Campo<DevComponents.Editors.IntegerInput>(frm, "TxtPeriodo").Value = 2032;
+                Assert.Equal(1.023d, Campo<DevComponents.Editors.DoubleInput>(frm, "TxtMes03").Value);
+                Assert.Equal(1, Convert.ToInt32(Ejecutar("SELECT COUNT(*) FROM conFactores WHERE tipo = 1 AND periodo = 2032")));
+            });
+        }
     }
 }

@@ -126,7 +126,8 @@ Public Class RangosTests
             frm.TextBox7.Text = "15"
             frm.Fecha1.Text = "01/03/2024"
             frm.Fecha2.Text = "31/03/2024"
-            Assert.True(frm.Informe().Tables("Detalle").Select("Campo2 = '001-001-901801'").Length > 0)
+            Dim fila As DataRow = frm.Informe().Tables("Detalle").Rows.Cast(Of DataRow)().Single()
+            Assert.Equal({"31", "100"}, {CStr(fila("NroAsiento")), CStr(CDec(fila("Haber")))})
         End Using
     End Sub
 

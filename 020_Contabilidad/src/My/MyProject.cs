@@ -213,8 +213,8 @@ namespace Contabilidad.My
             public FrmPresupuestoGrupo FrmPresupuestoGrupo { get { return Crear(ref _FrmPresupuestoGrupo); } set { Fijar(ref _FrmPresupuestoGrupo, value); } }
             private FrmPresupuestoValores _FrmPresupuestoValores;
             public FrmPresupuestoValores FrmPresupuestoValores { get { return Crear(ref _FrmPresupuestoValores); } set { Fijar(ref _FrmPresupuestoValores, value); } }
-            private FrmReporteIVA _FrmReporteIVA;
-            public FrmReporteIVA FrmReporteIVA { get { return Crear(ref _FrmReporteIVA); } set { Fijar(ref _FrmReporteIVA, value); } }
+            private FrmFormulario29 _FrmFormulario29;
+            public FrmFormulario29 FrmFormulario29 { get { return Crear(ref _FrmFormulario29); } set { Fijar(ref _FrmFormulario29, value); } }
             private FrmSucursalesCliente _FrmSucursalesCliente;
             public FrmSucursalesCliente FrmSucursalesCliente { get { return Crear(ref _FrmSucursalesCliente); } set { Fijar(ref _FrmSucursalesCliente, value); } }
             private FrmTipoComprobante _FrmTipoComprobante;
