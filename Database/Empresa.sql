@@ -2984,7 +2984,7 @@ GO
 -- 020_Contabilidad FrmParametros (BtnOpciones): the sale documents its Load lists (CargarDocumentos; coddoc/grudoc/codsii
 -- as Cls_MDocumentos and clsImpresionDTE read them), the expense-report approval settings (ClsParametrosRend.Leer reads
 -- tipoAprobacion as 'GENERAL' / 'POR USUARIO', Grabar sends it as 0 / 1 to sp_rendParametros_Ins), and the flags that
--- ClsParametrosCon.Grabar writes as 'True' / 'False' (bit columns, as SQL Server converts that text).
+-- ClsParametrosCon.Grabar writes as the text 'True' / 'False' and Leer reads with Conversions.ToBoolean.
 CREATE TABLE VenDocumentos (
     grudoc INT NOT NULL, coddoc INT NOT NULL, nomdoc VARCHAR(100) NULL, codsii INT NULL, copias INT NULL,
     PRIMARY KEY (grudoc, coddoc)
@@ -3002,11 +3002,11 @@ BEGIN
     VALUES (@manejoAprobacion, CASE WHEN @tipoAprobacion = '1' THEN 'POR USUARIO' ELSE 'GENERAL' END, @idUsuarioPagador)
 END
 GO
-ALTER TABLE conParametros ALTER COLUMN permitirDecimales BIT NULL
+ALTER TABLE conParametros ALTER COLUMN permitirDecimales VARCHAR(5) NULL
 GO
-ALTER TABLE conParametros ALTER COLUMN betaCtaCte BIT NULL
+ALTER TABLE conParametros ALTER COLUMN betaCtaCte VARCHAR(5) NULL
 GO
-ALTER TABLE conParametros ALTER COLUMN guardaDirectoImpCV BIT NULL
+ALTER TABLE conParametros ALTER COLUMN guardaDirectoImpCV VARCHAR(5) NULL
 GO
 -- 020_Contabilidad FrmCuentasCorrientes (Tablas: Proveedores / Tabla Ctas Corrientes): the current account as Clientes
 -- reads it (Leer: SELECT *) and writes it (Grabar / Grabar_Cliente), the regions and communes of its dispatch and branch

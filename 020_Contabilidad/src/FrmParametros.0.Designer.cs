@@ -470,7 +470,6 @@ namespace Contabilidad
             this.TxtComent.Size = new System.Drawing.Size(230, 24);
             this.SuperTabControlPanel1.Controls.Add(this.TxtComent);
             this.CmbMes.Name = "CmbMes";
-            this.CmbMes.Items.AddRange(new object[] { "ENERO", "FEBRERO", "MARZO", "ABRIL", "MAYO", "JUNIO", "JULIO", "AGOSTO", "SEPTIEMBRE", "OCTUBRE", "NOVIEMBRE", "DICIEMBRE" });
             this.CmbMes.Location = new System.Drawing.Point(728, 8);
             this.CmbMes.Size = new System.Drawing.Size(230, 24);
             this.SuperTabControlPanel1.Controls.Add(this.CmbMes);
@@ -1304,7 +1303,6 @@ namespace Contabilidad
             this.Label63.Size = new System.Drawing.Size(230, 24);
             this.SuperTabControlPanel12.Controls.Add(this.Label63);
             this.CmbTipoAprob.Name = "CmbTipoAprob";
-            this.CmbTipoAprob.Items.AddRange(new object[] { "GENERAL", "POR USUARIO" });
             this.CmbTipoAprob.Location = new System.Drawing.Point(248, 38);
             this.CmbTipoAprob.Size = new System.Drawing.Size(230, 24);
             this.SuperTabControlPanel12.Controls.Add(this.CmbTipoAprob);
@@ -1380,7 +1378,7 @@ namespace Contabilidad
             this.CódigoDescripciónCantidadUnidadDeMedidaPrecioUnitarioDescuentoTotalToolStripMenuItem.Text = "Código Descripción Cantidad Unidad De Medida Precio Unitario Descuento Total";
             this.ContextMenuStrip1.Items.Add(this.CódigoDescripciónCantidadUnidadDeMedidaPrecioUnitarioDescuentoTotalToolStripMenuItem);
             this.CmbMes.Items.AddRange(new object[] { "Enero", "Febrero", "Marzo", "Abril", "Mayo", "Junio", "Julio", "Agosto", "Septiembre", "Octubre", "Noviembre", "Diciembre" });
-            this.CmbTipoAprob.Items.AddRange(new object[] { "Tipo 0", "Tipo 1", "Tipo 2" });
+            this.CmbTipoAprob.Items.AddRange(new object[] { "GENERAL", "POR USUARIO" });
             this.ClientSize = new System.Drawing.Size(1000, 620);
             this.Controls.Add(this.SuperTabControl1);
             this.Controls.Add(this.Bar2);

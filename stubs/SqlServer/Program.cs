@@ -338,6 +338,8 @@ DO $$ DECLARE t text; BEGIN
 END $$;
 CREATE OR REPLACE FUNCTION public.__round(numeric, integer, integer DEFAULT 0) RETURNS numeric LANGUAGE sql IMMUTABLE AS
   'SELECT CASE WHEN $3 <> 0 THEN trunc($1, $2) ELSE round($1, $2) END';
+CREATE OR REPLACE FUNCTION public.__bit(text) RETURNS smallint LANGUAGE sql IMMUTABLE AS
+  'SELECT CASE WHEN lower(btrim($1)) = ''true'' THEN 1 WHEN lower(btrim($1)) = ''false'' THEN 0 ELSE CAST(CAST(btrim($1) AS numeric) <> 0 AS integer) END::smallint';
 -- ISNULL(x, ''): the empty string as SQL Server converts it to the type of x
 CREATE OR REPLACE FUNCTION public.__blank(text) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT ''''::text';
 CREATE OR REPLACE FUNCTION public.__blank(public.citext) RETURNS public.citext LANGUAGE sql IMMUTABLE AS 'SELECT ''''::public.citext';

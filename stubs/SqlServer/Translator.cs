@@ -217,8 +217,10 @@ public sealed class Translator
     /// ('' as 0 or 1900-01-01, a time alone on 1900-01-01).</summary>
     string TextInto(ScalarExpression x, string pgType)
     {
-        if (x is not StringLiteral sl) return Expr(x);
+        if (x is not StringLiteral sl)
+            return pgType is "tsqlbit" && IsTextVar(x) ? "public.__bit(" + Expr(x) + ")" : Expr(x);     // 'True'/'False' in a text parameter
         if (pgType is "timestamp without time zone" or "date") return "public.__cts(" + Lit(sl.Value) + ")";
+        if (pgType is "tsqlbit" or "boolean" && bool.TryParse(sl.Value.Trim(), out var tf)) return tf ? "1" : "0";     // 'True'/'False' as bit
         return IsBlank(x) && BlankOf(pgType) is string b ? b : Expr(x);
     }
 
@@ -792,7 +794,7 @@ public sealed class Translator
                 {
                     // '' for a number or date column is 0 / 1900-01-01 (the server converts it)
                     List<string> cols = null; Dictionary<string, string> types = null;
-                    if (v.RowValues.Any(r => r.ColumnValues.Any(x => x is StringLiteral)))
+                    if (v.RowValues.Any(r => r.ColumnValues.Any(x => x is StringLiteral || IsTextVar(x))))
                     {
                         types = session.ColumnTypes(Target(s.Target));
                         cols = s.Columns.Count > 0 ? s.Columns.Select(c => c.MultiPartIdentifier.Identifiers.Last().Value.ToLowerInvariant()).ToList() : types.Keys.ToList();
@@ -862,7 +864,7 @@ public sealed class Translator
             if (sc is AssignmentSetClause a && a.Column != null)
             {
                 string col = Q(a.Column.MultiPartIdentifier.Identifiers.Last().Value);
-                string val = a.NewValue is StringLiteral && session.ColumnTypes(Target(u.Target)).TryGetValue(a.Column.MultiPartIdentifier.Identifiers.Last().Value.ToLowerInvariant(), out var ty)
+                string val = (a.NewValue is StringLiteral || IsTextVar(a.NewValue)) && session.ColumnTypes(Target(u.Target)).TryGetValue(a.Column.MultiPartIdentifier.Identifiers.Last().Value.ToLowerInvariant(), out var ty)
                     ? TextInto(a.NewValue, ty) : Expr(a.NewValue);
                 string qualified = join != null ? "\"__t\"." + col : col;
                 val = a.AssignmentKind switch

@@ -52,8 +52,12 @@ start() {
     fi
     head -1 "$data/postmaster.pid" >"$RUN/pg.pid"
     PGPORT="$(sed -n 4p "$data/postmaster.pid")"     # the port the cluster really listens on
-    PGOPTIONS="-c client_min_messages=warning" "$PGBIN/psql" -h 127.0.0.1 -p $PGPORT -U postgres -d postgres -q -v ON_ERROR_STOP=1 \
-        -c "DROP DATABASE IF EXISTS $PGDB WITH (FORCE)" -c "CREATE DATABASE $PGDB" >/dev/null
+    local psql=("$PGBIN/psql" -h 127.0.0.1 -p "$PGPORT" -U postgres -d postgres -q -v ON_ERROR_STOP=1)
+    PGOPTIONS="-c client_min_messages=warning" "${psql[@]}" -c "DROP DATABASE IF EXISTS $PGDB WITH (FORCE)" >/dev/null
+    # text sorts and compares as the server's Spanish CI_AS collation does (ICU es-CL) where PostgreSQL has ICU
+    PGOPTIONS="-c client_min_messages=warning" "${psql[@]}" \
+        -c "CREATE DATABASE $PGDB TEMPLATE template0 LOCALE_PROVIDER icu ICU_LOCALE 'es-CL' LOCALE 'C.UTF-8'" >/dev/null 2>&1 \
+        || PGOPTIONS="-c client_min_messages=warning" "${psql[@]}" -c "CREATE DATABASE $PGDB" >/dev/null
 
     dotnet build "$REPO/stubs/SqlServer/SqlServer.csproj" -c Release -nologo -v q >"$RUN/sqlserver-build.log" 2>&1 \
         || { cat "$RUN/sqlserver-build.log" >&2; exit 1; }

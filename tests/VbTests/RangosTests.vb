@@ -127,7 +127,7 @@ Public Class RangosTests
             frm.Fecha1.Text = "01/03/2024"
             frm.Fecha2.Text = "31/03/2024"
             Dim fila As DataRow = frm.Informe().Tables("Detalle").Rows.Cast(Of DataRow)().Single()
-            Assert.Equal({"31", "100"}, {CStr(fila("NroAsiento")), CStr(CDec(fila("Haber")))})
+            Assert.Equal({"31", "100"}, {CStr(fila("NroAsiento")), CStr(CDec(fila("Debito")))})
         End Using
     End Sub
 
