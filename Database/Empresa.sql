@@ -3340,3 +3340,11 @@ ALTER TABLE COMPRAS ADD NROORDEN NUMERIC(18,0) NULL
 GO
 ALTER TABLE CREDITOS ADD NROORDEN NUMERIC(18,0) NULL
 GO
+-- 049_TalnoTec (Informes.45 InfRangoLibroVentasIvaConDevolucionComprasUltimo, informes.47 InfRangoLibroComprasIvaMatricial):
+-- las devoluciones de compra leen la segunda cotizacion y los totales gravado, de IVA y de descuento.
+ALTER TABLE DEVOLUCIONCOMPRA ADD COTIZACION2 NUMERIC(18,5) NULL, TOTALGRAVADA NUMERIC(18,5) NULL, TOTALIVA NUMERIC(18,5) NULL, TOTALDESCUENTO NUMERIC(18,5) NULL
+GO
+-- 026_SentMetasProgramasBI2022 (MetasProgramasBI.DsRecorrerDescripcionDet) y 020_Contabilidad (ClaseMeta.DsRecorrerDescripcionDet):
+-- el detalle del tipo de gasto se lee de TIPOGASTO por CODTIPOGASTODET, con su numero, descripcion y marca de predeterminado.
+ALTER TABLE TIPOGASTO ADD CODTIPOGASTODET NUMERIC(18,0) NULL, NUMTIPOGASTODET VARCHAR(20) NULL, DESTIPOGASTODET VARCHAR(100) NULL, PREDETERMINADO INT NULL
+GO

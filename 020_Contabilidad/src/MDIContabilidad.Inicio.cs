@@ -39,7 +39,7 @@ namespace Contabilidad
             }
             MdlVariables.bdempresa = "PELDAREX_" + MdlVariables.rutempresa;
             new ClsConexion().BDD_(MdlVariables.bdempresa);
-            BD.ABD.CadenaConexion = MdlVariables.StrCon;
+            global::BD.ABD.CadenaConexion = MdlVariables.StrCon;
             CargarPrincipal(MdlVariables.StrCon, MdlVariables.rutempresa, MdlVariables.login_id);
             Application.Run(new MDIContabilidad());
         }

@@ -7,8 +7,14 @@ namespace Contabilidad
     internal static class Program
     {
         [STAThread]
-        private static void Main()
+        private static void Main(string[] args)
         {
+            // "/mdi": la ventana principal anterior, MDIContabilidad, con la misma sesion (primer argumento).
+            if (Array.IndexOf(args, "/mdi") >= 0)
+            {
+                InicioMDI.Iniciar(null);
+                return;
+            }
             Application.EnableVisualStyles();
             Application.Run(My.MyProject.Forms.FrmMenuPrincipal);
         }

@@ -6,11 +6,23 @@ Imports sentGenerar
 ''' </summary>
 <Collection("SentBaseDatos")>
 Public Class GenerarTests
+    Implements IDisposable
 
     Const Emp As Long = 9048
 
     Public Sub New()
         Preparar()
+        Borrar()
+        Ejecutar("INSERT INTO CONPARAMETRO(CODEMPRESA, INICIO, FIN) VALUES (@p0, @p1, @p2)", Emp, New Date(2024, 1, 1), New Date(2024, 12, 31))
+        ' IVA 10%: crédito fiscal en la cuenta 11 (compras), débito fiscal en la 22 (ventas).
+        Ejecutar("INSERT INTO IVA(CODIVA, CODEMPRESA, NUMIVA, DESIVA, PORCENTAJEIVA, COHEFICIENTE, CUENTADEBE, CUENTAHABER) VALUES (@p0, @p0, '10', 'IVA 10%', 10, 1.1, 11, 22)", Emp)
+    End Sub
+
+    ''' <summary>
+    ''' Las filas de la empresa de prueba, antes y después de cada prueba: los asientos archivados que
+    ''' quedaran guardan su CODASIENTO, que GrabarAsiento vuelve a dar a otra empresa.
+    ''' </summary>
+    Private Sub Borrar()
         For Each t As String In {"DETASIENTO WHERE CODASIENTO IN (SELECT CODASIENTO FROM ASIENTOS WHERE CODEMPRESA = @p0)", "ASIENTOS WHERE CODEMPRESA = @p0",
                                  "DETASIENTOELI WHERE CODASIENTOELI IN (SELECT CODASIENTOELI FROM ASIENTOSELI WHERE CODEMPRESA = @p0)", "ASIENTOSELI WHERE CODEMPRESA = @p0",
                                  "MAGICIVA WHERE CODIVA = @p0", "CONCOMPRASDETALLE WHERE CODCONCOMPRA IN (SELECT CODCONCOMPRA FROM CONCOMPRAS WHERE CODEMPRESA = @p0)", "CONCOMPRAS WHERE CODEMPRESA = @p0",
@@ -19,9 +31,10 @@ Public Class GenerarTests
                                  "REVALUO WHERE CODEMPRESA = @p0", "ACTIVOFIJO WHERE CODEMPRESA = @p0", "VIDAUTIL WHERE CODEMPRESA = @p0", "CENTROCOSTO WHERE CODEMPRESA = @p0", "PLANCUENTAS WHERE CODEMPRESA = @p0", "SUCURSAL WHERE CODEMPRESA = @p0", "VENTAS WHERE CODEMPRESA = @p0", "COMPRAS WHERE CODEMPRESA = @p0"}
             Ejecutar("DELETE FROM " & t, Emp)
         Next
-        Ejecutar("INSERT INTO CONPARAMETRO(CODEMPRESA, INICIO, FIN) VALUES (@p0, @p1, @p2)", Emp, New Date(2024, 1, 1), New Date(2024, 12, 31))
-        ' IVA 10%: crédito fiscal en la cuenta 11 (compras), débito fiscal en la 22 (ventas).
-        Ejecutar("INSERT INTO IVA(CODIVA, CODEMPRESA, NUMIVA, DESIVA, PORCENTAJEIVA, COHEFICIENTE, CUENTADEBE, CUENTAHABER) VALUES (@p0, @p0, '10', 'IVA 10%', 10, 1.1, 11, 22)", Emp)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Borrar()
     End Sub
 
     ''' <summary>Una compra de 1000 + IVA 100 al centro centro: gasto en la 51, proveedor en la 21.</summary>
@@ -249,7 +262,7 @@ Public Class GenerarTests
         Assert.Equal(2, CInt(Ejecutar("SELECT COUNT(DISTINCT CODASIENTOELI) FROM ASIENTOSELI WHERE CODEMPRESA = @p0", Emp)))
     End Sub
 
-    <Fact(Skip:="El sustituto de SQL Server aún no suma fecha + texto (PA.INICIO + ' ' + '00:00:00'); el lote muestra un MsgBox")>
+    <Fact>
     Public Sub UnAsientoPorDiaSucursalYCaja()
         VentasConDetalle()
         Dim r As String() = New Generar().GenerarAsientosVentasActualAgrupado(1, Emp, 1, 1, 0, "", 1)

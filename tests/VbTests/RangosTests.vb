@@ -49,6 +49,8 @@ Public Class RangosTests
         Asiento()
         Using frm As New RangoLibroMayor
             frm.Limpiar()
+            ' Por Nro. de Asiento, como lo deja Texto() al abrir el formulario.
+            frm.ComboBox1.SelectedIndex = 0
             frm.Fecha1.Text = "01/03/2024"
             frm.Fecha2.Text = "31/03/2024"
             frm.TextBox3.Text = "1"

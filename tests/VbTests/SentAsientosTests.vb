@@ -2,17 +2,30 @@ Imports SentAsientos
 
 <Collection("SentBaseDatos")>
 Public Class SentAsientosTests
+    Implements IDisposable
 
     Const Emp As Long = 9031
 
     Public Sub New()
         Preparar()
+        Borrar()
+        Ejecutar("INSERT INTO CONPARAMETRO(CODEMPRESA, INICIO, FIN) VALUES (@p0, @p1, @p2)", Emp, New Date(2024, 1, 1), New Date(2024, 12, 31))
+    End Sub
+
+    ''' <summary>
+    ''' Las filas de la empresa de prueba, antes y después de cada prueba: un asiento archivado que
+    ''' quedara guarda su CODASIENTO, que GrabarAsiento vuelve a dar en otra prueba.
+    ''' </summary>
+    Private Sub Borrar()
         For Each t As String In {"DETASIENTO WHERE CODASIENTO IN (SELECT CODASIENTO FROM ASIENTOS WHERE CODEMPRESA = @p0)", "ASIENTOS WHERE CODEMPRESA = @p0",
                                  "DETASIENTOELI WHERE CODASIENTOELI IN (SELECT CODASIENTOELI FROM ASIENTOSELI WHERE CODEMPRESA = @p0)", "ASIENTOSELI WHERE CODEMPRESA = @p0",
                                  "CONPARAMETRO WHERE CODEMPRESA = @p0"}
             Ejecutar("DELETE FROM " & t, Emp)
         Next
-        Ejecutar("INSERT INTO CONPARAMETRO(CODEMPRESA, INICIO, FIN) VALUES (@p0, @p1, @p2)", Emp, New Date(2024, 1, 1), New Date(2024, 12, 31))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Borrar()
     End Sub
 
     Private Function Detalle(ByVal debe As String, ByVal haber As String) As DataTable
