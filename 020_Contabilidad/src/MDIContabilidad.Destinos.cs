@@ -2,22 +2,11 @@ using System.Windows.Forms;
 
 namespace Contabilidad
 {
-    // The forms MDIContabilidad's menu opens. The two sales-book entries open the sales-book range form
-    // (RangoLibroVentasNotaCredito, Visual Basic), which does that job under another name; it reads the
-    // caption the menu gives it ("Libro de Ventas" hides the voucher ranges). The other range forms and
+    // The forms MDIContabilidad's menu opens. The two sales-book entries open RangoLibroVentasNotaCredito
+    // (Visual Basic), which does that job under another name. The other range forms and
     // Importador are Visual Basic forms of App.vbproj (RangoLibroMayor.vb, ..., Importador.vb). Vendedor and
     // OrdenCuentas have no code in the program: each exists with the members the menu uses (its buttons,
     // for the permission check) and does no work.
-
-    /// <summary>Libro de ventas ("Libro de Ventas MIMC"): el formulario de rango del libro de ventas.</summary>
-    public class RangoLibroVentas : RangoLibroVentasNotaCredito
-    {
-    }
-
-    /// <summary>Libro de ventas IVA ("Libro de Ventas"): el formulario de rango del libro de ventas.</summary>
-    public class RangoLibroVentasIva : RangoLibroVentasNotaCredito
-    {
-    }
 
     /// <summary>
     /// Base de los formularios que el menu abre y que no existen: una ventana con los botones que el

@@ -419,7 +419,7 @@ namespace Contabilidad
         /// </summary>
         private void LibroDeVentasToolStripMenuItem3_Click(object sender, EventArgs e)
         {
-            RangoLibroVentasIva rangoLibroVentasIva = new RangoLibroVentasIva();
+            RangoLibroVentasNotaCredito rangoLibroVentasIva = new RangoLibroVentasNotaCredito();
             this.IsMdiContainer = true;
             rangoLibroVentasIva.MdiParent = this;
             Principal.ModuloCodigo = "RangoLibroVentas";
@@ -447,7 +447,7 @@ namespace Contabilidad
         /// </summary>
         private void LibroVentasMultiIVAToolStripMenuItem_Click(object sender, EventArgs e)
         {
-            RangoLibroVentas rangoLibroVentas = new RangoLibroVentas();
+            RangoLibroVentasNotaCredito rangoLibroVentas = new RangoLibroVentasNotaCredito();
             this.IsMdiContainer = true;
             rangoLibroVentas.MdiParent = this;
             Principal.ModuloCodigo = "RangoLibroVentas";

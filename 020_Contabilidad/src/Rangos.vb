@@ -70,9 +70,9 @@ Public Module Rangos
     End Sub
 
     Private Sub Enlazar(ByVal Combo As ComboBox, ByVal ds As DataSet, ByVal descripcion As String, ByVal codigo As String)
-        Combo.DataSource = ds
-        Combo.DisplayMember = "Table." & descripcion
-        Combo.ValueMember = "Table." & codigo
+        Combo.DataSource = ds.Tables("Table")
+        Combo.DisplayMember = descripcion
+        Combo.ValueMember = codigo
         Combo.SelectedIndex = Combo.Items.Count - 1
     End Sub
 
