@@ -11,6 +11,25 @@ Public Class FlatComboBox
         Me.FlatStyle = FlatStyle.Flat
     End Sub
 
+    ' Como el ComboBox de .NET, un DataSet con DisplayMember/ValueMember "Tabla.Campo" se enlaza a esa tabla.
+    Protected Overrides Sub OnDisplayMemberChanged(ByVal e As EventArgs)
+        If EnTabla(Me.DisplayMember) Then Me.DisplayMember = Me.DisplayMember.Substring(Me.DisplayMember.IndexOf("."c) + 1) Else MyBase.OnDisplayMemberChanged(e)
+    End Sub
+
+    Protected Overrides Sub OnValueMemberChanged(ByVal e As EventArgs)
+        If EnTabla(Me.ValueMember) Then Me.ValueMember = Me.ValueMember.Substring(Me.ValueMember.IndexOf("."c) + 1) Else MyBase.OnValueMemberChanged(e)
+    End Sub
+
+    ''' <summary>Si el miembro es "Tabla.Campo" sobre un DataSet (o esa tabla), deja la tabla como origen.</summary>
+    Private Function EnTabla(ByVal miembro As String) As Boolean
+        Dim punto As Integer = miembro.IndexOf("."c)
+        If punto <= 0 Then Return False
+        Dim ds As System.Data.DataSet = TryCast(Me.DataSource, System.Data.DataSet)
+        If ds IsNot Nothing AndAlso ds.Tables.Contains(miembro.Substring(0, punto)) Then Me.DataSource = ds.Tables(miembro.Substring(0, punto))
+        Dim tabla As System.Data.DataTable = TryCast(Me.DataSource, System.Data.DataTable)
+        Return tabla IsNot Nothing AndAlso tabla.TableName = miembro.Substring(0, punto)
+    End Function
+
 End Class
 
 Public Class FlatCheckBox
