@@ -2030,7 +2030,7 @@ BEGIN
       AND ((@porfecdoc = 1 AND d.fecha_ing >= CONVERT(DATETIME, @fecini, 103) AND d.fecha_ing < DATEADD(DAY, 1, CONVERT(DATETIME, @fecfin, 103)))
         OR (@porfecdoc <> 1 AND d.periodo = @periodo AND d.mes = @mes))
       AND (@contabilizado = 0 OR (@contabilizado = 1 AND d.num_compro > 0) OR (@contabilizado = 2 AND d.num_compro = 0))
-      AND (@unineg = 0 OR ISNULL(d.unidad_negocio, 0) = @unineg)
+      AND (@unineg = -1 OR ISNULL(d.unidad_negocio, 0) = @unineg)
       AND (@usuario = '0' OR d.loging = @usuario)
       AND (@rut = 0 OR d.rut = @rut)
       AND (@codsii = 0 OR d.tipo_documento = @codsii)
@@ -3347,4 +3347,11 @@ GO
 -- 026_SentMetasProgramasBI2022 (MetasProgramasBI.DsRecorrerDescripcionDet) y 020_Contabilidad (ClaseMeta.DsRecorrerDescripcionDet):
 -- el detalle del tipo de gasto se lee de TIPOGASTO por CODTIPOGASTODET, con su numero, descripcion y marca de predeterminado.
 ALTER TABLE TIPOGASTO ADD CODTIPOGASTODET NUMERIC(18,0) NULL, NUMTIPOGASTODET VARCHAR(20) NULL, DESTIPOGASTODET VARCHAR(100) NULL, PREDETERMINADO INT NULL
+GO
+-- 020_Contabilidad (ClsParametrosCon.LeerUninegocioUsuario, la grilla de compras y ventas del menu principal):
+-- la unidad de negocio asignada a cada usuario.
+CREATE TABLE priParametrosUsuario (
+    login VARCHAR(50) NOT NULL PRIMARY KEY,
+    unineg INT NULL
+)
 GO

@@ -3149,6 +3149,9 @@ namespace Contabilidad
             this.btnActualizaSaldosDoc.Click += this.btnActualizaSaldosDoc_Click;
             this.BackgroundWorkerSensorUsuario.DoWork += this.BackgroundWorkerSensorUsuario_DoWork;
             this.BtnGrillaGastos.Click += this.ButtonItem13_Click_1;
+            this.BtnGrillaIngresos.Click += this.ButtonItem57_Click;
+            this.BtnGrillaEgres.Click += this.ButtonItem58_Click;
+            this.BtnGrillaTraspasos.Click += this.ButtonItem59_Click;
             this.BtnAnalisisCtasCorritentes.MouseHover += this.BtnAnalisisCtasCorritentes_MouseHover;
             this.BtnLibroCompras.MouseHover += this.BtnLibroCompras_MouseHover;
             this.txtRutcteCot.KeyDown += this.txtRutcteCot_KeyDown;
