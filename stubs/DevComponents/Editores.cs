@@ -107,10 +107,11 @@ namespace DevComponents.Editors
             }
         }
 
+        // The base constructor reads Text before the box exists.
         public override string Text
         {
-            get => caja.Text;
-            set => caja.Text = value;
+            get => caja == null ? base.Text : caja.Text;
+            set { if (caja == null) base.Text = value; else caja.Text = value; }
         }
 
         public event EventHandler ValueChanged;
