@@ -20,8 +20,10 @@ if [ -z "${DISPLAY:-}" ]; then
 fi
 
 # A message box that the code under test opens would wait for a click forever: a window still open at the
-# next look (8 s later) gets Return, and its name is written to .run/dialogos.log.
+# next look (8 s later) gets Return, and its name is written to .run/dialogos.log; the end of the run prints them
+# (Mono draws a message box's text itself, so only its title can be read from outside).
 mkdir -p .run
+: > .run/dialogos.log
 ( vistos=""
   while sleep 8; do
     ahora=$(xdotool search --onlyvisible --name '.*' 2>/dev/null | sort)
@@ -59,5 +61,7 @@ PY
   fi
 done
 kill $CERRADOR 2>/dev/null
+echo "Dialogs closed by the run (time, title): $(wc -l < .run/dialogos.log)"
+sed 's/^/  /' .run/dialogos.log
 echo "$pasaron passed, $fallaron failed"
 [ "$estado" -eq 0 ] && [ "$fallaron" -eq 0 ]

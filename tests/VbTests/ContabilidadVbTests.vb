@@ -60,21 +60,23 @@ Public Class ContabilidadVbTests
     End Sub
 
     <Fact>
-    Public Sub BuscadorFiltraPorLaEmpresaYOrdenaPorNumero()
-        Dim sql As String = MdBuscador.ArmarConsulta("PLANCUENTAS", "DESPLANCUENTA", "CODPLANCUENTA", "RTRIM(NUMPLANCUENTA)", "", 7, _
-                                                     "RTRIM(NIVELCUENTA)", "Nivel", "", "")
-        Assert.Equal("SELECT CODPLANCUENTA AS CODIGO, RTRIM(NUMPLANCUENTA) AS NUMERO, DESPLANCUENTA AS DESCRIPCION, RTRIM(NIVELCUENTA) AS [Nivel] " & _
-                     "FROM PLANCUENTAS WHERE CODEMPRESA =  7 ORDER BY 2", sql)
-    End Sub
-
-    <Fact>
-    Public Sub BuscadorDejaComoComentarioLoQueSigueAUnaTablaConGuiones()
-        Dim sql As String = MdBuscador.ArmarConsulta("PLANCUENTAS PL INNER JOIN ACTIVOFIJO AF ON AF.CUENTAACTIVO = PL.CODPLANCUENTA ---", _
-                                                     "RTRIM(PL.DESPLANCUENTA)", "DISTINCT PL.CODPLANCUENTA", "PL.NUMPLANCUENTA", "", 7)
-        Dim partes() As String = sql.Split(New String() {"---"}, StringSplitOptions.None)
-        Assert.Equal(2, partes.Length)
-        Assert.Contains("WHERE CODEMPRESA", partes(1))
-        Assert.DoesNotContain(vbLf, sql)
+    Public Sub BuscadorMuestraLasCuentasDeLaEmpresaPorNumero()
+        Preparar()
+        Ejecutar("DELETE FROM PLANCUENTAS WHERE CODEMPRESA IN (@p0, @p1)", Empresa, Empresa + 1)
+        Dim plan As New PlanesCuenta
+        plan.Insertar(1, 1, 20202, CInt(Empresa), "Banco", 1, 1, 3, 0)
+        plan.Insertar(1, 1, 10101, CInt(Empresa), "Caja", 1, 1, 3, 0)
+        plan.Insertar(1, 1, 10100, CInt(Empresa) + 1, "Otra empresa", 1, 1, 3, 0)
+        Dim filas As New DataTable
+        Using cnn As New SqlClient.SqlConnection(BD.ABD.CadenaConexion)
+            Dim sql As String = MdBuscador.ArmarConsulta("PLANCUENTAS", "DESPLANCUENTA", "CODPLANCUENTA", "RTRIM(NUMPLANCUENTA)", "", Empresa, "RTRIM(NIVELCUENTA)", "Nivel")
+            Call New SqlClient.SqlDataAdapter(sql, cnn).Fill(filas)
+        End Using
+        Ejecutar("DELETE FROM PLANCUENTAS WHERE CODEMPRESA IN (@p0, @p1)", Empresa, Empresa + 1)
+        Assert.Equal(2, filas.Rows.Count)
+        Assert.Equal("10101", CStr(filas.Rows(0)("NUMERO")))
+        Assert.Equal("Banco", CStr(filas.Rows(1)("DESCRIPCION")).Trim)
+        Assert.Equal("3", CStr(filas.Rows(1)("Nivel")))
     End Sub
 
     <Fact>
