@@ -44,8 +44,17 @@ Public Class RangoBalances
             Me.TextBox5.Focus()
             Exit Sub
         End If
+        If (Me.ComboBox1.SelectedIndex = 2 Or Me.ComboBox1.SelectedIndex = 4) And Val(CuentaResultado()) = 0 Then
+            Mensaje("La cuenta contable no existe, Verifique!!!")
+            Me.TextBox5.Focus()
+            Exit Sub
+        End If
         MostrarInforme(Informe())
     End Sub
+    ''' <summary>Codigo (CODPLANCUENTA) de la cuenta de numero TextBox5, que los balances piden; 0 si no existe.</summary>
+    Private Function CuentaResultado() As Object
+        Return funcion.Validar_Tabla("CODPLANCUENTA", "PLANCUENTAS", "NUMPLANCUENTA", Me.TextBox5.Text.Trim, EmpCodigo)
+    End Function
     Friend Function Informe() As DataSet
         Dim Desde As String = Me.Fecha1.Text.Trim, Hasta As String = Me.Fecha2.Text.Trim
         Dim DCC As Long = Val(Me.ComboDCC.SelectedValue), HCC As Long = Val(Me.ComboHCC.SelectedValue)
@@ -56,11 +65,11 @@ Public Class RangoBalances
             Case 1
                 Return talnoTec.InfBalanceImpositivo(Direccion, EmpCodigo, EmpDescripcion, SucCodigo, SucDescripcion, Desde, Hasta, _
                                                      ACTIVO, PASIVO, PATRIMONIO, INGRESOS, EGRESOS, RESULTADOS, FUTURO1, FUTURO2, _
-                                                     DCC, HCC, DS, HS, TAMANO4, 0, Mon1, Mon1, Mon2, 0)
+                                                     DCC, HCC, DS, HS, TAMANO4, 1, Mon1, Mon1, Mon2, 0)
             Case 2
                 Return talnoTec.InfBalandeDeSituacion(Direccion, EmpCodigo, EmpDescripcion, SucCodigo, SucDescripcion, Desde, Hasta, _
                                                       ACTIVO, PASIVO, INGRESOS, EGRESOS, RESULTADOS, PATRIMONIO, FUTURO1, FUTURO2, DesdeNivel, HastaNivel, _
-                                                      DCC, HCC, DS, HS, TAMANO4, Me.TextBox5.Text.Trim, 0, Mon1, Mon1, Mon2, 0)
+                                                      DCC, HCC, DS, HS, TAMANO4, CStr(CuentaResultado()), 1, Mon1, Mon1, Mon2, 0)
             Case 3
                 Ejercicio(Desde, Inicio, Fin)
                 Return talnoTec.InfEstadoDeResultados(Direccion, EmpCodigo, EmpDescripcion, SucCodigo, SucDescripcion, Desde, Hasta, _
@@ -69,7 +78,7 @@ Public Class RangoBalances
             Case 4
                 Return talnoTec.InfLibroInventario(False, Direccion, EmpCodigo, EmpDescripcion, SucCodigo, SucDescripcion, Desde, Hasta, _
                                                    ACTIVO, PASIVO, INGRESOS, EGRESOS, RESULTADOS, PATRIMONIO, FUTURO1, FUTURO2, DesdeNivel, HastaNivel, _
-                                                   DCC, HCC, DS, HS, TAMANO4, Me.TextBox5.Text.Trim, "1", 0, Mon1, Mon1, Mon2, 0)
+                                                   DCC, HCC, DS, HS, TAMANO4, CStr(CuentaResultado()), "1", 0, Mon1, Mon1, Mon2, 0)
             Case Else
                 Return talnoTec.InfBalanceSumasSaldo(Direccion, EmpCodigo, EmpDescripcion, SucCodigo, SucDescripcion, Desde, Hasta, _
                                                      ACTIVO, PASIVO, INGRESOS, EGRESOS, RESULTADOS, PATRIMONIO, _

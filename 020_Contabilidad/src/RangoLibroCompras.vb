@@ -70,7 +70,7 @@ Public Class RangoLibroCompras
             Case "Libro de Compras - Tipo de Gasto"
                 Return talnoTec.InfLibroCompra2MIVA(Direccion, EmpCodigo, EmpDescripcion, SucCodigo, SucDescripcion, Desde, Hasta, Nulo, _
                                                     Me.TextBox3.Text.Trim, Me.TextBox4.Text.Trim, Me.CheckBox2.Checked, Filtro, Me.CheckBox4.Checked, _
-                                                    DCC, HCC, DS, HS, TAMANO4, CANDECIMALESIMPORTE, 0, Mon1, Mon1, Mon2)
+                                                    DCC, HCC, DS, HS, TAMANO4, CANDECIMALESIMPORTE, 1, Mon1, Mon1, Mon2)
             Case "Control de Libro de Compras Multi Cuentas"
                 Return talnoTec.InfLibroCompraControlMCuenta(Direccion, EmpCodigo, EmpDescripcion, SucCodigo, SucDescripcion, Desde, Hasta, _
                                                              Val(Me.TextBox3.Text), Val(Me.TextBox4.Text), Val(Me.TextBox5.Text), Val(Me.TextBox6.Text), _
