@@ -29,7 +29,7 @@ Public Class RangoControlDeAsientos
     ''' <summary>Un solo criterio queda marcado: el que se acaba de marcar.</summary>
     Private Sub CheckedListBox1_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles CheckedListBox1.ItemCheck
         If e.NewValue = CheckState.Checked Then
-            For Each i As Integer In Me.CheckedListBox1.CheckedIndices
+            For i As Integer = 0 To Me.CheckedListBox1.Items.Count - 1
                 If i <> e.Index Then Me.CheckedListBox1.SetItemChecked(i, False)
             Next
         End If
