@@ -698,7 +698,11 @@ public sealed class Translator
         }
         sb.Append(string.Join(", ", els));
         if (fromSql != null) sb.Append(" FROM ").Append(fromSql);
-        if (s.WhereClause?.SearchCondition != null) sb.Append(" WHERE ").Append(Pred(s.WhereClause.SearchCondition));
+        if (s.WhereClause?.SearchCondition != null)
+        {
+            bool typed = TypeTextParams; TypeTextParams = false;     // compared in WHERE, a parameter takes the type of the other side
+            try { sb.Append(" WHERE ").Append(Pred(s.WhereClause.SearchCondition)); } finally { TypeTextParams = typed; }
+        }
         if (s.GroupByClause != null)
             sb.Append(" GROUP BY ").Append(string.Join(", ", s.GroupByClause.GroupingSpecifications.Select(g =>
                 g is ExpressionGroupingSpecification eg ? Expr(eg.Expression) : throw new TranslateException("GROUP BY no soportado"))));
