@@ -8,7 +8,7 @@ using Xunit;
 namespace CSharpTests
 {
     /// <summary>
-    /// El inicio del programa (FrmMenuPrincipal): CONFIG.INI y la sesion llenan MdlVariables, y
+    /// El inicio del programa (FrmMenuPrincipal, y MDIContabilidad con /mdi): CONFIG.INI y la sesion llenan MdlVariables, y
     /// Confirma_Menu habilita u oculta las opciones del menu segun los permisos del usuario.
     /// </summary>
     [Collection("SentBaseDatos")]
@@ -49,6 +49,25 @@ namespace CSharpTests
             Assert.Equal("760000000", MdlVariables.rutempresa);
             Assert.Equal("admin", MdlVariables.login_id);
             File.Delete(ini);
+        }
+
+        [Fact]
+        public void InicioMdiLlenaLaEmpresaElUsuarioYLasMonedasDeLaSesion()
+        {
+            string ini = Path.Combine(Path.GetTempPath(), "CONFIG_" + Guid.NewGuid().ToString("N") + ".INI");
+            File.WriteAllText(ini, "[CONEXION]\r\nSERVIDOR=127.0.0.1\r\nUSER=sa\r\nPASS=" + new Cls_Utiles().GenerateHashMD5("peldarex") + "\r\nPUERTO=" + Puerto() + "\r\n");
+            MdlVariables.dirini = ini;
+            typeof(InicioMDI).GetMethod("LeerConfiguracion", BindingFlags.NonPublic | BindingFlags.Static).Invoke(null, null);
+            Assert.True((bool)typeof(InicioMDI).GetMethod("LeerSesion", BindingFlags.NonPublic | BindingFlags.Static).Invoke(null, new object[] { "SESION-PRUEBA" }));
+            File.Delete(ini);
+
+            SentBaseDatos.Preparar();
+            InicioMDI.CargarPrincipal(BD.ABD.CadenaConexion, MdlVariables.rutempresa, MdlVariables.login_id);
+            Assert.Equal(1L, Principal.EmpCodigo);
+            Assert.Equal("EMPRESA DE PRUEBA", Principal.EmpDescripcion);
+            Assert.Equal(1L, Principal.UsuCodigo);
+            Assert.Equal("CASA MATRIZ", Principal.SucDescripcion);
+            Assert.Equal(new[] { "GS", "US" }, new[] { Principal.MONEDA1, Principal.MONEDA2 });
         }
 
         [Fact]

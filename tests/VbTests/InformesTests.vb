@@ -2,7 +2,7 @@ Imports TalnoTec
 
 ''' <summary>
 ''' Informes de TalnoTec.Informes sobre el esquema DsBalance.xsd (tablas Cabecera y Detalle) con
-''' filas que escribe cada prueba: un libro, formularios impositivos, un mayor y un balance.
+''' filas que escribe cada prueba: el COA, el informe de errores de RUC y timbrado y el formulario 800.
 ''' </summary>
 <Collection("SentBaseDatos")>
 Public Class InformesTests
@@ -37,20 +37,6 @@ Public Class InformesTests
     End Sub
 
     <Fact>
-    Public Sub LibroDeComprasConVariosIva()
-        Proveedor(904901, "80012345-0")
-        Compra(904901, 904901, 1000)
-        Dim ds As DataSet = New Informes().InfLibroCompraMIVA(Esquema, Emp, "Empresa de prueba", 1, "Central", "01/03/2024", "31/03/2024", 0, True, 1, False, 0, 0, 0, 0, "10", 0, 0, 1, 1, 1, 1)
-        Dim fila As DataRow = ds.Tables("Detalle").Rows(0)
-        Assert.Equal(1, ds.Tables("Detalle").Rows.Count)
-        Assert.Equal("001-001-904901", fila("Campo2"))
-        Assert.Equal(1000D, fila("Numero1"))
-        Assert.Equal(100D, fila("Numero2"))
-        Assert.Equal(1100D, fila("Numero4"))
-        Assert.Equal(1, ds.Tables("Cabecera").Rows.Count)
-    End Sub
-
-    <Fact>
     Public Sub CoaSumaPorProveedorYSeparaLosMenoresDeQuinientosMil()
         Proveedor(904901, "80012345-0")
         Proveedor(904902, "1234567-9")
@@ -80,39 +66,6 @@ Public Class InformesTests
         Assert.Equal(1, timbrado.Tables("Detalle").Rows.Count)
         Assert.Equal("Timbrado incorrecto", timbrado.Tables("Detalle").Rows(0)("Campo6"))
         Assert.Equal(1D, timbrado.Tables("Cabecera").Rows(0)("Numero1"))
-    End Sub
-
-    ''' <summary>Caja (1010101001) al debe y Proveedores (2010101001) al haber, 500, el 15/03/2024.</summary>
-    Private Sub Asiento()
-        Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (904901, @p0, '1010101001', 'Caja', 1, 5)", Emp)
-        Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (904902, @p0, '2010101001', 'Proveedores', 1, 5)", Emp)
-        Ejecutar("INSERT INTO ASIENTOS(CODASIENTO, CODMONEDA, CODUSUARIO, CODCENTRO, CODSUCURSAL, NUMASIENTO, CODEMPRESA, FECHAASIENTO, COTIZACION1, COTIZACION2, MARCACIERRE, GENERADO, HISTORICO, ELIMINADO) " &
-                 "VALUES (904901, 1, 1, 1, 1, 7, @p0, @p1, 1, 1, 0, 0, 0, 0)", Emp, New Date(2024, 3, 15))
-        Ejecutar("INSERT INTO DETASIENTO(CODDETASIENTO, CODASIENTO, CODPLANCUENTA, IMPORTED, IMPORTEH, COMENTARIO, ELIMINADO) VALUES (1, 904901, 904901, 500, 0, 'Pago', 0)")
-        Ejecutar("INSERT INTO DETASIENTO(CODDETASIENTO, CODASIENTO, CODPLANCUENTA, IMPORTED, IMPORTEH, COMENTARIO, ELIMINADO) VALUES (2, 904901, 904902, 0, 500, 'Pago', 0)")
-    End Sub
-
-    <Fact>
-    Public Sub LibroMayorDeUnaCuenta()
-        Asiento()
-        Dim ds As DataSet = New Informes().InfLibroMayor(False, "1", Esquema, Emp, "Empresa de prueba", 1, "Central", "01/03/2024", "31/03/2024", "1", "2", "4", "5", "3", "3", "0", "0",
-                                                         "1", "2", "01/01/2024", "31/12/2024", 0, 0, 0, 0, "12", 0, 0, True, True, True, 1, 1, 1, 1, 0, True)
-        Dim filas As DataRow() = ds.Tables("Detalle").Select("Numero1 = 7")
-        Assert.Equal(1, filas.Length)
-        Assert.Equal({"1010101001", "15/03/2024"}, {CStr(filas(0)("Campo1")), CStr(filas(0)("Campo3"))})
-        ' Debe del movimiento y saldo acumulado de la cuenta.
-        Assert.Equal({500D, 500D}, {filas(0)("Numero3"), filas(0)("Numero11")})
-    End Sub
-
-    <Fact>
-    Public Sub BalanceDeSumasYSaldos()
-        Asiento()
-        Dim ds As DataSet = New Informes().InfBalanceSumasSaldo(Esquema, Emp, "Empresa de prueba", 1, "Central", "01/01/2024", "31/12/2024", "1", "2", "4", "5", "3", "3", 0, 0, 0, 0, "12", 1, 1, 1, 1, 0)
-        ' Sumas al debe (Numero3) y al haber (Numero4), saldos deudor (Numero5) y acreedor (Numero6).
-        Dim caja As DataRow = ds.Tables("Detalle").Select("Campo2 = '1010101001'")(0)
-        Dim proveedores As DataRow = ds.Tables("Detalle").Select("Campo2 = '2010101001'")(0)
-        Assert.Equal({500D, 500D}, {caja("Numero3"), caja("Numero5")})
-        Assert.Equal({500D, 500D}, {proveedores("Numero4"), proveedores("Numero6")})
     End Sub
 
     <Fact>

@@ -14,6 +14,8 @@ Public Class RangosTests
         For Each t As String In {"DETASIENTO WHERE CODASIENTO IN (SELECT CODASIENTO FROM ASIENTOS WHERE CODEMPRESA = @p0)", "ASIENTOS WHERE CODEMPRESA = @p0",
                                  "MAGICIVA WHERE CODIVA = @p0", "CONCOMPRAS WHERE CODEMPRESA = @p0", "PROVEEDOR WHERE CODEMPRESA = @p0", "TIPOCOMPROBANTE WHERE CODEMPRESA = @p0",
                                  "IVA WHERE CODEMPRESA = @p0", "PLANCUENTAS WHERE CODEMPRESA = @p0", "CONPARAMETRO WHERE CODEMPRESA = @p0", "CONINVENTARIO WHERE CODEMPRESA = @p0",
+                                 "CONVENTASDETALLE WHERE CODCONVENTAS IN (SELECT CODCONVENTAS FROM CONVENTAS WHERE CODEMPRESA = @p0)", "CONVENTAS WHERE CODEMPRESA = @p0",
+                                 "CLIENTES WHERE CODEMPRESA = @p0", "TIPOGASTODET WHERE CODEMPRESA = @p0", "TIPOGASTO WHERE CODEMPRESA = @p0", "MONEDA WHERE CODEMPRESA = @p0",
                                  "PLANES WHERE CODMODELO = @p0", "EMPRESA WHERE CODEMPRESA = @p0"}
             Ejecutar("DELETE FROM " & t, Emp)
         Next
@@ -42,6 +44,22 @@ Public Class RangosTests
                  "COTIZACION1, COTIZACION2, CUENTAD, CUENTAH, IMPORTEEXENTA, IMPORTEGRABADA, IMPORTEBASEIMPO, IMPORTEIVA, NROTIMBRADO) " &
                  "VALUES (901801, @p0, 901801, @p0, 1, 1, 1, 31, '001-001-901801', @p1, 0, 1, 1, 51, 21, 0, 1100, 1000, 100, '12345678')", Emp, New Date(2024, 3, 10))
         Ejecutar("INSERT INTO MAGICIVA(CODCONCOMPRA, CODIVA, IMPORTE, IMPUESTO) VALUES (901801, @p0, 1100, 100)", Emp)
+    End Sub
+
+    ''' <summary>
+    ''' Venta 001-001-901801 del 20/03/2024 (tickets 501 a 510): base 1000 con IVA 100, Clientes
+    ''' (1010101002) al debe y Ventas (4010101001) al haber.
+    ''' </summary>
+    Private Sub Venta()
+        Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (901803, @p0, '1010101002', 'Clientes', 1, 5)", Emp)
+        Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (901804, @p0, '4010101001', 'Ventas', 1, 5)", Emp)
+        Ejecutar("INSERT INTO CLIENTES(CODCLIENTE, CODEMPRESA, NUMCLIENTE, APELLIDO, NOMBRE, RUC) VALUES (901801, @p0, '20', 'Cliente', 'Uno', '80054321-0')", Emp)
+        Ejecutar("INSERT INTO CONVENTAS(CODCONVENTAS, CODEMPRESA, CODCLIENTE, CODCOMPROBANTE, CODCENTRO, CODSUCURSAL, CODMONEDA, NUMVENTA, NUMCOMPROBANTE, DESDETICKET, HASTATICKET, " &
+                 "FECCOMPROBANTE, ANULADO, ACCION, COTIZACION1, COTIZACION2, IMPORTEEXENTA, IMPORTEGRABADA, IMPORTEBASEIMPO, IMPORTEIVA) " &
+                 "VALUES (901801, @p0, 901801, @p0, 1, 1, 1, '001-001-901801', '001-001-901801', '501', '510', @p1, 0, 0, 1, 1, 0, 1100, 1000, 100)", Emp, New Date(2024, 3, 20))
+        Ejecutar("INSERT INTO CONVENTASDETALLE(CODCONVENTAS, CONLINEA, CODPLANCUENTA, IMPORTEEXENTO, IMPORTENETOGRAVADO, TIPOMOVIMIENTO, COMENTARIO) VALUES (901801, 1, 901803, 0, 1100, 0, 'Venta')")
+        Ejecutar("INSERT INTO CONVENTASDETALLE(CODCONVENTAS, CONLINEA, CODPLANCUENTA, IMPORTEEXENTO, IMPORTENETOGRAVADO, TIPOMOVIMIENTO, COMENTARIO) VALUES (901801, 2, 901804, 0, 1000, 1, 'Venta')")
+        Ejecutar("INSERT INTO MAGICIVA(CODCONVENTAS, CODIVA, IMPORTE, IMPUESTO) VALUES (901801, @p0, 1100, 100)", Emp)
     End Sub
 
     <Fact>
@@ -90,18 +108,48 @@ Public Class RangosTests
     End Sub
 
     <Fact>
-    Public Sub LibroDeComprasMivaPorTitulo()
-        Compra()
+    Public Sub ControlDeAsientosPorFechaDejaMarcadoSoloEseCriterio()
+        Asiento()
+        Using frm As New RangoControlDeAsientos
+            frm.CheckedListBox1.SetItemChecked(0, True)
+            frm.CheckedListBox1.SetItemChecked(1, True)
+            Assert.Equal({1}, frm.CheckedListBox1.CheckedIndices.Cast(Of Integer)().ToArray())
+            frm.TextBox1.Text = "01/03/2024"
+            frm.TextBox2.Text = "31/03/2024"
+            Assert.Equal(2, frm.Informe().Tables("Detalle").Rows.Count)
+        End Using
+    End Sub
+
+    ''' <summary>Detalle del libro de compras de marzo de 2024 que el menu abre con ese titulo.</summary>
+    Private Function LibroDeCompras(ByVal titulo As String) As DataTable
         Using frm As New RangoLibroCompras
-            frm.Text = "Libro de Compras MIVA"
+            frm.Text = titulo
             frm.ComboBox1.SelectedIndex = 0
             frm.ComboBox3.SelectedIndex = 0
             frm.Fecha1.Text = "01/03/2024"
             frm.Fecha2.Text = "31/03/2024"
-            Dim fila As DataRow = frm.Informe().Tables("Detalle").Rows(0)
-            Assert.Equal("001-001-901801", fila("Campo2"))
-            Assert.Equal({1000D, 100D}, {fila("Numero1"), fila("Numero2")})
+            Return frm.Informe().Tables("Detalle")
         End Using
+    End Function
+
+    <Fact>
+    Public Sub LibroDeComprasMivaPorTitulo()
+        Compra()
+        Dim fila As DataRow = LibroDeCompras("Libro de Compras MIVA").Rows(0)
+        Assert.Equal("001-001-901801", fila("Campo2"))
+        Assert.Equal({1000D, 100D}, {fila("Numero1"), fila("Numero2")})
+    End Sub
+
+    <Fact>
+    Public Sub LibroDeComprasTipoDeGastoConLaRetencionDeRenta()
+        Compra()
+        Ejecutar("INSERT INTO TIPOGASTO(CODTIPOGASTO, CODEMPRESA, NUMTIPOGASTO, DESTIPOGASTO) VALUES (@p0, @p0, '1', 'Gastos administrativos')", Emp)
+        Ejecutar("INSERT INTO TIPOGASTODET(CODTIPOGASTODET, CODTIPOGASTO, NUMTIPOGASTODET, DESTIPOGASTODET, CODEMPRESA) VALUES (@p0, @p0, '101', 'Papeleria', @p0)", Emp)
+        Ejecutar("UPDATE CONCOMPRAS SET CODTIPOGASTODET = @p0, IMPORTERETENCIONRENTA = 30 WHERE CODCONCOMPRA = 901801", Emp)
+        Dim detalle As DataTable = LibroDeCompras("Libro de Compras - Tipo de Gasto")
+        Dim fila As DataRow = detalle.Select("Campo2 = '001-001-901801'").Single()
+        Assert.Equal({"Papeleria", "1000"}, {CStr(fila("Campo10")), CStr(CDec(fila("Numero1")))})
+        Assert.Equal(30D, CDec(detalle.Select("Campo3 = 'IMPORTE RETENCION RENTA'").Single()("Numero3")))
     End Sub
 
     <Fact>
@@ -118,14 +166,11 @@ Public Class RangosTests
     End Sub
 
     <Fact>
-    Public Sub SubDiarioDeComprasPorProveedor()
+    Public Sub SubDiarioDeComprasPorFechaDeCompra()
         Compra()
         Using frm As New RangoSubDiarioCompra
             frm.Limpiar()
-            frm.ComboBox1.SelectedIndex = 0
-            frm.ComboBox2.SelectedIndex = 3
-            frm.ComboBox3.SelectedIndex = 0
-            frm.TextBox7.Text = "15"
+            frm.Texto()
             frm.Fecha1.Text = "01/03/2024"
             frm.Fecha2.Text = "31/03/2024"
             Dim fila As DataRow = frm.Informe().Tables("Detalle").Rows.Cast(Of DataRow)().Single()
@@ -134,15 +179,86 @@ Public Class RangosTests
     End Sub
 
     <Fact>
-    Public Sub BalanceDeSumasYSaldos()
+    Public Sub SubDiarioDeVentasPorFechaDeVenta()
+        Venta()
+        Using frm As New RangoSubDiarioVenta
+            frm.Limpiar()
+            frm.Texto()
+            frm.Fecha1.Text = "01/03/2024"
+            frm.Fecha2.Text = "31/03/2024"
+            Dim filas As DataRow() = frm.Informe().Tables("Detalle").Select("", "Linea")
+            Assert.Equal({"1010101002", "1100"}, {CStr(filas(0)("Codigo")), CStr(CDec(filas(0)("Debito")))})
+            ' Al haber, Ventas y el IVA de MAGICIVA.
+            Assert.Equal({100D, 1000D}, filas.Skip(1).Select(Function(f) CDec(f("Haber"))).OrderBy(Function(x) x).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LibroDeVentasMatricialConLosTicketsDeLaVenta()
+        Venta()
+        Ejecutar("INSERT INTO MONEDA(CODMONEDA, CODEMPRESA, NUMMONEDA, DESMONEDA, PRIORIDAD) VALUES (1, @p0, 'GS', 'Guaranies', 1)", Emp)
+        Principal.MONEDA1 = "GS"
+        Principal.MONEDA2 = "GS"
+        Using frm As New RangoLibroVentasNotaCredito
+            frm.Text = "Libro de Ventas"
+            frm.Show()
+            frm.Fecha1.Text = "01/03/2024"
+            frm.Fecha2.Text = "31/03/2024"
+            frm.cmdMatricial.PerformClick()
+            Dim ver As VerInformes = CType(GetType(RangoLibroVentasNotaCredito).GetField("frm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), VerInformes)
+            Dim informe As Object = ver.CrystalReportViewer1.ReportSource
+            Dim datos As DataSet = CType(GetType(CrystalDecisions.CrystalReports.Engine.ReportDocument).GetProperty("Datos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(informe), DataSet)
+            Dim fila As DataRow = datos.Tables("Detalle").Rows.Cast(Of DataRow)().Single()
+            Assert.Equal({"501", "510"}, {CStr(fila("Campo8")), CStr(fila("Campo9"))})
+            Assert.Equal(1000D, CDec(fila("Numero1")))
+            ver.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Detalle del balance de tipo ComboBox1 de 2024 con el asiento de prueba.</summary>
+    Private Function Balance(ByVal tipo As Integer, Optional ByVal cuentaResultado As String = "") As DataTable
         Asiento()
         Using frm As New RangoBalances
-            frm.ComboBox1.SelectedIndex = 0
+            frm.Limpiar()
+            frm.ComboBox1.SelectedIndex = tipo
             frm.Fecha1.Text = "01/01/2024"
             frm.Fecha2.Text = "31/12/2024"
-            Dim caja As DataRow = frm.Informe().Tables("Detalle").Select("Campo2 = '1010101001'")(0)
-            Assert.Equal({500D, 500D}, {caja("Numero3"), caja("Numero5")})
+            frm.TextBox5.Text = cuentaResultado
+            Return frm.Informe().Tables("Detalle")
         End Using
+    End Function
+
+    <Fact>
+    Public Sub BalanceDeSumasYSaldos()
+        Dim caja As DataRow = Balance(0).Select("Campo2 = '1010101001'")(0)
+        Assert.Equal({500D, 500D}, {caja("Numero3"), caja("Numero5")})
+    End Sub
+
+    <Fact>
+    Public Sub BalanceImpositivoConLasSumasDeLaCuenta()
+        Dim caja As DataRow = Balance(1).Select("Campo2 = '1010101001'").Single()
+        Assert.Equal({500D, 500D}, {CDec(caja("Numero1")), CDec(caja("Numero5"))})
+    End Sub
+
+    ''' <summary>
+    ''' Balance de tipo ComboBox1 con la cuenta de resultado 3010101002 escrita por su numero: la
+    ''' cuenta dada trae su saldo de 500 y la de resultado su fila.
+    ''' </summary>
+    Private Sub BalanceConCuentaDeResultado(ByVal tipo As Integer, ByVal cuenta As String)
+        Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (901805, @p0, '3010101002', 'Resultado del ejercicio', 1, 5)", Emp)
+        Dim detalle As DataTable = Balance(tipo, "3010101002")
+        Assert.Equal(500D, CDec(detalle.Select("Campo2 = '" & cuenta & "'").Single()("Numero5")))
+        Assert.Equal("Resultado", CStr(detalle.Select("Campo2 = '3010101002'").Single()("Campo15")))
+    End Sub
+
+    <Fact>
+    Public Sub BalanceGeneralConLaCuentaDeResultadoPorSuNumero()
+        BalanceConCuentaDeResultado(2, "2010101001")
+    End Sub
+
+    <Fact>
+    Public Sub LibroInventarioDeLosBalancesConLaCuentaDeResultadoPorSuNumero()
+        BalanceConCuentaDeResultado(4, "1010101001")
     End Sub
 
     <Fact>
