@@ -2074,6 +2074,29 @@ BEGIN
     FROM cyvEncabezado c WHERE 1 = 0
 END
 GO
+-- sp_VenLibro_Electronico (ClsLibroVentaConta.Archivo_Signature / Archivo_DBNet): the sales documents of @periodo/@mes as
+-- the Acepta book reads them (its first result set).
+CREATE PROCEDURE sp_VenLibro_Electronico @mes INT, @periodo INT
+AS
+BEGIN
+    EXEC sp_ConLibro_ElectronicoCompraVenta @mes, @periodo, 2
+END
+GO
+-- sp_VenLibro_Electronico_Resumen (ClsLibroVentaConta.Archivo_DBNet): the summary per document type of the sales of
+-- @periodo/@mes, not voided; cantidadexe counts the documents with an exempt amount.
+CREATE PROCEDURE sp_VenLibro_Electronico_Resumen @mes INT, @periodo INT
+AS
+BEGIN
+    SELECT c.tipo_documento AS codsii, COUNT(*) AS cantidad,
+           SUM(CASE WHEN ISNULL(c.monto_exento, 0) <> 0 THEN 1 ELSE 0 END) AS cantidadexe,
+           CONVERT(BIGINT, ROUND(SUM(ISNULL(c.monto_exento, 0)), 0)) AS exento, CONVERT(BIGINT, ROUND(SUM(ISNULL(c.monto_afecto, 0)), 0)) AS neto,
+           CONVERT(BIGINT, ROUND(SUM(ISNULL(c.monto_iva, 0)), 0)) AS iva, CONVERT(BIGINT, ROUND(SUM(ISNULL(c.monto_total, 0)), 0)) AS total
+    FROM cyvEncabezado c
+    WHERE c.tipo_ingreso = 2 AND c.periodo = @periodo AND c.mes = @mes AND ISNULL(c.nulo, 0) = 0
+    GROUP BY c.tipo_documento
+    ORDER BY c.tipo_documento
+END
+GO
 -- sp_ConFormulario29 (FrmFormulario29, the monthly VAT return): four result sets read by position: the purchases and
 -- the sales of @periodo/@mes (not voided; monto_rec is the VAT without credit right), the withholdings of the fee
 -- receipts of the month (honEncabezado) and the payroll details (no table of the program holds payroll: empty).

@@ -91,6 +91,13 @@ USE PELDAREX_760000000
 GO
 INSERT INTO VenDocumentos (grudoc, coddoc, nomdoc, codsii, copias) VALUES (2, 33, 'FACTURA ELECTRONICA', 33, 1)
 GO
+-- 020_Contabilidad, electronic books (ClsLibroCompraConta / ClsLibroVentaConta, FrmLibrosElectronico): the try company's
+-- sales parameters, the folder the book files are written to (LibrosElectronicos, beside the program, which runs from its
+-- own folder) and the year.
+USE PELDAREX_760000000
+GO
+INSERT INTO VenParametros (directorio3, año) VALUES ('LibrosElectronicos', 2026)
+GO
 -- 020_Contabilidad FrmCuentasCorrientes: the try company's commune, region and country for its combos (a current account
 -- needs a commune to be saved).
 USE PELDAREX_760000000

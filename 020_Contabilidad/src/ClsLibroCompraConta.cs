@@ -52,7 +52,7 @@ namespace Contabilidad
             // If our directory is not there, try to create it
             if (Strings.Len(FileSystem.Dir(sDirPath, FileAttribute.Directory)) == 0)
             {
-                System.IO.Directory.CreateDirectory(sDirPath);
+                System.IO.Directory.CreateDirectory(sDirPath.Replace('\\', System.IO.Path.DirectorySeparatorChar));
                 Create_Directory = Strings.Len(FileSystem.Dir(sDirPath, FileAttribute.Directory)) == 0;
             }
 

@@ -44,7 +44,7 @@ namespace Contabilidad
             {
                 // The path is passed as a VB by-reference string, so sDirPath must be a writable
                 // local and not a constant.
-                System.IO.Directory.CreateDirectory(sDirPath);
+                System.IO.Directory.CreateDirectory(sDirPath.Replace('\\', System.IO.Path.DirectorySeparatorChar));
                 flag = Microsoft.VisualBasic.Strings.Len(Microsoft.VisualBasic.FileSystem.Dir(sDirPath, Microsoft.VisualBasic.FileAttribute.Directory)) == 0;
             }
             return flag;

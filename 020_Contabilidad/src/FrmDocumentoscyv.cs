@@ -165,12 +165,13 @@ namespace Contabilidad
 
         /// <summary>
         /// Pasa la pantalla al documento y lo graba (sp_cyvGrabar_Encabezado). Un documento nuevo toma el
-        /// correlativo siguiente (de su mes para compras, de su tipo para ventas). Una nota de credito o de
-        /// debito de compra actualiza el saldo del documento que referencia.
+        /// correlativo siguiente (de su mes para compras, de su tipo para ventas); uno abierto de los pendientes
+        /// se graba como nuevo y sale de los pendientes. Una nota de credito o de debito de compra actualiza el
+        /// saldo del documento que referencia.
         /// </summary>
         public bool Grabar()
         {
-            bool nuevo = !Existe;
+            bool nuevo = !Existe || origentemporal == 1;
             Documento.tipo_ingreso = Cmb_TipoIngreso.SelectedIndex + 1;
             Documento.Periodo = Conversions.ToInteger(TxtPeriodo.Value);
             Documento.Mes = CmbMes.SelectedIndex + 1;
@@ -198,6 +199,9 @@ namespace Contabilidad
                 Documento.correlativo = Conversions.ToLong(Conversion.Val(Documento.UltimoDocto())) + 1L;
             if (!Documento.Grabar(nuevo))
                 return false;
+            if (origentemporal == 1)
+                Documento.Borrar(origentemporal);
+            origentemporal = 0;
             Existe = true;
             TxtCorrelativo.Text = Conversions.ToString(Documento.correlativo);
             if (Documento.tipo_ingreso == 1 && (Documento.tipo_documento == 55 || Documento.tipo_documento == 56 || Documento.tipo_documento == 60 || Documento.tipo_documento == 61))

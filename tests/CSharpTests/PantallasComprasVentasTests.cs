@@ -68,17 +68,17 @@ namespace CSharpTests
             return lista;
         }
 
-        private static FrmDocumentoscyv Documento(int tipoIngreso, int tipoDocto, int rut, long numero, double afecto, int docRef = 0, int numRef = 0)
+        private static FrmDocumentoscyv Documento(int tipoIngreso, int tipoDocto, int rut, long numero, double afecto, int docRef = 0, int numRef = 0, int periodo = Periodo)
         {
             var frm = new FrmDocumentoscyv();
             frm.Show();
             frm.Cmb_TipoIngreso.SelectedIndex = tipoIngreso - 1;
-            frm.TxtPeriodo.Value = Periodo;
+            frm.TxtPeriodo.Value = periodo;
             frm.CmbMes.SelectedIndex = Mes - 1;
             frm.Cmb_TipoDocto.SelectedValue = tipoDocto;
             frm.txtRutcte.Text = rut.ToString();
             frm.txtNuminv.Text = numero.ToString();
-            frm.DtpFechaDocto.Value = new DateTime(Periodo, Mes, 10);
+            frm.DtpFechaDocto.Value = new DateTime(periodo, Mes, 10);
             frm.TxtDocRef.Value = docRef;
             frm.TxtNumDocRef.Value = numRef;
             frm.TxtAfecto.Value = afecto;
@@ -96,6 +96,27 @@ namespace CSharpTests
             return (T)objeto.GetType().GetField(nombre, System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Public).GetValue(objeto);
         }
 
+        /// <summary>
+        /// La grilla de compras (1) o ventas (2) del mes en la ventana principal, con o sin los pendientes, como la dejan el
+        /// inicio del programa y los botones de la cinta (la pestaña dice el libro y se filtra el mes).
+        /// </summary>
+        private static DataGridView Grilla(FrmMenuPrincipal menu, int tipo, bool pendientes)
+        {
+            var parametros = new ClsParametrosCon(MdlVariables.StrCon);
+            parametros.Leer();
+            menu.GetType().GetField("Parametros", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).SetValue(menu, parametros);
+            menu.GetType().GetField("Comprobantes", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).SetValue(menu, new ClsComprobante(MdlVariables.StrCon));
+            var pestaña = Campo<DevComponents.DotNetBar.SuperTabItem>(menu, "SuperTabItemCompraVenta");
+            pestaña.Tag = tipo;
+            pestaña.Visible = true;
+            Campo<NumericUpDown>(menu, "TxtAño").Maximum = 9999;
+            Campo<NumericUpDown>(menu, "TxtAño").Value = Periodo;
+            Campo<ComboBox>(menu, "CmbMes").SelectedIndex = Mes - 1;
+            Campo<CheckBox>(menu, "CheckBoxX1Pendientes").Checked = pendientes;
+            Llamar(menu, "Filtrar_CompraVentas");
+            return Campo<DataGridView>(menu, "DgvListadoCompraVentas");
+        }
+
         [Fact]
         public void CompraYVentaSeIngresanListanYAbrenDesdeLaGrilla()
         {
@@ -106,22 +127,9 @@ namespace CSharpTests
                 Documento(2, 33, 96000002, 9001, 2000).Close();
                 using (var menu = new FrmMenuPrincipal())
                 {
-                    var parametros = new ClsParametrosCon(MdlVariables.StrCon);
-                    parametros.Leer();
-                    // Lo que el inicio del programa deja en la ventana principal.
-                    menu.GetType().GetField("Parametros", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).SetValue(menu, parametros);
-                    menu.GetType().GetField("Comprobantes", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).SetValue(menu, new ClsComprobante(MdlVariables.StrCon));
                     foreach (int tipo in new[] { 1, 2 })
                     {
-                        // Como los botones de compras y ventas de la cinta: la pestaña dice el libro y se filtra el mes.
-                        var pestaña = Campo<DevComponents.DotNetBar.SuperTabItem>(menu, "SuperTabItemCompraVenta");
-                        pestaña.Tag = tipo;
-                        pestaña.Visible = true;
-                        Campo<NumericUpDown>(menu, "TxtAño").Maximum = 9999;
-                        Campo<NumericUpDown>(menu, "TxtAño").Value = Periodo;
-                        Campo<ComboBox>(menu, "CmbMes").SelectedIndex = Mes - 1;
-                        Llamar(menu, "Filtrar_CompraVentas");
-                        var grilla = Campo<DataGridView>(menu, "DgvListadoCompraVentas");
+                        var grilla = Grilla(menu, tipo, false);
                         Assert.Equal(1, grilla.RowCount);
                         Assert.Equal(tipo == 1 ? 1190m : 2380m, Convert.ToDecimal(grilla.Rows[0].Cells["monto_total"].Value));
 
@@ -161,30 +169,66 @@ namespace CSharpTests
         }
 
         [Fact]
-        public void LibrosElectronicosDelMesSeEscribenEnSusArchivos()
+        public void DocumentoPendienteGrabadoEntraAlLibroSinTocarElContabilizado()
         {
             Preparar();
-            string carpeta = Path.Combine(Path.GetTempPath(), "libros_" + Guid.NewGuid().ToString("N"));
-            Directory.CreateDirectory(carpeta);
-            InformesContables.Ejecutar("DELETE FROM VenParametros");
-            InformesContables.Ejecutar("INSERT INTO VenParametros (directorio3, año) VALUES (@p0, @p1)", carpeta, Periodo);
             EnPantalla(() =>
             {
                 Documento(1, 33, 96000001, 501, 1000).Close();
-                Documento(2, 33, 96000002, 9001, 2000).Close();
+                // Un pendiente (importado) que trae el mismo correlativo del mes
+                InformesContables.Ejecutar("INSERT INTO cyvEncabezadoTemp (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, num_documento_fin, rut, fecha_ing, monto_afecto, monto_iva, monto_total, nulo)" +
+                    " VALUES (1, @p0, @p1, 33, 1, 7001, 7001, 96000002, @p2, 2000, 380, 2380, 0)", Mes, Periodo, new DateTime(Periodo, Mes, 12));
+                using (var menu = new FrmMenuPrincipal())
+                {
+                    var grilla = Grilla(menu, 1, true);
+                    Assert.Equal(1, grilla.RowCount);
+                    Llamar(menu, "DgvListadoCompraVentas_CellDoubleClick", grilla, new DataGridViewCellEventArgs(1, 0));
+                    var pendiente = (FrmDocumentoscyv)ToList(Application.OpenForms).Find(f => f is FrmDocumentoscyv);
+                    Assert.True(pendiente.Grabar());
+                    pendiente.Close();
+                }
+            });
+            Assert.Equal(501L, Convert.ToInt64(SentBaseDatos.Ejecutar("SELECT num_documento FROM cyvEncabezado WHERE periodo = @p0 AND tipo_ingreso = 1 AND correlativo = 1", Periodo)));
+            Assert.Equal(2L, Convert.ToInt64(SentBaseDatos.Ejecutar("SELECT correlativo FROM cyvEncabezado WHERE periodo = @p0 AND num_documento = 7001", Periodo)));
+            Assert.Equal(0, Convert.ToInt32(SentBaseDatos.Ejecutar("SELECT COUNT(*) FROM cyvEncabezadoTemp WHERE periodo = @p0", Periodo)));
+        }
+
+        [Fact]
+        public void LibrosElectronicosDelMesSeEscribenEnLaCarpetaYAñoDeLaEmpresa()
+        {
+            Preparar();
+            // La fila de VenParametros de la empresa (Database/Setup.sql): la carpeta de los libros y su año
+            string carpeta = Convert.ToString(SentBaseDatos.Ejecutar("SELECT directorio3 FROM VenParametros"));
+            int año = Convert.ToInt32(SentBaseDatos.Ejecutar("SELECT año FROM VenParametros"));
+            InformesContables.Ejecutar("DELETE FROM cyvEncabezado WHERE periodo = @p0 AND mes = @p1", año, Mes);
+            string Archivo(string nombre) => Path.Combine(carpeta, nombre + "04" + año + (nombre.Contains("_NPG_") ? ".SPF" : ".TXT"));
+            foreach (string nombre in new[] { "LCOMPRA", "LC_NPG_", "LVENTA", "LV_NPG_" })
+                File.Delete(Archivo(nombre));
+            var escritos = new Dictionary<string, string>();
+            EnPantalla(() =>
+            {
+                Documento(1, 33, 96000001, 501, 1000, periodo: año).Close();
+                Documento(2, 33, 96000002, 9001, 2000, periodo: año).Close();
                 var libros = new FrmLibrosElectronico();
                 libros.Show();
-                Assert.True(libros.Generar(0, 0, Periodo, Mes));
-                libros.Generar(1, 0, Periodo, Mes);
+                // Compras en Acepta y Signature; ventas en Acepta, Signature y DBNet (Acepta y DBNet escriben el mismo nombre)
+                Assert.True(libros.Generar(0, 0, año, Mes));
+                Assert.True(libros.Generar(0, 1, año, Mes));
+                libros.Generar(1, 0, año, Mes);
+                escritos["acepta"] = File.ReadAllText(Archivo("LVENTA"));
+                File.Delete(Archivo("LVENTA"));
+                libros.Generar(1, 1, año, Mes);
+                libros.Generar(1, 2, año, Mes);
                 libros.Close();
             });
-            string compras = File.ReadAllText(Path.Combine(carpeta, "LCOMPRA04" + Periodo + ".TXT"));
-            string ventas = File.ReadAllText(Path.Combine(carpeta, "LVENTA04" + Periodo + ".TXT"));
-            Assert.Contains("33|501|", compras);
-            Assert.Contains("|1190|", compras);
-            Assert.Contains("33|9001|", ventas);
-            InformesContables.Ejecutar("DELETE FROM VenParametros");
-            Directory.Delete(carpeta, true);
+            Assert.Contains("33|501|", File.ReadAllText(Archivo("LCOMPRA")));
+            Assert.Contains("|0000000501|", File.ReadAllText(Archivo("LC_NPG_")));
+            Assert.Contains("33|9001|", escritos["acepta"]);
+            Assert.Contains("|" + año + "-04|", escritos["acepta"]);
+            Assert.Contains("|04-" + año + "|VENTA|", File.ReadAllText(Archivo("LV_NPG_")));
+            Assert.Contains("d:   033|0000009001|", File.ReadAllText(Archivo("LV_NPG_")));
+            Assert.Contains("B;33;;1;0;0;2000;;380;", File.ReadAllText(Archivo("LVENTA")));
+            Assert.Contains("C;33;9001;", File.ReadAllText(Archivo("LVENTA")));
         }
     }
 }
