@@ -48,7 +48,7 @@ namespace Contabilidad
         private int Mes { get { return CmbMes.SelectedIndex + 1; } }
         private int Entero(string texto) { return Conversions.ToInteger(Conversion.Val(texto)); }
 
-        private void Agregar(string cuenta, decimal monto, bool alDebe, string glosa, long ctacte, int tipoDocto, long numDocto)
+        private void Agregar(string cuenta, decimal monto, bool alDebe, string glosa, long ctacte, int tipoDocto, long numDocto, string vencimiento = "")
         {
             if (monto == 0m)
                 return;
@@ -58,7 +58,7 @@ namespace Contabilidad
                 monto = -monto;
                 alDebe = !alDebe;
             }
-            Lineas.Rows.Add(cuenta, alDebe ? monto : 0m, alDebe ? 0m : monto, glosa, ctacte, tipoDocto, numDocto);
+            Lineas.Rows.Add(cuenta, alDebe ? monto : 0m, alDebe ? 0m : monto, glosa, ctacte, tipoDocto, numDocto, vencimiento);
         }
 
         /// <summary>Arma las lineas del comprobante con los documentos del mes que falta centralizar.</summary>
@@ -72,12 +72,13 @@ namespace Contabilidad
             Lineas.Columns.Add("ctacte", typeof(long));
             Lineas.Columns.Add("tipo_docto", typeof(int));
             Lineas.Columns.Add("num_docto", typeof(long));
+            Lineas.Columns.Add("vencimiento", typeof(string));
             DataTable docs = new DataTable();
             using (SqlConnection cnn = new SqlConnection(MdlVariables.StrCon))
             {
                 string sql = "SELECT tipo_documento, num_documento, rut, ISNULL(monto_afecto, 0) AS afecto, ISNULL(monto_exento, 0) AS exento,"
                            + " ISNULL(monto_iva, 0) AS iva, ISNULL(imp_especifico, 0) AS especifico, ISNULL(monto_adicional, 0) AS adicional,"
-                           + " ISNULL(iva_ret, 0) AS retenido, ISNULL(monto_total, 0) AS total"
+                           + " ISNULL(iva_ret, 0) AS retenido, ISNULL(monto_total, 0) AS total, fecha_vto"
                            + " FROM cyvEncabezado"
                            + " WHERE tipo_ingreso = @tiping AND periodo = @periodo AND mes = @mes AND ISNULL(nulo, 0) = 0 AND ISNULL(num_compro, 0) = 0"
                            + " AND (@corfin = 0 OR correlativo BETWEEN @corini AND @corfin)"
@@ -113,7 +114,8 @@ namespace Contabilidad
                 retenido += signo * Conversions.ToDecimal(d["retenido"]);
                 if (porDocumento)
                     Agregar(compras ? Parametros.TotDefcompra : Parametros.TotDefventa, signo * Conversions.ToDecimal(d["total"]), !compras,
-                        glosa, Information.IsDBNull(d["rut"]) ? 0L : Conversions.ToLong(d["rut"]), tipoDoc, Conversions.ToLong(d["num_documento"]));
+                        glosa, Information.IsDBNull(d["rut"]) ? 0L : Conversions.ToLong(d["rut"]), tipoDoc, Conversions.ToLong(d["num_documento"]),
+                        Information.IsDBNull(d["fecha_vto"]) ? "" : Conversions.ToDate(d["fecha_vto"]).ToShortDateString());
                 else
                     total += signo * Conversions.ToDecimal(d["total"]);
             }
@@ -182,7 +184,7 @@ namespace Contabilidad
                 Comprobante.item = "0";
                 Comprobante.tipo_docto = Conversions.ToString(l["tipo_docto"]);
                 Comprobante.num_docto = Conversions.ToString(l["num_docto"]);
-                Comprobante.vencimiento = "";
+                Comprobante.vencimiento = Conversions.ToString(l["vencimiento"]);
                 Comprobante.analisis = "0";
                 Comprobante.uni_negocio = Entero(TxtUnidad.Text);
                 Comprobante.moneda = "0";

@@ -20,6 +20,7 @@ namespace Contabilidad
     {
         private ClsParametrosCon Parametros;
         private ClsComprobante Comprobante;
+        private ClsPlandeCuentas Cuenta;
         private DataTable Datos;
 
         public FrmImpComprobante()
@@ -32,6 +33,7 @@ namespace Contabilidad
         {
             Parametros = new ClsParametrosCon(MdlVariables.StrCon);
             Comprobante = new ClsComprobante(MdlVariables.StrCon);
+            Cuenta = new ClsPlandeCuentas(MdlVariables.StrCon);
             Parametros.Leer();
         }
 
@@ -83,7 +85,10 @@ namespace Contabilidad
             return Valor(fila, "tipo", "") + "|" + Valor(fila, "numero", "0") + "|" + Valor(fila, "fecha", "");
         }
 
-        /// <summary>Graba los comprobantes leidos; devuelve cuantos (ninguno si uno esta descuadrado).</summary>
+        /// <summary>
+        /// Graba los comprobantes leidos; devuelve cuantos (ninguno si uno esta descuadrado, tiene una cuenta que no
+        /// existe o no es de imputacion o cae en un mes cerrado, como en el ingreso de comprobantes).
+        /// </summary>
         private int Importar()
         {
             // Primero se revisa que cada comprobante cuadre
@@ -91,6 +96,16 @@ namespace Contabilidad
             decimal diferencia = 0m;
             foreach (DataRow fila in Datos.Rows)
             {
+                DateTime fechaFila = Conversions.ToDate(Valor(fila, "fecha", ""));
+                Cuenta.Periodo = fechaFila.Year;
+                Cuenta.Cuenta = Valor(fila, "cuenta", "0");
+                if (!Cuenta.Leer(4))
+                {
+                    MdlVariables.Alerta_Msgbox("Cuenta " + Cuenta.Cuenta + " no existe o no es de imputación", "Alerta");
+                    return 0;
+                }
+                if (frmComprobante.MesCerrado(Parametros, fechaFila))
+                    return 0;
                 if (clave != null && Clave(fila) != clave && diferencia != 0m)
                     break;
                 if (Clave(fila) != clave)

@@ -95,6 +95,7 @@ namespace Contabilidad
             this.DgvLineas.Columns["debe"].DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight;
             this.DgvLineas.Columns["haber"].DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight;
             this.DgvLineas.CellEndEdit += new DataGridViewCellEventHandler(this.DgvLineas_CellEndEdit);
+            this.DgvLineas.CellValidating += new DataGridViewCellValidatingEventHandler(this.DgvLineas_CellValidating);
             //
             // totales
             //

@@ -135,7 +135,7 @@ namespace Contabilidad
             decimal debe = 0m, haber = 0m;
             foreach (DataGridViewRow fila in DgvLineas.Rows)
             {
-                if (fila.IsNewRow) continue;
+                if (fila.IsNewRow || Strings.Trim(Conversions.ToString(fila.Cells["cuenta"].Value)) == "") continue;
                 debe += Valor(fila.Cells["debe"].Value);
                 haber += Valor(fila.Cells["haber"].Value);
             }
@@ -145,8 +145,8 @@ namespace Contabilidad
             TxtDiferencia.Text = (debe - haber).ToString(N);
         }
 
-        /// <summary>True si el mes de la fecha esta cerrado (ConPeriodos).</summary>
-        private bool MesCerrado(DateTime fecha)
+        /// <summary>True si el mes de la fecha esta cerrado (ConPeriodos); tambien revisa los comprobantes importados.</summary>
+        internal static bool MesCerrado(ClsParametrosCon Parametros, DateTime fecha)
         {
             Parametros.agno = fecha.Year.ToString();
             Parametros.Leer_Periodo();
@@ -195,7 +195,7 @@ namespace Contabilidad
                 MdlVariables.Alerta_Msgbox("Comprobante Descuadrado", "Alerta");
                 return false;
             }
-            if (MesCerrado(fecha) || (!nuevo && fechaLeida.Year != periodo && MesCerrado(fechaLeida)))
+            if (MesCerrado(Parametros, fecha) || (!nuevo && fechaLeida.Year != periodo && MesCerrado(Parametros, fechaLeida)))
                 return false;
 
             Comprobante.tipo = tipo;
@@ -278,7 +278,7 @@ namespace Contabilidad
             int numero = Conversions.ToInteger(TxtNumero.Text);
             if (eliminado)
                 return Comprobante.BorrarEliminado(ref tipo, ref numero, fechaLeida);
-            if (MesCerrado(fechaLeida))
+            if (MesCerrado(Parametros, fechaLeida))
                 return false;
             Comprobante.tipo = tipo.ToString();
             Comprobante.numero = numero.ToString();
@@ -298,7 +298,7 @@ namespace Contabilidad
             DateTime fecha = fechaLeida;
             Comprobante.tipo = tipo.ToString();
             Comprobante.numero = numero.ToString();
-            if (Comprobante.Existe(fecha.Year.ToString(), "1"))
+            if (Comprobante.Existe(fecha.Year.ToString(), Parametros.Foliacion.ToString()))
                 TxtNumero.Text = "";
             nuevo = true;
             eliminado = false;
@@ -366,15 +366,21 @@ namespace Contabilidad
                 MdlVariables.Info_Msgbox("Comprobante N° " + TxtNumero.Text + " Recuperado", "Información");
         }
 
+        // La descripcion sale de la cuenta digitada: en una linea nueva la celda aun no entrega su valor en CellEndEdit.
+        private void DgvLineas_CellValidating(object sender, DataGridViewCellValidatingEventArgs e)
+        {
+            if (e.RowIndex < 0 || DgvLineas.Columns[e.ColumnIndex].Name != "cuenta" || !DgvLineas.IsCurrentCellInEditMode) return;
+            Cuenta.Periodo = DtpFecha.Value.Year;
+            Cuenta.Cuenta = Strings.Trim(Conversions.ToString(e.FormattedValue));
+            DgvLineas.Rows[e.RowIndex].Cells["descripcion"].Value = Cuenta.Leer(4) ? Cuenta.Descripcion : "";
+        }
+
         private void DgvLineas_CellEndEdit(object sender, DataGridViewCellEventArgs e)
         {
             if (e.RowIndex < 0) return;
             DataGridViewRow fila = DgvLineas.Rows[e.RowIndex];
             if (DgvLineas.Columns[e.ColumnIndex].Name == "cuenta")
             {
-                Cuenta.Periodo = DtpFecha.Value.Year;
-                Cuenta.Cuenta = Strings.Trim(Conversions.ToString(fila.Cells["cuenta"].Value));
-                fila.Cells["descripcion"].Value = Cuenta.Leer(4) ? Cuenta.Descripcion : "";
                 if (Information.IsNothing(fila.Cells["glosa_linea"].Value))
                     fila.Cells["glosa_linea"].Value = TxtGlosa.Text;
             }
