@@ -4,6 +4,8 @@
 set -uo pipefail
 cd "$(dirname "$0")"
 export LANG=es_CL.UTF-8 MONO_IOMAP=all
+# The Excel program's stand-in (stubs/Excel/Programa/EXCEL), which F29 starts with the workbook it wrote.
+export PATH="$PWD/stubs/Excel/Programa:$PATH"
 
 dotnet build Contabilidad.sln -nologo -v q -clp:ErrorsOnly || { echo "0 passed, 1 failed"; exit 1; }
 
