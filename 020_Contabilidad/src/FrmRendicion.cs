@@ -21,6 +21,7 @@ namespace Contabilidad
         private bool existe;
         private decimal totalLeido;
         private string estadoLeido = "0";
+        private string codigoLeido = "";
 
         public FrmRendicion()
         {
@@ -80,6 +81,7 @@ namespace Contabilidad
             Encabezado.codigo = "0";
             Encabezado.ultimaRendicion();
             txtCodigoRendicion.Text = (Conversion.Val(Encabezado.codigo) + 1).ToString();
+            codigoLeido = txtCodigoRendicion.Text;
             DtpFecha.Value = DateTime.Today;
             TxtDescripcion.Text = "";
             TxtFondo.Text = "";
@@ -98,6 +100,7 @@ namespace Contabilidad
         {
             Encabezado = new ClsRendEncabezado(MdlVariables.StrCon);
             Encabezado.codigo = Strings.Trim(txtCodigoRendicion.Text);
+            codigoLeido = Encabezado.codigo;
             existe = Encabezado.Leer();
             DgvDetalle.Rows.Clear();
             if (!existe)
@@ -263,7 +266,8 @@ namespace Contabilidad
 
         private void txtCodigoRendicion_Leave(object sender, EventArgs e)
         {
-            if (Conversion.Val(txtCodigoRendicion.Text) > 0)
+            // Solo un codigo cambiado se lee: bajo Mono este Leave llega tambien dentro del EndEdit de la grilla.
+            if (Conversion.Val(txtCodigoRendicion.Text) > 0 && Strings.Trim(txtCodigoRendicion.Text) != codigoLeido)
                 Leer();
         }
 

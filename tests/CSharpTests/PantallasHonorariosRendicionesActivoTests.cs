@@ -155,6 +155,8 @@ namespace CSharpTests
                 string cod = Campo<TextBox>(concepto, "TxtCodigo").Text;
                 lineas.Rows.Add(cod, "", "33", "101", "77100200", "TAXI", "12000");
                 lineas.Rows.Add(cod, "", "33", "102", "77100200", "BUS", "8000");
+                // Bajo Mono el Leave del codigo llega dentro del EndEdit de la grilla: con el codigo sin cambiar no relee
+                Llamar(rend, "txtCodigoRendicion_Leave", rend, EventArgs.Empty);
                 Assert.True(rend.Grabar());
                 Assert.Equal(30000m, Convert.ToDecimal(Ejecutar("SELECT saldo FROM rendFondos WHERE codigoFondo = @p0", codigoFondo)));
 
