@@ -2762,6 +2762,16 @@ BEGIN
     WHERE r.codigo = CONVERT(INT, @codigo)
 END
 GO
+-- sp_rendConceptosRindeOnline_Sel (ClsConceptosRendicion.LeerRindeOnline, Sincroniza Rinde Online): the concept whose Rinde
+-- Online code is @concepto, as sp_rendConceptos_Sel gives it.
+CREATE PROCEDURE sp_rendConceptosRindeOnline_Sel @concepto VARCHAR(50)
+AS
+BEGIN
+    DECLARE @codigo VARCHAR(10)
+    SELECT @codigo = CONVERT(VARCHAR(10), codigo) FROM rendConceptos WHERE concepto_rindeonline = @concepto
+    EXEC sp_rendConceptos_Sel @codigo
+END
+GO
 CREATE PROCEDURE sp_rendConceptos_Ins @codigo VARCHAR(10), @descripcion VARCHAR(100), @cuenta VARCHAR(20), @uninegocio VARCHAR(10),
     @item VARCHAR(10), @concepto_rindeonline VARCHAR(50), @fecing VARCHAR(30), @loging VARCHAR(50), @fecmod VARCHAR(30), @nuevo INT
 AS

@@ -91,6 +91,28 @@ USE PELDAREX_760000000
 GO
 INSERT INTO VenDocumentos (grudoc, coddoc, nomdoc, codsii, copias) VALUES (2, 33, 'FACTURA ELECTRONICA', 33, 1)
 GO
+-- 020_Contabilidad (Rendiciones, Sincroniza Rinde Online): the try company in the Rinde Online database (legalNumber = its rut
+-- and check digit), one of its users and three reports not yet taken by the program, two of them on the service's fund 501.
+-- The program takes a report whose user's email is a current account's email (conCtacte.emacte); idConcepto is the
+-- concept's Rinde Online code (rendConceptos.concepto_rindeonline), idFondo the fund's (rendFondos.rindeOnline).
+USE RINDEONLINE
+GO
+SET IDENTITY_INSERT fund ON
+GO
+INSERT INTO business (legalNumber) VALUES ('760000000-9')
+GO
+INSERT INTO [user] (email, isvalid) VALUES ('juan.perez@empresa.cl', 1)
+GO
+INSERT INTO fund (id, amount, pendingToRender, lastSurrender, title, status, businessId, userId) VALUES (501, 100000, 100000, NULL, 'FONDO JUAN', 'Abierto', 1, 1)
+GO
+INSERT INTO surrender (businessId, userId, fundId, surrenderDate, title, amount) VALUES
+    (1, 1, 501, '10/12/2026', 'VIAJE A VALPARAISO', 23500), (1, 1, 501, '11/12/2026', 'REUNION CLIENTE', 12000),
+    (1, 1, NULL, '12/12/2026', 'COMPRA MATERIALES', 9990)
+GO
+INSERT INTO expense (surrenderId, documentType, documentNumber, documentRut, ot, conceptId, amount, refundable, description) VALUES
+    (1, 33, 7001, '77.100.200-2', NULL, 'TAXI', 8500, 0, 'TAXI AL TERMINAL'), (1, 33, 7002, '77.100.200-2', NULL, 'COMIDA', 15000, 0, 'ALMUERZO'),
+    (2, 39, 8801, '', NULL, 'COMIDA', 12000, 0, 'CAFE CON CLIENTE'), (3, 33, 450, '76.543.210-3', 15, 'MATERIAL', 9990, 1, 'RESMAS')
+GO
 -- 020_Contabilidad FrmCuentasCorrientes: the try company's commune, region and country for its combos (a current account
 -- needs a commune to be saved).
 USE PELDAREX_760000000

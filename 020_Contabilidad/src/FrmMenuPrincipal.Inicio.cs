@@ -48,6 +48,7 @@ namespace Contabilidad
             oConexion.BDD_("Peldarex_" + MdlVariables.rutempresa);
             MdlVariables.stringConnectionAdminMaster = "Data Source=" + MdlVariables.mi_Servidor + ";Initial Catalog=Master;Persist Security Info=False;User ID=" + MdlVariables.usuario + ";Password=" + MdlVariables.pass + ";Connect Timeout=5";
             global::BD.ABD.CadenaConexion = MdlVariables.StrCon;
+            carga_servicios_config();
 
             CargarIdContrato_IdEmpresa();
             CargarPais();
@@ -56,6 +57,7 @@ namespace Contabilidad
 
             unRegistro = new Registro(MdlVariables.StrCon);
             unRegistro.Leer();
+            MdlVariables.rutCompletoEmpresa = unRegistro.rutemp + "-" + unRegistro.digemp;
             Parametros = new ClsParametrosCon(MdlVariables.StrCon);
             Parametros.Leer();
             MdlVariables.panama = MdlVariables.pais == 507;
@@ -66,7 +68,7 @@ namespace Contabilidad
             unDetalleRendicion = new ClsRendDetalle(MdlVariables.StrCon);
             unConceptoRendicion = new ClsConceptosRendicion(MdlVariables.StrCon);
             unGasto = new ClsGastos(MdlVariables.StrCon);
-            unRindeOnline = new ClsRindeOnline(MdlVariables.StrCon);
+            unRindeOnline = new ClsRindeOnline(MdlVariables.cnxRindeOnline);
             EncabezadoHon = new ClsHonEncabezado(MdlVariables.StrCon);
             Comprobantes = new ClsComprobante(MdlVariables.StrCon);
             myBD = new BD(MdlVariables.StrCon);
@@ -83,6 +85,22 @@ namespace Contabilidad
             BackgroundWorker1.RunWorkerAsync();
             BackgroundWorkerSensorUsuario.RunWorkerAsync();
             inicio_app = false;
+        }
+
+        /// <summary>
+        /// Los servicios de fuera, de CONFIG.INI como [CONEXION]: la base de Rinde Online ([RINDEONLINE]: SERVIDOR, USER,
+        /// PASS cifrada, PUERTO y BASE, el catalogo).
+        /// </summary>
+        private void carga_servicios_config()
+        {
+            EncDec.Clase_EncDec desCifrar = new EncDec.Clase_EncDec();
+            CIniClass ini = new CIniClass();
+            ini.Archivo = MdlVariables.dirini;
+            string servidor = ini.LeeIni("RINDEONLINE", "SERVIDOR", "").Trim();
+            string puerto = ini.LeeIni("RINDEONLINE", "PUERTO", "0").Trim();
+            if (servidor.Split('\\').Length == 1 && Conversion.Val(puerto) != 0)
+                servidor = servidor + "," + puerto;
+            MdlVariables.cnxRindeOnline = "Data Source=" + servidor + ";Initial Catalog=" + ini.LeeIni("RINDEONLINE", "BASE", "").Trim() + ";Persist Security Info=False;User ID=" + ini.LeeIni("RINDEONLINE", "USER", "").Trim() + ";Password=" + desCifrar.DecryptText(ini.LeeIni("RINDEONLINE", "PASS", "").Trim()) + ";Connect Timeout=5";
         }
 
         #region Rendiciones

@@ -3,7 +3,7 @@
 #   bash stubs/SqlServer/servidor.sh start   # PostgreSQL on 127.0.0.1:${PG_PORT:-54329}, stand-in on 127.0.0.1:${SQLSERVER_PORT:-14330}
 #   bash stubs/SqlServer/servidor.sh stop
 #   bash stubs/SqlServer/servidor.sh restart # stand-in only (fresh database, Database/ reloaded); PostgreSQL keeps running
-# Each start gives a fresh database and loads Database/Master.sql, PELDAREX.sql, Empresa.sql, Setup.sql.
+# Each start gives a fresh database and loads Database/Master.sql, PELDAREX.sql, Empresa.sql, RindeOnline.sql, Setup.sql.
 set -euo pipefail
 
 REPO="$(cd "$(dirname "${BASH_SOURCE[0]}")/../.." && pwd)"
@@ -66,7 +66,7 @@ start() {
     cd "$REPO"
     nohup dotnet "$RUN/sqlserver-bin/SqlServer.dll" --port "$PORT" \
         --pg "Host=127.0.0.1;Port=$PGPORT;Username=postgres;Database=$PGDB" --user sa --password peldarex \
-        --load Database/Master.sql --load Database/PELDAREX.sql --load Database/Empresa.sql --load Database/Setup.sql \
+        --load Database/Master.sql --load Database/PELDAREX.sql --load Database/Empresa.sql --load Database/RindeOnline.sql --load Database/Setup.sql \
         >"$RUN/sqlserver.log" 2>&1 &
     echo $! >"$RUN/sqlserver.pid"
     for _ in $(seq 1 240); do

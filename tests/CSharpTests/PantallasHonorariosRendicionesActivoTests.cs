@@ -175,6 +175,51 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void SincronizaRindeTraeLaRendicionAlFondoYLaCierraConMensaje()
+        {
+            EnPantalla(() =>
+            {
+                Ejecutar("DELETE FROM rendDetalle; DELETE FROM rendEncabezado; DELETE FROM rendFondos; DELETE FROM rendConceptos;" +
+                         " DELETE FROM conCtacte WHERE rutcte = 77100300");
+                Ejecutar("DELETE FROM RINDEONLINE.dbo.expense WHERE description = 'PEAJE LO PRADO'; DELETE FROM RINDEONLINE.dbo.surrender WHERE title = 'PEAJES RUTA 68';" +
+                         " DELETE FROM RINDEONLINE.dbo.business WHERE legalNumber = '779990000-1'; DELETE FROM RINDEONLINE.dbo.[user] WHERE email = 'rendidor@prueba.cl'");
+                Ejecutar("INSERT INTO conCtacte (rutcte, digcte, nomcte, emacte) VALUES (77100300, '3', 'RENDIDOR', 'rendidor@prueba.cl')");
+                Ejecutar("INSERT INTO rendConceptos (codigo, descripcion, cuenta, concepto_rindeonline) VALUES (7, 'PEAJES', '4202001', 'PEAJE')");
+                Ejecutar("INSERT INTO rendFondos (codigoFondo, monto, colaborador, codigoTipoFondo, rindeOnline) VALUES ('9', 50000, '77100300', '1', 901)");
+                // En Rinde Online: la empresa, su usuario y una rendicion abierta del fondo 901 con un gasto
+                Ejecutar("INSERT INTO RINDEONLINE.dbo.business (legalNumber) VALUES ('779990000-1')");
+                Ejecutar("INSERT INTO RINDEONLINE.dbo.[user] (email) VALUES ('rendidor@prueba.cl')");
+                Ejecutar("INSERT INTO RINDEONLINE.dbo.surrender (businessId, userId, fundId, surrenderDate, title, amount)" +
+                         " SELECT b.id, u.id, 901, '05/03/2032', 'PEAJES RUTA 68', 4200 FROM RINDEONLINE.dbo.business b, RINDEONLINE.dbo.[user] u" +
+                         " WHERE b.legalNumber = '779990000-1' AND u.email = 'rendidor@prueba.cl'");
+                object rendicion = Ejecutar("SELECT MAX(id) FROM RINDEONLINE.dbo.surrender");
+                Ejecutar("INSERT INTO RINDEONLINE.dbo.expense (surrenderId, documentType, documentNumber, documentRut, conceptId, amount, description)" +
+                         " VALUES (@p0, 33, 5501, '76.100.100-1', 'PEAJE', 4200, 'PEAJE LO PRADO')", rendicion);
+
+                string ini = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "CONFIG_" + Guid.NewGuid().ToString("N") + ".INI");
+                System.IO.File.WriteAllText(ini, "[RINDEONLINE]\r\nSERVIDOR=127.0.0.1\r\nUSER=sa\r\nPASS=" + new Cls_Utiles().GenerateHashMD5("peldarex") +
+                    "\r\nPUERTO=" + new SqlConnectionStringBuilder(Conexion()).DataSource.Split(',')[1] + "\r\nBASE=RINDEONLINE\r\n");
+                MdlVariables.dirini = ini;
+                MdlVariables.rutCompletoEmpresa = "779990000-1";
+                using (var menu = new FrmMenuPrincipal())
+                {
+                    // Lo que el inicio del programa deja en la ventana principal.
+                    Llamar(menu, "carga_servicios_config");
+                    foreach (var campo in new object[] { new Clientes(MdlVariables.StrCon), new ClsFondos(MdlVariables.StrCon), new ClsRendEncabezado(MdlVariables.StrCon),
+                        new ClsRendDetalle(MdlVariables.StrCon), new ClsConceptosRendicion(MdlVariables.StrCon), new ClsRindeOnline(MdlVariables.cnxRindeOnline) })
+                        Array.Find(typeof(FrmMenuPrincipal).GetFields(BindingFlags.Instance | BindingFlags.NonPublic), f => f.FieldType == campo.GetType() && f.Name.StartsWith("un")).SetValue(menu, campo);
+                    Llamar(menu, "btnSincronizaRindeOnline_Click", null, EventArgs.Empty);
+                }
+                System.IO.File.Delete(ini);
+                object codigo = Ejecutar("SELECT codigo FROM rendEncabezado WHERE idrindeonline = CONVERT(VARCHAR(50), @p0)", rendicion);
+                Assert.Equal("9", Ejecutar("SELECT fondo FROM rendEncabezado WHERE codigo = @p0", codigo));
+                Assert.Equal(4200m, Convert.ToDecimal(Ejecutar("SELECT SUM(monto) FROM rendDetalle WHERE codigorendicion = @p0 AND concepto = 7 AND rutdoc = 76100100", codigo)));
+                Assert.Equal("Cerrado", Ejecutar("SELECT status FROM RINDEONLINE.dbo.surrender WHERE id = @p0", rendicion));
+                Assert.Equal(Convert.ToInt32(codigo), Convert.ToInt32(Ejecutar("SELECT prixusId FROM RINDEONLINE.dbo.surrender WHERE id = @p0", rendicion)));
+            });
+        }
+
+        [Fact]
         public void MaestrosDeActivoSeGrabanYLeen()
         {
             EnPantalla(() =>
