@@ -12,6 +12,7 @@ EXE=020_Contabilidad/src/bin/Debug
 
 dotnet build Contabilidad.sln -nologo -v q -clp:ErrorsOnly
 bash stubs/SqlServer/servidor.sh start
+bash stubs/Portal/portal.sh start
 
 # The password is kept as the program reads it (Clase_EncDec.DecryptText): "peldarex" encrypted with the
 # program's own TripleDES.
@@ -27,6 +28,10 @@ USER=sa
 PASS=m4/2g3Ql4Lu156Dm/FjsHQ==
 PUERTO=$PUERTO
 BASE=RINDEONLINE
+[PORTAL]
+URL=http://127.0.0.1:${PORTAL_PORT:-18330}/
+USER=contabilidad
+PASS=m4/2g3Ql4Lu156Dm/FjsHQ==
 INI
 
 if [ -z "${DISPLAY:-}" ]; then

@@ -10,13 +10,15 @@ dotnet build Contabilidad.sln -nologo -v q -clp:ErrorsOnly || { echo "0 passed, 
 # The database stand-in (PostgreSQL behind a TDS front) and a display for the forms.
 if [ -x stubs/SqlServer/servidor.sh ] || [ -f stubs/SqlServer/servidor.sh ]; then
   bash stubs/SqlServer/servidor.sh start || { echo "0 passed, 1 failed"; exit 1; }
-  trap 'bash stubs/SqlServer/servidor.sh stop >/dev/null 2>&1' EXIT
+  trap 'bash stubs/SqlServer/servidor.sh stop >/dev/null 2>&1; bash stubs/Portal/portal.sh stop >/dev/null 2>&1' EXIT
 fi
+# The document portal stand-in that "Compra Venta Actualizar Url" consults.
+bash stubs/Portal/portal.sh start >/dev/null || { echo "0 passed, 1 failed"; exit 1; }
 if [ -z "${DISPLAY:-}" ]; then
   Xvfb :97 -screen 0 1280x1024x24 >/dev/null 2>&1 &
   XVFB_PID=$!
   export DISPLAY=:97
-  trap 'kill $XVFB_PID 2>/dev/null; [ -f stubs/SqlServer/servidor.sh ] && bash stubs/SqlServer/servidor.sh stop >/dev/null 2>&1' EXIT
+  trap 'kill $XVFB_PID 2>/dev/null; bash stubs/Portal/portal.sh stop >/dev/null 2>&1; [ -f stubs/SqlServer/servidor.sh ] && bash stubs/SqlServer/servidor.sh stop >/dev/null 2>&1' EXIT
 fi
 
 # A message box that the code under test opens would wait for a click forever: a window still open at the

@@ -1989,14 +1989,15 @@ GO
 -- purchase (@tipo 1) or sales (2) documents of @periodo/@mes, or with @porfecdoc 1 those whose date is from @fecini to
 -- @fecfin; @contabilizado 1 only those with a voucher, 2 only those without; @unineg, @usuario ('0'), @rut, @codsii,
 -- @numdoc 0 take all; @pendientes 1 lists the pending copies (cyvEncabezadoTemp); @parametroAprobacion 1 keeps the
--- approval state @estadoAprobacion; @diferencia 1 only the documents whose parts do not add up to the total.
+-- approval state @estadoAprobacion; @diferencia 1 only the documents whose parts do not add up to the total. alias_doc
+-- (the document type, int) and check (0, nothing ticked) are what "Compra Venta Actualizar Url" reads from the listing.
 CREATE PROCEDURE sp_conListadoCompraVentas @tipo INT, @periodo INT, @mes INT, @fecini VARCHAR(20), @fecfin VARCHAR(20),
     @estado INT, @contabilizado INT, @porfecdoc INT, @unineg INT, @usuario VARCHAR(50), @rut INT, @codsii INT,
     @pendientes INT, @parametroAprobacion INT, @estadoAprobacion INT, @diferencia INT, @numdoc BIGINT
 AS
 BEGIN
     SELECT * FROM (
-        SELECT c.mes, c.mes AS mesnum, c.periodo, c.correlativo, CONVERT(VARCHAR(10), c.tipo_documento) AS alias_doc,
+        SELECT c.mes, c.mes AS mesnum, c.periodo, c.correlativo, c.tipo_documento AS alias_doc,
                c.tipo_documento, c.tipo_ingreso, c.num_documento, c.num_documento AS numero, c.num_documento AS ORDENNUM,
                c.rut, t.nomcte, c.fecha_ing, c.fecing, c.fecha_vto, c.glosa, ISNULL(c.num_compro, 0) AS comprobante,
                ISNULL(c.num_compro, 0) AS num_compro,
@@ -2010,11 +2011,11 @@ BEGIN
                ISNULL(c.monto_total, 0) - (ISNULL(c.monto_afecto, 0) + ISNULL(c.monto_exento, 0) + ISNULL(c.monto_iva, 0)
                    + ISNULL(c.monto_adicional, 0) + ISNULL(c.imp_especifico, 0) - ISNULL(c.iva_ret, 0)) AS diferencia,
                CASE WHEN c.tipo_documento IN (60, 61) THEN '-' ELSE '+' END AS libro, ISNULL(c.url, '') AS url,
-               ISNULL(c.aprobacion, 0) AS estadoapro, '' AS estado, c.unidad_negocio, c.loging, c.nulo
+               ISNULL(c.aprobacion, 0) AS estadoapro, '' AS estado, c.unidad_negocio, c.loging, c.nulo, 0 AS [check]
         FROM cyvEncabezado c LEFT JOIN conCtacte t ON t.rutcte = c.rut
         WHERE @pendientes <> 1
         UNION ALL
-        SELECT c.mes, c.mes, c.periodo, c.correlativo, CONVERT(VARCHAR(10), c.tipo_documento), c.tipo_documento, c.tipo_ingreso,
+        SELECT c.mes, c.mes, c.periodo, c.correlativo, c.tipo_documento, c.tipo_documento, c.tipo_ingreso,
                c.num_documento, c.num_documento, c.num_documento, c.rut, t.nomcte, c.fecha_ing, c.fecing, c.fecha_vto, c.glosa, 0, 0,
                'NO PAGADO', ISNULL(c.origen, 0), ISNULL(c.monto_afecto, 0), ISNULL(c.monto_exento, 0), ISNULL(c.monto_iva, 0),
                ISNULL(c.monto_adicional, 0), ISNULL(c.imp_especifico, 0), ISNULL(c.iva_ret, 0), ISNULL(c.iva_rec, 0),
@@ -2022,7 +2023,7 @@ BEGIN
                ISNULL(c.monto_total, 0) - (ISNULL(c.monto_afecto, 0) + ISNULL(c.monto_exento, 0) + ISNULL(c.monto_iva, 0)
                    + ISNULL(c.monto_adicional, 0) + ISNULL(c.imp_especifico, 0) - ISNULL(c.iva_ret, 0)),
                CASE WHEN c.tipo_documento IN (60, 61) THEN '-' ELSE '+' END, ISNULL(c.url, ''), ISNULL(c.aprobacion, 0), '',
-               c.unidad_negocio, c.loging, c.nulo
+               c.unidad_negocio, c.loging, c.nulo, 0
         FROM cyvEncabezadoTemp c LEFT JOIN conCtacte t ON t.rutcte = c.rut
         WHERE @pendientes = 1
     ) d

@@ -25,8 +25,8 @@ namespace Contabilidad
         private async void btnCompraVentaActualizarUrl_Click(object sender, System.EventArgs e)
         {
 
-            // An expired or invalid token ends the click without any message. This check runs
-            // before the grid is checked for emptiness.
+            // An expired or invalid token, that the portal does not renew, ends the click without any
+            // message. This check runs before the grid is checked for emptiness.
             if (!MdlConsumoApi.AccessTokenEsValido())
             {
                 return;
@@ -38,8 +38,7 @@ namespace Contabilidad
                 PeldarexMsgAlerta.Mensaje("Lista vacia", "No hay documentos que mostrar.", PeldarexMsgAlerta.EIconoMSG.Informacion, PeldarexMsgAlerta.EBotonesMSG.Ok);
                 return;
             }
-            // The portal token is created only after the grid is known to have rows, so an empty
-            // list never triggers a connection attempt.
+            // A fresh portal token is asked for only after the grid is known to have rows.
             if (!MdlConsumoApi.TuHuell__AddAccesToken())
             {
                 //-- PARA PROBAR LA CONEXION --
@@ -48,10 +47,11 @@ namespace Contabilidad
                 return;
             }
             // Only the rows whose check column is 1 are processed. If the user has ticked nothing,
-            // every current row of the purchase and sales table is processed instead.
-            var marcados = new DataView(MdlVariables.DsMenu.Tables[1], "check=1", "", DataViewRowState.CurrentRows);
+            // every current row of the purchase and sales listing is processed instead. The rows are a copy of
+            // the listing the grid shows, so they keep the url read from the database while the grid gets the new one.
+            var marcados = new DataView(((DataTable)DgvListadoCompraVentas.DataSource).Copy(), "check=1", "", DataViewRowState.CurrentRows);
             if (marcados.Count == 0)
-                marcados = new DataView(MdlVariables.DsMenu.Tables[1], "", "", DataViewRowState.CurrentRows);
+                marcados = new DataView(marcados.Table, "", "", DataViewRowState.CurrentRows);
             if (marcados.Count > 0)
             {
                 // Controls stay disabled while the awaited portal calls run. This stops a second
@@ -67,25 +67,24 @@ namespace Contabilidad
                         | Conversions.ToDouble(marcado["alias_doc"]) == 111 | Conversions.ToDouble(marcado["alias_doc"]) == 34)
                     {
                         verResultado(marcado);
-                        var dataView = new DataView(MdlVariables.DsMenu.Tables[1], "", "", DataViewRowState.CurrentRows);
-                        // The grid row is located by the row's position in an unsorted view of
-                        // Tables[1]. This only works while the grid rows stay in the same order as
-                        // the table rows.
-                        var indexCount = dataView.Find(marcado[4]);
+                        var dataView = new DataView(marcados.Table, "", "", DataViewRowState.CurrentRows);
+                        // The grid row is located by the row's position in the listing. This only
+                        // works while the grid rows stay in the same order as the table rows.
+                        var indexCount = dataView.Table.Rows.IndexOf(marcado.Row);
                         DataGridViewRow row = DgvListadoCompraVentas.Rows[indexCount];
                         DataGridViewCell dataGridViewCell1 = row.Cells["estado"];
                         dataGridViewCell1.Value = RegistrarDocumentoNuevo(true);
                         foreach (DataGridViewRow item in DgvListadoCompraVentas.Rows)
                         {
-                            DataGridViewCell valorOc = item.Cells[4];
-                            DataGridViewCell valorFolio = item.Cells[5];
+                            DataGridViewCell valorOc = item.Cells["comprobante"];
+                            DataGridViewCell valorFolio = item.Cells["numero"];
                             DataGridViewCell valor_ = item.Cells["rut"];
                             // A grid row is handled only when folio, voucher number and rut all
                             // match the current document. Folio and voucher are compared as float,
                             // so 1234 and 1234.0 count as equal. Grid rows that do not match fall
                             // through to the next iteration.
                             if ((float)Conversions.ToDouble(valorFolio.Value) == (float)Conversions.ToDouble(marcado["numero"]) && (float)Conversions.ToDouble(valorOc.Value) == (float)Conversions.ToDouble(marcado["comprobante"])
-                                && valor_.Value == marcado["rut"])
+                                && Operators.ConditionalCompareObjectEqual(valor_.Value, marcado["rut"], false))
                             {
                                 DataGridViewCell valorUrl = item.Cells["url"];
                                 try

@@ -89,7 +89,7 @@ namespace Contabilidad
 
         /// <summary>
         /// Los servicios de fuera, de CONFIG.INI como [CONEXION]: la base de Rinde Online ([RINDEONLINE]: SERVIDOR, USER,
-        /// PASS cifrada, PUERTO y BASE, el catalogo).
+        /// PASS cifrada, PUERTO y BASE, el catalogo) y el portal de documentos ([PORTAL]: URL, USER y PASS cifrada).
         /// </summary>
         private void carga_servicios_config()
         {
@@ -101,6 +101,9 @@ namespace Contabilidad
             if (servidor.Split('\\').Length == 1 && Conversion.Val(puerto) != 0)
                 servidor = servidor + "," + puerto;
             MdlVariables.cnxRindeOnline = "Data Source=" + servidor + ";Initial Catalog=" + ini.LeeIni("RINDEONLINE", "BASE", "").Trim() + ";Persist Security Info=False;User ID=" + ini.LeeIni("RINDEONLINE", "USER", "").Trim() + ";Password=" + desCifrar.DecryptText(ini.LeeIni("RINDEONLINE", "PASS", "").Trim()) + ";Connect Timeout=5";
+            MdlConsumoApi.urlPortal = ini.LeeIni("PORTAL", "URL", "").Trim();
+            MdlConsumoApi.usuarioPortal = ini.LeeIni("PORTAL", "USER", "").Trim();
+            MdlConsumoApi.clavePortal = desCifrar.DecryptText(ini.LeeIni("PORTAL", "PASS", "").Trim());
         }
 
         #region Rendiciones
@@ -370,7 +373,7 @@ namespace Contabilidad
             foreach (DataGridViewRow fila in DgvListadoCompraVentas.Rows)
             {
                 if (Operators.ConditionalCompareObjectEqual(fila.Cells["rut"].Value, documento["rut"], false)
-                    && Operators.ConditionalCompareObjectEqual(fila.Cells[5].Value, documento["numero"], false))
+                    && Operators.ConditionalCompareObjectEqual(fila.Cells["numero"].Value, documento["numero"], false))
                 {
                     DgvListadoCompraVentas.CurrentCell = fila.Cells["rut"];
                     break;

@@ -8,7 +8,7 @@ namespace Contabilidad
     /// <summary>Grabaciones de la grilla de compras y ventas tras consultar el portal de documentos.</summary>
     public static class MdlGestion
     {
-        /// <summary>Guarda el enlace del documento (url) en el documento de compra/venta con ese numero y comprobante.</summary>
+        /// <summary>Guarda el enlace del documento (url) en el documento de compra/venta con ese numero y comprobante (0: sin comprobante).</summary>
         public static bool ActualizarLink(string url, string numero, double comprobante)
         {
             try
@@ -16,7 +16,7 @@ namespace Contabilidad
                 using (SqlConnection cn = new SqlConnection(MdlVariables.StrCon))
                 {
                     cn.Open();
-                    SqlCommand cmd = new SqlCommand("UPDATE cyvEncabezado SET url = @url WHERE num_documento = @numero AND num_compro = @comprobante", cn);
+                    SqlCommand cmd = new SqlCommand("UPDATE cyvEncabezado SET url = @url WHERE num_documento = @numero AND ISNULL(num_compro, 0) = @comprobante", cn);
                     cmd.Parameters.AddWithValue("@url", url ?? "");
                     cmd.Parameters.AddWithValue("@numero", numero ?? "");
                     cmd.Parameters.AddWithValue("@comprobante", comprobante);

@@ -86,6 +86,17 @@ namespace CSharpTests
             return frm;
         }
 
+        /// <summary>
+        /// Lleva lo que sigue a un await a la ventana de la prueba: Mono manda lo de WindowsFormsSynchronizationContext
+        /// al primer hilo de formularios del proceso, que en las pruebas ya termino.
+        /// </summary>
+        private class ContextoVentana : System.Threading.SynchronizationContext
+        {
+            private readonly Control ventana;
+            public ContextoVentana(Control ventana) { this.ventana = ventana; }
+            public override void Post(System.Threading.SendOrPostCallback d, object state) { ventana.BeginInvoke(d, state); }
+        }
+
         private static object Llamar(object objeto, string metodo, params object[] argumentos)
         {
             return objeto.GetType().GetMethod(metodo, System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(objeto, argumentos);
@@ -94,6 +105,26 @@ namespace CSharpTests
         private static T Campo<T>(object objeto, string nombre)
         {
             return (T)objeto.GetType().GetField(nombre, System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Public).GetValue(objeto);
+        }
+
+        /// <summary>
+        /// Lo que el inicio del programa deja en la ventana principal y, como los botones de compras y ventas de la cinta,
+        /// la grilla del libro (1 compras, 2 ventas) filtrada por el mes.
+        /// </summary>
+        private static DataGridView Listar(FrmMenuPrincipal menu, int tipo)
+        {
+            var parametros = new ClsParametrosCon(MdlVariables.StrCon);
+            parametros.Leer();
+            menu.GetType().GetField("Parametros", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).SetValue(menu, parametros);
+            menu.GetType().GetField("Comprobantes", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).SetValue(menu, new ClsComprobante(MdlVariables.StrCon));
+            var pestaña = Campo<DevComponents.DotNetBar.SuperTabItem>(menu, "SuperTabItemCompraVenta");
+            pestaña.Tag = tipo;
+            pestaña.Visible = true;
+            Campo<NumericUpDown>(menu, "TxtAño").Maximum = 9999;
+            Campo<NumericUpDown>(menu, "TxtAño").Value = Periodo;
+            Campo<ComboBox>(menu, "CmbMes").SelectedIndex = Mes - 1;
+            Llamar(menu, "Filtrar_CompraVentas");
+            return Campo<DataGridView>(menu, "DgvListadoCompraVentas");
         }
 
         [Fact]
@@ -106,22 +137,9 @@ namespace CSharpTests
                 Documento(2, 33, 96000002, 9001, 2000).Close();
                 using (var menu = new FrmMenuPrincipal())
                 {
-                    var parametros = new ClsParametrosCon(MdlVariables.StrCon);
-                    parametros.Leer();
-                    // Lo que el inicio del programa deja en la ventana principal.
-                    menu.GetType().GetField("Parametros", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).SetValue(menu, parametros);
-                    menu.GetType().GetField("Comprobantes", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).SetValue(menu, new ClsComprobante(MdlVariables.StrCon));
                     foreach (int tipo in new[] { 1, 2 })
                     {
-                        // Como los botones de compras y ventas de la cinta: la pestaña dice el libro y se filtra el mes.
-                        var pestaña = Campo<DevComponents.DotNetBar.SuperTabItem>(menu, "SuperTabItemCompraVenta");
-                        pestaña.Tag = tipo;
-                        pestaña.Visible = true;
-                        Campo<NumericUpDown>(menu, "TxtAño").Maximum = 9999;
-                        Campo<NumericUpDown>(menu, "TxtAño").Value = Periodo;
-                        Campo<ComboBox>(menu, "CmbMes").SelectedIndex = Mes - 1;
-                        Llamar(menu, "Filtrar_CompraVentas");
-                        var grilla = Campo<DataGridView>(menu, "DgvListadoCompraVentas");
+                        var grilla = Listar(menu, tipo);
                         Assert.Equal(1, grilla.RowCount);
                         Assert.Equal(tipo == 1 ? 1190m : 2380m, Convert.ToDecimal(grilla.Rows[0].Cells["monto_total"].Value));
 
@@ -133,6 +151,46 @@ namespace CSharpTests
                     }
                 }
             });
+        }
+
+        [Fact]
+        public void ActualizarUrlEscribeElEnlaceDelPortalYMuestraSuMensajeDelQueNoTiene()
+        {
+            Preparar();
+            // El portal de documentos (stubs/Portal) tiene el folio 97001 del tipo 34 y no el 97002.
+            string puerto = Environment.GetEnvironmentVariable("PORTAL_PORT");
+            if (string.IsNullOrEmpty(puerto)) puerto = "18330";
+            string documentos = Path.Combine(Environment.GetEnvironmentVariable("PORTAL_DOCUMENTOS") ??
+                Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", ".run", "portal"), "34");
+            Directory.CreateDirectory(documentos);
+            File.WriteAllText(Path.Combine(documentos, "97001.pdf"), "%PDF-1.4");
+            File.Delete(Path.Combine(documentos, "97002.pdf"));
+            string ini = Path.Combine(Path.GetTempPath(), "CONFIG_" + Guid.NewGuid().ToString("N") + ".INI");
+            File.WriteAllText(ini, "[PORTAL]\r\nURL=http://127.0.0.1:" + puerto + "/\r\nUSER=contabilidad\r\nPASS=" + new Cls_Utiles().GenerateHashMD5("peldarex") + "\r\n");
+            MdlVariables.dirini = ini;
+            EnPantalla(() =>
+            {
+                Documento(1, 34, 96000001, 97001, 1000).Close();
+                Documento(1, 34, 96000001, 97002, 1000).Close();
+                using (var menu = new FrmMenuPrincipal())
+                {
+                    // El inicio lee tambien la cuenta del portal de CONFIG.INI.
+                    Llamar(menu, "carga_servicios_config");
+                    var grilla = Listar(menu, 1);
+
+                    // El boton espera al portal: la grilla vuelve a habilitarse al terminar.
+                    _ = menu.Handle;
+                    System.Threading.SynchronizationContext.SetSynchronizationContext(new ContextoVentana(menu));
+                    Llamar(menu, "btnCompraVentaActualizarUrl_Click", null, EventArgs.Empty);
+                    for (var fin = DateTime.Now.AddSeconds(60); !grilla.Enabled && DateTime.Now < fin;)
+                        Application.DoEvents();
+                    string enlace = "http://127.0.0.1:" + puerto + "/archivos/34/97001.pdf";
+                    Assert.Equal(enlace, grilla.Rows[0].Cells["url"].Value);
+                    Assert.Equal("", grilla.Rows[1].Cells["url"].Value);
+                    Assert.Equal(enlace, SentBaseDatos.Ejecutar("SELECT url FROM cyvEncabezado WHERE periodo = @p0 AND num_documento = 97001", Periodo));
+                }
+            });
+            File.Delete(ini);
         }
 
         [Fact]
