@@ -48,6 +48,7 @@ pasaron=0; fallaron=0; estado=0
 for dll in tests/CSharpTests/bin/Debug/CSharpTests.dll tests/VbTests/bin/Debug/VbTests.dll; do
   [ -f "$dll" ] || continue
   nombre=$(basename "$dll" .dll)
+  rm -f ".run/$nombre.xml"
   ( cd "$(dirname "$dll")" && timeout 1500 mono "$XUNIT" "$(basename "$dll")" -noshadow -parallel none -xml "../../../../.run/$nombre.xml" ) || estado=1
   if [ -f ".run/$nombre.xml" ]; then
     read -r p f < <(python3 - ".run/$nombre.xml" <<'PY'
