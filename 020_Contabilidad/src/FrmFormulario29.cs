@@ -840,9 +840,9 @@ namespace Contabilidad
                 GC.WaitForPendingFinalizers();
                 // Releasing the COM wrappers after the collection lets the runtime drop its
                 // remaining references to the workbook, the sheet and the application.
-                Marshal.FinalReleaseComObject(mLibro);
-                Marshal.FinalReleaseComObject((object)objHojaExcel);
-                Marshal.FinalReleaseComObject(Ap);
+                if (Marshal.IsComObject(mLibro)) Marshal.FinalReleaseComObject(mLibro);
+                if (Marshal.IsComObject((object)objHojaExcel)) Marshal.FinalReleaseComObject((object)objHojaExcel);
+                if (Marshal.IsComObject(Ap)) Marshal.FinalReleaseComObject(Ap);
             }
             catch (Exception ex)
             {

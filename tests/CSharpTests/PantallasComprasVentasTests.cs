@@ -38,8 +38,11 @@ namespace CSharpTests
             InformesContables.Ejecutar("INSERT INTO venDocumentosSii (codsii, Desdocsii) VALUES (61, 'NOTA DE CREDITO ELECTRONICA')");
         }
 
-        /// <summary>Corre la prueba en un hilo STA (el de los formularios) y cierra los mensajes que la pantalla muestre.</summary>
-        private static void EnPantalla(Action prueba)
+        /// <summary>
+        /// Corre la prueba en un hilo STA (el de los formularios) y cierra los mensajes que la pantalla muestre (los que
+        /// responder no contesta).
+        /// </summary>
+        private static void EnPantalla(Action prueba, Func<Form, bool> responder = null)
         {
             Exception error = null;
             var hilo = new System.Threading.Thread(() =>
@@ -48,7 +51,7 @@ namespace CSharpTests
                 cierre.Tick += (s, e) =>
                 {
                     foreach (Form f in ToList(Application.OpenForms))
-                        if (f.Modal) f.Close();
+                        if (f.Modal && (responder == null || !responder(f))) f.Close();
                 };
                 cierre.Start();
                 try { prueba(); }
@@ -229,6 +232,58 @@ namespace CSharpTests
             Assert.Contains("d:   033|0000009001|", File.ReadAllText(Archivo("LV_NPG_")));
             Assert.Contains("B;33;;1;0;0;2000;;380;", File.ReadAllText(Archivo("LVENTA")));
             Assert.Contains("C;33;9001;", File.ReadAllText(Archivo("LVENTA")));
+        }
+
+        [Fact]
+        public void Formulario29SeEscribeConLasComprasYVentasDelMesYTerminaSinAvisos()
+        {
+            Preparar();
+            string archivo = Path.Combine(Path.GetTempPath(), "F29_" + Guid.NewGuid().ToString("N") + ".xlsx");
+            var avisos = new List<string>();
+            EnPantalla(() =>
+            {
+                Documento(1, 33, 96000001, 501, 1000).Close();
+                Documento(2, 33, 96000002, 9001, 2000).Close();
+                Documento(2, 33, 96000002, 9002, 500).Close();
+                // Reporte IVA en la cinta de la ventana principal abre el formulario; Generar pide dónde guardar el libro
+                var formas = typeof(FrmMenuPrincipal).Assembly.GetType("Contabilidad.My.MyProject").GetProperty("Forms", System.Reflection.BindingFlags.Static | System.Reflection.BindingFlags.NonPublic).GetValue(null);
+                var menu = (FrmMenuPrincipal)formas.GetType().GetProperty("FrmMenuPrincipal").GetValue(formas);
+                menu.unRegistro = new Registro(MdlVariables.StrCon);
+                menu.unRegistro.Leer();
+                Llamar(menu, "BtnReporteIVA_Click", null, EventArgs.Empty);
+                var f29 = (FrmFormulario29)ToList(Application.OpenForms).Find(f => f is FrmFormulario29);
+                Campo<DevComponents.Editors.IntegerInput>(f29, "TxtAño").Value = Periodo;
+                Campo<ComboBox>(f29, "CmbMes").SelectedIndex = Mes - 1;
+                avisos.Clear();
+                Llamar(f29, "ButtonX3_Click", null, EventArgs.Empty);
+                f29.Close();
+                menu.Dispose();
+            }, dialogo =>
+            {
+                if (dialogo.ActiveControl == null || dialogo.ActiveControl.Text != "Formulario_29_" + Periodo + "_" + Mes)
+                {
+                    avisos.Add(dialogo.Text);
+                    return false;
+                }
+                dialogo.ActiveControl.Text = archivo;
+                dialogo.AcceptButton.PerformClick();
+                return true;
+            });
+            // El libro se abre en Excel (el programa EXCEL del PATH): se cierra aquí
+            var excel = Array.Find(System.Diagnostics.Process.GetProcesses(), p => File.Exists("/proc/" + p.Id + "/cmdline") && File.ReadAllText("/proc/" + p.Id + "/cmdline").Contains(archivo));
+            excel?.Kill();
+            Assert.Empty(avisos);
+            Assert.NotNull(excel);
+            using (var libro = new ClosedXML.Excel.XLWorkbook(archivo))
+            {
+                var hoja = libro.Worksheet(1);
+                // Ventas: dos facturas, IVA 380 + 95; compras: una factura con derecho a crédito, IVA 190, neto 1.000
+                Assert.Equal(2, hoja.Cell("T14").GetValue<int>());
+                Assert.Equal(475, hoja.Cell("AA14").GetValue<int>());
+                Assert.Equal(190, hoja.Cell("AA36").GetValue<int>());
+                Assert.Equal(1000, hoja.Cell("O67").GetValue<int>());
+            }
+            File.Delete(archivo);
         }
     }
 }
