@@ -1017,9 +1017,6 @@ namespace Contabilidad
             this.BtnPlandeCuentas.Text = "Plande Cuentas";
             this.BtnPlandeCuentas.Name = "BtnPlandeCuentas";
             this.RibbonBar3.Items.Add(this.BtnPlandeCuentas);
-            this.ButtonItem18.Text = "Plan de Cuentas";
-            this.ButtonItem18.Name = "ButtonItem18";
-            this.RibbonBar3.Items.Add(this.ButtonItem18);
             this.RibbonBar8.Text = "Tablas";
             this.RibbonBar8.Name = "RibbonBar8";
             this.RibbonBar8.Location = new System.Drawing.Point(160, 0);
@@ -1298,6 +1295,9 @@ namespace Contabilidad
             this.ButtonItem17.Text = "17";
             this.ButtonItem17.Name = "ButtonItem17";
             this.RibbonBar19.Items.Add(this.ButtonItem17);
+            this.ButtonItem18.Text = "18";
+            this.ButtonItem18.Name = "ButtonItem18";
+            this.RibbonBar19.Items.Add(this.ButtonItem18);
             this.ButtonItem19.Text = "19";
             this.ButtonItem19.Name = "ButtonItem19";
             this.RibbonBar19.Items.Add(this.ButtonItem19);
@@ -3050,14 +3050,14 @@ namespace Contabilidad
             this.DgvBienes.CellClick += this.DgvBienes_CellClick;
             this.DgvBienes.ColumnWidthChanged += this.DgvBienes_ColumnWidthChanged;
             this.DgvBienes.Scroll += this.DgvBienes_Scroll;
-            this.ButtonItem8.Click += this.ButtonItem8_Click;
             this.ButtonItem9.Click += this.ButtonItem9_Click;
             this.CheckUltMesOC.CheckedChanged += this.CheckUltMesOC_CheckedChanged;
             this.BtnFiltrarOC.Click += this.BtnFiltrarOC_Click;
             this.BtnOpciones.Click += this.BtnOpciones_Click;
-            this.BtnPerfiles.Click += this.BtnPerfiles_Click;
+            this.BtnPerfiles.Click += this.ButtonItem13_Click;
+            this.BtnAbreCierraMes.Click += this.ButtonItem23_Click;
             this.BtnProveedores.Click += this.BtnProveedores_Click;
-            this.ButtonItem18.Click += this.ButtonItem18_Click_1;
+            this.BtnPlandeCuentas.Click += this.ButtonItem18_Click_1;
             this.BtnIngresoComprobantes.Click += this.ButtonItem3_Click_1;
             this.BtnInformeUniNeg.Click += this.ButtonItem28_Click;
             this.BtnInformeItem.Click += this.ButtonItem30_Click;
