@@ -2040,6 +2040,35 @@ BEGIN
     ORDER BY d.periodo, d.mes, d.correlativo
 END
 GO
+-- The account details of the purchases (@tipo 1) or sales (2) of FrmMenuPrincipal (FiltrarCyV_DetCta): a row per
+-- document and amount concept (@concepto 1 afecto, 2 exento, 3 IVA, 4 impuesto adicional, 5 impuesto especifico,
+-- 6 retencion, 7 IVA no recuperado, 8 total; 0 the seven amounts), of @periodo/@mes or (@porRango 1) dated @fechaDesde
+-- to @fechaHasta; @tipoConsulta 0 all, 1 centralised, 2 not yet; @tipoDoc 0, @uniNeg -1 and @rut '0' take all.
+CREATE PROCEDURE sp_cyvDetCta @tipo INT, @periodo INT, @mes INT, @porRango INT, @fechaDesde DATETIME, @fechaHasta DATETIME,
+    @tipoConsulta INT, @concepto INT, @tipoDoc INT, @uniNeg INT, @rut VARCHAR(20)
+AS
+BEGIN
+    SELECT c.mes, c.periodo, c.correlativo, c.fecha_ing, c.num_documento, c.rut, t.nomcte, k.concepto,
+           CASE k.codigo WHEN 1 THEN c.monto_afecto WHEN 2 THEN c.monto_exento WHEN 3 THEN c.monto_iva WHEN 4 THEN c.monto_adicional
+                WHEN 5 THEN c.imp_especifico WHEN 6 THEN c.iva_ret WHEN 7 THEN c.iva_rec ELSE c.monto_total END AS monto,
+           c.tipo_documento, k.codigo
+    FROM cyvEncabezado c
+    LEFT JOIN conCtacte t ON t.rutcte = c.rut
+    CROSS JOIN (SELECT 1 AS codigo, 'AFECTO' AS concepto UNION ALL SELECT 2, 'EXENTO' UNION ALL SELECT 3, 'IVA'
+                UNION ALL SELECT 4, 'IMPUESTO ADICIONAL' UNION ALL SELECT 5, 'IMPUESTO ESPECIFICO' UNION ALL SELECT 6, 'RETENCIÓN'
+                UNION ALL SELECT 7, 'IVA NO RECUPERADO' UNION ALL SELECT 8, 'TOTAL') k
+    WHERE c.tipo_ingreso = @tipo
+      AND ((@porRango = 1 AND c.fecha_ing >= @fechaDesde AND c.fecha_ing <= @fechaHasta)
+           OR (@porRango <> 1 AND c.periodo = @periodo AND c.mes = @mes))
+      AND (@tipoConsulta = 0 OR (@tipoConsulta = 1 AND ISNULL(c.num_compro, 0) > 0) OR (@tipoConsulta = 2 AND ISNULL(c.num_compro, 0) = 0))
+      AND ((@concepto = 0 AND k.codigo < 8) OR k.codigo = @concepto)
+      AND (@tipoDoc = 0 OR c.tipo_documento = @tipoDoc) AND (@uniNeg = -1 OR ISNULL(c.unidad_negocio, 0) = @uniNeg)
+      AND (@rut = '0' OR CONVERT(VARCHAR(20), c.rut) = @rut)
+      AND ISNULL(CASE k.codigo WHEN 1 THEN c.monto_afecto WHEN 2 THEN c.monto_exento WHEN 3 THEN c.monto_iva WHEN 4 THEN c.monto_adicional
+                WHEN 5 THEN c.imp_especifico WHEN 6 THEN c.iva_ret WHEN 7 THEN c.iva_rec ELSE c.monto_total END, 0) <> 0
+    ORDER BY c.periodo, c.mes, c.correlativo, k.codigo
+END
+GO
 -- sp_ConLibro_ElectronicoCompraVenta (ClsLibroCompraConta / ClsLibroVentaConta, the SII electronic books): the purchase
 -- (@tipo 1) or sales (2) documents of @periodo/@mes, not voided, in four result sets: the documents, the summary per
 -- document type, the other taxes per document and per type (no column of cyvEncabezado names a tax code, so these are

@@ -2855,6 +2855,8 @@ namespace Contabilidad
             this.txtCyV_DetCtaPeriodo.Name = "txtCyV_DetCtaPeriodo";
             this.txtCyV_DetCtaPeriodo.Location = new System.Drawing.Point(776, 32);
             this.txtCyV_DetCtaPeriodo.Size = new System.Drawing.Size(104, 22);
+            this.txtCyV_DetCtaPeriodo.Minimum = 1900;
+            this.txtCyV_DetCtaPeriodo.Maximum = 2100;
             this.SuperTabControlPanelCyV_DetallesCuentas.Controls.Add(this.txtCyV_DetCtaPeriodo);
             this.txtCyV_DetCtaRut.Name = "txtCyV_DetCtaRut";
             this.txtCyV_DetCtaRut.Location = new System.Drawing.Point(886, 32);
