@@ -252,7 +252,7 @@ namespace Contabilidad
             else if (chDetComPerAnt.Checked) { desde = new DateTime(hoy.Year - 1, 1, 1); hasta = new DateTime(hoy.Year - 1, 12, 31); }
 
             string sql = "SELECT c.tipo, c.numero, c.fecha, c.linea, c.cuenta, p.descripcion, c.ctacte, c.glosa_linea, c.debe, c.haber, c.uni_negocio, c.item, c.sistema"
-                + " FROM conComprobantes c LEFT JOIN conPlanCuentas p ON p.cuenta = c.cuenta"
+                + " FROM conComprobantes c LEFT JOIN conPlanCuentas p ON p.periodo = c.periodo AND p.cuenta = c.cuenta"
                 + " WHERE c.fecha >= @desde AND c.fecha <= @hasta"
                 + " AND (@cuenta = '' OR c.cuenta = @cuenta) AND (@rut = 0 OR c.ctacte = @rut)"
                 + " AND (@unineg = 0 OR c.uni_negocio = @unineg) AND (@item = 0 OR c.item = @item)"
