@@ -2947,6 +2947,70 @@ BEGIN
     ORDER BY e.codigo, d.linea
 END
 GO
+-- A date of the funds and expenses grids' filters (dd-mm-yyyy, as ToShortDateString writes it); an unset date (a year
+-- before 1900) gives @defecto.
+CREATE FUNCTION dbo.fnRendFecha (@texto VARCHAR(30), @defecto DATETIME)
+RETURNS DATETIME
+AS
+BEGIN
+    RETURN CASE WHEN RIGHT(RTRIM(LEFT(@texto, 10)), 4) >= '1900' THEN CONVERT(DATETIME, REPLACE(LEFT(@texto, 10), '-', '/'), 103) ELSE @defecto END
+END
+GO
+-- The funds grid (ClsFondos.grilla_fondos, positional): funds dated @fecIni to @FecFin (dd-mm-yyyy, a year before 1900 is
+-- no limit) of collaborator @rut and fund type @tipofondo ('0' all), @estado '-1' all, '0' open, '1' closed (the estado
+-- that sp_rendFondo_ActualizaSaldoEstado keeps), with the total and count of their expense reports.
+CREATE PROCEDURE sp_rend_grillaFondos @fecIni VARCHAR(30), @FecFin VARCHAR(30), @rut VARCHAR(20), @tipofondo VARCHAR(10),
+    @estado VARCHAR(5)
+AS
+BEGIN
+    SELECT f.codigoFondo, f.descripcionFondo, f.fecha, f.colaborador, t.nomcte AS nomColaborador, tf.descripcion AS nomTipoFondo,
+           ISNULL(f.monto, 0) AS monto,
+           ISNULL((SELECT SUM(e.totalrendicion) FROM rendEncabezado e WHERE e.fondo = f.codigoFondo), 0) AS totalRendiciones,
+           (SELECT COUNT(*) FROM rendEncabezado e WHERE e.fondo = f.codigoFondo) AS cantidadRendiciones,
+           ISNULL(f.saldo, 0) AS saldo, CASE ISNULL(f.estado, '0') WHEN '1' THEN 'CERRADO' ELSE 'PENDIENTE' END AS tipoestado,
+           f.codigoTipoFondo, f.estado
+    FROM rendFondos f
+    LEFT JOIN conCtacte t ON CONVERT(VARCHAR(20), t.rutcte) = f.colaborador
+    LEFT JOIN rendTipoFondo tf ON CONVERT(VARCHAR(10), tf.codigo) = f.codigoTipoFondo
+    WHERE f.fecha >= dbo.fnRendFecha(@fecIni, '19000101') AND f.fecha < DATEADD(DAY, 1, dbo.fnRendFecha(@FecFin, '99981231'))
+      AND (@rut = '0' OR f.colaborador = @rut) AND (@tipofondo = '0' OR f.codigoTipoFondo = @tipofondo)
+      AND (@estado = '-1' OR ISNULL(f.estado, '0') = @estado)
+    ORDER BY f.codigoFondo
+END
+GO
+-- The expenses reported one by one (ClsGastos.Leer reads rendGastos by codigo) and their grid (grilla_Gastos, positional):
+-- dated @FecIni to @FecFin (dd-mm-yyyy) of supplier @rut and document number @NDoc ('0' all), SII document type
+-- @tipodocto, concept @Concepto and business unit @UniNeg ('0' all), @estado the position in the grid's state list
+-- (0 all, 1 pending, 2 approved, 3 rejected, as Estado keeps it) and user @usuario ('All' all). url is the image link
+-- that the grid's IMG button opens (imagenURL).
+CREATE TABLE rendGastos (codigo INT NOT NULL PRIMARY KEY, titulo VARCHAR(200) NULL, fecha DATETIME NULL, concepto INT NULL,
+    unidadNegocio INT NULL, orderTrabajo VARCHAR(50) NULL, rut VARCHAR(20) NULL, tipoDocumento INT NULL, numeroDocumento INT NULL,
+    monto DECIMAL(18,2) NULL, url VARCHAR(300) NULL, Estado VARCHAR(5) NULL, loging VARCHAR(50) NULL, marcaValido BIT NULL,
+    advertencia VARCHAR(200) NULL)
+GO
+CREATE PROCEDURE sp_rend_grillaGastos @FecIni VARCHAR(30), @FecFin VARCHAR(30), @rut VARCHAR(20), @NDoc VARCHAR(20),
+    @tipodocto VARCHAR(10), @Concepto VARCHAR(10), @UniNeg VARCHAR(10), @estado VARCHAR(5), @usuario VARCHAR(50)
+AS
+BEGIN
+    SELECT g.codigo, g.titulo, g.fecha, d.Desdocsii AS tipoDocto, g.rut, t.nomcte, c.descripcion AS conceptoDesc,
+           u.descripcion AS unineg, g.loging, g.numeroDocumento,
+           CASE g.Estado WHEN '1' THEN 'PENDIENTE' WHEN '2' THEN 'APROBADO' WHEN '3' THEN 'RECHAZADO' ELSE '' END AS estadoDesc,
+           ISNULL(g.monto, 0) AS monto, g.concepto, g.unidadNegocio, g.tipoDocumento, g.Estado AS estado, g.marcaValido,
+           g.advertencia, g.url AS imagenURL
+    FROM rendGastos g
+    LEFT JOIN venDocumentosSii d ON d.codsii = g.tipoDocumento
+    LEFT JOIN conCtacte t ON CONVERT(VARCHAR(20), t.rutcte) = g.rut
+    LEFT JOIN rendConceptos c ON c.codigo = g.concepto
+    LEFT JOIN conUnidadNegocio u ON u.idUniNeg = g.unidadNegocio
+    WHERE g.fecha >= dbo.fnRendFecha(@FecIni, '19000101') AND g.fecha < DATEADD(DAY, 1, dbo.fnRendFecha(@FecFin, '99981231'))
+      AND (@rut = '0' OR g.rut = @rut) AND (@NDoc = '0' OR CONVERT(VARCHAR(20), g.numeroDocumento) = @NDoc)
+      AND (@tipodocto = '0' OR CONVERT(VARCHAR(10), g.tipoDocumento) = @tipodocto)
+      AND (@Concepto = '0' OR CONVERT(VARCHAR(10), g.concepto) = @Concepto)
+      AND (@UniNeg = '0' OR CONVERT(VARCHAR(10), g.unidadNegocio) = @UniNeg)
+      AND (@estado = '0' OR g.Estado = @estado) AND (@usuario = 'All' OR g.loging = @usuario)
+    ORDER BY g.fecha, g.codigo
+END
+GO
 -- 020_Contabilidad (issue 14, FrmDiseñaComprobante and the voucher print of FrmMenuPrincipal, ClsComprobante.Ds_Plantilla
 -- tipoInforme 1): the lines of voucher @tipo/@numero of @periodo for the 'plantillacomprobante' template, with the account
 -- and current account names; @diseno 1 with no voucher given takes the first voucher of the period as sample data.

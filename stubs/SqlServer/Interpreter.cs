@@ -282,6 +282,9 @@ public sealed partial class Session
         var t = new Translator(this, f);
         var names = new List<string>();
         string sql = t.Query(sel.QueryExpression, names);
+        // A UNION with no ORDER BY comes back as SQL Server's distinct sort gives it: ordered by its columns.
+        if (sel.QueryExpression is BinaryQueryExpression u && u.BinaryQueryExpressionType == BinaryQueryExpressionType.Union && !u.All && u.OrderByClause == null)
+            sql += " ORDER BY " + string.Join(", ", Enumerable.Range(1, names.Count));
         if (sel.WithCtesAndXmlNamespaces != null)
         {
             var ctes = sel.WithCtesAndXmlNamespaces.CommonTableExpressions.Select(c =>
