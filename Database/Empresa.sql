@@ -2654,7 +2654,8 @@ BEGIN
 END
 GO
 -- The fees grid: tipohonorario @tipo; period @periodo and month @mes, or (@porfecdoc 1) entry dates @FecIni to @FecFin
--- (dd-mm-yyyy); @Contabilizado 0 all, 1 centralised, 2 not yet; @unineg 0 and @origen 0 take all.
+-- (dd-mm-yyyy); @Contabilizado 0 all, 1 centralised, 2 not yet; @unineg 0 and @origen 0 take all. The number is
+-- Numero, as FormatGridHonorarios names the column.
 CREATE PROCEDURE sp_HonListadoHonorarios @tipo INT, @periodo VARCHAR(10), @mes VARCHAR(5), @FecIni VARCHAR(30),
     @FecFin VARCHAR(30), @Estado INT, @Contabilizado INT, @porfecdoc INT, @unineg INT, @origen INT
 AS
@@ -2663,7 +2664,7 @@ BEGIN
     SET @ini = CONVERT(DATETIME, REPLACE(LEFT(@FecIni, 10), '-', '/'), 103)
     SET @fin = CONVERT(DATETIME, REPLACE(LEFT(@FecFin, 10), '-', '/'), 103)
     SELECT h.origen, CASE h.origen WHEN 1 THEN 'EMITIDA' WHEN 2 THEN 'RECIBIDA' ELSE '' END AS origendesc, h.tipo,
-           CASE h.tipo WHEN 1 THEN 'MANUAL' WHEN 2 THEN 'ELECTRONICA' ELSE '' END AS tipodesc, h.rut, t.nomcte, h.numero,
+           CASE h.tipo WHEN 1 THEN 'MANUAL' WHEN 2 THEN 'ELECTRONICA' ELSE '' END AS tipodesc, h.rut, t.nomcte, h.numero AS Numero,
            h.periodo, h.mes,
            CASE h.mes WHEN 1 THEN 'ENERO' WHEN 2 THEN 'FEBRERO' WHEN 3 THEN 'MARZO' WHEN 4 THEN 'ABRIL' WHEN 5 THEN 'MAYO'
                       WHEN 6 THEN 'JUNIO' WHEN 7 THEN 'JULIO' WHEN 8 THEN 'AGOSTO' WHEN 9 THEN 'SEPTIEMBRE'

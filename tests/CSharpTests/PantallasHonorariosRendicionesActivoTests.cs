@@ -95,17 +95,26 @@ namespace CSharpTests
                         Assert.True(frm.Grabar());
                     }
 
-                    // La grilla de honorarios del menu (sin contabilizar) las lista con el liquido
+                    // La grilla de honorarios del menu (Listado Honorarios, marzo sin contabilizar, Filtrar) las lista con el liquido
+                    var menu = new FrmMenuPrincipal();
+                    Func<string, object> control = n => typeof(FrmMenuPrincipal).GetProperty(n, BindingFlags.Instance | BindingFlags.NonPublic).GetValue(menu);
+                    typeof(FrmMenuPrincipal).GetField("Parametros", BindingFlags.Instance | BindingFlags.NonPublic).SetValue(menu, new ClsParametrosCon(MdlVariables.StrCon));
+                    typeof(FrmMenuPrincipal).GetField("EncabezadoHon", BindingFlags.Instance | BindingFlags.NonPublic).SetValue(menu, new ClsHonEncabezado(MdlVariables.StrCon));
+                    Llamar(menu, "ButtonItem7_Click_1", null, EventArgs.Empty);
+                    ((DevComponents.Editors.IntegerInput)control("TxtPeriodoHon")).Value = 2032;
+                    ((ComboBox)control("CmbMesHon")).SelectedIndex = 2;
+                    ((CheckBox)control("CheckNoConHon")).Checked = true;
+                    Llamar(menu, "ButtonX6_Click", null, EventArgs.Empty);
+                    var lista = (DataGridView)control("DgvListadoHonorarios");
+                    Assert.Equal(2, lista.Rows.Count);
+                    Assert.Equal(86250m, Convert.ToDecimal(lista.Rows[0].Cells["monto_total"].Value));
+
+                    // y la abre con un doble clic
+                    Llamar(menu, "DgvListadoHonorarios_CellDoubleClick", lista, new DataGridViewCellEventArgs(0, 1));
+                    var abierta = (FrmHonorarios)Application.OpenForms["FrmHonorarios"];
+                    Assert.Equal("172500", Campo<TextBox>(abierta, "TxtLiquido").Text);
                     var filtro = new Dictionary<string, string> { { "tipo", "1" }, { "periodo", "2032" }, { "mes", "3" }, { "FecIni", "01-03-2032" },
                         { "FecFin", "31-03-2032" }, { "Estado", "1" }, { "Contabilizado", "2" }, { "porfecdoc", "0" }, { "unineg", "0" }, { "origen", "0" } };
-                    DataTable lista = new ClsHonEncabezado(MdlVariables.StrCon).Honorarios(filtro).Tables[0];
-                    Assert.Equal(2, lista.Rows.Count);
-                    Assert.Equal(86250m, Convert.ToDecimal(lista.Rows[0]["monto_total"]));
-
-                    // y la abre con su Tag {origen, tipo, rut, numero}
-                    var fila = lista.Rows[1];
-                    var abierta = Abrir<FrmHonorarios>(new[] { fila["origen"].ToString(), fila["tipo"].ToString(), fila["rut"].ToString(), fila["numero"].ToString() });
-                    Assert.Equal("172500", Campo<TextBox>(abierta, "TxtLiquido").Text);
 
                     var cen = Abrir<FrmCentralizacionHonorarios>();
                     int numero = cen.Centralizar(2032, 3, new DateTime(2032, 3, 31), "HONORARIOS MARZO", true);
