@@ -131,7 +131,8 @@ namespace Contabilidad
         /// <summary>
         /// Lista las rendiciones con el filtro de la pestaña: fechas de los controles de fondos,
         /// colaborador, fondo o cuenta segun cmbFiltroRendicion, contabilizacion y el estado que
-        /// marca el Tag (1 emitidas, 2 pendientes, 3 detallada).
+        /// marca el Tag (1 emitidas, 2 pendientes y detalladas). Por cuenta (la que pone Rend
+        /// Detallada) lista las lineas, que son las que tienen cuenta, unidad e item.
         /// </summary>
         public void filtrarRendicionesEmitidas()
         {
@@ -196,7 +197,7 @@ namespace Contabilidad
 
             dgvRendiciones.DataSource = null;
             Application.DoEvents();
-            DataSet ds = Operators.ConditionalCompareObjectEqual(SuperTabItemRendiciones.Tag, 3, false)
+            DataSet ds = cmbFiltroRendicion.SelectedIndex == 1
                 ? unDetalleRendicion.grilla_Detalle(filtro)
                 : unEncabezadoRendicion.grilla_Encabezado(filtro);
             if (ds.Tables.Count > 0)
