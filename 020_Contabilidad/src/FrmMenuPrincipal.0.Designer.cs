@@ -2314,9 +2314,9 @@ namespace Contabilidad
             this.SuperTabControl1.Tabs.Add(this.SuperTabItemGastos);
             this.BtnReembolsar.Name = "BtnReembolsar";
             this.BtnReembolsar.Text = "Reembolsar";
-            this.BtnReembolsar.Location = new System.Drawing.Point(6, 6);
+            this.BtnReembolsar.Location = new System.Drawing.Point(666, 32);
             this.BtnReembolsar.Size = new System.Drawing.Size(104, 22);
-            this.SuperTabControlPanelGastos.Controls.Add(this.BtnReembolsar);
+            this.SuperTabControlPanelRendiciones.Controls.Add(this.BtnReembolsar);
             this.ButtonX17.Name = "ButtonX17";
             this.ButtonX17.Text = "Button X17";
             this.ButtonX17.Location = new System.Drawing.Point(116, 6);
