@@ -1588,9 +1588,9 @@ namespace Contabilidad
             this.SuperTabControl1.Tabs.Add(this.SuperTabItemComprobantes);
             this.BtnBajaMasiva.Name = "BtnBajaMasiva";
             this.BtnBajaMasiva.Text = "Baja Masiva";
-            this.BtnBajaMasiva.Location = new System.Drawing.Point(6, 6);
+            this.BtnBajaMasiva.Location = new System.Drawing.Point(556, 84);
             this.BtnBajaMasiva.Size = new System.Drawing.Size(104, 22);
-            this.SuperTabControlPanelComprobantes.Controls.Add(this.BtnBajaMasiva);
+            this.SuperTabControlPanelBienes.Controls.Add(this.BtnBajaMasiva);
             this.BtnEmitir.Name = "BtnEmitir";
             this.BtnEmitir.Text = "Emitir";
             this.BtnEmitir.Location = new System.Drawing.Point(116, 6);
@@ -1928,9 +1928,9 @@ namespace Contabilidad
             this.CmbEstadoPagoCyV.Items.AddRange(new object[] { "TODOS", "NO PAGADO", "PAGADO" });
             this.SuperTabControlPanelCompraVenta.Controls.Add(this.CmbEstadoPagoCyV);
             this.CmbMotivo.Name = "CmbMotivo";
-            this.CmbMotivo.Location = new System.Drawing.Point(556, 32);
+            this.CmbMotivo.Location = new System.Drawing.Point(776, 84);
             this.CmbMotivo.Size = new System.Drawing.Size(104, 22);
-            this.SuperTabControlPanelCompraVenta.Controls.Add(this.CmbMotivo);
+            this.SuperTabControlPanelBienes.Controls.Add(this.CmbMotivo);
             this.DgvListadoCompraVentas.Name = "DgvListadoCompraVentas";
             this.DtpFecFinCompraVenta.Name = "DtpFecFinCompraVenta";
             this.DtpFecFinCompraVenta.Location = new System.Drawing.Point(666, 32);
@@ -1947,9 +1947,9 @@ namespace Contabilidad
             this.SuperTabControlPanelCompraVenta.Controls.Add(this.LblInfoCompraVentas);
             this.LblMotivo.Name = "LblMotivo";
             this.LblMotivo.Text = "Motivo";
-            this.LblMotivo.Location = new System.Drawing.Point(996, 32);
+            this.LblMotivo.Location = new System.Drawing.Point(666, 84);
             this.LblMotivo.Size = new System.Drawing.Size(104, 22);
-            this.SuperTabControlPanelCompraVenta.Controls.Add(this.LblMotivo);
+            this.SuperTabControlPanelBienes.Controls.Add(this.LblMotivo);
             this.LblNumDocCyV.Name = "LblNumDocCyV";
             this.LblNumDocCyV.Text = "Num Doc Cy V";
             this.LblNumDocCyV.Location = new System.Drawing.Point(6, 58);
@@ -2460,6 +2460,7 @@ namespace Contabilidad
             this.ChkAnioActActivo.Text = "Anio Act Activo";
             this.ChkAnioActActivo.Location = new System.Drawing.Point(776, 6);
             this.ChkAnioActActivo.Size = new System.Drawing.Size(104, 22);
+            this.ChkAnioActActivo.Checked = true;
             this.SuperTabControlPanelBienes.Controls.Add(this.ChkAnioActActivo);
             this.ChkAnioAntActivo.Name = "ChkAnioAntActivo";
             this.ChkAnioAntActivo.Text = "Anio Ant Activo";
@@ -3028,6 +3029,8 @@ namespace Contabilidad
             this.cmbCyV_DetCtaMes.Items.AddRange(new object[] { "Enero", "Febrero", "Marzo", "Abril", "Mayo", "Junio", "Julio", "Agosto", "Septiembre", "Octubre", "Noviembre", "Diciembre" });
             this.cmbMesDepreciacion.Items.AddRange(new object[] { "Enero", "Febrero", "Marzo", "Abril", "Mayo", "Junio", "Julio", "Agosto", "Septiembre", "Octubre", "Noviembre", "Diciembre" });
             this.CmbMesHon.Items.AddRange(new object[] { "Enero", "Febrero", "Marzo", "Abril", "Mayo", "Junio", "Julio", "Agosto", "Septiembre", "Octubre", "Noviembre", "Diciembre" });
+            this.CmbMotivo.DropDownStyle = ComboBoxStyle.DropDownList;
+            this.CmbMotivo.Items.AddRange(new object[] { "Venta", "Daño", "Perdida" });
             this.cmbCyV_DetCtaTipo.Items.AddRange(new object[] { "Compras", "Ventas" });
             this.cmbFiltroRendicion.Items.AddRange(new object[] { "Por Fondo", "Por Cuenta" });
             this.cmbContaRend.Items.AddRange(new object[] { "TODAS", "CONTABILIZADAS", "NO CONTABILIZADAS" });

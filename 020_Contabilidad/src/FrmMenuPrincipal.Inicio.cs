@@ -496,7 +496,7 @@ namespace Contabilidad
                 bien.Id = Conversions.ToInteger(fila.Cells["id"].Value);
                 if (!bien.Leer())
                     continue;
-                GrabarMovimientoBienBaja(bien.Id, bien.Ubicacion, 0, bien.Ubicacion, 0, DateTime.Now, 1, bien.Responsable, "Baja masiva", 0, Conversions.ToInteger(CmbMotivo.SelectedValue ?? 0));
+                GrabarMovimientoBienBaja(bien.Id, bien.Ubicacion, 0, bien.Ubicacion, 0, DateTime.Now, 1, bien.Responsable, "Baja masiva", 0, CmbMotivo.SelectedIndex);
             }
             FiltrarActivoBienes();
         }
