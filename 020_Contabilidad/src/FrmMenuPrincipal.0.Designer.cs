@@ -3027,7 +3027,7 @@ namespace Contabilidad
             this.dgvDetCom.Columns.Add(this.dgvDetComGlosa_linea);
             this.CmbMes.Items.AddRange(new object[] { "Enero", "Febrero", "Marzo", "Abril", "Mayo", "Junio", "Julio", "Agosto", "Septiembre", "Octubre", "Noviembre", "Diciembre" });
             this.cmbCyV_DetCtaMes.Items.AddRange(new object[] { "Enero", "Febrero", "Marzo", "Abril", "Mayo", "Junio", "Julio", "Agosto", "Septiembre", "Octubre", "Noviembre", "Diciembre" });
-            this.cmbMesDepreciacion.Items.AddRange(new object[] { "Enero", "Febrero", "Marzo", "Abril", "Mayo", "Junio", "Julio", "Agosto", "Septiembre", "Octubre", "Noviembre", "Diciembre" });
+            this.cmbMesDepreciacion.Items.AddRange(new object[] { "TODOS", "Enero", "Febrero", "Marzo", "Abril", "Mayo", "Junio", "Julio", "Agosto", "Septiembre", "Octubre", "Noviembre", "Diciembre" });
             this.CmbMesHon.Items.AddRange(new object[] { "Enero", "Febrero", "Marzo", "Abril", "Mayo", "Junio", "Julio", "Agosto", "Septiembre", "Octubre", "Noviembre", "Diciembre" });
             this.CmbMotivo.DropDownStyle = ComboBoxStyle.DropDownList;
             this.CmbMotivo.Items.AddRange(new object[] { "Venta", "Daño", "Perdida" });

@@ -363,7 +363,7 @@ namespace Contabilidad
                 SuperTabItemDepreciaciones.Tag = 1;
                 SuperTabItemDepreciaciones.Text = "Ver Depreciaciones";
                 SuperTabItemDepreciaciones.Visible = true;
-                cmbMesDepreciacion.SelectedItem = 0;
+                cmbMesDepreciacion.SelectedIndex = 0;
                 Parametros.Leer();
                 txtAñoDepreciacion.Value = Parametros.Periodo;
             }
