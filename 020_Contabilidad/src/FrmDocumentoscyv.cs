@@ -224,7 +224,10 @@ namespace Contabilidad
                 return;
             }
             if (Grabar())
+            {
+                My.MyProject.Forms.FrmMenuPrincipal.RecargaCompraVentas();
                 MdlVariables.Info_Msgbox("Documento grabado con correlativo " + TxtCorrelativo.Text, "Información");
+            }
             else
                 MdlVariables.Alerta_Msgbox("No se pudo grabar el documento", "Alerta");
         }

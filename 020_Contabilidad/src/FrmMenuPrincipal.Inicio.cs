@@ -361,6 +361,13 @@ namespace Contabilidad
             }
         }
 
+        /// <summary>Vuelve a leer la grilla de compras y ventas abierta (tras grabar un documento desde ella).</summary>
+        internal void RecargaCompraVentas()
+        {
+            if (SuperTabItemCompraVenta.Visible)
+                Filtrar_CompraVentas();
+        }
+
         private void btnImportarComprasBD_Global_Click(object sender, EventArgs e)
         {
             if (!MdlVariables.validar_coneccion(Name, sender.ToString()))
