@@ -26,14 +26,20 @@ namespace Contabilidad
             if (MdlVariables.dirdellog == "")
                 MdlVariables.dirdellog = System.IO.Path.Combine(MyProject.Application.Info.DirectoryPath, "Log");
             carga_variables_config();
-            if (Conversions.ToDouble(MdlVariables.modoexit) == 1d)
+            // Sin CONFIG.INI carga_variables_config ya cerro el formulario (y el cierre devolvio modoexit a 0).
+            if (!System.IO.File.Exists(MdlVariables.dirini))
                 return;
 
             // El ID de la sesion es el primer argumento; sin el, la sesion queda sin usuario.
             string[] argumentos = Environment.GetCommandLineArgs();
             string sesion = argumentos.Length > 1 ? argumentos[1] : "";
-            if (sesion != "")
-                leer_tablatemp2(sesion);
+            if (sesion != "" && !leer_tablatemp2(sesion))
+            {
+                MdlVariables.Alerta_Msgbox("Sin conexión con el servidor " + MdlVariables.mi_Servidor, "Conexión");
+                MdlVariables.modoexit = Conversions.ToString(1);
+                Close();
+                return;
+            }
 
             if (Operators.CompareString(MdlVariables.login_id, "", false) == 0 || Operators.CompareString(MdlVariables.rutempresa, "", false) == 0)
             {
