@@ -1,0 +1,295 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using Contabilidad;
+using Xunit;
+
+namespace CSharpTests
+{
+    /// <summary>
+    /// La ventana principal (issue 21): botones de la cinta que abren su pantalla, grillas de gastos, fondos,
+    /// rendiciones, detalle de comprobantes y de compras y ventas, activo fijo y depreciaciones, y el inicio sin
+    /// CONFIG.INI o sin servidor. Cada prueba va por el manejador que la ventana llama, en una ventana con lo que
+    /// le deja Inicio. Usan el año 2095 (o el periodo de los parametros de la empresa) y ruts 9502xxxx.
+    /// </summary>
+    [Collection("SentBaseDatos")]
+    public class VentanaPrincipalTests
+    {
+        public VentanaPrincipalTests()
+        {
+            SentBaseDatos.Preparar();
+        }
+
+        private static object Miembro(object objeto, string nombre)
+        {
+            const BindingFlags f = BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public;
+            var campo = objeto.GetType().GetField(nombre, f);
+            return campo != null ? campo.GetValue(objeto) : objeto.GetType().GetProperty(nombre, f).GetValue(objeto);
+        }
+
+        private static T C<T>(object objeto, string nombre) => (T)Miembro(objeto, nombre);
+
+        private static object Llamar(object objeto, string metodo, params object[] argumentos) =>
+            objeto.GetType().GetMethod(metodo, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).Invoke(objeto, argumentos);
+
+        /// <summary>Un clic en un boton de la cinta o de un panel, como lo da el usuario.</summary>
+        private static void Clic(object boton)
+        {
+            // Un boton de una ventana que no esta a la vista no atiende PerformClick: se le da el clic directamente.
+            if (boton is Button) typeof(Control).GetMethod("OnClick", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(boton, new object[] { EventArgs.Empty });
+            else typeof(DevComponents.DotNetBar.BaseItem).GetMethod("RaiseClick", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(boton, null);
+        }
+
+        /// <summary>
+        /// Corre la prueba en un hilo STA con la ventana principal (la instancia del programa) y los objetos que Inicio
+        /// le deja; cierra lo que la prueba abra. Con mensajes, cada mensaje que se muestre se contesta con su primer boton (Si,
+        /// Aceptar: el que toma Return) y su titulo queda en la lista.
+        /// </summary>
+        private static void EnVentana(Action<FrmMenuPrincipal> prueba, List<string> mensajes = null)
+        {
+            MdlVariables.StrCon = BD.ABD.CadenaConexion;
+            MdlVariables.rutempresa = "760000000";
+            MdlVariables.login_id = "admin";
+            Exception error = null;
+            var hilo = new System.Threading.Thread(() =>
+            {
+                var abiertas = Application.OpenForms.Cast<Form>().ToList();
+                var cierre = new Timer { Interval = 300 };
+                cierre.Tick += (s, e) =>
+                {
+                    foreach (Form m in Application.OpenForms.Cast<Form>().Where(x => x.Modal).ToList())
+                    {
+                        mensajes?.Add(m.Text);
+                        var primero = m.Controls.OfType<Button>().FirstOrDefault();
+                        if (primero != null) primero.PerformClick(); else m.Close();
+                    }
+                };
+                if (mensajes != null) cierre.Start();
+                try
+                {
+                    var menu = (FrmMenuPrincipal)typeof(FrmMenuPrincipal).Assembly.GetType("Contabilidad.My.MyProject+MyForms")
+                        .GetProperty("FrmMenuPrincipal").GetValue(typeof(FrmMenuPrincipal).Assembly.GetType("Contabilidad.My.MyProject")
+                        .GetProperty("Forms", BindingFlags.Static | BindingFlags.NonPublic).GetValue(null));
+                    foreach (var (nombre, valor) in new (string, object)[] {
+                        ("Parametros", new ClsParametrosCon(MdlVariables.StrCon)), ("unFondo", new ClsFondos(MdlVariables.StrCon)),
+                        ("unGasto", new ClsGastos(MdlVariables.StrCon)), ("unEncabezadoRendicion", new ClsRendEncabezado(MdlVariables.StrCon)),
+                        ("unDetalleRendicion", new ClsRendDetalle(MdlVariables.StrCon)), ("EncabezadoHon", new ClsHonEncabezado(MdlVariables.StrCon)),
+                        ("Comprobantes", new ClsComprobante(MdlVariables.StrCon)), ("myBD", new Contabilidad.BD(MdlVariables.StrCon)) })
+                        typeof(FrmMenuPrincipal).GetField(nombre, BindingFlags.Instance | BindingFlags.NonPublic).SetValue(menu, valor);
+                    C<ClsParametrosCon>(menu, "Parametros").Leer();
+                    prueba(menu);
+                    menu.Dispose();
+                }
+                catch (Exception ex) { error = ex; }
+                cierre.Stop();
+                foreach (Form f in Application.OpenForms.Cast<Form>().Except(abiertas).ToList()) f.Dispose();
+            });
+            hilo.SetApartmentState(System.Threading.ApartmentState.STA);
+            hilo.Start();
+            hilo.Join();
+            if (error != null) throw new Exception(error.ToString());
+        }
+
+        private static int Periodo() => Convert.ToInt32(SentBaseDatos.Ejecutar("SELECT periodo FROM conParametros"));
+
+        [Theory]
+        [InlineData("BtnAbreCierraMes", "FrmAbreCierraMes")]
+        [InlineData("BtnPerfiles", "FrmPerfiles")]
+        [InlineData("BtnPlandeCuentas", "FrmPlandeCuentas")]
+        [InlineData("ButtonItem8", "FrmImpHonorarios")]
+        public void BotonDeLaCintaAbreSuPantallaYNingunaOtra(string boton, string pantalla)
+        {
+            EnVentana(menu =>
+            {
+                var antes = Application.OpenForms.Cast<Form>().ToList();
+                Clic(Miembro(menu, boton));
+                Assert.Equal(new[] { pantalla }, Application.OpenForms.Cast<Form>().Except(antes).Select(f => f.GetType().Name).ToArray());
+            });
+        }
+
+        [Fact]
+        public void DetalleDeComprasMuestraLosMontosDelMesDeLosParametros()
+        {
+            int periodo = Periodo();
+            SentBaseDatos.Ejecutar("DELETE FROM cyvEncabezado WHERE rut = 95021006");
+            SentBaseDatos.Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, rut, fecha_ing, monto_afecto, monto_exento, monto_iva, monto_total) " +
+                                   "VALUES (1, 1, @p0, 33, 95021, 77, 95021006, @p1, 1000, 0, 190, 1190)", periodo, new DateTime(periodo, 1, 10));
+            EnVentana(menu =>
+            {
+                Clic(C<object>(menu, "BtnCyV_DetallesCuentas"));
+                var filas = C<DataGridView>(menu, "dgvCyV_DetallesCuentas").Rows.Cast<DataGridViewRow>()
+                    .Where(r => Convert.ToString(r.Cells["dgvCYV_DetallesCuentasRut"].Value) == "95021006").ToList();
+                Assert.Equal(new[] { "AFECTO:1000", "IVA:190" }, filas.Select(r => r.Cells["dgvCYV_DetallesCuentasConcepto"].Value + ":" + Convert.ToDecimal(r.Cells["dgvCYV_DetallesCuentasMonto"].Value).ToString("0")).ToArray());
+            });
+        }
+
+        [Fact]
+        public void DetalleDeComprobantesSumaCadaLineaUnaVezAunqueLaCuentaEsteEnDosAños()
+        {
+            SentBaseDatos.Ejecutar("DELETE FROM conComprobantes WHERE periodo = 2095; DELETE FROM conPlanCuentas WHERE periodo IN (2094, 2095) AND cuenta = '1101095'");
+            SentBaseDatos.Ejecutar("INSERT INTO conPlanCuentas (periodo, cuenta, descripcion) VALUES (2094, '1101095', 'CAJA'), (2095, '1101095', 'CAJA')");
+            SentBaseDatos.Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, mes, fecha, cuenta, debe, haber, sistema) VALUES " +
+                                   "(2095, 1, 1, 1, 5, '2095-05-10', '1101095', 237000, 0, 'CON'), (2095, 1, 1, 2, 5, '2095-05-10', '1101095', 0, 37000, 'CON')");
+            EnVentana(menu =>
+            {
+                Clic(C<object>(menu, "btnDetallesComprobantes"));
+                C<DateTimePicker>(menu, "dtpDetComIni").Value = new DateTime(2095, 5, 1);
+                C<DateTimePicker>(menu, "dtpDetComFin").Value = new DateTime(2095, 5, 31);
+                C<CheckBox>(menu, "chDetComRan").Checked = true;
+                Assert.Equal(2, ((System.Data.DataTable)C<DataGridView>(menu, "dgvDetCom").DataSource).Rows.Count);
+                Assert.Equal("237.000", C<TextBox>(menu, "txtDetComTotalDebe").Text);
+                Assert.Equal("200.000", C<TextBox>(menu, "txtDetComTotalSaldo").Text);
+            });
+        }
+
+        [Fact]
+        public void GrillaGastosListaLosGastosDeHoy()
+        {
+            SentBaseDatos.Ejecutar("DELETE FROM rendGastos WHERE codigo IN (95021, 95022)");
+            SentBaseDatos.Ejecutar("INSERT INTO rendGastos (codigo, titulo, fecha, concepto, rut, tipoDocumento, numeroDocumento, monto, Estado, loging) VALUES " +
+                                   "(95021, 'PEAJE', @p0, 0, '95021006', 33, 1, 4500, '1', 'admin'), (95022, 'AYER', @p1, 0, '95021006', 33, 2, 9999, '1', 'admin')",
+                                   DateTime.Today, DateTime.Today.AddDays(-1));
+            EnVentana(menu =>
+            {
+                Clic(C<object>(menu, "BtnGrillaGastos"));
+                var codigos = C<DataGridView>(menu, "DgvGastos").Rows.Cast<DataGridViewRow>().Select(r => Convert.ToInt32(r.Cells["codigo"].Value)).ToList();
+                Assert.Contains(95021, codigos);
+                Assert.DoesNotContain(95022, codigos);
+            });
+        }
+
+        [Fact]
+        public void FondosEmitidosListaElFondoDeHoyConSusRendiciones()
+        {
+            SentBaseDatos.Ejecutar("DELETE FROM rendEncabezado WHERE fondo = 'F95021'; DELETE FROM rendFondos WHERE codigoFondo = 'F95021'");
+            SentBaseDatos.Ejecutar("INSERT INTO rendFondos (codigoFondo, fecha, descripcionFondo, colaborador, codigoTipoFondo, monto, estado, saldo) VALUES ('F95021', @p0, 'VIAJE', '95021006', '1', 50000, '0', 30000)", DateTime.Today);
+            SentBaseDatos.Ejecutar("INSERT INTO rendEncabezado (codigo, fecha, fondo, rutcolaborador, totalrendicion, estado) VALUES (95021, @p0, 'F95021', '95021006', 20000, 0)", DateTime.Today);
+            EnVentana(menu =>
+            {
+                Clic(C<object>(menu, "btnFondoEmitidos"));
+                var fila = C<DataGridView>(menu, "dgvFondos").Rows.Cast<DataGridViewRow>().Single(r => Convert.ToString(r.Cells["codigoFondo"].Value) == "F95021");
+                Assert.Equal(20000m, Convert.ToDecimal(fila.Cells["totalRendiciones"].Value));
+                Assert.Equal(1, Convert.ToInt32(fila.Cells["cantidadRendiciones"].Value));
+            });
+        }
+
+        [Fact]
+        public void RendDetalladaMuestraLasLineasDeLaRendicion()
+        {
+            SentBaseDatos.Ejecutar("DELETE FROM rendDetalle WHERE codigorendicion = 95022; DELETE FROM rendEncabezado WHERE codigo = 95022");
+            SentBaseDatos.Ejecutar("INSERT INTO rendEncabezado (codigo, fecha, fondo, rutcolaborador, totalrendicion, estado) VALUES (95022, @p0, 'F95022', '95021006', 20000, 0)", DateTime.Today);
+            SentBaseDatos.Ejecutar("INSERT INTO rendDetalle (codigorendicion, linea, tipodoc, numdoc, monto, cuenta) VALUES (95022, 1, 33, 101, 12000, '4101095'), (95022, 2, 33, 102, 8000, '4101095')");
+            EnVentana(menu =>
+            {
+                Clic(C<object>(menu, "BtnRendDetallada"));
+                var montos = C<DataGridView>(menu, "dgvRendiciones").Rows.Cast<DataGridViewRow>().Where(r => !r.IsNewRow && Convert.ToInt32(r.Cells["codigo"].Value) == 95022)
+                    .Select(r => Convert.ToInt32(r.Cells["linea"].Value) + ":" + Convert.ToDecimal(r.Cells["monto"].Value).ToString("0")).ToArray();
+                Assert.Equal(new[] { "1:12000", "2:8000" }, montos);
+            });
+        }
+
+        [Fact]
+        public void ReembolsarEstaConLaGrillaDeRendicionesYReembolsaLaMarcadaConMensajes()
+        {
+            SentBaseDatos.Ejecutar("DELETE FROM rendDetalle WHERE codigorendicion = 95023; DELETE FROM rendEncabezado WHERE codigo = 95023");
+            SentBaseDatos.Ejecutar("INSERT INTO rendEncabezado (codigo, fecha, fondo, rutcolaborador, totalrendicion, estado) VALUES (95023, @p0, 'F95023', '95021006', 5000, 0)", DateTime.Today);
+            EnVentana(menu =>
+            {
+                Clic(C<object>(menu, "btnRendPendientes"));
+                var grilla = C<DataGridView>(menu, "dgvRendiciones");
+                Assert.Same(grilla.Parent, C<Control>(menu, "BtnReembolsar").Parent);
+                grilla.Rows.Cast<DataGridViewRow>().Single(r => !r.IsNewRow && Convert.ToInt32(r.Cells["codigo"].Value) == 95023).Cells["check"].Value = true;
+                Clic(C<object>(menu, "BtnReembolsar"));
+            }, new List<string>());
+            Assert.Equal(1, Convert.ToInt32(SentBaseDatos.Ejecutar("SELECT estado FROM rendEncabezado WHERE codigo = 95023")));
+        }
+
+        [Fact]
+        public void ListarBienesMuestraLosBienesDelAñoConLosMotivosDeBaja()
+        {
+            SentBaseDatos.Ejecutar("DELETE FROM afiBienes WHERE id = 95021");
+            SentBaseDatos.Ejecutar("INSERT INTO afiBienes (id, nombre, descripcion, codigoInterno, fechaIngreso, deBaja, loging) VALUES (95021, 'NOTEBOOK', 'NOTEBOOK', 'N-95', @p0, 0, 'admin')", DateTime.Today);
+            EnVentana(menu =>
+            {
+                Clic(C<object>(menu, "BtnListarBienes"));
+                Assert.Contains(95021, C<DataGridView>(menu, "DgvBienes").Rows.Cast<DataGridViewRow>().Select(r => Convert.ToInt32(r.Cells["id"].Value)));
+                Assert.Equal("Venta", C<ComboBox>(menu, "CmbMotivo").Text);
+            });
+        }
+
+        [Fact]
+        public void DepreciacionesPorMesEmpiezanEnTodosYEneroEsElMesUno()
+        {
+            int periodo = Periodo();
+            SentBaseDatos.Ejecutar("DELETE FROM acfDepreciacion WHERE idBien = 95021; DELETE FROM acfBienes WHERE id = 95021");
+            SentBaseDatos.Ejecutar("INSERT INTO acfBienes (id, descripcion, vidaUtil, valorBien) VALUES (95021, 'LOCAL', 5, 6000000)");
+            SentBaseDatos.Ejecutar("INSERT INTO acfDepreciacion (idBien, periodo, mes, depreciacion) VALUES (95021, @p0, 1, 100000), (95021, @p0, 12, 100000)", periodo);
+            EnVentana(menu =>
+            {
+                Clic(C<object>(menu, "btnVerDepreciaciones"));
+                C<TextBox>(menu, "txtIdBienDepreciacion").Text = "95021";
+                var grilla = C<DataGridView>(menu, "DgvDepreciaciones");
+                Func<int[]> meses = () => grilla.Rows.Cast<DataGridViewRow>().Where(r => !r.IsNewRow).Select(r => Convert.ToInt32(r.Cells["mes"].Value)).ToArray();
+                Clic(C<object>(menu, "btnFiltrarDepreciacion"));
+                Assert.Equal(new[] { 1, 12 }, meses());
+                C<ComboBox>(menu, "cmbMesDepreciacion").SelectedItem = "Enero";
+                Clic(C<object>(menu, "btnFiltrarDepreciacion"));
+                Assert.Equal(new[] { 1 }, meses());
+            });
+        }
+
+        [Fact]
+        public void CompraGrabadaDesdeLaGrillaSeVeAlFiltrarYAlGrabarConMensaje()
+        {
+            SentBaseDatos.Ejecutar("DELETE FROM cyvEncabezado WHERE periodo = 2095");
+            SentBaseDatos.Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, rut, fecha_ing, fecha_vto, monto_afecto, monto_exento, monto_iva, monto_total) " +
+                                   "VALUES (1, 4, 2095, 33, 1, 501, 95021006, '2095-04-10', '2095-04-10', 1000, 0, 190, 1190)");
+            EnVentana(menu =>
+            {
+                Clic(C<object>(menu, "BtnGrillaCompras"));
+                C<NumericUpDown>(menu, "TxtAño").Value = 2095;
+                C<ComboBox>(menu, "CmbMes").SelectedIndex = 3;
+                Clic(C<object>(menu, "BtnFiltrarCompraVenta"));
+                var grilla = C<DataGridView>(menu, "DgvListadoCompraVentas");
+                Llamar(menu, "DgvListadoCompraVentas_CellDoubleClick", grilla, new DataGridViewCellEventArgs(1, 0));
+                var documento = Application.OpenForms.OfType<FrmDocumentoscyv>().Single();
+                documento.TxtAfecto.Value = 2000;
+                Llamar(documento, "BtnGrabar_Click", null, EventArgs.Empty);
+                Assert.Equal(2380m, Convert.ToDecimal(grilla.Rows[0].Cells["monto_total"].Value));
+            }, new List<string>());
+        }
+
+        /// <summary>La ventana se muestra como al iniciar el programa (su Shown llama a Inicio), sin sesion leida.</summary>
+        private static void Abrir(FrmMenuPrincipal menu)
+        {
+            MdlVariables.login_id = "";
+            menu.Show();
+            Application.DoEvents();
+            Assert.True(menu.IsDisposed);
+        }
+
+        [Fact]
+        public void SinConfigIniElInicioAvisaUnaVezYTerminaConMensaje()
+        {
+            var mensajes = new List<string>();
+            File.Delete(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CONFIG.INI"));
+            EnVentana(Abrir, mensajes);
+            Assert.Single(mensajes);
+        }
+
+        [Fact]
+        public void SinServidorElInicioAvisaLaConexionConMensaje()
+        {
+            var mensajes = new List<string>();
+            string ini = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CONFIG.INI");
+            // Un puerto donde no escucha nadie; la clave va cifrada como la guarda el sistema.
+            File.WriteAllText(ini, "[CONEXION]\r\nSERVIDOR=127.0.0.1\r\nUSER=sa\r\nPASS=" + new Cls_Utiles().GenerateHashMD5("peldarex") + "\r\nPUERTO=1\r\n");
+            try { EnVentana(Abrir, mensajes); }
+            finally { File.Delete(ini); }
+            Assert.Equal(new[] { "Conexión" }, mensajes);
+        }
+    }
+}
