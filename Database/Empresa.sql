@@ -2045,6 +2045,35 @@ BEGIN
     ORDER BY d.periodo, d.mes, d.correlativo
 END
 GO
+-- The account details of the purchases (@tipo 1) or sales (2) of FrmMenuPrincipal (FiltrarCyV_DetCta): a row per
+-- document and amount concept (@concepto 1 afecto, 2 exento, 3 IVA, 4 impuesto adicional, 5 impuesto especifico,
+-- 6 retencion, 7 IVA no recuperado, 8 total; 0 the seven amounts), of @periodo/@mes or (@porRango 1) dated @fechaDesde
+-- to @fechaHasta; @tipoConsulta 0 all, 1 centralised, 2 not yet; @tipoDoc 0, @uniNeg -1 and @rut '0' take all.
+CREATE PROCEDURE sp_cyvDetCta @tipo INT, @periodo INT, @mes INT, @porRango INT, @fechaDesde DATETIME, @fechaHasta DATETIME,
+    @tipoConsulta INT, @concepto INT, @tipoDoc INT, @uniNeg INT, @rut VARCHAR(20)
+AS
+BEGIN
+    SELECT c.mes, c.periodo, c.correlativo, c.fecha_ing, c.num_documento, c.rut, t.nomcte, k.concepto,
+           CASE k.codigo WHEN 1 THEN c.monto_afecto WHEN 2 THEN c.monto_exento WHEN 3 THEN c.monto_iva WHEN 4 THEN c.monto_adicional
+                WHEN 5 THEN c.imp_especifico WHEN 6 THEN c.iva_ret WHEN 7 THEN c.iva_rec ELSE c.monto_total END AS monto,
+           c.tipo_documento, k.codigo
+    FROM cyvEncabezado c
+    LEFT JOIN conCtacte t ON t.rutcte = c.rut
+    CROSS JOIN (SELECT 1 AS codigo, 'AFECTO' AS concepto UNION ALL SELECT 2, 'EXENTO' UNION ALL SELECT 3, 'IVA'
+                UNION ALL SELECT 4, 'IMPUESTO ADICIONAL' UNION ALL SELECT 5, 'IMPUESTO ESPECIFICO' UNION ALL SELECT 6, 'RETENCIÓN'
+                UNION ALL SELECT 7, 'IVA NO RECUPERADO' UNION ALL SELECT 8, 'TOTAL') k
+    WHERE c.tipo_ingreso = @tipo
+      AND ((@porRango = 1 AND c.fecha_ing >= @fechaDesde AND c.fecha_ing <= @fechaHasta)
+           OR (@porRango <> 1 AND c.periodo = @periodo AND c.mes = @mes))
+      AND (@tipoConsulta = 0 OR (@tipoConsulta = 1 AND ISNULL(c.num_compro, 0) > 0) OR (@tipoConsulta = 2 AND ISNULL(c.num_compro, 0) = 0))
+      AND ((@concepto = 0 AND k.codigo < 8) OR k.codigo = @concepto)
+      AND (@tipoDoc = 0 OR c.tipo_documento = @tipoDoc) AND (@uniNeg = -1 OR ISNULL(c.unidad_negocio, 0) = @uniNeg)
+      AND (@rut = '0' OR CONVERT(VARCHAR(20), c.rut) = @rut)
+      AND ISNULL(CASE k.codigo WHEN 1 THEN c.monto_afecto WHEN 2 THEN c.monto_exento WHEN 3 THEN c.monto_iva WHEN 4 THEN c.monto_adicional
+                WHEN 5 THEN c.imp_especifico WHEN 6 THEN c.iva_ret WHEN 7 THEN c.iva_rec ELSE c.monto_total END, 0) <> 0
+    ORDER BY c.periodo, c.mes, c.correlativo, k.codigo
+END
+GO
 -- sp_ConLibro_ElectronicoCompraVenta (ClsLibroCompraConta / ClsLibroVentaConta, the SII electronic books): the purchase
 -- (@tipo 1) or sales (2) documents of @periodo/@mes, not voided, in four result sets: the documents, the summary per
 -- document type, the other taxes per document and per type (no column of cyvEncabezado names a tax code, so these are
@@ -2653,7 +2682,8 @@ BEGIN
 END
 GO
 -- The fees grid: tipohonorario @tipo; period @periodo and month @mes, or (@porfecdoc 1) entry dates @FecIni to @FecFin
--- (dd-mm-yyyy); @Contabilizado 0 all, 1 centralised, 2 not yet; @unineg 0 and @origen 0 take all.
+-- (dd-mm-yyyy); @Contabilizado 0 all, 1 centralised, 2 not yet; @unineg 0 and @origen 0 take all. The number is
+-- Numero, as FormatGridHonorarios names the column.
 CREATE PROCEDURE sp_HonListadoHonorarios @tipo INT, @periodo VARCHAR(10), @mes VARCHAR(5), @FecIni VARCHAR(30),
     @FecFin VARCHAR(30), @Estado INT, @Contabilizado INT, @porfecdoc INT, @unineg INT, @origen INT
 AS
@@ -2662,7 +2692,7 @@ BEGIN
     SET @ini = CONVERT(DATETIME, REPLACE(LEFT(@FecIni, 10), '-', '/'), 103)
     SET @fin = CONVERT(DATETIME, REPLACE(LEFT(@FecFin, 10), '-', '/'), 103)
     SELECT h.origen, CASE h.origen WHEN 1 THEN 'EMITIDA' WHEN 2 THEN 'RECIBIDA' ELSE '' END AS origendesc, h.tipo,
-           CASE h.tipo WHEN 1 THEN 'MANUAL' WHEN 2 THEN 'ELECTRONICA' ELSE '' END AS tipodesc, h.rut, t.nomcte, h.numero,
+           CASE h.tipo WHEN 1 THEN 'MANUAL' WHEN 2 THEN 'ELECTRONICA' ELSE '' END AS tipodesc, h.rut, t.nomcte, h.numero AS Numero,
            h.periodo, h.mes,
            CASE h.mes WHEN 1 THEN 'ENERO' WHEN 2 THEN 'FEBRERO' WHEN 3 THEN 'MARZO' WHEN 4 THEN 'ABRIL' WHEN 5 THEN 'MAYO'
                       WHEN 6 THEN 'JUNIO' WHEN 7 THEN 'JULIO' WHEN 8 THEN 'AGOSTO' WHEN 9 THEN 'SEPTIEMBRE'
@@ -2954,6 +2984,70 @@ BEGIN
       AND (@cuenta = '0' OR d.cuenta = @cuenta) AND (@uninegocio = '0' OR d.uninegocio = @uninegocio)
       AND (@item = '0' OR d.item = @item)
     ORDER BY e.codigo, d.linea
+END
+GO
+-- A date of the funds and expenses grids' filters (dd-mm-yyyy, as ToShortDateString writes it); an unset date (a year
+-- before 1900) gives @defecto.
+CREATE FUNCTION dbo.fnRendFecha (@texto VARCHAR(30), @defecto DATETIME)
+RETURNS DATETIME
+AS
+BEGIN
+    RETURN CASE WHEN RIGHT(RTRIM(LEFT(@texto, 10)), 4) >= '1900' THEN CONVERT(DATETIME, REPLACE(LEFT(@texto, 10), '-', '/'), 103) ELSE @defecto END
+END
+GO
+-- The funds grid (ClsFondos.grilla_fondos, positional): funds dated @fecIni to @FecFin (dd-mm-yyyy, a year before 1900 is
+-- no limit) of collaborator @rut and fund type @tipofondo ('0' all), @estado '-1' all, '0' open, '1' closed (the estado
+-- that sp_rendFondo_ActualizaSaldoEstado keeps), with the total and count of their expense reports.
+CREATE PROCEDURE sp_rend_grillaFondos @fecIni VARCHAR(30), @FecFin VARCHAR(30), @rut VARCHAR(20), @tipofondo VARCHAR(10),
+    @estado VARCHAR(5)
+AS
+BEGIN
+    SELECT f.codigoFondo, f.descripcionFondo, f.fecha, f.colaborador, t.nomcte AS nomColaborador, tf.descripcion AS nomTipoFondo,
+           ISNULL(f.monto, 0) AS monto,
+           ISNULL((SELECT SUM(e.totalrendicion) FROM rendEncabezado e WHERE e.fondo = f.codigoFondo), 0) AS totalRendiciones,
+           (SELECT COUNT(*) FROM rendEncabezado e WHERE e.fondo = f.codigoFondo) AS cantidadRendiciones,
+           ISNULL(f.saldo, 0) AS saldo, CASE ISNULL(f.estado, '0') WHEN '1' THEN 'CERRADO' ELSE 'PENDIENTE' END AS tipoestado,
+           f.codigoTipoFondo, f.estado
+    FROM rendFondos f
+    LEFT JOIN conCtacte t ON CONVERT(VARCHAR(20), t.rutcte) = f.colaborador
+    LEFT JOIN rendTipoFondo tf ON CONVERT(VARCHAR(10), tf.codigo) = f.codigoTipoFondo
+    WHERE f.fecha >= dbo.fnRendFecha(@fecIni, '19000101') AND f.fecha < DATEADD(DAY, 1, dbo.fnRendFecha(@FecFin, '99981231'))
+      AND (@rut = '0' OR f.colaborador = @rut) AND (@tipofondo = '0' OR f.codigoTipoFondo = @tipofondo)
+      AND (@estado = '-1' OR ISNULL(f.estado, '0') = @estado)
+    ORDER BY f.codigoFondo
+END
+GO
+-- The expenses reported one by one (ClsGastos.Leer reads rendGastos by codigo) and their grid (grilla_Gastos, positional):
+-- dated @FecIni to @FecFin (dd-mm-yyyy) of supplier @rut and document number @NDoc ('0' all), SII document type
+-- @tipodocto, concept @Concepto and business unit @UniNeg ('0' all), @estado the position in the grid's state list
+-- (0 all, 1 pending, 2 approved, 3 rejected, as Estado keeps it) and user @usuario ('All' all). url is the image link
+-- that the grid's IMG button opens (imagenURL).
+CREATE TABLE rendGastos (codigo INT NOT NULL PRIMARY KEY, titulo VARCHAR(200) NULL, fecha DATETIME NULL, concepto INT NULL,
+    unidadNegocio INT NULL, orderTrabajo VARCHAR(50) NULL, rut VARCHAR(20) NULL, tipoDocumento INT NULL, numeroDocumento INT NULL,
+    monto DECIMAL(18,2) NULL, url VARCHAR(300) NULL, Estado VARCHAR(5) NULL, loging VARCHAR(50) NULL, marcaValido BIT NULL,
+    advertencia VARCHAR(200) NULL)
+GO
+CREATE PROCEDURE sp_rend_grillaGastos @FecIni VARCHAR(30), @FecFin VARCHAR(30), @rut VARCHAR(20), @NDoc VARCHAR(20),
+    @tipodocto VARCHAR(10), @Concepto VARCHAR(10), @UniNeg VARCHAR(10), @estado VARCHAR(5), @usuario VARCHAR(50)
+AS
+BEGIN
+    SELECT g.codigo, g.titulo, g.fecha, d.Desdocsii AS tipoDocto, g.rut, t.nomcte, c.descripcion AS conceptoDesc,
+           u.descripcion AS unineg, g.loging, g.numeroDocumento,
+           CASE g.Estado WHEN '1' THEN 'PENDIENTE' WHEN '2' THEN 'APROBADO' WHEN '3' THEN 'RECHAZADO' ELSE '' END AS estadoDesc,
+           ISNULL(g.monto, 0) AS monto, g.concepto, g.unidadNegocio, g.tipoDocumento, g.Estado AS estado, g.marcaValido,
+           g.advertencia, g.url AS imagenURL
+    FROM rendGastos g
+    LEFT JOIN venDocumentosSii d ON d.codsii = g.tipoDocumento
+    LEFT JOIN conCtacte t ON CONVERT(VARCHAR(20), t.rutcte) = g.rut
+    LEFT JOIN rendConceptos c ON c.codigo = g.concepto
+    LEFT JOIN conUnidadNegocio u ON u.idUniNeg = g.unidadNegocio
+    WHERE g.fecha >= dbo.fnRendFecha(@FecIni, '19000101') AND g.fecha < DATEADD(DAY, 1, dbo.fnRendFecha(@FecFin, '99981231'))
+      AND (@rut = '0' OR g.rut = @rut) AND (@NDoc = '0' OR CONVERT(VARCHAR(20), g.numeroDocumento) = @NDoc)
+      AND (@tipodocto = '0' OR CONVERT(VARCHAR(10), g.tipoDocumento) = @tipodocto)
+      AND (@Concepto = '0' OR CONVERT(VARCHAR(10), g.concepto) = @Concepto)
+      AND (@UniNeg = '0' OR CONVERT(VARCHAR(10), g.unidadNegocio) = @UniNeg)
+      AND (@estado = '0' OR g.Estado = @estado) AND (@usuario = 'All' OR g.loging = @usuario)
+    ORDER BY g.fecha, g.codigo
 END
 GO
 -- 020_Contabilidad (issue 14, FrmDiseñaComprobante and the voucher print of FrmMenuPrincipal, ClsComprobante.Ds_Plantilla

@@ -26,14 +26,20 @@ namespace Contabilidad
             if (MdlVariables.dirdellog == "")
                 MdlVariables.dirdellog = System.IO.Path.Combine(MyProject.Application.Info.DirectoryPath, "Log");
             carga_variables_config();
-            if (Conversions.ToDouble(MdlVariables.modoexit) == 1d)
+            // Sin CONFIG.INI carga_variables_config ya cerro el formulario (y el cierre devolvio modoexit a 0).
+            if (!System.IO.File.Exists(MdlVariables.dirini))
                 return;
 
             // El ID de la sesion es el primer argumento; sin el, la sesion queda sin usuario.
             string[] argumentos = Environment.GetCommandLineArgs();
             string sesion = argumentos.Length > 1 ? argumentos[1] : "";
-            if (sesion != "")
-                leer_tablatemp2(sesion);
+            if (sesion != "" && !leer_tablatemp2(sesion))
+            {
+                MdlVariables.Alerta_Msgbox("Sin conexión con el servidor " + MdlVariables.mi_Servidor, "Conexión");
+                MdlVariables.modoexit = Conversions.ToString(1);
+                Close();
+                return;
+            }
 
             if (Operators.CompareString(MdlVariables.login_id, "", false) == 0 || Operators.CompareString(MdlVariables.rutempresa, "", false) == 0)
             {
@@ -152,7 +158,8 @@ namespace Contabilidad
         /// <summary>
         /// Lista las rendiciones con el filtro de la pestaña: fechas de los controles de fondos,
         /// colaborador, fondo o cuenta segun cmbFiltroRendicion, contabilizacion y el estado que
-        /// marca el Tag (1 emitidas, 2 pendientes, 3 detallada).
+        /// marca el Tag (1 emitidas, 2 pendientes y detalladas). Por cuenta (la que pone Rend
+        /// Detallada) lista las lineas, que son las que tienen cuenta, unidad e item.
         /// </summary>
         public void filtrarRendicionesEmitidas()
         {
@@ -217,7 +224,7 @@ namespace Contabilidad
 
             dgvRendiciones.DataSource = null;
             Application.DoEvents();
-            DataSet ds = Operators.ConditionalCompareObjectEqual(SuperTabItemRendiciones.Tag, 3, false)
+            DataSet ds = cmbFiltroRendicion.SelectedIndex == 1
                 ? unDetalleRendicion.grilla_Detalle(filtro)
                 : unEncabezadoRendicion.grilla_Encabezado(filtro);
             if (ds.Tables.Count > 0)
@@ -273,7 +280,7 @@ namespace Contabilidad
             else if (chDetComPerAnt.Checked) { desde = new DateTime(hoy.Year - 1, 1, 1); hasta = new DateTime(hoy.Year - 1, 12, 31); }
 
             string sql = "SELECT c.tipo, c.numero, c.fecha, c.linea, c.cuenta, p.descripcion, c.ctacte, c.glosa_linea, c.debe, c.haber, c.uni_negocio, c.item, c.sistema"
-                + " FROM conComprobantes c LEFT JOIN conPlanCuentas p ON p.cuenta = c.cuenta"
+                + " FROM conComprobantes c LEFT JOIN conPlanCuentas p ON p.periodo = c.periodo AND p.cuenta = c.cuenta"
                 + " WHERE c.fecha >= @desde AND c.fecha <= @hasta"
                 + " AND (@cuenta = '' OR c.cuenta = @cuenta) AND (@rut = 0 OR c.ctacte = @rut)"
                 + " AND (@unineg = 0 OR c.uni_negocio = @unineg) AND (@item = 0 OR c.item = @item)"
@@ -379,6 +386,13 @@ namespace Contabilidad
                     break;
                 }
             }
+        }
+
+        /// <summary>Vuelve a leer la grilla de compras y ventas abierta (tras grabar un documento desde ella).</summary>
+        internal void RecargaCompraVentas()
+        {
+            if (SuperTabItemCompraVenta.Visible)
+                Filtrar_CompraVentas();
         }
 
         private void btnImportarComprasBD_Global_Click(object sender, EventArgs e)
@@ -516,7 +530,7 @@ namespace Contabilidad
                 bien.Id = Conversions.ToInteger(fila.Cells["id"].Value);
                 if (!bien.Leer())
                     continue;
-                GrabarMovimientoBienBaja(bien.Id, bien.Ubicacion, 0, bien.Ubicacion, 0, DateTime.Now, 1, bien.Responsable, "Baja masiva", 0, Conversions.ToInteger(CmbMotivo.SelectedValue ?? 0));
+                GrabarMovimientoBienBaja(bien.Id, bien.Ubicacion, 0, bien.Ubicacion, 0, DateTime.Now, 1, bien.Responsable, "Baja masiva", 0, CmbMotivo.SelectedIndex);
             }
             FiltrarActivoBienes();
         }
