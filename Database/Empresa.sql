@@ -2542,7 +2542,8 @@ GO
 -- that FrmGruposIfrs.TotalGrupo writes and ClsComprobante.Ds_PlantillaEstadoResultado reads (ConResultadoIfrValores:
 -- valor the year to the month, valor2 the same months of the year before), the notes (ConResultadoIfrsNotas,
 -- ClsFormula.LeerNota) with their attached files (<catalog>_ARCHIVOS.dbo.ConArchivosNotas, ficha = note, read by
--- ClsComprobante.CargaDocumentacion) and the statement templates (VenFormatos, saved by FrmDiseñadorDocumentos).
+-- ClsComprobante.CargaDocumentacion) and the statement templates (VenFormatos, saved by FrmDiseñadorDocumentos with
+-- the login that inserted and last changed them and when).
 ALTER TABLE ConResultadoIfrsEnc ADD idConcepto INT NULL
 GO
 ALTER TABLE ConResultadoIfrsEnc ADD flujo INT NULL
@@ -2560,7 +2561,13 @@ CREATE TABLE PELDAREX_760000000_ARCHIVOS.dbo.ConArchivosNotas (
     tipo_archivo VARCHAR(20) NULL, fecha_creacion DATETIME NULL, size INT NULL, archivo VARBINARY(MAX) NULL,
     glosa VARCHAR(200) NULL, loging VARCHAR(50) NULL, fecing DATETIME NULL, logmod VARCHAR(50) NULL, fecmod DATETIME NULL)
 GO
-CREATE TABLE VenFormatos (nombre_archivo VARCHAR(100) NOT NULL, archivo VARBINARY(MAX) NULL)
+CREATE TABLE VenFormatos (nombre_archivo VARCHAR(100) NOT NULL, archivo VARBINARY(MAX) NULL, loging VARCHAR(50) NULL,
+    logmod VARCHAR(50) NULL, fecmod DATETIME NULL)
+GO
+-- The formats of FrmDiseñadorDocumentos types 4 and 5 (plantillavalebien, read by FrmAfiIngresoActivo.ImprimirValeBien;
+-- planillaInventarioMineduc, read by FrmMenuPrincipal.ImprimirDocumento(5)).
+CREATE TABLE conFormatos (nombre_archivo VARCHAR(100) NOT NULL, archivo VARBINARY(MAX) NULL, loging VARCHAR(50) NULL,
+    fecing DATETIME NULL, logmod VARCHAR(50) NULL, fecmod DATETIME NULL)
 GO
 -- Company header of the IFRS statement templates (the "Empresa" table of their data).
 CREATE PROCEDURE sp_cotPlantilla_Empresa @rut VARCHAR(20)

@@ -149,7 +149,7 @@ namespace Contabilidad
 				var stream = new MemoryStream();
 			    repdis.Save(stream);
 
-				string strCon = "Data Source=" + MdlVariables.mi_Servidor + ";Initial Catalog=" + MdlVariables.bdempresa + ";Persist Security Info=True;User ID=" + MdlVariables.usuario + ";Password=" + MdlVariables.pass + ";Connect Timeout=40;Asynchronous Processing=true;Asynchronous Processing=true";
+				string strCon = "Data Source=" + MdlVariables.mi_Servidor + ";Initial Catalog=" + MdlVariables.bdempresa + ";Persist Security Info=True;User ID=" + MdlVariables.usuario + ";Password=" + MdlVariables.pass + ";Connect Timeout=40";
 				byte[] bytReporte = new byte[Convert.ToInt32(stream.Length - 1) + 1];
 				bytReporte = stream.ToArray();
 				byte[] data = stream.ToArray();
@@ -192,7 +192,7 @@ namespace Contabilidad
 
 				// Builds its connection string from the session's server, database and credentials
 				// instead of using MdlVariables.StrCon.
-				string strCon = "Data Source=" + MdlVariables.mi_Servidor + ";Initial Catalog=" + MdlVariables.bdempresa + ";Persist Security Info=True;User ID=" + MdlVariables.usuario + ";Password=" + MdlVariables.pass + ";Connect Timeout=40;Asynchronous Processing=true;Asynchronous Processing=true";
+				string strCon = "Data Source=" + MdlVariables.mi_Servidor + ";Initial Catalog=" + MdlVariables.bdempresa + ";Persist Security Info=True;User ID=" + MdlVariables.usuario + ";Password=" + MdlVariables.pass + ";Connect Timeout=40";
 				byte[] bytReporte = new byte[Convert.ToInt32(stream.Length - 1) + 1];
 				bytReporte = stream.ToArray();
 				byte[] data = stream.ToArray();

@@ -212,7 +212,7 @@ namespace Contabilidad
                     this.LblInfListado.Text = "Cargando Documento...";
                     Application.DoEvents();
                     Stimulsoft.Report.StiReport stiReport = new Stimulsoft.Report.StiReport();
-                    string stringconexion = "Data Source=" + MdlVariables.mi_Servidor + ";Initial Catalog=" + MdlVariables.bdempresa + ";Persist Security Info=True;User ID=" + MdlVariables.usuario + ";Password=" + MdlVariables.pass + ";Connect Timeout=40;Asynchronous Processing=true;Asynchronous Processing=true";
+                    string stringconexion = "Data Source=" + MdlVariables.mi_Servidor + ";Initial Catalog=" + MdlVariables.bdempresa + ";Persist Security Info=True;User ID=" + MdlVariables.usuario + ";Password=" + MdlVariables.pass + ";Connect Timeout=40";
                     var dataSet = new DataSet();
                     var sqlConnection = new System.Data.SqlClient.SqlConnection(stringconexion);
                     var sqlDataAdapter = new System.Data.SqlClient.SqlDataAdapter("Select nombre_archivo,archivo FROM VenFormatos WHERE nombre_archivo= 'plantillacomprobante'", sqlConnection);

@@ -2216,7 +2216,12 @@ namespace Contabilidad
 
 			set
 			{
+				System.EventHandler value_Click = new System.EventHandler(this.ButtonX3_Click);
+				if (_ButtonX3 != null)
+					_ButtonX3.Click -= value_Click;
 				_ButtonX3 = value;
+				if (_ButtonX3 != null)
+					_ButtonX3.Click += value_Click;
 			}
 		}
 		private ButtonX _ButtonX3;

@@ -119,7 +119,10 @@ namespace Stimulsoft.Report
             throw new InvalidOperationException("El ensamblado " + assembly.GetName().Name + " no contiene un informe.");
         }
 
-        /// <summary>Keeps a report template (an .mrt file or its bytes); Save writes it back as it came.</summary>
+        /// <summary>
+        /// Reads a format made in the stand-in's designer into the pages; any other template (an .mrt file or
+        /// its bytes) is kept and Save writes it back as it came.
+        /// </summary>
         public void Load(string path) => Load(File.ReadAllBytes(path));
 
         public void Load(Stream stream)
@@ -133,15 +136,18 @@ namespace Stimulsoft.Report
 
         public void Load(byte[] bytes)
         {
-            plantilla = bytes;
+            Pages.Clear();
+            plantilla = StiFormato.Leer(this, bytes) ? null : bytes;
             IsRendered = false;
             RenderedPages.Clear();
         }
 
+        /// <summary>A template made elsewhere is kept (and saved back) as it came.</summary>
+        internal bool PlantillaAjena => plantilla != null && Pages.Count == 0;
+
         public void Save(Stream stream)
         {
-            byte[] datos = plantilla ?? Encoding.UTF8.GetBytes("<?xml version=\"1.0\" encoding=\"utf-8\"?>\r\n<Plantilla Nombre=\"" +
-                System.Security.SecurityElement.Escape(ReportName ?? "") + "\" />\r\n");
+            byte[] datos = PlantillaAjena ? plantilla : StiFormato.Guardar(this);
             stream.Write(datos, 0, datos.Length);
         }
 
