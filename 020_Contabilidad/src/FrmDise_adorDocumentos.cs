@@ -100,6 +100,7 @@ namespace Contabilidad
 
         private void GlobalEvents_LoadingReportInDesigner(object sender, Stimulsoft.Report.Design.StiLoadingObjectEventArgs e)
         {
+            if (!ReferenceEquals(sender, designerControl1)) return;
             var report = new Stimulsoft.Report.StiReport();
             // Marking the event processed stops the designer's own open dialog, so only the .mrt
             // chooser below runs.
@@ -133,7 +134,7 @@ namespace Contabilidad
 
 		private void GlobalEvents_SavingReportInDesigner(object sender, Stimulsoft.Report.Design.StiSavingObjectEventArgs e)
 		{
-            if (designerControl1.Report == null) return;
+            if (designerControl1.Report == null || !ReferenceEquals(sender, designerControl1)) return;
 
 			// Processed stops Stimulsoft's own save, so the toolbar save always updates the
 			// database row instead of writing to a file.
@@ -374,7 +375,7 @@ namespace Contabilidad
 
 		private void GlobalEvents_ClosingReportInDesigner(object sender, System.ComponentModel.CancelEventArgs e)
 		{
-			if (designerControl1.Report == null)
+			if (designerControl1.Report == null || !ReferenceEquals(sender, designerControl1))
 				return;
 			// Equal stamps mean nothing was edited since the load or the last save, so the
 			// designer closes without asking.

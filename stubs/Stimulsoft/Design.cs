@@ -110,8 +110,9 @@ namespace Stimulsoft.Report.Design
         private void Cambiar(Action cambio)
         {
             if (informe == null) return;
+            int antes = informe.GetComponents().Count;
             cambio();
-            informe.ReportChanged = DateTime.Now;
+            if (informe.GetComponents().Count != antes) informe.ReportChanged = DateTime.Now;
             MostrarFormato();
         }
 

@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.Data;
 using System.Data.SqlClient;
+using System.Linq;
 using System.Reflection;
 using System.Windows.Forms;
 using Contabilidad;
@@ -255,6 +256,56 @@ namespace CSharpTests
                 DataTable planilla = bien.DS_PlanillaInventarioMINEDUC(2032, 0).Tables["Bien"];
                 Assert.Equal(new[] { 81, 82 }, new[] { Convert.ToInt32(planilla.Rows[0]["ubicacion"]), Convert.ToInt32(planilla.Rows[1]["ubicacion"]) });
                 Assert.Equal(1, Convert.ToInt32(Ejecutar("SELECT COUNT(*) FROM afiMovimientos WHERE idActivo = @p0 AND ubicacionDestino = 82", bien.Id)));
+            });
+        }
+        [Fact]
+        public void PlanillaMineducPreguntaUnaVezCreaSuFormatoYLoImprimeConLosBienes()
+        {
+            EnPantalla(() =>
+            {
+                string puerto = Environment.GetEnvironmentVariable("SQLSERVER_PORT");
+                MdlVariables.mi_Servidor = "127.0.0.1," + (string.IsNullOrEmpty(puerto) ? "14330" : puerto);
+                MdlVariables.bdempresa = "PELDAREX_760000000";
+                MdlVariables.usuario = "sa";
+                MdlVariables.pass = "peldarex";
+                MdlVariables.rutempresa = "760000000";
+                Ejecutar("DELETE FROM afiMovimientos; DELETE FROM afiStock; DELETE FROM afiBienes; DELETE FROM conFormatos WHERE nombre_archivo = 'planillaInventarioMineduc'");
+                Ejecutar("INSERT INTO afiBienes (id, nombre, fechaCompra, costoCompra, grupo) VALUES (1, 'MESA', '20320201', 120000, 1), (2, 'NOTEBOOK', '20320301', 450000, 2)");
+                // La pregunta "¿No Archivo desea Crear Uno?" se contesta Si la primera vez (No si se repite), y se cuenta
+                var vistas = new HashSet<Form>();
+                var respuesta = new Timer { Interval = 200 };
+                respuesta.Tick += (s, e) =>
+                {
+                    foreach (Form f in Application.OpenForms.Cast<Form>().Where(f => f.Modal && vistas.Add(f)).ToList())
+                        f.DialogResult = vistas.Count == 1 ? DialogResult.Yes : DialogResult.No;
+                };
+                respuesta.Start();
+                using (var menu = new FrmMenuPrincipal())
+                {
+                    // Activo Fijo, Inv MINEDUC: el diseñador; en el una banda de datos con nombre y costo, y Guardar
+                    Llamar(menu, "BtnInvMINEDUC_Click", null, EventArgs.Empty);
+                    var frm = Application.OpenForms.OfType<FrmDiseñadorDocumentos>().Single(f => f.tipo == 5);
+                    var diseñador = Campo<Stimulsoft.Report.Design.StiDesignerControl>(frm, "_designerControl1");
+                    var datos = diseñador.Controls.OfType<ListBox>().First(l => l.SelectionMode == SelectionMode.MultiExtended);
+                    foreach (string columna in new[] { "Bien.nombre", "Bien.costoCompra" })
+                        datos.SetSelected(datos.Items.Cast<string>().ToList().FindIndex(i => i.Trim() == columna), true);
+                    var botones = diseñador.Controls.Cast<Control>().SelectMany(c => c.Controls.OfType<Button>()).ToList();
+                    botones.First(b => b.Text == "Banda de datos").PerformClick();
+                    botones.First(b => b.Text == "Guardar").PerformClick();
+                    frm.Close();
+                    respuesta.Stop();
+                    Assert.Single(vistas);
+
+                    // Informe MINEDUC, Imprimir: la planilla con los bienes del periodo
+                    MdlVariables.periodoInforme = 2032;
+                    MdlVariables.grupoInforme = 0;
+                    Assert.True(menu.ImprimirDocumento(5));
+                    var hoja = Application.OpenForms.Cast<Form>().Last(f => f.Text == "Informe MINEDUC");
+                    var textos = hoja.Controls.OfType<Stimulsoft.Report.Viewer.StiViewerControl>().Single().Report.RenderedPages[0]
+                        .Components.OfType<Stimulsoft.Report.Components.StiText>().Select(t => t.Text);
+                    Assert.Equal(new[] { "nombre", "costoCompra", "MESA", "120.000", "NOTEBOOK", "450.000", "Totales", "570.000" }, textos);
+                    hoja.Close();
+                }
             });
         }
         [Fact]
