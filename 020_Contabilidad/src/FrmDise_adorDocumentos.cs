@@ -100,6 +100,7 @@ namespace Contabilidad
 
         private void GlobalEvents_LoadingReportInDesigner(object sender, Stimulsoft.Report.Design.StiLoadingObjectEventArgs e)
         {
+            if (!ReferenceEquals(sender, designerControl1)) return;
             var report = new Stimulsoft.Report.StiReport();
             // Marking the event processed stops the designer's own open dialog, so only the .mrt
             // chooser below runs.
@@ -133,7 +134,7 @@ namespace Contabilidad
 
 		private void GlobalEvents_SavingReportInDesigner(object sender, Stimulsoft.Report.Design.StiSavingObjectEventArgs e)
 		{
-            if (designerControl1.Report == null) return;
+            if (designerControl1.Report == null || !ReferenceEquals(sender, designerControl1)) return;
 
 			// Processed stops Stimulsoft's own save, so the toolbar save always updates the
 			// database row instead of writing to a file.
@@ -149,7 +150,7 @@ namespace Contabilidad
 				var stream = new MemoryStream();
 			    repdis.Save(stream);
 
-				string strCon = "Data Source=" + MdlVariables.mi_Servidor + ";Initial Catalog=" + MdlVariables.bdempresa + ";Persist Security Info=True;User ID=" + MdlVariables.usuario + ";Password=" + MdlVariables.pass + ";Connect Timeout=40;Asynchronous Processing=true;Asynchronous Processing=true";
+				string strCon = "Data Source=" + MdlVariables.mi_Servidor + ";Initial Catalog=" + MdlVariables.bdempresa + ";Persist Security Info=True;User ID=" + MdlVariables.usuario + ";Password=" + MdlVariables.pass + ";Connect Timeout=40";
 				byte[] bytReporte = new byte[Convert.ToInt32(stream.Length - 1) + 1];
 				bytReporte = stream.ToArray();
 				byte[] data = stream.ToArray();
@@ -192,7 +193,7 @@ namespace Contabilidad
 
 				// Builds its connection string from the session's server, database and credentials
 				// instead of using MdlVariables.StrCon.
-				string strCon = "Data Source=" + MdlVariables.mi_Servidor + ";Initial Catalog=" + MdlVariables.bdempresa + ";Persist Security Info=True;User ID=" + MdlVariables.usuario + ";Password=" + MdlVariables.pass + ";Connect Timeout=40;Asynchronous Processing=true;Asynchronous Processing=true";
+				string strCon = "Data Source=" + MdlVariables.mi_Servidor + ";Initial Catalog=" + MdlVariables.bdempresa + ";Persist Security Info=True;User ID=" + MdlVariables.usuario + ";Password=" + MdlVariables.pass + ";Connect Timeout=40";
 				byte[] bytReporte = new byte[Convert.ToInt32(stream.Length - 1) + 1];
 				bytReporte = stream.ToArray();
 				byte[] data = stream.ToArray();
@@ -374,7 +375,7 @@ namespace Contabilidad
 
 		private void GlobalEvents_ClosingReportInDesigner(object sender, System.ComponentModel.CancelEventArgs e)
 		{
-			if (designerControl1.Report == null)
+			if (designerControl1.Report == null || !ReferenceEquals(sender, designerControl1))
 				return;
 			// Equal stamps mean nothing was edited since the load or the last save, so the
 			// designer closes without asking.
