@@ -75,10 +75,10 @@ namespace Contabilidad
                 Ini.GrabaIni("DEFAULT", "DOCUMENTO", CmbDocumento.SelectedValue.ToString());
             if (!Information.IsNothing(RuntimeHelpers.GetObjectValue(CmbCodloc.SelectedValue)))
                 Ini.GrabaIni("DEFAULT", "SUCURSAL", CmbCodloc.SelectedValue.ToString());
-            Ini.GrabaIni("DEFAULT", "IMPRESORA", Cmb_Imp_Def.SelectedItem.ToString().Trim());
-            MdlVariables.default_printer = Cmb_Imp_Def.SelectedItem.ToString().Trim();
-            Ini.GrabaIni("ACTIVO FIJO", "IMPRESORA_ETIQUETA", CmbImpEtiqueta.SelectedItem.ToString().Trim());
-            MdlVariables.activo_printer_Eti = CmbImpEtiqueta.SelectedItem.ToString().Trim();
+            Ini.GrabaIni("DEFAULT", "IMPRESORA", Cmb_Imp_Def.Text.Trim());
+            MdlVariables.default_printer = Cmb_Imp_Def.Text.Trim();
+            Ini.GrabaIni("ACTIVO FIJO", "IMPRESORA_ETIQUETA", CmbImpEtiqueta.Text.Trim());
+            MdlVariables.activo_printer_Eti = CmbImpEtiqueta.Text.Trim();
 
             if (StiPanama.Visible == true)
             {

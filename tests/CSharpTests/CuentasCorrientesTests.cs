@@ -2,6 +2,7 @@ using System;
 using System.Data;
 using System.Data.SqlClient;
 using System.Linq;
+using System.Reflection;
 using System.Windows.Forms;
 using Contabilidad;
 using Microsoft.VisualBasic.CompilerServices;
@@ -51,62 +52,77 @@ namespace CSharpTests
             }
         }
 
-        [Fact]
-        public void OpcionesSeGrabanYSeLeen()
+        private static T Control<T>(object frm, string nombre)
         {
-            MdlVariables.StrCon = Conexion();
-            DataTable parametros = Leer("SELECT * FROM conParametros"), rendicion = Leer("SELECT * FROM rendParametros");
-            try
-            {
-                var con = new ClsParametrosCon(MdlVariables.StrCon);
-                Assert.True(con.Leer());
-                con.Mes = 7;
-                con.Fecha = new DateTime(2026, 3, 15);
-                con.FechaFija = 1;
-                con.preglosa = "1";
-                con.PermitirDecimales = true;
-                Assert.True(con.Grabar());
-                var rend = new ClsParametrosRend(MdlVariables.StrCon) { manejoAprobacion = true, tipoAprobacion = 1, idUsuarioPagador = 1 };
-                Assert.True(rend.Grabar());
-
-                var leido = new ClsParametrosCon(MdlVariables.StrCon);
-                Assert.True(leido.Leer());
-                Assert.Equal(new object[] { 7, new DateTime(2026, 3, 15), 1, "1", true },
-                             new object[] { leido.Mes, leido.Fecha, leido.FechaFija, leido.preglosa, leido.PermitirDecimales });
-                // El tipo de aprobacion se guarda como texto ('POR USUARIO') y se lee otra vez como su indice.
-                var rendLeido = new ClsParametrosRend(MdlVariables.StrCon);
-                Assert.True(rendLeido.Leer());
-                Assert.Equal(new object[] { true, 1, 1 }, new object[] { rendLeido.manejoAprobacion, rendLeido.tipoAprobacion, rendLeido.idUsuarioPagador });
-            }
-            finally
-            {
-                Reponer("conParametros", parametros);
-                Reponer("rendParametros", rendicion);
-            }
+            return (T)frm.GetType().GetProperty(nombre, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).GetValue(frm);
         }
 
-        [Fact]
-        public void FechaDeLasOpcionesSeMuestraEnSuSelector()
+        /// <summary>Ejecuta la prueba en un hilo STA, como el del programa.</summary>
+        private static void EnPantalla(Action prueba)
         {
-            // FrmParametros_Load: DTPFecha.Text = Conversions.ToString(ParametrosCon.Fecha)
             Exception error = null;
             var hilo = new System.Threading.Thread(() =>
             {
-                try
-                {
-                    using (var frm = new FrmParametros())
-                    {
-                        var selector = (DateTimePicker)frm.GetType().GetProperty("DTPFecha", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).GetValue(frm);
-                        selector.Text = Conversions.ToString(new DateTime(2026, 3, 15));
-                        Assert.Equal(new DateTime(2026, 3, 15), selector.Value.Date);
-                    }
-                }
+                try { prueba(); }
                 catch (Exception ex) { error = ex; }
             });
             hilo.SetApartmentState(System.Threading.ApartmentState.STA);
             hilo.Start();
             hilo.Join();
             if (error != null) throw new Exception(error.Message, error);
+        }
+
+        /// <summary>
+        /// Herramientas > Opciones: FrmParametros con su Load, en una maquina con una impresora (la que Carga_Imp_Loc
+        /// pondria en las listas). La ventana principal ya tiene la empresa (unRegistro).
+        /// </summary>
+        private static FrmParametros AbrirOpciones()
+        {
+            object formularios = typeof(FrmParametros).Assembly.GetType("Contabilidad.My.MyProject").GetProperty("Forms", BindingFlags.Static | BindingFlags.NonPublic).GetValue(null);
+            var menu = (FrmMenuPrincipal)formularios.GetType().GetProperty("FrmMenuPrincipal").GetValue(formularios);
+            menu.unRegistro = new Registro(MdlVariables.StrCon) { nombrefantasia = "Empresa de prueba" };
+            var frm = new FrmParametros();
+            Control<ComboBox>(frm, "Cmb_Imp_Def").Items.Add("PDF");
+            Control<ComboBox>(frm, "CmbImpEtiqueta").Items.Add("PDF");
+            frm.GetType().GetMethod("FrmParametros_Load", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(frm, new object[] { null, EventArgs.Empty });
+            return frm;
+        }
+
+        [Fact]
+        public void OpcionesDeDosPestañasSeGrabanConElBotonDeLaBarraConMensajeYSeVenAlReabrir()
+        {
+            MdlVariables.StrCon = Conexion();
+            MdlVariables.dirini = System.IO.Path.GetTempFileName();
+            DataTable parametros = Leer("SELECT * FROM conParametros"), rendicion = Leer("SELECT * FROM rendParametros");
+            try
+            {
+                EnPantalla(() =>
+                {
+                    using (var frm = AbrirOpciones())
+                    {
+                        // Pestaña "Mes y Documentos": el mes; pestaña "Centralización": IVA consolidado; la fecha fija.
+                        Control<ComboBox>(frm, "CmbMes").SelectedIndex = 6;
+                        Control<RadioButton>(frm, "RbtncyvIvaConsolidado").Checked = true;
+                        Control<DateTimePicker>(frm, "DTPFecha").Value = new DateTime(2026, 3, 15);
+                        Control<DateTimePicker>(frm, "DTPFecha").Checked = true;
+                        var grabar = Control<DevComponents.DotNetBar.ButtonItem>(frm, "ButtonItem4");
+                        Assert.Equal("Grabar", grabar.Text);
+                        typeof(DevComponents.DotNetBar.BaseItem).GetMethod("RaiseClick", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(grabar, null);
+                    }
+                    using (var frm = AbrirOpciones())
+                    {
+                        Assert.Equal("Julio", Control<ComboBox>(frm, "CmbMes").Text);
+                        Assert.True(Control<RadioButton>(frm, "RbtncyvIvaConsolidado").Checked);
+                        Assert.Equal(new DateTime(2026, 3, 15), Control<DateTimePicker>(frm, "DTPFecha").Value.Date);
+                    }
+                });
+                Assert.Equal(new[] { 7, 1, 1 }, Leer("SELECT mes, cyvconiva, fechaFija FROM conParametros").Rows[0].ItemArray.Select(Convert.ToInt32).ToArray());
+            }
+            finally
+            {
+                Reponer("conParametros", parametros);
+                Reponer("rendParametros", rendicion);
+            }
         }
 
         [Fact]
