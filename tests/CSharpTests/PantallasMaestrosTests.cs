@@ -55,6 +55,33 @@ namespace CSharpTests
             InformesContables.Limpiar(2091);
         }
 
+        /// <summary>Muestra el dialogo, comprueba que su boton Aceptar esta a la vista, escribe la descripcion y acepta.</summary>
+        private static string Dialogo(System.Windows.Forms.Form frm, string descripcion)
+        {
+            using (frm)
+            {
+                frm.Show();
+                var aceptar = frm.Controls["BtnAceptar"];
+                Assert.Equal("Aceptar", aceptar.Text);
+                Assert.Same(aceptar, frm.GetChildAtPoint(new System.Drawing.Point(aceptar.Left + aceptar.Width / 2, aceptar.Top + aceptar.Height / 2)));
+                frm.Controls["TextBox2"].Text = descripcion;
+                ((System.Windows.Forms.Button)aceptar).PerformClick();
+                return frm.Tag as string;
+            }
+        }
+
+        [Fact]
+        public void NuevoNivelYNuevaCuentaSeIngresanEnSusDialogos()
+        {
+            InformesContables.Limpiar(2091);
+            // Como FrmPlandeCuentas.BtnNuevoNivel_Click (una naturaleza) y BtnNuevaCuenta_Click (una cuenta de la subclase 1-1-1).
+            Assert.Equal("1", Dialogo(new FrmNuevaCuentaNivel { Tag = new[] { "1", "1", "2091", "0", "0", "0", "0" } }, "ACTIVO"));
+            string cuenta = Dialogo(new FrmNuevaCuenta { Tag = new[] { "1", "2091", "1", "1", "1", "0", "" } }, "CAJA");
+            Assert.Equal("ACTIVO", Valor("SELECT descripcion FROM conPlanCuentas WHERE periodo = 2091 AND Naturaleza = 1 AND Clase = 0"));
+            Assert.Equal("CAJA", Valor("SELECT descripcion FROM conPlanCuentas WHERE periodo = 2091 AND cuenta = @p0", cuenta));
+            InformesContables.Limpiar(2091);
+        }
+
         [Fact]
         public void PlanDeCuentasProponeElCodigoSiguienteDeCadaNivel()
         {
