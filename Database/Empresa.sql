@@ -2339,18 +2339,19 @@ CREATE TABLE condirecciones (
     ciudes VARCHAR(50) NULL, regdes VARCHAR(50) NULL)
 GO
 -- The *_uso procedures answer the three module counts the classes read (TOTVEN, TOTCOT, TOTINV). The quotes and inventory
--- modules keep no tables in this catalog; the purchase and sales book (cyvEncabezado) counts as the sales side where it
--- carries the code.
+-- modules keep no tables in this catalog; the first count is that of the rows of this catalog that carry the code: the
+-- purchase and sales book (cyvEncabezado), the vouchers (conComprobantes.analisis) and the accounts' payment form
+-- (conCtacte.codpag).
 CREATE PROCEDURE sp_venPago_uso @codpag VARCHAR(20)
 AS
 BEGIN
-    SELECT 0 AS TOTVEN, 0 AS TOTCOT, 0 AS TOTINV
+    SELECT (SELECT COUNT(*) FROM conCtacte WHERE codpag = CONVERT(INT, @codpag)) AS TOTVEN, 0 AS TOTCOT, 0 AS TOTINV
 END
 GO
 CREATE PROCEDURE sp_ConAnalisis_uso @codigo INT
 AS
 BEGIN
-    SELECT 0 AS TOTVEN, 0 AS TOTCOT, 0 AS TOTINV
+    SELECT (SELECT COUNT(*) FROM conComprobantes WHERE analisis = @codigo) AS TOTVEN, 0 AS TOTCOT, 0 AS TOTINV
 END
 GO
 CREATE PROCEDURE sp_conUnidadNegocio_uso @codigo VARCHAR(20)
@@ -2363,6 +2364,12 @@ CREATE PROCEDURE sp_conSucursal_uso @rutcte NUMERIC(18,0), @codsuc NUMERIC(18,0)
 AS
 BEGIN
     SELECT (SELECT COUNT(*) FROM cyvEncabezado WHERE rut = @rutcte AND sucursal = @codsuc) AS TOTVEN, 0 AS TOTCOT, 0 AS TOTINV
+END
+GO
+CREATE PROCEDURE sp_conCuentaCorriente_Uso @rutcte NUMERIC(18,0)
+AS
+BEGIN
+    SELECT (SELECT COUNT(*) FROM cyvEncabezado WHERE rut = @rutcte) AS TOTVEN, 0 AS TOTCOT, 0 AS TOTINV
 END
 GO
 -- The pickers ayuIFRS, ayuEstadoResultado and ayuBalanceClasificado: the code of the row of the period at those levels.

@@ -76,6 +76,8 @@ namespace Contabilidad
                 return;
             }
             string descripcion = TxtDescripcion.Text.Trim();
+            // El codigo puede haberse escrito sin Enter: Leer dice si se actualiza o se inserta.
+            existe = TipoComprobante.Leer(ref codigo);
             TipoComprobante.Grabar(ref codigo, ref descripcion, ref existe);
             existe = true;
             MdlVariables.Info_Msgbox("Tipo de Comprobante Grabado", "Grabar");

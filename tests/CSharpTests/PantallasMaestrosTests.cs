@@ -99,23 +99,38 @@ namespace CSharpTests
             Assert.Equal(4, FrmPlandeCuentas.NivelCuenta(2, 3, 7));
         }
 
-        [Fact]
-        public void TipoDeComprobanteSeCreaCambiaYElimina()
+        /// <summary>Abre la pantalla T con su Load, como el menu.</summary>
+        private static T Pantalla<T>() where T : System.Windows.Forms.Form, new()
         {
-            var tipos = new TiposComprobantes(MdlVariables.StrCon);
-            int codigo = 991;
-            tipos.Borrar(ref codigo);
-            string descripcion = "AJUSTE";
-            bool existe = tipos.Leer(ref codigo);
-            tipos.Grabar(ref codigo, ref descripcion, ref existe);
-            descripcion = "AJUSTE ANUAL";
-            existe = tipos.Leer(ref codigo);
-            Assert.True(existe);
-            tipos.Grabar(ref codigo, ref descripcion, ref existe);
-            Assert.True(tipos.Leer(ref codigo));
-            Assert.Equal("AJUSTE ANUAL", tipos.descripcion);
-            tipos.Borrar(ref codigo);
-            Assert.False(tipos.Leer(ref codigo));
+            var frm = new T();
+            frm.GetType().GetMethod(typeof(T).Name + "_Load", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(frm, new object[] { null, EventArgs.Empty });
+            return frm;
+        }
+
+        private static void Escribir(System.Windows.Forms.Form frm, string control, string texto)
+        {
+            ((System.Windows.Forms.Control)frm.GetType().GetField(control, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).GetValue(frm)).Text = texto;
+        }
+
+        private static void Pulsar(System.Windows.Forms.Form frm, string boton)
+        {
+            frm.GetType().GetMethod(boton + "_Click", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(frm, new object[] { null, EventArgs.Empty });
+        }
+
+        [Fact]
+        public void TipoDeComprobanteExistenteEscritoSinEnterSeActualizaConMensaje()
+        {
+            InformesContables.Ejecutar("DELETE FROM conTipoComprobante WHERE codigo = 991");
+            InformesContables.Ejecutar("INSERT INTO conTipoComprobante (codigo, descripcion) VALUES (991, 'AJUSTE')");
+            using (var frm = Pantalla<FrmTipoComprobante>())
+            {
+                Escribir(frm, "TxtCodigo", "991");
+                Escribir(frm, "TxtDescripcion", "AJUSTE ANUAL");
+                Pulsar(frm, "BtnGrabar");
+            }
+            Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM conTipoComprobante WHERE codigo = 991")));
+            Assert.Equal("AJUSTE ANUAL", Valor("SELECT descripcion FROM conTipoComprobante WHERE codigo = 991"));
+            InformesContables.Ejecutar("DELETE FROM conTipoComprobante WHERE codigo = 991");
         }
 
         [Fact]
@@ -198,6 +213,33 @@ namespace CSharpTests
             Assert.True(leido.Borrar());
             Assert.False(new Analisis(MdlVariables.StrCon) { tipo = "99", codana = "991" }.Leer());
             Assert.True(new Analisis(MdlVariables.StrCon) { tipo = "99" }.LeerTipo());
+        }
+
+        [Fact]
+        public void AnalisisYFormaDePagoEnUsoNoSeEliminanConMensaje()
+        {
+            const string borrar = "DELETE FROM conAnalisis WHERE codigoAnalisis = 991; DELETE FROM conComprobantes WHERE analisis = 991;" +
+                                  " DELETE FROM VenCondicionPago WHERE codpag = 991; DELETE FROM conCtacte WHERE rutcte = 99100100";
+            InformesContables.Ejecutar(borrar);
+            // El analisis 991 en un comprobante y la forma de pago 991 en una cuenta corriente.
+            InformesContables.Ejecutar("INSERT INTO conAnalisis (tipoAnalisis, codigoAnalisis, descripcion) VALUES (99, 991, 'PROYECTO A');" +
+                                       " INSERT INTO conComprobantes (periodo, tipo, numero, linea, analisis) VALUES (2091, 1, 991, 1, 991);" +
+                                       " INSERT INTO VenCondicionPago (codpag, nompag) VALUES (991, '30 DIAS');" +
+                                       " INSERT INTO conCtacte (rutcte, nomcte, codpag) VALUES (99100100, 'CLIENTE', 991)");
+            using (var frm = Pantalla<FrmAnalisis>())
+            {
+                Escribir(frm, "TxtTipo", "99");
+                Escribir(frm, "TxtCodigo", "991");
+                Pulsar(frm, "BtnEliminar");
+            }
+            using (var frm = Pantalla<FrmFormaPago>())
+            {
+                Escribir(frm, "TxtCodpag", "991");
+                Pulsar(frm, "BtnEliminar");
+            }
+            Assert.Equal("PROYECTO A", Valor("SELECT descripcion FROM conAnalisis WHERE codigoAnalisis = 991"));
+            Assert.Equal("30 DIAS", Valor("SELECT nompag FROM VenCondicionPago WHERE codpag = 991"));
+            InformesContables.Ejecutar(borrar);
         }
 
         [Fact]
