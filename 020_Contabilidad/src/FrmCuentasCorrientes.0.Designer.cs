@@ -81,6 +81,7 @@ namespace Contabilidad
             this.TxtCiudad.PreviewKeyDown += this.TxtCiudad_PreviewKeyDown;
             this.ButtonItem11.Click += this.ButtonItem11_Click_1;
             this.ButtonItem12.Click += this.ButtonItem12_Click;
+            this.TxtCtaContable.ButtonCustomClick += this.TxtCtaContable_ButtonCustomClick;
             // El menu File: Nuevo, Guardar, Eliminar y Salir.
             this.ButtonItem3.Click += this.btn_Nuevo_Click;
             this.ButtonItem8.Click += this.btn_Grabar_Click;

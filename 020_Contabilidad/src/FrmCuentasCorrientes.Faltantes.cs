@@ -97,15 +97,16 @@ namespace Contabilidad
 
         private void chNacionalidad_CheckedChanged(object sender, EventArgs e)
         {
-            // Extranjero: el numero legal no se valida como RUT y se ingresa sin digito.
+            // Pais bloqueado (Chile): el digito se calcula del RUT; sin marcar (extranjero) el numero legal no se
+            // valida como RUT y se ingresa sin digito.
             txtDigcte.Enabled = !chNacionalidad.Checked;
-            if (chNacionalidad.Checked)
+            if (!chNacionalidad.Checked)
                 txtDigcte.Text = "";
         }
 
         private void txtNumLegalCte_TextChanged(object sender, EventArgs e)
         {
-            if (!MdlVariables.panama && !chNacionalidad.Checked && Versioned.IsNumeric(txtNumLegalCte.Text))
+            if (!MdlVariables.panama && chNacionalidad.Checked && Versioned.IsNumeric(txtNumLegalCte.Text))
                 txtDigcte.Text = dv(txtNumLegalCte.Text);
         }
 
@@ -128,6 +129,21 @@ namespace Contabilidad
             }
             int resto = 11 - suma % 11;
             return resto == 11 ? "0" : resto == 10 ? "K" : resto.ToString();
+        }
+
+        /// <summary>La ayuda del plan de cuentas del periodo deja la cuenta elegida y su descripcion.</summary>
+        private void TxtCtaContable_ButtonCustomClick(object sender, EventArgs e)
+        {
+            MdlVariables.retornoString = "";
+            My.MyProject.Forms.ayuPlandeCuenta.Tag = new string[] { Conversions.ToString(ParametrosCon.Periodo), Conversions.ToString(0), null, null, null };
+            My.MyProject.Forms.ayuPlandeCuenta.ShowDialog();
+            My.MyProject.Forms.ayuPlandeCuenta.Dispose();
+            if (Operators.CompareString(MdlVariables.retornoString, "", false) == 0)
+                return;
+            TxtCtaContable.Text = MdlVariables.retornoString;
+            unacuenta.Cuenta = TxtCtaContable.Text;
+            unacuenta.Periodo = ParametrosCon.Periodo;
+            LblDescCuenta.Text = unacuenta.Leer(4) ? unacuenta.Descripcion : "Cuenta No Existe";
         }
 
         private void LabelX26_Click(object sender, EventArgs e)
@@ -165,7 +181,7 @@ namespace Contabilidad
                 using (SqlConnection cn = new SqlConnection(MdlVariables.StrCon))
                 {
                     cn.Open();
-                    string sql = "SELECT Comuna.Id, UPPER(Comuna.Comuna) AS Comuna, COALESCE (UPPER(Region.Region), '') AS Region FROM Region RIGHT OUTER JOIN Comuna ON Region.Id = Comuna.Id_region ORDER BY Comuna";
+                    string sql = "SELECT Comuna.Id, UPPER(Comuna.Comuna) AS Comuna, COALESCE (UPPER(Region.Region), '') AS Region, Comuna.Id_region FROM Region RIGHT OUTER JOIN Comuna ON Region.Id = Comuna.Id_region ORDER BY Comuna";
                     new SqlDataAdapter(sql, cn).Fill(tabla);
                 }
             }
@@ -187,10 +203,8 @@ namespace Contabilidad
 
         private void BtnSucursales_Click(object sender, EventArgs e)
         {
-            My.MyProject.Forms.FrmSucursalesCliente.Owner = this;
-            My.MyProject.Forms.FrmSucursalesCliente.StartPosition = FormStartPosition.CenterParent;
-            My.MyProject.Forms.FrmSucursalesCliente.Text = "SUCURSALES CLIENTE:" + txtCodigoCte.Text + "-" + txtDigcte.Text + " ( " + txtNomcte.Text + " )";
-            My.MyProject.Forms.FrmSucursalesCliente.ShowDialog();
+            // Como el boton de sucursales de la ficha: deja el RUT y los datos del cliente para FrmSucursalesCliente.
+            ButtonX1_Click(sender, e);
         }
 
         private void btnNuevaSuc_Click(object sender, EventArgs e)
@@ -259,7 +273,7 @@ namespace Contabilidad
         private void CmbComsuc_SelectedValueChanged(object sender, EventArgs e)
         {
             if (CmbComsuc.SelectedItem is DataRowView fila)
-                unCliente.regsuc = Conversions.ToString(fila["Region"]);
+                unCliente.regsuc = Conversions.ToString(fila["Id_region"]);
         }
 
         private void TxtCodsuc_KeyPress(object sender, KeyPressEventArgs e) { SiguienteControl(e); }
@@ -327,8 +341,8 @@ namespace Contabilidad
             }
             unCliente.rutcte = txtCodigoCte.Text;
             unCliente.coddes = TxtCodDespacho.Text;
-            if (Operators.CompareString(TxtCodDespacho.Text, "", false) != 0)
-                unCliente.LeerDespacho();
+            // Sin codigo (direccion nueva) LeerDespacho no la encuentra y GrabarDespacho inserta.
+            unCliente.LeerDespacho();
             unCliente.dirdes = TxtDirDespacho.Text;
             unCliente.comdes = CmbComDespacho.Text;
             unCliente.ciudes = CmbCiuDespacho.Text;

@@ -264,7 +264,7 @@ namespace Contabilidad
 
         private void BtnProveedores_Click(object sender, EventArgs e)
         {
-            My.MyProject.Forms.FrmCuentasCorrientes.Show();
+            My.MyProject.Forms.FrmProveedores.Show();
         }
 
         private void SuperTabControl1_SelectedTabChanged(object sender, DevComponents.DotNetBar.SuperTabStripSelectedTabChangedEventArgs e)

@@ -52,9 +52,41 @@ namespace CSharpTests
             }
         }
 
+        private const BindingFlags Miembros = BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public;
+
+        /// <summary>El control del formulario, sea propiedad o campo.</summary>
         private static T Control<T>(object frm, string nombre)
         {
-            return (T)frm.GetType().GetProperty(nombre, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).GetValue(frm);
+            PropertyInfo propiedad = frm.GetType().GetProperty(nombre, Miembros);
+            return (T)(propiedad != null ? propiedad.GetValue(frm) : frm.GetType().GetField(nombre, Miembros).GetValue(frm));
+        }
+
+        private static void Llamar(object frm, string metodo, params object[] argumentos)
+        {
+            frm.GetType().GetMethod(metodo, Miembros).Invoke(frm, argumentos);
+        }
+
+        /// <summary>La ventana principal (instancia por defecto de My.Forms) con la empresa de la sesion.</summary>
+        private static FrmMenuPrincipal MenuPrincipal()
+        {
+            object formularios = typeof(FrmParametros).Assembly.GetType("Contabilidad.My.MyProject").GetProperty("Forms", BindingFlags.Static | BindingFlags.NonPublic).GetValue(null);
+            var menu = (FrmMenuPrincipal)formularios.GetType().GetProperty("FrmMenuPrincipal").GetValue(formularios);
+            menu.unRegistro = new Registro(MdlVariables.StrCon) { nombrefantasia = "Empresa de prueba" };
+            return menu;
+        }
+
+        /// <summary>Mientras un dialogo modal de tipo T esta abierto, hace con el lo que haria el usuario.</summary>
+        private static void AlAbrir<T>(Action<T> usuario) where T : Form
+        {
+            EventHandler revisar = null;
+            revisar = (s, e) =>
+            {
+                T dialogo = Application.OpenForms.OfType<T>().FirstOrDefault(f => f.Visible);
+                if (dialogo == null) return;
+                Application.Idle -= revisar;
+                usuario(dialogo);
+            };
+            Application.Idle += revisar;
         }
 
         /// <summary>Ejecuta la prueba en un hilo STA, como el del programa.</summary>
@@ -78,13 +110,11 @@ namespace CSharpTests
         /// </summary>
         private static FrmParametros AbrirOpciones()
         {
-            object formularios = typeof(FrmParametros).Assembly.GetType("Contabilidad.My.MyProject").GetProperty("Forms", BindingFlags.Static | BindingFlags.NonPublic).GetValue(null);
-            var menu = (FrmMenuPrincipal)formularios.GetType().GetProperty("FrmMenuPrincipal").GetValue(formularios);
-            menu.unRegistro = new Registro(MdlVariables.StrCon) { nombrefantasia = "Empresa de prueba" };
+            MenuPrincipal();
             var frm = new FrmParametros();
             Control<ComboBox>(frm, "Cmb_Imp_Def").Items.Add("PDF");
             Control<ComboBox>(frm, "CmbImpEtiqueta").Items.Add("PDF");
-            frm.GetType().GetMethod("FrmParametros_Load", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(frm, new object[] { null, EventArgs.Empty });
+            Llamar(frm, "FrmParametros_Load", null, EventArgs.Empty);
             return frm;
         }
 
@@ -123,6 +153,153 @@ namespace CSharpTests
                 Reponer("conParametros", parametros);
                 Reponer("rendParametros", rendicion);
             }
+        }
+
+        /// <summary>
+        /// Tablas > Tabla Ctas Corrientes (FrmCuentasCorrientes con su Load); con un rut, la cuenta de prueba (cliente,
+        /// comuna 1) queda en conCtacte y la ficha la muestra como despues de la ayuda (Consulta).
+        /// </summary>
+        private static FrmCuentasCorrientes AbrirFicha(string rut = null)
+        {
+            MdlVariables.StrCon = Conexion();
+            MdlVariables.login_id = "admin";
+            Leer("DELETE FROM conCtacte WHERE rutcte = " + Rut + "; DELETE FROM ConSucursales WHERE rutcte = " + Rut +
+                 "; DELETE FROM condirecciones WHERE rutcte = " + Rut + "; DELETE FROM cyvEncabezado WHERE rut = " + Rut);
+            if (rut != null)
+                Leer("INSERT INTO conCtacte (rutcte, codcte, digcte, nomcte, tipo, comcte, ciudad, plapag, plapagProv, postResponsable, codcen, pais, tipoPersona) VALUES (" + rut + ", '" + rut + "', '5', 'CLIENTE DE PRUEBA', 1, 1, 'SANTIAGO', 0, 0, 'admin', 0, 56, 0)");
+            MenuPrincipal();
+            var frm = new FrmCuentasCorrientes();
+            Llamar(frm, "FrmProveedores_Load", null, EventArgs.Empty);
+            if (rut != null)
+            {
+                Control<TextBox>(frm, "txtNumLegalCte").Text = rut;
+                Llamar(frm, "Consulta");
+            }
+            return frm;
+        }
+
+        [Fact]
+        public void CuentaNuevaSeGrabaConElDigitoCalculadoConMensaje()
+        {
+            EnPantalla(() =>
+            {
+                using (var frm = AbrirFicha())
+                {
+                    Control<TextBox>(frm, "txtNumLegalCte").Text = Rut.ToString();
+                    Assert.Equal("5", Control<TextBox>(frm, "txtDigcte").Text);
+                    Control<TextBox>(frm, "txtCodigoCte").Text = Rut.ToString();
+                    Control<TextBox>(frm, "txtNomcte").Text = "COMERCIAL UNO";
+                    Control<TextBox>(frm, "TxtGircte").Text = "COMERCIO";
+                    Control<TextBox>(frm, "txtDircte").Text = "CALLE UNO 123";
+                    Control<TextBox>(frm, "TxtCiudad").Text = "SANTIAGO";
+                    Llamar(frm, "btn_Grabar_Click", null, EventArgs.Empty);
+                }
+            });
+            Assert.Equal("5", Leer("SELECT digcte FROM conCtacte WHERE rutcte = " + Rut).Rows[0][0]);
+        }
+
+        [Fact]
+        public void SucursalDelBotonDeLaFichaSeGrabaConElRutDelClienteConMensaje()
+        {
+            EnPantalla(() =>
+            {
+                using (var frm = AbrirFicha(Rut.ToString()))
+                {
+                    AlAbrir<FrmSucursalesCliente>(sucursales =>
+                    {
+                        Control<TextBox>(sucursales, "TxtNomsuc").Text = "BODEGA SUR";
+                        Llamar(sucursales, "BtnGrabar_Click", null, EventArgs.Empty);
+                        sucursales.Close();
+                    });
+                    Llamar(frm, "BtnSucursales_Click", null, EventArgs.Empty);
+                }
+            });
+            Assert.Equal("BODEGA SUR", Leer("SELECT nomsuc FROM ConSucursales WHERE rutcte = " + Rut + " AND codsuc = 1").Rows[0][0]);
+        }
+
+        [Fact]
+        public void SucursalDeLaPestañaSeGrabaConLaRegionDeSuComunaConMensaje()
+        {
+            EnPantalla(() =>
+            {
+                using (var frm = AbrirFicha(Rut.ToString()))
+                {
+                    Llamar(frm, "TabItem2_Click", null, EventArgs.Empty);
+                    Control<DevComponents.Editors.IntegerInput>(frm, "TxtCodsuc").Value = 2;
+                    Control<TextBox>(frm, "TxtNomsuc").Text = "SUCURSAL NORTE";
+                    Control<ComboBox>(frm, "CmbComsuc").SelectedValue = 1;
+                    Llamar(frm, "btnGuardaSuc_Click", null, EventArgs.Empty);
+                }
+            });
+            Assert.Equal(Leer("SELECT Id_region FROM Comuna WHERE Id = 1").Rows[0][0].ToString(),
+                         Leer("SELECT regsuc FROM ConSucursales WHERE rutcte = " + Rut + " AND codsuc = 2").Rows[0][0].ToString());
+        }
+
+        [Fact]
+        public void DireccionDeDespachoNuevaSeGraba()
+        {
+            EnPantalla(() =>
+            {
+                using (var frm = AbrirFicha(Rut.ToString()))
+                {
+                    Llamar(frm, "TabItem3_Click", null, EventArgs.Empty);
+                    Llamar(frm, "btnNuevaDirDesp_Click", null, EventArgs.Empty);
+                    Control<TextBox>(frm, "TxtDirDespacho").Text = "PASAJE LOS ALAMOS 77";
+                    Llamar(frm, "btnGuardaDirDesp_Click", null, EventArgs.Empty);
+                    Assert.Equal(1, Control<DataGridView>(frm, "DGVDespachos").Rows.Count);
+                }
+            });
+            Assert.Equal("PASAJE LOS ALAMOS 77", Leer("SELECT dirdes FROM condirecciones WHERE rutcte = " + Rut).Rows[0][0]);
+        }
+
+        [Fact]
+        public void CuentaSinUsoSeEliminaConPreguntaYMensaje()
+        {
+            EnPantalla(() =>
+            {
+                using (var frm = AbrirFicha(Rut.ToString()))
+                    Llamar(frm, "btn_Elimina_Click", null, EventArgs.Empty);
+            });
+            Assert.Equal(0, Leer("SELECT rutcte FROM conCtacte WHERE rutcte = " + Rut).Rows.Count);
+        }
+
+        [Fact]
+        public void CuentaContableSeEligeEnLaAyudaDelPlan()
+        {
+            EnPantalla(() =>
+            {
+                using (var frm = AbrirFicha())
+                {
+                    var parametros = new ClsParametrosCon(MdlVariables.StrCon);
+                    parametros.Leer();
+                    Leer("DELETE FROM conPlanCuentas WHERE periodo = " + parametros.Periodo + " AND cuenta = '99010005'");
+                    Leer("INSERT INTO conPlanCuentas (periodo, cuenta, descripcion, Naturaleza, Clase, Subclase, Imputacion) VALUES (" + parametros.Periodo + ", '99010005', 'CLIENTES NACIONALES', 9, 9, 1, 5)");
+                    AlAbrir<ayuPlandeCuenta>(ayuda =>
+                    {
+                        var grilla = Control<DataGridView>(ayuda, "dgvAyuda");
+                        grilla.CurrentCell = grilla.Rows.Cast<DataGridViewRow>().First(f => Convert.ToString(f.Cells[0].Value) == "99010005").Cells[0];
+                        Llamar(ayuda, "Elegir");
+                    });
+                    Llamar(frm, "TxtCtaContable_ButtonCustomClick", null, EventArgs.Empty);
+                    Assert.Equal("99010005", Control<DevComponents.DotNetBar.Controls.TextBoxX>(frm, "TxtCtaContable").Text);
+                    Assert.Equal("CLIENTES NACIONALES", Control<DevComponents.DotNetBar.LabelX>(frm, "LblDescCuenta").Text);
+                    Leer("DELETE FROM conPlanCuentas WHERE periodo = " + parametros.Periodo + " AND cuenta = '99010005'");
+                }
+            });
+        }
+
+        [Fact]
+        public void ProveedoresAbreLaFichaComoProveedor()
+        {
+            EnPantalla(() =>
+            {
+                AbrirFicha().Dispose();
+                FrmMenuPrincipal menu = MenuPrincipal();
+                Llamar(menu, "BtnProveedores_Click", null, EventArgs.Empty);
+                Form ficha = Application.OpenForms.OfType<FrmCuentasCorrientes>().First(f => f.Visible);
+                Assert.Equal(2, Control<ComboBox>(ficha, "cmbTipoCuenta").SelectedValue);
+                ficha.Close();
+            });
         }
 
         [Fact]

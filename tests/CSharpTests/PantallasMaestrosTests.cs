@@ -264,35 +264,6 @@ namespace CSharpTests
         }
 
         [Fact]
-        public void SucursalYDespachoDelClienteSeCreanCambianYEliminan()
-        {
-            InformesContables.Ejecutar("DELETE FROM ConSucursales WHERE rutcte = 99100100");
-            InformesContables.Ejecutar("DELETE FROM condirecciones WHERE rutcte = 99100100");
-            var sucursal = new Clientes(MdlVariables.StrCon) { rutcte = "99100100", codsuc = "1" };
-            Assert.False(sucursal.LeerSucursal());
-            sucursal.nomsuc = "CASA MATRIZ"; sucursal.dirsuc = "CALLE 1"; sucursal.dirdes = "CALLE 1"; sucursal.comsuc = "0"; sucursal.ciusuc = "0"; sucursal.regsuc = "0";
-            Assert.True(sucursal.GrabarSucursal());
-            var leida = new Clientes(MdlVariables.StrCon) { rutcte = "99100100", codsuc = "1" };
-            Assert.True(leida.LeerSucursal());
-            leida.nomsuc = "MATRIZ";
-            Assert.True(leida.GrabarSucursal());
-            Assert.Equal("", leida.Sucursal_Uso());
-            Assert.True(leida.BorrarSucursal());
-            Assert.False(new Clientes(MdlVariables.StrCon) { rutcte = "99100100", codsuc = "1" }.LeerSucursal());
-
-            var despacho = new Clientes(MdlVariables.StrCon) { rutcte = "99100100", coddes = "" };
-            Assert.False(despacho.LeerDespacho());
-            despacho.dirdes = "BODEGA 5"; despacho.comdes = "CERRILLOS"; despacho.ciudes = "SANTIAGO"; despacho.regdes = "RM";
-            despacho.GrabarDespacho();
-            var porNombre = new Clientes(MdlVariables.StrCon);
-            Assert.True(porNombre.LeerDespachoNombre(99100100, "BODEGA 5"));
-            var elegida = new Clientes(MdlVariables.StrCon) { rutcte = "99100100", coddes = porNombre.coddes };
-            Assert.True(elegida.LeerDespacho());
-            Assert.True(elegida.BorrarDespacho());
-            Assert.False(new Clientes(MdlVariables.StrCon).LeerDespachoNombre(99100100, "BODEGA 5"));
-        }
-
-        [Fact]
         public void AyudaDeDocumentosDevuelveElDocumentoElegido()
         {
             InformesContables.Ejecutar("DELETE FROM cyvEncabezado WHERE rut = 99100100");

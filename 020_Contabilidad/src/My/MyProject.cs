@@ -213,6 +213,8 @@ namespace Contabilidad.My
             public FrmPresupuestoGrupo FrmPresupuestoGrupo { get { return Crear(ref _FrmPresupuestoGrupo); } set { Fijar(ref _FrmPresupuestoGrupo, value); } }
             private FrmPresupuestoValores _FrmPresupuestoValores;
             public FrmPresupuestoValores FrmPresupuestoValores { get { return Crear(ref _FrmPresupuestoValores); } set { Fijar(ref _FrmPresupuestoValores, value); } }
+            private FrmProveedores _FrmProveedores;
+            public FrmProveedores FrmProveedores { get { return Crear(ref _FrmProveedores); } set { Fijar(ref _FrmProveedores, value); } }
             private FrmFormulario29 _FrmFormulario29;
             public FrmFormulario29 FrmFormulario29 { get { return Crear(ref _FrmFormulario29); } set { Fijar(ref _FrmFormulario29, value); } }
             private FrmSucursalesCliente _FrmSucursalesCliente;
