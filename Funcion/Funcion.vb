@@ -141,7 +141,8 @@ Partial Public Class Funcion
             etiqueta.Text = ""
             Return "0"
         End If
-        Dim ds As DataSet = LeerDataSet("SELECT " & campoCodigo & ", " & campoDescripcion & " FROM " & tabla & " WHERE " & campoNumero & " = '" & caja.Text.Trim & "' AND CODEMPRESA = " & Codigo_Empresa)
+        Dim ds As DataSet = LeerDataSet("SELECT " & campoCodigo & ", " & campoDescripcion & " FROM " & tabla & " WHERE " & campoNumero & " = @NUMERO AND CODEMPRESA = " & Codigo_Empresa, _
+                                        New SqlParameter("@NUMERO", caja.Text.Trim))
         If ds.Tables(0).Rows.Count > 0 Then
             caja.Tag = ds.Tables(0).Rows(0).Item(0)
             etiqueta.Text = Texto(IIf(IsDBNull(ds.Tables(0).Rows(0).Item(1)), Nothing, ds.Tables(0).Rows(0).Item(1)))

@@ -91,6 +91,25 @@ Public Class ContabilidadVbTests
     End Sub
 
     <Fact>
+    Public Sub ModulosValidaElSistemaEscritoSinTomarloComoSql()
+        Preparar()
+        Ejecutar("DELETE FROM SISTEMAS WHERE CODEMPRESA = @p0", Empresa)
+        Ejecutar("INSERT INTO SISTEMAS (CODSISTEMAS, CODEMPRESA, NUMSISTEMAS, DESSISTEMAS) VALUES (902001, @p0, '7', 'Contabilidad')", Empresa)
+        Principal.EmpCodigo = Empresa
+        Dim validar = GetType(Modulos).GetMethod("TextBox3_Validated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Using frm As New Modulos
+            frm.TextBox3.Text = "7"
+            validar.Invoke(frm, {Nothing, EventArgs.Empty})
+            Assert.Equal("Contabilidad", frm.Label3.Text)
+            frm.TextBox3.Text = "x' OR '1'='1"
+            validar.Invoke(frm, {Nothing, EventArgs.Empty})
+            Assert.Equal("", frm.Label3.Text)
+            Assert.False(frm.cmdGrabar.Enabled)
+        End Using
+        Ejecutar("DELETE FROM SISTEMAS WHERE CODEMPRESA = @p0", Empresa)
+    End Sub
+
+    <Fact>
     Public Sub RevaluoArmaLasCondicionesDeLosRangos()
         Using frm As New RangoRevaluo2
             frm.Limpiar()
