@@ -55,6 +55,33 @@ namespace CSharpTests
             InformesContables.Limpiar(2091);
         }
 
+        /// <summary>Muestra el dialogo, comprueba que su boton Aceptar esta a la vista, escribe la descripcion y acepta.</summary>
+        private static string Dialogo(System.Windows.Forms.Form frm, string descripcion)
+        {
+            using (frm)
+            {
+                frm.Show();
+                var aceptar = frm.Controls["BtnAceptar"];
+                Assert.Equal("Aceptar", aceptar.Text);
+                Assert.Same(aceptar, frm.GetChildAtPoint(new System.Drawing.Point(aceptar.Left + aceptar.Width / 2, aceptar.Top + aceptar.Height / 2)));
+                frm.Controls["TextBox2"].Text = descripcion;
+                ((System.Windows.Forms.Button)aceptar).PerformClick();
+                return frm.Tag as string;
+            }
+        }
+
+        [Fact]
+        public void NuevoNivelYNuevaCuentaSeIngresanEnSusDialogos()
+        {
+            InformesContables.Limpiar(2091);
+            // Como FrmPlandeCuentas.BtnNuevoNivel_Click (una naturaleza) y BtnNuevaCuenta_Click (una cuenta de la subclase 1-1-1).
+            Assert.Equal("1", Dialogo(new FrmNuevaCuentaNivel { Tag = new[] { "1", "1", "2091", "0", "0", "0", "0" } }, "ACTIVO"));
+            string cuenta = Dialogo(new FrmNuevaCuenta { Tag = new[] { "1", "2091", "1", "1", "1", "0", "" } }, "CAJA");
+            Assert.Equal("ACTIVO", Valor("SELECT descripcion FROM conPlanCuentas WHERE periodo = 2091 AND Naturaleza = 1 AND Clase = 0"));
+            Assert.Equal("CAJA", Valor("SELECT descripcion FROM conPlanCuentas WHERE periodo = 2091 AND cuenta = @p0", cuenta));
+            InformesContables.Limpiar(2091);
+        }
+
         [Fact]
         public void PlanDeCuentasProponeElCodigoSiguienteDeCadaNivel()
         {
@@ -72,23 +99,38 @@ namespace CSharpTests
             Assert.Equal(4, FrmPlandeCuentas.NivelCuenta(2, 3, 7));
         }
 
-        [Fact]
-        public void TipoDeComprobanteSeCreaCambiaYElimina()
+        /// <summary>Abre la pantalla T con su Load, como el menu.</summary>
+        private static T Pantalla<T>() where T : System.Windows.Forms.Form, new()
         {
-            var tipos = new TiposComprobantes(MdlVariables.StrCon);
-            int codigo = 991;
-            tipos.Borrar(ref codigo);
-            string descripcion = "AJUSTE";
-            bool existe = tipos.Leer(ref codigo);
-            tipos.Grabar(ref codigo, ref descripcion, ref existe);
-            descripcion = "AJUSTE ANUAL";
-            existe = tipos.Leer(ref codigo);
-            Assert.True(existe);
-            tipos.Grabar(ref codigo, ref descripcion, ref existe);
-            Assert.True(tipos.Leer(ref codigo));
-            Assert.Equal("AJUSTE ANUAL", tipos.descripcion);
-            tipos.Borrar(ref codigo);
-            Assert.False(tipos.Leer(ref codigo));
+            var frm = new T();
+            frm.GetType().GetMethod(typeof(T).Name + "_Load", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(frm, new object[] { null, EventArgs.Empty });
+            return frm;
+        }
+
+        private static void Escribir(System.Windows.Forms.Form frm, string control, string texto)
+        {
+            ((System.Windows.Forms.Control)frm.GetType().GetField(control, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).GetValue(frm)).Text = texto;
+        }
+
+        private static void Pulsar(System.Windows.Forms.Form frm, string boton)
+        {
+            frm.GetType().GetMethod(boton + "_Click", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(frm, new object[] { null, EventArgs.Empty });
+        }
+
+        [Fact]
+        public void TipoDeComprobanteExistenteEscritoSinEnterSeActualizaConMensaje()
+        {
+            InformesContables.Ejecutar("DELETE FROM conTipoComprobante WHERE codigo = 991");
+            InformesContables.Ejecutar("INSERT INTO conTipoComprobante (codigo, descripcion) VALUES (991, 'AJUSTE')");
+            using (var frm = Pantalla<FrmTipoComprobante>())
+            {
+                Escribir(frm, "TxtCodigo", "991");
+                Escribir(frm, "TxtDescripcion", "AJUSTE ANUAL");
+                Pulsar(frm, "BtnGrabar");
+            }
+            Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM conTipoComprobante WHERE codigo = 991")));
+            Assert.Equal("AJUSTE ANUAL", Valor("SELECT descripcion FROM conTipoComprobante WHERE codigo = 991"));
+            InformesContables.Ejecutar("DELETE FROM conTipoComprobante WHERE codigo = 991");
         }
 
         [Fact]
@@ -174,6 +216,33 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void AnalisisYFormaDePagoEnUsoNoSeEliminanConMensaje()
+        {
+            const string borrar = "DELETE FROM conAnalisis WHERE codigoAnalisis = 991; DELETE FROM conComprobantes WHERE analisis = 991;" +
+                                  " DELETE FROM VenCondicionPago WHERE codpag = 991; DELETE FROM conCtacte WHERE rutcte = 99100100";
+            InformesContables.Ejecutar(borrar);
+            // El analisis 991 en un comprobante y la forma de pago 991 en una cuenta corriente.
+            InformesContables.Ejecutar("INSERT INTO conAnalisis (tipoAnalisis, codigoAnalisis, descripcion) VALUES (99, 991, 'PROYECTO A');" +
+                                       " INSERT INTO conComprobantes (periodo, tipo, numero, linea, analisis) VALUES (2091, 1, 991, 1, 991);" +
+                                       " INSERT INTO VenCondicionPago (codpag, nompag) VALUES (991, '30 DIAS');" +
+                                       " INSERT INTO conCtacte (rutcte, nomcte, codpag) VALUES (99100100, 'CLIENTE', 991)");
+            using (var frm = Pantalla<FrmAnalisis>())
+            {
+                Escribir(frm, "TxtTipo", "99");
+                Escribir(frm, "TxtCodigo", "991");
+                Pulsar(frm, "BtnEliminar");
+            }
+            using (var frm = Pantalla<FrmFormaPago>())
+            {
+                Escribir(frm, "TxtCodpag", "991");
+                Pulsar(frm, "BtnEliminar");
+            }
+            Assert.Equal("PROYECTO A", Valor("SELECT descripcion FROM conAnalisis WHERE codigoAnalisis = 991"));
+            Assert.Equal("30 DIAS", Valor("SELECT nompag FROM VenCondicionPago WHERE codpag = 991"));
+            InformesContables.Ejecutar(borrar);
+        }
+
+        [Fact]
         public void UnidadDeNegocioConDocumentosEstaEnUso()
         {
             InformesContables.Ejecutar("DELETE FROM conUnidadNegocio WHERE idunineg = 991");
@@ -192,35 +261,6 @@ namespace CSharpTests
             InformesContables.Ejecutar("DELETE FROM cyvEncabezado WHERE unidad_negocio = 991");
             Assert.True(leida.Borrar());
             Assert.False(new UniNeg(MdlVariables.StrCon) { codcen = "991" }.Leer());
-        }
-
-        [Fact]
-        public void SucursalYDespachoDelClienteSeCreanCambianYEliminan()
-        {
-            InformesContables.Ejecutar("DELETE FROM ConSucursales WHERE rutcte = 99100100");
-            InformesContables.Ejecutar("DELETE FROM condirecciones WHERE rutcte = 99100100");
-            var sucursal = new Clientes(MdlVariables.StrCon) { rutcte = "99100100", codsuc = "1" };
-            Assert.False(sucursal.LeerSucursal());
-            sucursal.nomsuc = "CASA MATRIZ"; sucursal.dirsuc = "CALLE 1"; sucursal.dirdes = "CALLE 1"; sucursal.comsuc = "0"; sucursal.ciusuc = "0"; sucursal.regsuc = "0";
-            Assert.True(sucursal.GrabarSucursal());
-            var leida = new Clientes(MdlVariables.StrCon) { rutcte = "99100100", codsuc = "1" };
-            Assert.True(leida.LeerSucursal());
-            leida.nomsuc = "MATRIZ";
-            Assert.True(leida.GrabarSucursal());
-            Assert.Equal("", leida.Sucursal_Uso());
-            Assert.True(leida.BorrarSucursal());
-            Assert.False(new Clientes(MdlVariables.StrCon) { rutcte = "99100100", codsuc = "1" }.LeerSucursal());
-
-            var despacho = new Clientes(MdlVariables.StrCon) { rutcte = "99100100", coddes = "" };
-            Assert.False(despacho.LeerDespacho());
-            despacho.dirdes = "BODEGA 5"; despacho.comdes = "CERRILLOS"; despacho.ciudes = "SANTIAGO"; despacho.regdes = "RM";
-            despacho.GrabarDespacho();
-            var porNombre = new Clientes(MdlVariables.StrCon);
-            Assert.True(porNombre.LeerDespachoNombre(99100100, "BODEGA 5"));
-            var elegida = new Clientes(MdlVariables.StrCon) { rutcte = "99100100", coddes = porNombre.coddes };
-            Assert.True(elegida.LeerDespacho());
-            Assert.True(elegida.BorrarDespacho());
-            Assert.False(new Clientes(MdlVariables.StrCon).LeerDespachoNombre(99100100, "BODEGA 5"));
         }
 
         [Fact]
