@@ -145,8 +145,8 @@ namespace Reports
 
         #region Conditions.Text99
                 /// <summary>
-                /// Runs only when junpres is zero. It applies the plain style and sets Enabled to
-                /// true, so in this handler Text99 is never disabled.
+                /// Disables Text99 whenever junpres is non-zero, as Text100_Conditions does with
+                /// julpres.
                 /// </summary>
                 private void Text99_Conditions(object sender, System.EventArgs e)
                 {
@@ -483,7 +483,8 @@ namespace Reports
                 #region GetValue.Text99
                 public void Text99__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
                 {
-                    // Constant "0" in Text99's format; Text99_Conditions never disables this cell.
+                    // Constant "0" in Text99's format; it is shown only while Text99_Conditions
+                    // leaves the cell enabled.
                     e.Value = Text99.TextFormat.Format(CheckExcelValue(sender, "0"));
                 }
                 #endregion GetValue.Text99
