@@ -2948,8 +2948,8 @@ GO
 -- 041_Reports IfrsDetalleCuentas.dll (Informe 10, the viewer's drill from a group of an IFRS statement; issue 16 defines
 -- the groups): the detail of group @codigo of statement @tipo, months 0 to @mes of @periodo, vouchers of classification
 -- @cla (0 all). tipo 1 rows: each company account of the group (debitos/creditos its movements, debe/haber its balance
--- on each side, SALDO debe - haber); tipo 2 rows: the same accounts under their IFRS account (cuentaifrs, ifrs its
--- description); tipo 3 row: the group with its total (as FrmGruposIfrs.TotalGrupo computes it).
+-- on each side, SALDO debe - haber); tipo 2 rows: the same accounts under their IFRS account (ifrs its number, as the
+-- report reads it, cuentaifrs its description); tipo 3 row: the group with its total (as FrmGruposIfrs.TotalGrupo computes it).
 CREATE PROCEDURE sp_conIfrsDetalleGrupo @periodo INT, @mes INT, @tipo INT, @codigo INT, @cla INT
 AS
 BEGIN
@@ -2960,7 +2960,7 @@ BEGIN
     FROM (SELECT t.tipo, CASE WHEN t.tipo = 3 THEN CONVERT(VARCHAR(20), e.codigo) ELSE p.cuenta END AS cuenta,
                  CASE WHEN t.tipo = 3 THEN e.descripcion ELSE p.descripcion END AS descripcion,
                  ISNULL(SUM(c.debe), 0) AS debitos, ISNULL(SUM(c.haber), 0) AS creditos,
-                 CASE WHEN t.tipo = 3 THEN '' ELSE i.descripcion END AS ifrs, CASE WHEN t.tipo = 3 THEN '' ELSE d.cuenta END AS cuentaifrs
+                 CASE WHEN t.tipo = 3 THEN 0 ELSE CONVERT(INT, d.cuenta) END AS ifrs, CASE WHEN t.tipo = 3 THEN '' ELSE i.descripcion END AS cuentaifrs
           FROM ConResultadoIfrsEnc e
           INNER JOIN ConResultadoIfrsDet d ON d.tipo = e.tipo AND d.codigo = e.codigo
           INNER JOIN conPlanCuentas p ON p.Ifrs = d.cuenta AND p.periodo = @periodo
@@ -2971,8 +2971,8 @@ BEGIN
           WHERE e.tipo = @tipo AND e.codigo = @codigo
           GROUP BY t.tipo, CASE WHEN t.tipo = 3 THEN CONVERT(VARCHAR(20), e.codigo) ELSE p.cuenta END,
                    CASE WHEN t.tipo = 3 THEN e.descripcion ELSE p.descripcion END,
-                   CASE WHEN t.tipo = 3 THEN '' ELSE i.descripcion END, CASE WHEN t.tipo = 3 THEN '' ELSE d.cuenta END) x
-    ORDER BY x.tipo, x.cuentaifrs, x.cuenta
+                   CASE WHEN t.tipo = 3 THEN 0 ELSE CONVERT(INT, d.cuenta) END, CASE WHEN t.tipo = 3 THEN '' ELSE i.descripcion END) x
+    ORDER BY x.tipo, x.ifrs, x.cuenta
 END
 GO
 -- 020_Contabilidad FrmCuentasCorrientes (opened by the ribbon's Proveedores button too): the communes and countries its

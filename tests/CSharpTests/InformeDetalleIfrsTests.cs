@@ -1,0 +1,42 @@
+using System;
+using Xunit;
+
+namespace CSharpTests
+{
+    [Collection("SentBaseDatos")]
+    public class InformeDetalleIfrsTests
+    {
+        private const int Periodo = 2111;
+
+        [Fact]
+        public void DetalleDelGrupoMuestraSusCuentasBajoLaCuentaIfrs()
+        {
+            InformesContables.Limpiar(Periodo);
+            InformesContables.Ejecutar("DELETE FROM ConResultadoIfrsEnc WHERE tipo = 2; DELETE FROM ConResultadoIfrsDet WHERE tipo = 2; DELETE FROM conPlanIFRS WHERE periodo = @p0", Periodo);
+            InformesContables.Ejecutar("INSERT INTO ConResultadoIfrsEnc (tipo, codigo, descripcion, idConcepto, flujo) VALUES (2, 20, 'CAPITAL EMITIDO', 0, 0)");
+            InformesContables.Ejecutar("INSERT INTO ConResultadoIfrsDet (tipo, codigo, cuenta) VALUES (2, 20, '3100')");
+            InformesContables.Ejecutar("INSERT INTO conPlanIFRS (periodo, cuenta, descripcion) VALUES (@p0, '3100', 'CAPITAL PAGADO IFRS')", Periodo);
+            InformesContables.Ejecutar("INSERT INTO conPlanCuentas (periodo, cuenta, descripcion, Ifrs) VALUES (@p0, '2301001', 'CAPITAL', '3100')", Periodo);
+            InformesContables.Comprobante(Periodo, 1, 1, "1101001", "2301001", 800m);
+            InformesContables.Comprobante(Periodo, 2, 2, "2301001", "1101001", 300m);
+
+            // Lo que FrmMenuPrincipal.Informe(10) pone desde el tag "OPENDOC @ GRU @ periodo @ mes @ tipo @ codigo @ cla".
+            var informe = InformesContables.Cargar("IfrsDetalleCuentas.dll");
+            informe["periodo"] = Periodo;
+            informe["mes"] = 2;
+            informe["tipo"] = 2;
+            informe["codigo"] = 20;
+            informe["cla"] = 0;
+            informe.Render();
+            var t = InformesContables.Textos(informe);
+
+            // La cuenta CAPITAL: 300 al debe, 800 al haber, saldo acreedor 500; bajo la cuenta IFRS 3100.
+            Assert.Equal(new[] { "2301001" }, t["Datasp_conAnalisisCtaCte_fecha"]);
+            Assert.Equal(new[] { "300" }, t["Datasp_conAnalisisCtaCte_debe"]);
+            Assert.Equal(new[] { "800" }, t["Datasp_conAnalisisCtaCte_haber"]);
+            Assert.Equal(new[] { "3100" }, t["Text52"]);
+            Assert.Equal(new[] { "CAPITAL PAGADO IFRS" }, t["Text51"]);
+            Assert.Equal(new[] { "-500" }, t["Text27"]);
+        }
+    }
+}
