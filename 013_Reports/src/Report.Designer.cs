@@ -630,10 +630,11 @@ namespace Reports
 
         #endregion StiReport Designer generated code - do not modify
     
-        // The viewer (FrmVisorStimulsoft) opens the ledger of the clicked account: cuenta-desde-hasta.
+        // The viewer (FrmVisorStimulsoft) splits the tag on '-' and opens the ledger of the clicked account:
+        // cuenta-desde-hasta, the dates as yyyyMMdd (dd/MM/yyyy takes the culture's separator, '-' under es-CL).
         public void DataFuenteDeDatos1_cuenta__GetTag(object sender, Stimulsoft.Report.Events.StiValueEventArgs e)
         {
-            e.Value = this.ToString(sender, this.sp_ConBalanceGeneral.cuenta, false) + "-" + FECINI.ToString("dd/MM/yyyy") + "-" + FECFIN.ToString("dd/MM/yyyy");
+            e.Value = this.ToString(sender, this.sp_ConBalanceGeneral.cuenta, false) + "-" + FECINI.ToString("yyyyMMdd") + "-" + FECFIN.ToString("yyyyMMdd");
         }
     }
 }

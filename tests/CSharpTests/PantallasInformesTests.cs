@@ -2,9 +2,11 @@ using System;
 using System.Data;
 using System.Data.SqlClient;
 using System.IO;
+using System.Linq;
 using System.Reflection;
 using System.Windows.Forms;
 using Contabilidad;
+using Stimulsoft.Report.Components;
 using Xunit;
 
 namespace CSharpTests
@@ -71,15 +73,21 @@ namespace CSharpTests
             EnPantalla(() =>
             {
                 Ejecutar("DELETE FROM conComprobantes WHERE periodo = 2083; DELETE FROM conPlanCuentas WHERE periodo = 2083");
-                Ejecutar("INSERT INTO conPlanCuentas (periodo, cuenta, descripcion) VALUES (2083, '1101001', 'CAJA')");
+                Ejecutar("INSERT INTO conPlanCuentas (periodo, cuenta, descripcion, Naturaleza, Clase, Subclase, Imputacion) VALUES (2083, '1101001', 'CAJA', 1, 1, 1, 1)");
                 Linea(2083, 1, 1, new DateTime(2083, 1, 10), "1101001", 1000m, 0m);
                 Linea(2083, 2, 1, new DateTime(2083, 2, 5), "1101001", 0m, 300m);
                 Linea(2083, 3, 1, new DateTime(2083, 3, 20), "1101001", 50m, 0m);
                 Linea(2083, 3, 2, new DateTime(2083, 3, 20), "2101001", 0m, 50m);
-                using (var mayor = new FrmLibroMayor())
+                // El doble click del visor en la cuenta del Balance General de febrero a marzo abre su Libro Mayor.
+                var balance = InformesContables.Cargar("ConBalanceGeneral.dll");
+                balance["FECINI"] = new DateTime(2083, 2, 1);
+                balance["FECFIN"] = new DateTime(2083, 3, 31);
+                balance.Render();
+                var cuenta = balance.RenderedPages.SelectMany(p => p.Components.OfType<StiText>()).First(t => t.Name == "DataFuenteDeDatos1_cuenta" && t.Text == "1101001");
+                using (var visor = new FrmVisorStimulsoft())
+                    typeof(FrmVisorStimulsoft).GetMethod("StiViewerControl1_DoubleClickComponent", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(visor, new object[] { cuenta, EventArgs.Empty });
+                using (var mayor = Application.OpenForms.OfType<FrmLibroMayor>().Last())
                 {
-                    // El visor parte el tag de la linea del balance en '-': cuenta, desde, hasta.
-                    mayor.Imprimir("1101001-01/02/2083-31/03/2083".Split('-'));
                     var tabla = (DataTable)Campo<DataGridView>(mayor, "DgvMayor").DataSource;
                     Assert.Equal(3, tabla.Rows.Count);
                     Assert.Equal("SALDO ANTERIOR", tabla.Rows[0]["glosa_linea"]);
