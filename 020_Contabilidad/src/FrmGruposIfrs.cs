@@ -62,13 +62,15 @@ namespace Contabilidad
 
         private void DgvGrupos_SelectionChanged(object sender, EventArgs e)
         {
-            var vista = DgvCuentas.DataSource as DataView;
             object valor = DgvGrupos.CurrentRow != null ? DgvGrupos.CurrentRow.Cells["codigo"].Value : (grupos != null && grupos.Rows.Count > 0 ? grupos.Rows[0]["codigo"] : null);
-            if (vista == null || !Versioned.IsNumeric(valor))
+            if (cuentas == null || !Versioned.IsNumeric(valor))
                 return;
             int codigo = Conversions.ToInteger(valor);
-            vista.RowFilter = "codigo = " + codigo.ToString();
-            vista.Table.Columns["codigo"].DefaultValue = codigo;
+            // Una vista nueva por grupo: la grilla de Mono no vuelve a dibujar el filtro cambiado de la vista que muestra.
+            DgvCuentas.DataSource = new DataView(cuentas, "codigo = " + codigo.ToString(), "", DataViewRowState.CurrentRows);
+            DgvCuentas.Columns["codigo"].Visible = false;
+            DgvCuentas.Columns["descripcion"].ReadOnly = true;
+            cuentas.Columns["codigo"].DefaultValue = codigo;
         }
 
         /// <summary>Reemplaza los grupos del tipo y sus cuentas por los de las grillas.</summary>
@@ -90,8 +92,11 @@ namespace Contabilidad
                         cmd.ExecuteNonQuery();
                     }
 
+                    // Las filas sin codigo numerico (y las cuentas en blanco) quedan fuera, como en DgvGrupos_SelectionChanged.
                     foreach (DataRow fila in grupos.Select("", "", DataViewRowState.CurrentRows))
                     {
+                        if (!Versioned.IsNumeric(fila["codigo"]))
+                            continue;
                         var cmd = new SqlCommand("INSERT INTO ConResultadoIfrsEnc (tipo, codigo, descripcion, idConcepto, flujo) VALUES (@tipo, @codigo, @descripcion, @idConcepto, @flujo)", cnn, tran);
                         cmd.Parameters.AddWithValue("@tipo", Tipo());
                         cmd.Parameters.AddWithValue("@codigo", Conversions.ToInteger(fila["codigo"]));
@@ -103,6 +108,8 @@ namespace Contabilidad
 
                     foreach (DataRow fila in cuentas.Select("", "", DataViewRowState.CurrentRows))
                     {
+                        if (!Versioned.IsNumeric(fila["codigo"]) || Convert.ToString(fila["cuenta"]).Trim() == "")
+                            continue;
                         var cmd = new SqlCommand("INSERT INTO ConResultadoIfrsDet (tipo, codigo, cuenta) VALUES (@tipo, @codigo, @cuenta)", cnn, tran);
                         cmd.Parameters.AddWithValue("@tipo", Tipo());
                         cmd.Parameters.AddWithValue("@codigo", Conversions.ToInteger(fila["codigo"]));

@@ -191,6 +191,31 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void GruposIfrsMuestranLasCuentasDelGrupoElegidoYGuardanSinLasFilasSinCodigo()
+        {
+            EnPantalla(() =>
+            {
+                Ejecutar("DELETE FROM ConResultadoIfrsEnc WHERE tipo = 3; DELETE FROM ConResultadoIfrsDet WHERE tipo = 3");
+                Ejecutar("INSERT INTO ConResultadoIfrsEnc (tipo, codigo, descripcion, idConcepto, flujo) VALUES (3, 10, 'OPERACION', 0, 0)");
+                Ejecutar("INSERT INTO ConResultadoIfrsEnc (tipo, codigo, descripcion, idConcepto, flujo) VALUES (3, 20, 'INVERSION', 0, 0)");
+                Ejecutar("INSERT INTO ConResultadoIfrsDet (tipo, codigo, cuenta) VALUES (3, 20, '1200')");
+                using (var grupos = new FrmGruposIfrs())
+                {
+                    grupos.Show();
+                    Campo<ComboBox>(grupos, "CmbTipo").SelectedIndex = 2;
+                    var grilla = Campo<DataGridView>(grupos, "DgvGrupos");
+                    grilla.CurrentCell = grilla.Rows[1].Cells["codigo"];
+                    Assert.Equal("1200", Campo<DataGridView>(grupos, "DgvCuentas").Rows[0].Cells["cuenta"].Value);
+                    ((DataTable)grilla.DataSource).Rows.Add(DBNull.Value, "SIN CODIGO", 0, 0);
+                    Assert.True(grupos.Grabar());
+                }
+
+                Assert.Equal(2, Convert.ToInt32(Ejecutar("SELECT COUNT(*) FROM ConResultadoIfrsEnc WHERE tipo = 3")));
+                Assert.Equal(20, Convert.ToInt32(Ejecutar("SELECT codigo FROM ConResultadoIfrsDet WHERE tipo = 3 AND cuenta = '1200'")));
+            });
+        }
+
+        [Fact]
         public void ResultadoAnualEligeElInformeSegunEstadoYFormato()
         {
             EnPantalla(() =>
