@@ -97,18 +97,27 @@ Sum(DatapreCargaValores2,preCargaValores.dicpres)
         }
         
         /// <summary>
-        /// Per-row gap between actual and budget, computed directly from the current row and not
-        /// deferred. The sign is actual minus budget, so a positive value means actual is above
-        /// budget. For example, a cumulative budget of 1000 and a cumulative actual of 1200 print
-        /// 200.
+        /// Sets the deferred expression for the group-level gap between cumulative actual and
+        /// cumulative budget (Text19 sits in the group footer, as Text29 does for the month). The
+        /// sign is actual minus budget, so a positive value means actual is above budget. For
+        /// example, a cumulative budget of 1000 and a cumulative actual of 1200 print 200.
         /// </summary>
         public void Text19__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
-            // The value is formatted right away because it depends only on the current row, not on
-            // group totals.
-            e.Value = this.Text19.TextFormat.Format(
+            e.Value = "#%#{- (Sum(DatapreCargaValores2,preCargaValores.presupuestoacumulado)) + (Sum(DatapreCargaValores2,preCargaValores.realacumulado))}";
+            e.StoreToPrinted = true;
+        }
+        
+        /// <summary>
+        /// Text19_Sum1 accumulates presupuestoacumulado and Text19_Sum2 realacumulado: the group's
+        /// cumulative real total minus its cumulative presupuesto total.
+        /// </summary>
+        public string Text19_GetValue_End(Stimulsoft.Report.Components.StiComponent sender)
+        {
+            return this.Text19.TextFormat.Format(
 			this.CheckExcelValue(sender, 
-		(-preCargaValores.presupuestoacumulado + preCargaValores.realacumulado)));
+		(-((decimal)(Stimulsoft.Report.StiReport.ChangeType(((Stimulsoft.Report.Dictionary.StiAggregateFunctionService)(this.Text19_Sum1)).GetValue(), typeof(decimal), true))) + 
+			(decimal)(Stimulsoft.Report.StiReport.ChangeType(((Stimulsoft.Report.Dictionary.StiAggregateFunctionService)(this.Text19_Sum2)).GetValue(), typeof(decimal), true)))));
         }
         
         /// <summary>
@@ -267,6 +276,9 @@ Sum(DatapreCargaValores2,preCargaValores.dicreal)
             ((Stimulsoft.Report.Components.StiSimpleText)(this.Text29)).TextValue = "";
             ((Stimulsoft.Report.Dictionary.StiAggregateFunctionService)(this.Text29_Sum2)).Init();
             ((Stimulsoft.Report.Components.StiSimpleText)(this.Text29)).TextValue = "";
+            ((Stimulsoft.Report.Dictionary.StiAggregateFunctionService)(this.Text19_Sum1)).Init();
+            ((Stimulsoft.Report.Dictionary.StiAggregateFunctionService)(this.Text19_Sum2)).Init();
+            ((Stimulsoft.Report.Components.StiSimpleText)(this.Text19)).TextValue = "";
         }
         
         /// <summary>
@@ -279,6 +291,7 @@ Sum(DatapreCargaValores2,preCargaValores.dicreal)
         {
             ((Stimulsoft.Report.Components.StiSimpleText)this.Text8).SetText(new Stimulsoft.Report.Components.StiGetValue(this.Text8_GetValue_End));
             ((Stimulsoft.Report.Components.StiSimpleText)this.Text29).SetText(new Stimulsoft.Report.Components.StiGetValue(this.Text29_GetValue_End));
+            ((Stimulsoft.Report.Components.StiSimpleText)this.Text19).SetText(new Stimulsoft.Report.Components.StiGetValue(this.Text19_GetValue_End));
             ((Stimulsoft.Report.Components.StiSimpleText)this.Text17).SetText(new Stimulsoft.Report.Components.StiGetValue(this.Text17_GetValue_End));
             ((Stimulsoft.Report.Components.StiSimpleText)this.Text15).SetText(new Stimulsoft.Report.Components.StiGetValue(this.Text15_GetValue_End));
             ((Stimulsoft.Report.Components.StiSimpleText)this.Text9).SetText(new Stimulsoft.Report.Components.StiGetValue(this.Text9_GetValue_End));
@@ -322,6 +335,8 @@ Sum(DatapreCargaValores2,preCargaValores.dicreal)
             ((Stimulsoft.Report.Dictionary.StiAggregateFunctionService)(this.Text17_Sum13)).CalcItem(this.preCargaValores.dicreal);
             ((Stimulsoft.Report.Dictionary.StiAggregateFunctionService)(this.Text29_Sum1)).CalcItem(this.preCargaValores.presupuesto);
             ((Stimulsoft.Report.Dictionary.StiAggregateFunctionService)(this.Text29_Sum2)).CalcItem(this.preCargaValores.real);
+            ((Stimulsoft.Report.Dictionary.StiAggregateFunctionService)(this.Text19_Sum1)).CalcItem(this.preCargaValores.presupuestoacumulado);
+            ((Stimulsoft.Report.Dictionary.StiAggregateFunctionService)(this.Text19_Sum2)).CalcItem(this.preCargaValores.realacumulado);
         }
         
         /// <summary>

@@ -71,6 +71,8 @@ namespace Reports
             this.Text17_Sum13 = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             this.Text29_Sum1 = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             this.Text29_Sum2 = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
+            this.Text19_Sum1 = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
+            this.Text19_Sum2 = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             this.periodo = 2023;
             this.mes = 0;
             this.GrupoI = 3000000;
@@ -1399,7 +1401,9 @@ namespace Reports
                     this.Text17_Sum12,
                     this.Text17_Sum13,
                     this.Text29_Sum1,
-                    this.Text29_Sum2};
+                    this.Text29_Sum2,
+                    this.Text19_Sum1,
+                    this.Text19_Sum2};
             this.PageHeaderBand1.Components.Clear();
             this.PageHeaderBand1.Components.AddRange(new Stimulsoft.Report.Components.StiComponent[] {
                     this.Text5,

@@ -148,6 +148,8 @@ namespace Reports
         public StiText Text29;
         public StiSumDecimalFunctionService Text29_Sum1;
         public StiSumDecimalFunctionService Text29_Sum2;
+        public StiSumDecimalFunctionService Text19_Sum1;
+        public StiSumDecimalFunctionService Text19_Sum2;
         public StiStartPointPrimitive StartPointPrimitive6;
         public StiEndPointPrimitive EndPointPrimitive6;
         public StiStartPointPrimitive StartPointPrimitive7;

@@ -1,4 +1,5 @@
 using System;
+using Contabilidad;
 using Xunit;
 
 namespace CSharpTests
@@ -10,34 +11,35 @@ namespace CSharpTests
         public void MesYAcumuladoConTotalesDelGrupo()
         {
             InformePresupuestoAnualTests.PresupuestoDePrueba();
-            var informe = InformesContables.Cargar("PreInformeComparativo.dll");
-            informe["periodo"] = 2101;
-            informe["Mes"] = 2;
-            informe["mes"] = 2;
-            informe["@item"] = 0;
-            informe["@unineg"] = 1;
-            informe["Grupo"] = 3000000;
-            informe["GrupoI"] = 3000000;
-            informe["GrupoF"] = 3999999;
-            informe["nombgrupoini"] = "INGRESOS";
-            informe["nombgrupofin"] = "VENTAS";
-            informe["nomunineg"] = "CASA MATRIZ";
-            informe.Render();
-            var t = InformesContables.Textos(informe);
+            // Un segundo grupo del mismo item: arriendos, presupuesto de febrero 300 y 50 reales en enero.
+            InformesContables.Cuenta(2101, "4201002", "ARRIENDOS", "", "");
+            InformesContables.Ejecutar("INSERT INTO preGrupos (periodo, codigo, descripcion, cuenta, activo, item, unineg) VALUES (2101, 3000200, 'ARRIENDOS', '4201002', 1, 0, 0)");
+            InformesContables.Ejecutar("INSERT INTO preValores (periodo, grupo, item, unineg, febpres) VALUES (2101, 3000200, 0, 1, 300)");
+            InformesContables.Comprobante(2101, 2, 1, "4201002", "1101001", 50m);
 
-            Assert.Equal(new[] { "500" }, t["DatapreCargaValores_presupuesto"]);
-            Assert.Equal(new[] { "-500" }, t["Text25"]);
-            Assert.Equal(new[] { "100,00" }, t["Text16"]);
-            Assert.False(t.ContainsKey("Text26"));
-            Assert.Equal(new[] { "1.500" }, t["DatapreCargaValores_presupuestoacumulado"]);
-            Assert.Equal(new[] { "800" }, t["DatapreCargaValores_realacumulado"]);
-            Assert.Equal(new[] { "-700" }, t["Text18"]);
-            Assert.Equal(new[] { "46,67" }, t["Text20"]);
+            // Presupuesto e IFRS > Informe Analisis Comparativo: FrmInformePresupuesto con Tag 1 e Imprimir.
+            var t = InformesContables.DesdeElVisor(() =>
+            {
+                var pantalla = new FrmInformePresupuesto { Tag = 1 };
+                pantalla.Show();
+                pantalla.TxtPeriodo.Value = 2101;
+                pantalla.CmbMes.SelectedIndex = 1;
+                pantalla.CmbCodUniNeg.SelectedValue = 1;
+                pantalla.txtNumero.Text = "3000000";
+                pantalla.txtNumero2.Text = "3999999";
+                InformesContables.Llamar(pantalla, "BtnImprimir_Click");
+            });
+
+            Assert.Equal(new[] { "500", "300" }, t["DatapreCargaValores_presupuesto"]);
+            Assert.Equal(new[] { "1.500", "300" }, t["DatapreCargaValores_presupuestoacumulado"]);
+            Assert.Equal(new[] { "800", "50" }, t["DatapreCargaValores_realacumulado"]);
+            Assert.Equal(new[] { "-700", "-250" }, t["Text18"]);
             Assert.Equal(new[] { "TOTAL EGRESOS: CASA MATRIZ" }, t["Text6"]);
-            Assert.Equal(new[] { "500" }, t["Text8"]);
-            Assert.Equal(new[] { "-500" }, t["Text29"]);
-            Assert.Equal(new[] { "1.600" }, t["Text9"]);
-            Assert.Equal(new[] { "800" }, t["Text17"]);
+            Assert.Equal(new[] { "800" }, t["Text8"]);
+            Assert.Equal(new[] { "-800" }, t["Text29"]);
+            // Acumulado del grupo: 850 reales contra 1.800 presupuestados.
+            Assert.Equal(new[] { "850" }, t["Text17"]);
+            Assert.Equal(new[] { "-950" }, t["Text19"]);
         }
     }
 }

@@ -3,6 +3,10 @@ using System.Collections.Generic;
 using System.Data.SqlClient;
 using System.IO;
 using System.Linq;
+using System.Reflection;
+using System.Threading;
+using System.Windows.Forms;
+using Contabilidad;
 using Stimulsoft.Report;
 using Stimulsoft.Report.Components;
 
@@ -100,6 +104,65 @@ namespace CSharpTests
             ((Stimulsoft.Report.Dictionary.StiSqlDatabase)wreport.Dictionary.Databases[0]).ConnectionString = Conexion;
             wreport["RutEmpresa"] = "760000000";
             return wreport;
+        }
+
+        private static object Miembro(object objeto, string nombre)
+        {
+            const BindingFlags flags = BindingFlags.Instance | BindingFlags.Static | BindingFlags.Public | BindingFlags.NonPublic;
+            var tipo = objeto as Type ?? objeto.GetType();
+            var campo = tipo.GetField(nombre, flags);
+            return campo != null ? campo.GetValue(objeto is Type ? null : objeto) : tipo.GetProperty(nombre, flags).GetValue(objeto is Type ? null : objeto);
+        }
+
+        /// <summary>
+        /// Corre en un hilo STA, con la sesion de la empresa de prueba, lo que hace el usuario en la pantalla del informe
+        /// (su boton llama a FrmMenuPrincipal.Informe, que muestra el informe en un FrmVisorStimulsoft) y devuelve los
+        /// textos impresos del visor que abrio.
+        /// </summary>
+        public static Dictionary<string, List<string>> DesdeElVisor(Action imprimir)
+        {
+            Dictionary<string, List<string>> textos = null;
+            Exception error = null;
+            var hilo = new Thread(() =>
+            {
+                try
+                {
+                    string puerto = Environment.GetEnvironmentVariable("SQLSERVER_PORT");
+                    MdlVariables.mi_Servidor = "127.0.0.1," + (string.IsNullOrEmpty(puerto) ? "14330" : puerto);
+                    MdlVariables.bdempresa = "PELDAREX_760000000";
+                    MdlVariables.usuario = "sa";
+                    MdlVariables.pass = "peldarex";
+                    MdlVariables.rutempresa = "760000000";
+                    MdlVariables.login_id = "admin";
+                    MdlVariables.StrCon = Conexion;
+                    // Lo que el inicio del programa deja en la ventana principal: los parametros de la empresa.
+                    var formularios = Miembro(typeof(MdlVariables).Assembly.GetType("Contabilidad.My.MyProject"), "Forms");
+                    var menu = Miembro(formularios, "FrmMenuPrincipal");
+                    var parametros = new ClsParametrosCon(MdlVariables.StrCon);
+                    parametros.Leer();
+                    menu.GetType().GetField("Parametros", BindingFlags.Instance | BindingFlags.NonPublic).SetValue(menu, parametros);
+                    imprimir();
+                    var visor = Application.OpenForms.OfType<FrmVisorStimulsoft>().Last();
+                    textos = Textos((StiReport)Miembro(Miembro(visor, "StiViewerControl1"), "Report"));
+                    visor.Close();
+                }
+                catch (Exception ex)
+                {
+                    error = ex;
+                }
+            });
+            hilo.SetApartmentState(ApartmentState.STA);
+            hilo.Start();
+            hilo.Join();
+            if (error != null)
+                throw new Exception(error.ToString());
+            return textos;
+        }
+
+        /// <summary>Llama al manejador de un control de la pantalla (un Click, un Leave) como lo hace la pantalla.</summary>
+        public static void Llamar(object pantalla, string manejador)
+        {
+            pantalla.GetType().GetMethod(manejador, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).Invoke(pantalla, new object[] { pantalla, EventArgs.Empty });
         }
 
         /// <summary>Los textos impresos por nombre de componente, en el orden de impresion.</summary>
