@@ -1,4 +1,6 @@
 using System;
+using System.Reflection;
+using Contabilidad;
 using Xunit;
 
 namespace CSharpTests
@@ -20,15 +22,12 @@ namespace CSharpTests
             InformesContables.Comprobante(Periodo, 1, 1, "1101001", "2301001", 800m);
             InformesContables.Comprobante(Periodo, 2, 2, "2301001", "1101001", 300m);
 
-            // Lo que FrmMenuPrincipal.Informe(10) pone desde el tag "OPENDOC @ GRU @ periodo @ mes @ tipo @ codigo @ cla".
-            var informe = InformesContables.Cargar("IfrsDetalleCuentas.dll");
-            informe["periodo"] = Periodo;
-            informe["mes"] = 2;
-            informe["tipo"] = 2;
-            informe["codigo"] = 20;
-            informe["cla"] = 0;
-            informe.Render();
-            var t = InformesContables.Textos(informe);
+            // El doble click del visor en un grupo de un estado IFRS: AbrirDoc con su tag llama a Informe(10).
+            var t = InformesContables.DesdeElVisor(() =>
+            {
+                using (var visor = new FrmVisorStimulsoft())
+                    typeof(FrmVisorStimulsoft).GetMethod("AbrirDoc", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(visor, new object[] { "OPENDOC @ GRU @ " + Periodo + " @ 2 @ 2 @ 20 @ 0 " });
+            });
 
             // La cuenta CAPITAL: 300 al debe, 800 al haber, saldo acreedor 500; bajo la cuenta IFRS 3100.
             Assert.Equal(new[] { "2301001" }, t["Datasp_conAnalisisCtaCte_fecha"]);
