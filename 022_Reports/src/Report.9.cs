@@ -75,7 +75,10 @@ namespace Reports
             Text94_Sum2 = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text93_Sum1 = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text93_Sum2 = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
+            // Page1 and Page2 are earlier layouts of the statement that Page3 prints whole (its sections by codTipoTotal,
+            // the operating and non-operating results): like Page4 they stay disabled, so the statement prints once.
             Page1 = new Stimulsoft.Report.Components.StiPage();
+            Page1.Enabled = false;
             Page1.Guid = null;
             Page1.Name = "Page1";
             Page1.PageHeight = 27.94;
@@ -457,6 +460,7 @@ namespace Reports
             Text28.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text28.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Page2 = new Stimulsoft.Report.Components.StiPage();
+            Page2.Enabled = false;
             Page2.Guid = null;
             Page2.Name = "Page2";
             Page2.PageHeight = 27.94;

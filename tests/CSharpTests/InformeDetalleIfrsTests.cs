@@ -23,11 +23,11 @@ namespace CSharpTests
             InformesContables.Comprobante(Periodo, 2, 2, "2301001", "1101001", 300m);
 
             // El doble click del visor en un grupo de un estado IFRS: AbrirDoc con su tag llama a Informe(10).
-            var t = InformesContables.DesdeElVisor(() =>
+            var t = InformesContables.Textos(InformesContables.DesdeElVisor(() =>
             {
                 using (var visor = new FrmVisorStimulsoft())
                     typeof(FrmVisorStimulsoft).GetMethod("AbrirDoc", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(visor, new object[] { "OPENDOC @ GRU @ " + Periodo + " @ 2 @ 2 @ 20 @ 0 " });
-            });
+            }));
 
             // La cuenta CAPITAL: 300 al debe, 800 al haber, saldo acreedor 500; bajo la cuenta IFRS 3100.
             Assert.Equal(new[] { "2301001" }, t["Datasp_conAnalisisCtaCte_fecha"]);

@@ -18,7 +18,7 @@ namespace CSharpTests
             InformesContables.Comprobante(2101, 2, 1, "4201002", "1101001", 50m);
 
             // Presupuesto e IFRS > Informe Analisis Comparativo: FrmInformePresupuesto con Tag 1 e Imprimir.
-            var t = InformesContables.DesdeElVisor(() =>
+            var t = InformesContables.Textos(InformesContables.DesdeElVisor(() =>
             {
                 var pantalla = new FrmInformePresupuesto { Tag = 1 };
                 pantalla.Show();
@@ -28,7 +28,7 @@ namespace CSharpTests
                 pantalla.txtNumero.Text = "3000000";
                 pantalla.txtNumero2.Text = "3999999";
                 InformesContables.Llamar(pantalla, "BtnImprimir_Click");
-            });
+            }));
 
             Assert.Equal(new[] { "500", "300" }, t["DatapreCargaValores_presupuesto"]);
             Assert.Equal(new[] { "1.500", "300" }, t["DatapreCargaValores_presupuestoacumulado"]);

@@ -116,12 +116,12 @@ namespace CSharpTests
 
         /// <summary>
         /// Corre en un hilo STA, con la sesion de la empresa de prueba, lo que hace el usuario en la pantalla del informe
-        /// (su boton llama a FrmMenuPrincipal.Informe, que muestra el informe en un FrmVisorStimulsoft) y devuelve los
-        /// textos impresos del visor que abrio.
+        /// (su boton llama a FrmMenuPrincipal.Informe, que muestra el informe en un FrmVisorStimulsoft) y devuelve el
+        /// informe que el visor muestra.
         /// </summary>
-        public static Dictionary<string, List<string>> DesdeElVisor(Action imprimir)
+        public static StiReport DesdeElVisor(Action imprimir)
         {
-            Dictionary<string, List<string>> textos = null;
+            StiReport informe = null;
             Exception error = null;
             var hilo = new Thread(() =>
             {
@@ -143,7 +143,7 @@ namespace CSharpTests
                     menu.GetType().GetField("Parametros", BindingFlags.Instance | BindingFlags.NonPublic).SetValue(menu, parametros);
                     imprimir();
                     var visor = Application.OpenForms.OfType<FrmVisorStimulsoft>().Last();
-                    textos = Textos((StiReport)Miembro(Miembro(visor, "StiViewerControl1"), "Report"));
+                    informe = (StiReport)Miembro(Miembro(visor, "StiViewerControl1"), "Report");
                     visor.Close();
                 }
                 catch (Exception ex)
@@ -156,7 +156,13 @@ namespace CSharpTests
             hilo.Join();
             if (error != null)
                 throw new Exception(error.ToString());
-            return textos;
+            return informe;
+        }
+
+        /// <summary>El control de la pantalla por su nombre (los de las pantallas son internos).</summary>
+        public static T Control<T>(Control pantalla, string nombre) where T : Control
+        {
+            return (T)pantalla.Controls.Find(nombre, true)[0];
         }
 
         /// <summary>Llama al manejador de un control de la pantalla (un Click, un Leave) como lo hace la pantalla.</summary>
