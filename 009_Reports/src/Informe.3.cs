@@ -260,14 +260,15 @@ namespace Reports
             this.Text50.TextValue = "";
             this.Text50_Sum2.Init();
             this.Text50.TextValue = "";
+        }
+
+        // The account footer's totals (Text81-83, GroupFooterBand4) start and end with the account group, GroupHeaderBand2.
+        public void GroupHeaderBand2__BeginRender(object sender, System.EventArgs e)
+        {
             this.Text81_Sum.Init();
             this.Text81.TextValue = "";
             this.Text82_Sum.Init();
             this.Text82.TextValue = "";
-        }
-
-        public void GroupHeaderBand2__BeginRender(object sender, System.EventArgs e)
-        {
             this.Text83_Sum1.Init();
             this.Text83.TextValue = "";
             this.Text83_Sum2.Init();
@@ -339,12 +340,12 @@ namespace Reports
             this.Text48.SetText(new Stimulsoft.Report.Components.StiGetValue(this.Text48_GetValue_End));
             this.Text49.SetText(new Stimulsoft.Report.Components.StiGetValue(this.Text49_GetValue_End));
             this.Text50.SetText(new Stimulsoft.Report.Components.StiGetValue(this.Text50_GetValue_End));
-            this.Text81.SetText(new Stimulsoft.Report.Components.StiGetValue(this.Text81_GetValue_End));
-            this.Text82.SetText(new Stimulsoft.Report.Components.StiGetValue(this.Text82_GetValue_End));
         }
 
         public void GroupHeaderBand2__EndRender(object sender, System.EventArgs e)
         {
+            this.Text81.SetText(new Stimulsoft.Report.Components.StiGetValue(this.Text81_GetValue_End));
+            this.Text82.SetText(new Stimulsoft.Report.Components.StiGetValue(this.Text82_GetValue_End));
             this.Text83.SetText(new Stimulsoft.Report.Components.StiGetValue(this.Text83_GetValue_End));
         }
 

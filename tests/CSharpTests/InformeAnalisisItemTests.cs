@@ -1,4 +1,5 @@
 using System;
+using Contabilidad;
 using Xunit;
 
 namespace CSharpTests
@@ -16,31 +17,34 @@ namespace CSharpTests
         }
 
         [Fact]
-        public void PorCuentaSumaLasLineasDelItem()
+        public void PorCuentaSumaLasLineasDeCadaCuentaYDeCadaItem()
         {
             InformesContables.Limpiar(Periodo);
-            InformesContables.Ejecutar("DELETE FROM conItem WHERE codigo = 7");
+            InformesContables.Ejecutar("DELETE FROM conItem WHERE codigo IN (7, 8)");
             InformesContables.Ejecutar("INSERT INTO conItem (codigo, descripcion, activo) VALUES (7, 'COMBUSTIBLE', 1)");
+            InformesContables.Ejecutar("INSERT INTO conItem (codigo, descripcion, activo) VALUES (8, 'PEAJES', 1)");
             InformesContables.Cuenta(Periodo, "4201001", "GASTOS GENERALES", "", "");
+            InformesContables.Cuenta(Periodo, "4201002", "GASTOS DE VIAJE", "", "");
             Linea(1, 1, "4201001", 100m, 0m, 7);
             Linea(2, 1, "4201001", 50m, 0m, 7);
-            Linea(2, 2, "1101001", 0m, 50m, 0);
+            Linea(2, 2, "4201002", 450m, 0m, 8);
+            Linea(2, 3, "1101001", 0m, 600m, 0);
 
-            var informe = InformesContables.Cargar("AnalisisItemGasto.dll");
-            informe["FECINI"] = new DateTime(Periodo, 4, 1);
-            informe["FECFIN"] = new DateTime(Periodo, 4, 30);
-            informe["CTAINI"] = "0";
-            informe["CTAFIN"] = "99999999";
-            informe["ITEMINI"] = 0;
-            informe["ITEMFIN"] = 9999;
-            informe["Condicion"] = 1;
-            informe.Render();
-            var t = InformesContables.Textos(informe);
+            // Movimientos > Informe Item: FrmInformeItem, abril, Por Cuenta (Informe 27).
+            var t = InformesContables.Textos(InformesContables.DesdeElVisor(() =>
+            {
+                var pantalla = new FrmInformeItem();
+                pantalla.Show();
+                InformesContables.Control<DevComponents.Editors.DateTimeAdv.DateTimeInput>(pantalla, "DtpDesde").Value = new DateTime(Periodo, 4, 1);
+                InformesContables.Control<DevComponents.Editors.DateTimeAdv.DateTimeInput>(pantalla, "DtpHasta").Value = new DateTime(Periodo, 4, 30);
+                InformesContables.Llamar(pantalla, "BtnImprimir_Click");
+            }));
 
-            Assert.Equal(new[] { "1", "2" }, t["Text58"]);
-            Assert.Equal(new[] { "150" }, t["Text48"]);
-            Assert.Equal(new[] { "150" }, t["Text84"]);
-            Assert.False(t.ContainsKey("Text140"));
+            Assert.Equal(new[] { "1", "2", "2" }, t["Text58"]);
+            // Total de cada item en su cabecera, de cada cuenta en su pie y el general.
+            Assert.Equal(new[] { "150", "450" }, t["Text48"]);
+            Assert.Equal(new[] { "150", "450" }, t["Text81"]);
+            Assert.Equal(new[] { "600" }, t["Text84"]);
         }
     }
 }
