@@ -63,12 +63,12 @@ namespace Reports
             Principal.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 2, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Principal.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             PageHeaderBand1 = new Stimulsoft.Report.Components.StiPageHeaderBand();
-            PageHeaderBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.0, 26.0, 0.55);
+            PageHeaderBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0, 26, 1);
             PageHeaderBand1.Name = "PageHeaderBand1";
             PageHeaderBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             PageHeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text5 = new Stimulsoft.Report.Components.StiText();
-            Text5.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 3.71, 0.4);
+            Text5.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 8, 0.4);
             Text5.Name = "Text5";
             Text5.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text5__GetValue);
             Text5.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -83,7 +83,7 @@ namespace Reports
             Text5.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text5.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text1 = new Stimulsoft.Report.Components.StiText();
-            Text1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.71, 0.05, 3.71, 0.4);
+            Text1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8, 0.05, 18, 0.4);
             Text1.Name = "Text1";
             Text1.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text1__GetValue);
             Text1.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -98,7 +98,7 @@ namespace Reports
             Text1.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text1.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text22 = new Stimulsoft.Report.Components.StiText();
-            Text22.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.42, 0.05, 3.71, 0.4);
+            Text22.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.5, 1.5, 0.4);
             Text22.Name = "Text22";
             Text22.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text22__GetValue);
             Text22.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -113,7 +113,7 @@ namespace Reports
             Text22.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text22.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text23 = new Stimulsoft.Report.Components.StiText();
-            Text23.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.13, 0.05, 3.71, 0.4);
+            Text23.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.5, 0.5, 1.5, 0.4);
             Text23.Name = "Text23";
             Text23.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text23__GetValue);
             Text23.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -128,7 +128,7 @@ namespace Reports
             Text23.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text23.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text29 = new Stimulsoft.Report.Components.StiText();
-            Text29.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.84, 0.05, 3.71, 0.4);
+            Text29.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3, 0.5, 1, 0.4);
             Text29.Name = "Text29";
             Text29.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text29__GetValue);
             Text29.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -144,7 +144,7 @@ namespace Reports
             Text29.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
             Text29.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text27 = new Stimulsoft.Report.Components.StiText();
-            Text27.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18.55, 0.05, 3.71, 0.4);
+            Text27.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4, 0.5, 3, 0.4);
             Text27.Name = "Text27";
             Text27.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text27__GetValue);
             Text27.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -160,7 +160,7 @@ namespace Reports
             Text27.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
             Text27.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text17 = new Stimulsoft.Report.Components.StiText();
-            Text17.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.26, 0.05, 3.71, 0.4);
+            Text17.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8, 0.5, 18, 0.4);
             Text17.Name = "Text17";
             Text17.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text17__GetValue);
             Text17.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -232,12 +232,12 @@ namespace Reports
             Text24.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text24.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             HeaderBand1 = new Stimulsoft.Report.Components.StiHeaderBand();
-            HeaderBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 2.25, 26.0, 0.55);
+            HeaderBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 2.25, 26, 0.55);
             HeaderBand1.Name = "HeaderBand1";
             HeaderBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             HeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text11 = new Stimulsoft.Report.Components.StiText();
-            Text11.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 1.86, 0.4);
+            Text11.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4, 0.05, 1.7, 0.4);
             Text11.Name = "Text11";
             Text11.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text11__GetValue);
             Text11.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -252,7 +252,7 @@ namespace Reports
             Text11.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text11.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text4 = new Stimulsoft.Report.Components.StiText();
-            Text4.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.86, 0.05, 1.86, 0.4);
+            Text4.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.7, 0.05, 3.8, 0.4);
             Text4.Name = "Text4";
             Text4.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text4__GetValue);
             Text4.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -267,7 +267,7 @@ namespace Reports
             Text4.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text4.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text7 = new Stimulsoft.Report.Components.StiText();
-            Text7.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.72, 0.05, 1.86, 0.4);
+            Text7.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.4, 0.05, 1.6, 0.4);
             Text7.Name = "Text7";
             Text7.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text7__GetValue);
             Text7.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -282,7 +282,8 @@ namespace Reports
             Text7.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text7.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text2 = new Stimulsoft.Report.Components.StiText();
-            Text2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.58, 0.05, 1.86, 0.4);
+            Text2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.5, 0.05, 1.75, 0.4);
+            Text2.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text2.Name = "Text2";
             Text2.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text2__GetValue);
             Text2.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -297,7 +298,8 @@ namespace Reports
             Text2.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text2.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text3 = new Stimulsoft.Report.Components.StiText();
-            Text3.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.44, 0.05, 1.86, 0.4);
+            Text3.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.75, 0.05, 2.25, 0.4);
+            Text3.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text3.Name = "Text3";
             Text3.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text3__GetValue);
             Text3.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -312,7 +314,8 @@ namespace Reports
             Text3.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text3.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text8 = new Stimulsoft.Report.Components.StiText();
-            Text8.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.3, 0.05, 1.86, 0.4);
+            Text8.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 1.75, 0.4);
+            Text8.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text8.Name = "Text8";
             Text8.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text8__GetValue);
             Text8.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -327,7 +330,8 @@ namespace Reports
             Text8.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text8.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text13 = new Stimulsoft.Report.Components.StiText();
-            Text13.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.16, 0.05, 1.86, 0.4);
+            Text13.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.75, 0.05, 1.75, 0.4);
+            Text13.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text13.Name = "Text13";
             Text13.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text13__GetValue);
             Text13.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -342,7 +346,7 @@ namespace Reports
             Text13.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text13.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text28 = new Stimulsoft.Report.Components.StiText();
-            Text28.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.02, 0.05, 1.86, 0.4);
+            Text28.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.7, 0.05, 2, 0.4);
             Text28.Name = "Text28";
             Text28.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text28__GetValue);
             Text28.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -357,7 +361,7 @@ namespace Reports
             Text28.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text28.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text48 = new Stimulsoft.Report.Components.StiText();
-            Text48.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.88, 0.05, 1.86, 0.4);
+            Text48.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.2, 0.05, 1.2, 0.4);
             Text48.Name = "Text48";
             Text48.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text48__GetValue);
             Text48.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -372,7 +376,8 @@ namespace Reports
             Text48.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text48.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text19 = new Stimulsoft.Report.Components.StiText();
-            Text19.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.74, 0.05, 1.86, 0.4);
+            Text19.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.5, 0.05, 1.75, 0.4);
+            Text19.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text19.Name = "Text19";
             Text19.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text19__GetValue);
             Text19.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -387,7 +392,8 @@ namespace Reports
             Text19.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text19.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text25 = new Stimulsoft.Report.Components.StiText();
-            Text25.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18.6, 0.05, 1.86, 0.4);
+            Text25.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15, 0.05, 1.75, 0.4);
+            Text25.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text25.Name = "Text25";
             Text25.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text25__GetValue);
             Text25.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -402,7 +408,8 @@ namespace Reports
             Text25.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text25.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text32 = new Stimulsoft.Report.Components.StiText();
-            Text32.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.46, 0.05, 1.86, 0.4);
+            Text32.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.25, 0.05, 1.75, 0.4);
+            Text32.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text32.Name = "Text32";
             Text32.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text32__GetValue);
             Text32.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -417,7 +424,8 @@ namespace Reports
             Text32.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text32.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text37 = new Stimulsoft.Report.Components.StiText();
-            Text37.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.32, 0.05, 1.86, 0.4);
+            Text37.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.25, 0.05, 1.75, 0.4);
+            Text37.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text37.Name = "Text37";
             Text37.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text37__GetValue);
             Text37.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -432,7 +440,7 @@ namespace Reports
             Text37.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text37.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text6 = new Stimulsoft.Report.Components.StiText();
-            Text6.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.18, 0.05, 1.86, 0.4);
+            Text6.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.2, 0.4);
             Text6.Name = "Text6";
             Text6.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text6__GetValue);
             Text6.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -460,7 +468,7 @@ namespace Reports
             Datasp_venLibro_Venta.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Datasp_venLibro_Venta.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text52 = new Stimulsoft.Report.Components.StiText();
-            Text52.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 1.86, 0.4);
+            Text52.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.4, 0.05, 1.6, 0.4);
             Text52.Name = "Text52";
             Text52.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text52__GetValue);
             Text52.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -475,7 +483,7 @@ namespace Reports
             Text52.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text52.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text54 = new Stimulsoft.Report.Components.StiText();
-            Text54.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.86, 0.05, 1.86, 0.4);
+            Text54.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.7, 0.05, 3.8, 0.4);
             Text54.Name = "Text54";
             Text54.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text54__GetValue);
             Text54.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -490,7 +498,7 @@ namespace Reports
             Text54.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text54.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text55 = new Stimulsoft.Report.Components.StiText();
-            Text55.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.72, 0.05, 1.86, 0.4);
+            Text55.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 1.75, 0.4);
             Text55.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text55.Name = "Text55";
             Text55.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text55__GetValue);
@@ -507,7 +515,7 @@ namespace Reports
             Text55.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text55.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text56 = new Stimulsoft.Report.Components.StiText();
-            Text56.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.58, 0.05, 1.86, 0.4);
+            Text56.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.75, 0.05, 1.75, 0.4);
             Text56.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text56.Name = "Text56";
             Text56.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text56__GetValue);
@@ -524,7 +532,7 @@ namespace Reports
             Text56.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text56.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text58 = new Stimulsoft.Report.Components.StiText();
-            Text58.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.44, 0.05, 1.86, 0.4);
+            Text58.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4, 0.05, 1.7, 0.4);
             Text58.Name = "Text58";
             Text58.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text58__GetValue);
             Text58.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -540,7 +548,7 @@ namespace Reports
             Text58.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
             Text58.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text50 = new Stimulsoft.Report.Components.StiText();
-            Text50.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.3, 0.05, 1.86, 0.4);
+            Text50.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.75, 0.05, 2.25, 0.4);
             Text50.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text50.Name = "Text50";
             Text50.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text50__GetValue);
@@ -557,7 +565,7 @@ namespace Reports
             Text50.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text50.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text51 = new Stimulsoft.Report.Components.StiText();
-            Text51.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.16, 0.05, 1.86, 0.4);
+            Text51.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.25, 0.05, 1.75, 0.4);
             Text51.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text51.Name = "Text51";
             Text51.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text51__GetValue);
@@ -574,7 +582,7 @@ namespace Reports
             Text51.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text51.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text67 = new Stimulsoft.Report.Components.StiText();
-            Text67.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.02, 0.05, 1.86, 0.4);
+            Text67.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.7, 0.05, 2, 0.4);
             Text67.Name = "Text67";
             Text67.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text67__GetValue);
             Text67.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -589,7 +597,7 @@ namespace Reports
             Text67.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text67.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text10 = new Stimulsoft.Report.Components.StiText();
-            Text10.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.88, 0.05, 1.86, 0.4);
+            Text10.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.2, 0.05, 1.2, 0.4);
             Text10.Name = "Text10";
             Text10.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text10__GetValue);
             Text10.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -604,7 +612,7 @@ namespace Reports
             Text10.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text10.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text38 = new Stimulsoft.Report.Components.StiText();
-            Text38.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.74, 0.05, 1.86, 0.4);
+            Text38.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.5, 0.05, 1.75, 0.4);
             Text38.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text38.Name = "Text38";
             Text38.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text38__GetValue);
@@ -621,7 +629,7 @@ namespace Reports
             Text38.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text38.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text43 = new Stimulsoft.Report.Components.StiText();
-            Text43.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18.6, 0.05, 1.86, 0.4);
+            Text43.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.25, 0.05, 1.75, 0.4);
             Text43.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text43.Name = "Text43";
             Text43.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text43__GetValue);
@@ -638,7 +646,7 @@ namespace Reports
             Text43.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text43.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text47 = new Stimulsoft.Report.Components.StiText();
-            Text47.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.46, 0.05, 1.86, 0.4);
+            Text47.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15, 0.05, 1.75, 0.4);
             Text47.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text47.Name = "Text47";
             Text47.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text47__GetValue);
@@ -655,7 +663,7 @@ namespace Reports
             Text47.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text47.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text49 = new Stimulsoft.Report.Components.StiText();
-            Text49.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.32, 0.05, 1.86, 0.4);
+            Text49.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.5, 0.05, 1.75, 0.4);
             Text49.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text49.Name = "Text49";
             Text49.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text49__GetValue);
@@ -672,7 +680,7 @@ namespace Reports
             Text49.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text49.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text14 = new Stimulsoft.Report.Components.StiText();
-            Text14.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.18, 0.05, 1.86, 0.4);
+            Text14.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.2, 0.4);
             Text14.Name = "Text14";
             Text14.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text14__GetValue);
             Text14.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -692,7 +700,8 @@ namespace Reports
             GroupFooterBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             GroupFooterBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text79 = new Stimulsoft.Report.Components.StiText();
-            Text79.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 2.89, 0.4);
+            Text79.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 11.5, 0.4);
+            Text79.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text79.Name = "Text79";
             Text79.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text79__GetValue);
             Text79.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -707,7 +716,7 @@ namespace Reports
             Text79.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text79.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text34 = new Stimulsoft.Report.Components.StiText();
-            Text34.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.89, 0.05, 2.89, 0.4);
+            Text34.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.25, 0.05, 1.75, 0.4);
             Text34.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text34.Name = "Text34";
             Text34.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text34__GetValue);
@@ -724,7 +733,7 @@ namespace Reports
             Text34.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text34.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text65 = new Stimulsoft.Report.Components.StiText();
-            Text65.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.78, 0.05, 2.89, 0.4);
+            Text65.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15, 0.05, 1.75, 0.4);
             Text65.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text65.Name = "Text65";
             Text65.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text65__GetValue);
@@ -741,7 +750,7 @@ namespace Reports
             Text65.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text65.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text66 = new Stimulsoft.Report.Components.StiText();
-            Text66.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.67, 0.05, 2.89, 0.4);
+            Text66.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.25, 0.05, 1.75, 0.4);
             Text66.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text66.Name = "Text66";
             Text66.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text66__GetValue);
@@ -758,7 +767,7 @@ namespace Reports
             Text66.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text66.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text68 = new Stimulsoft.Report.Components.StiText();
-            Text68.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.56, 0.05, 2.89, 0.4);
+            Text68.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.5, 0.05, 1.75, 0.4);
             Text68.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text68.Name = "Text68";
             Text68.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text68__GetValue);
@@ -775,7 +784,7 @@ namespace Reports
             Text68.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text68.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text69 = new Stimulsoft.Report.Components.StiText();
-            Text69.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.45, 0.05, 2.89, 0.4);
+            Text69.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.5, 0.05, 1.75, 0.4);
             Text69.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text69.Name = "Text69";
             Text69.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text69__GetValue);
@@ -792,7 +801,7 @@ namespace Reports
             Text69.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text69.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text70 = new Stimulsoft.Report.Components.StiText();
-            Text70.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.34, 0.05, 2.89, 0.4);
+            Text70.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 1.75, 0.4);
             Text70.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text70.Name = "Text70";
             Text70.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text70__GetValue);
@@ -809,7 +818,7 @@ namespace Reports
             Text70.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text70.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text71 = new Stimulsoft.Report.Components.StiText();
-            Text71.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.23, 0.05, 2.89, 0.4);
+            Text71.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.75, 0.05, 1.75, 0.4);
             Text71.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text71.Name = "Text71";
             Text71.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text71__GetValue);
@@ -826,7 +835,7 @@ namespace Reports
             Text71.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text71.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text72 = new Stimulsoft.Report.Components.StiText();
-            Text72.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.12, 0.05, 2.89, 0.4);
+            Text72.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.75, 0.05, 2.25, 0.4);
             Text72.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text72.Name = "Text72";
             Text72.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text72__GetValue);
@@ -861,12 +870,12 @@ namespace Reports
             Resumen.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 2, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Resumen.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             PageHeaderBand2 = new Stimulsoft.Report.Components.StiPageHeaderBand();
-            PageHeaderBand2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.0, 26.0, 1.0);
+            PageHeaderBand2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0, 26, 1.9);
             PageHeaderBand2.Name = "PageHeaderBand2";
             PageHeaderBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             PageHeaderBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text21 = new Stimulsoft.Report.Components.StiText();
-            Text21.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 1.86, 0.4);
+            Text21.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.95, 26, 0.4);
             Text21.Name = "Text21";
             Text21.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text21__GetValue);
             Text21.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -881,7 +890,8 @@ namespace Reports
             Text21.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text21.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text41 = new Stimulsoft.Report.Components.StiText();
-            Text41.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.86, 0.05, 1.86, 0.4);
+            Text41.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.5, 1.4, 2.25, 0.4);
+            Text41.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text41.Name = "Text41";
             Text41.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text41__GetValue);
             Text41.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -896,7 +906,8 @@ namespace Reports
             Text41.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text41.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text44 = new Stimulsoft.Report.Components.StiText();
-            Text44.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.72, 0.05, 1.86, 0.4);
+            Text44.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.25, 1.4, 2.25, 0.4);
+            Text44.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text44.Name = "Text44";
             Text44.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text44__GetValue);
             Text44.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -911,7 +922,7 @@ namespace Reports
             Text44.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text44.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text15 = new Stimulsoft.Report.Components.StiText();
-            Text15.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.58, 0.05, 1.86, 0.4);
+            Text15.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.4, 5.5, 0.4);
             Text15.Name = "Text15";
             Text15.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text15__GetValue);
             Text15.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -926,7 +937,8 @@ namespace Reports
             Text15.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text15.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text40 = new Stimulsoft.Report.Components.StiText();
-            Text40.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.44, 0.05, 1.86, 0.4);
+            Text40.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8, 1.4, 2.25, 0.4);
+            Text40.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text40.Name = "Text40";
             Text40.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text40__GetValue);
             Text40.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -941,7 +953,8 @@ namespace Reports
             Text40.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text40.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text46 = new Stimulsoft.Report.Components.StiText();
-            Text46.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.3, 0.05, 1.86, 0.4);
+            Text46.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(21.5, 1.4, 2.25, 0.4);
+            Text46.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text46.Name = "Text46";
             Text46.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text46__GetValue);
             Text46.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -956,7 +969,8 @@ namespace Reports
             Text46.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text46.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text53 = new Stimulsoft.Report.Components.StiText();
-            Text53.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.16, 0.05, 1.86, 0.4);
+            Text53.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.75, 1.4, 2.25, 0.4);
+            Text53.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text53.Name = "Text53";
             Text53.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text53__GetValue);
             Text53.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -971,7 +985,8 @@ namespace Reports
             Text53.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text53.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text57 = new Stimulsoft.Report.Components.StiText();
-            Text57.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.02, 0.05, 1.86, 0.4);
+            Text57.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17, 1.4, 2.25, 0.4);
+            Text57.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text57.Name = "Text57";
             Text57.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text57__GetValue);
             Text57.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -986,7 +1001,8 @@ namespace Reports
             Text57.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text57.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text59 = new Stimulsoft.Report.Components.StiText();
-            Text59.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.88, 0.05, 1.86, 0.4);
+            Text59.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.25, 1.4, 2.25, 0.4);
+            Text59.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text59.Name = "Text59";
             Text59.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text59__GetValue);
             Text59.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1001,7 +1017,8 @@ namespace Reports
             Text59.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text59.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text61 = new Stimulsoft.Report.Components.StiText();
-            Text61.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.74, 0.05, 1.86, 0.4);
+            Text61.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.5, 1.4, 2.5, 0.4);
+            Text61.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text61.Name = "Text61";
             Text61.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text61__GetValue);
             Text61.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1016,7 +1033,8 @@ namespace Reports
             Text61.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text61.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text42 = new Stimulsoft.Report.Components.StiText();
-            Text42.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18.6, 0.05, 1.86, 0.4);
+            Text42.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.75, 1.4, 2.25, 0.4);
+            Text42.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text42.Name = "Text42";
             Text42.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text42__GetValue);
             Text42.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1031,7 +1049,7 @@ namespace Reports
             Text42.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text42.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text16 = new Stimulsoft.Report.Components.StiText();
-            Text16.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.46, 0.05, 1.86, 0.4);
+            Text16.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 8, 0.4);
             Text16.Name = "Text16";
             Text16.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text16__GetValue);
             Text16.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1046,7 +1064,7 @@ namespace Reports
             Text16.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text16.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text18 = new Stimulsoft.Report.Components.StiText();
-            Text18.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.32, 0.05, 1.86, 0.4);
+            Text18.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8, 0.05, 18, 0.4);
             Text18.Name = "Text18";
             Text18.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text18__GetValue);
             Text18.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -1061,7 +1079,7 @@ namespace Reports
             Text18.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text18.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text74 = new Stimulsoft.Report.Components.StiText();
-            Text74.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.18, 0.05, 1.86, 0.4);
+            Text74.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.5, 1.5, 0.4);
             Text74.Name = "Text74";
             Text74.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text74__GetValue);
             Text74.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1076,7 +1094,7 @@ namespace Reports
             Text74.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text74.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text86 = new Stimulsoft.Report.Components.StiText();
-            Text86.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.5, 1.86, 0.4);
+            Text86.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.5, 0.5, 1.5, 0.4);
             Text86.Name = "Text86";
             Text86.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text86__GetValue);
             Text86.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1091,7 +1109,7 @@ namespace Reports
             Text86.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text86.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text87 = new Stimulsoft.Report.Components.StiText();
-            Text87.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.86, 0.5, 1.86, 0.4);
+            Text87.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3, 0.5, 1, 0.4);
             Text87.Name = "Text87";
             Text87.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text87__GetValue);
             Text87.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1107,7 +1125,7 @@ namespace Reports
             Text87.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
             Text87.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text88 = new Stimulsoft.Report.Components.StiText();
-            Text88.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.72, 0.5, 1.86, 0.4);
+            Text88.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4, 0.5, 3, 0.4);
             Text88.Name = "Text88";
             Text88.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text88__GetValue);
             Text88.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1123,7 +1141,7 @@ namespace Reports
             Text88.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
             Text88.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text89 = new Stimulsoft.Report.Components.StiText();
-            Text89.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.58, 0.5, 1.86, 0.4);
+            Text89.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8, 0.5, 18, 0.4);
             Text89.Name = "Text89";
             Text89.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text89__GetValue);
             Text89.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1194,7 +1212,7 @@ namespace Reports
             GroupFooterBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             GroupFooterBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text35 = new Stimulsoft.Report.Components.StiText();
-            Text35.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 2.6, 0.4);
+            Text35.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.25, 0.05, 2.25, 0.4);
             Text35.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text35.Name = "Text35";
             Text35.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text35__GetValue);
@@ -1211,7 +1229,7 @@ namespace Reports
             Text35.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text35.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text39 = new Stimulsoft.Report.Components.StiText();
-            Text39.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.6, 0.05, 2.6, 0.4);
+            Text39.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.5, 0.05, 2.25, 0.4);
             Text39.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text39.Name = "Text39";
             Text39.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text39__GetValue);
@@ -1228,7 +1246,7 @@ namespace Reports
             Text39.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text39.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text45 = new Stimulsoft.Report.Components.StiText();
-            Text45.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.2, 0.05, 2.6, 0.4);
+            Text45.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.75, 0.05, 2.25, 0.4);
             Text45.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text45.Name = "Text45";
             Text45.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text45__GetValue);
@@ -1245,7 +1263,7 @@ namespace Reports
             Text45.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text45.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text30 = new Stimulsoft.Report.Components.StiText();
-            Text30.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.8, 0.05, 2.6, 0.4);
+            Text30.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 5.5, 0.4);
             Text30.Name = "Text30";
             Text30.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text30__GetValue);
             Text30.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -1260,7 +1278,7 @@ namespace Reports
             Text30.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text30.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text31 = new Stimulsoft.Report.Components.StiText();
-            Text31.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.4, 0.05, 2.6, 0.4);
+            Text31.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.5, 0.05, 2.5, 0.4);
             Text31.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text31.Name = "Text31";
             Text31.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text31__GetValue);
@@ -1277,7 +1295,7 @@ namespace Reports
             Text31.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text31.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text33 = new Stimulsoft.Report.Components.StiText();
-            Text33.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.0, 0.05, 2.6, 0.4);
+            Text33.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8, 0.05, 2.25, 0.4);
             Text33.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text33.Name = "Text33";
             Text33.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text33__GetValue);
@@ -1294,7 +1312,7 @@ namespace Reports
             Text33.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text33.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text60 = new Stimulsoft.Report.Components.StiText();
-            Text60.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 2.6, 0.4);
+            Text60.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(21.5, 0.05, 2.25, 0.4);
             Text60.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text60.Name = "Text60";
             Text60.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text60__GetValue);
@@ -1311,7 +1329,7 @@ namespace Reports
             Text60.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text60.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text62 = new Stimulsoft.Report.Components.StiText();
-            Text62.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18.2, 0.05, 2.6, 0.4);
+            Text62.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17, 0.05, 2.25, 0.4);
             Text62.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text62.Name = "Text62";
             Text62.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text62__GetValue);
@@ -1328,7 +1346,7 @@ namespace Reports
             Text62.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text62.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text63 = new Stimulsoft.Report.Components.StiText();
-            Text63.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.8, 0.05, 2.6, 0.4);
+            Text63.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.25, 0.05, 2.25, 0.4);
             Text63.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text63.Name = "Text63";
             Text63.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text63__GetValue);
@@ -1345,7 +1363,7 @@ namespace Reports
             Text63.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text63.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text64 = new Stimulsoft.Report.Components.StiText();
-            Text64.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.4, 0.05, 2.6, 0.4);
+            Text64.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.75, 0.05, 2.25, 0.4);
             Text64.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text64.Name = "Text64";
             Text64.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text64__GetValue);
@@ -1367,7 +1385,7 @@ namespace Reports
             FooterBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             FooterBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text75 = new Stimulsoft.Report.Components.StiText();
-            Text75.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 2.6, 0.4);
+            Text75.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.75, 0.05, 2.25, 0.4);
             Text75.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text75.Name = "Text75";
             Text75.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text75__GetValue);
@@ -1384,7 +1402,7 @@ namespace Reports
             Text75.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text75.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text76 = new Stimulsoft.Report.Components.StiText();
-            Text76.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.6, 0.05, 2.6, 0.4);
+            Text76.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.5, 0.05, 2.25, 0.4);
             Text76.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text76.Name = "Text76";
             Text76.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text76__GetValue);
@@ -1401,7 +1419,7 @@ namespace Reports
             Text76.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text76.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text77 = new Stimulsoft.Report.Components.StiText();
-            Text77.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.2, 0.05, 2.6, 0.4);
+            Text77.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8, 0.05, 2.25, 0.4);
             Text77.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text77.Name = "Text77";
             Text77.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text77__GetValue);
@@ -1418,7 +1436,7 @@ namespace Reports
             Text77.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text77.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text78 = new Stimulsoft.Report.Components.StiText();
-            Text78.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.8, 0.05, 2.6, 0.4);
+            Text78.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.25, 0.05, 2.25, 0.4);
             Text78.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text78.Name = "Text78";
             Text78.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text78__GetValue);
@@ -1435,7 +1453,7 @@ namespace Reports
             Text78.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text78.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text80 = new Stimulsoft.Report.Components.StiText();
-            Text80.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.4, 0.05, 2.6, 0.4);
+            Text80.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(21.5, 0.05, 2.25, 0.4);
             Text80.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text80.Name = "Text80";
             Text80.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text80__GetValue);
@@ -1452,7 +1470,7 @@ namespace Reports
             Text80.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text80.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text81 = new Stimulsoft.Report.Components.StiText();
-            Text81.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.0, 0.05, 2.6, 0.4);
+            Text81.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.25, 0.05, 2.25, 0.4);
             Text81.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text81.Name = "Text81";
             Text81.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text81__GetValue);
@@ -1469,7 +1487,7 @@ namespace Reports
             Text81.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text81.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text82 = new Stimulsoft.Report.Components.StiText();
-            Text82.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 2.6, 0.4);
+            Text82.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17, 0.05, 2.25, 0.4);
             Text82.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text82.Name = "Text82";
             Text82.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text82__GetValue);
@@ -1486,7 +1504,7 @@ namespace Reports
             Text82.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text82.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text83 = new Stimulsoft.Report.Components.StiText();
-            Text83.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18.2, 0.05, 2.6, 0.4);
+            Text83.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.75, 0.05, 2.25, 0.4);
             Text83.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text83.Name = "Text83";
             Text83.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text83__GetValue);
@@ -1503,7 +1521,7 @@ namespace Reports
             Text83.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text83.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text84 = new Stimulsoft.Report.Components.StiText();
-            Text84.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.8, 0.05, 2.6, 0.4);
+            Text84.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 5.5, 0.4);
             Text84.Name = "Text84";
             Text84.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text84__GetValue);
             Text84.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1518,7 +1536,7 @@ namespace Reports
             Text84.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text84.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text85 = new Stimulsoft.Report.Components.StiText();
-            Text85.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.4, 0.05, 2.6, 0.4);
+            Text85.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.5, 0.05, 2.5, 0.4);
             Text85.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text85.Name = "Text85";
             Text85.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text85__GetValue);

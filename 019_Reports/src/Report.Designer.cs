@@ -61,12 +61,12 @@ namespace Reports
             Principal.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 2, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Principal.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             PageHeaderBand1 = new Stimulsoft.Report.Components.StiPageHeaderBand();
-            PageHeaderBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.0, 19.6, 0.55);
+            PageHeaderBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0, 19.6, 1);
             PageHeaderBand1.Name = "PageHeaderBand1";
             PageHeaderBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             PageHeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text5 = new Stimulsoft.Report.Components.StiText();
-            Text5.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 3.92, 0.4);
+            Text5.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 5, 0.4);
             Text5.Name = "Text5";
             Text5.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text5__GetValue);
             Text5.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -81,7 +81,7 @@ namespace Reports
             Text5.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text5.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text23 = new Stimulsoft.Report.Components.StiText();
-            Text23.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.92, 0.05, 3.92, 0.4);
+            Text23.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4, 0.5, 4, 0.4);
             Text23.Name = "Text23";
             Text23.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text23__GetValue);
             Text23.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -96,7 +96,7 @@ namespace Reports
             Text23.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text23.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text1 = new Stimulsoft.Report.Components.StiText();
-            Text1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.84, 0.05, 3.92, 0.4);
+            Text1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5, 0.05, 14.6, 0.4);
             Text1.Name = "Text1";
             Text1.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text1__GetValue);
             Text1.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -111,7 +111,7 @@ namespace Reports
             Text1.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text1.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text6 = new Stimulsoft.Report.Components.StiText();
-            Text6.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.76, 0.05, 3.92, 0.4);
+            Text6.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.5, 4, 0.4);
             Text6.Name = "Text6";
             Text6.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text6__GetValue);
             Text6.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -126,7 +126,7 @@ namespace Reports
             Text6.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text6.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text47 = new Stimulsoft.Report.Components.StiText();
-            Text47.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.68, 0.05, 3.92, 0.4);
+            Text47.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8, 0.5, 11.6, 0.4);
             Text47.Name = "Text47";
             Text47.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text47__GetValue);
             Text47.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -188,7 +188,7 @@ namespace Reports
             GroupHeaderBand4.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             GroupHeaderBand4.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text34 = new Stimulsoft.Report.Components.StiText();
-            Text34.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 9.8, 0.4);
+            Text34.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4, 0.4);
             Text34.Name = "Text34";
             Text34.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text34__GetValue);
             Text34.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -203,7 +203,7 @@ namespace Reports
             Text34.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text34.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text35 = new Stimulsoft.Report.Components.StiText();
-            Text35.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 9.8, 0.4);
+            Text35.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4, 0.05, 4, 0.4);
             Text35.Name = "Text35";
             Text35.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text35__GetValue);
             Text35.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -228,7 +228,7 @@ namespace Reports
             HeaderBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             HeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text11 = new Stimulsoft.Report.Components.StiText();
-            Text11.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 2.45, 0.4);
+            Text11.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.6, 0.05, 1.8, 0.4);
             Text11.Name = "Text11";
             Text11.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text11__GetValue);
             Text11.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -243,7 +243,7 @@ namespace Reports
             Text11.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text11.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text4 = new Stimulsoft.Report.Components.StiText();
-            Text4.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.05, 2.45, 0.4);
+            Text4.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.5, 0.05, 5, 0.4);
             Text4.Name = "Text4";
             Text4.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text4__GetValue);
             Text4.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -258,7 +258,7 @@ namespace Reports
             Text4.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text4.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text7 = new Stimulsoft.Report.Components.StiText();
-            Text7.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.05, 2.45, 0.4);
+            Text7.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.6, 0.4);
             Text7.Name = "Text7";
             Text7.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text7__GetValue);
             Text7.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -273,7 +273,8 @@ namespace Reports
             Text7.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text7.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text2 = new Stimulsoft.Report.Components.StiText();
-            Text2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.05, 2.45, 0.4);
+            Text2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.6, 0.05, 2.33, 0.4);
+            Text2.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text2.Name = "Text2";
             Text2.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text2__GetValue);
             Text2.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -288,7 +289,8 @@ namespace Reports
             Text2.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text2.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text3 = new Stimulsoft.Report.Components.StiText();
-            Text3.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 2.45, 0.4);
+            Text3.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.93, 0.05, 2.33, 0.4);
+            Text3.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text3.Name = "Text3";
             Text3.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text3__GetValue);
             Text3.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -303,7 +305,8 @@ namespace Reports
             Text3.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text3.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text8 = new Stimulsoft.Report.Components.StiText();
-            Text8.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 0.05, 2.45, 0.4);
+            Text8.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.26, 0.05, 2.34, 0.4);
+            Text8.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text8.Name = "Text8";
             Text8.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text8__GetValue);
             Text8.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -318,7 +321,7 @@ namespace Reports
             Text8.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text8.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text28 = new Stimulsoft.Report.Components.StiText();
-            Text28.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.05, 2.45, 0.4);
+            Text28.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.4, 0.05, 2.1, 0.4);
             Text28.Name = "Text28";
             Text28.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text28__GetValue);
             Text28.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -333,7 +336,7 @@ namespace Reports
             Text28.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text28.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text48 = new Stimulsoft.Report.Components.StiText();
-            Text48.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 0.05, 2.45, 0.4);
+            Text48.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.5, 0.05, 2.1, 0.4);
             Text48.Name = "Text48";
             Text48.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text48__GetValue);
             Text48.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -363,7 +366,7 @@ namespace Reports
             Datasp_venLibro_Venta.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Datasp_venLibro_Venta.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text10 = new Stimulsoft.Report.Components.StiText();
-            Text10.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 2.45, 0.4);
+            Text10.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.6, 0.4);
             Text10.Name = "Text10";
             Text10.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text10__GetValue);
             Text10.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -378,7 +381,7 @@ namespace Reports
             Text10.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text10.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text24 = new Stimulsoft.Report.Components.StiText();
-            Text24.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.05, 2.45, 0.4);
+            Text24.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.6, 0.05, 1.8, 0.4);
             Text24.Name = "Text24";
             Text24.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text24__GetValue);
             Text24.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -394,7 +397,7 @@ namespace Reports
             Text24.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
             Text24.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text25 = new Stimulsoft.Report.Components.StiText();
-            Text25.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.05, 2.45, 0.4);
+            Text25.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.5, 0.05, 5, 0.4);
             Text25.Name = "Text25";
             Text25.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text25__GetValue);
             Text25.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -409,7 +412,7 @@ namespace Reports
             Text25.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text25.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text29 = new Stimulsoft.Report.Components.StiText();
-            Text29.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.05, 2.45, 0.4);
+            Text29.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.4, 0.05, 2.1, 0.4);
             Text29.Name = "Text29";
             Text29.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text29__GetValue);
             Text29.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -424,7 +427,7 @@ namespace Reports
             Text29.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text29.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text30 = new Stimulsoft.Report.Components.StiText();
-            Text30.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 2.45, 0.4);
+            Text30.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.5, 0.05, 2.1, 0.4);
             Text30.Name = "Text30";
             Text30.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text30__GetValue);
             Text30.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -439,7 +442,7 @@ namespace Reports
             Text30.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text30.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text13 = new Stimulsoft.Report.Components.StiText();
-            Text13.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 0.05, 2.45, 0.4);
+            Text13.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.6, 0.05, 2.33, 0.4);
             Text13.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text13.Name = "Text13";
             Text13.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text13__GetValue);
@@ -456,7 +459,7 @@ namespace Reports
             Text13.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text13.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text31 = new Stimulsoft.Report.Components.StiText();
-            Text31.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.05, 2.45, 0.4);
+            Text31.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.93, 0.05, 2.33, 0.4);
             Text31.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text31.Name = "Text31";
             Text31.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text31__GetValue);
@@ -473,7 +476,7 @@ namespace Reports
             Text31.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text31.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text33 = new Stimulsoft.Report.Components.StiText();
-            Text33.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 0.05, 2.45, 0.4);
+            Text33.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.26, 0.05, 2.34, 0.4);
             Text33.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text33.Name = "Text33";
             Text33.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text33__GetValue);
@@ -495,7 +498,8 @@ namespace Reports
             GroupFooterBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             GroupFooterBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text79 = new Stimulsoft.Report.Components.StiText();
-            Text79.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 4.9, 0.4);
+            Text79.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 12.6, 0.4);
+            Text79.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text79.Name = "Text79";
             Text79.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text79__GetValue);
             Text79.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -510,7 +514,7 @@ namespace Reports
             Text79.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text79.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text41 = new Stimulsoft.Report.Components.StiText();
-            Text41.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.05, 4.9, 0.4);
+            Text41.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.6, 0.05, 2.33, 0.4);
             Text41.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text41.Name = "Text41";
             Text41.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text41__GetValue);
@@ -527,7 +531,7 @@ namespace Reports
             Text41.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text41.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text40 = new Stimulsoft.Report.Components.StiText();
-            Text40.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 4.9, 0.4);
+            Text40.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.93, 0.05, 2.33, 0.4);
             Text40.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text40.Name = "Text40";
             Text40.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text40__GetValue);
@@ -544,7 +548,7 @@ namespace Reports
             Text40.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text40.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text42 = new Stimulsoft.Report.Components.StiText();
-            Text42.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.05, 4.9, 0.4);
+            Text42.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.26, 0.05, 2.34, 0.4);
             Text42.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text42.Name = "Text42";
             Text42.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text42__GetValue);
@@ -566,7 +570,8 @@ namespace Reports
             FooterBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             FooterBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text22 = new Stimulsoft.Report.Components.StiText();
-            Text22.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 4.9, 0.4);
+            Text22.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 12.6, 0.4);
+            Text22.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text22.Name = "Text22";
             Text22.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text22__GetValue);
             Text22.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -581,7 +586,7 @@ namespace Reports
             Text22.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text22.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text27 = new Stimulsoft.Report.Components.StiText();
-            Text27.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.05, 4.9, 0.4);
+            Text27.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.6, 0.05, 2.33, 0.4);
             Text27.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text27.Name = "Text27";
             Text27.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text27__GetValue);
@@ -598,7 +603,7 @@ namespace Reports
             Text27.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text27.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text49 = new Stimulsoft.Report.Components.StiText();
-            Text49.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 4.9, 0.4);
+            Text49.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.93, 0.05, 2.33, 0.4);
             Text49.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text49.Name = "Text49";
             Text49.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text49__GetValue);
@@ -615,7 +620,7 @@ namespace Reports
             Text49.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text49.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text50 = new Stimulsoft.Report.Components.StiText();
-            Text50.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.05, 4.9, 0.4);
+            Text50.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.26, 0.05, 2.34, 0.4);
             Text50.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text50.Name = "Text50";
             Text50.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text50__GetValue);
@@ -645,12 +650,12 @@ namespace Reports
             Resumen.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 2, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Resumen.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             PageHeaderBand2 = new Stimulsoft.Report.Components.StiPageHeaderBand();
-            PageHeaderBand2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.0, 19.6, 1.0);
+            PageHeaderBand2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0, 19.6, 1.85);
             PageHeaderBand2.Name = "PageHeaderBand2";
             PageHeaderBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             PageHeaderBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text32 = new Stimulsoft.Report.Components.StiText();
-            Text32.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 2.45, 0.4);
+            Text32.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 5, 0.4);
             Text32.Name = "Text32";
             Text32.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text32__GetValue);
             Text32.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -665,7 +670,7 @@ namespace Reports
             Text32.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text32.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text60 = new Stimulsoft.Report.Components.StiText();
-            Text60.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.05, 2.45, 0.4);
+            Text60.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5, 0.05, 9.6, 0.4);
             Text60.Name = "Text60";
             Text60.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text60__GetValue);
             Text60.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -680,7 +685,7 @@ namespace Reports
             Text60.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text60.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text61 = new Stimulsoft.Report.Components.StiText();
-            Text61.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.05, 2.45, 0.4);
+            Text61.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.6, 0.05, 5, 0.4);
             Text61.Name = "Text61";
             Text61.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text61__GetValue);
             Text61.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -696,7 +701,7 @@ namespace Reports
             Text61.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
             Text61.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text21 = new Stimulsoft.Report.Components.StiText();
-            Text21.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.05, 2.45, 0.4);
+            Text21.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.95, 19.6, 0.4);
             Text21.Name = "Text21";
             Text21.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text21__GetValue);
             Text21.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -711,7 +716,8 @@ namespace Reports
             Text21.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text21.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text46 = new Stimulsoft.Report.Components.StiText();
-            Text46.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 2.45, 0.4);
+            Text46.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.6, 1.4, 2, 0.4);
+            Text46.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text46.Name = "Text46";
             Text46.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text46__GetValue);
             Text46.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -726,7 +732,7 @@ namespace Reports
             Text46.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text46.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text15 = new Stimulsoft.Report.Components.StiText();
-            Text15.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 0.05, 2.45, 0.4);
+            Text15.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.4, 7.6, 0.4);
             Text15.Name = "Text15";
             Text15.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text15__GetValue);
             Text15.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -741,7 +747,7 @@ namespace Reports
             Text15.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text15.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text14 = new Stimulsoft.Report.Components.StiText();
-            Text14.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.05, 2.45, 0.4);
+            Text14.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.5, 1.2, 0.4);
             Text14.Name = "Text14";
             Text14.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text14__GetValue);
             Text14.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -756,7 +762,7 @@ namespace Reports
             Text14.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text14.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text16 = new Stimulsoft.Report.Components.StiText();
-            Text16.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 0.05, 2.45, 0.4);
+            Text16.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4, 0.5, 1.2, 0.4);
             Text16.Name = "Text16";
             Text16.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text16__GetValue);
             Text16.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -771,7 +777,7 @@ namespace Reports
             Text16.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text16.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text17 = new Stimulsoft.Report.Components.StiText();
-            Text17.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.5, 2.45, 0.4);
+            Text17.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.2, 0.5, 2.8, 0.4);
             Text17.Name = "Text17";
             Text17.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text17__GetValue);
             Text17.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -787,7 +793,7 @@ namespace Reports
             Text17.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
             Text17.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text18 = new Stimulsoft.Report.Components.StiText();
-            Text18.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.5, 2.45, 0.4);
+            Text18.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.2, 0.5, 2.8, 0.4);
             Text18.Name = "Text18";
             Text18.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text18__GetValue);
             Text18.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -803,7 +809,7 @@ namespace Reports
             Text18.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
             Text18.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text20 = new Stimulsoft.Report.Components.StiText();
-            Text20.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.5, 2.45, 0.4);
+            Text20.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8, 0.5, 11.6, 0.4);
             Text20.Name = "Text20";
             Text20.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text20__GetValue);
             Text20.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -819,7 +825,8 @@ namespace Reports
             Text20.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
             Text20.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text37 = new Stimulsoft.Report.Components.StiText();
-            Text37.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.5, 2.45, 0.4);
+            Text37.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.6, 1.4, 3.33, 0.4);
+            Text37.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text37.Name = "Text37";
             Text37.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text37__GetValue);
             Text37.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -834,7 +841,8 @@ namespace Reports
             Text37.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text37.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text38 = new Stimulsoft.Report.Components.StiText();
-            Text38.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.5, 2.45, 0.4);
+            Text38.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.93, 1.4, 3.33, 0.4);
+            Text38.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text38.Name = "Text38";
             Text38.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text38__GetValue);
             Text38.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -849,7 +857,8 @@ namespace Reports
             Text38.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text38.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text39 = new Stimulsoft.Report.Components.StiText();
-            Text39.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 0.5, 2.45, 0.4);
+            Text39.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.26, 1.4, 3.34, 0.4);
+            Text39.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text39.Name = "Text39";
             Text39.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text39__GetValue);
             Text39.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -905,7 +914,7 @@ namespace Reports
             GroupHeaderBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             GroupHeaderBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text43 = new Stimulsoft.Report.Components.StiText();
-            Text43.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 6.53, 0.4);
+            Text43.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.6, 0.05, 3.33, 0.4);
             Text43.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text43.Name = "Text43";
             Text43.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text43__GetValue);
@@ -922,7 +931,7 @@ namespace Reports
             Text43.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text43.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text44 = new Stimulsoft.Report.Components.StiText();
-            Text44.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.53, 0.05, 6.53, 0.4);
+            Text44.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.93, 0.05, 3.33, 0.4);
             Text44.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text44.Name = "Text44";
             Text44.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text44__GetValue);
@@ -939,7 +948,7 @@ namespace Reports
             Text44.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text44.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text45 = new Stimulsoft.Report.Components.StiText();
-            Text45.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.06, 0.05, 6.53, 0.4);
+            Text45.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.26, 0.05, 3.34, 0.4);
             Text45.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text45.Name = "Text45";
             Text45.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text45__GetValue);

@@ -583,6 +583,8 @@ namespace Contabilidad
                     case 4:
                         {
                             // libros IVA Panama/Chile
+                            wreport["periodo"] = Parametros.Periodo;
+                            wreport["mes"] = Parametros.Mes;
                             if (MdlVariables.panama)
                             {
                                 wreport["identificadorEmp"] = wpanama.IdentificadorUnicoEmp;

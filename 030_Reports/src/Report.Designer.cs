@@ -59,12 +59,12 @@ namespace Reports
             Principal.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 2, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Principal.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             PageHeaderBand1 = new Stimulsoft.Report.Components.StiPageHeaderBand();
-            PageHeaderBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.0, 19.6, 1.0);
+            PageHeaderBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0, 19.6, 2.3);
             PageHeaderBand1.Name = "PageHeaderBand1";
             PageHeaderBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             PageHeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text5 = new Stimulsoft.Report.Components.StiText();
-            Text5.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 2.45, 0.4);
+            Text5.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.5, 0.4);
             Text5.Name = "Text5";
             Text5.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text5__GetValue);
             Text5.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -79,7 +79,7 @@ namespace Reports
             Text5.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text5.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text22 = new Stimulsoft.Report.Components.StiText();
-            Text22.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.05, 2.45, 0.4);
+            Text22.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.5, 1.2, 0.4);
             Text22.Name = "Text22";
             Text22.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text22__GetValue);
             Text22.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -94,7 +94,7 @@ namespace Reports
             Text22.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text22.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text23 = new Stimulsoft.Report.Components.StiText();
-            Text23.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.05, 2.45, 0.4);
+            Text23.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4, 0.5, 1.2, 0.4);
             Text23.Name = "Text23";
             Text23.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text23__GetValue);
             Text23.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -109,7 +109,7 @@ namespace Reports
             Text23.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text23.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text29 = new Stimulsoft.Report.Components.StiText();
-            Text29.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.05, 2.45, 0.4);
+            Text29.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.2, 0.5, 2.8, 0.4);
             Text29.Name = "Text29";
             Text29.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text29__GetValue);
             Text29.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -125,7 +125,7 @@ namespace Reports
             Text29.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
             Text29.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text27 = new Stimulsoft.Report.Components.StiText();
-            Text27.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 2.45, 0.4);
+            Text27.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.2, 0.5, 2.8, 0.4);
             Text27.Name = "Text27";
             Text27.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text27__GetValue);
             Text27.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -141,7 +141,7 @@ namespace Reports
             Text27.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
             Text27.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text1 = new Stimulsoft.Report.Components.StiText();
-            Text1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 0.05, 2.45, 0.4);
+            Text1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.5, 0.05, 15.1, 0.4);
             Text1.Name = "Text1";
             Text1.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text1__GetValue);
             Text1.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -156,7 +156,7 @@ namespace Reports
             Text1.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text1.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text6 = new Stimulsoft.Report.Components.StiText();
-            Text6.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.05, 2.45, 0.4);
+            Text6.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8, 0.5, 11.6, 0.4);
             Text6.Name = "Text6";
             Text6.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text6__GetValue);
             Text6.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -172,7 +172,7 @@ namespace Reports
             Text6.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
             Text6.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text201 = new Stimulsoft.Report.Components.StiText();
-            Text201.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 0.05, 2.45, 0.4);
+            Text201.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.95, 9.8, 0.4);
             Text201.Name = "Text201";
             Text201.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text201__GetValue);
             Text201.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -187,7 +187,7 @@ namespace Reports
             Text201.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text201.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text202 = new Stimulsoft.Report.Components.StiText();
-            Text202.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.5, 2.45, 0.4);
+            Text202.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.95, 9.8, 0.4);
             Text202.Name = "Text202";
             Text202.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text202__GetValue);
             Text202.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -202,7 +202,7 @@ namespace Reports
             Text202.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text202.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text203 = new Stimulsoft.Report.Components.StiText();
-            Text203.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.5, 2.45, 0.4);
+            Text203.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.4, 9.8, 0.4);
             Text203.Name = "Text203";
             Text203.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text203__GetValue);
             Text203.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -217,7 +217,7 @@ namespace Reports
             Text203.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text203.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text204 = new Stimulsoft.Report.Components.StiText();
-            Text204.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.5, 2.45, 0.4);
+            Text204.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 1.4, 9.8, 0.4);
             Text204.Name = "Text204";
             Text204.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text204__GetValue);
             Text204.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -232,7 +232,7 @@ namespace Reports
             Text204.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text204.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text209 = new Stimulsoft.Report.Components.StiText();
-            Text209.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.5, 2.45, 0.4);
+            Text209.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.85, 9.8, 0.4);
             Text209.Name = "Text209";
             Text209.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text209__GetValue);
             Text209.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -247,7 +247,7 @@ namespace Reports
             Text209.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text209.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text210 = new Stimulsoft.Report.Components.StiText();
-            Text210.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.5, 2.45, 0.4);
+            Text210.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 1.85, 9.8, 0.4);
             Text210.Name = "Text210";
             Text210.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text210__GetValue);
             Text210.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -318,12 +318,12 @@ namespace Reports
             Text24.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text24.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             HeaderBand1 = new Stimulsoft.Report.Components.StiHeaderBand();
-            HeaderBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 2.7, 19.6, 1.0);
+            HeaderBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 2.7, 19.6, 0.55);
             HeaderBand1.Name = "HeaderBand1";
             HeaderBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             HeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text11 = new Stimulsoft.Report.Components.StiText();
-            Text11.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 2.45, 0.4);
+            Text11.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3, 0.05, 1.8, 0.4);
             Text11.Name = "Text11";
             Text11.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text11__GetValue);
             Text11.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -338,7 +338,7 @@ namespace Reports
             Text11.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text11.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text4 = new Stimulsoft.Report.Components.StiText();
-            Text4.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.05, 2.45, 0.4);
+            Text4.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.9, 0.05, 4.7, 0.4);
             Text4.Name = "Text4";
             Text4.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text4__GetValue);
             Text4.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -353,7 +353,7 @@ namespace Reports
             Text4.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text4.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text7 = new Stimulsoft.Report.Components.StiText();
-            Text7.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.05, 2.45, 0.4);
+            Text7.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.3, 0.05, 1.7, 0.4);
             Text7.Name = "Text7";
             Text7.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text7__GetValue);
             Text7.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -368,7 +368,8 @@ namespace Reports
             Text7.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text7.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text2 = new Stimulsoft.Report.Components.StiText();
-            Text2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.05, 2.45, 0.4);
+            Text2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.6, 0.05, 2, 0.4);
+            Text2.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text2.Name = "Text2";
             Text2.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text2__GetValue);
             Text2.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -383,7 +384,8 @@ namespace Reports
             Text2.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text2.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text3 = new Stimulsoft.Report.Components.StiText();
-            Text3.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 2.45, 0.4);
+            Text3.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 2, 0.4);
+            Text3.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text3.Name = "Text3";
             Text3.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text3__GetValue);
             Text3.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -398,7 +400,8 @@ namespace Reports
             Text3.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text3.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text8 = new Stimulsoft.Report.Components.StiText();
-            Text8.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 0.05, 2.45, 0.4);
+            Text8.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.6, 0.05, 2, 0.4);
+            Text8.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text8.Name = "Text8";
             Text8.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text8__GetValue);
             Text8.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -413,7 +416,8 @@ namespace Reports
             Text8.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text8.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text13 = new Stimulsoft.Report.Components.StiText();
-            Text13.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.05, 2.45, 0.4);
+            Text13.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.6, 0.05, 2, 0.4);
+            Text13.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text13.Name = "Text13";
             Text13.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text13__GetValue);
             Text13.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -428,7 +432,7 @@ namespace Reports
             Text13.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text13.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text28 = new Stimulsoft.Report.Components.StiText();
-            Text28.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 0.05, 2.45, 0.4);
+            Text28.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.8, 0.05, 2.1, 0.4);
             Text28.Name = "Text28";
             Text28.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text28__GetValue);
             Text28.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -443,7 +447,7 @@ namespace Reports
             Text28.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text28.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text48 = new Stimulsoft.Report.Components.StiText();
-            Text48.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.5, 2.45, 0.4);
+            Text48.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.3, 0.4);
             Text48.Name = "Text48";
             Text48.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text48__GetValue);
             Text48.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -458,7 +462,7 @@ namespace Reports
             Text48.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text48.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Datasp_venLibro_Venta = new Stimulsoft.Report.Components.StiDataBand();
-            Datasp_venLibro_Venta.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 3.9, 19.6, 1.0);
+            Datasp_venLibro_Venta.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 3.9, 19.6, 0.5);
             Datasp_venLibro_Venta.DataSourceName = "sp_conLibro_Venta";
             Datasp_venLibro_Venta.Name = "Datasp_venLibro_Venta";
             Datasp_venLibro_Venta.Sort = new string[] {
@@ -471,7 +475,7 @@ namespace Reports
             Datasp_venLibro_Venta.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Datasp_venLibro_Venta.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text52 = new Stimulsoft.Report.Components.StiText();
-            Text52.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 2.45, 0.4);
+            Text52.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.3, 0.05, 1.7, 0.4);
             Text52.Name = "Text52";
             Text52.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text52__GetValue);
             Text52.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -486,7 +490,7 @@ namespace Reports
             Text52.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text52.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text54 = new Stimulsoft.Report.Components.StiText();
-            Text54.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.05, 2.45, 0.4);
+            Text54.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.9, 0.05, 4.7, 0.4);
             Text54.Name = "Text54";
             Text54.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text54__GetValue);
             Text54.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -501,7 +505,7 @@ namespace Reports
             Text54.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text54.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text55 = new Stimulsoft.Report.Components.StiText();
-            Text55.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.05, 2.45, 0.4);
+            Text55.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.6, 0.05, 2, 0.4);
             Text55.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text55.Name = "Text55";
             Text55.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text55__GetValue);
@@ -518,7 +522,7 @@ namespace Reports
             Text55.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text55.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text56 = new Stimulsoft.Report.Components.StiText();
-            Text56.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.05, 2.45, 0.4);
+            Text56.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.6, 0.05, 2, 0.4);
             Text56.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text56.Name = "Text56";
             Text56.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text56__GetValue);
@@ -535,7 +539,7 @@ namespace Reports
             Text56.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text56.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text58 = new Stimulsoft.Report.Components.StiText();
-            Text58.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 2.45, 0.4);
+            Text58.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3, 0.05, 1.8, 0.4);
             Text58.Name = "Text58";
             Text58.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text58__GetValue);
             Text58.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -551,7 +555,7 @@ namespace Reports
             Text58.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
             Text58.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text50 = new Stimulsoft.Report.Components.StiText();
-            Text50.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 0.05, 2.45, 0.4);
+            Text50.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 2, 0.4);
             Text50.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text50.Name = "Text50";
             Text50.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text50__GetValue);
@@ -568,7 +572,7 @@ namespace Reports
             Text50.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text50.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text51 = new Stimulsoft.Report.Components.StiText();
-            Text51.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.05, 2.45, 0.4);
+            Text51.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.6, 0.05, 2, 0.4);
             Text51.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text51.Name = "Text51";
             Text51.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text51__GetValue);
@@ -585,7 +589,7 @@ namespace Reports
             Text51.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text51.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text67 = new Stimulsoft.Report.Components.StiText();
-            Text67.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 0.05, 2.45, 0.4);
+            Text67.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.8, 0.05, 2.1, 0.4);
             Text67.Name = "Text67";
             Text67.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text67__GetValue);
             Text67.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -600,7 +604,7 @@ namespace Reports
             Text67.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text67.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text10 = new Stimulsoft.Report.Components.StiText();
-            Text10.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.5, 2.45, 0.4);
+            Text10.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.3, 0.4);
             Text10.Name = "Text10";
             Text10.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text10__GetValue);
             Text10.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -620,7 +624,7 @@ namespace Reports
             GroupFooterBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             GroupFooterBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text78 = new Stimulsoft.Report.Components.StiText();
-            Text78.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 3.92, 0.4);
+            Text78.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.6, 0.05, 2, 0.4);
             Text78.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text78.Name = "Text78";
             Text78.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text78__GetValue);
@@ -637,7 +641,8 @@ namespace Reports
             Text78.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text78.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text79 = new Stimulsoft.Report.Components.StiText();
-            Text79.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.92, 0.05, 3.92, 0.4);
+            Text79.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 11.6, 0.4);
+            Text79.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text79.Name = "Text79";
             Text79.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text79__GetValue);
             Text79.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -652,7 +657,7 @@ namespace Reports
             Text79.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text79.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text34 = new Stimulsoft.Report.Components.StiText();
-            Text34.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.84, 0.05, 3.92, 0.4);
+            Text34.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 2, 0.4);
             Text34.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text34.Name = "Text34";
             Text34.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text34__GetValue);
@@ -669,7 +674,7 @@ namespace Reports
             Text34.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text34.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text71 = new Stimulsoft.Report.Components.StiText();
-            Text71.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.76, 0.05, 3.92, 0.4);
+            Text71.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.6, 0.05, 2, 0.4);
             Text71.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text71.Name = "Text71";
             Text71.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text71__GetValue);
@@ -686,7 +691,7 @@ namespace Reports
             Text71.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text71.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text72 = new Stimulsoft.Report.Components.StiText();
-            Text72.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.68, 0.05, 3.92, 0.4);
+            Text72.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.6, 0.05, 2, 0.4);
             Text72.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text72.Name = "Text72";
             Text72.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text72__GetValue);
@@ -716,12 +721,12 @@ namespace Reports
             Resumen.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 2, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Resumen.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             PageHeaderBand2 = new Stimulsoft.Report.Components.StiPageHeaderBand();
-            PageHeaderBand2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.0, 19.6, 1.45);
+            PageHeaderBand2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0, 19.6, 3.2);
             PageHeaderBand2.Name = "PageHeaderBand2";
             PageHeaderBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             PageHeaderBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text32 = new Stimulsoft.Report.Components.StiText();
-            Text32.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 2.45, 0.4);
+            Text32.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.5, 0.4);
             Text32.Name = "Text32";
             Text32.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text32__GetValue);
             Text32.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -736,7 +741,7 @@ namespace Reports
             Text32.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text32.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text60 = new Stimulsoft.Report.Components.StiText();
-            Text60.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.05, 2.45, 0.4);
+            Text60.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.5, 0.05, 15.1, 0.4);
             Text60.Name = "Text60";
             Text60.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text60__GetValue);
             Text60.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -751,7 +756,7 @@ namespace Reports
             Text60.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text60.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text21 = new Stimulsoft.Report.Components.StiText();
-            Text21.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.05, 2.45, 0.4);
+            Text21.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 2.3, 19.6, 0.4);
             Text21.Name = "Text21";
             Text21.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text21__GetValue);
             Text21.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -766,7 +771,8 @@ namespace Reports
             Text21.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text21.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text41 = new Stimulsoft.Report.Components.StiText();
-            Text41.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.05, 2.45, 0.4);
+            Text41.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.6, 2.75, 2.5, 0.4);
+            Text41.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text41.Name = "Text41";
             Text41.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text41__GetValue);
             Text41.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -781,7 +787,8 @@ namespace Reports
             Text41.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text41.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text42 = new Stimulsoft.Report.Components.StiText();
-            Text42.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 2.45, 0.4);
+            Text42.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.1, 2.75, 2.5, 0.4);
+            Text42.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text42.Name = "Text42";
             Text42.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text42__GetValue);
             Text42.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -796,7 +803,8 @@ namespace Reports
             Text42.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text42.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text44 = new Stimulsoft.Report.Components.StiText();
-            Text44.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 0.05, 2.45, 0.4);
+            Text44.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.1, 2.75, 2.5, 0.4);
+            Text44.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text44.Name = "Text44";
             Text44.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text44__GetValue);
             Text44.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -811,7 +819,8 @@ namespace Reports
             Text44.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text44.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text46 = new Stimulsoft.Report.Components.StiText();
-            Text46.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.05, 2.45, 0.4);
+            Text46.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.1, 2.75, 2.5, 0.4);
+            Text46.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text46.Name = "Text46";
             Text46.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text46__GetValue);
             Text46.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -826,7 +835,7 @@ namespace Reports
             Text46.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text46.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text15 = new Stimulsoft.Report.Components.StiText();
-            Text15.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 0.05, 2.45, 0.4);
+            Text15.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 2.75, 7.1, 0.4);
             Text15.Name = "Text15";
             Text15.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text15__GetValue);
             Text15.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -841,7 +850,8 @@ namespace Reports
             Text15.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text15.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text40 = new Stimulsoft.Report.Components.StiText();
-            Text40.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.5, 2.45, 0.4);
+            Text40.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.6, 2.75, 2.5, 0.4);
+            Text40.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text40.Name = "Text40";
             Text40.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text40__GetValue);
             Text40.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -856,7 +866,7 @@ namespace Reports
             Text40.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text40.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text14 = new Stimulsoft.Report.Components.StiText();
-            Text14.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.5, 2.45, 0.4);
+            Text14.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.5, 1.2, 0.4);
             Text14.Name = "Text14";
             Text14.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text14__GetValue);
             Text14.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -871,7 +881,7 @@ namespace Reports
             Text14.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text14.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text16 = new Stimulsoft.Report.Components.StiText();
-            Text16.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.5, 2.45, 0.4);
+            Text16.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4, 0.5, 1.2, 0.4);
             Text16.Name = "Text16";
             Text16.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text16__GetValue);
             Text16.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -886,7 +896,7 @@ namespace Reports
             Text16.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text16.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text17 = new Stimulsoft.Report.Components.StiText();
-            Text17.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.5, 2.45, 0.4);
+            Text17.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.2, 0.5, 2.8, 0.4);
             Text17.Name = "Text17";
             Text17.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text17__GetValue);
             Text17.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -902,7 +912,7 @@ namespace Reports
             Text17.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
             Text17.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text18 = new Stimulsoft.Report.Components.StiText();
-            Text18.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.5, 2.45, 0.4);
+            Text18.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.2, 0.5, 2.8, 0.4);
             Text18.Name = "Text18";
             Text18.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text18__GetValue);
             Text18.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -918,7 +928,7 @@ namespace Reports
             Text18.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
             Text18.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text20 = new Stimulsoft.Report.Components.StiText();
-            Text20.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 0.5, 2.45, 0.4);
+            Text20.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8, 0.5, 11.6, 0.4);
             Text20.Name = "Text20";
             Text20.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text20__GetValue);
             Text20.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -934,7 +944,7 @@ namespace Reports
             Text20.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
             Text20.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text205 = new Stimulsoft.Report.Components.StiText();
-            Text205.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.5, 2.45, 0.4);
+            Text205.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.95, 9.8, 0.4);
             Text205.Name = "Text205";
             Text205.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text205__GetValue);
             Text205.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -949,7 +959,7 @@ namespace Reports
             Text205.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text205.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text206 = new Stimulsoft.Report.Components.StiText();
-            Text206.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 0.5, 2.45, 0.4);
+            Text206.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.95, 9.8, 0.4);
             Text206.Name = "Text206";
             Text206.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text206__GetValue);
             Text206.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -964,7 +974,7 @@ namespace Reports
             Text206.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text206.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text207 = new Stimulsoft.Report.Components.StiText();
-            Text207.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.95, 2.45, 0.4);
+            Text207.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.4, 9.8, 0.4);
             Text207.Name = "Text207";
             Text207.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text207__GetValue);
             Text207.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -979,7 +989,7 @@ namespace Reports
             Text207.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text207.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text208 = new Stimulsoft.Report.Components.StiText();
-            Text208.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.95, 2.45, 0.4);
+            Text208.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 1.4, 9.8, 0.4);
             Text208.Name = "Text208";
             Text208.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text208__GetValue);
             Text208.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -994,7 +1004,7 @@ namespace Reports
             Text208.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text208.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text211 = new Stimulsoft.Report.Components.StiText();
-            Text211.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.95, 2.45, 0.4);
+            Text211.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.85, 9.8, 0.4);
             Text211.Name = "Text211";
             Text211.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text211__GetValue);
             Text211.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -1009,7 +1019,7 @@ namespace Reports
             Text211.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text211.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text212 = new Stimulsoft.Report.Components.StiText();
-            Text212.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.95, 2.45, 0.4);
+            Text212.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 1.85, 9.8, 0.4);
             Text212.Name = "Text212";
             Text212.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text212__GetValue);
             Text212.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -1079,7 +1089,7 @@ namespace Reports
             GroupFooterBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             GroupFooterBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text35 = new Stimulsoft.Report.Components.StiText();
-            Text35.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 3.27, 0.4);
+            Text35.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.1, 0.05, 2.5, 0.4);
             Text35.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text35.Name = "Text35";
             Text35.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text35__GetValue);
@@ -1096,7 +1106,7 @@ namespace Reports
             Text35.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text35.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text39 = new Stimulsoft.Report.Components.StiText();
-            Text39.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.27, 0.05, 3.27, 0.4);
+            Text39.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.6, 0.05, 2.5, 0.4);
             Text39.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text39.Name = "Text39";
             Text39.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text39__GetValue);
@@ -1113,7 +1123,7 @@ namespace Reports
             Text39.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text39.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text45 = new Stimulsoft.Report.Components.StiText();
-            Text45.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.54, 0.05, 3.27, 0.4);
+            Text45.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.1, 0.05, 2.5, 0.4);
             Text45.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text45.Name = "Text45";
             Text45.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text45__GetValue);
@@ -1130,7 +1140,7 @@ namespace Reports
             Text45.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text45.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text30 = new Stimulsoft.Report.Components.StiText();
-            Text30.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.81, 0.05, 3.27, 0.4);
+            Text30.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 7.1, 0.4);
             Text30.Name = "Text30";
             Text30.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text30__GetValue);
             Text30.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -1145,7 +1155,7 @@ namespace Reports
             Text30.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text30.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text31 = new Stimulsoft.Report.Components.StiText();
-            Text31.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.08, 0.05, 3.27, 0.4);
+            Text31.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.1, 0.05, 2.5, 0.4);
             Text31.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text31.Name = "Text31";
             Text31.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text31__GetValue);
@@ -1162,7 +1172,7 @@ namespace Reports
             Text31.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text31.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text33 = new Stimulsoft.Report.Components.StiText();
-            Text33.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.35, 0.05, 3.27, 0.4);
+            Text33.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.6, 0.05, 2.5, 0.4);
             Text33.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text33.Name = "Text33";
             Text33.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text33__GetValue);
@@ -1184,7 +1194,7 @@ namespace Reports
             FooterBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             FooterBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text49 = new Stimulsoft.Report.Components.StiText();
-            Text49.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 3.27, 0.4);
+            Text49.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.1, 0.05, 2.5, 0.4);
             Text49.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text49.Name = "Text49";
             Text49.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text49__GetValue);
@@ -1201,7 +1211,7 @@ namespace Reports
             Text49.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text49.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text53 = new Stimulsoft.Report.Components.StiText();
-            Text53.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.27, 0.05, 3.27, 0.4);
+            Text53.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.6, 0.05, 2.5, 0.4);
             Text53.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text53.Name = "Text53";
             Text53.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text53__GetValue);
@@ -1218,7 +1228,7 @@ namespace Reports
             Text53.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text53.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text43 = new Stimulsoft.Report.Components.StiText();
-            Text43.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.54, 0.05, 3.27, 0.4);
+            Text43.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.6, 0.05, 2.5, 0.4);
             Text43.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text43.Name = "Text43";
             Text43.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text43__GetValue);
@@ -1235,7 +1245,7 @@ namespace Reports
             Text43.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text43.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text47 = new Stimulsoft.Report.Components.StiText();
-            Text47.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.81, 0.05, 3.27, 0.4);
+            Text47.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.1, 0.05, 2.5, 0.4);
             Text47.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text47.Name = "Text47";
             Text47.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text47__GetValue);
@@ -1252,7 +1262,7 @@ namespace Reports
             Text47.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text47.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text84 = new Stimulsoft.Report.Components.StiText();
-            Text84.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.08, 0.05, 3.27, 0.4);
+            Text84.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 7.1, 0.4);
             Text84.Name = "Text84";
             Text84.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text84__GetValue);
             Text84.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1267,7 +1277,7 @@ namespace Reports
             Text84.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text84.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text85 = new Stimulsoft.Report.Components.StiText();
-            Text85.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.35, 0.05, 3.27, 0.4);
+            Text85.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.1, 0.05, 2.5, 0.4);
             Text85.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text85.Name = "Text85";
             Text85.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text85__GetValue);

@@ -67,16 +67,16 @@ namespace Reports
             PorRut.PageHeight = 27.94;
             PorRut.PageWidth = 21.59;
             PorRut.PaperSize = System.Drawing.Printing.PaperKind.Letter;
-            PorRut.Margins = new Stimulsoft.Report.Components.StiMargins(1, 1, 1, 1);
+            PorRut.Margins = new Stimulsoft.Report.Components.StiMargins(0.5, 0.49, 1, 1);
             PorRut.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 2, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             PorRut.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             PageHeaderBand1 = new Stimulsoft.Report.Components.StiPageHeaderBand();
-            PageHeaderBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.0, 19.6, 0.55);
+            PageHeaderBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0, 20.6, 1.8);
             PageHeaderBand1.Name = "PageHeaderBand1";
             PageHeaderBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             PageHeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text6 = new Stimulsoft.Report.Components.StiText();
-            Text6.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 6.53, 0.4);
+            Text6.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.8, 0, 6.8, 0.4);
             Text6.Name = "Text6";
             Text6.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text6__GetValue);
             Text6.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -91,7 +91,7 @@ namespace Reports
             Text6.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text6.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text73 = new Stimulsoft.Report.Components.StiText();
-            Text73.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.53, 0.05, 6.53, 0.4);
+            Text73.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.2, 0.4, 5.4, 0.4);
             Text73.Name = "Text73";
             Text73.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text73__GetValue);
             Text73.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -107,7 +107,8 @@ namespace Reports
             Text73.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
             Text73.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text1 = new Stimulsoft.Report.Components.StiText();
-            Text1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.06, 0.05, 6.53, 0.4);
+            Text1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.6, 0.8, 14.4, 0.6);
+            Text1.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text1.Name = "Text1";
             Text1.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text1__GetValue);
             Text1.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -127,12 +128,13 @@ namespace Reports
             PageFooterBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             PageFooterBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             GroupHeaderBand1 = new Stimulsoft.Report.Components.StiGroupHeaderBand();
-            GroupHeaderBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.15, 19.6, 1.0);
+            GroupHeaderBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 2, 20.6, 3.3);
             GroupHeaderBand1.Name = "GroupHeaderBand1";
             GroupHeaderBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             GroupHeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text40 = new Stimulsoft.Report.Components.StiText();
-            Text40.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 2.45, 0.4);
+            Text40.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.8, 2.3, 2.8, 0.9);
+            Text40.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text40.Name = "Text40";
             Text40.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text40__GetValue);
             Text40.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -145,9 +147,10 @@ namespace Reports
             Text40.Interaction = null;
             Text40.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
             Text40.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
-            Text40.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text40.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, true, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text43 = new Stimulsoft.Report.Components.StiText();
-            Text43.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.05, 2.45, 0.4);
+            Text43.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 2.3, 2.6, 0.9);
+            Text43.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text43.Name = "Text43";
             Text43.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text43__GetValue);
             Text43.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -160,9 +163,10 @@ namespace Reports
             Text43.Interaction = null;
             Text43.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
             Text43.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
-            Text43.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text43.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, true, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text38 = new Stimulsoft.Report.Components.StiText();
-            Text38.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.05, 2.45, 0.4);
+            Text38.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2, 2.3, 2.8, 0.9);
+            Text38.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text38.Name = "Text38";
             Text38.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text38__GetValue);
             Text38.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -175,9 +179,10 @@ namespace Reports
             Text38.Interaction = null;
             Text38.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
             Text38.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
-            Text38.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text38.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, true, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text39 = new Stimulsoft.Report.Components.StiText();
-            Text39.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.05, 2.45, 0.4);
+            Text39.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 2.3, 2, 0.9);
+            Text39.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text39.Name = "Text39";
             Text39.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text39__GetValue);
             Text39.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -190,9 +195,10 @@ namespace Reports
             Text39.Interaction = null;
             Text39.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
             Text39.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
-            Text39.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text39.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, true, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text45 = new Stimulsoft.Report.Components.StiText();
-            Text45.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 2.45, 0.4);
+            Text45.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 2.3, 2.8, 0.9);
+            Text45.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text45.Name = "Text45";
             Text45.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text45__GetValue);
             Text45.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -205,9 +211,10 @@ namespace Reports
             Text45.Interaction = null;
             Text45.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
             Text45.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
-            Text45.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text45.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, true, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text46 = new Stimulsoft.Report.Components.StiText();
-            Text46.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 0.05, 2.45, 0.4);
+            Text46.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.6, 2.3, 2.8, 0.9);
+            Text46.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text46.Name = "Text46";
             Text46.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text46__GetValue);
             Text46.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -220,9 +227,9 @@ namespace Reports
             Text46.Interaction = null;
             Text46.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
             Text46.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
-            Text46.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text46.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, true, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text83 = new Stimulsoft.Report.Components.StiText();
-            Text83.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.05, 2.45, 0.4);
+            Text83.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.2, 0.6, 20.2, 1.6);
             Text83.Name = "Text83";
             Text83.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text83__GetValue);
             Text83.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -235,9 +242,10 @@ namespace Reports
             Text83.Interaction = null;
             Text83.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
             Text83.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
-            Text83.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text83.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, true, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text2 = new Stimulsoft.Report.Components.StiText();
-            Text2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 0.05, 2.45, 0.4);
+            Text2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 20.6, 0.5);
+            Text2.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text2.Name = "Text2";
             Text2.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text2__GetValue);
             Text2.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -252,7 +260,8 @@ namespace Reports
             Text2.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text2.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text90 = new Stimulsoft.Report.Components.StiText();
-            Text90.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.5, 2.45, 0.4);
+            Text90.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.6, 2.3, 2.4, 0.9);
+            Text90.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text90.Name = "Text90";
             Text90.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text90__GetValue);
             Text90.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -265,9 +274,10 @@ namespace Reports
             Text90.Interaction = null;
             Text90.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
             Text90.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
-            Text90.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text90.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, true, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text5 = new Stimulsoft.Report.Components.StiText();
-            Text5.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.5, 2.45, 0.4);
+            Text5.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18.2, 2.3, 2.4, 0.9);
+            Text5.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text5.Name = "Text5";
             Text5.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text5__GetValue);
             Text5.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -280,7 +290,7 @@ namespace Reports
             Text5.Interaction = null;
             Text5.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
             Text5.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
-            Text5.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            Text5.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, true, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             DataBand1 = new Stimulsoft.Report.Components.StiDataBand();
             DataBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 2.35, 19.6, 0.2);
             DataBand1.DataSourceName = "honInforme";
@@ -291,12 +301,12 @@ namespace Reports
             DataBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             DataBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             GroupFooterBand1 = new Stimulsoft.Report.Components.StiGroupFooterBand();
-            GroupFooterBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 2.75, 19.6, 6.4);
+            GroupFooterBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 5.7, 20.6, 12);
             GroupFooterBand1.Name = "GroupFooterBand1";
             GroupFooterBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             GroupFooterBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text3 = new Stimulsoft.Report.Components.StiText();
-            Text3.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 2.45, 0.4);
+            Text3.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0, 2, 0.6);
             Text3.Name = "Text3";
             Text3.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text3__GetValue);
             Text3.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -311,7 +321,7 @@ namespace Reports
             Text3.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text3.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text4 = new Stimulsoft.Report.Components.StiText();
-            Text4.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.05, 2.45, 0.4);
+            Text4.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.6, 2, 0.6);
             Text4.Name = "Text4";
             Text4.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text4__GetValue);
             Text4.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -326,7 +336,7 @@ namespace Reports
             Text4.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text4.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text9 = new Stimulsoft.Report.Components.StiText();
-            Text9.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.05, 2.45, 0.4);
+            Text9.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.2, 2, 0.6);
             Text9.Name = "Text9";
             Text9.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text9__GetValue);
             Text9.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -341,7 +351,7 @@ namespace Reports
             Text9.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text9.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text10 = new Stimulsoft.Report.Components.StiText();
-            Text10.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.05, 2.45, 0.4);
+            Text10.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.8, 2, 0.6);
             Text10.Name = "Text10";
             Text10.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text10__GetValue);
             Text10.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -356,7 +366,7 @@ namespace Reports
             Text10.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text10.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text11 = new Stimulsoft.Report.Components.StiText();
-            Text11.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 2.45, 0.4);
+            Text11.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 2.4, 2, 0.6);
             Text11.Name = "Text11";
             Text11.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text11__GetValue);
             Text11.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -371,7 +381,7 @@ namespace Reports
             Text11.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text11.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text12 = new Stimulsoft.Report.Components.StiText();
-            Text12.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 0.05, 2.45, 0.4);
+            Text12.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 3, 2, 0.6);
             Text12.Name = "Text12";
             Text12.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text12__GetValue);
             Text12.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -386,7 +396,7 @@ namespace Reports
             Text12.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text12.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text13 = new Stimulsoft.Report.Components.StiText();
-            Text13.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.05, 2.45, 0.4);
+            Text13.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 3.6, 2, 0.6);
             Text13.Name = "Text13";
             Text13.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text13__GetValue);
             Text13.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -401,7 +411,7 @@ namespace Reports
             Text13.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text13.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text14 = new Stimulsoft.Report.Components.StiText();
-            Text14.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 0.05, 2.45, 0.4);
+            Text14.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 4.2, 2, 0.6);
             Text14.Name = "Text14";
             Text14.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text14__GetValue);
             Text14.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -416,7 +426,7 @@ namespace Reports
             Text14.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text14.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text15 = new Stimulsoft.Report.Components.StiText();
-            Text15.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.5, 2.45, 0.4);
+            Text15.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 4.8, 2, 0.6);
             Text15.Name = "Text15";
             Text15.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text15__GetValue);
             Text15.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -431,7 +441,7 @@ namespace Reports
             Text15.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text15.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text16 = new Stimulsoft.Report.Components.StiText();
-            Text16.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.5, 2.45, 0.4);
+            Text16.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 5.4, 2, 0.6);
             Text16.Name = "Text16";
             Text16.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text16__GetValue);
             Text16.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -446,7 +456,7 @@ namespace Reports
             Text16.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text16.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text17 = new Stimulsoft.Report.Components.StiText();
-            Text17.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.5, 2.45, 0.4);
+            Text17.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 6, 2, 0.6);
             Text17.Name = "Text17";
             Text17.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text17__GetValue);
             Text17.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -461,7 +471,7 @@ namespace Reports
             Text17.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text17.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text18 = new Stimulsoft.Report.Components.StiText();
-            Text18.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.5, 2.45, 0.4);
+            Text18.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 6.6, 2, 0.6);
             Text18.Name = "Text18";
             Text18.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text18__GetValue);
             Text18.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -476,7 +486,7 @@ namespace Reports
             Text18.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text18.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text29 = new Stimulsoft.Report.Components.StiText();
-            Text29.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.5, 2.45, 0.4);
+            Text29.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 0, 2.8, 0.6);
             Text29.Name = "Text29";
             Text29.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text29__GetValue);
             Text29.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -491,7 +501,7 @@ namespace Reports
             Text29.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text29.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text30 = new Stimulsoft.Report.Components.StiText();
-            Text30.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 0.5, 2.45, 0.4);
+            Text30.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 0.6, 2.8, 0.6);
             Text30.Name = "Text30";
             Text30.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text30__GetValue);
             Text30.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -506,7 +516,7 @@ namespace Reports
             Text30.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text30.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text31 = new Stimulsoft.Report.Components.StiText();
-            Text31.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.5, 2.45, 0.4);
+            Text31.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 1.2, 2.8, 0.6);
             Text31.Name = "Text31";
             Text31.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text31__GetValue);
             Text31.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -521,7 +531,7 @@ namespace Reports
             Text31.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text31.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text32 = new Stimulsoft.Report.Components.StiText();
-            Text32.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 0.5, 2.45, 0.4);
+            Text32.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 1.8, 2.8, 0.6);
             Text32.Name = "Text32";
             Text32.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text32__GetValue);
             Text32.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -536,7 +546,7 @@ namespace Reports
             Text32.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text32.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text33 = new Stimulsoft.Report.Components.StiText();
-            Text33.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.95, 2.45, 0.4);
+            Text33.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 2.4, 2.8, 0.6);
             Text33.Name = "Text33";
             Text33.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text33__GetValue);
             Text33.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -551,7 +561,7 @@ namespace Reports
             Text33.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text33.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text34 = new Stimulsoft.Report.Components.StiText();
-            Text34.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.95, 2.45, 0.4);
+            Text34.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 3, 2.8, 0.6);
             Text34.Name = "Text34";
             Text34.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text34__GetValue);
             Text34.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -566,7 +576,7 @@ namespace Reports
             Text34.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text34.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text35 = new Stimulsoft.Report.Components.StiText();
-            Text35.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.95, 2.45, 0.4);
+            Text35.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 3.6, 2.8, 0.6);
             Text35.Name = "Text35";
             Text35.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text35__GetValue);
             Text35.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -581,7 +591,7 @@ namespace Reports
             Text35.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text35.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text36 = new Stimulsoft.Report.Components.StiText();
-            Text36.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.95, 2.45, 0.4);
+            Text36.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 4.2, 2.8, 0.6);
             Text36.Name = "Text36";
             Text36.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text36__GetValue);
             Text36.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -596,7 +606,7 @@ namespace Reports
             Text36.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text36.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text41 = new Stimulsoft.Report.Components.StiText();
-            Text41.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.95, 2.45, 0.4);
+            Text41.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 5.4, 2.8, 0.6);
             Text41.Name = "Text41";
             Text41.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text41__GetValue);
             Text41.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -611,7 +621,7 @@ namespace Reports
             Text41.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text41.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text42 = new Stimulsoft.Report.Components.StiText();
-            Text42.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 0.95, 2.45, 0.4);
+            Text42.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 6, 2.8, 0.6);
             Text42.Name = "Text42";
             Text42.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text42__GetValue);
             Text42.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -626,7 +636,7 @@ namespace Reports
             Text42.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text42.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text44 = new Stimulsoft.Report.Components.StiText();
-            Text44.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.95, 2.45, 0.4);
+            Text44.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 6.6, 2.8, 0.6);
             Text44.Name = "Text44";
             Text44.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text44__GetValue);
             Text44.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -641,7 +651,7 @@ namespace Reports
             Text44.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text44.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text47 = new Stimulsoft.Report.Components.StiText();
-            Text47.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 0.95, 2.45, 0.4);
+            Text47.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2, 0, 2.8, 0.6);
             Text47.Name = "Text47";
             Text47.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text47__GetValue);
             Text47.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -656,7 +666,7 @@ namespace Reports
             Text47.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text47.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text48 = new Stimulsoft.Report.Components.StiText();
-            Text48.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 1.4, 2.45, 0.4);
+            Text48.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2, 0.6, 2.8, 0.6);
             Text48.Name = "Text48";
             Text48.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text48__GetValue);
             Text48.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -671,7 +681,7 @@ namespace Reports
             Text48.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text48.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text49 = new Stimulsoft.Report.Components.StiText();
-            Text49.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 1.4, 2.45, 0.4);
+            Text49.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2, 1.2, 2.8, 0.6);
             Text49.Name = "Text49";
             Text49.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text49__GetValue);
             Text49.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -686,7 +696,7 @@ namespace Reports
             Text49.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text49.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text50 = new Stimulsoft.Report.Components.StiText();
-            Text50.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 1.4, 2.45, 0.4);
+            Text50.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2, 1.8, 2.8, 0.6);
             Text50.Name = "Text50";
             Text50.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text50__GetValue);
             Text50.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -701,7 +711,7 @@ namespace Reports
             Text50.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text50.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text51 = new Stimulsoft.Report.Components.StiText();
-            Text51.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 1.4, 2.45, 0.4);
+            Text51.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2, 2.4, 2.8, 0.6);
             Text51.Name = "Text51";
             Text51.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text51__GetValue);
             Text51.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -716,7 +726,7 @@ namespace Reports
             Text51.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text51.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text52 = new Stimulsoft.Report.Components.StiText();
-            Text52.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 1.4, 2.45, 0.4);
+            Text52.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2, 3, 2.8, 0.6);
             Text52.Name = "Text52";
             Text52.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text52__GetValue);
             Text52.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -731,7 +741,7 @@ namespace Reports
             Text52.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text52.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text53 = new Stimulsoft.Report.Components.StiText();
-            Text53.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 1.4, 2.45, 0.4);
+            Text53.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2, 3.6, 2.8, 0.6);
             Text53.Name = "Text53";
             Text53.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text53__GetValue);
             Text53.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -746,7 +756,7 @@ namespace Reports
             Text53.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text53.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text54 = new Stimulsoft.Report.Components.StiText();
-            Text54.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 1.4, 2.45, 0.4);
+            Text54.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2, 4.2, 2.8, 0.6);
             Text54.Name = "Text54";
             Text54.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text54__GetValue);
             Text54.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -761,7 +771,7 @@ namespace Reports
             Text54.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text54.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text55 = new Stimulsoft.Report.Components.StiText();
-            Text55.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 1.4, 2.45, 0.4);
+            Text55.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2, 4.8, 2.8, 0.6);
             Text55.Name = "Text55";
             Text55.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text55__GetValue);
             Text55.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -776,7 +786,7 @@ namespace Reports
             Text55.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text55.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text56 = new Stimulsoft.Report.Components.StiText();
-            Text56.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 1.85, 2.45, 0.4);
+            Text56.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2, 5.4, 2.8, 0.6);
             Text56.Name = "Text56";
             Text56.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text56__GetValue);
             Text56.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -791,7 +801,7 @@ namespace Reports
             Text56.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text56.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text57 = new Stimulsoft.Report.Components.StiText();
-            Text57.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 1.85, 2.45, 0.4);
+            Text57.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2, 6, 2.8, 0.6);
             Text57.Name = "Text57";
             Text57.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text57__GetValue);
             Text57.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -806,7 +816,7 @@ namespace Reports
             Text57.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text57.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text58 = new Stimulsoft.Report.Components.StiText();
-            Text58.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 1.85, 2.45, 0.4);
+            Text58.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2, 6.6, 2.8, 0.6);
             Text58.Name = "Text58";
             Text58.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text58__GetValue);
             Text58.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -821,7 +831,7 @@ namespace Reports
             Text58.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text58.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text59 = new Stimulsoft.Report.Components.StiText();
-            Text59.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 1.85, 2.45, 0.4);
+            Text59.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.8, 0, 2.8, 0.6);
             Text59.Name = "Text59";
             Text59.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text59__GetValue);
             Text59.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -836,7 +846,7 @@ namespace Reports
             Text59.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text59.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text60 = new Stimulsoft.Report.Components.StiText();
-            Text60.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 1.85, 2.45, 0.4);
+            Text60.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.8, 0.6, 2.8, 0.6);
             Text60.Name = "Text60";
             Text60.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text60__GetValue);
             Text60.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -851,7 +861,7 @@ namespace Reports
             Text60.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text60.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text61 = new Stimulsoft.Report.Components.StiText();
-            Text61.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 1.85, 2.45, 0.4);
+            Text61.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.8, 1.2, 2.8, 0.6);
             Text61.Name = "Text61";
             Text61.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text61__GetValue);
             Text61.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -866,7 +876,7 @@ namespace Reports
             Text61.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text61.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text62 = new Stimulsoft.Report.Components.StiText();
-            Text62.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 1.85, 2.45, 0.4);
+            Text62.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.8, 1.8, 2.8, 0.6);
             Text62.Name = "Text62";
             Text62.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text62__GetValue);
             Text62.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -881,7 +891,7 @@ namespace Reports
             Text62.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text62.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text63 = new Stimulsoft.Report.Components.StiText();
-            Text63.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 1.85, 2.45, 0.4);
+            Text63.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.8, 2.4, 2.8, 0.6);
             Text63.Name = "Text63";
             Text63.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text63__GetValue);
             Text63.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -896,7 +906,7 @@ namespace Reports
             Text63.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text63.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text65 = new Stimulsoft.Report.Components.StiText();
-            Text65.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 2.3, 2.45, 0.4);
+            Text65.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.8, 3, 2.8, 0.6);
             Text65.Name = "Text65";
             Text65.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text65__GetValue);
             Text65.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -911,7 +921,7 @@ namespace Reports
             Text65.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text65.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text66 = new Stimulsoft.Report.Components.StiText();
-            Text66.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 2.3, 2.45, 0.4);
+            Text66.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.8, 3.6, 2.8, 0.6);
             Text66.Name = "Text66";
             Text66.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text66__GetValue);
             Text66.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -926,7 +936,7 @@ namespace Reports
             Text66.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text66.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text67 = new Stimulsoft.Report.Components.StiText();
-            Text67.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 2.3, 2.45, 0.4);
+            Text67.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.8, 4.2, 2.8, 0.6);
             Text67.Name = "Text67";
             Text67.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text67__GetValue);
             Text67.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -941,7 +951,7 @@ namespace Reports
             Text67.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text67.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text68 = new Stimulsoft.Report.Components.StiText();
-            Text68.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 2.3, 2.45, 0.4);
+            Text68.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.8, 4.8, 2.8, 0.6);
             Text68.Name = "Text68";
             Text68.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text68__GetValue);
             Text68.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -956,7 +966,7 @@ namespace Reports
             Text68.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text68.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text69 = new Stimulsoft.Report.Components.StiText();
-            Text69.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 2.3, 2.45, 0.4);
+            Text69.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.8, 5.4, 2.8, 0.6);
             Text69.Name = "Text69";
             Text69.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text69__GetValue);
             Text69.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -971,7 +981,7 @@ namespace Reports
             Text69.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text69.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text70 = new Stimulsoft.Report.Components.StiText();
-            Text70.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 2.3, 2.45, 0.4);
+            Text70.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.8, 6, 2.8, 0.6);
             Text70.Name = "Text70";
             Text70.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text70__GetValue);
             Text70.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -986,7 +996,7 @@ namespace Reports
             Text70.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text70.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text71 = new Stimulsoft.Report.Components.StiText();
-            Text71.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 2.3, 2.45, 0.4);
+            Text71.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.8, 6.6, 2.8, 0.6);
             Text71.Name = "Text71";
             Text71.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text71__GetValue);
             Text71.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -1001,7 +1011,7 @@ namespace Reports
             Text71.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text71.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text84 = new Stimulsoft.Report.Components.StiText();
-            Text84.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 2.3, 2.45, 0.4);
+            Text84.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 0, 2.6, 0.6);
             Text84.Name = "Text84";
             Text84.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text84__GetValue);
             Text84.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1016,7 +1026,7 @@ namespace Reports
             Text84.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text84.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text7 = new Stimulsoft.Report.Components.StiText();
-            Text7.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 2.75, 2.45, 0.4);
+            Text7.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 7.2, 2, 0.6);
             Text7.Name = "Text7";
             Text7.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text7__GetValue);
             Text7.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1031,7 +1041,7 @@ namespace Reports
             Text7.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text7.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text87 = new Stimulsoft.Report.Components.StiText();
-            Text87.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 2.75, 2.45, 0.4);
+            Text87.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2, 7.2, 2.8, 0.6);
             Text87.Name = "Text87";
             Text87.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text87__GetValue);
             Text87.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -1046,7 +1056,7 @@ namespace Reports
             Text87.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text87.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text88 = new Stimulsoft.Report.Components.StiText();
-            Text88.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 2.75, 2.45, 0.4);
+            Text88.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.8, 7.2, 2.8, 0.6);
             Text88.Name = "Text88";
             Text88.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text88__GetValue);
             Text88.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -1061,7 +1071,7 @@ namespace Reports
             Text88.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text88.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text89 = new Stimulsoft.Report.Components.StiText();
-            Text89.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 2.75, 2.45, 0.4);
+            Text89.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 7.2, 2.6, 0.6);
             Text89.Name = "Text89";
             Text89.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
             Text89.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -1075,7 +1085,7 @@ namespace Reports
             Text89.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text89.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text85 = new Stimulsoft.Report.Components.StiText();
-            Text85.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 2.75, 2.45, 0.4);
+            Text85.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.6, 7.2, 2.8, 0.6);
             Text85.Name = "Text85";
             Text85.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text85__GetValue);
             Text85.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -1090,7 +1100,7 @@ namespace Reports
             Text85.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text85.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text86 = new Stimulsoft.Report.Components.StiText();
-            Text86.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 2.75, 2.45, 0.4);
+            Text86.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 7.2, 2.8, 0.6);
             Text86.Name = "Text86";
             Text86.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text86__GetValue);
             Text86.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -1105,13 +1115,13 @@ namespace Reports
             Text86.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text86.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             RichText2 = new Stimulsoft.Report.Components.StiRichText();
-            RichText2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 2.75, 2.45, 0.4);
+            RichText2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.2, 7.9, 20.2, 2.6);
             RichText2.Name = "RichText2";
             RichText2.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.RichText2__GetValue);
             RichText2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             RichText2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text64 = new Stimulsoft.Report.Components.StiText();
-            Text64.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 2.75, 2.45, 0.4);
+            Text64.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 0.6, 2.6, 0.6);
             Text64.Name = "Text64";
             Text64.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text64__GetValue);
             Text64.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1126,7 +1136,7 @@ namespace Reports
             Text64.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text64.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text72 = new Stimulsoft.Report.Components.StiText();
-            Text72.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 3.2, 2.45, 0.4);
+            Text72.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 1.8, 2.6, 0.6);
             Text72.Name = "Text72";
             Text72.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text72__GetValue);
             Text72.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1141,7 +1151,7 @@ namespace Reports
             Text72.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text72.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text74 = new Stimulsoft.Report.Components.StiText();
-            Text74.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 3.2, 2.45, 0.4);
+            Text74.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 1.2, 2.6, 0.6);
             Text74.Name = "Text74";
             Text74.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text74__GetValue);
             Text74.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1156,7 +1166,7 @@ namespace Reports
             Text74.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text74.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text75 = new Stimulsoft.Report.Components.StiText();
-            Text75.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 3.2, 2.45, 0.4);
+            Text75.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 2.4, 2.6, 0.6);
             Text75.Name = "Text75";
             Text75.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text75__GetValue);
             Text75.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1171,7 +1181,7 @@ namespace Reports
             Text75.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text75.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text76 = new Stimulsoft.Report.Components.StiText();
-            Text76.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 3.2, 2.45, 0.4);
+            Text76.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 3, 2.6, 0.6);
             Text76.Name = "Text76";
             Text76.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text76__GetValue);
             Text76.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1186,7 +1196,7 @@ namespace Reports
             Text76.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text76.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text77 = new Stimulsoft.Report.Components.StiText();
-            Text77.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 3.2, 2.45, 0.4);
+            Text77.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 3.6, 2.6, 0.6);
             Text77.Name = "Text77";
             Text77.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text77__GetValue);
             Text77.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1201,7 +1211,7 @@ namespace Reports
             Text77.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text77.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text78 = new Stimulsoft.Report.Components.StiText();
-            Text78.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 3.2, 2.45, 0.4);
+            Text78.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 4.2, 2.6, 0.6);
             Text78.Name = "Text78";
             Text78.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text78__GetValue);
             Text78.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1216,7 +1226,7 @@ namespace Reports
             Text78.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text78.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text79 = new Stimulsoft.Report.Components.StiText();
-            Text79.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 3.2, 2.45, 0.4);
+            Text79.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 4.8, 2.6, 0.6);
             Text79.Name = "Text79";
             Text79.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text79__GetValue);
             Text79.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1231,7 +1241,7 @@ namespace Reports
             Text79.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text79.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text80 = new Stimulsoft.Report.Components.StiText();
-            Text80.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 3.2, 2.45, 0.4);
+            Text80.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 5.4, 2.6, 0.6);
             Text80.Name = "Text80";
             Text80.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text80__GetValue);
             Text80.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1246,7 +1256,7 @@ namespace Reports
             Text80.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text80.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text81 = new Stimulsoft.Report.Components.StiText();
-            Text81.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 3.65, 2.45, 0.4);
+            Text81.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 6, 2.6, 0.6);
             Text81.Name = "Text81";
             Text81.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text81__GetValue);
             Text81.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1261,7 +1271,7 @@ namespace Reports
             Text81.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text81.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text82 = new Stimulsoft.Report.Components.StiText();
-            Text82.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 3.65, 2.45, 0.4);
+            Text82.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 6.6, 2.6, 0.6);
             Text82.Name = "Text82";
             Text82.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text82__GetValue);
             Text82.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1276,7 +1286,7 @@ namespace Reports
             Text82.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text82.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text37 = new Stimulsoft.Report.Components.StiText();
-            Text37.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 3.65, 2.45, 0.4);
+            Text37.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 4.8, 2.8, 0.6);
             Text37.Name = "Text37";
             Text37.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text37__GetValue);
             Text37.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -1291,7 +1301,7 @@ namespace Reports
             Text37.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text37.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text91 = new Stimulsoft.Report.Components.StiText();
-            Text91.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 3.65, 2.45, 0.4);
+            Text91.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.6, 0, 2.4, 0.6);
             Text91.Name = "Text91";
             Text91.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text91__GetValue);
             Text91.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -1306,7 +1316,7 @@ namespace Reports
             Text91.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text91.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text92 = new Stimulsoft.Report.Components.StiText();
-            Text92.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 3.65, 2.45, 0.4);
+            Text92.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.6, 0.6, 2.4, 0.6);
             Text92.Name = "Text92";
             Text92.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text92__GetValue);
             Text92.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -1321,7 +1331,7 @@ namespace Reports
             Text92.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text92.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text93 = new Stimulsoft.Report.Components.StiText();
-            Text93.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.25, 3.65, 2.45, 0.4);
+            Text93.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.6, 1.2, 2.4, 0.6);
             Text93.Name = "Text93";
             Text93.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text93__GetValue);
             Text93.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -1336,7 +1346,7 @@ namespace Reports
             Text93.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text93.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text94 = new Stimulsoft.Report.Components.StiText();
-            Text94.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 3.65, 2.45, 0.4);
+            Text94.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.6, 1.8, 2.4, 0.6);
             Text94.Name = "Text94";
             Text94.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text94__GetValue);
             Text94.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -1351,7 +1361,7 @@ namespace Reports
             Text94.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text94.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text95 = new Stimulsoft.Report.Components.StiText();
-            Text95.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.15, 3.65, 2.45, 0.4);
+            Text95.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.6, 2.4, 2.4, 0.6);
             Text95.Name = "Text95";
             Text95.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text95__GetValue);
             Text95.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -1366,7 +1376,7 @@ namespace Reports
             Text95.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text95.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text96 = new Stimulsoft.Report.Components.StiText();
-            Text96.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 4.1, 2.45, 0.4);
+            Text96.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.6, 3, 2.4, 0.6);
             Text96.Name = "Text96";
             Text96.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text96__GetValue);
             Text96.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -1381,7 +1391,7 @@ namespace Reports
             Text96.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text96.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text97 = new Stimulsoft.Report.Components.StiText();
-            Text97.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 4.1, 2.45, 0.4);
+            Text97.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.6, 3.6, 2.4, 0.6);
             Text97.Name = "Text97";
             Text97.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text97__GetValue);
             Text97.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -1396,7 +1406,7 @@ namespace Reports
             Text97.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text97.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text98 = new Stimulsoft.Report.Components.StiText();
-            Text98.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 4.1, 2.45, 0.4);
+            Text98.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.6, 4.2, 2.4, 0.6);
             Text98.Name = "Text98";
             Text98.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text98__GetValue);
             Text98.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;

@@ -31,7 +31,7 @@ namespace CSharpTests
             Linea(2, 3, "1101001", 0m, 600m, 0);
 
             // Movimientos > Informe Item: FrmInformeItem, abril, Por Cuenta (Informe 27).
-            var t = InformesContables.Textos(InformesContables.DesdeElVisor(() =>
+            var t = InformesContables.Textos(InformesContables.DesdeElVisor((menu, parametros) =>
             {
                 var pantalla = new FrmInformeItem();
                 pantalla.Show();

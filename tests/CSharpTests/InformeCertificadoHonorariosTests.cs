@@ -1,4 +1,5 @@
 using System;
+using Contabilidad;
 using Xunit;
 
 namespace CSharpTests
@@ -9,7 +10,7 @@ namespace CSharpTests
         private const int Periodo = 2097;
 
         [Fact]
-        public void ActualizaLaRetencionDeCadaMesConSuFactor()
+        public void ActualizaLaRetencionDeCadaMesConSuFactorBajoSusTitulos()
         {
             InformesContables.Ejecutar("DELETE FROM honEncabezado WHERE periodo = @p0", Periodo);
             InformesContables.Ejecutar("DELETE FROM conFactores WHERE periodo = @p0", Periodo);
@@ -20,13 +21,23 @@ namespace CSharpTests
                 InformesContables.Ejecutar("INSERT INTO honEncabezado (origen, rut, tipo, numero, mes, periodo, tipohonorario, monto_total, monto_retencion) " +
                     "VALUES (0, 55555555, 2, @p0, @p1, @p2, 1, @p3, @p4)", b[0], b[1], Periodo, b[2], b[3]);
 
-            var informe = InformesContables.Cargar("CertificadoHonorarios1879.dll");
-            informe["periodo"] = Periodo;
-            informe.Render();
+            // IFRS > Certificado 1879: FrmCertificado1879 con el periodo e Imprimir (Informe 29).
+            var informe = InformesContables.DesdeElVisor((menu, parametros) =>
+            {
+                var pantalla = new FrmCertificado1879();
+                pantalla.Show();
+                InformesContables.Control<DevComponents.Editors.IntegerInput>(pantalla, "TxtPeriodo").Value = Periodo;
+                InformesContables.Llamar(pantalla, "BtnImprimir_Click");
+            });
             var t = InformesContables.Textos(informe);
 
             Assert.Equal(new[] { "105" }, t["Text29"]);
             Assert.Equal(new[] { "204" }, t["Text30"]);
+            // Cada mes en su columna: bruto, retencion, factor y retencion actualizada bajo sus titulos.
+            Assert.Equal(InformesContables.Izquierda(informe, "Text38"), InformesContables.Izquierda(informe, "Text47"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text40"), InformesContables.Izquierda(informe, "Text60"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text43"), InformesContables.Izquierda(informe, "Text84"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text45"), InformesContables.Izquierda(informe, "Text29"));
         }
     }
 }

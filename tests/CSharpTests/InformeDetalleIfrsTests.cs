@@ -23,7 +23,7 @@ namespace CSharpTests
             InformesContables.Comprobante(Periodo, 2, 2, "2301001", "1101001", 300m);
 
             // El doble click del visor en un grupo de un estado IFRS: AbrirDoc con su tag llama a Informe(10).
-            var t = InformesContables.Textos(InformesContables.DesdeElVisor(() =>
+            var t = InformesContables.Textos(InformesContables.DesdeElVisor((menu, parametros) =>
             {
                 using (var visor = new FrmVisorStimulsoft())
                     typeof(FrmVisorStimulsoft).GetMethod("AbrirDoc", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(visor, new object[] { "OPENDOC @ GRU @ " + Periodo + " @ 2 @ 2 @ 20 @ 0 " });

@@ -15,7 +15,7 @@ namespace CSharpTests
         {
             InformesContables.PeriodoDePrueba(Periodo);
             // Presupuesto e IFRS > Estado Resultado: FrmInformeResultadoAnual, detallado y acumulado a marzo (Informe 15).
-            var informe = InformesContables.DesdeElVisor(() =>
+            var informe = InformesContables.DesdeElVisor((menu, parametros) =>
             {
                 var pantalla = new FrmInformeResultadoAnual();
                 pantalla.Show();

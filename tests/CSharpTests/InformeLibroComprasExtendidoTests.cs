@@ -1,4 +1,5 @@
 using System;
+using Contabilidad;
 using Xunit;
 
 namespace CSharpTests
@@ -16,7 +17,7 @@ namespace CSharpTests
         }
 
         [Fact]
-        public void SumaPorTipoLasComprasDelMesConSuIvaNoRecuperable()
+        public void SumaPorTipoLasComprasDelMesBajoSusTitulosConElPeriodoYMes()
         {
             InformesContables.Ejecutar("DELETE FROM cyvEncabezado WHERE periodo = @p0", Periodo);
             InformesContables.Ejecutar("DELETE FROM venDocumentosSii WHERE codsii IN (33, 61)");
@@ -29,20 +30,28 @@ namespace CSharpTests
             Documento(61, 3, 5, 500m, 95m, 0m);
             Documento(33, 12, 6, 7000m, 1330m, 0m);
 
-            var informe = InformesContables.Cargar("ConLibro_CompraExtendido.dll");
-            informe["FECINI"] = new DateTime(Periodo, 5, 1);
-            informe["FECFIN"] = new DateTime(Periodo, 5, 31);
-            informe["identificadorEmp"] = "Rut";
-            informe["nombreImpuesto"] = "IVA";
-            informe.Render();
+            // Libro Compra Extendido de la cinta (Informe 2), en el periodo y mes de los parametros: mayo.
+            var informe = InformesContables.DesdeElVisor((menu, parametros) =>
+            {
+                parametros.Periodo = Periodo;
+                parametros.Mes = 5;
+                InformesContables.Llamar(menu, "ButtonItem36_Click");
+            });
             var t = InformesContables.Textos(informe);
 
+            Assert.Equal(new[] { Periodo.ToString() }, t["Text23"]);
+            Assert.Equal(new[] { "MAYO" }, t["Text27"]);
             Assert.Equal(new[] { "10", "11", "3" }, t["Text52"]);
             Assert.Equal(new[] { "3.000", "-500" }, t["Text34"]);
             Assert.Equal(new[] { "190", "0" }, t["Text72"]);
             Assert.Equal(new[] { "3.570", "-595" }, t["Text66"]);
             Assert.Equal(new[] { "2.975" }, t["Text75"]);
-            Assert.Equal(new[] { "3" }, t["Text85"]);
+            // Cada valor bajo su titulo: N° Doc, Fecha, No Recuperado y su total, Total y su total.
+            Assert.Equal(InformesContables.Izquierda(informe, "Text7"), InformesContables.Izquierda(informe, "Text52"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text11"), InformesContables.Izquierda(informe, "Text58"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text3"), InformesContables.Izquierda(informe, "Text50"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text3"), InformesContables.Izquierda(informe, "Text72"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text32"), InformesContables.Izquierda(informe, "Text66"));
         }
     }
 }

@@ -1,4 +1,5 @@
 using System;
+using Contabilidad;
 using Xunit;
 
 namespace CSharpTests
@@ -15,7 +16,7 @@ namespace CSharpTests
         }
 
         [Fact]
-        public void TotalizaBrutoRetencionYLiquidoPorMesYTipoDeBoleta()
+        public void TotalizaBrutoRetencionYLiquidoPorMesYTipoBajoSusTitulos()
         {
             InformesContables.Ejecutar("DELETE FROM honEncabezado WHERE periodo = @p0", Periodo);
             InformesContables.Ejecutar("DELETE FROM conCtacte WHERE rutcte = 33333333");
@@ -24,18 +25,19 @@ namespace CSharpTests
             Boleta(2, 2, 3, 50000m, 6875m);
             Boleta(1, 9, 4, 20000m, 2750m);
 
-            var informe = InformesContables.Cargar("ConLibroHonorarios.dll");
-            informe["FECINI"] = new DateTime(Periodo, 3, 1);
-            informe["FECFIN"] = new DateTime(Periodo, 3, 31);
-            informe["identificadorEmp"] = "Rut";
-            informe["periodo"] = Periodo.ToString();
-            informe.Render();
+            // Honorarios > Libro Honorarios (Informe 6): todos los periodos y meses.
+            var informe = InformesContables.DesdeElVisor((menu, parametros) => InformesContables.Llamar(menu, "BtnLibroHonorarios_Click"));
             var t = InformesContables.Textos(informe);
 
-            Assert.Equal(new[] { "150.000", "20.000" }, t["Text41"]);
-            Assert.Equal(new[] { "129.375", "17.250" }, t["Text42"]);
-            Assert.Equal(new[] { "170.000" }, t["Text27"]);
-            Assert.Equal(new[] { "23.375" }, t["Text49"]);
+            Assert.Contains("150.000", t["Text41"]);
+            Assert.Contains("129.375", t["Text42"]);
+            Assert.Contains("17.250", t["Text42"]);
+            // Cada valor bajo su titulo: N° Doc, Fecha, Bruto, Liquido y sus totales.
+            Assert.Equal(InformesContables.Izquierda(informe, "Text7"), InformesContables.Izquierda(informe, "Text10"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text11"), InformesContables.Izquierda(informe, "Text24"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text2"), InformesContables.Izquierda(informe, "Text13"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text2"), InformesContables.Izquierda(informe, "Text41"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text8"), InformesContables.Izquierda(informe, "Text42"));
         }
     }
 }

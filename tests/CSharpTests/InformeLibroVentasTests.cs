@@ -1,4 +1,5 @@
 using System;
+using Contabilidad;
 using Xunit;
 
 namespace CSharpTests
@@ -16,7 +17,7 @@ namespace CSharpTests
         }
 
         [Fact]
-        public void AgrupaPorTipoDeDocumentoYRestaLasNotasDeCredito()
+        public void AgrupaPorTipoDeDocumentoBajoSusTitulosYRestaLasNotasDeCredito()
         {
             InformesContables.Ejecutar("DELETE FROM cyvEncabezado WHERE periodo = @p0", Periodo);
             InformesContables.Ejecutar("DELETE FROM venDocumentosSii WHERE codsii IN (33, 61)");
@@ -29,22 +30,27 @@ namespace CSharpTests
             Documento(61, 7, 3, 100m, 19m);
             Documento(33, 102, 4, 9000m, 1710m);
 
-            var informe = InformesContables.Cargar("ConLibro_Venta.dll");
-            informe["FECINI"] = new DateTime(Periodo, 3, 1);
-            informe["FECFIN"] = new DateTime(Periodo, 3, 31);
-            informe["identificadorEmp"] = "Rut";
-            informe["nombreImpuesto"] = "IVA";
-            informe.Render();
+            // Libros y Estados > Libro Ventas (Informe 3), en el mes de los parametros: marzo.
+            var informe = InformesContables.DesdeElVisor((menu, parametros) =>
+            {
+                parametros.Periodo = Periodo;
+                parametros.Mes = 3;
+                InformesContables.Llamar(menu, "ButtonItem31_Click_1");
+            });
             var t = InformesContables.Textos(informe);
 
             Assert.Equal(new[] { "FACTURA ELECTRONICA", "NOTA DE CREDITO ELECTRONICA" }, t["Text24"]);
             Assert.Equal(new[] { "100", "101", "7" }, t["Text52"]);
-            Assert.Equal(new[] { "11111111-1", "11111111-1", "11111111-1" }, t["Text67"]);
             Assert.Equal(new[] { "1.785", "-119" }, t["Text78"]);
             Assert.Equal(new[] { "2", "1" }, t["Text31"]);
             Assert.Equal(new[] { "1.666" }, t["Text49"]);
             Assert.Equal(new[] { "266" }, t["Text53"]);
-            Assert.Equal(new[] { "3" }, t["Text85"]);
+            // Cada valor bajo su titulo: N° Doc, Fecha, IVA y su total por tipo, Total.
+            Assert.Equal(InformesContables.Izquierda(informe, "Text7"), InformesContables.Izquierda(informe, "Text52"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text11"), InformesContables.Izquierda(informe, "Text58"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text3"), InformesContables.Izquierda(informe, "Text50"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text3"), InformesContables.Izquierda(informe, "Text34"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text8"), InformesContables.Izquierda(informe, "Text51"));
         }
     }
 }

@@ -18,7 +18,7 @@ namespace CSharpTests
             InformesContables.Comprobante(2101, 2, 1, "4201002", "1101001", 50m);
 
             // Presupuesto e IFRS > Informe Analisis Comparativo: FrmInformePresupuesto con Tag 1 e Imprimir.
-            var t = InformesContables.Textos(InformesContables.DesdeElVisor(() =>
+            var t = InformesContables.Textos(InformesContables.DesdeElVisor((menu, parametros) =>
             {
                 var pantalla = new FrmInformePresupuesto { Tag = 1 };
                 pantalla.Show();

@@ -115,11 +115,11 @@ namespace CSharpTests
         }
 
         /// <summary>
-        /// Corre en un hilo STA, con la sesion de la empresa de prueba, lo que hace el usuario en la pantalla del informe
-        /// (su boton llama a FrmMenuPrincipal.Informe, que muestra el informe en un FrmVisorStimulsoft) y devuelve el
-        /// informe que el visor muestra.
+        /// Corre en un hilo STA, con la sesion de la empresa de prueba, lo que hace el usuario en la ventana principal o en la
+        /// pantalla del informe (su boton llama a FrmMenuPrincipal.Informe, que muestra el informe en un FrmVisorStimulsoft)
+        /// y devuelve el informe que el visor muestra. La accion recibe la ventana principal y sus parametros de la empresa.
         /// </summary>
-        public static StiReport DesdeElVisor(Action imprimir)
+        public static StiReport DesdeElVisor(Action<FrmMenuPrincipal, ClsParametrosCon> imprimir)
         {
             StiReport informe = null;
             Exception error = null;
@@ -137,11 +137,11 @@ namespace CSharpTests
                     MdlVariables.StrCon = Conexion;
                     // Lo que el inicio del programa deja en la ventana principal: los parametros de la empresa.
                     var formularios = Miembro(typeof(MdlVariables).Assembly.GetType("Contabilidad.My.MyProject"), "Forms");
-                    var menu = Miembro(formularios, "FrmMenuPrincipal");
+                    var menu = (FrmMenuPrincipal)Miembro(formularios, "FrmMenuPrincipal");
                     var parametros = new ClsParametrosCon(MdlVariables.StrCon);
                     parametros.Leer();
                     menu.GetType().GetField("Parametros", BindingFlags.Instance | BindingFlags.NonPublic).SetValue(menu, parametros);
-                    imprimir();
+                    imprimir(menu, parametros);
                     var visor = Application.OpenForms.OfType<FrmVisorStimulsoft>().Last();
                     informe = (StiReport)Miembro(Miembro(visor, "StiViewerControl1"), "Report");
                     visor.Close();
@@ -169,6 +169,12 @@ namespace CSharpTests
         public static void Llamar(object pantalla, string manejador)
         {
             pantalla.GetType().GetMethod(manejador, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).Invoke(pantalla, new object[] { pantalla, EventArgs.Empty });
+        }
+
+        /// <summary>Donde empieza, en la pagina, el primer texto impreso con ese nombre.</summary>
+        public static double Izquierda(StiReport informe, string nombre)
+        {
+            return informe.RenderedPages.SelectMany(p => p.Components.OfType<StiSimpleText>()).First(t => t.Name == nombre).Left;
         }
 
         /// <summary>Los textos impresos por nombre de componente, en el orden de impresion.</summary>
