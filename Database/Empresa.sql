@@ -1536,6 +1536,39 @@ BEGIN
     ORDER BY c.cuenta, c.ctacte, c.tipo_docto, c.num_docto, c.fecha, c.numero, c.linea
 END
 GO
+-- 016_Reports (Flujo de Vencimientos de Documentos, ConFlujoVencimientos.dll, Informe 25 from FrmInfFlujoVencto): the
+-- documents still open at the control date @fecha (lines of conComprobantes with a current account, grouped by account,
+-- current account and document, balance debe - haber up to @fecha not zero) of the accounts @ctaini to @ctafin and the
+-- current accounts @ctacteini to @ctactefin. Each balance goes to one column by its due date (the latest vencimiento, or
+-- the date): vencido when due before @fecha, tramo1 within @t1 days of it, tramo2 within @t1 + @t2, ... tramo5 within
+-- @t1 + ... + @t5, tramo6 later.
+CREATE PROCEDURE sp_conFlujoVencimientos @fecha DATETIME, @ctaini VARCHAR(20), @ctafin VARCHAR(20), @ctacteini VARCHAR(10),
+    @ctactefin VARCHAR(10), @t1 INT, @t2 INT, @t3 INT, @t4 INT, @t5 INT
+AS
+BEGIN
+    SELECT x.cuenta, p.descripcion AS NombreCuenta, x.rut, t.digcte AS dv, t.nomcte, CONVERT(VARCHAR(10), x.tipo) AS alias_doc,
+           ISNULL(d.Desdocsii, '') AS nomdoc, x.numero, x.fechaven, x.glosa_linea, x.tipo, x.saldo,
+           CASE WHEN x.dias >= 0 AND x.dias <= @t1 THEN x.saldo ELSE 0 END AS tramo1,
+           CASE WHEN x.dias > @t1 AND x.dias <= @t1 + @t2 THEN x.saldo ELSE 0 END AS tramo2,
+           CASE WHEN x.dias > @t1 + @t2 AND x.dias <= @t1 + @t2 + @t3 THEN x.saldo ELSE 0 END AS tramo3,
+           CASE WHEN x.dias > @t1 + @t2 + @t3 AND x.dias <= @t1 + @t2 + @t3 + @t4 THEN x.saldo ELSE 0 END AS tramo4,
+           CASE WHEN x.dias > @t1 + @t2 + @t3 + @t4 AND x.dias <= @t1 + @t2 + @t3 + @t4 + @t5 THEN x.saldo ELSE 0 END AS tramo5,
+           CASE WHEN x.dias > @t1 + @t2 + @t3 + @t4 + @t5 THEN x.saldo ELSE 0 END AS tramo6,
+           CASE WHEN x.dias < 0 THEN x.saldo ELSE 0 END AS vencido
+    FROM (SELECT c.cuenta, c.ctacte AS rut, ISNULL(c.tipo_docto, 0) AS tipo, ISNULL(c.num_docto, 0) AS numero,
+                 MAX(ISNULL(c.vencimiento, c.fecha)) AS fechaven, MAX(c.glosa_linea) AS glosa_linea, MAX(c.periodo) AS periodo,
+                 SUM(ISNULL(c.debe, 0) - ISNULL(c.haber, 0)) AS saldo, DATEDIFF(DAY, @fecha, MAX(ISNULL(c.vencimiento, c.fecha))) AS dias
+          FROM conComprobantes c
+          WHERE ISNULL(c.ctacte, 0) <> 0 AND c.fecha <= @fecha AND c.cuenta BETWEEN @ctaini AND @ctafin
+            AND c.ctacte BETWEEN CONVERT(INT, @ctacteini) AND CONVERT(INT, @ctactefin)
+          GROUP BY c.cuenta, c.ctacte, ISNULL(c.tipo_docto, 0), ISNULL(c.num_docto, 0)
+          HAVING SUM(ISNULL(c.debe, 0) - ISNULL(c.haber, 0)) <> 0) x
+    LEFT JOIN conPlanCuentas p ON p.periodo = x.periodo AND p.cuenta = x.cuenta
+    LEFT JOIN conCtacte t ON t.rutcte = x.rut
+    LEFT JOIN venDocumentosSii d ON d.codsii = x.tipo
+    ORDER BY x.cuenta, x.rut, x.fechaven, x.numero
+END
+GO
 
 -- 048_sentGenerar (issue 10): the cash register of a sale (VENTAS.NUMCAJA) and its number (CAJA.NUMEROCAJA) for the
 -- entries per day, branch and register.

@@ -610,7 +610,7 @@ namespace Reports
 
         public void Text197__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
-            e.Value = "#%#{Sum(GroupHeaderBand5,sp_conAnalisisCtaCte.tramo1)}";
+            e.Value = "#%#{Sum(GroupHeaderBand5,sp_conAnalisisCtaCte.vencido)}";
             e.StoreToPrinted = true;
         }
 

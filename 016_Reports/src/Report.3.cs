@@ -82,9 +82,8 @@ namespace Reports
 			Text180_Sum.CalcItem(sp_conAnalisisCtaCte.tramo4);
 			Text181_Sum.CalcItem(sp_conAnalisisCtaCte.tramo5);
 			Text182_Sum.CalcItem(sp_conAnalisisCtaCte.tramo6);
-			// This eighth total takes tramo1, where the other levels take vencido here. Changing
-			// the field changes what this footer shows.
-			Text197_Sum.CalcItem(sp_conAnalisisCtaCte.tramo1);
+			// The eighth total takes vencido, as the other levels do.
+			Text197_Sum.CalcItem(sp_conAnalisisCtaCte.vencido);
 		}
 
 		public void DataBand2__Rendering(object sender, System.EventArgs e)
@@ -96,8 +95,7 @@ namespace Reports
 			Text188_Sum.CalcItem(sp_conAnalisisCtaCte.tramo4);
 			Text189_Sum.CalcItem(sp_conAnalisisCtaCte.tramo5);
 			Text190_Sum.CalcItem(sp_conAnalisisCtaCte.tramo6);
-			// Same as the group above: the eighth total takes tramo1, not vencido.
-			Text198_Sum.CalcItem(sp_conAnalisisCtaCte.tramo1);
+			Text198_Sum.CalcItem(sp_conAnalisisCtaCte.vencido);
 		}
 
 		/// <summary>
