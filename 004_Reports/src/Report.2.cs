@@ -342,18 +342,6 @@ namespace Reports
             e.Value = this.sp_conAnalisisCtaCte.ctacte;
         }
         
-        private void GroupHeaderBand4_Conditions(object sender, System.EventArgs e)
-        {
-            // When Resumen is 0, the per-customer header is disabled. The detail header and detail
-            // cells are switched off by the same value further down.
-            if ((this.Resumen == 0)) {
-                ((Stimulsoft.Report.Components.IStiBrush)(sender)).Brush = new StiSolidBrush(System.Drawing.Color.Transparent);
-                ((Stimulsoft.Report.Components.IStiBorder)(sender)).Border = (StiBorder)((Stimulsoft.Report.Components.IStiBorder)(sender)).Border.Clone();
-                ((Stimulsoft.Report.Components.IStiBorder)(sender)).Border.Side = Stimulsoft.Base.Drawing.StiBorderSides.None;
-                ((Stimulsoft.Report.Components.StiComponent)(sender)).Enabled = false;
-            }
-        }
-        
         public void Text57__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
             e.Value = "Rut:";
@@ -383,18 +371,6 @@ namespace Reports
         public void GroupHeaderBand8__GetValue(object sender, Stimulsoft.Report.Events.StiValueEventArgs e)
         {
             e.Value = this.sp_conAnalisisCtaCte.num_docto;
-        }
-        
-        private void HeaderBand2_Conditions(object sender, System.EventArgs e)
-        {
-            // HeaderBand2 is hidden for Resumen 0, and HeaderBand3 is hidden for Resumen 1. So for
-            // 0 and 1 exactly one of the two column headers shows. Any other value shows both.
-            if ((this.Resumen == 0)) {
-                ((Stimulsoft.Report.Components.IStiBrush)(sender)).Brush = new StiSolidBrush(System.Drawing.Color.Transparent);
-                ((Stimulsoft.Report.Components.IStiBorder)(sender)).Border = (StiBorder)((Stimulsoft.Report.Components.IStiBorder)(sender)).Border.Clone();
-                ((Stimulsoft.Report.Components.IStiBorder)(sender)).Border.Side = Stimulsoft.Base.Drawing.StiBorderSides.None;
-                ((Stimulsoft.Report.Components.StiComponent)(sender)).Enabled = false;
-            }
         }
         
         public void Text84__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
@@ -467,18 +443,6 @@ namespace Reports
             e.Value = "Cod. Uni.";
         }
         
-        private void HeaderBand3_Conditions(object sender, System.EventArgs e)
-        {
-            // This is the counterpart of HeaderBand2_Conditions. It hides this header when Resumen
-            // is 1.
-            if ((this.Resumen == 1)) {
-                ((Stimulsoft.Report.Components.IStiBrush)(sender)).Brush = new StiSolidBrush(System.Drawing.Color.Transparent);
-                ((Stimulsoft.Report.Components.IStiBorder)(sender)).Border = (StiBorder)((Stimulsoft.Report.Components.IStiBorder)(sender)).Border.Clone();
-                ((Stimulsoft.Report.Components.IStiBorder)(sender)).Border.Side = Stimulsoft.Base.Drawing.StiBorderSides.None;
-                ((Stimulsoft.Report.Components.StiComponent)(sender)).Enabled = false;
-            }
-        }
-        
         public void Text108__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
             e.Value = "Debe";
@@ -509,35 +473,9 @@ namespace Reports
             e.Value = "Cod. Uni.";
         }
         
-        private void Text117_Conditions(object sender, System.EventArgs e)
-        {
-            // Detail cells Text117 to Text120 all disappear when Resumen is 0. The red text and
-            // font applied before that are overridden by Enabled = false.
-            if ((this.Resumen == 0)) {
-                ((Stimulsoft.Report.Components.IStiTextBrush)(sender)).TextBrush = new StiSolidBrush(System.Drawing.Color.Red);
-                ((Stimulsoft.Report.Components.IStiBrush)(sender)).Brush = new StiSolidBrush(System.Drawing.Color.Transparent);
-                Stimulsoft.Report.Components.StiConditionHelper.ApplyFont(sender, new System.Drawing.Font("Arial", 8F), Stimulsoft.Report.Components.StiConditionPermissions.All);
-                ((Stimulsoft.Report.Components.IStiBorder)(sender)).Border = (StiBorder)((Stimulsoft.Report.Components.IStiBorder)(sender)).Border.Clone();
-                ((Stimulsoft.Report.Components.IStiBorder)(sender)).Border.Side = Stimulsoft.Base.Drawing.StiBorderSides.None;
-                ((Stimulsoft.Report.Components.StiComponent)(sender)).Enabled = false;
-            }
-        }
-        
         public void Text117__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
             e.Value = this.Text117.TextFormat.Format(this.CheckExcelValue(sender, this.sp_conAnalisisCtaCte.fecha));
-        }
-        
-        private void Text118_Conditions(object sender, System.EventArgs e)
-        {
-            if ((this.Resumen == 0)) {
-                ((Stimulsoft.Report.Components.IStiTextBrush)(sender)).TextBrush = new StiSolidBrush(System.Drawing.Color.Red);
-                ((Stimulsoft.Report.Components.IStiBrush)(sender)).Brush = new StiSolidBrush(System.Drawing.Color.Transparent);
-                Stimulsoft.Report.Components.StiConditionHelper.ApplyFont(sender, new System.Drawing.Font("Arial", 8F), Stimulsoft.Report.Components.StiConditionPermissions.All);
-                ((Stimulsoft.Report.Components.IStiBorder)(sender)).Border = (StiBorder)((Stimulsoft.Report.Components.IStiBorder)(sender)).Border.Clone();
-                ((Stimulsoft.Report.Components.IStiBorder)(sender)).Border.Side = Stimulsoft.Base.Drawing.StiBorderSides.None;
-                ((Stimulsoft.Report.Components.StiComponent)(sender)).Enabled = false;
-            }
         }
         
         public void Text118__GetTag(object sender, Stimulsoft.Report.Events.StiValueEventArgs e)
@@ -558,35 +496,11 @@ namespace Reports
             e.Value = this.ToString(sender, this.sp_conAnalisisCtaCte.numero, true);
         }
         
-        private void Text119_Conditions(object sender, System.EventArgs e)
-        {
-            if ((this.Resumen == 0)) {
-                ((Stimulsoft.Report.Components.IStiTextBrush)(sender)).TextBrush = new StiSolidBrush(System.Drawing.Color.Red);
-                ((Stimulsoft.Report.Components.IStiBrush)(sender)).Brush = new StiSolidBrush(System.Drawing.Color.Transparent);
-                Stimulsoft.Report.Components.StiConditionHelper.ApplyFont(sender, new System.Drawing.Font("Arial", 8F), Stimulsoft.Report.Components.StiConditionPermissions.All);
-                ((Stimulsoft.Report.Components.IStiBorder)(sender)).Border = (StiBorder)((Stimulsoft.Report.Components.IStiBorder)(sender)).Border.Clone();
-                ((Stimulsoft.Report.Components.IStiBorder)(sender)).Border.Side = Stimulsoft.Base.Drawing.StiBorderSides.None;
-                ((Stimulsoft.Report.Components.StiComponent)(sender)).Enabled = false;
-            }
-        }
-        
         public void Text119__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
             // Only tipo 1, 2 and 3 map to a letter (I, E and T). Any other tipo matches none of
             // the pairs.
             e.Value = this.ToString(sender, Stimulsoft.Report.Dictionary.StiFunctionsProgrammingShortcut.Switch((this.sp_conAnalisisCtaCte.tipo == 1), "I", (this.sp_conAnalisisCtaCte.tipo == 2), "E", (this.sp_conAnalisisCtaCte.tipo == 3), "T"), true);
-        }
-        
-        private void Text120_Conditions(object sender, System.EventArgs e)
-        {
-            if ((this.Resumen == 0)) {
-                ((Stimulsoft.Report.Components.IStiTextBrush)(sender)).TextBrush = new StiSolidBrush(System.Drawing.Color.Red);
-                ((Stimulsoft.Report.Components.IStiBrush)(sender)).Brush = new StiSolidBrush(System.Drawing.Color.Transparent);
-                Stimulsoft.Report.Components.StiConditionHelper.ApplyFont(sender, new System.Drawing.Font("Arial", 8F), Stimulsoft.Report.Components.StiConditionPermissions.All);
-                ((Stimulsoft.Report.Components.IStiBorder)(sender)).Border = (StiBorder)((Stimulsoft.Report.Components.IStiBorder)(sender)).Border.Clone();
-                ((Stimulsoft.Report.Components.IStiBorder)(sender)).Border.Side = Stimulsoft.Base.Drawing.StiBorderSides.None;
-                ((Stimulsoft.Report.Components.StiComponent)(sender)).Enabled = false;
-            }
         }
         
         public void Text120__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)

@@ -19,41 +19,9 @@ namespace Reports
 
     public partial class Report : Stimulsoft.Report.StiReport
     {
-        private void Text210_Conditions(object sender, EventArgs e)
-        {
-            // When Resumen is 1 (summary mode), this business-unit cell is disabled so it does not
-            // print.
-            if (this.Resumen == 1)
-            {
-                ((IStiTextBrush)sender).TextBrush = new StiSolidBrush(System.Drawing.Color.Red);
-                ((IStiBrush)sender).Brush = new StiSolidBrush(System.Drawing.Color.Transparent);
-                // The border is cloned before its sides are changed, so the change affects only
-                // this component and not a border object it shares with others.
-                StiConditionHelper.ApplyFont(sender, new System.Drawing.Font("Arial", 8F), StiConditionPermissions.All);
-                ((IStiBorder)sender).Border = (StiBorder)((IStiBorder)sender).Border.Clone();
-                ((IStiBorder)sender).Border.Side = StiBorderSides.None;
-                ((StiComponent)sender).Enabled = false;
-            }
-        }
-
         public void Text210__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
             e.Value = this.Text210.TextFormat.Format(CheckExcelValue(sender, this.sp_conAnalisisCtaCte.uni_negocio));
-        }
-
-        private void Text234_Conditions(object sender, EventArgs e)
-        {
-            // When Resumen is 0 (detail mode), the net total cell is enabled with regular 8.25pt
-            // black text. When Resumen is anything else, the designer styling is left unchanged.
-            if (this.Resumen == 0)
-            {
-                ((IStiTextBrush)sender).TextBrush = new StiSolidBrush(System.Drawing.Color.Black);
-                ((IStiBrush)sender).Brush = new StiSolidBrush(System.Drawing.Color.Transparent);
-                StiConditionHelper.ApplyFont(sender, new System.Drawing.Font("Arial", 8.25F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((System.Byte)(0))), StiConditionPermissions.All);
-                ((IStiBorder)sender).Border = (StiBorder)((IStiBorder)sender).Border.Clone();
-                ((IStiBorder)sender).Border.Side = StiBorderSides.None;
-                ((StiComponent)sender).Enabled = true;
-            }
         }
 
         public void Text234__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
@@ -73,19 +41,6 @@ namespace Reports
             return this.Text234.TextFormat.Format(CheckExcelValue(sender, Math.Abs((decimal)ChangeType(this.Text234_Sum1.GetValue(), typeof(decimal), true) - (decimal)ChangeType(this.Text234_Sum2.GetValue(), typeof(decimal), true))));
         }
 
-        private void Text237_Conditions(object sender, EventArgs e)
-        {
-            if (this.Resumen == 0)
-            {
-                ((IStiTextBrush)sender).TextBrush = new StiSolidBrush(System.Drawing.Color.Black);
-                ((IStiBrush)sender).Brush = new StiSolidBrush(System.Drawing.Color.Transparent);
-                StiConditionHelper.ApplyFont(sender, new System.Drawing.Font("Arial", 8.25F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((System.Byte)(0))), StiConditionPermissions.All);
-                ((IStiBorder)sender).Border = (StiBorder)((IStiBorder)sender).Border.Clone();
-                ((IStiBorder)sender).Border.Side = StiBorderSides.None;
-                ((StiComponent)sender).Enabled = true;
-            }
-        }
-
         public void Text237__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
             // Credit total over the GroupHeaderBand15 group only, not the whole report; it is
@@ -97,19 +52,6 @@ namespace Reports
         public string Text237_GetValue_End(StiComponent sender)
         {
             return this.Text237.TextFormat.Format(CheckExcelValue(sender, (decimal)ChangeType(this.Text237_Sum.GetValue(), typeof(decimal), true)));
-        }
-
-        private void Text243_Conditions(object sender, EventArgs e)
-        {
-            if (this.Resumen == 0)
-            {
-                ((IStiTextBrush)sender).TextBrush = new StiSolidBrush(System.Drawing.Color.Black);
-                ((IStiBrush)sender).Brush = new StiSolidBrush(System.Drawing.Color.Transparent);
-                StiConditionHelper.ApplyFont(sender, new System.Drawing.Font("Arial", 8.25F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((System.Byte)(0))), StiConditionPermissions.All);
-                ((IStiBorder)sender).Border = (StiBorder)((IStiBorder)sender).Border.Clone();
-                ((IStiBorder)sender).Border.Side = StiBorderSides.None;
-                ((StiComponent)sender).Enabled = true;
-            }
         }
 
         public void Text243__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
@@ -125,37 +67,9 @@ namespace Reports
             return this.Text243.TextFormat.Format(CheckExcelValue(sender, (decimal)ChangeType(this.Text243_Sum.GetValue(), typeof(decimal), true)));
         }
 
-        private void Text255_Conditions(object sender, EventArgs e)
-        {
-            // In summary mode the description cell is disabled.
-            if (this.Resumen == 1)
-            {
-                ((IStiTextBrush)sender).TextBrush = new StiSolidBrush(System.Drawing.Color.Red);
-                ((IStiBrush)sender).Brush = new StiSolidBrush(System.Drawing.Color.Transparent);
-                StiConditionHelper.ApplyFont(sender, new System.Drawing.Font("Arial", 8F), StiConditionPermissions.All);
-                ((IStiBorder)sender).Border = (StiBorder)((IStiBorder)sender).Border.Clone();
-                ((IStiBorder)sender).Border.Side = StiBorderSides.None;
-                ((StiComponent)sender).Enabled = false;
-            }
-        }
-
         public void Text255__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
             e.Value = this.Text255.TextFormat.Format(CheckExcelValue(sender, this.sp_conAnalisisCtaCte.descripcion));
-        }
-
-        private void Text233_Conditions(object sender, EventArgs e)
-        {
-            // In detail mode the "Total Rut" label is disabled; it shows only in other modes.
-            if (this.Resumen == 0)
-            {
-                ((IStiTextBrush)sender).TextBrush = new StiSolidBrush(System.Drawing.Color.Red);
-                ((IStiBrush)sender).Brush = new StiSolidBrush(System.Drawing.Color.Transparent);
-                StiConditionHelper.ApplyFont(sender, new System.Drawing.Font("Arial", 8F), StiConditionPermissions.All);
-                ((IStiBorder)sender).Border = (StiBorder)((IStiBorder)sender).Border.Clone();
-                ((IStiBorder)sender).Border.Side = StiBorderSides.None;
-                ((StiComponent)sender).Enabled = false;
-            }
         }
 
         public void Text233__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
@@ -210,20 +124,6 @@ namespace Reports
             return this.Text256.TextFormat.Format(CheckExcelValue(sender, Math.Abs((decimal)ChangeType(this.Text256_Sum1.GetValue(), typeof(decimal), true) - (decimal)ChangeType(this.Text256_Sum2.GetValue(), typeof(decimal), true))));
         }
 
-        private void Text245_Conditions(object sender, EventArgs e)
-        {
-            // In detail mode the "Total Cuenta" label is disabled.
-            if (this.Resumen == 0)
-            {
-                ((IStiTextBrush)sender).TextBrush = new StiSolidBrush(System.Drawing.Color.Red);
-                ((IStiBrush)sender).Brush = new StiSolidBrush(System.Drawing.Color.Transparent);
-                StiConditionHelper.ApplyFont(sender, new System.Drawing.Font("Arial", 8F), StiConditionPermissions.All);
-                ((IStiBorder)sender).Border = (StiBorder)((IStiBorder)sender).Border.Clone();
-                ((IStiBorder)sender).Border.Side = StiBorderSides.None;
-                ((StiComponent)sender).Enabled = false;
-            }
-        }
-
         public void Text245__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
             e.Value = this.Text245.TextFormat.Format(CheckExcelValue(sender, "Total Cuenta"));
@@ -264,20 +164,6 @@ namespace Reports
         public string Text252_GetValue_End(StiComponent sender)
         {
             return this.Text252.TextFormat.Format(CheckExcelValue(sender, Math.Abs((decimal)ChangeType(this.Text252_Sum1.GetValue(), typeof(decimal), true) - (decimal)ChangeType(this.Text252_Sum2.GetValue(), typeof(decimal), true))));
-        }
-
-        private void Text257_Conditions(object sender, EventArgs e)
-        {
-            // In detail mode the "Total Informe" label is disabled.
-            if (this.Resumen == 0)
-            {
-                ((IStiTextBrush)sender).TextBrush = new StiSolidBrush(System.Drawing.Color.Red);
-                ((IStiBrush)sender).Brush = new StiSolidBrush(System.Drawing.Color.Transparent);
-                StiConditionHelper.ApplyFont(sender, new System.Drawing.Font("Arial", 8F), StiConditionPermissions.All);
-                ((IStiBorder)sender).Border = (StiBorder)((IStiBorder)sender).Border.Clone();
-                ((IStiBorder)sender).Border.Side = StiBorderSides.None;
-                ((StiComponent)sender).Enabled = false;
-            }
         }
 
         public void Text257__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)

@@ -774,6 +774,7 @@ namespace Reports
             Text233 = new Stimulsoft.Report.Components.StiText();
             Text233.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 4.9, 0.4);
             Text233.Name = "Text233";
+            Text233.BeforePrint += new System.EventHandler(this.Text233_Conditions);
             Text233.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text233__GetValue);
             Text233.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
             Text233.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -791,6 +792,7 @@ namespace Reports
             Text234.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.05, 4.9, 0.4);
             Text234.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text234.Name = "Text234";
+            Text234.BeforePrint += new System.EventHandler(this.Text234_Conditions);
             Text234.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text234__GetValue);
             Text234.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
             Text234.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -808,6 +810,7 @@ namespace Reports
             Text237.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.8, 0.05, 4.9, 0.4);
             Text237.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text237.Name = "Text237";
+            Text237.BeforePrint += new System.EventHandler(this.Text237_Conditions);
             Text237.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text237__GetValue);
             Text237.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
             Text237.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -825,6 +828,7 @@ namespace Reports
             Text243.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.7, 0.05, 4.9, 0.4);
             Text243.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text243.Name = "Text243";
+            Text243.BeforePrint += new System.EventHandler(this.Text243_Conditions);
             Text243.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text243__GetValue);
             Text243.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
             Text243.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -846,6 +850,7 @@ namespace Reports
             Text245 = new Stimulsoft.Report.Components.StiText();
             Text245.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 4.9, 0.4);
             Text245.Name = "Text245";
+            Text245.BeforePrint += new System.EventHandler(this.Text245_Conditions);
             Text245.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text245__GetValue);
             Text245.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
             Text245.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -918,6 +923,7 @@ namespace Reports
             Text257 = new Stimulsoft.Report.Components.StiText();
             Text257.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 4.9, 0.4);
             Text257.Name = "Text257";
+            Text257.BeforePrint += new System.EventHandler(this.Text257_Conditions);
             Text257.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text257__GetValue);
             Text257.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
             Text257.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -3225,6 +3231,7 @@ namespace Reports
             GroupHeaderBand4 = new Stimulsoft.Report.Components.StiGroupHeaderBand();
             GroupHeaderBand4.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 2.25, 19.6, 0.55);
             GroupHeaderBand4.Name = "GroupHeaderBand4";
+            GroupHeaderBand4.BeforePrint += new System.EventHandler(this.GroupHeaderBand4_Conditions);
             GroupHeaderBand4.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             GroupHeaderBand4.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text57 = new Stimulsoft.Report.Components.StiText();
@@ -3286,6 +3293,7 @@ namespace Reports
             HeaderBand2 = new Stimulsoft.Report.Components.StiHeaderBand();
             HeaderBand2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 3.8, 19.6, 1.0);
             HeaderBand2.Name = "HeaderBand2";
+            HeaderBand2.BeforePrint += new System.EventHandler(this.HeaderBand2_Conditions);
             HeaderBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             HeaderBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text84 = new Stimulsoft.Report.Components.StiText();
@@ -3492,6 +3500,7 @@ namespace Reports
             Text117 = new Stimulsoft.Report.Components.StiText();
             Text117.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 2.45, 0.4);
             Text117.Name = "Text117";
+            Text117.BeforePrint += new System.EventHandler(this.Text117_Conditions);
             Text117.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text117__GetValue);
             Text117.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
             Text117.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -3508,6 +3517,7 @@ namespace Reports
             Text118 = new Stimulsoft.Report.Components.StiText();
             Text118.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.45, 0.05, 2.45, 0.4);
             Text118.Name = "Text118";
+            Text118.BeforePrint += new System.EventHandler(this.Text118_Conditions);
             Text118.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text118__GetValue);
             Text118.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
             Text118.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -3523,6 +3533,7 @@ namespace Reports
             Text119 = new Stimulsoft.Report.Components.StiText();
             Text119.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.05, 2.45, 0.4);
             Text119.Name = "Text119";
+            Text119.BeforePrint += new System.EventHandler(this.Text119_Conditions);
             Text119.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text119__GetValue);
             Text119.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
             Text119.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -3538,6 +3549,7 @@ namespace Reports
             Text120 = new Stimulsoft.Report.Components.StiText();
             Text120.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.35, 0.05, 2.45, 0.4);
             Text120.Name = "Text120";
+            Text120.BeforePrint += new System.EventHandler(this.Text120_Conditions);
             Text120.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text120__GetValue);
             Text120.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
             Text120.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -5207,6 +5219,7 @@ namespace Reports
             HeaderBand3 = new Stimulsoft.Report.Components.StiHeaderBand();
             HeaderBand3.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 3.75, 19.6, 1.0);
             HeaderBand3.Name = "HeaderBand3";
+            HeaderBand3.BeforePrint += new System.EventHandler(this.HeaderBand3_Conditions);
             HeaderBand3.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             HeaderBand3.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text140 = new Stimulsoft.Report.Components.StiText();
@@ -5440,6 +5453,7 @@ namespace Reports
             Text210 = new Stimulsoft.Report.Components.StiText();
             Text210.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 2.45, 0.4);
             Text210.Name = "Text210";
+            Text210.BeforePrint += new System.EventHandler(this.Text210_Conditions);
             Text210.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text210__GetValue);
             Text210.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
             Text210.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -5895,6 +5909,7 @@ namespace Reports
             Text255.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.9, 0.05, 4.9, 0.4);
             Text255.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text255.Name = "Text255";
+            Text255.BeforePrint += new System.EventHandler(this.Text255_Conditions);
             Text255.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text255__GetValue);
             Text255.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
             Text255.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;

@@ -1,4 +1,5 @@
 using System;
+using Contabilidad;
 using Xunit;
 
 namespace CSharpTests
@@ -15,7 +16,7 @@ namespace CSharpTests
         }
 
         [Fact]
-        public void MuestraPorCuentaLosMovimientosDeLosDocumentosConSaldo()
+        public void MuestraPorCuentaLosDocumentosConSaldoSinLosRotulosDelResumen()
         {
             InformesContables.Limpiar(Periodo);
             Linea(1, 1, "1104001", 44444444, 15, 1190m, 0m);
@@ -23,15 +24,28 @@ namespace CSharpTests
             Linea(3, 1, "1104001", 44444444, 16, 300m, 0m);
             Linea(4, 1, "1104001", 44444444, 16, 0m, 300m);
 
-            var informe = InformesContables.Cargar("ConAnalisisCtaCte.dll");
-            informe["FECINI"] = new DateTime(Periodo, 2, 1);
-            informe["FECFIN"] = new DateTime(Periodo, 2, 28);
-            informe["SoloSaldo"] = true;
-            informe.Render();
-            var t = InformesContables.Textos(informe);
+            // Movimientos > Análisis Ctas. Corrientes: FrmInformeCtaCtes, por cuenta vertical, solo con saldo, detalle (Informe 5).
+            var t = InformesContables.Textos(InformesContables.DesdeElVisor((menu, parametros) =>
+            {
+                var pantalla = new FrmInformeCtaCtes();
+                pantalla.Show();
+                pantalla.DtpFecIni.Value = new DateTime(Periodo, 2, 1);
+                pantalla.DtpFecFin.Value = new DateTime(Periodo, 2, 28);
+                pantalla.TxtRutIni.Text = "44444444";
+                pantalla.TxtRutFin.Text = "44444444";
+                pantalla.ChkSoloSaldo.Checked = true;
+                pantalla.ChkResumen.Checked = false;
+                InformesContables.Llamar(pantalla, "BtnInforme_Click");
+            }));
 
+            Assert.Equal(new[] { "1.190", "0" }, t["Text220"]);
+            Assert.Equal(new[] { "690" }, t["Text234"]);
             Assert.Equal(new[] { "1.190" }, t["Text250"]);
             Assert.Equal(new[] { "500" }, t["Text251"]);
+            // Con Resumen 0 las condiciones de 004 apagan los rotulos de totales por rut, cuenta e informe.
+            Assert.False(t.ContainsKey("Text233"));
+            Assert.False(t.ContainsKey("Text245"));
+            Assert.False(t.ContainsKey("Text257"));
         }
     }
 }
