@@ -1265,12 +1265,12 @@ namespace Reports
 
         public void Text15__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
-            e.Value = Text15.TextFormat.Format(this.CheckExcelValue(sender, sp_conIfrsDetalleGrupo.haber));
+            e.Value = Text15.TextFormat.Format(this.CheckExcelValue(sender, sp_conIfrsDetalleGrupo.debe));
         }
 
         public void Text17__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
-            e.Value = Text17.TextFormat.Format(this.CheckExcelValue(sender, sp_conIfrsDetalleGrupo.debe));
+            e.Value = Text17.TextFormat.Format(this.CheckExcelValue(sender, sp_conIfrsDetalleGrupo.haber));
         }
 
         public void Text41__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)

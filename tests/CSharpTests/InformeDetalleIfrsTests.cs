@@ -35,6 +35,9 @@ namespace CSharpTests
             Assert.Equal(new[] { "800" }, t["Datasp_conAnalisisCtaCte_haber"]);
             Assert.Equal(new[] { "3100" }, t["Text52"]);
             Assert.Equal(new[] { "CAPITAL PAGADO IFRS" }, t["Text51"]);
+            // Bajo la cuenta IFRS el saldo acreedor va en la columna Haber.
+            Assert.Equal(new[] { "0" }, t["Text15"]);
+            Assert.Equal(new[] { "500" }, t["Text17"]);
             Assert.Equal(new[] { "-500" }, t["Text27"]);
         }
     }
