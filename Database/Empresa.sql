@@ -1540,6 +1540,39 @@ BEGIN
     ORDER BY c.cuenta, c.ctacte, c.tipo_docto, c.num_docto, c.fecha, c.numero, c.linea
 END
 GO
+-- 016_Reports (Flujo de Vencimientos de Documentos, ConFlujoVencimientos.dll, Informe 25 from FrmInfFlujoVencto): the
+-- documents still open at the control date @fecha (lines of conComprobantes with a current account, grouped by account,
+-- current account and document, balance debe - haber up to @fecha not zero) of the accounts @ctaini to @ctafin and the
+-- current accounts @ctacteini to @ctactefin. Each balance goes to one column by its due date (the latest vencimiento, or
+-- the date): vencido when due before @fecha, tramo1 within @t1 days of it, tramo2 within @t1 + @t2, ... tramo5 within
+-- @t1 + ... + @t5, tramo6 later.
+CREATE PROCEDURE sp_conFlujoVencimientos @fecha DATETIME, @ctaini VARCHAR(20), @ctafin VARCHAR(20), @ctacteini VARCHAR(10),
+    @ctactefin VARCHAR(10), @t1 INT, @t2 INT, @t3 INT, @t4 INT, @t5 INT
+AS
+BEGIN
+    SELECT x.cuenta, p.descripcion AS NombreCuenta, x.rut, t.digcte AS dv, t.nomcte, CONVERT(VARCHAR(10), x.tipo) AS alias_doc,
+           ISNULL(d.Desdocsii, '') AS nomdoc, x.numero, x.fechaven, x.glosa_linea, x.tipo, x.saldo,
+           CASE WHEN x.dias >= 0 AND x.dias <= @t1 THEN x.saldo ELSE 0 END AS tramo1,
+           CASE WHEN x.dias > @t1 AND x.dias <= @t1 + @t2 THEN x.saldo ELSE 0 END AS tramo2,
+           CASE WHEN x.dias > @t1 + @t2 AND x.dias <= @t1 + @t2 + @t3 THEN x.saldo ELSE 0 END AS tramo3,
+           CASE WHEN x.dias > @t1 + @t2 + @t3 AND x.dias <= @t1 + @t2 + @t3 + @t4 THEN x.saldo ELSE 0 END AS tramo4,
+           CASE WHEN x.dias > @t1 + @t2 + @t3 + @t4 AND x.dias <= @t1 + @t2 + @t3 + @t4 + @t5 THEN x.saldo ELSE 0 END AS tramo5,
+           CASE WHEN x.dias > @t1 + @t2 + @t3 + @t4 + @t5 THEN x.saldo ELSE 0 END AS tramo6,
+           CASE WHEN x.dias < 0 THEN x.saldo ELSE 0 END AS vencido
+    FROM (SELECT c.cuenta, c.ctacte AS rut, ISNULL(c.tipo_docto, 0) AS tipo, ISNULL(c.num_docto, 0) AS numero,
+                 MAX(ISNULL(c.vencimiento, c.fecha)) AS fechaven, MAX(c.glosa_linea) AS glosa_linea, MAX(c.periodo) AS periodo,
+                 SUM(ISNULL(c.debe, 0) - ISNULL(c.haber, 0)) AS saldo, DATEDIFF(DAY, @fecha, MAX(ISNULL(c.vencimiento, c.fecha))) AS dias
+          FROM conComprobantes c
+          WHERE ISNULL(c.ctacte, 0) <> 0 AND c.fecha <= @fecha AND c.cuenta BETWEEN @ctaini AND @ctafin
+            AND c.ctacte BETWEEN CONVERT(INT, @ctacteini) AND CONVERT(INT, @ctactefin)
+          GROUP BY c.cuenta, c.ctacte, ISNULL(c.tipo_docto, 0), ISNULL(c.num_docto, 0)
+          HAVING SUM(ISNULL(c.debe, 0) - ISNULL(c.haber, 0)) <> 0) x
+    LEFT JOIN conPlanCuentas p ON p.periodo = x.periodo AND p.cuenta = x.cuenta
+    LEFT JOIN conCtacte t ON t.rutcte = x.rut
+    LEFT JOIN venDocumentosSii d ON d.codsii = x.tipo
+    ORDER BY x.cuenta, x.rut, x.fechaven, x.numero
+END
+GO
 
 -- 048_sentGenerar (issue 10): the cash register of a sale (VENTAS.NUMCAJA) and its number (CAJA.NUMEROCAJA) for the
 -- entries per day, branch and register.
@@ -3094,8 +3127,8 @@ GO
 -- 041_Reports IfrsDetalleCuentas.dll (Informe 10, the viewer's drill from a group of an IFRS statement; issue 16 defines
 -- the groups): the detail of group @codigo of statement @tipo, months 0 to @mes of @periodo, vouchers of classification
 -- @cla (0 all). tipo 1 rows: each company account of the group (debitos/creditos its movements, debe/haber its balance
--- on each side, SALDO debe - haber); tipo 2 rows: the same accounts under their IFRS account (cuentaifrs, ifrs its
--- description); tipo 3 row: the group with its total (as FrmGruposIfrs.TotalGrupo computes it).
+-- on each side, SALDO debe - haber); tipo 2 rows: the same accounts under their IFRS account (ifrs its number, as the
+-- report reads it, cuentaifrs its description); tipo 3 row: the group with its total (as FrmGruposIfrs.TotalGrupo computes it).
 CREATE PROCEDURE sp_conIfrsDetalleGrupo @periodo INT, @mes INT, @tipo INT, @codigo INT, @cla INT
 AS
 BEGIN
@@ -3106,7 +3139,7 @@ BEGIN
     FROM (SELECT t.tipo, CASE WHEN t.tipo = 3 THEN CONVERT(VARCHAR(20), e.codigo) ELSE p.cuenta END AS cuenta,
                  CASE WHEN t.tipo = 3 THEN e.descripcion ELSE p.descripcion END AS descripcion,
                  ISNULL(SUM(c.debe), 0) AS debitos, ISNULL(SUM(c.haber), 0) AS creditos,
-                 CASE WHEN t.tipo = 3 THEN '' ELSE i.descripcion END AS ifrs, CASE WHEN t.tipo = 3 THEN '' ELSE d.cuenta END AS cuentaifrs
+                 CASE WHEN t.tipo = 3 THEN 0 ELSE CONVERT(INT, d.cuenta) END AS ifrs, CASE WHEN t.tipo = 3 THEN '' ELSE i.descripcion END AS cuentaifrs
           FROM ConResultadoIfrsEnc e
           INNER JOIN ConResultadoIfrsDet d ON d.tipo = e.tipo AND d.codigo = e.codigo
           INNER JOIN conPlanCuentas p ON p.Ifrs = d.cuenta AND p.periodo = @periodo
@@ -3117,8 +3150,8 @@ BEGIN
           WHERE e.tipo = @tipo AND e.codigo = @codigo
           GROUP BY t.tipo, CASE WHEN t.tipo = 3 THEN CONVERT(VARCHAR(20), e.codigo) ELSE p.cuenta END,
                    CASE WHEN t.tipo = 3 THEN e.descripcion ELSE p.descripcion END,
-                   CASE WHEN t.tipo = 3 THEN '' ELSE i.descripcion END, CASE WHEN t.tipo = 3 THEN '' ELSE d.cuenta END) x
-    ORDER BY x.tipo, x.cuentaifrs, x.cuenta
+                   CASE WHEN t.tipo = 3 THEN 0 ELSE CONVERT(INT, d.cuenta) END, CASE WHEN t.tipo = 3 THEN '' ELSE i.descripcion END) x
+    ORDER BY x.tipo, x.ifrs, x.cuenta
 END
 GO
 -- 020_Contabilidad FrmCuentasCorrientes (opened by the ribbon's Proveedores button too): the communes and countries its

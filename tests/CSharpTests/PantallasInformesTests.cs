@@ -2,9 +2,11 @@ using System;
 using System.Data;
 using System.Data.SqlClient;
 using System.IO;
+using System.Linq;
 using System.Reflection;
 using System.Windows.Forms;
 using Contabilidad;
+using Stimulsoft.Report.Components;
 using Xunit;
 
 namespace CSharpTests
@@ -71,15 +73,21 @@ namespace CSharpTests
             EnPantalla(() =>
             {
                 Ejecutar("DELETE FROM conComprobantes WHERE periodo = 2083; DELETE FROM conPlanCuentas WHERE periodo = 2083");
-                Ejecutar("INSERT INTO conPlanCuentas (periodo, cuenta, descripcion) VALUES (2083, '1101001', 'CAJA')");
+                Ejecutar("INSERT INTO conPlanCuentas (periodo, cuenta, descripcion, Naturaleza, Clase, Subclase, Imputacion) VALUES (2083, '1101001', 'CAJA', 1, 1, 1, 1)");
                 Linea(2083, 1, 1, new DateTime(2083, 1, 10), "1101001", 1000m, 0m);
                 Linea(2083, 2, 1, new DateTime(2083, 2, 5), "1101001", 0m, 300m);
                 Linea(2083, 3, 1, new DateTime(2083, 3, 20), "1101001", 50m, 0m);
                 Linea(2083, 3, 2, new DateTime(2083, 3, 20), "2101001", 0m, 50m);
-                using (var mayor = new FrmLibroMayor())
+                // El doble click del visor en la cuenta del Balance General de febrero a marzo abre su Libro Mayor.
+                var balance = InformesContables.Cargar("ConBalanceGeneral.dll");
+                balance["FECINI"] = new DateTime(2083, 2, 1);
+                balance["FECFIN"] = new DateTime(2083, 3, 31);
+                balance.Render();
+                var cuenta = balance.RenderedPages.SelectMany(p => p.Components.OfType<StiText>()).First(t => t.Name == "DataFuenteDeDatos1_cuenta" && t.Text == "1101001");
+                using (var visor = new FrmVisorStimulsoft())
+                    typeof(FrmVisorStimulsoft).GetMethod("StiViewerControl1_DoubleClickComponent", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(visor, new object[] { cuenta, EventArgs.Empty });
+                using (var mayor = Application.OpenForms.OfType<FrmLibroMayor>().Last())
                 {
-                    // El visor parte el tag de la linea del balance en '-': cuenta, desde, hasta.
-                    mayor.Imprimir("1101001-01/02/2083-31/03/2083".Split('-'));
                     var tabla = (DataTable)Campo<DataGridView>(mayor, "DgvMayor").DataSource;
                     Assert.Equal(3, tabla.Rows.Count);
                     Assert.Equal("SALDO ANTERIOR", tabla.Rows[0]["glosa_linea"]);
@@ -179,6 +187,31 @@ namespace CSharpTests
 
                 Assert.Equal(1, Convert.ToInt32(Ejecutar("SELECT COUNT(*) FROM preValores WHERE periodo = 2082 AND grupo = 3000")));
                 Assert.Equal(150m, Convert.ToDecimal(Ejecutar("SELECT enepres FROM preValores WHERE periodo = 2082 AND grupo = 3000")));
+            });
+        }
+
+        [Fact]
+        public void GruposIfrsMuestranLasCuentasDelGrupoElegidoYGuardanSinLasFilasSinCodigo()
+        {
+            EnPantalla(() =>
+            {
+                Ejecutar("DELETE FROM ConResultadoIfrsEnc WHERE tipo = 3; DELETE FROM ConResultadoIfrsDet WHERE tipo = 3");
+                Ejecutar("INSERT INTO ConResultadoIfrsEnc (tipo, codigo, descripcion, idConcepto, flujo) VALUES (3, 10, 'OPERACION', 0, 0)");
+                Ejecutar("INSERT INTO ConResultadoIfrsEnc (tipo, codigo, descripcion, idConcepto, flujo) VALUES (3, 20, 'INVERSION', 0, 0)");
+                Ejecutar("INSERT INTO ConResultadoIfrsDet (tipo, codigo, cuenta) VALUES (3, 20, '1200')");
+                using (var grupos = new FrmGruposIfrs())
+                {
+                    grupos.Show();
+                    Campo<ComboBox>(grupos, "CmbTipo").SelectedIndex = 2;
+                    var grilla = Campo<DataGridView>(grupos, "DgvGrupos");
+                    grilla.CurrentCell = grilla.Rows[1].Cells["codigo"];
+                    Assert.Equal("1200", Campo<DataGridView>(grupos, "DgvCuentas").Rows[0].Cells["cuenta"].Value);
+                    ((DataTable)grilla.DataSource).Rows.Add(DBNull.Value, "SIN CODIGO", 0, 0);
+                    Assert.True(grupos.Grabar());
+                }
+
+                Assert.Equal(2, Convert.ToInt32(Ejecutar("SELECT COUNT(*) FROM ConResultadoIfrsEnc WHERE tipo = 3")));
+                Assert.Equal(20, Convert.ToInt32(Ejecutar("SELECT codigo FROM ConResultadoIfrsDet WHERE tipo = 3 AND cuenta = '1200'")));
             });
         }
 
