@@ -30,7 +30,7 @@ mkdir -p .run
 : > .run/dialogos.log
 ( vistos=""
   while sleep 8; do
-    ahora=$(xdotool search --onlyvisible --name '.*' 2>/dev/null | sort)
+    ahora=$(xdotool search --onlyvisible --maxdepth 1 --name '.*' 2>/dev/null | sort)
     for w in $ahora; do
       nombre=$(xdotool getwindowname "$w" 2>/dev/null)
       [ -n "$nombre" ] || continue

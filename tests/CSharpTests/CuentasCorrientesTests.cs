@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using System.Data;
 using System.Data.SqlClient;
 using System.Linq;
@@ -7,6 +8,7 @@ using System.Windows.Forms;
 using Contabilidad;
 using Microsoft.VisualBasic.CompilerServices;
 using Xunit;
+using static CSharpTests.SentBaseDatos;
 
 namespace CSharpTests
 {
@@ -20,24 +22,10 @@ namespace CSharpTests
     {
         private const int Rut = 77200300;
 
-        private static string Conexion()
-        {
-            string puerto = Environment.GetEnvironmentVariable("SQLSERVER_PORT");
-            return "Data Source=127.0.0.1," + (string.IsNullOrEmpty(puerto) ? "14330" : puerto) + ";Initial Catalog=PELDAREX_760000000;User ID=sa;Password=peldarex";
-        }
-
-        private static DataTable Leer(string sql)
-        {
-            var tabla = new DataTable();
-            using (var cnn = new SqlConnection(Conexion()))
-                new SqlDataAdapter(sql, cnn).Fill(tabla);
-            return tabla;
-        }
-
         /// <summary>Vuelve a escribir las filas guardadas de la tabla.</summary>
         private static void Reponer(string tabla, DataTable filas)
         {
-            using (var cnn = new SqlConnection(Conexion()))
+            using (var cnn = new SqlConnection(Conexion))
             {
                 cnn.Open();
                 new SqlCommand("DELETE FROM " + tabla, cnn).ExecuteNonQuery();
@@ -76,6 +64,8 @@ namespace CSharpTests
         }
 
         /// <summary>Mientras un dialogo modal de tipo T esta abierto, hace con el lo que haria el usuario.</summary>
+        private static readonly List<Form> dialogos = new List<Form>();
+
         private static void AlAbrir<T>(Action<T> usuario) where T : Form
         {
             EventHandler revisar = null;
@@ -85,6 +75,7 @@ namespace CSharpTests
                 if (dialogo == null) return;
                 Application.Idle -= revisar;
                 usuario(dialogo);
+                dialogos.Add(dialogo);
             };
             Application.Idle += revisar;
         }
@@ -97,6 +88,9 @@ namespace CSharpTests
             {
                 try { prueba(); }
                 catch (Exception ex) { error = ex; }
+                // Los dialogos que la pantalla abrio y no libero se liberan en su hilo, no en el del recolector.
+                dialogos.ForEach(d => d.Dispose());
+                dialogos.Clear();
             });
             hilo.SetApartmentState(System.Threading.ApartmentState.STA);
             hilo.Start();
@@ -121,7 +115,7 @@ namespace CSharpTests
         [Fact]
         public void OpcionesDeDosPestañasSeGrabanConElBotonDeLaBarraConMensajeYSeVenAlReabrir()
         {
-            MdlVariables.StrCon = Conexion();
+            MdlVariables.StrCon = Conexion;
             MdlVariables.dirini = System.IO.Path.GetTempFileName();
             DataTable parametros = Leer("SELECT * FROM conParametros"), rendicion = Leer("SELECT * FROM rendParametros");
             try
@@ -161,7 +155,7 @@ namespace CSharpTests
         /// </summary>
         private static FrmCuentasCorrientes AbrirFicha(string rut = null)
         {
-            MdlVariables.StrCon = Conexion();
+            MdlVariables.StrCon = Conexion;
             MdlVariables.login_id = "admin";
             Leer("DELETE FROM conCtacte WHERE rutcte = " + Rut + "; DELETE FROM ConSucursales WHERE rutcte = " + Rut +
                  "; DELETE FROM condirecciones WHERE rutcte = " + Rut + "; DELETE FROM cyvEncabezado WHERE rut = " + Rut);
@@ -305,7 +299,7 @@ namespace CSharpTests
         [Fact]
         public void CuentaCorrienteSeCreaLeeYModifica()
         {
-            MdlVariables.StrCon = Conexion();
+            MdlVariables.StrCon = Conexion;
             MdlVariables.login_id = "admin";
             Leer("DELETE FROM conCtacte WHERE rutcte = " + Rut);
             // Como FrmCuentasCorrientes.Grabar: la cuenta nueva (Leer no la encuentra) se inserta.

@@ -11,7 +11,7 @@ namespace CSharpTests
 
         private static void Linea(int numero, int linea, string cuenta, int ctacte, long documento, decimal debe, decimal haber)
         {
-            InformesContables.Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, mes, fecha, cuenta, debe, haber, glosa_linea, ctacte, tipo_docto, num_docto, uni_negocio) " +
+            SentBaseDatos.Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, mes, fecha, cuenta, debe, haber, glosa_linea, ctacte, tipo_docto, num_docto, uni_negocio) " +
                 "VALUES (@p0, 3, @p1, @p2, 2, @p3, @p4, @p5, @p6, 'Prueba', @p7, 33, @p8, 0)", Periodo, numero, linea, new DateTime(Periodo, 2, numero), cuenta, debe, haber, ctacte, documento);
         }
 

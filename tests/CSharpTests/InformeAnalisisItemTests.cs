@@ -11,7 +11,7 @@ namespace CSharpTests
 
         private static void Linea(int numero, int linea, string cuenta, decimal debe, decimal haber, int item)
         {
-            InformesContables.Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, mes, fecha, cuenta, debe, haber, glosa_linea, item) " +
+            SentBaseDatos.Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, mes, fecha, cuenta, debe, haber, glosa_linea, item) " +
                                        "VALUES (@p0, 2, @p1, @p2, 4, @p3, @p4, @p5, @p6, 'Gasto', @p7)",
                                        Periodo, numero, linea, new DateTime(Periodo, 4, numero), cuenta, debe, haber, item);
         }
@@ -20,9 +20,9 @@ namespace CSharpTests
         public void PorCuentaSumaLasLineasDeCadaCuentaYDeCadaItem()
         {
             InformesContables.Limpiar(Periodo);
-            InformesContables.Ejecutar("DELETE FROM conItem WHERE codigo IN (7, 8)");
-            InformesContables.Ejecutar("INSERT INTO conItem (codigo, descripcion, activo) VALUES (7, 'COMBUSTIBLE', 1)");
-            InformesContables.Ejecutar("INSERT INTO conItem (codigo, descripcion, activo) VALUES (8, 'PEAJES', 1)");
+            SentBaseDatos.Ejecutar("DELETE FROM conItem WHERE codigo IN (7, 8)");
+            SentBaseDatos.Ejecutar("INSERT INTO conItem (codigo, descripcion, activo) VALUES (7, 'COMBUSTIBLE', 1)");
+            SentBaseDatos.Ejecutar("INSERT INTO conItem (codigo, descripcion, activo) VALUES (8, 'PEAJES', 1)");
             InformesContables.Cuenta(Periodo, "4201001", "GASTOS GENERALES", "", "");
             InformesContables.Cuenta(Periodo, "4201002", "GASTOS DE VIAJE", "", "");
             Linea(1, 1, "4201001", 100m, 0m, 7);

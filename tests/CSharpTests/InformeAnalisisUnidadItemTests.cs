@@ -10,7 +10,7 @@ namespace CSharpTests
 
         private static void Linea(int numero, int linea, string cuenta, decimal debe, decimal haber, int item, int unineg)
         {
-            InformesContables.Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, mes, fecha, cuenta, debe, haber, glosa_linea, item, uni_negocio) " +
+            SentBaseDatos.Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, mes, fecha, cuenta, debe, haber, glosa_linea, item, uni_negocio) " +
                                        "VALUES (@p0, 2, @p1, @p2, 5, @p3, @p4, @p5, @p6, 'Gasto', @p7, @p8)",
                                        Periodo, numero, linea, new DateTime(Periodo, 5, numero), cuenta, debe, haber, item, unineg);
         }
@@ -19,10 +19,10 @@ namespace CSharpTests
         public void PorCuentaTotalizaItemUnidadYCuenta()
         {
             InformesContables.Limpiar(Periodo);
-            InformesContables.Ejecutar("DELETE FROM conItem WHERE codigo = 7");
-            InformesContables.Ejecutar("INSERT INTO conItem (codigo, descripcion, activo) VALUES (7, 'COMBUSTIBLE', 1)");
-            InformesContables.Ejecutar("DELETE FROM conUnidadNegocio WHERE idUniNeg = 1");
-            InformesContables.Ejecutar("INSERT INTO conUnidadNegocio (idUniNeg, descripcion) VALUES (1, 'CASA MATRIZ')");
+            SentBaseDatos.Ejecutar("DELETE FROM conItem WHERE codigo = 7");
+            SentBaseDatos.Ejecutar("INSERT INTO conItem (codigo, descripcion, activo) VALUES (7, 'COMBUSTIBLE', 1)");
+            SentBaseDatos.Ejecutar("DELETE FROM conUnidadNegocio WHERE idUniNeg = 1");
+            SentBaseDatos.Ejecutar("INSERT INTO conUnidadNegocio (idUniNeg, descripcion) VALUES (1, 'CASA MATRIZ')");
             InformesContables.Cuenta(Periodo, "4201001", "GASTOS GENERALES", "", "");
             Linea(1, 1, "4201001", 100m, 0m, 7, 1);
             Linea(2, 1, "4201001", 50m, 0m, 7, 1);

@@ -10,7 +10,7 @@ namespace CSharpTests
 
         private static void Linea(int numero, int linea, string cuenta, decimal debe, decimal haber, int unineg)
         {
-            InformesContables.Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, mes, fecha, cuenta, debe, haber, glosa_linea, uni_negocio) " +
+            SentBaseDatos.Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, mes, fecha, cuenta, debe, haber, glosa_linea, uni_negocio) " +
                                        "VALUES (@p0, 2, @p1, @p2, 6, @p3, @p4, @p5, @p6, 'Gasto', @p7)",
                                        Periodo, numero, linea, new DateTime(Periodo, 6, numero), cuenta, debe, haber, unineg);
         }
@@ -19,8 +19,8 @@ namespace CSharpTests
         public void PorUnidadTotalizaCuentaUnidadYSaldo()
         {
             InformesContables.Limpiar(Periodo);
-            InformesContables.Ejecutar("DELETE FROM conUnidadNegocio WHERE idUniNeg = 1");
-            InformesContables.Ejecutar("INSERT INTO conUnidadNegocio (idUniNeg, descripcion) VALUES (1, 'CASA MATRIZ')");
+            SentBaseDatos.Ejecutar("DELETE FROM conUnidadNegocio WHERE idUniNeg = 1");
+            SentBaseDatos.Ejecutar("INSERT INTO conUnidadNegocio (idUniNeg, descripcion) VALUES (1, 'CASA MATRIZ')");
             InformesContables.Cuenta(Periodo, "4201001", "GASTOS GENERALES", "", "");
             Linea(1, 1, "4201001", 100m, 0m, 1);
             Linea(2, 1, "4201001", 0m, 40m, 1);

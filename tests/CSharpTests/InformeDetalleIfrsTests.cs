@@ -14,11 +14,11 @@ namespace CSharpTests
         public void DetalleDelGrupoMuestraSusCuentasBajoLaCuentaIfrs()
         {
             InformesContables.Limpiar(Periodo);
-            InformesContables.Ejecutar("DELETE FROM ConResultadoIfrsEnc WHERE tipo = 2; DELETE FROM ConResultadoIfrsDet WHERE tipo = 2; DELETE FROM conPlanIFRS WHERE periodo = @p0", Periodo);
-            InformesContables.Ejecutar("INSERT INTO ConResultadoIfrsEnc (tipo, codigo, descripcion, idConcepto, flujo) VALUES (2, 20, 'CAPITAL EMITIDO', 0, 0)");
-            InformesContables.Ejecutar("INSERT INTO ConResultadoIfrsDet (tipo, codigo, cuenta) VALUES (2, 20, '3100')");
-            InformesContables.Ejecutar("INSERT INTO conPlanIFRS (periodo, cuenta, descripcion) VALUES (@p0, '3100', 'CAPITAL PAGADO IFRS')", Periodo);
-            InformesContables.Ejecutar("INSERT INTO conPlanCuentas (periodo, cuenta, descripcion, Ifrs) VALUES (@p0, '2301001', 'CAPITAL', '3100')", Periodo);
+            SentBaseDatos.Ejecutar("DELETE FROM ConResultadoIfrsEnc WHERE tipo = 2; DELETE FROM ConResultadoIfrsDet WHERE tipo = 2; DELETE FROM conPlanIFRS WHERE periodo = @p0", Periodo);
+            SentBaseDatos.Ejecutar("INSERT INTO ConResultadoIfrsEnc (tipo, codigo, descripcion, idConcepto, flujo) VALUES (2, 20, 'CAPITAL EMITIDO', 0, 0)");
+            SentBaseDatos.Ejecutar("INSERT INTO ConResultadoIfrsDet (tipo, codigo, cuenta) VALUES (2, 20, '3100')");
+            SentBaseDatos.Ejecutar("INSERT INTO conPlanIFRS (periodo, cuenta, descripcion) VALUES (@p0, '3100', 'CAPITAL PAGADO IFRS')", Periodo);
+            SentBaseDatos.Ejecutar("INSERT INTO conPlanCuentas (periodo, cuenta, descripcion, Ifrs) VALUES (@p0, '2301001', 'CAPITAL', '3100')", Periodo);
             InformesContables.Comprobante(Periodo, 1, 1, "1101001", "2301001", 800m);
             InformesContables.Comprobante(Periodo, 2, 2, "2301001", "1101001", 300m);
 

@@ -10,7 +10,7 @@ namespace CSharpTests
 
         private static void Linea(int numero, int ctacte, long documento, decimal debe, decimal haber)
         {
-            InformesContables.Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, mes, fecha, cuenta, debe, haber, glosa_linea, ctacte, tipo_docto, num_docto, vencimiento, uni_negocio) " +
+            SentBaseDatos.Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, mes, fecha, cuenta, debe, haber, glosa_linea, ctacte, tipo_docto, num_docto, vencimiento, uni_negocio) " +
                 "VALUES (@p0, 1, @p1, 1, 4, @p2, '1104001', @p3, @p4, 'Prueba', @p5, 33, @p6, @p7, 0)", Periodo, numero, new DateTime(Periodo, 4, numero), debe, haber, ctacte, documento, new DateTime(Periodo, 5, 30));
         }
 

@@ -11,7 +11,7 @@ namespace CSharpTests
 
         private static void Linea(int numero, DateTime fecha, int rut, int documento, decimal debe, decimal haber, DateTime vencimiento)
         {
-            InformesContables.Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, mes, fecha, cuenta, debe, haber, glosa_linea, ctacte, tipo_docto, num_docto, vencimiento) " +
+            SentBaseDatos.Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, mes, fecha, cuenta, debe, haber, glosa_linea, ctacte, tipo_docto, num_docto, vencimiento) " +
                                        "VALUES (@p0, 3, @p1, 1, @p2, @p3, '1109901', @p4, @p5, 'Venta', @p6, 33, @p7, @p8)",
                                        Periodo, numero, fecha.Month, fecha, debe, haber, rut, documento, vencimiento);
         }

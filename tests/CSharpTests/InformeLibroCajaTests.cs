@@ -10,7 +10,7 @@ namespace CSharpTests
 
         private static void Documento(int tipoIngreso, int numero, int rut, int dia, decimal afecto, decimal total)
         {
-            InformesContables.Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, rut, fecha_ing, fecha_vto, glosa, monto_afecto, monto_total, nulo) " +
+            SentBaseDatos.Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, rut, fecha_ing, fecha_vto, glosa, monto_afecto, monto_total, nulo) " +
                                        "VALUES (@p0, 3, @p1, 33, @p2, @p2, @p3, @p4, @p4, 'Prueba', @p5, @p6, 0)",
                                        tipoIngreso, Periodo, numero, rut, new DateTime(Periodo, 3, dia), afecto, total);
         }
@@ -18,7 +18,7 @@ namespace CSharpTests
         [Fact]
         public void LibroDeCajaSumaIngresosEgresosYResultado()
         {
-            InformesContables.Ejecutar("DELETE FROM cyvEncabezado WHERE periodo = @p0", Periodo);
+            SentBaseDatos.Ejecutar("DELETE FROM cyvEncabezado WHERE periodo = @p0", Periodo);
             Documento(2, 101, 11111111, 5, 1000m, 1190m);
             Documento(1, 501, 22222222, 6, 400m, 476m);
             Documento(2, 102, 11111111, 7, 500m, 595m);

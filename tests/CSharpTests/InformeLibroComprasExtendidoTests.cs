@@ -11,7 +11,7 @@ namespace CSharpTests
 
         private static void Documento(int tipo, long numero, int mes, decimal neto, decimal iva, decimal ivaNoRecuperable)
         {
-            InformesContables.Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, rut, " +
+            SentBaseDatos.Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, rut, " +
                 "fecha_ing, monto_afecto, monto_exento, monto_iva, iva_rec, monto_total, unidad_negocio, nulo) VALUES (1, @p0, @p1, @p2, @p3, @p3, 22222222, @p4, @p5, 0, @p6, @p7, @p8, 0, 0)",
                 mes, Periodo, tipo, numero, new DateTime(Periodo, mes, 7), neto, iva, ivaNoRecuperable, neto + iva + ivaNoRecuperable);
         }
@@ -19,12 +19,12 @@ namespace CSharpTests
         [Fact]
         public void SumaPorTipoLasComprasDelMesBajoSusTitulosConElPeriodoYMes()
         {
-            InformesContables.Ejecutar("DELETE FROM cyvEncabezado WHERE periodo = @p0", Periodo);
-            InformesContables.Ejecutar("DELETE FROM venDocumentosSii WHERE codsii IN (33, 61)");
-            InformesContables.Ejecutar("DELETE FROM conCtacte WHERE rutcte = 22222222");
-            InformesContables.Ejecutar("INSERT INTO venDocumentosSii (codsii, Desdocsii, marcacyv) VALUES (33, 'FACTURA ELECTRONICA', 1)");
-            InformesContables.Ejecutar("INSERT INTO venDocumentosSii (codsii, Desdocsii, marcacyv) VALUES (61, 'NOTA DE CREDITO ELECTRONICA', 1)");
-            InformesContables.Ejecutar("INSERT INTO conCtacte (rutcte, digcte, nomcte) VALUES (22222222, '2', 'PROVEEDOR DOS')");
+            SentBaseDatos.Ejecutar("DELETE FROM cyvEncabezado WHERE periodo = @p0", Periodo);
+            SentBaseDatos.Ejecutar("DELETE FROM venDocumentosSii WHERE codsii IN (33, 61)");
+            SentBaseDatos.Ejecutar("DELETE FROM conCtacte WHERE rutcte = 22222222");
+            SentBaseDatos.Ejecutar("INSERT INTO venDocumentosSii (codsii, Desdocsii, marcacyv) VALUES (33, 'FACTURA ELECTRONICA', 1)");
+            SentBaseDatos.Ejecutar("INSERT INTO venDocumentosSii (codsii, Desdocsii, marcacyv) VALUES (61, 'NOTA DE CREDITO ELECTRONICA', 1)");
+            SentBaseDatos.Ejecutar("INSERT INTO conCtacte (rutcte, digcte, nomcte) VALUES (22222222, '2', 'PROVEEDOR DOS')");
             Documento(33, 10, 5, 2000m, 380m, 0m);
             Documento(33, 11, 5, 1000m, 0m, 190m);
             Documento(61, 3, 5, 500m, 95m, 0m);

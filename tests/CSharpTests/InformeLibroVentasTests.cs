@@ -11,7 +11,7 @@ namespace CSharpTests
 
         private static void Documento(int tipo, long numero, int mes, decimal neto, decimal iva)
         {
-            InformesContables.Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, rut, " +
+            SentBaseDatos.Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, rut, " +
                 "fecha_ing, monto_afecto, monto_exento, monto_iva, monto_total, unidad_negocio, nulo) VALUES (2, @p0, @p1, @p2, @p3, @p3, 11111111, @p4, @p5, 0, @p6, @p7, 0, 0)",
                 mes, Periodo, tipo, numero, new DateTime(Periodo, mes, 5), neto, iva, neto + iva);
         }
@@ -19,12 +19,12 @@ namespace CSharpTests
         [Fact]
         public void AgrupaPorTipoDeDocumentoBajoSusTitulosYRestaLasNotasDeCredito()
         {
-            InformesContables.Ejecutar("DELETE FROM cyvEncabezado WHERE periodo = @p0", Periodo);
-            InformesContables.Ejecutar("DELETE FROM venDocumentosSii WHERE codsii IN (33, 61)");
-            InformesContables.Ejecutar("DELETE FROM conCtacte WHERE rutcte = 11111111");
-            InformesContables.Ejecutar("INSERT INTO venDocumentosSii (codsii, Desdocsii, marcacyv) VALUES (33, 'FACTURA ELECTRONICA', 1)");
-            InformesContables.Ejecutar("INSERT INTO venDocumentosSii (codsii, Desdocsii, marcacyv) VALUES (61, 'NOTA DE CREDITO ELECTRONICA', 1)");
-            InformesContables.Ejecutar("INSERT INTO conCtacte (rutcte, digcte, nomcte) VALUES (11111111, '1', 'CLIENTE UNO')");
+            SentBaseDatos.Ejecutar("DELETE FROM cyvEncabezado WHERE periodo = @p0", Periodo);
+            SentBaseDatos.Ejecutar("DELETE FROM venDocumentosSii WHERE codsii IN (33, 61)");
+            SentBaseDatos.Ejecutar("DELETE FROM conCtacte WHERE rutcte = 11111111");
+            SentBaseDatos.Ejecutar("INSERT INTO venDocumentosSii (codsii, Desdocsii, marcacyv) VALUES (33, 'FACTURA ELECTRONICA', 1)");
+            SentBaseDatos.Ejecutar("INSERT INTO venDocumentosSii (codsii, Desdocsii, marcacyv) VALUES (61, 'NOTA DE CREDITO ELECTRONICA', 1)");
+            SentBaseDatos.Ejecutar("INSERT INTO conCtacte (rutcte, digcte, nomcte) VALUES (11111111, '1', 'CLIENTE UNO')");
             Documento(33, 100, 3, 1000m, 190m);
             Documento(33, 101, 3, 500m, 95m);
             Documento(61, 7, 3, 100m, 19m);

@@ -16,12 +16,12 @@ namespace CSharpTests
         {
             InformesContables.Limpiar(Periodo);
             foreach (string t in new[] { "preGrupos", "preValores" })
-                InformesContables.Ejecutar("DELETE FROM " + t + " WHERE periodo = @p0", Periodo);
-            InformesContables.Ejecutar("DELETE FROM conUnidadNegocio WHERE idUniNeg = 1");
-            InformesContables.Ejecutar("INSERT INTO conUnidadNegocio (idUniNeg, descripcion) VALUES (1, 'CASA MATRIZ')");
+                SentBaseDatos.Ejecutar("DELETE FROM " + t + " WHERE periodo = @p0", Periodo);
+            SentBaseDatos.Ejecutar("DELETE FROM conUnidadNegocio WHERE idUniNeg = 1");
+            SentBaseDatos.Ejecutar("INSERT INTO conUnidadNegocio (idUniNeg, descripcion) VALUES (1, 'CASA MATRIZ')");
             InformesContables.Cuenta(Periodo, "4101001", "VENTAS", "", "410100");
-            InformesContables.Ejecutar("INSERT INTO preGrupos (periodo, codigo, descripcion, cuenta, activo, item, unineg) VALUES (@p0, 3000100, 'VENTAS NACIONALES', '4101001', 1, 0, 0)", Periodo);
-            InformesContables.Ejecutar("INSERT INTO preValores (periodo, grupo, item, unineg, enepres, febpres, junpres) VALUES (@p0, 3000100, 0, 1, 1000, 500, 100)", Periodo);
+            SentBaseDatos.Ejecutar("INSERT INTO preGrupos (periodo, codigo, descripcion, cuenta, activo, item, unineg) VALUES (@p0, 3000100, 'VENTAS NACIONALES', '4101001', 1, 0, 0)", Periodo);
+            SentBaseDatos.Ejecutar("INSERT INTO preValores (periodo, grupo, item, unineg, enepres, febpres, junpres) VALUES (@p0, 3000100, 0, 1, 1000, 500, 100)", Periodo);
             InformesContables.Comprobante(Periodo, 1, 1, "4101001", "1101001", 800m);
         }
 

@@ -13,8 +13,8 @@ namespace CSharpTests
             InformePresupuestoAnualTests.PresupuestoDePrueba();
             // Un segundo grupo del mismo item: arriendos, presupuesto de febrero 300 y 50 reales en enero.
             InformesContables.Cuenta(2101, "4201002", "ARRIENDOS", "", "");
-            InformesContables.Ejecutar("INSERT INTO preGrupos (periodo, codigo, descripcion, cuenta, activo, item, unineg) VALUES (2101, 3000200, 'ARRIENDOS', '4201002', 1, 0, 0)");
-            InformesContables.Ejecutar("INSERT INTO preValores (periodo, grupo, item, unineg, febpres) VALUES (2101, 3000200, 0, 1, 300)");
+            SentBaseDatos.Ejecutar("INSERT INTO preGrupos (periodo, codigo, descripcion, cuenta, activo, item, unineg) VALUES (2101, 3000200, 'ARRIENDOS', '4201002', 1, 0, 0)");
+            SentBaseDatos.Ejecutar("INSERT INTO preValores (periodo, grupo, item, unineg, febpres) VALUES (2101, 3000200, 0, 1, 300)");
             InformesContables.Comprobante(2101, 2, 1, "4201002", "1101001", 50m);
 
             // Presupuesto e IFRS > Informe Analisis Comparativo: FrmInformePresupuesto con Tag 1 e Imprimir.

@@ -10,7 +10,7 @@ namespace CSharpTests
 
         private static void Linea(int tipo, int numero, int linea, string cuenta, decimal debe, decimal haber, int ctacte, int item, int unineg)
         {
-            InformesContables.Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, mes, fecha, cuenta, debe, haber, ctacte, item, uni_negocio) " +
+            SentBaseDatos.Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, mes, fecha, cuenta, debe, haber, ctacte, item, uni_negocio) " +
                                        "VALUES (@p0, @p1, @p2, @p3, 2, @p4, @p5, @p6, @p7, @p8, @p9, @p10)",
                                        Periodo, tipo, numero, linea, new DateTime(2024, 2, 1), cuenta, debe, haber, ctacte, item, unineg);
         }
@@ -19,11 +19,11 @@ namespace CSharpTests
         public void CadaPaginaListaSusLineasConErrores()
         {
             InformesContables.Limpiar(Periodo);
-            InformesContables.Ejecutar("DELETE FROM conUnidadNegocio WHERE idUniNeg = 1");
-            InformesContables.Ejecutar("INSERT INTO conUnidadNegocio (idUniNeg, descripcion) VALUES (1, 'CASA MATRIZ')");
+            SentBaseDatos.Ejecutar("DELETE FROM conUnidadNegocio WHERE idUniNeg = 1");
+            SentBaseDatos.Ejecutar("INSERT INTO conUnidadNegocio (idUniNeg, descripcion) VALUES (1, 'CASA MATRIZ')");
             InformesContables.Cuenta(Periodo, "1101001", "CAJA", "", "");
             InformesContables.Cuenta(Periodo, "4101001", "VENTAS", "", "");
-            InformesContables.Ejecutar("UPDATE conPlanCuentas SET marcaCtacte = 1, marcaItem = 1, marcaNegocio = 1 WHERE periodo = @p0 AND cuenta = '4101001'", Periodo);
+            SentBaseDatos.Ejecutar("UPDATE conPlanCuentas SET marcaCtacte = 1, marcaItem = 1, marcaNegocio = 1 WHERE periodo = @p0 AND cuenta = '4101001'", Periodo);
             Linea(2, 7, 1, "1101001", 100m, 0m, 0, 0, 1);
             Linea(2, 7, 2, "4101001", 0m, 90m, 0, 0, 0);
             Linea(3, 8, 1, "9999999", 50m, 0m, 55555, 0, 1);

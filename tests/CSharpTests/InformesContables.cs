@@ -9,6 +9,7 @@ using System.Windows.Forms;
 using Contabilidad;
 using Stimulsoft.Report;
 using Stimulsoft.Report.Components;
+using static CSharpTests.SentBaseDatos;
 
 namespace CSharpTests
 {
@@ -19,27 +20,6 @@ namespace CSharpTests
     /// </summary>
     public static class InformesContables
     {
-        public static string Conexion
-        {
-            get
-            {
-                string puerto = Environment.GetEnvironmentVariable("SQLSERVER_PORT");
-                if (string.IsNullOrEmpty(puerto)) puerto = "14330";
-                return "Data Source=127.0.0.1," + puerto + ";Initial Catalog=PELDAREX_760000000;User ID=sa;Password=peldarex";
-            }
-        }
-
-        public static void Ejecutar(string sql, params object[] valores)
-        {
-            using (var cnn = new SqlConnection(Conexion))
-            {
-                cnn.Open();
-                var cmd = new SqlCommand(sql, cnn);
-                for (int i = 0; i < valores.Length; i++) cmd.Parameters.AddWithValue("@p" + i, valores[i]);
-                cmd.ExecuteNonQuery();
-            }
-        }
-
         /// <summary>Deja el periodo sin plan ni comprobantes.</summary>
         public static void Limpiar(int periodo)
         {
@@ -141,10 +121,13 @@ namespace CSharpTests
                     var parametros = new ClsParametrosCon(MdlVariables.StrCon);
                     parametros.Leer();
                     menu.GetType().GetField("Parametros", BindingFlags.Instance | BindingFlags.NonPublic).SetValue(menu, parametros);
+                    var abiertas = Application.OpenForms.Cast<Form>().ToList();
                     imprimir(menu, parametros);
                     var visor = Application.OpenForms.OfType<FrmVisorStimulsoft>().Last();
                     informe = (StiReport)Miembro(Miembro(visor, "StiViewerControl1"), "Report");
-                    visor.Close();
+                    // El visor y la pantalla del informe se cierran, como al terminar el usuario.
+                    foreach (Form abierta in Application.OpenForms.Cast<Form>().Except(abiertas).ToList())
+                        abierta.Close();
                 }
                 catch (Exception ex)
                 {

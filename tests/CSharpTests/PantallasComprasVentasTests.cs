@@ -4,6 +4,7 @@ using System.IO;
 using System.Windows.Forms;
 using Contabilidad;
 using Xunit;
+using static CSharpTests.SentBaseDatos;
 
 namespace CSharpTests
 {
@@ -28,14 +29,14 @@ namespace CSharpTests
             MdlVariables.pass = "peldarex";
             MdlVariables.rutempresa = "760000000";
             MdlVariables.login_id = "admin";
-            MdlVariables.StrCon = InformesContables.Conexion;
+            MdlVariables.StrCon = SentBaseDatos.Conexion;
             SentBaseDatos.Preparar();
             foreach (string t in new[] { "cyvEncabezado", "cyvEncabezadoTemp" })
-                InformesContables.Ejecutar("DELETE FROM " + t + " WHERE periodo = @p0", Periodo);
-            InformesContables.Ejecutar("DELETE FROM conSaldoDocumento WHERE rut = 96000001");
-            InformesContables.Ejecutar("DELETE FROM venDocumentosSii WHERE codsii IN (33, 61)");
-            InformesContables.Ejecutar("INSERT INTO venDocumentosSii (codsii, Desdocsii) VALUES (33, 'FACTURA ELECTRONICA')");
-            InformesContables.Ejecutar("INSERT INTO venDocumentosSii (codsii, Desdocsii) VALUES (61, 'NOTA DE CREDITO ELECTRONICA')");
+                SentBaseDatos.Ejecutar("DELETE FROM " + t + " WHERE periodo = @p0", Periodo);
+            SentBaseDatos.Ejecutar("DELETE FROM conSaldoDocumento WHERE rut = 96000001");
+            SentBaseDatos.Ejecutar("DELETE FROM venDocumentosSii WHERE codsii IN (33, 61)");
+            SentBaseDatos.Ejecutar("INSERT INTO venDocumentosSii (codsii, Desdocsii) VALUES (33, 'FACTURA ELECTRONICA')");
+            SentBaseDatos.Ejecutar("INSERT INTO venDocumentosSii (codsii, Desdocsii) VALUES (61, 'NOTA DE CREDITO ELECTRONICA')");
         }
 
         /// <summary>
@@ -98,16 +99,6 @@ namespace CSharpTests
             private readonly Control ventana;
             public ContextoVentana(Control ventana) { this.ventana = ventana; }
             public override void Post(System.Threading.SendOrPostCallback d, object state) { ventana.BeginInvoke(d, state); }
-        }
-
-        private static object Llamar(object objeto, string metodo, params object[] argumentos)
-        {
-            return objeto.GetType().GetMethod(metodo, System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(objeto, argumentos);
-        }
-
-        private static T Campo<T>(object objeto, string nombre)
-        {
-            return (T)objeto.GetType().GetField(nombre, System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Public).GetValue(objeto);
         }
 
         /// <summary>
@@ -201,16 +192,16 @@ namespace CSharpTests
         public void NotaDeCreditoYPagoRebajanElSaldoDelDocumento()
         {
             Preparar();
-            InformesContables.Ejecutar("DELETE FROM FinPagoDetalle WHERE IDPAGO = 97001");
-            InformesContables.Ejecutar("DELETE FROM FinPago WHERE IDPAGO = 97001");
+            SentBaseDatos.Ejecutar("DELETE FROM FinPagoDetalle WHERE IDPAGO = 97001");
+            SentBaseDatos.Ejecutar("DELETE FROM FinPago WHERE IDPAGO = 97001");
             EnPantalla(() =>
             {
                 Documento(1, 33, 96000001, 777, 1000).Close();
                 var nota = Documento(1, 61, 96000001, 12, 100, 33, 777);
                 Assert.Equal(1071m, Convert.ToDecimal(SentBaseDatos.Ejecutar("SELECT saldo FROM conSaldoDocumento WHERE rut = 96000001 AND tipodocto = 33 AND numdocto = 777")));
 
-                InformesContables.Ejecutar("INSERT INTO FinPago (IDPAGO, RUT, TOTPAGO) VALUES (97001, 96000001, 500)");
-                InformesContables.Ejecutar("INSERT INTO FinPagoDetalle (IDDETALLE, IDPAGO, TIPODOCTO, NUMDOCTO, MONTOPAGO) VALUES (97001, 97001, 33, 777, 500)");
+                SentBaseDatos.Ejecutar("INSERT INTO FinPago (IDPAGO, RUT, TOTPAGO) VALUES (97001, 96000001, 500)");
+                SentBaseDatos.Ejecutar("INSERT INTO FinPagoDetalle (IDDETALLE, IDPAGO, TIPODOCTO, NUMDOCTO, MONTOPAGO) VALUES (97001, 97001, 33, 777, 500)");
                 var saldos = new FrmActualizaSaldosDoc();
                 Assert.Equal(1, saldos.Actualizar(Periodo, Mes));
                 Assert.Equal(571m, Convert.ToDecimal(SentBaseDatos.Ejecutar("SELECT saldo FROM conSaldoDocumento WHERE rut = 96000001 AND tipodocto = 33 AND numdocto = 777")));
@@ -230,7 +221,7 @@ namespace CSharpTests
             {
                 Documento(1, 33, 96000001, 501, 1000).Close();
                 // Un pendiente (importado) que trae el mismo correlativo del mes
-                InformesContables.Ejecutar("INSERT INTO cyvEncabezadoTemp (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, num_documento_fin, rut, fecha_ing, monto_afecto, monto_iva, monto_total, nulo)" +
+                SentBaseDatos.Ejecutar("INSERT INTO cyvEncabezadoTemp (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, num_documento_fin, rut, fecha_ing, monto_afecto, monto_iva, monto_total, nulo)" +
                     " VALUES (1, @p0, @p1, 33, 1, 7001, 7001, 96000002, @p2, 2000, 380, 2380, 0)", Mes, Periodo, new DateTime(Periodo, Mes, 12));
                 using (var menu = new FrmMenuPrincipal())
                 {
@@ -254,7 +245,7 @@ namespace CSharpTests
             // La fila de VenParametros de la empresa (Database/Setup.sql): la carpeta de los libros y su año
             string carpeta = Convert.ToString(SentBaseDatos.Ejecutar("SELECT directorio3 FROM VenParametros"));
             int año = Convert.ToInt32(SentBaseDatos.Ejecutar("SELECT año FROM VenParametros"));
-            InformesContables.Ejecutar("DELETE FROM cyvEncabezado WHERE periodo = @p0 AND mes = @p1", año, Mes);
+            SentBaseDatos.Ejecutar("DELETE FROM cyvEncabezado WHERE periodo = @p0 AND mes = @p1", año, Mes);
             string Archivo(string nombre) => Path.Combine(carpeta, nombre + "04" + año + (nombre.Contains("_NPG_") ? ".SPF" : ".TXT"));
             foreach (string nombre in new[] { "LCOMPRA", "LC_NPG_", "LVENTA", "LV_NPG_" })
                 File.Delete(Archivo(nombre));

@@ -7,6 +7,7 @@ using System.Reflection;
 using System.Windows.Forms;
 using Contabilidad;
 using Xunit;
+using static CSharpTests.SentBaseDatos;
 
 namespace CSharpTests
 {
@@ -18,33 +19,6 @@ namespace CSharpTests
     [Collection("SentBaseDatos")]
     public class PantallasHonorariosRendicionesActivoTests
     {
-        private static string Conexion()
-        {
-            string puerto = Environment.GetEnvironmentVariable("SQLSERVER_PORT");
-            return "Data Source=127.0.0.1," + (string.IsNullOrEmpty(puerto) ? "14330" : puerto) + ";Initial Catalog=PELDAREX_760000000;User ID=sa;Password=peldarex";
-        }
-
-        private static object Ejecutar(string sql, params object[] valores)
-        {
-            using (var cnn = new SqlConnection(Conexion()))
-            {
-                cnn.Open();
-                var cmd = new SqlCommand(sql, cnn);
-                for (int i = 0; i < valores.Length; i++) cmd.Parameters.AddWithValue("@p" + i, valores[i]);
-                return cmd.ExecuteScalar();
-            }
-        }
-
-        private static T Campo<T>(object objeto, string nombre)
-        {
-            return (T)objeto.GetType().GetField(nombre, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).GetValue(objeto);
-        }
-
-        private static object Llamar(object objeto, string metodo, params object[] argumentos)
-        {
-            return objeto.GetType().GetMethod(metodo, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).Invoke(objeto, argumentos);
-        }
-
         private static T Abrir<T>(object tag = null) where T : Form, new()
         {
             var frm = new T { Tag = tag };
@@ -54,7 +28,7 @@ namespace CSharpTests
 
         private static void EnPantalla(Action prueba)
         {
-            MdlVariables.StrCon = Conexion();
+            MdlVariables.StrCon = Conexion;
             MdlVariables.login_id = "admin";
             Exception error = null;
             var hilo = new System.Threading.Thread(() =>
@@ -114,6 +88,7 @@ namespace CSharpTests
                     Llamar(menu, "DgvListadoHonorarios_CellDoubleClick", lista, new DataGridViewCellEventArgs(0, 1));
                     var abierta = (FrmHonorarios)Application.OpenForms["FrmHonorarios"];
                     Assert.Equal("172500", Campo<TextBox>(abierta, "TxtLiquido").Text);
+                    abierta.Close();
                     var filtro = new Dictionary<string, string> { { "tipo", "1" }, { "periodo", "2032" }, { "mes", "3" }, { "FecIni", "01-03-2032" },
                         { "FecFin", "31-03-2032" }, { "Estado", "1" }, { "Contabilizado", "2" }, { "porfecdoc", "0" }, { "unineg", "0" }, { "origen", "0" } };
 
@@ -208,7 +183,7 @@ namespace CSharpTests
 
                 string ini = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "CONFIG_" + Guid.NewGuid().ToString("N") + ".INI");
                 System.IO.File.WriteAllText(ini, "[RINDEONLINE]\r\nSERVIDOR=127.0.0.1\r\nUSER=sa\r\nPASS=" + new Cls_Utiles().GenerateHashMD5("peldarex") +
-                    "\r\nPUERTO=" + new SqlConnectionStringBuilder(Conexion()).DataSource.Split(',')[1] + "\r\nBASE=RINDEONLINE\r\n");
+                    "\r\nPUERTO=" + new SqlConnectionStringBuilder(Conexion).DataSource.Split(',')[1] + "\r\nBASE=RINDEONLINE\r\n");
                 MdlVariables.dirini = ini;
                 MdlVariables.rutCompletoEmpresa = "779990000-1";
                 using (var menu = new FrmMenuPrincipal())

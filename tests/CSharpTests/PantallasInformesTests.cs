@@ -8,6 +8,7 @@ using System.Windows.Forms;
 using Contabilidad;
 using Stimulsoft.Report.Components;
 using Xunit;
+using static CSharpTests.SentBaseDatos;
 
 namespace CSharpTests
 {
@@ -19,28 +20,6 @@ namespace CSharpTests
     [Collection("SentBaseDatos")]
     public class PantallasInformesTests
     {
-        private static string Conexion()
-        {
-            string puerto = Environment.GetEnvironmentVariable("SQLSERVER_PORT");
-            return "Data Source=127.0.0.1," + (string.IsNullOrEmpty(puerto) ? "14330" : puerto) + ";Initial Catalog=PELDAREX_760000000;User ID=sa;Password=peldarex";
-        }
-
-        private static object Ejecutar(string sql, params object[] valores)
-        {
-            using (var cnn = new SqlConnection(Conexion()))
-            {
-                cnn.Open();
-                var cmd = new SqlCommand(sql, cnn);
-                for (int i = 0; i < valores.Length; i++) cmd.Parameters.AddWithValue("@p" + i, valores[i]);
-                return cmd.ExecuteScalar();
-            }
-        }
-
-        private static T Campo<T>(object objeto, string nombre)
-        {
-            return (T)objeto.GetType().GetField(nombre, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).GetValue(objeto);
-        }
-
         private static void Linea(int periodo, int numero, int linea, DateTime fecha, string cuenta, decimal debe, decimal haber, int clasificacion = 0)
         {
             Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, mes, clasificacion, fecha, cuenta, debe, haber, glosa_linea) VALUES (@p0, 1, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, 'Prueba')",
@@ -50,7 +29,7 @@ namespace CSharpTests
         /// <summary>Prepara la sesion y corre la prueba en un hilo STA, como el programa.</summary>
         private static void EnPantalla(Action prueba)
         {
-            MdlVariables.StrCon = Conexion();
+            MdlVariables.StrCon = Conexion;
             MdlVariables.bdempresa = "PELDAREX_760000000";
             MdlVariables.rutempresa = "760000000";
             MdlVariables.login_id = "admin";
@@ -101,7 +80,7 @@ namespace CSharpTests
 
         private static DataRow GrupoDelEstado(int clasificacion)
         {
-            var ds = new ClsComprobante(Conexion()).Ds_PlantillaEstadoResultado(1, false, 2081, 6, clasificacion);
+            var ds = new ClsComprobante(Conexion).Ds_PlantillaEstadoResultado(1, false, 2081, 6, clasificacion);
             return ds.Tables["Grupos"].Select("codigo = 10")[0];
         }
 
@@ -167,7 +146,7 @@ namespace CSharpTests
                     Assert.True(grupo.Grabar());
                 }
 
-                var leido = new ClsPresupuesto(Conexion()) { periodo = "2082", codigo = "3000" };
+                var leido = new ClsPresupuesto(Conexion) { periodo = "2082", codigo = "3000" };
                 Assert.True(leido.LeerGrupo());
                 Assert.Equal("5101001", leido.ctaitem);
 

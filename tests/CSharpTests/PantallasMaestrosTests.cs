@@ -4,6 +4,7 @@ using System.Data;
 using System.Reflection;
 using Contabilidad;
 using Xunit;
+using static CSharpTests.SentBaseDatos;
 
 namespace CSharpTests
 {
@@ -16,18 +17,7 @@ namespace CSharpTests
     {
         public PantallasMaestrosTests()
         {
-            MdlVariables.StrCon = InformesContables.Conexion;
-        }
-
-        private static object Valor(string sql, params object[] valores)
-        {
-            using (var cnn = new System.Data.SqlClient.SqlConnection(InformesContables.Conexion))
-            {
-                cnn.Open();
-                var cmd = new System.Data.SqlClient.SqlCommand(sql, cnn);
-                for (int i = 0; i < valores.Length; i++) cmd.Parameters.AddWithValue("@p" + i, valores[i]);
-                return cmd.ExecuteScalar();
-            }
+            MdlVariables.StrCon = SentBaseDatos.Conexion;
         }
 
         [Fact]
@@ -42,7 +32,7 @@ namespace CSharpTests
             leida.Descripcion = "CAJA CHICA";
             leida.Ifrs = "1010000";
             Assert.True(leida.Grabar());
-            Assert.Equal("CAJA CHICA", Valor("SELECT descripcion FROM conPlanCuentas WHERE periodo = 2091 AND cuenta = '1010001'"));
+            Assert.Equal("CAJA CHICA", Ejecutar("SELECT descripcion FROM conPlanCuentas WHERE periodo = 2091 AND cuenta = '1010001'"));
 
             var plan = new DataTable();
             foreach (string c in new[] { "cuenta", "Naturaleza", "Clase", "Subclase", "Imputacion" }) plan.Columns.Add(c, c == "cuenta" ? typeof(string) : typeof(int));
@@ -77,8 +67,8 @@ namespace CSharpTests
             // Como FrmPlandeCuentas.BtnNuevoNivel_Click (una naturaleza) y BtnNuevaCuenta_Click (una cuenta de la subclase 1-1-1).
             Assert.Equal("1", Dialogo(new FrmNuevaCuentaNivel { Tag = new[] { "1", "1", "2091", "0", "0", "0", "0" } }, "ACTIVO"));
             string cuenta = Dialogo(new FrmNuevaCuenta { Tag = new[] { "1", "2091", "1", "1", "1", "0", "" } }, "CAJA");
-            Assert.Equal("ACTIVO", Valor("SELECT descripcion FROM conPlanCuentas WHERE periodo = 2091 AND Naturaleza = 1 AND Clase = 0"));
-            Assert.Equal("CAJA", Valor("SELECT descripcion FROM conPlanCuentas WHERE periodo = 2091 AND cuenta = @p0", cuenta));
+            Assert.Equal("ACTIVO", Ejecutar("SELECT descripcion FROM conPlanCuentas WHERE periodo = 2091 AND Naturaleza = 1 AND Clase = 0"));
+            Assert.Equal("CAJA", Ejecutar("SELECT descripcion FROM conPlanCuentas WHERE periodo = 2091 AND cuenta = @p0", cuenta));
             InformesContables.Limpiar(2091);
         }
 
@@ -120,23 +110,23 @@ namespace CSharpTests
         [Fact]
         public void TipoDeComprobanteExistenteEscritoSinEnterSeActualizaConMensaje()
         {
-            InformesContables.Ejecutar("DELETE FROM conTipoComprobante WHERE codigo = 991");
-            InformesContables.Ejecutar("INSERT INTO conTipoComprobante (codigo, descripcion) VALUES (991, 'AJUSTE')");
+            SentBaseDatos.Ejecutar("DELETE FROM conTipoComprobante WHERE codigo = 991");
+            SentBaseDatos.Ejecutar("INSERT INTO conTipoComprobante (codigo, descripcion) VALUES (991, 'AJUSTE')");
             using (var frm = Pantalla<FrmTipoComprobante>())
             {
                 Escribir(frm, "TxtCodigo", "991");
                 Escribir(frm, "TxtDescripcion", "AJUSTE ANUAL");
                 Pulsar(frm, "BtnGrabar");
             }
-            Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM conTipoComprobante WHERE codigo = 991")));
-            Assert.Equal("AJUSTE ANUAL", Valor("SELECT descripcion FROM conTipoComprobante WHERE codigo = 991"));
-            InformesContables.Ejecutar("DELETE FROM conTipoComprobante WHERE codigo = 991");
+            Assert.Equal(1L, Convert.ToInt64(Ejecutar("SELECT COUNT(*) FROM conTipoComprobante WHERE codigo = 991")));
+            Assert.Equal("AJUSTE ANUAL", Ejecutar("SELECT descripcion FROM conTipoComprobante WHERE codigo = 991"));
+            SentBaseDatos.Ejecutar("DELETE FROM conTipoComprobante WHERE codigo = 991");
         }
 
         [Fact]
         public void BancoSeCreaCambiaYElimina()
         {
-            InformesContables.Ejecutar("DELETE FROM cobMisBancos WHERE codban = 991");
+            SentBaseDatos.Ejecutar("DELETE FROM cobMisBancos WHERE codban = 991");
             var banco = new Bancos(MdlVariables.StrCon) { codban = "991", ctacorriente = "00-123" };
             Assert.False(banco.Leer());
             banco.nomban = "BANCO PRUEBA"; banco.cuenta = "1010002"; banco.cuentaafecha = "0"; banco.mes = "1"; banco.agno = "2026";
@@ -147,7 +137,7 @@ namespace CSharpTests
             Assert.Equal(1500.5m, leido.SaldoInicial);
             leido.nomban = "BANCO CAMBIADO";
             Assert.True(leido.Grabar());
-            Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM cobMisBancos WHERE codban = 991 AND nomban = 'BANCO CAMBIADO'")));
+            Assert.Equal(1L, Convert.ToInt64(Ejecutar("SELECT COUNT(*) FROM cobMisBancos WHERE codban = 991 AND nomban = 'BANCO CAMBIADO'")));
             Assert.True(leido.Borrar());
             Assert.False(new Bancos(MdlVariables.StrCon) { codban = "991", ctacorriente = "00-123" }.Leer());
         }
@@ -155,7 +145,7 @@ namespace CSharpTests
         [Fact]
         public void FormaDePagoSinUsoSeElimina()
         {
-            InformesContables.Ejecutar("DELETE FROM VenCondicionPago WHERE codpag = 991");
+            SentBaseDatos.Ejecutar("DELETE FROM VenCondicionPago WHERE codpag = 991");
             var pago = new FormaPago(MdlVariables.StrCon) { codpag = "991" };
             Assert.False(pago.Leer());
             pago.nompag = "30 DIAS"; pago.candia = "30"; pago.tippag = "2";
@@ -175,27 +165,27 @@ namespace CSharpTests
         [Fact]
         public void ItemSeCambiaPorLaMarcaYNoSeEliminaSiLoUsaUnComprobante()
         {
-            InformesContables.Ejecutar("DELETE FROM conItem WHERE codigo = 991");
-            InformesContables.Ejecutar("DELETE FROM conComprobantes WHERE item = 991");
+            SentBaseDatos.Ejecutar("DELETE FROM conItem WHERE codigo = 991");
+            SentBaseDatos.Ejecutar("DELETE FROM conComprobantes WHERE item = 991");
             var item = new ClsPresupuesto(MdlVariables.StrCon) { coditem = "991", nomgrupo = "ARRIENDOS", ctaitem = "", activo = "1" };
             Assert.True(item.Grabar());
             // FrmItem elige el item de su lista: la marca hace que Grabar actualice.
             var elegido = new ClsPresupuesto(MdlVariables.StrCon) { coditem = "991", nomgrupo = "ARRIENDOS OFICINA", ctaitem = "", activo = "1", isondatabase = true };
             Assert.True(elegido.Grabar());
-            Assert.Equal("ARRIENDOS OFICINA", Valor("SELECT descripcion FROM conItem WHERE codigo = 991"));
+            Assert.Equal("ARRIENDOS OFICINA", Ejecutar("SELECT descripcion FROM conItem WHERE codigo = 991"));
             Assert.False(elegido.Uso());
-            InformesContables.Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, item) VALUES (2091, 1, 991, 1, 991)");
+            SentBaseDatos.Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, item) VALUES (2091, 1, 991, 1, 991)");
             Assert.True(new ClsPresupuesto(MdlVariables.StrCon) { coditem = "991" }.Uso());
-            InformesContables.Ejecutar("DELETE FROM conComprobantes WHERE item = 991");
+            SentBaseDatos.Ejecutar("DELETE FROM conComprobantes WHERE item = 991");
             Assert.True(elegido.Borrar());
-            Assert.Null(Valor("SELECT descripcion FROM conItem WHERE codigo = 991"));
+            Assert.Null(Ejecutar("SELECT descripcion FROM conItem WHERE codigo = 991"));
         }
 
         [Fact]
         public void AnalisisYSuTipoSeCreanCambianYEliminan()
         {
-            InformesContables.Ejecutar("DELETE FROM conAnalisis WHERE codigoAnalisis = 991");
-            InformesContables.Ejecutar("DELETE FROM conTipoAnalisis WHERE tipoAnalisis = 99");
+            SentBaseDatos.Ejecutar("DELETE FROM conAnalisis WHERE codigoAnalisis = 991");
+            SentBaseDatos.Ejecutar("DELETE FROM conTipoAnalisis WHERE tipoAnalisis = 99");
             var tipo = new Analisis(MdlVariables.StrCon) { tipo = "99" };
             Assert.False(tipo.LeerTipo());
             tipo.nomana = "PROYECTOS";
@@ -208,7 +198,7 @@ namespace CSharpTests
             Assert.True(leido.Leer());
             leido.nomana = "PROYECTO B";
             leido.Grabar();
-            Assert.Equal("PROYECTO B", Valor("SELECT descripcion FROM conAnalisis WHERE codigoAnalisis = 991"));
+            Assert.Equal("PROYECTO B", Ejecutar("SELECT descripcion FROM conAnalisis WHERE codigoAnalisis = 991"));
             Assert.Equal("", leido.Uso());
             Assert.True(leido.Borrar());
             Assert.False(new Analisis(MdlVariables.StrCon) { tipo = "99", codana = "991" }.Leer());
@@ -220,9 +210,9 @@ namespace CSharpTests
         {
             const string borrar = "DELETE FROM conAnalisis WHERE codigoAnalisis = 991; DELETE FROM conComprobantes WHERE analisis = 991;" +
                                   " DELETE FROM VenCondicionPago WHERE codpag = 991; DELETE FROM conCtacte WHERE rutcte = 99100100";
-            InformesContables.Ejecutar(borrar);
+            SentBaseDatos.Ejecutar(borrar);
             // El analisis 991 en un comprobante y la forma de pago 991 en una cuenta corriente.
-            InformesContables.Ejecutar("INSERT INTO conAnalisis (tipoAnalisis, codigoAnalisis, descripcion) VALUES (99, 991, 'PROYECTO A');" +
+            SentBaseDatos.Ejecutar("INSERT INTO conAnalisis (tipoAnalisis, codigoAnalisis, descripcion) VALUES (99, 991, 'PROYECTO A');" +
                                        " INSERT INTO conComprobantes (periodo, tipo, numero, linea, analisis) VALUES (2091, 1, 991, 1, 991);" +
                                        " INSERT INTO VenCondicionPago (codpag, nompag) VALUES (991, '30 DIAS');" +
                                        " INSERT INTO conCtacte (rutcte, nomcte, codpag) VALUES (99100100, 'CLIENTE', 991)");
@@ -237,16 +227,16 @@ namespace CSharpTests
                 Escribir(frm, "TxtCodpag", "991");
                 Pulsar(frm, "BtnEliminar");
             }
-            Assert.Equal("PROYECTO A", Valor("SELECT descripcion FROM conAnalisis WHERE codigoAnalisis = 991"));
-            Assert.Equal("30 DIAS", Valor("SELECT nompag FROM VenCondicionPago WHERE codpag = 991"));
-            InformesContables.Ejecutar(borrar);
+            Assert.Equal("PROYECTO A", Ejecutar("SELECT descripcion FROM conAnalisis WHERE codigoAnalisis = 991"));
+            Assert.Equal("30 DIAS", Ejecutar("SELECT nompag FROM VenCondicionPago WHERE codpag = 991"));
+            SentBaseDatos.Ejecutar(borrar);
         }
 
         [Fact]
         public void UnidadDeNegocioConDocumentosEstaEnUso()
         {
-            InformesContables.Ejecutar("DELETE FROM conUnidadNegocio WHERE idunineg = 991");
-            InformesContables.Ejecutar("DELETE FROM cyvEncabezado WHERE unidad_negocio = 991");
+            SentBaseDatos.Ejecutar("DELETE FROM conUnidadNegocio WHERE idunineg = 991");
+            SentBaseDatos.Ejecutar("DELETE FROM cyvEncabezado WHERE unidad_negocio = 991");
             var unidad = new UniNeg(MdlVariables.StrCon) { codcen = "991" };
             Assert.False(unidad.Leer());
             unidad.nomcen = "SUCURSAL NORTE"; unidad.coment = ""; unidad.activo = "1"; unidad.tipoAnalisis = "0"; unidad.Analisis = "0";
@@ -256,9 +246,9 @@ namespace CSharpTests
             leida.nomcen = "SUCURSAL NORTE 2";
             Assert.True(leida.Grabar());
             Assert.Equal("", leida.Uso());
-            InformesContables.Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, unidad_negocio) VALUES (2, 1, 2091, 33, 99101, 991)");
+            SentBaseDatos.Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, unidad_negocio) VALUES (2, 1, 2091, 33, 99101, 991)");
             Assert.Contains("Ventas", leida.Uso());
-            InformesContables.Ejecutar("DELETE FROM cyvEncabezado WHERE unidad_negocio = 991");
+            SentBaseDatos.Ejecutar("DELETE FROM cyvEncabezado WHERE unidad_negocio = 991");
             Assert.True(leida.Borrar());
             Assert.False(new UniNeg(MdlVariables.StrCon) { codcen = "991" }.Leer());
         }
@@ -266,9 +256,9 @@ namespace CSharpTests
         [Fact]
         public void AyudaDeDocumentosDevuelveElDocumentoElegido()
         {
-            InformesContables.Ejecutar("DELETE FROM cyvEncabezado WHERE rut = 99100100");
-            InformesContables.Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, rut) VALUES (1, 3, 2091, 33, 99102, 4455, 99100100)");
-            InformesContables.Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, rut) VALUES (2, 3, 2091, 33, 99103, 7788, 99100100)");
+            SentBaseDatos.Ejecutar("DELETE FROM cyvEncabezado WHERE rut = 99100100");
+            SentBaseDatos.Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, rut) VALUES (1, 3, 2091, 33, 99102, 4455, 99100100)");
+            SentBaseDatos.Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, rut) VALUES (2, 3, 2091, 33, 99103, 7788, 99100100)");
             var filtro = new Dictionary<string, string> { { "Tipo_Ingreso", "1" }, { "Periodo", "0" }, { "Mes", "0" }, { "TipoDocto", "33" }, { "Desde", "2" }, { "Tipo_Filtro", "4" } };
             MdlVariables.retornoInteger = 0;
             using (var ayuda = new ayuDocDoctos { Tag = filtro, rutCte = "99100100" })
@@ -281,7 +271,7 @@ namespace CSharpTests
             }
             Assert.Equal("4455", filtro["Numero_Docto"]);
             Assert.Equal(99102L, MdlVariables.retornoInteger);
-            InformesContables.Ejecutar("DELETE FROM cyvEncabezado WHERE rut = 99100100");
+            SentBaseDatos.Ejecutar("DELETE FROM cyvEncabezado WHERE rut = 99100100");
         }
     }
 }

@@ -6,6 +6,7 @@ using System.Reflection;
 using System.Windows.Forms;
 using Contabilidad;
 using Xunit;
+using static CSharpTests.SentBaseDatos;
 
 namespace CSharpTests
 {
@@ -31,9 +32,6 @@ namespace CSharpTests
         }
 
         private static T C<T>(object objeto, string nombre) => (T)Miembro(objeto, nombre);
-
-        private static object Llamar(object objeto, string metodo, params object[] argumentos) =>
-            objeto.GetType().GetMethod(metodo, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).Invoke(objeto, argumentos);
 
         /// <summary>Un clic en un boton de la cinta o de un panel, como lo da el usuario.</summary>
         private static void Clic(object boton)
