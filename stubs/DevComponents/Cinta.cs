@@ -4,6 +4,7 @@
 using System;
 using System.ComponentModel;
 using System.Drawing;
+using System.Linq;
 using System.Windows.Forms;
 
 namespace DevComponents.DotNetBar
@@ -151,9 +152,36 @@ namespace DevComponents.DotNetBar
         }
     }
 
-    /// <summary>The area under a ribbon tab; it holds the tab's RibbonBars.</summary>
+    /// <summary>
+    /// The area under a ribbon tab; it holds the tab's RibbonBars. They stand side by side in the order of
+    /// their places, each as wide as its items; when they don't all fit, the widest give up width and their
+    /// last items go to the drop-down at their right end, so that every button stays within reach.
+    /// </summary>
     public class RibbonPanel : Panel
     {
+        private const int Separacion = 4;
+
+        protected override void OnLayout(LayoutEventArgs levent)
+        {
+            base.OnLayout(levent);
+            var barras = Controls.OfType<RibbonBar>().OrderBy(b => b.Lugar).ToList();
+            var visibles = barras.Where(b => b.Mostrada).ToList();
+            var anchos = visibles.ToDictionary(b => b, b => b.AnchoPreferido());
+            int resto = ClientSize.Width - Separacion * Math.Max(0, visibles.Count - 1);
+            int quedan = visibles.Count;
+            foreach (var b in visibles.OrderBy(v => anchos[v]))
+            {
+                anchos[b] = Math.Max(RibbonBar.AnchoMinimo, Math.Min(anchos[b], resto / quedan));
+                resto -= anchos[b];
+                quedan--;
+            }
+            int x = 0;
+            foreach (var b in barras)
+            {
+                b.SetBounds(x, b.Top, b.Mostrada ? anchos[b] : b.Width, b.Height);
+                if (b.Mostrada) x += anchos[b] + Separacion;
+            }
+        }
     }
 
     /// <summary>A group of ribbon buttons with its title under them.</summary>
@@ -181,6 +209,32 @@ namespace DevComponents.DotNetBar
         public string LicenseKey { get; set; }
         public eDotNetBarStyle Style { get; set; }
 
+        /// <summary>The narrowest a bar gets: the drop-down of its items and a little of the first one.</summary>
+        internal const int AnchoMinimo = 60;
+
+        /// <summary>Where the bar was placed when it was added to its panel: the panel keeps the bars in this order.</summary>
+        internal int Lugar { get; private set; }
+
+        /// <summary>Whether the bar is set visible (Visible also answers false while its tab is not chosen).</summary>
+        internal bool Mostrada { get; private set; } = true;
+
+        /// <summary>The width that shows all the items and the title.</summary>
+        internal int AnchoPreferido() =>
+            Math.Max(barra.GetPreferredSize(Size.Empty).Width, TextRenderer.MeasureText(Text ?? "", titulo.Font).Width + 8);
+
+        protected override void OnParentChanged(EventArgs e)
+        {
+            Lugar = Left;
+            base.OnParentChanged(e);
+        }
+
+        protected override void SetVisibleCore(bool value)
+        {
+            Mostrada = value;
+            base.SetVisibleCore(value);
+            Parent?.PerformLayout();
+        }
+
         protected override void OnTextChanged(EventArgs e)
         {
             titulo.Text = Text;
@@ -193,6 +247,7 @@ namespace DevComponents.DotNetBar
             barra.Items.Clear();
             MostradorElementos.Llenar(barra.Items, Items, false, true);
             barra.ResumeLayout();
+            Parent?.PerformLayout();
         }
     }
 
@@ -220,6 +275,15 @@ namespace DevComponents.DotNetBar
         public bool Stretch { get; set; }
         public eDotNetBarStyle Style { get; set; }
 
+        /// <summary>The height of the items: the suite sizes a bar docked at the top or bottom to it.</summary>
+        private int AltoItems =>
+            barra != null && (Dock == DockStyle.Top || Dock == DockStyle.Bottom) ? barra.GetPreferredSize(Size.Empty).Height : 0;
+
+        protected override void SetBoundsCore(int x, int y, int width, int height, BoundsSpecified specified)
+        {
+            base.SetBoundsCore(x, y, width, Math.Max(height, AltoItems), specified);
+        }
+
         protected override void OnFontChanged(EventArgs e)
         {
             barra.Font = Font;
@@ -232,6 +296,7 @@ namespace DevComponents.DotNetBar
             barra.Items.Clear();
             MostradorElementos.Llenar(barra.Items, Items, false, false);
             barra.ResumeLayout();
+            if (Height < AltoItems) Height = AltoItems;
         }
 
         public void BeginInit() { }
