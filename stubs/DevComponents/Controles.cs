@@ -4,6 +4,7 @@
 using System;
 using System.ComponentModel;
 using System.Drawing;
+using System.Runtime.InteropServices;
 using System.Windows.Forms;
 using DevComponents.Editors;
 
@@ -14,12 +15,48 @@ namespace DevComponents.DotNetBar
         private eImagePosition posicionImagen;
         private eButtonTextAlignment alineacion;
         private string textoMarcado;
+        private Image imagen;
+        private bool pintando;
 
         /// <summary>The text as set (it may carry markup); the button shows it without the tags.</summary>
         public override string Text
         {
-            get => textoMarcado ?? base.Text;
+            get => pintando ? "" : textoMarcado ?? base.Text;
             set { textoMarcado = value; base.Text = Marcado.Quitar(value); }
+        }
+
+        /// <summary>The image beside the text (the button draws it, see OnPaint).</summary>
+        public new Image Image
+        {
+            get => imagen;
+            set { imagen = value; Invalidate(); }
+        }
+
+        // The suite draws its buttons itself: the base paints the face only, the image and the text without its
+        // markup are drawn here, the text also where the button is lower than the base's text margins need.
+        protected override void OnPaint(PaintEventArgs e)
+        {
+            pintando = true;
+            try { base.OnPaint(e); }
+            finally { pintando = false; }
+            var area = Rectangle.Inflate(ClientRectangle, -3, -2);
+            if (imagen != null)
+            {
+                var tam = ImageFixedSize.IsEmpty ? imagen.Size : ImageFixedSize;
+                var img = new Rectangle(area.X + (area.Width - tam.Width) / 2, area.Y + (area.Height - tam.Height) / 2, tam.Width, tam.Height);
+                switch (TextImageRelation)
+                {
+                    case TextImageRelation.ImageBeforeText: img.X = area.X; area.X += tam.Width; area.Width -= tam.Width; break;
+                    case TextImageRelation.TextBeforeImage: img.X = area.Right - tam.Width; area.Width -= tam.Width; break;
+                    case TextImageRelation.ImageAboveText: img.Y = area.Y; area.Y += tam.Height; area.Height -= tam.Height; break;
+                    case TextImageRelation.TextAboveImage: img.Y = area.Bottom - tam.Height; area.Height -= tam.Height; break;
+                }
+                e.Graphics.DrawImage(imagen, img);
+            }
+            var flags = TextFormatFlags.VerticalCenter | TextFormatFlags.WordBreak
+                      | (TextAlign == ContentAlignment.MiddleLeft ? TextFormatFlags.Left
+                      : TextAlign == ContentAlignment.MiddleRight ? TextFormatFlags.Right : TextFormatFlags.HorizontalCenter);
+            TextRenderer.DrawText(e.Graphics, base.Text, Font, area, Enabled ? ForeColor : SystemColors.GrayText, flags);
         }
 
         public eButtonColor ColorTable { get; set; }
@@ -80,17 +117,25 @@ namespace DevComponents.DotNetBar
 
 namespace DevComponents.DotNetBar.Controls
 {
-    /// <summary>A text box that can show a button at its right (ButtonCustom) raising ButtonCustomClick.</summary>
+    /// <summary>
+    /// A text box that can show a button at its right (ButtonCustom) raising ButtonCustomClick. The text
+    /// area ends where the button starts; the button lies over that strip of the box, beside it in the
+    /// box's parent.
+    /// </summary>
     public class TextBoxX : TextBox
     {
-        private readonly Button botonCustom;
+        private readonly ButtonX botonCustom;
 
         public TextBoxX()
         {
-            botonCustom = new Button { Dock = DockStyle.Right, Width = 22, Visible = false, TabStop = false, Cursor = Cursors.Default, Text = "..." };
+            botonCustom = new ButtonX { Width = 22, Visible = false, TabStop = false, Cursor = Cursors.Default, Text = "..." };
             botonCustom.Click += (s, e) => OnButtonCustomClick(EventArgs.Empty);
-            Controls.Add(botonCustom);
-            ButtonCustom = new InputButtonSettings(() => ButtonCustom.Mostrar(botonCustom));
+            ButtonCustom = new InputButtonSettings(() =>
+            {
+                ButtonCustom.Mostrar(botonCustom);
+                ColocarBoton();
+                if (IsHandleCreated) RecreateHandle();
+            });
         }
 
         public ElementStyle Border { get; } = new ElementStyle();
@@ -110,6 +155,51 @@ namespace DevComponents.DotNetBar.Controls
                 return;
             }
             base.OnKeyDown(e);
+        }
+
+        // WM_NCCALCSIZE: the button's width is taken from the right of the text area.
+        protected override void WndProc(ref Message m)
+        {
+            base.WndProc(ref m);
+            if (m.Msg == 0x83 && ButtonCustom != null && ButtonCustom.Visible)
+                Marshal.WriteInt32(m.LParam, 8, Marshal.ReadInt32(m.LParam, 8) - botonCustom.Width);
+        }
+
+        /// <summary>Puts the button over the right end of the box, inside its border.</summary>
+        private void ColocarBoton()
+        {
+            if (ButtonCustom == null) return; // the base constructor sizes the box before this one runs
+            if (!ButtonCustom.Visible && botonCustom.Parent == null) return;
+            if (botonCustom.Parent != Parent)
+            {
+                botonCustom.Parent?.Controls.Remove(botonCustom);
+                if (Parent != null)
+                {
+                    Parent.Controls.Add(botonCustom);
+                    Parent.Controls.SetChildIndex(botonCustom, Parent.Controls.GetChildIndex(this));
+                }
+            }
+            int borde = (Height - ClientSize.Height) / 2;
+            botonCustom.SetBounds(Right - borde - botonCustom.Width, Top + borde, botonCustom.Width, Height - 2 * borde);
+            botonCustom.Visible = ButtonCustom.Visible && Visible;
+            botonCustom.Enabled = Enabled;
+        }
+
+        protected override void OnParentChanged(EventArgs e) { base.OnParentChanged(e); ColocarBoton(); }
+        protected override void OnLocationChanged(EventArgs e) { base.OnLocationChanged(e); ColocarBoton(); }
+        protected override void OnSizeChanged(EventArgs e) { base.OnSizeChanged(e); ColocarBoton(); }
+        protected override void OnVisibleChanged(EventArgs e) { base.OnVisibleChanged(e); ColocarBoton(); }
+
+        protected override void OnEnabledChanged(EventArgs e)
+        {
+            base.OnEnabledChanged(e);
+            if (botonCustom != null) botonCustom.Enabled = Enabled;
+        }
+
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing) botonCustom.Dispose();
+            base.Dispose(disposing);
         }
     }
 

@@ -36,7 +36,7 @@ namespace DevComponents.Editors
         internal bool Responde(Keys teclas) => Visible && Shortcut != eShortcut.None && teclas == (Keys)Shortcut;
 
         /// <summary>Shows these settings on <paramref name="boton"/>.</summary>
-        internal void Mostrar(Button boton)
+        internal void Mostrar(ButtonX boton)
         {
             boton.Visible = Visible;
             boton.Image = Image;
@@ -51,7 +51,7 @@ namespace DevComponents.Editors
     public abstract class NumericInputBase : Control, ISupportInitialize
     {
         private readonly TextBox caja;
-        private readonly Button botonCustom;
+        private readonly ButtonX botonCustom;
         private readonly VScrollBar flechas;
         private bool mostrarFlechas;
         private eHorizontalAlignment alineacion;
@@ -60,7 +60,7 @@ namespace DevComponents.Editors
         protected NumericInputBase()
         {
             caja = new TextBox { Dock = DockStyle.Fill };
-            botonCustom = new Button { Dock = DockStyle.Right, Width = 22, Visible = false, TabStop = false, Text = "..." };
+            botonCustom = new ButtonX { Dock = DockStyle.Right, Width = 22, Visible = false, TabStop = false, Text = "..." };
             flechas = new VScrollBar { Dock = DockStyle.Right, Width = 16, Visible = false, TabStop = false, Minimum = 0, Maximum = 2, LargeChange = 1, SmallChange = 1, Value = 1 };
             Controls.Add(caja);
             Controls.Add(flechas);
