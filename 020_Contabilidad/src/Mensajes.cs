@@ -26,7 +26,8 @@ namespace Contabilidad
             LblMensaje.Dock = DockStyle.Fill;
             Controls.Add(LblMensaje);
             Controls.Add(LblTitulo);
-            TmrCierre.Tick += (s, e) => { TmrCierre.Stop(); Close(); };
+            // Se oculta (no Close): mientras otra ventana es modal, Mono no cierra las demas.
+            TmrCierre.Tick += (s, e) => { TmrCierre.Stop(); Hide(); };
         }
 
         public void Mostrar(Form owner, string titulo, string mensaje, int segundos)
