@@ -184,7 +184,7 @@ namespace DevComponents.DotNetBar
             base.OnLayout(levent);
         }
 
-        /// <summary>Shows the chosen tab's panel (the first visible tab's when the chosen one is hidden).</summary>
+        /// <summary>Shows the chosen tab's panel (the first visible tab's when the chosen one is hidden; none when no tab is).</summary>
         internal void Actualizar()
         {
             if (Tabs.Count > 0 && (elegida < 0 || elegida >= Tabs.Count || !Tabs[elegida].Visible))
@@ -278,7 +278,7 @@ namespace DevComponents.DotNetBar
 
         void IMostradorElementos.Reconstruir() => Actualizar();
 
-        /// <summary>Shows the chosen tab's panel (the first visible tab's when the chosen one is hidden).</summary>
+        /// <summary>Shows the chosen tab's panel (the first visible tab's when the chosen one is hidden; none when no tab is).</summary>
         internal void Actualizar()
         {
             if (Tabs.Count > 0 && (elegida < 0 || elegida >= Tabs.Count || !Tabs[elegida].Visible))
@@ -288,7 +288,7 @@ namespace DevComponents.DotNetBar
                 if (primera >= 0 || elegida >= Tabs.Count) elegida = primera;
             }
             for (int i = 0; i < Tabs.Count; i++)
-                if (Tabs[i] is SuperTabItem t && t.AttachedControl != null) t.AttachedControl.Visible = i == elegida;
+                if (Tabs[i] is SuperTabItem t && t.AttachedControl != null) t.AttachedControl.Visible = i == elegida && t.Visible;
             fila.Invalidate();
         }
 
