@@ -1,7 +1,9 @@
 using System;
 using System.IO;
+using System.Linq;
 using System.Reflection;
 using System.Runtime.Serialization;
+using System.Windows.Forms;
 using Contabilidad;
 using Xunit;
 
@@ -27,7 +29,9 @@ namespace CSharpTests
 
         private static T Campo<T>(object objeto, string nombre)
         {
-            return (T)objeto.GetType().GetField(nombre, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).GetValue(objeto);
+            const BindingFlags flags = BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public;
+            FieldInfo campo = objeto.GetType().GetField(nombre, flags);
+            return (T)(campo != null ? campo.GetValue(objeto) : objeto.GetType().GetProperty(nombre, flags).GetValue(objeto));
         }
 
         [Fact]
@@ -51,29 +55,16 @@ namespace CSharpTests
             File.Delete(ini);
         }
 
-        [Fact]
-        public void ConfirmaMenuHabilitaYOcultaPorPermiso()
+        /// <summary>El formulario pide un hilo STA, como el del programa.</summary>
+        private static void EnHiloSta(Action prueba)
         {
             MdlVariables.StrCon = "Data Source=127.0.0.1," + Puerto() + ";Initial Catalog=PELDAREX_760000000;User ID=sa;Password=peldarex";
-            // El formulario pide un hilo STA, como el del programa.
             Exception error = null;
             var hilo = new System.Threading.Thread(() =>
             {
                 try
                 {
-                    using (var menu = new FrmMenuPrincipal())
-                    {
-                        MdlVariables.login_id = "admin";
-                        menu.Confirma_Menu();
-                        Assert.True(Campo<DevComponents.DotNetBar.ButtonItem>(menu, "BtnOpciones").Enabled);
-                        Assert.True(Campo<DevComponents.DotNetBar.RibbonTabItem>(menu, "RtiActivoFijo").Visible);
-
-                        // Un usuario sin filas de permiso no tiene ninguna opcion.
-                        MdlVariables.login_id = "sinpermisos";
-                        menu.Confirma_Menu();
-                        Assert.False(Campo<DevComponents.DotNetBar.ButtonItem>(menu, "BtnOpciones").Enabled);
-                        Assert.False(Campo<DevComponents.DotNetBar.RibbonTabItem>(menu, "RtiActivoFijo").Visible);
-                    }
+                    prueba();
                 }
                 catch (Exception ex)
                 {
@@ -85,6 +76,70 @@ namespace CSharpTests
             hilo.Join();
             if (error != null)
                 throw new Exception(error.Message, error);
+        }
+
+        [Fact]
+        public void ConfirmaMenuHabilitaYOcultaPorPermiso()
+        {
+            EnHiloSta(() =>
+            {
+                using (var menu = new FrmMenuPrincipal())
+                {
+                    MdlVariables.login_id = "admin";
+                    menu.Confirma_Menu();
+                    Assert.True(Campo<DevComponents.DotNetBar.ButtonItem>(menu, "BtnOpciones").Enabled);
+                    Assert.True(Campo<DevComponents.DotNetBar.RibbonTabItem>(menu, "RtiActivoFijo").Visible);
+
+                    // Un usuario sin filas de permiso no tiene ninguna opcion.
+                    MdlVariables.login_id = "sinpermisos";
+                    menu.Confirma_Menu();
+                    Assert.False(Campo<DevComponents.DotNetBar.ButtonItem>(menu, "BtnOpciones").Enabled);
+                    Assert.False(Campo<DevComponents.DotNetBar.RibbonTabItem>(menu, "RtiActivoFijo").Visible);
+                }
+            });
+        }
+
+        [Fact]
+        public void NotasIfrsSeAbrenDesdeLaCintaEnLaVentanaDeSuDisenador()
+        {
+            EnHiloSta(() =>
+            {
+                using (var menu = new FrmMenuPrincipal())
+                {
+                    // La barra IFRS es mas ancha que la ventana (1024): su ultimo boton queda igual al alcance.
+                    Campo<DevComponents.DotNetBar.RibbonTabItem>(menu, "RibbonTabItem2").Checked = true;
+                    menu.PerformLayout();
+                    var barra = Campo<DevComponents.DotNetBar.RibbonBar>(menu, "RibbonBar19");
+                    var tira = barra.Controls.OfType<ToolStrip>().Single();
+                    var boton = tira.Items.Cast<ToolStripItem>().Single(i => i.Text == "Notas IFRS");
+                    var alcance = boton.Placement == ToolStripItemPlacement.Main ? boton.Bounds : tira.OverflowButton.Bounds;
+                    Assert.True(barra.Left + alcance.Right <= menu.ClientSize.Width);
+
+                    boton.PerformClick();
+                    var notas = Application.OpenForms.OfType<FrmNotasIfrs>().Single();
+                    Assert.True(notas.Visible);
+                    notas.Close();
+                }
+            });
+        }
+
+        [Fact]
+        public void AvisoDeConexionSeCierraSoloConOtraVentanaModalAbierta()
+        {
+            EnHiloSta(() =>
+            {
+                // El aviso del inicio dura 1 s; un cuadro modal sigue abierto 3 s.
+                MdlVariables.Mensaje_Balloom(null, "Contabilidad", "Conexión establecida", 1, 1);
+                var globo = Application.OpenForms.OfType<BalloonBase>().Single(f => f.Visible);
+                using (var modal = new Form())
+                {
+                    var reloj = new Timer { Interval = 3000 };
+                    reloj.Tick += (s, e) => { reloj.Stop(); modal.Close(); };
+                    reloj.Start();
+                    modal.ShowDialog();
+                }
+                Assert.False(globo.Visible);
+            });
         }
 
         [Fact]
