@@ -48,9 +48,12 @@ namespace CSharpTests
             return tabla;
         }
 
+        /// <summary>El campo de la pantalla por su nombre, o la propiedad donde el diseñador lo declara asi.</summary>
         public static T Campo<T>(object objeto, string nombre)
         {
-            return (T)objeto.GetType().GetField(nombre, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).GetValue(objeto);
+            const BindingFlags flags = BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public;
+            FieldInfo campo = objeto.GetType().GetField(nombre, flags);
+            return (T)(campo != null ? campo.GetValue(objeto) : objeto.GetType().GetProperty(nombre, flags).GetValue(objeto));
         }
 
         public static object Llamar(object objeto, string metodo, params object[] argumentos)
