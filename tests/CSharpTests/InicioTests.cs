@@ -147,6 +147,8 @@ namespace CSharpTests
                     modal.ShowDialog();
                 }
                 Assert.False(globo.Visible);
+                // El globo oculto es de este hilo: se libera aqui, no lo toma la ventana de otra prueba.
+                globo.Dispose();
             });
         }
 
