@@ -311,16 +311,13 @@ namespace Reports
             this.Text142.TextValue = "";
         }
 
+        // The account header's totals (Text71, Text72 and the balance Text74, GroupHeaderBand3) start and end with the account group.
         public void GroupHeaderBand3__BeginRender(object sender, System.EventArgs e)
         {
             this.Text71_Sum.Init();
             this.Text71.TextValue = "";
             this.Text72_Sum.Init();
             this.Text72.TextValue = "";
-        }
-
-        public void Datasp_conAnalisisCtaCte__BeginRender(object sender, System.EventArgs e)
-        {
             this.Text74_Sum1.Init();
             this.Text74.TextValue = "";
             this.Text74_Sum2.Init();
@@ -374,10 +371,6 @@ namespace Reports
         {
             this.Text71.SetText(new Stimulsoft.Report.Components.StiGetValue(this.Text71_GetValue_End));
             this.Text72.SetText(new Stimulsoft.Report.Components.StiGetValue(this.Text72_GetValue_End));
-        }
-
-        public void Datasp_conAnalisisCtaCte__EndRender(object sender, System.EventArgs e)
-        {
             this.Text74.SetText(new Stimulsoft.Report.Components.StiGetValue(this.Text74_GetValue_End));
         }
 

@@ -83,7 +83,7 @@ namespace Reports
             this.PageHeaderBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text8 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text8)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text8)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text8)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.05, 9.3, 0.6);
             ((Stimulsoft.Report.StiBase)(Text8)).Name = "Text8";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text8)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text8__GetValue);
             Text8.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -98,7 +98,7 @@ namespace Reports
             Text8.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text17 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text17)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text17)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.77, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text17)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.65, 1.3, 0.6);
             ((Stimulsoft.Report.StiBase)(Text17)).Name = "Text17";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text17)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text17__GetValue);
             Text17.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -113,7 +113,7 @@ namespace Reports
             Text17.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text18 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text18)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text18)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text18)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.5, 0.65, 1.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text18)).Name = "Text18";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text18)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text18__GetValue);
             Text18.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -128,7 +128,7 @@ namespace Reports
             Text18.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text28 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text28)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text28)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.31, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text28)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.3, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text28)).Name = "Text28";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text28)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text28__GetValue);
             Text28.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -144,7 +144,7 @@ namespace Reports
             Text28.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text29 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text29)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text29)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text29)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.4, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text29)).Name = "Text29";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text29)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text29__GetValue);
             Text29.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -160,7 +160,7 @@ namespace Reports
             Text29.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text30 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text30)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text30)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.85, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text30)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text30)).Name = "Text30";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text30)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text30__GetValue);
             Text30.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -176,7 +176,7 @@ namespace Reports
             Text30.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text38 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text38)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text38)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.62, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text38)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.1, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text38)).Name = "Text38";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text38)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text38__GetValue);
             Text38.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -192,7 +192,7 @@ namespace Reports
             Text38.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text39 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text39)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text39)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.39, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text39)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.2, 0.65, 2.2, 0.6);
             ((Stimulsoft.Report.StiBase)(Text39)).Name = "Text39";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text39)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text39__GetValue);
             Text39.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -207,7 +207,7 @@ namespace Reports
             Text39.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text40 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text40)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text40)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.16, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text40)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.4, 0.65, 1, 0.6);
             ((Stimulsoft.Report.StiBase)(Text40)).Name = "Text40";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text40)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text40__GetValue);
             Text40.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -223,7 +223,7 @@ namespace Reports
             Text40.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text41 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text41)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text41)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.93, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text41)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.9, 0.65, 1, 0.6);
             ((Stimulsoft.Report.StiBase)(Text41)).Name = "Text41";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text41)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text41__GetValue);
             Text41.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -239,7 +239,7 @@ namespace Reports
             Text41.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text42 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text42)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text42)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text42)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.9, 0.65, 0.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text42)).Name = "Text42";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text42)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text42__GetValue);
             Text42.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -254,7 +254,7 @@ namespace Reports
             Text42.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text43 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text43)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text43)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.77, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text43)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.6, 0.65, 0.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text43)).Name = "Text43";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text43)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text43__GetValue);
             Text43.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -269,7 +269,7 @@ namespace Reports
             Text43.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text44 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text44)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text44)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text44)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.4, 0.65, 0.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text44)).Name = "Text44";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text44)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text44__GetValue);
             Text44.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -284,7 +284,7 @@ namespace Reports
             Text44.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text45 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text45)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text45)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.31, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text45)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 9.2, 0.6);
             ((Stimulsoft.Report.StiBase)(Text45)).Name = "Text45";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text45)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text45__GetValue);
             Text45.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -299,7 +299,8 @@ namespace Reports
             Text45.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text46 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text46)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text46)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text46)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.7, 0.05, 4, 0.6);
+            Text46.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text46)).Name = "Text46";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text46)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text46__GetValue);
             Text46.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -376,7 +377,8 @@ namespace Reports
             this.HeaderBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text51 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text51)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text51)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text51)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.6);
+            Text51.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text51)).Name = "Text51";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text51)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text51__GetValue);
             Text51.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -391,7 +393,8 @@ namespace Reports
             Text51.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text53 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text53)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text53)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text53)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.6);
+            Text53.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text53)).Name = "Text53";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text53)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text53__GetValue);
             Text53.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -406,7 +409,8 @@ namespace Reports
             Text53.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text55 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text55)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text55)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text55)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.6);
+            Text55.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text55)).Name = "Text55";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text55)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text55__GetValue);
             Text55.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -421,7 +425,7 @@ namespace Reports
             Text55.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text56 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text56)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text56)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text56)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.4, 0.05, 5.3, 0.6);
             ((Stimulsoft.Report.StiBase)(Text56)).Name = "Text56";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text56)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text56__GetValue);
             Text56.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -442,7 +446,7 @@ namespace Reports
             this.GroupHeaderBand4.GetBookmark += new Stimulsoft.Report.Events.StiValueEventHandler(this.GroupHeaderBand4__GetBookmark);
             Text54 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text54)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text54)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text54)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.4, 0.05, 1, 0.5);
             ((Stimulsoft.Report.StiBase)(Text54)).Name = "Text54";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text54)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text54__GetValue);
             Text54.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -457,7 +461,7 @@ namespace Reports
             Text54.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text75 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text75)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text75)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text75)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.4, 0.05, 4.3, 0.5);
             ((Stimulsoft.Report.StiBase)(Text75)).Name = "Text75";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text75)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text75__GetValue);
             Text75.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -472,7 +476,7 @@ namespace Reports
             Text75.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text48 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text48)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text48)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text48)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text48.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text48)).Name = "Text48";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text48)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text48__GetValue);
@@ -489,7 +493,8 @@ namespace Reports
             Text48.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text49 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text49)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text49)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.62, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text49)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
+            Text49.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text49)).Name = "Text49";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text49)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text49__GetValue);
             Text49.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -504,7 +509,8 @@ namespace Reports
             Text49.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text50 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text50)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text50)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.16, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text50)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
+            Text50.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text50)).Name = "Text50";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text50)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text50__GetValue);
             Text50.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -525,7 +531,7 @@ namespace Reports
             this.DataBand1.Sort = new string[0];
             Text57 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text57)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text57)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 2.77, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text57)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.8, 0.5);
             ((Stimulsoft.Report.StiBase)(Text57)).Name = "Text57";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text57)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text57__GetValue);
             Text57.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -541,7 +547,7 @@ namespace Reports
             Text57.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text58 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text58)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text58)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.77, 0.05, 2.77, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text58)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.8, 0.05, 1.4, 0.5);
             ((Stimulsoft.Report.StiBase)(Text58)).Name = "Text58";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text58)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text58__GetValue);
             ((Stimulsoft.Report.Components.StiComponent)(Text58)).GetTag += new Stimulsoft.Report.Events.StiValueEventHandler(this.Text58__GetTag);
@@ -557,7 +563,7 @@ namespace Reports
             Text58.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text59 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text59)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text59)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.05, 2.77, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text59)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4, 0.05, 1.8, 0.5);
             ((Stimulsoft.Report.StiBase)(Text59)).Name = "Text59";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text59)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text59__GetValue);
             Text59.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -572,7 +578,7 @@ namespace Reports
             Text59.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text60 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text60)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text60)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.31, 0.05, 2.77, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text60)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.8, 0.05, 7.2, 0.5);
             ((Stimulsoft.Report.StiBase)(Text60)).Name = "Text60";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text60)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text60__GetValue);
             Text60.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -587,7 +593,7 @@ namespace Reports
             Text60.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text61 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text61)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text61)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.05, 2.77, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text61)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text61.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text61)).Name = "Text61";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text61)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text61__GetValue);
@@ -604,7 +610,7 @@ namespace Reports
             Text61.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text62 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text62)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text62)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.85, 0.05, 2.77, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text62)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Text62.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text62)).Name = "Text62";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text62)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text62__GetValue);
@@ -621,7 +627,7 @@ namespace Reports
             Text62.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text63 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text63)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text63)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.62, 0.05, 2.77, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text63)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.2, 0.05, 0.8, 0.5);
             ((Stimulsoft.Report.StiBase)(Text63)).Name = "Text63";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text63)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text63__GetValue);
             Text63.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -636,7 +642,7 @@ namespace Reports
             Text63.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text64 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text64)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text64)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.39, 0.05, 2.77, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text64)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text64.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text64)).Name = "Text64";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text64)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text64__GetValue);
@@ -653,7 +659,7 @@ namespace Reports
             Text64.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text65 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text65)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text65)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.16, 0.05, 2.77, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text65)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.4, 0.05, 1, 0.5);
             ((Stimulsoft.Report.StiBase)(Text65)).Name = "Text65";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text65)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text65__GetValue);
             Text65.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -668,7 +674,7 @@ namespace Reports
             Text65.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text70 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text70)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text70)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.93, 0.05, 2.77, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text70)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.4, 0.05, 4.3, 0.5);
             ((Stimulsoft.Report.StiBase)(Text70)).Name = "Text70";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text70)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text70__GetValue);
             Text70.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -691,7 +697,7 @@ namespace Reports
             this.GroupFooterBand4.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text80 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text80)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text80)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text80)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 13, 0.5);
             ((Stimulsoft.Report.StiBase)(Text80)).Name = "Text80";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text80)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text80__GetValue);
             Text80.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -707,7 +713,7 @@ namespace Reports
             Text80.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text81 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text81)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text81)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text81)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text81.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text81)).Name = "Text81";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text81)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text81__GetValue);
@@ -724,7 +730,7 @@ namespace Reports
             Text81.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text82 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text82)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text82)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text82)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Text82.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text82)).Name = "Text82";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text82)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text82__GetValue);
@@ -741,7 +747,7 @@ namespace Reports
             Text82.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text83 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text83)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text83)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text83)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text83.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text83)).Name = "Text83";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text83)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text83__GetValue);
@@ -762,7 +768,7 @@ namespace Reports
             this.FooterBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text87 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text87)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text87)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text87)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 13, 0.5);
             ((Stimulsoft.Report.StiBase)(Text87)).Name = "Text87";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text87)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text87__GetValue);
             Text87.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -778,7 +784,7 @@ namespace Reports
             Text87.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text84 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text84)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text84)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text84)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text84.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text84)).Name = "Text84";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text84)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text84__GetValue);
@@ -795,7 +801,7 @@ namespace Reports
             Text84.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text85 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text85)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text85)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text85)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Text85.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text85)).Name = "Text85";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text85)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text85__GetValue);
@@ -812,7 +818,7 @@ namespace Reports
             Text85.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text86 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text86)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text86)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text86)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text86.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text86)).Name = "Text86";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text86)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text86__GetValue);
@@ -846,7 +852,7 @@ namespace Reports
             this.PageHeaderBand3.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text52 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text52)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text52)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text52)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.05, 9.3, 0.6);
             ((Stimulsoft.Report.StiBase)(Text52)).Name = "Text52";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text52)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text52__GetValue);
             Text52.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -861,7 +867,7 @@ namespace Reports
             Text52.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text66 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text66)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text66)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.77, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text66)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.65, 1.3, 0.6);
             ((Stimulsoft.Report.StiBase)(Text66)).Name = "Text66";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text66)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text66__GetValue);
             Text66.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -876,7 +882,7 @@ namespace Reports
             Text66.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text67 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text67)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text67)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text67)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.5, 0.65, 1.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text67)).Name = "Text67";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text67)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text67__GetValue);
             Text67.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -891,7 +897,7 @@ namespace Reports
             Text67.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text68 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text68)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text68)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.31, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text68)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.3, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text68)).Name = "Text68";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text68)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text68__GetValue);
             Text68.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -907,7 +913,7 @@ namespace Reports
             Text68.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text69 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text69)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text69)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text69)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.4, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text69)).Name = "Text69";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text69)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text69__GetValue);
             Text69.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -923,7 +929,7 @@ namespace Reports
             Text69.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text88 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text88)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text88)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.85, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text88)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text88)).Name = "Text88";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text88)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text88__GetValue);
             Text88.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -939,7 +945,7 @@ namespace Reports
             Text88.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text89 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text89)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text89)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.62, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text89)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.1, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text89)).Name = "Text89";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text89)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text89__GetValue);
             Text89.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -955,7 +961,7 @@ namespace Reports
             Text89.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text90 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text90)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text90)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.39, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text90)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.2, 0.65, 2.2, 0.6);
             ((Stimulsoft.Report.StiBase)(Text90)).Name = "Text90";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text90)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text90__GetValue);
             Text90.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -970,7 +976,7 @@ namespace Reports
             Text90.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text91 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text91)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text91)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.16, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text91)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.4, 0.65, 1, 0.6);
             ((Stimulsoft.Report.StiBase)(Text91)).Name = "Text91";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text91)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text91__GetValue);
             Text91.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -986,7 +992,7 @@ namespace Reports
             Text91.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text92 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text92)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text92)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.93, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text92)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.9, 0.65, 1, 0.6);
             ((Stimulsoft.Report.StiBase)(Text92)).Name = "Text92";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text92)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text92__GetValue);
             Text92.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1002,7 +1008,7 @@ namespace Reports
             Text92.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text93 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text93)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text93)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text93)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.9, 0.65, 0.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text93)).Name = "Text93";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text93)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text93__GetValue);
             Text93.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1017,7 +1023,7 @@ namespace Reports
             Text93.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text94 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text94)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text94)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.77, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text94)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.6, 0.65, 0.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text94)).Name = "Text94";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text94)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text94__GetValue);
             Text94.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1032,7 +1038,7 @@ namespace Reports
             Text94.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text95 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text95)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text95)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text95)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.4, 0.65, 0.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text95)).Name = "Text95";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text95)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text95__GetValue);
             Text95.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1047,7 +1053,7 @@ namespace Reports
             Text95.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text96 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text96)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text96)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.31, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text96)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 9.2, 0.6);
             ((Stimulsoft.Report.StiBase)(Text96)).Name = "Text96";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text96)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text96__GetValue);
             Text96.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1062,7 +1068,8 @@ namespace Reports
             Text96.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text97 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text97)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text97)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text97)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.7, 0.05, 4, 0.6);
+            Text97.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text97)).Name = "Text97";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text97)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text97__GetValue);
             Text97.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1117,7 +1124,8 @@ namespace Reports
             this.HeaderBand3.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text101 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text101)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text101)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text101)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.6);
+            Text101.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text101)).Name = "Text101";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text101)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text101__GetValue);
             Text101.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1132,7 +1140,8 @@ namespace Reports
             Text101.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text102 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text102)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text102)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text102)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.6);
+            Text102.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text102)).Name = "Text102";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text102)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text102__GetValue);
             Text102.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1147,7 +1156,8 @@ namespace Reports
             Text102.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text103 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text103)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text103)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text103)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.6);
+            Text103.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text103)).Name = "Text103";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text103)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text103__GetValue);
             Text103.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1162,7 +1172,7 @@ namespace Reports
             Text103.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text104 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text104)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text104)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text104)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.4, 0.05, 5.3, 0.6);
             ((Stimulsoft.Report.StiBase)(Text104)).Name = "Text104";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text104)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text104__GetValue);
             Text104.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1189,7 +1199,7 @@ namespace Reports
             this.DataBand2.Sort = new string[0];
             Text100 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text100)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text100)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text100)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.8, 0.5);
             ((Stimulsoft.Report.StiBase)(Text100)).Name = "Text100";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text100)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text100__GetValue);
             Text100.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1204,7 +1214,7 @@ namespace Reports
             Text100.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text108 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text108)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text108)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text108)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.8, 0.05, 11.2, 0.5);
             ((Stimulsoft.Report.StiBase)(Text108)).Name = "Text108";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text108)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text108__GetValue);
             Text108.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1219,7 +1229,7 @@ namespace Reports
             Text108.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text105 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text105)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text105)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text105)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text105.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text105)).Name = "Text105";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text105)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text105__GetValue);
@@ -1236,7 +1246,7 @@ namespace Reports
             Text105.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text106 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text106)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text106)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.62, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text106)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Text106.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text106)).Name = "Text106";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text106)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text106__GetValue);
@@ -1253,7 +1263,7 @@ namespace Reports
             Text106.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text107 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text107)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text107)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.16, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text107)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text107.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text107)).Name = "Text107";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text107)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text107__GetValue);
@@ -1274,7 +1284,7 @@ namespace Reports
             this.FooterBand3.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text124 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text124)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text124)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text124)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 13, 0.5);
             ((Stimulsoft.Report.StiBase)(Text124)).Name = "Text124";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text124)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text124__GetValue);
             Text124.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1290,7 +1300,7 @@ namespace Reports
             Text124.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text125 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text125)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text125)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text125)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text125.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text125)).Name = "Text125";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text125)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text125__GetValue);
@@ -1307,7 +1317,7 @@ namespace Reports
             Text125.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text126 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text126)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text126)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text126)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Text126.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text126)).Name = "Text126";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text126)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text126__GetValue);
@@ -1324,7 +1334,7 @@ namespace Reports
             Text126.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text127 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text127)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text127)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text127)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text127.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text127)).Name = "Text127";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text127)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text127__GetValue);
@@ -1358,7 +1368,7 @@ namespace Reports
             this.PageHeaderBand4.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text109 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text109)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text109)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text109)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.05, 9.3, 0.6);
             ((Stimulsoft.Report.StiBase)(Text109)).Name = "Text109";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text109)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text109__GetValue);
             Text109.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1373,7 +1383,7 @@ namespace Reports
             Text109.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text110 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text110)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text110)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.77, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text110)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.65, 1.3, 0.6);
             ((Stimulsoft.Report.StiBase)(Text110)).Name = "Text110";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text110)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text110__GetValue);
             Text110.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1388,7 +1398,7 @@ namespace Reports
             Text110.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text111 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text111)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text111)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text111)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.5, 0.65, 1.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text111)).Name = "Text111";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text111)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text111__GetValue);
             Text111.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1403,7 +1413,7 @@ namespace Reports
             Text111.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text112 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text112)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text112)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.31, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text112)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.3, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text112)).Name = "Text112";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text112)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text112__GetValue);
             Text112.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1419,7 +1429,7 @@ namespace Reports
             Text112.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text113 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text113)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text113)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text113)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.4, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text113)).Name = "Text113";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text113)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text113__GetValue);
             Text113.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1435,7 +1445,7 @@ namespace Reports
             Text113.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text114 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text114)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text114)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.85, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text114)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text114)).Name = "Text114";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text114)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text114__GetValue);
             Text114.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1451,7 +1461,7 @@ namespace Reports
             Text114.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text115 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text115)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text115)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.62, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text115)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.1, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text115)).Name = "Text115";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text115)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text115__GetValue);
             Text115.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1467,7 +1477,7 @@ namespace Reports
             Text115.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text116 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text116)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text116)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.39, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text116)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.2, 0.65, 2.2, 0.6);
             ((Stimulsoft.Report.StiBase)(Text116)).Name = "Text116";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text116)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text116__GetValue);
             Text116.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1482,7 +1492,7 @@ namespace Reports
             Text116.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text117 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text117)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text117)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.16, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text117)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.4, 0.65, 1, 0.6);
             ((Stimulsoft.Report.StiBase)(Text117)).Name = "Text117";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text117)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text117__GetValue);
             Text117.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1498,7 +1508,7 @@ namespace Reports
             Text117.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text118 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text118)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text118)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.93, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text118)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.9, 0.65, 1, 0.6);
             ((Stimulsoft.Report.StiBase)(Text118)).Name = "Text118";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text118)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text118__GetValue);
             Text118.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1514,7 +1524,7 @@ namespace Reports
             Text118.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text119 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text119)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text119)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text119)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.9, 0.65, 0.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text119)).Name = "Text119";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text119)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text119__GetValue);
             Text119.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1529,7 +1539,7 @@ namespace Reports
             Text119.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text120 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text120)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text120)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.77, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text120)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.6, 0.65, 0.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text120)).Name = "Text120";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text120)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text120__GetValue);
             Text120.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1544,7 +1554,7 @@ namespace Reports
             Text120.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text121 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text121)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text121)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text121)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.4, 0.65, 0.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text121)).Name = "Text121";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text121)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text121__GetValue);
             Text121.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1559,7 +1569,7 @@ namespace Reports
             Text121.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text122 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text122)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text122)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.31, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text122)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 9.2, 0.6);
             ((Stimulsoft.Report.StiBase)(Text122)).Name = "Text122";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text122)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text122__GetValue);
             Text122.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1574,7 +1584,8 @@ namespace Reports
             Text122.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text123 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text123)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text123)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text123)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.7, 0.05, 4, 0.6);
+            Text123.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text123)).Name = "Text123";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text123)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text123__GetValue);
             Text123.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1629,7 +1640,8 @@ namespace Reports
             this.HeaderBand4.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text130 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text130)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text130)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text130)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.6);
+            Text130.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text130)).Name = "Text130";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text130)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text130__GetValue);
             Text130.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1644,7 +1656,8 @@ namespace Reports
             Text130.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text131 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text131)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text131)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text131)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.6);
+            Text131.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text131)).Name = "Text131";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text131)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text131__GetValue);
             Text131.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1659,7 +1672,8 @@ namespace Reports
             Text131.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text132 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text132)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text132)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text132)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.6);
+            Text132.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text132)).Name = "Text132";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text132)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text132__GetValue);
             Text132.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1674,7 +1688,7 @@ namespace Reports
             Text132.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text133 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text133)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text133)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text133)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.4, 0.05, 5.3, 0.6);
             ((Stimulsoft.Report.StiBase)(Text133)).Name = "Text133";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text133)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text133__GetValue);
             Text133.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1701,7 +1715,7 @@ namespace Reports
             this.DataBand3.Sort = new string[0];
             Text134 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text134)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text134)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text134)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.4, 0.05, 1, 0.5);
             ((Stimulsoft.Report.StiBase)(Text134)).Name = "Text134";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text134)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text134__GetValue);
             Text134.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1716,7 +1730,7 @@ namespace Reports
             Text134.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text135 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text135)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text135)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text135)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.4, 0.05, 4.3, 0.5);
             ((Stimulsoft.Report.StiBase)(Text135)).Name = "Text135";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text135)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text135__GetValue);
             Text135.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1731,7 +1745,7 @@ namespace Reports
             Text135.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text136 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text136)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text136)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text136)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text136.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text136)).Name = "Text136";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text136)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text136__GetValue);
@@ -1748,7 +1762,7 @@ namespace Reports
             Text136.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text137 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text137)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text137)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.62, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text137)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Text137.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text137)).Name = "Text137";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text137)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text137__GetValue);
@@ -1765,7 +1779,7 @@ namespace Reports
             Text137.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text138 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text138)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text138)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.16, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text138)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text138.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text138)).Name = "Text138";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text138)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text138__GetValue);
@@ -1786,7 +1800,7 @@ namespace Reports
             this.FooterBand4.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text139 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text139)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text139)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text139)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 13, 0.5);
             ((Stimulsoft.Report.StiBase)(Text139)).Name = "Text139";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text139)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text139__GetValue);
             Text139.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1802,7 +1816,7 @@ namespace Reports
             Text139.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text140 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text140)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text140)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text140)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text140.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text140)).Name = "Text140";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text140)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text140__GetValue);
@@ -1819,7 +1833,7 @@ namespace Reports
             Text140.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text141 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text141)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text141)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text141)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Text141.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text141)).Name = "Text141";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text141)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text141__GetValue);
@@ -1836,7 +1850,7 @@ namespace Reports
             Text141.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text142 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text142)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text142)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text142)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text142.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text142)).Name = "Text142";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text142)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text142__GetValue);
@@ -1870,7 +1884,7 @@ namespace Reports
             this.PageHeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text1 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text1)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text1)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text1)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.05, 9.3, 0.6);
             ((Stimulsoft.Report.StiBase)(Text1)).Name = "Text1";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text1)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text1__GetValue);
             Text1.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1885,7 +1899,7 @@ namespace Reports
             Text1.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text2 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text2)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text2)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.77, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text2)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.65, 1.3, 0.6);
             ((Stimulsoft.Report.StiBase)(Text2)).Name = "Text2";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text2)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text2__GetValue);
             Text2.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1900,7 +1914,7 @@ namespace Reports
             Text2.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text3 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text3)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text3)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text3)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.5, 0.65, 1.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text3)).Name = "Text3";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text3)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text3__GetValue);
             Text3.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1915,7 +1929,7 @@ namespace Reports
             Text3.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text4 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text4)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text4)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.31, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text4)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.3, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text4)).Name = "Text4";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text4)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text4__GetValue);
             Text4.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1931,7 +1945,7 @@ namespace Reports
             Text4.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text5 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text5)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text5)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text5)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.4, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text5)).Name = "Text5";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text5)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text5__GetValue);
             Text5.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1947,7 +1961,7 @@ namespace Reports
             Text5.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text7 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text7)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text7)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.85, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text7)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text7)).Name = "Text7";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text7)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text7__GetValue);
             Text7.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1963,7 +1977,7 @@ namespace Reports
             Text7.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text19 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text19)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text19)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.62, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text19)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.1, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text19)).Name = "Text19";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text19)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text19__GetValue);
             Text19.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1979,7 +1993,7 @@ namespace Reports
             Text19.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text22 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text22)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text22)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.39, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text22)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.2, 0.65, 2.2, 0.6);
             ((Stimulsoft.Report.StiBase)(Text22)).Name = "Text22";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text22)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text22__GetValue);
             Text22.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1994,7 +2008,7 @@ namespace Reports
             Text22.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text23 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text23)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text23)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.16, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text23)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.4, 0.65, 1, 0.6);
             ((Stimulsoft.Report.StiBase)(Text23)).Name = "Text23";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text23)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text23__GetValue);
             Text23.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2010,7 +2024,7 @@ namespace Reports
             Text23.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text27 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text27)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text27)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.93, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text27)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.9, 0.65, 1, 0.6);
             ((Stimulsoft.Report.StiBase)(Text27)).Name = "Text27";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text27)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text27__GetValue);
             Text27.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2026,7 +2040,7 @@ namespace Reports
             Text27.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text35 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text35)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text35)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text35)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.9, 0.65, 0.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text35)).Name = "Text35";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text35)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text35__GetValue);
             Text35.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2041,7 +2055,7 @@ namespace Reports
             Text35.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text36 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text36)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text36)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.77, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text36)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.6, 0.65, 0.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text36)).Name = "Text36";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text36)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text36__GetValue);
             Text36.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2056,7 +2070,7 @@ namespace Reports
             Text36.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text37 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text37)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text37)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text37)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.4, 0.65, 0.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text37)).Name = "Text37";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text37)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text37__GetValue);
             Text37.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2071,7 +2085,7 @@ namespace Reports
             Text37.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text6 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text6)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text6)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.31, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text6)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 9.2, 0.6);
             ((Stimulsoft.Report.StiBase)(Text6)).Name = "Text6";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text6)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text6__GetValue);
             Text6.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2086,7 +2100,8 @@ namespace Reports
             Text6.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text73 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text73)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text73)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text73)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.7, 0.05, 4, 0.6);
+            Text73.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text73)).Name = "Text73";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text73)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text73__GetValue);
             Text73.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2163,7 +2178,8 @@ namespace Reports
             this.HeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text13 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text13)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text13)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text13)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.6);
+            Text13.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text13)).Name = "Text13";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text13)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text13__GetValue);
             Text13.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2178,7 +2194,8 @@ namespace Reports
             Text13.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text14 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text14)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text14)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text14)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.6);
+            Text14.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text14)).Name = "Text14";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text14)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text14__GetValue);
             Text14.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2193,7 +2210,8 @@ namespace Reports
             Text14.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text20 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text20)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text20)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text20)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.6);
+            Text20.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text20)).Name = "Text20";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text20)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text20__GetValue);
             Text20.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2208,7 +2226,7 @@ namespace Reports
             Text20.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text24 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text24)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text24)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text24)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.4, 0.05, 5.3, 0.6);
             ((Stimulsoft.Report.StiBase)(Text24)).Name = "Text24";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text24)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text24__GetValue);
             Text24.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2229,7 +2247,7 @@ namespace Reports
             this.GroupHeaderBand3.GetBookmark += new Stimulsoft.Report.Events.StiValueEventHandler(this.GroupHeaderBand3__GetBookmark);
             Text71 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text71)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text71)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text71)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text71.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text71)).Name = "Text71";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text71)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text71__GetValue);
@@ -2246,7 +2264,7 @@ namespace Reports
             Text71.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text72 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text72)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text72)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text72)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Text72.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text72)).Name = "Text72";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text72)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text72__GetValue);
@@ -2263,7 +2281,7 @@ namespace Reports
             Text72.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text74 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text74)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text74)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text74)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text74.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text74)).Name = "Text74";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text74)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text74__GetValue);
@@ -2280,7 +2298,7 @@ namespace Reports
             Text74.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text10 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text10)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text10)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text10)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.4, 0.05, 5.3, 0.5);
             ((Stimulsoft.Report.StiBase)(Text10)).Name = "Text10";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text10)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text10__GetValue);
             Text10.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2301,7 +2319,7 @@ namespace Reports
             this.Datasp_conAnalisisCtaCte.Sort = new string[0];
             Datasp_conAnalisisCtaCte_fecha = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_fecha)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_fecha)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_fecha)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.8, 0.5);
             ((Stimulsoft.Report.StiBase)(Datasp_conAnalisisCtaCte_fecha)).Name = "Datasp_conAnalisisCtaCte_fecha";
             ((Stimulsoft.Report.Components.StiSimpleText)(Datasp_conAnalisisCtaCte_fecha)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Datasp_conAnalisisCtaCte_fecha__GetValue);
             Datasp_conAnalisisCtaCte_fecha.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2317,7 +2335,7 @@ namespace Reports
             Datasp_conAnalisisCtaCte_fecha.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Datasp_conAnalisisCtaCte_numero = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_numero)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_numero)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.08, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_numero)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.8, 0.05, 1.4, 0.5);
             ((Stimulsoft.Report.StiBase)(Datasp_conAnalisisCtaCte_numero)).Name = "Datasp_conAnalisisCtaCte_numero";
             ((Stimulsoft.Report.Components.StiSimpleText)(Datasp_conAnalisisCtaCte_numero)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Datasp_conAnalisisCtaCte_numero__GetValue);
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_numero)).GetTag += new Stimulsoft.Report.Events.StiValueEventHandler(this.Datasp_conAnalisisCtaCte_numero__GetTag);
@@ -2333,7 +2351,7 @@ namespace Reports
             Datasp_conAnalisisCtaCte_numero.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Datasp_conAnalisisCtaCte_TipoComprobante = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_TipoComprobante)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_TipoComprobante)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.16, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_TipoComprobante)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4, 0.05, 1.8, 0.5);
             ((Stimulsoft.Report.StiBase)(Datasp_conAnalisisCtaCte_TipoComprobante)).Name = "Datasp_conAnalisisCtaCte_TipoComprobante";
             ((Stimulsoft.Report.Components.StiSimpleText)(Datasp_conAnalisisCtaCte_TipoComprobante)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Datasp_conAnalisisCtaCte_TipoComprobante__GetValue);
             Datasp_conAnalisisCtaCte_TipoComprobante.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2348,7 +2366,7 @@ namespace Reports
             Datasp_conAnalisisCtaCte_TipoComprobante.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Datasp_conAnalisisCtaCte_glosa_linea = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_glosa_linea)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_glosa_linea)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.24, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_glosa_linea)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.8, 0.05, 7.2, 0.5);
             ((Stimulsoft.Report.StiBase)(Datasp_conAnalisisCtaCte_glosa_linea)).Name = "Datasp_conAnalisisCtaCte_glosa_linea";
             ((Stimulsoft.Report.Components.StiSimpleText)(Datasp_conAnalisisCtaCte_glosa_linea)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Datasp_conAnalisisCtaCte_glosa_linea__GetValue);
             Datasp_conAnalisisCtaCte_glosa_linea.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2363,7 +2381,7 @@ namespace Reports
             Datasp_conAnalisisCtaCte_glosa_linea.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Datasp_conAnalisisCtaCte_debe = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_debe)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_debe)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.32, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_debe)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Datasp_conAnalisisCtaCte_debe.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Datasp_conAnalisisCtaCte_debe)).Name = "Datasp_conAnalisisCtaCte_debe";
             ((Stimulsoft.Report.Components.StiSimpleText)(Datasp_conAnalisisCtaCte_debe)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Datasp_conAnalisisCtaCte_debe__GetValue);
@@ -2380,7 +2398,7 @@ namespace Reports
             Datasp_conAnalisisCtaCte_debe.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Datasp_conAnalisisCtaCte_haber = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_haber)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_haber)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_haber)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Datasp_conAnalisisCtaCte_haber.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Datasp_conAnalisisCtaCte_haber)).Name = "Datasp_conAnalisisCtaCte_haber";
             ((Stimulsoft.Report.Components.StiSimpleText)(Datasp_conAnalisisCtaCte_haber)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Datasp_conAnalisisCtaCte_haber__GetValue);
@@ -2397,7 +2415,7 @@ namespace Reports
             Datasp_conAnalisisCtaCte_haber.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text16 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text16)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text16)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18.48, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text16)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.2, 0.05, 0.8, 0.5);
             ((Stimulsoft.Report.StiBase)(Text16)).Name = "Text16";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text16)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text16__GetValue);
             Text16.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2412,7 +2430,7 @@ namespace Reports
             Text16.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text21 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text21)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text21)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(21.56, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text21)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text21.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text21)).Name = "Text21";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text21)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text21__GetValue);
@@ -2429,7 +2447,7 @@ namespace Reports
             Text21.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text25 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text25)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text25)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.64, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text25)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.4, 0.05, 5.3, 0.5);
             ((Stimulsoft.Report.StiBase)(Text25)).Name = "Text25";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text25)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text25__GetValue);
             Text25.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2452,7 +2470,7 @@ namespace Reports
             this.GroupFooterBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text34 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text34)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text34)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text34)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 13, 0.5);
             ((Stimulsoft.Report.StiBase)(Text34)).Name = "Text34";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text34)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text34__GetValue);
             Text34.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2468,7 +2486,7 @@ namespace Reports
             Text34.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text31 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text31)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text31)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text31)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text31.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text31)).Name = "Text31";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text31)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text31__GetValue);
@@ -2485,7 +2503,8 @@ namespace Reports
             Text31.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text32 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text32)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text32)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text32)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
+            Text32.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text32)).Name = "Text32";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text32)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text32__GetValue);
             Text32.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2498,9 +2517,10 @@ namespace Reports
             Text32.Margins = new Stimulsoft.Report.Components.StiMargins(0, 0, 0, 0);
             Text32.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text32.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
+            ((Stimulsoft.Report.Components.StiText)(Text32)).TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text33 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text33)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text33)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text33)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             ((Stimulsoft.Report.StiBase)(Text33)).Name = "Text33";
             Text33.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
             Text33.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -2518,7 +2538,7 @@ namespace Reports
             this.FooterBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text79 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text79)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text79)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text79)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 13, 0.5);
             ((Stimulsoft.Report.StiBase)(Text79)).Name = "Text79";
             Text79.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
             Text79.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -2532,7 +2552,7 @@ namespace Reports
             Text79.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text76 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text76)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text76)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text76)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             ((Stimulsoft.Report.StiBase)(Text76)).Name = "Text76";
             Text76.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
             Text76.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -2546,7 +2566,7 @@ namespace Reports
             Text76.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text77 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text77)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text77)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text77)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             ((Stimulsoft.Report.StiBase)(Text77)).Name = "Text77";
             Text77.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
             Text77.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -2560,7 +2580,7 @@ namespace Reports
             Text77.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text78 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text78)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text78)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text78)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             ((Stimulsoft.Report.StiBase)(Text78)).Name = "Text78";
             Text78.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
             Text78.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -3206,7 +3226,6 @@ namespace Reports
             this.DataBand2.BeginRender += new System.EventHandler(this.DataBand2__BeginRender);
             this.DataBand3.BeginRender += new System.EventHandler(this.DataBand3__BeginRender);
             this.GroupHeaderBand3.BeginRender += new System.EventHandler(this.GroupHeaderBand3__BeginRender);
-            this.Datasp_conAnalisisCtaCte.BeginRender += new System.EventHandler(this.Datasp_conAnalisisCtaCte__BeginRender);
             this.GroupHeaderBand1.BeginRender += new System.EventHandler(this.GroupHeaderBand1__BeginRender);
             this.GroupHeaderBand4.EndRender += new System.EventHandler(this.GroupHeaderBand4__EndRender);
             this.GroupHeaderBand2.EndRender += new System.EventHandler(this.GroupHeaderBand2__EndRender);
@@ -3214,7 +3233,6 @@ namespace Reports
             this.DataBand2.EndRender += new System.EventHandler(this.DataBand2__EndRender);
             this.DataBand3.EndRender += new System.EventHandler(this.DataBand3__EndRender);
             this.GroupHeaderBand3.EndRender += new System.EventHandler(this.GroupHeaderBand3__EndRender);
-            this.Datasp_conAnalisisCtaCte.EndRender += new System.EventHandler(this.Datasp_conAnalisisCtaCte__EndRender);
             this.GroupHeaderBand1.EndRender += new System.EventHandler(this.GroupHeaderBand1__EndRender);
             this.DataBand1.Rendering += new System.EventHandler(this.DataBand1__Rendering);
             this.DataBand2.Rendering += new System.EventHandler(this.DataBand2__Rendering);

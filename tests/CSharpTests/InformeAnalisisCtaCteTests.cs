@@ -16,7 +16,7 @@ namespace CSharpTests
         }
 
         [Fact]
-        public void MuestraPorCuentaLosDocumentosConSaldoSinLosRotulosDelResumen()
+        public void MuestraPorCuentaLosDocumentosConSaldoBajoSusTitulosSinLosRotulosDelResumen()
         {
             InformesContables.Limpiar(Periodo);
             Linea(1, 1, "1104001", 44444444, 15, 1190m, 0m);
@@ -25,7 +25,7 @@ namespace CSharpTests
             Linea(4, 1, "1104001", 44444444, 16, 0m, 300m);
 
             // Movimientos > Análisis Ctas. Corrientes: FrmInformeCtaCtes, por cuenta vertical, solo con saldo, detalle (Informe 5).
-            var t = InformesContables.Textos(InformesContables.DesdeElVisor((menu, parametros) =>
+            var informe = InformesContables.DesdeElVisor((menu, parametros) =>
             {
                 var pantalla = new FrmInformeCtaCtes();
                 pantalla.Show();
@@ -36,7 +36,8 @@ namespace CSharpTests
                 pantalla.ChkSoloSaldo.Checked = true;
                 pantalla.ChkResumen.Checked = false;
                 InformesContables.Llamar(pantalla, "BtnInforme_Click");
-            }));
+            });
+            var t = InformesContables.Textos(informe);
 
             Assert.Equal(new[] { "1.190", "0" }, t["Text220"]);
             Assert.Equal(new[] { "690" }, t["Text234"]);
@@ -46,6 +47,12 @@ namespace CSharpTests
             Assert.False(t.ContainsKey("Text233"));
             Assert.False(t.ContainsKey("Text245"));
             Assert.False(t.ContainsKey("Text257"));
+            // Cada valor bajo su titulo: Fecha, Debe, Haber y Saldo, y el total del informe bajo Debe.
+            Assert.Equal(InformesContables.Izquierda(informe, "Text196"), InformesContables.Izquierda(informe, "Text216"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text202"), InformesContables.Izquierda(informe, "Text220"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text207"), InformesContables.Izquierda(informe, "Text221"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text215"), InformesContables.Izquierda(informe, "Text232"));
+            Assert.Equal(InformesContables.Izquierda(informe, "Text202"), InformesContables.Izquierda(informe, "Text250"));
         }
     }
 }
