@@ -51,6 +51,10 @@ namespace Contabilidad
             this.DgvGrupos.Name = "DgvGrupos";
             this.DgvGrupos.Size = new System.Drawing.Size(440, 404);
             this.DgvGrupos.AllowUserToAddRows = true;
+            this.DgvGrupos.Columns.Add("codigo", "codigo");
+            this.DgvGrupos.Columns.Add("descripcion", "descripcion");
+            this.DgvGrupos.Columns.Add("idConcepto", "Nota");
+            this.DgvGrupos.Columns.Add("flujo", "flujo");
             this.DgvGrupos.SelectionChanged += new System.EventHandler(this.DgvGrupos_SelectionChanged);
             //
             // DgvCuentas
@@ -60,6 +64,9 @@ namespace Contabilidad
             this.DgvCuentas.Name = "DgvCuentas";
             this.DgvCuentas.Size = new System.Drawing.Size(288, 404);
             this.DgvCuentas.AllowUserToAddRows = true;
+            this.DgvCuentas.Columns.Add("cuenta", "cuenta");
+            this.DgvCuentas.Columns.Add("descripcion", "descripcion");
+            this.DgvCuentas.Columns["descripcion"].ReadOnly = true;
             //
             // FrmGruposIfrs
             //

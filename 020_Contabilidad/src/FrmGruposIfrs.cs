@@ -16,6 +16,7 @@ namespace Contabilidad
     {
         private DataTable grupos;
         private DataTable cuentas;
+        private object grupoCuentas;
 
         public FrmGruposIfrs()
         {
@@ -45,6 +46,8 @@ namespace Contabilidad
 
         private void CmbTipo_SelectedIndexChanged(object sender, EventArgs e)
         {
+            grupoCuentas = null;
+            DgvCuentas.Rows.Clear();
             using (var cnn = new SqlConnection(MdlVariables.StrCon))
             {
                 cnn.Open();
@@ -52,11 +55,9 @@ namespace Contabilidad
                 cuentas = Consultar("SELECT d.codigo, d.cuenta, i.descripcion FROM ConResultadoIfrsDet d LEFT JOIN conPlanIFRS i ON i.cuenta = d.cuenta AND i.periodo = (SELECT MAX(periodo) FROM conPlanIFRS) WHERE d.tipo = @tipo ORDER BY d.codigo, d.cuenta", cnn);
             }
 
-            DgvGrupos.DataSource = grupos;
-            DgvGrupos.Columns["idConcepto"].HeaderText = "Nota";
-            DgvCuentas.DataSource = new DataView(cuentas, "codigo = -1", "cuenta", DataViewRowState.CurrentRows);
-            DgvCuentas.Columns["codigo"].Visible = false;
-            DgvCuentas.Columns["descripcion"].ReadOnly = true;
+            DgvGrupos.Rows.Clear();
+            foreach (DataRow fila in grupos.Rows)
+                DgvGrupos.Rows.Add(fila.ItemArray);
             DgvGrupos_SelectionChanged(sender, e);
         }
 
@@ -66,18 +67,33 @@ namespace Contabilidad
             if (cuentas == null || !Versioned.IsNumeric(valor))
                 return;
             int codigo = Conversions.ToInteger(valor);
-            // Una vista nueva por grupo: la grilla de Mono no vuelve a dibujar el filtro cambiado de la vista que muestra.
-            DgvCuentas.DataSource = new DataView(cuentas, "codigo = " + codigo.ToString(), "", DataViewRowState.CurrentRows);
-            DgvCuentas.Columns["codigo"].Visible = false;
-            DgvCuentas.Columns["descripcion"].ReadOnly = true;
-            cuentas.Columns["codigo"].DefaultValue = codigo;
+            // Las cuentas del grupo van a la grilla sin enlace (como los grupos): la grilla enlazada de Mono duplica o pierde
+            // la fila nueva que se digita y termina el programa con Tab; PasarCuentas las devuelve a la tabla.
+            PasarCuentas();
+            grupoCuentas = codigo;
+            DgvCuentas.Rows.Clear();
+            foreach (DataRow fila in cuentas.Select("codigo = " + codigo.ToString(), "cuenta"))
+                DgvCuentas.Rows.Add(fila["cuenta"], fila["descripcion"]);
+        }
+
+        /// <summary>Deja en la tabla de cuentas las filas de la grilla del grupo que muestra.</summary>
+        private void PasarCuentas()
+        {
+            DgvCuentas.EndEdit();
+            if (grupoCuentas == null)
+                return;
+            foreach (DataRow fila in cuentas.Select("codigo = " + grupoCuentas.ToString()))
+                fila.Delete();
+            foreach (DataGridViewRow fila in DgvCuentas.Rows)
+                if (!fila.IsNewRow)
+                    cuentas.Rows.Add(grupoCuentas, fila.Cells["cuenta"].Value, fila.Cells["descripcion"].Value);
         }
 
         /// <summary>Reemplaza los grupos del tipo y sus cuentas por los de las grillas.</summary>
         public bool Grabar()
         {
             DgvGrupos.EndEdit();
-            DgvCuentas.EndEdit();
+            PasarCuentas();
             SqlTransaction tran = null;
             try
             {
@@ -93,16 +109,16 @@ namespace Contabilidad
                     }
 
                     // Las filas sin codigo numerico (y las cuentas en blanco) quedan fuera, como en DgvGrupos_SelectionChanged.
-                    foreach (DataRow fila in grupos.Select("", "", DataViewRowState.CurrentRows))
+                    foreach (DataGridViewRow fila in DgvGrupos.Rows)
                     {
-                        if (!Versioned.IsNumeric(fila["codigo"]))
+                        if (!Versioned.IsNumeric(fila.Cells["codigo"].Value))
                             continue;
                         var cmd = new SqlCommand("INSERT INTO ConResultadoIfrsEnc (tipo, codigo, descripcion, idConcepto, flujo) VALUES (@tipo, @codigo, @descripcion, @idConcepto, @flujo)", cnn, tran);
                         cmd.Parameters.AddWithValue("@tipo", Tipo());
-                        cmd.Parameters.AddWithValue("@codigo", Conversions.ToInteger(fila["codigo"]));
-                        cmd.Parameters.AddWithValue("@descripcion", Conversions.ToString(fila["descripcion"]));
-                        cmd.Parameters.AddWithValue("@idConcepto", Convert.IsDBNull(fila["idConcepto"]) ? 0 : Conversions.ToInteger(fila["idConcepto"]));
-                        cmd.Parameters.AddWithValue("@flujo", Convert.IsDBNull(fila["flujo"]) ? 0 : Conversions.ToInteger(fila["flujo"]));
+                        cmd.Parameters.AddWithValue("@codigo", Conversions.ToInteger(fila.Cells["codigo"].Value));
+                        cmd.Parameters.AddWithValue("@descripcion", Convert.ToString(fila.Cells["descripcion"].Value));
+                        cmd.Parameters.AddWithValue("@idConcepto", Conversions.ToInteger(fila.Cells["idConcepto"].Value));
+                        cmd.Parameters.AddWithValue("@flujo", Conversions.ToInteger(fila.Cells["flujo"].Value));
                         cmd.ExecuteNonQuery();
                     }
 

@@ -185,12 +185,51 @@ namespace CSharpTests
                     var grilla = Campo<DataGridView>(grupos, "DgvGrupos");
                     grilla.CurrentCell = grilla.Rows[1].Cells["codigo"];
                     Assert.Equal("1200", Campo<DataGridView>(grupos, "DgvCuentas").Rows[0].Cells["cuenta"].Value);
-                    ((DataTable)grilla.DataSource).Rows.Add(DBNull.Value, "SIN CODIGO", 0, 0);
+                    grilla.Rows.Add(null, "SIN CODIGO", 0, 0);
                     Assert.True(grupos.Grabar());
                 }
 
                 Assert.Equal(2, Convert.ToInt32(Ejecutar("SELECT COUNT(*) FROM ConResultadoIfrsEnc WHERE tipo = 3")));
                 Assert.Equal(20, Convert.ToInt32(Ejecutar("SELECT codigo FROM ConResultadoIfrsDet WHERE tipo = 3 AND cuenta = '1200'")));
+            });
+        }
+
+        [Fact]
+        public void GruposIfrsGrupoYCuentasDigitadosConTabSeGuardanMenosLaCuentaBorrada()
+        {
+            EnPantalla(() =>
+            {
+                Ejecutar("DELETE FROM ConResultadoIfrsEnc WHERE tipo = 2; DELETE FROM ConResultadoIfrsDet WHERE tipo = 2");
+                using (var grupos = new FrmGruposIfrs())
+                {
+                    grupos.Show();
+                    Campo<ComboBox>(grupos, "CmbTipo").SelectedIndex = 1;
+                    // Como con el teclado: lo digitado en la celda actual y Tab; al final la primera cuenta elegida y Supr.
+                    void Digitar(DataGridView grilla, string texto)
+                    {
+                        grilla.BeginEdit(true);
+                        grilla.EditingControl.Text = texto;
+                        Llamar(grilla, "ProcessDialogKey", Keys.Tab);
+                    }
+                    var grilla = Campo<DataGridView>(grupos, "DgvGrupos");
+                    grilla.CurrentCell = grilla.Rows[0].Cells["codigo"];
+                    Digitar(grilla, "10");
+                    Digitar(grilla, "CAPITAL");
+                    var cuentas = Campo<DataGridView>(grupos, "DgvCuentas");
+                    foreach (string cuenta in new[] { "3100", "3200" })
+                    {
+                        cuentas.CurrentCell = cuentas.Rows[cuentas.Rows.Count - 1].Cells["cuenta"];
+                        Digitar(cuentas, cuenta);
+                    }
+                    cuentas.ClearSelection();
+                    cuentas.Rows[0].Selected = true;
+                    Llamar(cuentas, "ProcessDataGridViewKey", new KeyEventArgs(Keys.Delete));
+                    Assert.True(grupos.Grabar());
+                }
+
+                Assert.Equal("CAPITAL", Ejecutar("SELECT descripcion FROM ConResultadoIfrsEnc WHERE tipo = 2 AND codigo = 10"));
+                Assert.Equal("3200", Ejecutar("SELECT MIN(cuenta) FROM ConResultadoIfrsDet WHERE tipo = 2 AND codigo = 10"));
+                Assert.Equal(1, Convert.ToInt32(Ejecutar("SELECT COUNT(*) FROM ConResultadoIfrsDet WHERE tipo = 2")));
             });
         }
 
