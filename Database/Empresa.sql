@@ -2081,7 +2081,9 @@ GO
 -- The account details of the purchases (@tipo 1) or sales (2) of FrmMenuPrincipal (FiltrarCyV_DetCta): a row per
 -- document and amount concept (@concepto 1 afecto, 2 exento, 3 IVA, 4 impuesto adicional, 5 impuesto especifico,
 -- 6 retencion, 7 IVA no recuperado, 8 total; 0 the seven amounts), of @periodo/@mes or (@porRango 1) dated @fechaDesde
--- to @fechaHasta; @tipoConsulta 0 all, 1 centralised, 2 not yet; @tipoDoc 0, @uniNeg -1 and @rut '0' take all.
+-- to @fechaHasta; @tipoConsulta 0 all, 1 centralised, 2 not yet; @tipoDoc 0, @uniNeg -1 and @rut '0' take all. The columns
+-- stand where the grid's double-click reads the document's key (mes 0, periodo 1, correlativo 2, num_documento 4, rut 5,
+-- tipo_documento 18), the document's amounts by concept between them.
 CREATE PROCEDURE sp_cyvDetCta @tipo INT, @periodo INT, @mes INT, @porRango INT, @fechaDesde DATETIME, @fechaHasta DATETIME,
     @tipoConsulta INT, @concepto INT, @tipoDoc INT, @uniNeg INT, @rut VARCHAR(20)
 AS
@@ -2089,7 +2091,8 @@ BEGIN
     SELECT c.mes, c.periodo, c.correlativo, c.fecha_ing, c.num_documento, c.rut, t.nomcte, k.concepto,
            CASE k.codigo WHEN 1 THEN c.monto_afecto WHEN 2 THEN c.monto_exento WHEN 3 THEN c.monto_iva WHEN 4 THEN c.monto_adicional
                 WHEN 5 THEN c.imp_especifico WHEN 6 THEN c.iva_ret WHEN 7 THEN c.iva_rec ELSE c.monto_total END AS monto,
-           c.tipo_documento, k.codigo
+           c.monto_afecto, c.monto_exento, c.monto_iva, c.monto_adicional, c.imp_especifico, c.iva_ret, c.iva_rec, c.monto_total,
+           k.codigo, c.tipo_documento
     FROM cyvEncabezado c
     LEFT JOIN conCtacte t ON t.rutcte = c.rut
     CROSS JOIN (SELECT 1 AS codigo, 'AFECTO' AS concepto UNION ALL SELECT 2, 'EXENTO' UNION ALL SELECT 3, 'IVA'

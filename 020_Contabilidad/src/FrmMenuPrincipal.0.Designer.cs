@@ -3004,15 +3004,23 @@ namespace Contabilidad
             this.dgvCYV_DetallesCuentasConcepto.Name = "dgvCYV_DetallesCuentasConcepto";
             this.dgvCYV_DetallesCuentasConcepto.DataPropertyName = "concepto";
             this.dgvCYV_DetallesCuentasConcepto.HeaderText = "CONCEPTO";
-            this.dgvCyV_DetallesCuentas.Columns.Add(this.dgvCYV_DetallesCuentasConcepto);
             this.dgvCYV_DetallesCuentasMonto.Name = "dgvCYV_DetallesCuentasMonto";
             this.dgvCYV_DetallesCuentasMonto.DataPropertyName = "monto";
             this.dgvCYV_DetallesCuentasMonto.HeaderText = "MONTO";
-            this.dgvCyV_DetallesCuentas.Columns.Add(this.dgvCYV_DetallesCuentasMonto);
             this.dgvCYV_DetallesCuentasRut.Name = "dgvCYV_DetallesCuentasRut";
             this.dgvCYV_DetallesCuentasRut.DataPropertyName = "rut";
             this.dgvCYV_DetallesCuentasRut.HeaderText = "RUT";
+            // Las columnas de sp_cyvDetCta en su orden: el doble click lee mes 0, periodo 1, correlativo 2, num_documento 4,
+            // rut 5 y tipo_documento 18.
+            void Columna(string nombre) => this.dgvCyV_DetallesCuentas.Columns[this.dgvCyV_DetallesCuentas.Columns.Add(nombre, nombre.ToUpper())].DataPropertyName = nombre;
+            foreach (string columna in new[] { "mes", "periodo", "correlativo", "fecha_ing", "num_documento" })
+                Columna(columna);
             this.dgvCyV_DetallesCuentas.Columns.Add(this.dgvCYV_DetallesCuentasRut);
+            Columna("nomcte");
+            this.dgvCyV_DetallesCuentas.Columns.Add(this.dgvCYV_DetallesCuentasConcepto);
+            this.dgvCyV_DetallesCuentas.Columns.Add(this.dgvCYV_DetallesCuentasMonto);
+            foreach (string columna in new[] { "monto_afecto", "monto_exento", "monto_iva", "monto_adicional", "imp_especifico", "iva_ret", "iva_rec", "monto_total", "codigo", "tipo_documento" })
+                Columna(columna);
             this.dgvDetComCtaCte.Name = "dgvDetComCtaCte";
             this.dgvDetComCtaCte.DataPropertyName = "ctacte";
             this.dgvDetComCtaCte.HeaderText = "CTACTE";

@@ -125,6 +125,26 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void DetalleDeComprasAbreConDobleClickElDocumentoDeLaFila()
+        {
+            int periodo = Periodo();
+            Ejecutar("DELETE FROM cyvEncabezado WHERE rut = 95021007");
+            Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, rut, fecha_ing, monto_afecto, monto_exento, monto_iva, monto_total) " +
+                     "VALUES (1, 1, @p0, 34, 95022, 78, 95021007, @p1, 0, 500, 0, 500)", periodo, new DateTime(periodo, 1, 12));
+            var mensajes = new List<string>();
+            EnVentana(menu =>
+            {
+                Clic(Campo<object>(menu, "BtnCyV_DetallesCuentas"));
+                var grilla = Campo<DataGridView>(menu, "dgvCyV_DetallesCuentas");
+                int fila = grilla.Rows.Cast<DataGridViewRow>().First(r => Convert.ToString(r.Cells["dgvCYV_DetallesCuentasRut"].Value) == "95021007").Index;
+                Llamar(menu, "dgvCyV_DetallesCuentas_CellDoubleClick", grilla, new DataGridViewCellEventArgs(0, fila));
+                var documento = Application.OpenForms.OfType<FrmDocumentoscyv>().Single();
+                Assert.Equal(new[] { "78", "95021007", "34" }, new[] { documento.txtNuminv.Text, documento.txtRutcte.Text, Convert.ToString(documento.Cmb_TipoDocto.SelectedValue) });
+            }, mensajes);
+            Assert.Empty(mensajes);
+        }
+
+        [Fact]
         public void DetalleDeComprobantesSumaCadaLineaUnaVezAunqueLaCuentaEsteEnDosAños()
         {
             SentBaseDatos.Ejecutar("DELETE FROM conComprobantes WHERE periodo = 2095; DELETE FROM conPlanCuentas WHERE periodo IN (2094, 2095) AND cuenta = '1101095'");
