@@ -99,6 +99,7 @@ namespace Contabilidad
             this.DgvDetalle.Name = "DgvDetalle";
             this.DgvDetalle.Location = new System.Drawing.Point(12, 132);
             this.DgvDetalle.Size = new System.Drawing.Size(690, 200);
+            this.DgvDetalle.CellValidating += new DataGridViewCellValidatingEventHandler(this.DgvDetalle_CellValidating);
             this.DgvDetalle.CellEndEdit += new DataGridViewCellEventHandler(this.DgvDetalle_CellEndEdit);
             this.Controls.Add(this.DgvDetalle);
             this.LabelX7 = new DevComponents.DotNetBar.LabelX();

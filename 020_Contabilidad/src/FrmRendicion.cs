@@ -280,16 +280,20 @@ namespace Contabilidad
             }
         }
 
+        // La descripcion sale del concepto digitado: en una linea nueva la celda aun no entrega su valor en CellEndEdit.
+        private void DgvDetalle_CellValidating(object sender, DataGridViewCellValidatingEventArgs e)
+        {
+            if (e.RowIndex < 0 || DgvDetalle.Columns[e.ColumnIndex].Name != "concepto" || !DgvDetalle.IsCurrentCellInEditMode)
+                return;
+            ClsConceptosRendicion concepto = new ClsConceptosRendicion(MdlVariables.StrCon);
+            concepto.codigo = Entero(e.FormattedValue).ToString();
+            DgvDetalle.Rows[e.RowIndex].Cells["nomConcepto"].Value = concepto.LeerSimple() ? concepto.descripcion : "";
+        }
+
         private void DgvDetalle_CellEndEdit(object sender, DataGridViewCellEventArgs e)
         {
             if (e.RowIndex < 0)
                 return;
-            if (DgvDetalle.Columns[e.ColumnIndex].Name == "concepto")
-            {
-                ClsConceptosRendicion concepto = new ClsConceptosRendicion(MdlVariables.StrCon);
-                concepto.codigo = Entero(DgvDetalle.Rows[e.RowIndex].Cells["concepto"].Value).ToString();
-                DgvDetalle.Rows[e.RowIndex].Cells["nomConcepto"].Value = concepto.LeerSimple() ? concepto.descripcion : "";
-            }
             Totales();
         }
 

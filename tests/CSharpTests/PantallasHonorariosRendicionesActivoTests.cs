@@ -160,6 +160,25 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void LineaDigitadaDeLaRendicionMuestraLaDescripcionDeSuConcepto()
+        {
+            EnPantalla(() =>
+            {
+                Ejecutar("DELETE FROM rendConceptos WHERE codigo = 9032; INSERT INTO rendConceptos (codigo, descripcion, cuenta) VALUES (9032, 'PEAJES', '4202001')");
+                var rend = Abrir<FrmRendicion>();
+                rend.Show();
+                var lineas = Campo<DataGridView>(rend, "DgvDetalle");
+                // Como con el teclado: el concepto en la linea nueva y Tab
+                lineas.CurrentCell = lineas.Rows[0].Cells["concepto"];
+                lineas.BeginEdit(true);
+                lineas.EditingControl.Text = "9032";
+                Llamar(lineas, "ProcessDialogKey", Keys.Tab);
+                Assert.Equal("PEAJES", lineas.Rows[0].Cells["nomConcepto"].Value);
+                rend.Close();
+            });
+        }
+
+        [Fact]
         public void SincronizaRindeTraeLaRendicionAlFondoYLaCierraConMensaje()
         {
             EnPantalla(() =>
