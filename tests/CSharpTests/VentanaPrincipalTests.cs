@@ -24,15 +24,6 @@ namespace CSharpTests
             SentBaseDatos.Preparar();
         }
 
-        private static object Miembro(object objeto, string nombre)
-        {
-            const BindingFlags f = BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public;
-            var campo = objeto.GetType().GetField(nombre, f);
-            return campo != null ? campo.GetValue(objeto) : objeto.GetType().GetProperty(nombre, f).GetValue(objeto);
-        }
-
-        private static T C<T>(object objeto, string nombre) => (T)Miembro(objeto, nombre);
-
         /// <summary>Un clic en un boton de la cinta o de un panel, como lo da el usuario.</summary>
         private static void Clic(object boton)
         {
@@ -77,7 +68,7 @@ namespace CSharpTests
                         ("unDetalleRendicion", new ClsRendDetalle(MdlVariables.StrCon)), ("EncabezadoHon", new ClsHonEncabezado(MdlVariables.StrCon)),
                         ("Comprobantes", new ClsComprobante(MdlVariables.StrCon)), ("myBD", new Contabilidad.BD(MdlVariables.StrCon)) })
                         typeof(FrmMenuPrincipal).GetField(nombre, BindingFlags.Instance | BindingFlags.NonPublic).SetValue(menu, valor);
-                    C<ClsParametrosCon>(menu, "Parametros").Leer();
+                    Campo<ClsParametrosCon>(menu, "Parametros").Leer();
                     prueba(menu);
                     menu.Dispose();
                 }
@@ -103,7 +94,7 @@ namespace CSharpTests
             EnVentana(menu =>
             {
                 var antes = Application.OpenForms.Cast<Form>().ToList();
-                Clic(Miembro(menu, boton));
+                Clic(Campo<object>(menu, boton));
                 Assert.Equal(new[] { pantalla }, Application.OpenForms.Cast<Form>().Except(antes).Select(f => f.GetType().Name).ToArray());
             });
         }
@@ -117,8 +108,8 @@ namespace CSharpTests
                                    "VALUES (1, 1, @p0, 33, 95021, 77, 95021006, @p1, 1000, 0, 190, 1190)", periodo, new DateTime(periodo, 1, 10));
             EnVentana(menu =>
             {
-                Clic(C<object>(menu, "BtnCyV_DetallesCuentas"));
-                var filas = C<DataGridView>(menu, "dgvCyV_DetallesCuentas").Rows.Cast<DataGridViewRow>()
+                Clic(Campo<object>(menu, "BtnCyV_DetallesCuentas"));
+                var filas = Campo<DataGridView>(menu, "dgvCyV_DetallesCuentas").Rows.Cast<DataGridViewRow>()
                     .Where(r => Convert.ToString(r.Cells["dgvCYV_DetallesCuentasRut"].Value) == "95021006").ToList();
                 Assert.Equal(new[] { "AFECTO:1000", "IVA:190" }, filas.Select(r => r.Cells["dgvCYV_DetallesCuentasConcepto"].Value + ":" + Convert.ToDecimal(r.Cells["dgvCYV_DetallesCuentasMonto"].Value).ToString("0")).ToArray());
             });
@@ -153,13 +144,13 @@ namespace CSharpTests
                                    "(2095, 1, 1, 1, 5, '2095-05-10', '1101095', 237000, 0, 'CON'), (2095, 1, 1, 2, 5, '2095-05-10', '1101095', 0, 37000, 'CON')");
             EnVentana(menu =>
             {
-                Clic(C<object>(menu, "btnDetallesComprobantes"));
-                C<DateTimePicker>(menu, "dtpDetComIni").Value = new DateTime(2095, 5, 1);
-                C<DateTimePicker>(menu, "dtpDetComFin").Value = new DateTime(2095, 5, 31);
-                C<CheckBox>(menu, "chDetComRan").Checked = true;
-                Assert.Equal(2, ((System.Data.DataTable)C<DataGridView>(menu, "dgvDetCom").DataSource).Rows.Count);
-                Assert.Equal("237.000", C<TextBox>(menu, "txtDetComTotalDebe").Text);
-                Assert.Equal("200.000", C<TextBox>(menu, "txtDetComTotalSaldo").Text);
+                Clic(Campo<object>(menu, "btnDetallesComprobantes"));
+                Campo<DateTimePicker>(menu, "dtpDetComIni").Value = new DateTime(2095, 5, 1);
+                Campo<DateTimePicker>(menu, "dtpDetComFin").Value = new DateTime(2095, 5, 31);
+                Campo<CheckBox>(menu, "chDetComRan").Checked = true;
+                Assert.Equal(2, ((System.Data.DataTable)Campo<DataGridView>(menu, "dgvDetCom").DataSource).Rows.Count);
+                Assert.Equal("237.000", Campo<TextBox>(menu, "txtDetComTotalDebe").Text);
+                Assert.Equal("200.000", Campo<TextBox>(menu, "txtDetComTotalSaldo").Text);
             });
         }
 
@@ -172,8 +163,8 @@ namespace CSharpTests
                                    DateTime.Today, DateTime.Today.AddDays(-1));
             EnVentana(menu =>
             {
-                Clic(C<object>(menu, "BtnGrillaGastos"));
-                var codigos = C<DataGridView>(menu, "DgvGastos").Rows.Cast<DataGridViewRow>().Select(r => Convert.ToInt32(r.Cells["codigo"].Value)).ToList();
+                Clic(Campo<object>(menu, "BtnGrillaGastos"));
+                var codigos = Campo<DataGridView>(menu, "DgvGastos").Rows.Cast<DataGridViewRow>().Select(r => Convert.ToInt32(r.Cells["codigo"].Value)).ToList();
                 Assert.Contains(95021, codigos);
                 Assert.DoesNotContain(95022, codigos);
             });
@@ -187,8 +178,8 @@ namespace CSharpTests
             SentBaseDatos.Ejecutar("INSERT INTO rendEncabezado (codigo, fecha, fondo, rutcolaborador, totalrendicion, estado) VALUES (95021, @p0, 'F95021', '95021006', 20000, 0)", DateTime.Today);
             EnVentana(menu =>
             {
-                Clic(C<object>(menu, "btnFondoEmitidos"));
-                var fila = C<DataGridView>(menu, "dgvFondos").Rows.Cast<DataGridViewRow>().Single(r => Convert.ToString(r.Cells["codigoFondo"].Value) == "F95021");
+                Clic(Campo<object>(menu, "btnFondoEmitidos"));
+                var fila = Campo<DataGridView>(menu, "dgvFondos").Rows.Cast<DataGridViewRow>().Single(r => Convert.ToString(r.Cells["codigoFondo"].Value) == "F95021");
                 Assert.Equal(20000m, Convert.ToDecimal(fila.Cells["totalRendiciones"].Value));
                 Assert.Equal(1, Convert.ToInt32(fila.Cells["cantidadRendiciones"].Value));
             });
@@ -202,8 +193,8 @@ namespace CSharpTests
             SentBaseDatos.Ejecutar("INSERT INTO rendDetalle (codigorendicion, linea, tipodoc, numdoc, monto, cuenta) VALUES (95022, 1, 33, 101, 12000, '4101095'), (95022, 2, 33, 102, 8000, '4101095')");
             EnVentana(menu =>
             {
-                Clic(C<object>(menu, "BtnRendDetallada"));
-                var montos = C<DataGridView>(menu, "dgvRendiciones").Rows.Cast<DataGridViewRow>().Where(r => !r.IsNewRow && Convert.ToInt32(r.Cells["codigo"].Value) == 95022)
+                Clic(Campo<object>(menu, "BtnRendDetallada"));
+                var montos = Campo<DataGridView>(menu, "dgvRendiciones").Rows.Cast<DataGridViewRow>().Where(r => !r.IsNewRow && Convert.ToInt32(r.Cells["codigo"].Value) == 95022)
                     .Select(r => Convert.ToInt32(r.Cells["linea"].Value) + ":" + Convert.ToDecimal(r.Cells["monto"].Value).ToString("0")).ToArray();
                 Assert.Equal(new[] { "1:12000", "2:8000" }, montos);
             });
@@ -216,11 +207,11 @@ namespace CSharpTests
             SentBaseDatos.Ejecutar("INSERT INTO rendEncabezado (codigo, fecha, fondo, rutcolaborador, totalrendicion, estado) VALUES (95023, @p0, 'F95023', '95021006', 5000, 0)", DateTime.Today);
             EnVentana(menu =>
             {
-                Clic(C<object>(menu, "btnRendPendientes"));
-                var grilla = C<DataGridView>(menu, "dgvRendiciones");
-                Assert.Same(grilla.Parent, C<Control>(menu, "BtnReembolsar").Parent);
+                Clic(Campo<object>(menu, "btnRendPendientes"));
+                var grilla = Campo<DataGridView>(menu, "dgvRendiciones");
+                Assert.Same(grilla.Parent, Campo<Control>(menu, "BtnReembolsar").Parent);
                 grilla.Rows.Cast<DataGridViewRow>().Single(r => !r.IsNewRow && Convert.ToInt32(r.Cells["codigo"].Value) == 95023).Cells["check"].Value = true;
-                Clic(C<object>(menu, "BtnReembolsar"));
+                Clic(Campo<object>(menu, "BtnReembolsar"));
             }, new List<string>());
             Assert.Equal(1, Convert.ToInt32(SentBaseDatos.Ejecutar("SELECT estado FROM rendEncabezado WHERE codigo = 95023")));
         }
@@ -232,9 +223,9 @@ namespace CSharpTests
             SentBaseDatos.Ejecutar("INSERT INTO afiBienes (id, nombre, descripcion, codigoInterno, fechaIngreso, deBaja, loging) VALUES (95021, 'NOTEBOOK', 'NOTEBOOK', 'N-95', @p0, 0, 'admin')", DateTime.Today);
             EnVentana(menu =>
             {
-                Clic(C<object>(menu, "BtnListarBienes"));
-                Assert.Contains(95021, C<DataGridView>(menu, "DgvBienes").Rows.Cast<DataGridViewRow>().Select(r => Convert.ToInt32(r.Cells["id"].Value)));
-                Assert.Equal("Venta", C<ComboBox>(menu, "CmbMotivo").Text);
+                Clic(Campo<object>(menu, "BtnListarBienes"));
+                Assert.Contains(95021, Campo<DataGridView>(menu, "DgvBienes").Rows.Cast<DataGridViewRow>().Select(r => Convert.ToInt32(r.Cells["id"].Value)));
+                Assert.Equal("Venta", Campo<ComboBox>(menu, "CmbMotivo").Text);
             });
         }
 
@@ -247,14 +238,14 @@ namespace CSharpTests
             SentBaseDatos.Ejecutar("INSERT INTO acfDepreciacion (idBien, periodo, mes, depreciacion) VALUES (95021, @p0, 1, 100000), (95021, @p0, 12, 100000)", periodo);
             EnVentana(menu =>
             {
-                Clic(C<object>(menu, "btnVerDepreciaciones"));
-                C<TextBox>(menu, "txtIdBienDepreciacion").Text = "95021";
-                var grilla = C<DataGridView>(menu, "DgvDepreciaciones");
+                Clic(Campo<object>(menu, "btnVerDepreciaciones"));
+                Campo<TextBox>(menu, "txtIdBienDepreciacion").Text = "95021";
+                var grilla = Campo<DataGridView>(menu, "DgvDepreciaciones");
                 Func<int[]> meses = () => grilla.Rows.Cast<DataGridViewRow>().Where(r => !r.IsNewRow).Select(r => Convert.ToInt32(r.Cells["mes"].Value)).ToArray();
-                Clic(C<object>(menu, "btnFiltrarDepreciacion"));
+                Clic(Campo<object>(menu, "btnFiltrarDepreciacion"));
                 Assert.Equal(new[] { 1, 12 }, meses());
-                C<ComboBox>(menu, "cmbMesDepreciacion").SelectedItem = "Enero";
-                Clic(C<object>(menu, "btnFiltrarDepreciacion"));
+                Campo<ComboBox>(menu, "cmbMesDepreciacion").SelectedItem = "Enero";
+                Clic(Campo<object>(menu, "btnFiltrarDepreciacion"));
                 Assert.Equal(new[] { 1 }, meses());
             });
         }
@@ -267,11 +258,11 @@ namespace CSharpTests
                                    "VALUES (1, 4, 2095, 33, 1, 501, 95021006, '2095-04-10', '2095-04-10', 1000, 0, 190, 1190)");
             EnVentana(menu =>
             {
-                Clic(C<object>(menu, "BtnGrillaCompras"));
-                C<NumericUpDown>(menu, "TxtAño").Value = 2095;
-                C<ComboBox>(menu, "CmbMes").SelectedIndex = 3;
-                Clic(C<object>(menu, "BtnFiltrarCompraVenta"));
-                var grilla = C<DataGridView>(menu, "DgvListadoCompraVentas");
+                Clic(Campo<object>(menu, "BtnGrillaCompras"));
+                Campo<NumericUpDown>(menu, "TxtAño").Value = 2095;
+                Campo<ComboBox>(menu, "CmbMes").SelectedIndex = 3;
+                Clic(Campo<object>(menu, "BtnFiltrarCompraVenta"));
+                var grilla = Campo<DataGridView>(menu, "DgvListadoCompraVentas");
                 Llamar(menu, "DgvListadoCompraVentas_CellDoubleClick", grilla, new DataGridViewCellEventArgs(1, 0));
                 var documento = Application.OpenForms.OfType<FrmDocumentoscyv>().Single();
                 documento.TxtAfecto.Value = 2000;
