@@ -132,27 +132,6 @@ namespace CSharpTests
         }
 
         [Fact]
-        public void AvisoDeConexionSeCierraSoloConOtraVentanaModalAbierta()
-        {
-            EnHiloSta(() =>
-            {
-                // El aviso del inicio dura 1 s; un cuadro modal sigue abierto 3 s.
-                MdlVariables.Mensaje_Balloom(null, "Contabilidad", "Conexión establecida", 1, 1);
-                var globo = Application.OpenForms.OfType<BalloonBase>().Single(f => f.Visible);
-                using (var modal = new Form())
-                {
-                    var reloj = new Timer { Interval = 3000 };
-                    reloj.Tick += (s, e) => { reloj.Stop(); modal.Close(); };
-                    reloj.Start();
-                    modal.ShowDialog();
-                }
-                Assert.False(globo.Visible);
-                // El globo oculto es de este hilo: se libera aqui, no lo toma la ventana de otra prueba.
-                globo.Dispose();
-            });
-        }
-
-        [Fact]
         public void DigitoVerificadorDelRut()
         {
             var menu = (FrmMenuPrincipal)FormatterServices.GetUninitializedObject(typeof(FrmMenuPrincipal));

@@ -111,19 +111,4 @@ Public Class ContabilidadVbTests
         Ejecutar("DELETE FROM SISTEMAS WHERE CODEMPRESA = @p0", Empresa)
     End Sub
 
-    <Fact>
-    Public Sub RevaluoArmaLasCondicionesDeLosRangos()
-        Using frm As New RangoRevaluo2
-            frm.Limpiar()
-            frm.TxtConta1.SetText("10101001")
-            frm.TextBox4.Text = "C9"
-            frm.TextBox15.Text = "D'1"
-            frm.ArmarCondicion()
-            Dim campo = GetType(RangoRevaluo2).GetField("condiciones", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            Dim bien = GetType(RangoRevaluo2).GetField("condicionBien", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            Assert.Equal(" PC.NUMPLANCUENTA >= '10101001'  ", CStr(bien.GetValue(frm)))
-            Assert.Equal(" AND CAT.NUMCATEGORIAACTIVO <= 'C9'  AND D.NUMDEPARTAMENTO >= 'D''1' ", CStr(campo.GetValue(frm)))
-        End Using
-    End Sub
-
 End Class

@@ -14,7 +14,7 @@ Public Class HKeyDllTests
     <Fact>
     Public Sub ValidaStringRechazaSinLlaveYOtroDesafio()
         ' La respuesta del sustituto trae el desafío de vuelta con el estado 00002 (no hay llave): se rechaza,
-        ' para su propio desafío y para otro. Chr(&HEB) es el byte que sBox2 convierte en Chr(1).
+        ' para su propio desafío y para otro.
         Dim respuesta As String = New String(Chr(&HEB), 10) & " 00000000 00002 0000-0000" & Space(170)
         Assert.False(New HardKeyNet().ValidaString(respuesta, New String(Chr(1), 10)))
         Assert.False(New HardKeyNet().ValidaString(respuesta, New String(Chr(2), 10)))

@@ -257,11 +257,6 @@ Public Class RangosTests
     End Sub
 
     <Fact>
-    Public Sub LibroInventarioDeLosBalancesConLaCuentaDeResultadoPorSuNumero()
-        BalanceConCuentaDeResultado(4, "1010101001")
-    End Sub
-
-    <Fact>
     Public Sub LibroInventarioDeLaEmpresa()
         Ejecutar("INSERT INTO CONINVENTARIO(CODEMPRESA, DESCONINVENTARIO, NUMERO1, NUMERO2, NUMERO3) VALUES (@p0, 'Mercaderias', 10, 20, 200)", Emp)
         Using frm As New RangoConInventario

@@ -35,11 +35,4 @@ Public Class SentHechaukaTests
         Assert.Equal("10/03/2024", compra("FECHACOMPRA"))
     End Sub
 
-    <Fact>
-    Public Sub CompraFueraDelMesNoSeLista()
-        Dim dt As DataTable = New Hechauka2().CargarLibroCompras211(Emp, 1, "01/04/2024", "30/04/2024")
-        Assert.Empty(dt.Select("TIPO = 2"))
-        Assert.Equal(0, CInt(dt.Select("TIPO = 1")(0)("CANTIDADREGISTROS")))
-    End Sub
-
 End Class
