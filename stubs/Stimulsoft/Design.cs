@@ -2,7 +2,8 @@
 // Report, with Abrir / Guardar buttons that raise the global loading and saving events, and the
 // closing event when its form closes. The format is made from the registered data listed on the left:
 // Título puts the chosen fields in a title band, Banda de datos a data band over the chosen columns of a
-// source (with captions and the totals of its amounts), Quitar takes the chosen band away (Formato.cs).
+// source (with captions and the totals of its amounts), Quitar takes the chosen band away (Formato.cs);
+// Tag gives the chosen text the tag expression typed beside it (evaluated per row, read by the viewer's clicks).
 using System;
 using System.ComponentModel;
 using System.Data;
@@ -55,11 +56,15 @@ namespace Stimulsoft.Report.Design
             titulo.Click += (s, e) => Cambiar(() => StiFormato.AgregarTitulo(informe, Elegidos().ToList()));
             datos.Click += (s, e) => Cambiar(AgregarDatos);
             quitar.Click += (s, e) => Cambiar(() => (lstFormato.SelectedItem as StiBand)?.Page.Components.Remove((StiBand)lstFormato.SelectedItem));
-            lblInforme.Location = new Point(500, 8);
-            barra.Controls.AddRange(new Control[] { abrir, guardar, vista, titulo, datos, quitar, lblInforme });
+            var tag = new TextBox { Location = new Point(494, 5), Width = 260 };
+            var ponerTag = new Button { Text = "Tag", Location = new Point(756, 3), Width = 50 };
+            ponerTag.Click += (s, e) => { if (lstFormato.SelectedItem is StiText t) { t.Tag = tag.Text; informe.ReportChanged = DateTime.Now; MostrarFormato(); } };
+            lblInforme.Location = new Point(812, 8);
+            barra.Controls.AddRange(new Control[] { abrir, guardar, vista, titulo, datos, quitar, tag, ponerTag, lblInforme });
             lstDiccionario = new ListBox { Dock = DockStyle.Left, Width = 320, IntegralHeight = false, SelectionMode = SelectionMode.MultiExtended };
             lstFormato = new ListBox { Dock = DockStyle.Fill, IntegralHeight = false, FormattingEnabled = true };
-            lstFormato.Format += (s, e) => { if (e.ListItem is StiBand b) e.Value = Descripcion(b); };
+            lstFormato.Format += (s, e) => { if (e.ListItem is StiBand b) e.Value = Descripcion(b); else if (e.ListItem is StiText t) e.Value = "    " + t.Text + (string.IsNullOrEmpty(t.Tag as string) ? "" : "    Tag: " + t.Tag); };
+            lstFormato.SelectedIndexChanged += (s, e) => tag.Text = (lstFormato.SelectedItem as StiText)?.Tag as string ?? "";
             Controls.Add(lstFormato);
             Controls.Add(lstDiccionario);
             Controls.Add(barra);
@@ -121,7 +126,11 @@ namespace Stimulsoft.Report.Design
             lstFormato.Items.Clear();
             if (informe.PlantillaAjena) lstFormato.Items.Add("Formato hecho fuera de este diseñador: se guarda como vino");
             foreach (var p in informe.Pages)
-                lstFormato.Items.AddRange(p.Components.OfType<StiBand>().ToArray());
+                foreach (var b in p.Components.OfType<StiBand>())
+                {
+                    lstFormato.Items.Add(b);
+                    lstFormato.Items.AddRange(b.Components.OfType<StiText>().ToArray());
+                }
         }
 
         private static string Descripcion(StiBand b)

@@ -1,6 +1,6 @@
 // Stand-in for the Stimulsoft report engine: the formats made in the stand-in's designer (StiDesignerControl).
 // A page of bands over the registered data (a title with fields, a data band with its column captions and
-// totals) whose texts hold expressions: {Fuente.columna}, {Sum(Fuente.columna)}, {Variable}. StiReport.Save
+// totals) whose texts and tags hold expressions: {Fuente.columna}, {Sum(Fuente.columna)}, {Variable}. StiReport.Save
 // writes such a format as this XML and StiReport.Load reads it back; its texts are evaluated against the
 // data registered when the report renders.
 using System;
@@ -39,7 +39,7 @@ namespace Stimulsoft.Report
                     foreach (var t in b.Components.OfType<StiText>())
                         banda.Add(new XElement("Texto", new XAttribute("Nombre", t.Name ?? ""), Num("X", t.Left), Num("Y", t.Top), Num("Ancho", t.Width),
                             Num("Alto", t.Height), new XAttribute("Negrita", t.Font.Bold), new XAttribute("Alineacion", t.HorAlignment),
-                            new XAttribute("Borde", t.Border.Side), t.Text ?? ""));
+                            new XAttribute("Borde", t.Border.Side), new XAttribute("Tag", t.Tag ?? ""), t.Text ?? ""));
                     pagina.Add(banda);
                 }
                 raiz.Add(pagina);
@@ -70,6 +70,7 @@ namespace Stimulsoft.Report
                         t.Name = (string)xt.Attribute("Nombre");
                         t.Height = Num(xt, "Alto");
                         t.Border = new StiBorder { Side = (StiBorderSides)Enum.Parse(typeof(StiBorderSides), (string)xt.Attribute("Borde")) };
+                        t.Tag = (string)xt.Attribute("Tag");
                     }
                 }
             }
@@ -114,6 +115,7 @@ namespace Stimulsoft.Report
                 Parent = b
             };
             t.GetValue += Evaluar;
+            t.GetTag += (s, e) => { var v = new StiGetValueEventArgs { Value = t.Tag }; Evaluar(s, v); e.Value = v.Value; };
             b.Components.Add(t);
             return t;
         }
