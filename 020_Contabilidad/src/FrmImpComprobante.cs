@@ -87,7 +87,8 @@ namespace Contabilidad
 
         /// <summary>
         /// Graba los comprobantes leidos; devuelve cuantos (ninguno si uno esta descuadrado, tiene una cuenta que no
-        /// existe o no es de imputacion o cae en un mes cerrado, como en el ingreso de comprobantes).
+        /// existe o no es de imputacion, cae en un mes cerrado o trae un numero que ya existe, como en el ingreso de
+        /// comprobantes).
         /// </summary>
         private int Importar()
         {
@@ -108,6 +109,16 @@ namespace Contabilidad
                     return 0;
                 if (clave != null && Clave(fila) != clave && diferencia != 0m)
                     break;
+                if (Clave(fila) != clave && Conversion.Val(Valor(fila, "numero", "0")) != 0d)
+                {
+                    Comprobante.tipo = Valor(fila, "tipo", "3");
+                    Comprobante.numero = Valor(fila, "numero", "0");
+                    if (Comprobante.Existe(fechaFila.Year.ToString(), Parametros.Foliacion.ToString()))
+                    {
+                        MdlVariables.Alerta_Msgbox("Comprobante N° " + Comprobante.numero + " ya existe", "Alerta");
+                        return 0;
+                    }
+                }
                 if (Clave(fila) != clave)
                     diferencia = 0m;
                 clave = Clave(fila);

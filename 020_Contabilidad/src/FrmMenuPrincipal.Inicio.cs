@@ -537,7 +537,8 @@ namespace Contabilidad
 
         private void Office2007StartButton1_Click(object sender, EventArgs e)
         {
-            // El menu del boton (GalleryContainer2) se abre solo; el clic no hace nada mas.
+            // Los seis contenedores del menu del boton (GalleryContainer2) no traen opciones: el menu no se abre y el
+            // clic no hace nada.
         }
         #endregion
     }

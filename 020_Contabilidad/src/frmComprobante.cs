@@ -149,7 +149,7 @@ namespace Contabilidad
         internal static bool MesCerrado(ClsParametrosCon Parametros, DateTime fecha)
         {
             Parametros.agno = fecha.Year.ToString();
-            Parametros.Leer_Periodo();
+            if (!Parametros.Leer_Periodo()) return false;
             bool[] meses = { Parametros.mes01, Parametros.mes02, Parametros.mes03, Parametros.mes04, Parametros.mes05, Parametros.mes06,
                              Parametros.mes07, Parametros.mes08, Parametros.mes09, Parametros.mes10, Parametros.mes11, Parametros.mes12 };
             if (meses[fecha.Month - 1])
