@@ -3390,6 +3390,28 @@ BEGIN
     ORDER BY b.grupo, b.subgrupo, b.id
 END
 GO
+-- The asset sheet (ClsAfiBienes.DS_PlanillaBienes, its table "Bien"): the asset @id with the descriptions of its codes and its
+-- quantity, as FrmAfiIngresoActivo shows it, for the format that its Imprimir Etiqueta prints (ImprimirValeBien);
+-- FrmDiseñadorDocumentos type 4 designs that format on @id 0, all the assets (as sp_afiListarInventarioMINEDUC).
+CREATE PROCEDURE sp_conPlanillaBienes @id INT
+AS
+BEGIN
+    SELECT b.*, g.nombre AS grupoDesc, sg.nombre AS subgrupoDesc, u.nombre AS ubicacionDesc, s.nomsuc, r.nombre AS responsableDesc,
+           e.nombre AS estadoDesc, un.descripcion AS uninegDesc, d.descripcion AS departamentoDesc,
+           ISNULL((SELECT SUM(st.cantidadDisponible) FROM afiStock st WHERE st.idActivo = b.id), 0) AS cantidad
+    FROM afiBienes b
+    LEFT JOIN afiGrupo g ON g.id = b.grupo
+    LEFT JOIN afiSubGrupo sg ON sg.idGrupo = b.grupo AND sg.id = b.subgrupo
+    LEFT JOIN afiUbicaciones u ON u.id = b.ubicacion
+    LEFT JOIN priSucursales s ON s.codsuc = u.sucursal
+    LEFT JOIN afiResponsables r ON r.id = b.responsable
+    LEFT JOIN afiEstados e ON e.id = b.estado
+    LEFT JOIN conUnidadNegocio un ON un.idUniNeg = b.uniNeg
+    LEFT JOIN remDepartamentos d ON d.idDepartamento = b.departamento
+    WHERE @id = 0 OR b.id = @id
+    ORDER BY b.id
+END
+GO
 
 -- 020_Contabilidad (issue 17, bienes: FrmIngresarBienes, ayuBienes, FrmGeneraDepreciacion and the "Ver Bienes" and
 -- "Depreciaciones" grids of FrmMenuPrincipal): the goods register that ClsBienes reads and writes through sp_arrBienes_*

@@ -319,6 +319,7 @@ namespace Contabilidad
         {
             TxtCodDespacho.Text = "";
             TxtDirDespacho.Text = "";
+            TxtCiudadDespacho.Text = "";
             TxtRegionDespacho.Text = "";
             TxtDirDespacho.Enabled = habilitar;
             CmbComDespacho.Enabled = habilitar;
@@ -345,7 +346,7 @@ namespace Contabilidad
             unCliente.LeerDespacho();
             unCliente.dirdes = TxtDirDespacho.Text;
             unCliente.comdes = CmbComDespacho.Text;
-            unCliente.ciudes = CmbCiuDespacho.Text;
+            unCliente.ciudes = TxtCiudadDespacho.Text;
             unCliente.regdes = TxtRegionDespacho.Text;
             if (unCliente.GrabarDespacho())
             {
@@ -379,6 +380,7 @@ namespace Contabilidad
             TxtCodDespacho.Text = Conversions.ToString(fila.Cells["coddes"].Value);
             TxtDirDespacho.Text = Conversions.ToString(fila.Cells["dirdes"].Value);
             CmbComDespacho.Text = Conversions.ToString(fila.Cells["comdes"].Value);
+            TxtCiudadDespacho.Text = Conversions.ToString(fila.Cells["ciudes"].Value);
             TxtRegionDespacho.Text = Conversions.ToString(fila.Cells["regdes"].Value);
             TxtDirDespacho.Enabled = true;
             CmbComDespacho.Enabled = true;

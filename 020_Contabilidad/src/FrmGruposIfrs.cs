@@ -63,7 +63,9 @@ namespace Contabilidad
 
         private void DgvGrupos_SelectionChanged(object sender, EventArgs e)
         {
-            object valor = DgvGrupos.CurrentRow != null ? DgvGrupos.CurrentRow.Cells["codigo"].Value : (grupos != null && grupos.Rows.Count > 0 ? grupos.Rows[0]["codigo"] : null);
+            // Mono elige la fila por su encabezado sin mover CurrentRow: vale la fila seleccionada.
+            DataGridViewRow filaGrupo = DgvGrupos.SelectedRows.Count > 0 ? DgvGrupos.SelectedRows[0] : DgvGrupos.CurrentRow;
+            object valor = filaGrupo != null ? filaGrupo.Cells["codigo"].Value : (grupos != null && grupos.Rows.Count > 0 ? grupos.Rows[0]["codigo"] : null);
             if (cuentas == null || !Versioned.IsNumeric(valor))
                 return;
             int codigo = Conversions.ToInteger(valor);
