@@ -1,5 +1,5 @@
 // The condition handlers of 004_Reports (another copy of this report's handlers, left out of the build) that 005 lacked:
-// they hide the per-customer header, the column headers and detail cells by Resumen (0 detail, 1 summary). Moved here
+// they hide the per-customer header, the column headers and detail cells by Resumen (0 totals only, 1 detail). Moved here
 // from 004_Reports/src/Report.2.cs (Por_Cuenta page) and Report.cs (PorRutVertical page); Report.Designer.cs wires them.
 using System;
 using Stimulsoft.Base.Drawing;
@@ -98,7 +98,7 @@ namespace Reports
 
         private void Text210_Conditions(object sender, EventArgs e)
         {
-            // When Resumen is 1 (summary mode), this business-unit cell is disabled so it does not
+            // When Resumen is 1 (detail mode), this business-unit cell is disabled so it does not
             // print.
             if (this.Resumen == 1)
             {
@@ -115,7 +115,7 @@ namespace Reports
 
         private void Text233_Conditions(object sender, EventArgs e)
         {
-            // In detail mode the "Total Rut" label is disabled; it shows only in other modes.
+            // With Resumen 0 (totals only) the "Total Rut" label is disabled; it shows only in other modes.
             if (this.Resumen == 0)
             {
                 ((IStiTextBrush)sender).TextBrush = new StiSolidBrush(System.Drawing.Color.Red);
@@ -129,7 +129,7 @@ namespace Reports
 
         private void Text234_Conditions(object sender, EventArgs e)
         {
-            // When Resumen is 0 (detail mode), the net total cell is enabled with regular 8.25pt
+            // When Resumen is 0 (totals only), the net total cell is enabled with regular 8.25pt
             // black text. When Resumen is anything else, the designer styling is left unchanged.
             if (this.Resumen == 0)
             {
@@ -170,7 +170,7 @@ namespace Reports
 
         private void Text245_Conditions(object sender, EventArgs e)
         {
-            // In detail mode the "Total Cuenta" label is disabled.
+            // With Resumen 0 (totals only) the "Total Cuenta" label is disabled.
             if (this.Resumen == 0)
             {
                 ((IStiTextBrush)sender).TextBrush = new StiSolidBrush(System.Drawing.Color.Red);
@@ -184,7 +184,7 @@ namespace Reports
 
         private void Text255_Conditions(object sender, EventArgs e)
         {
-            // In summary mode the description cell is disabled.
+            // In detail mode (Resumen 1) the description cell is disabled.
             if (this.Resumen == 1)
             {
                 ((IStiTextBrush)sender).TextBrush = new StiSolidBrush(System.Drawing.Color.Red);
@@ -198,7 +198,7 @@ namespace Reports
 
         private void Text257_Conditions(object sender, EventArgs e)
         {
-            // In detail mode the "Total Informe" label is disabled.
+            // With Resumen 0 (totals only) the "Total Informe" label is disabled.
             if (this.Resumen == 0)
             {
                 ((IStiTextBrush)sender).TextBrush = new StiSolidBrush(System.Drawing.Color.Red);

@@ -366,12 +366,12 @@ namespace Reports
             Text59.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text59.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             HeaderBand2 = new Stimulsoft.Report.Components.StiHeaderBand();
-            HeaderBand2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 3.45, 26.0, 1.0);
+            HeaderBand2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 3.45, 26.0, 0.5);
             HeaderBand2.Name = "HeaderBand2";
             HeaderBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             HeaderBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text84 = new Stimulsoft.Report.Components.StiText();
-            Text84.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 3.25, 0.4);
+            Text84.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.1, 0.05, 1.4, 0.4);
             Text84.Name = "Text84";
             Text84.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text84__GetValue);
             Text84.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -386,7 +386,7 @@ namespace Reports
             Text84.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text84.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text85 = new Stimulsoft.Report.Components.StiText();
-            Text85.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.25, 0.05, 3.25, 0.4);
+            Text85.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 1.6, 0.4);
             Text85.Name = "Text85";
             Text85.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text85__GetValue);
             Text85.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -401,7 +401,7 @@ namespace Reports
             Text85.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text85.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text86 = new Stimulsoft.Report.Components.StiText();
-            Text86.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.5, 0.05, 3.25, 0.4);
+            Text86.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.6, 0.05, 1.5, 0.4);
             Text86.Name = "Text86";
             Text86.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text86__GetValue);
             Text86.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -416,7 +416,8 @@ namespace Reports
             Text86.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text86.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text87 = new Stimulsoft.Report.Components.StiText();
-            Text87.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.75, 0.05, 3.25, 0.4);
+            Text87.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.2, 0.05, 2.9, 0.4);
+            Text87.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text87.Name = "Text87";
             Text87.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text87__GetValue);
             Text87.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -431,7 +432,7 @@ namespace Reports
             Text87.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text87.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text88 = new Stimulsoft.Report.Components.StiText();
-            Text88.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.0, 0.05, 3.25, 0.4);
+            Text88.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.1, 0.05, 5.6, 0.4);
             Text88.Name = "Text88";
             Text88.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text88__GetValue);
             Text88.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -446,7 +447,8 @@ namespace Reports
             Text88.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text88.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text89 = new Stimulsoft.Report.Components.StiText();
-            Text89.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.25, 0.05, 3.25, 0.4);
+            Text89.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.1, 0.05, 2.9, 0.4);
+            Text89.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text89.Name = "Text89";
             Text89.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text89__GetValue);
             Text89.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -461,7 +463,7 @@ namespace Reports
             Text89.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text89.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text90 = new Stimulsoft.Report.Components.StiText();
-            Text90.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.5, 0.05, 3.25, 0.4);
+            Text90.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.5, 0.05, 0.6, 0.4);
             Text90.Name = "Text90";
             Text90.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text90__GetValue);
             Text90.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -476,7 +478,7 @@ namespace Reports
             Text90.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text90.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text91 = new Stimulsoft.Report.Components.StiText();
-            Text91.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.75, 0.05, 3.25, 0.4);
+            Text91.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 1.6, 0.4);
             Text91.Name = "Text91";
             Text91.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text91__GetValue);
             Text91.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -491,7 +493,7 @@ namespace Reports
             Text91.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text91.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text92 = new Stimulsoft.Report.Components.StiText();
-            Text92.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.5, 3.25, 0.4);
+            Text92.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.0, 0.05, 1.6, 0.4);
             Text92.Name = "Text92";
             Text92.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text92__GetValue);
             Text92.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -506,7 +508,7 @@ namespace Reports
             Text92.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text92.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text93 = new Stimulsoft.Report.Components.StiText();
-            Text93.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.25, 0.5, 3.25, 0.4);
+            Text93.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.7, 0.05, 1.3, 0.4);
             Text93.Name = "Text93";
             Text93.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text93__GetValue);
             Text93.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -521,7 +523,8 @@ namespace Reports
             Text93.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text93.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text94 = new Stimulsoft.Report.Components.StiText();
-            Text94.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.5, 0.5, 3.25, 0.4);
+            Text94.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.0, 0.05, 2.9, 0.4);
+            Text94.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text94.Name = "Text94";
             Text94.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text94__GetValue);
             Text94.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -536,7 +539,7 @@ namespace Reports
             Text94.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text94.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text95 = new Stimulsoft.Report.Components.StiText();
-            Text95.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.75, 0.5, 3.25, 0.4);
+            Text95.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.7, 0.05, 2.0, 0.4);
             Text95.Name = "Text95";
             Text95.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text95__GetValue);
             Text95.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -556,7 +559,7 @@ namespace Reports
             HeaderBand3.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             HeaderBand3.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text116 = new Stimulsoft.Report.Components.StiText();
-            Text116.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 6.5, 0.4);
+            Text116.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.7, 0.05, 2.0, 0.4);
             Text116.Name = "Text116";
             Text116.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text116__GetValue);
             Text116.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -571,7 +574,8 @@ namespace Reports
             Text116.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text116.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text108 = new Stimulsoft.Report.Components.StiText();
-            Text108.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.5, 0.05, 6.5, 0.4);
+            Text108.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.2, 0.05, 2.9, 0.4);
+            Text108.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text108.Name = "Text108";
             Text108.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text108__GetValue);
             Text108.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -586,7 +590,8 @@ namespace Reports
             Text108.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text108.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text110 = new Stimulsoft.Report.Components.StiText();
-            Text110.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.0, 0.05, 6.5, 0.4);
+            Text110.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.1, 0.05, 2.9, 0.4);
+            Text110.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text110.Name = "Text110";
             Text110.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text110__GetValue);
             Text110.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -601,7 +606,8 @@ namespace Reports
             Text110.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text110.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text115 = new Stimulsoft.Report.Components.StiText();
-            Text115.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.5, 0.05, 6.5, 0.4);
+            Text115.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.0, 0.05, 2.9, 0.4);
+            Text115.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text115.Name = "Text115";
             Text115.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text115__GetValue);
             Text115.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -616,7 +622,7 @@ namespace Reports
             Text115.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text115.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Datasp_conAnalisisCtaCte = new Stimulsoft.Report.Components.StiDataBand();
-            Datasp_conAnalisisCtaCte.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 5.4, 26.0, 1.0);
+            Datasp_conAnalisisCtaCte.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 5.4, 26.0, 0.5);
             Datasp_conAnalisisCtaCte.DataSourceName = "sp_conAnalisisCtaCte";
             Datasp_conAnalisisCtaCte.Name = "Datasp_conAnalisisCtaCte";
             Datasp_conAnalisisCtaCte.Sort = new string[] {
@@ -633,7 +639,7 @@ namespace Reports
             Datasp_conAnalisisCtaCte.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Datasp_conAnalisisCtaCte.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text126 = new Stimulsoft.Report.Components.StiText();
-            Text126.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 3.25, 0.4);
+            Text126.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.5, 0.05, 0.6, 0.4);
             Text126.Name = "Text126";
             Text126.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text126__GetValue);
             Text126.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -648,7 +654,7 @@ namespace Reports
             Text126.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text126.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text118 = new Stimulsoft.Report.Components.StiText();
-            Text118.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.25, 0.05, 3.25, 0.4);
+            Text118.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.1, 0.05, 1.4, 0.4);
             Text118.Name = "Text118";
             Text118.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text118__GetValue);
             Text118.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -663,7 +669,7 @@ namespace Reports
             Text118.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text118.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text117 = new Stimulsoft.Report.Components.StiText();
-            Text117.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.5, 0.05, 3.25, 0.4);
+            Text117.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 1.6, 0.4);
             Text117.Name = "Text117";
             Text117.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text117__GetValue);
             Text117.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -679,7 +685,7 @@ namespace Reports
             Text117.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
             Text117.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text119 = new Stimulsoft.Report.Components.StiText();
-            Text119.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.75, 0.05, 3.25, 0.4);
+            Text119.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.6, 0.05, 1.5, 0.4);
             Text119.Name = "Text119";
             Text119.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text119__GetValue);
             Text119.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -694,7 +700,7 @@ namespace Reports
             Text119.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text119.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text120 = new Stimulsoft.Report.Components.StiText();
-            Text120.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.0, 0.05, 3.25, 0.4);
+            Text120.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.1, 0.05, 5.6, 0.4);
             Text120.Name = "Text120";
             Text120.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text120__GetValue);
             Text120.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -709,7 +715,7 @@ namespace Reports
             Text120.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text120.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text121 = new Stimulsoft.Report.Components.StiText();
-            Text121.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.25, 0.05, 3.25, 0.4);
+            Text121.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.2, 0.05, 2.9, 0.4);
             Text121.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text121.Name = "Text121";
             Text121.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text121__GetValue);
@@ -726,7 +732,7 @@ namespace Reports
             Text121.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text121.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text122 = new Stimulsoft.Report.Components.StiText();
-            Text122.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.5, 0.05, 3.25, 0.4);
+            Text122.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.1, 0.05, 2.9, 0.4);
             Text122.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text122.Name = "Text122";
             Text122.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text122__GetValue);
@@ -743,7 +749,7 @@ namespace Reports
             Text122.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text122.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text125 = new Stimulsoft.Report.Components.StiText();
-            Text125.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.75, 0.05, 3.25, 0.4);
+            Text125.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 1.6, 0.4);
             Text125.Name = "Text125";
             Text125.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text125__GetValue);
             Text125.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -759,7 +765,7 @@ namespace Reports
             Text125.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
             Text125.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text123 = new Stimulsoft.Report.Components.StiText();
-            Text123.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.5, 3.25, 0.4);
+            Text123.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.7, 0.05, 1.3, 0.4);
             Text123.Name = "Text123";
             Text123.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text123__GetValue);
             Text123.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -774,7 +780,7 @@ namespace Reports
             Text123.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text123.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text124 = new Stimulsoft.Report.Components.StiText();
-            Text124.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.25, 0.5, 3.25, 0.4);
+            Text124.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.0, 0.05, 1.6, 0.4);
             Text124.Name = "Text124";
             Text124.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text124__GetValue);
             Text124.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -789,7 +795,7 @@ namespace Reports
             Text124.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text124.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text127 = new Stimulsoft.Report.Components.StiText();
-            Text127.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.5, 0.5, 3.25, 0.4);
+            Text127.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.0, 0.05, 2.9, 0.4);
             Text127.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text127.Name = "Text127";
             Text127.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text127__GetValue);
@@ -806,7 +812,7 @@ namespace Reports
             Text127.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text127.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text128 = new Stimulsoft.Report.Components.StiText();
-            Text128.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.75, 0.5, 3.25, 0.4);
+            Text128.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.7, 0.05, 2.0, 0.4);
             Text128.Name = "Text128";
             Text128.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text128__GetValue);
             Text128.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -842,7 +848,7 @@ namespace Reports
             Text63.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
             Text63.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text74 = new Stimulsoft.Report.Components.StiText();
-            Text74.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.0, 0.05, 13.0, 0.4);
+            Text74.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.0, 0.05, 2.9, 0.4);
             Text74.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text74.Name = "Text74";
             Text74.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text74__GetValue);

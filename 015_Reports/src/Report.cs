@@ -158,8 +158,8 @@ namespace Reports
 
         private void GroupHeaderBand4_Conditions(object sender, EventArgs e)
         {
-            // The customer group header prints only in summary mode. When Resumen is 0 it is
-            // disabled.
+            // The customer group header prints only in detail mode. When Resumen is 0 (totals
+            // only) it is disabled.
             if (Resumen == 0)
             {
                 ((IStiBrush)sender).Brush = new StiSolidBrush(Color.Transparent);

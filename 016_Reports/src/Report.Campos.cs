@@ -60,6 +60,7 @@ namespace Reports
         public Stimulsoft.Report.Components.StiText Text66;
         public Stimulsoft.Report.Components.StiText Text69;
         public Stimulsoft.Report.Components.StiText Text77;
+        public Stimulsoft.Report.Components.StiText Text192;
         public Stimulsoft.Report.Components.StiText Text84;
         public Stimulsoft.Report.Components.StiText Text85;
         public Stimulsoft.Report.Components.StiText Text86;

@@ -464,6 +464,14 @@ namespace Reports
             Text77.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
             Text77.Font = new System.Drawing.Font("Arial", 7F);
             Text77.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
+            Text192 = new Stimulsoft.Report.Components.StiText();
+            Text192.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.2, 0.05, 2.2, 0.4);
+            Text192.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
+            Text192.Name = "Text192";
+            Text192.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text195__GetValue);
+            Text192.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
+            Text192.Font = new System.Drawing.Font("Arial", 7F);
+            Text192.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text84 = new Stimulsoft.Report.Components.StiText();
             Text84.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.4, 0.05, 2.09, 0.4);
             Text84.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
@@ -522,6 +530,8 @@ namespace Reports
             Text69.Parent = DataBand1;
             Text77.Page = Por_Rut;
             Text77.Parent = DataBand1;
+            Text192.Page = Por_Rut;
+            Text192.Parent = DataBand1;
             Text84.Page = Por_Rut;
             Text84.Parent = DataBand1;
             Text85.Page = Por_Rut;
@@ -539,6 +549,7 @@ namespace Reports
                     Text66,
                     Text69,
                     Text77,
+                    Text192,
                     Text84,
                     Text85,
                     Text86,

@@ -762,7 +762,7 @@ namespace Contabilidad
                             wreport["descunineg"] = ((FrmInformeCtaCtes)formulario).CmbUniNeg.Text;
                             wreport["clasificacion"] = ((FrmInformeCtaCtes)formulario).CmbClasificacion.SelectedIndex;
                             wreport["SoloSaldo"] = ((FrmInformeCtaCtes)formulario).ChkSoloSaldo.Checked;
-                            wreport["Resumen"] = ((FrmInformeCtaCtes)formulario).ChkResumen.Checked ? 1 : 0;
+                            wreport["Resumen"] = ((FrmInformeCtaCtes)formulario).ChkResumen.Checked ? 0 : 1;
                             wreport["Condicion"] = ((FrmInformeCtaCtes)formulario).CmbCondicion.SelectedIndex;
                             wreport["titulo"] = ((FrmInformeCtaCtes)formulario).CmbCondicion.Text;
                             wreport["betaCtaCte"] = Parametros.betaCtaCte;
@@ -782,7 +782,7 @@ namespace Contabilidad
                             wreport["descunineg"] = ((FrmInfDoctosVencto)formulario).CmbUniNeg.Text;
                             wreport["clasificacion"] = ((FrmInfDoctosVencto)formulario).CmbClasificacion.SelectedIndex;
                             wreport["SoloSaldo"] = ((FrmInfDoctosVencto)formulario).ChkSoloSaldo.Checked;
-                            wreport["Resumen"] = ((FrmInfDoctosVencto)formulario).ChkResumen.Checked ? 1 : 0;
+                            wreport["Resumen"] = ((FrmInfDoctosVencto)formulario).ChkResumen.Checked ? 0 : 1;
                             wreport["Condicion"] = ((FrmInfDoctosVencto)formulario).CmbCondicion.SelectedIndex;
                             wreport["betaCtaCte"] = Parametros.betaCtaCte;
                             wreport["identificadorEmp"] = MdlVariables.panama ? wpanama.IdentificadorUnicoEmp : "Rut";

@@ -149,7 +149,7 @@ namespace Reports
             Text40.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text40.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, true, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text43 = new Stimulsoft.Report.Components.StiText();
-            Text43.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 2.3, 2.6, 0.9);
+            Text43.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.2, 2.3, 2.4, 0.9);
             Text43.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text43.Name = "Text43";
             Text43.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text43__GetValue);
@@ -197,7 +197,7 @@ namespace Reports
             Text39.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text39.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, true, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text45 = new Stimulsoft.Report.Components.StiText();
-            Text45.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 2.3, 2.8, 0.9);
+            Text45.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 2.3, 2.6, 0.9);
             Text45.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text45.Name = "Text45";
             Text45.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text45__GetValue);
@@ -486,7 +486,7 @@ namespace Reports
             Text18.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text18.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text29 = new Stimulsoft.Report.Components.StiText();
-            Text29.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 0, 2.8, 0.6);
+            Text29.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0, 2.6, 0.6);
             Text29.Name = "Text29";
             Text29.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text29__GetValue);
             Text29.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -501,7 +501,7 @@ namespace Reports
             Text29.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text29.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text30 = new Stimulsoft.Report.Components.StiText();
-            Text30.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 0.6, 2.8, 0.6);
+            Text30.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.6, 2.6, 0.6);
             Text30.Name = "Text30";
             Text30.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text30__GetValue);
             Text30.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -516,7 +516,7 @@ namespace Reports
             Text30.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text30.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text31 = new Stimulsoft.Report.Components.StiText();
-            Text31.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 1.2, 2.8, 0.6);
+            Text31.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 1.2, 2.6, 0.6);
             Text31.Name = "Text31";
             Text31.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text31__GetValue);
             Text31.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -531,7 +531,7 @@ namespace Reports
             Text31.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text31.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text32 = new Stimulsoft.Report.Components.StiText();
-            Text32.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 1.8, 2.8, 0.6);
+            Text32.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 1.8, 2.6, 0.6);
             Text32.Name = "Text32";
             Text32.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text32__GetValue);
             Text32.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -546,7 +546,7 @@ namespace Reports
             Text32.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text32.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text33 = new Stimulsoft.Report.Components.StiText();
-            Text33.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 2.4, 2.8, 0.6);
+            Text33.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 2.4, 2.6, 0.6);
             Text33.Name = "Text33";
             Text33.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text33__GetValue);
             Text33.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -561,7 +561,7 @@ namespace Reports
             Text33.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text33.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text34 = new Stimulsoft.Report.Components.StiText();
-            Text34.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 3, 2.8, 0.6);
+            Text34.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 3, 2.6, 0.6);
             Text34.Name = "Text34";
             Text34.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text34__GetValue);
             Text34.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -576,7 +576,7 @@ namespace Reports
             Text34.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text34.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text35 = new Stimulsoft.Report.Components.StiText();
-            Text35.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 3.6, 2.8, 0.6);
+            Text35.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 3.6, 2.6, 0.6);
             Text35.Name = "Text35";
             Text35.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text35__GetValue);
             Text35.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -591,7 +591,7 @@ namespace Reports
             Text35.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text35.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text36 = new Stimulsoft.Report.Components.StiText();
-            Text36.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 4.2, 2.8, 0.6);
+            Text36.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 4.2, 2.6, 0.6);
             Text36.Name = "Text36";
             Text36.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text36__GetValue);
             Text36.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -606,7 +606,7 @@ namespace Reports
             Text36.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text36.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text41 = new Stimulsoft.Report.Components.StiText();
-            Text41.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 5.4, 2.8, 0.6);
+            Text41.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 5.4, 2.6, 0.6);
             Text41.Name = "Text41";
             Text41.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text41__GetValue);
             Text41.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -621,7 +621,7 @@ namespace Reports
             Text41.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text41.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text42 = new Stimulsoft.Report.Components.StiText();
-            Text42.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 6, 2.8, 0.6);
+            Text42.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 6, 2.6, 0.6);
             Text42.Name = "Text42";
             Text42.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text42__GetValue);
             Text42.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -636,7 +636,7 @@ namespace Reports
             Text42.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text42.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text44 = new Stimulsoft.Report.Components.StiText();
-            Text44.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 6.6, 2.8, 0.6);
+            Text44.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 6.6, 2.6, 0.6);
             Text44.Name = "Text44";
             Text44.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text44__GetValue);
             Text44.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -1011,7 +1011,7 @@ namespace Reports
             Text71.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text71.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text84 = new Stimulsoft.Report.Components.StiText();
-            Text84.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 0, 2.6, 0.6);
+            Text84.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.2, 0, 2.4, 0.6);
             Text84.Name = "Text84";
             Text84.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text84__GetValue);
             Text84.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1071,7 +1071,7 @@ namespace Reports
             Text88.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text88.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text89 = new Stimulsoft.Report.Components.StiText();
-            Text89.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 7.2, 2.6, 0.6);
+            Text89.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.2, 7.2, 2.4, 0.6);
             Text89.Name = "Text89";
             Text89.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
             Text89.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -1100,7 +1100,7 @@ namespace Reports
             Text85.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text85.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text86 = new Stimulsoft.Report.Components.StiText();
-            Text86.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 7.2, 2.8, 0.6);
+            Text86.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 7.2, 2.6, 0.6);
             Text86.Name = "Text86";
             Text86.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text86__GetValue);
             Text86.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
@@ -1121,7 +1121,7 @@ namespace Reports
             RichText2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             RichText2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text64 = new Stimulsoft.Report.Components.StiText();
-            Text64.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 0.6, 2.6, 0.6);
+            Text64.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.2, 0.6, 2.4, 0.6);
             Text64.Name = "Text64";
             Text64.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text64__GetValue);
             Text64.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1136,7 +1136,7 @@ namespace Reports
             Text64.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text64.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text72 = new Stimulsoft.Report.Components.StiText();
-            Text72.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 1.8, 2.6, 0.6);
+            Text72.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.2, 1.8, 2.4, 0.6);
             Text72.Name = "Text72";
             Text72.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text72__GetValue);
             Text72.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1151,7 +1151,7 @@ namespace Reports
             Text72.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text72.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text74 = new Stimulsoft.Report.Components.StiText();
-            Text74.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 1.2, 2.6, 0.6);
+            Text74.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.2, 1.2, 2.4, 0.6);
             Text74.Name = "Text74";
             Text74.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text74__GetValue);
             Text74.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1166,7 +1166,7 @@ namespace Reports
             Text74.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text74.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text75 = new Stimulsoft.Report.Components.StiText();
-            Text75.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 2.4, 2.6, 0.6);
+            Text75.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.2, 2.4, 2.4, 0.6);
             Text75.Name = "Text75";
             Text75.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text75__GetValue);
             Text75.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1181,7 +1181,7 @@ namespace Reports
             Text75.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text75.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text76 = new Stimulsoft.Report.Components.StiText();
-            Text76.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 3, 2.6, 0.6);
+            Text76.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.2, 3, 2.4, 0.6);
             Text76.Name = "Text76";
             Text76.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text76__GetValue);
             Text76.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1196,7 +1196,7 @@ namespace Reports
             Text76.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text76.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text77 = new Stimulsoft.Report.Components.StiText();
-            Text77.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 3.6, 2.6, 0.6);
+            Text77.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.2, 3.6, 2.4, 0.6);
             Text77.Name = "Text77";
             Text77.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text77__GetValue);
             Text77.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1211,7 +1211,7 @@ namespace Reports
             Text77.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text77.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text78 = new Stimulsoft.Report.Components.StiText();
-            Text78.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 4.2, 2.6, 0.6);
+            Text78.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.2, 4.2, 2.4, 0.6);
             Text78.Name = "Text78";
             Text78.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text78__GetValue);
             Text78.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1226,7 +1226,7 @@ namespace Reports
             Text78.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text78.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text79 = new Stimulsoft.Report.Components.StiText();
-            Text79.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 4.8, 2.6, 0.6);
+            Text79.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.2, 4.8, 2.4, 0.6);
             Text79.Name = "Text79";
             Text79.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text79__GetValue);
             Text79.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1241,7 +1241,7 @@ namespace Reports
             Text79.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text79.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text80 = new Stimulsoft.Report.Components.StiText();
-            Text80.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 5.4, 2.6, 0.6);
+            Text80.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.2, 5.4, 2.4, 0.6);
             Text80.Name = "Text80";
             Text80.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text80__GetValue);
             Text80.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1256,7 +1256,7 @@ namespace Reports
             Text80.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text80.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text81 = new Stimulsoft.Report.Components.StiText();
-            Text81.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 6, 2.6, 0.6);
+            Text81.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.2, 6, 2.4, 0.6);
             Text81.Name = "Text81";
             Text81.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text81__GetValue);
             Text81.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1271,7 +1271,7 @@ namespace Reports
             Text81.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text81.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text82 = new Stimulsoft.Report.Components.StiText();
-            Text82.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10, 6.6, 2.6, 0.6);
+            Text82.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.2, 6.6, 2.4, 0.6);
             Text82.Name = "Text82";
             Text82.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text82__GetValue);
             Text82.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1286,7 +1286,7 @@ namespace Reports
             Text82.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text82.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text37 = new Stimulsoft.Report.Components.StiText();
-            Text37.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 4.8, 2.8, 0.6);
+            Text37.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 4.8, 2.6, 0.6);
             Text37.Name = "Text37";
             Text37.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text37__GetValue);
             Text37.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;

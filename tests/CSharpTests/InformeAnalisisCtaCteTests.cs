@@ -16,7 +16,7 @@ namespace CSharpTests
         }
 
         [Fact]
-        public void MuestraPorCuentaLosDocumentosConSaldoBajoSusTitulosSinLosRotulosDelResumen()
+        public void MuestraPorCuentaLosDocumentosConSaldoBajoSusTitulosConLosRotulosDeTotales()
         {
             InformesContables.Limpiar(Periodo);
             Linea(1, 1, "1104001", 44444444, 15, 1190m, 0m);
@@ -43,10 +43,10 @@ namespace CSharpTests
             Assert.Equal(new[] { "690" }, t["Text234"]);
             Assert.Equal(new[] { "1.190" }, t["Text250"]);
             Assert.Equal(new[] { "500" }, t["Text251"]);
-            // Con Resumen 0 las condiciones de 004 apagan los rotulos de totales por rut, cuenta e informe.
-            Assert.False(t.ContainsKey("Text233"));
-            Assert.False(t.ContainsKey("Text245"));
-            Assert.False(t.ContainsKey("Text257"));
+            // Sin Resumen el informe va con Resumen 1 (detalle) y las condiciones de 004 dejan los rotulos de totales por rut, cuenta e informe.
+            Assert.Equal(new[] { "Total Rut" }, t["Text233"]);
+            Assert.Equal(new[] { "Total Cuenta" }, t["Text245"]);
+            Assert.Equal(new[] { "Total Informe" }, t["Text257"]);
             // Cada valor bajo su titulo: Fecha, Debe, Haber y Saldo, y el total del informe bajo Debe.
             Assert.Equal(InformesContables.Izquierda(informe, "Text196"), InformesContables.Izquierda(informe, "Text216"));
             Assert.Equal(InformesContables.Izquierda(informe, "Text202"), InformesContables.Izquierda(informe, "Text220"));
