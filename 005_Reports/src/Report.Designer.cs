@@ -5237,7 +5237,6 @@ namespace Reports
             HeaderBand3 = new Stimulsoft.Report.Components.StiHeaderBand();
             HeaderBand3.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 6.25, 26.9, 0.8);
             HeaderBand3.Name = "HeaderBand3";
-            HeaderBand3.BeforePrint += new System.EventHandler(this.HeaderBand3_Conditions);
             HeaderBand3.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             HeaderBand3.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text140 = new Stimulsoft.Report.Components.StiText();
@@ -5474,7 +5473,6 @@ namespace Reports
             Text210 = new Stimulsoft.Report.Components.StiText();
             Text210.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0, 1.4, 0.4);
             Text210.Name = "Text210";
-            Text210.BeforePrint += new System.EventHandler(this.Text210_Conditions);
             Text210.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text210__GetValue);
             Text210.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
             Text210.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -5930,7 +5928,6 @@ namespace Reports
             Text255.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.2, 0, 2, 0.4);
             Text255.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text255.Name = "Text255";
-            Text255.BeforePrint += new System.EventHandler(this.Text255_Conditions);
             Text255.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text255__GetValue);
             Text255.Type = Stimulsoft.Report.Components.StiSystemTextType.Totals;
             Text255.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
