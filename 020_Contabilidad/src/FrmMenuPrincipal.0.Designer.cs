@@ -1695,10 +1695,10 @@ namespace Contabilidad
             this.LabelX11.Size = new System.Drawing.Size(104, 22);
             this.SuperTabControlPanelComprobantes.Controls.Add(this.LabelX11);
             this.LabelX12.Name = "LabelX12";
-            this.LabelX12.Text = "Label X12";
-            this.LabelX12.Location = new System.Drawing.Point(6, 58);
+            this.LabelX12.Text = "Total Retenido";
+            this.LabelX12.Location = new System.Drawing.Point(556, 58);
             this.LabelX12.Size = new System.Drawing.Size(104, 22);
-            this.SuperTabControlPanelComprobantes.Controls.Add(this.LabelX12);
+            this.SuperTabControlPanel2.Controls.Add(this.LabelX12);
             this.LabelX13.Name = "LabelX13";
             this.LabelX13.Text = "Label X13";
             this.LabelX13.Location = new System.Drawing.Point(116, 58);
@@ -1800,11 +1800,11 @@ namespace Contabilidad
             this.LblInfListado.Size = new System.Drawing.Size(104, 22);
             this.SuperTabControlPanelComprobantes.Controls.Add(this.LblInfListado);
             this.TxtAño.Name = "TxtAño";
-            this.TxtAño.Location = new System.Drawing.Point(116, 110);
+            this.TxtAño.Location = new System.Drawing.Point(556, 84);
             this.TxtAño.Size = new System.Drawing.Size(104, 22);
             this.TxtAño.Minimum = 1900;
             this.TxtAño.Maximum = 2100;
-            this.SuperTabControlPanelComprobantes.Controls.Add(this.TxtAño);
+            this.SuperTabControlPanelCompraVenta.Controls.Add(this.TxtAño);
             this.TxtTotal_Haber.Name = "TxtTotal_Haber";
             this.TxtTotal_Haber.Location = new System.Drawing.Point(226, 110);
             this.TxtTotal_Haber.Size = new System.Drawing.Size(104, 22);
@@ -2437,7 +2437,7 @@ namespace Contabilidad
             this.BtnImprimir.Size = new System.Drawing.Size(104, 22);
             this.SuperTabControlPanelBienes.Controls.Add(this.BtnImprimir);
             this.ButtonX10.Name = "ButtonX10";
-            this.ButtonX10.Text = "Button X10";
+            this.ButtonX10.Text = "Cerrar";
             this.ButtonX10.Location = new System.Drawing.Point(556, 32);
             this.ButtonX10.Size = new System.Drawing.Size(104, 22);
             this.SuperTabControlPanel5.Controls.Add(this.ButtonX10);

@@ -1,5 +1,6 @@
 // Stands in for the DevComponents DotNetBar control suite: its forms are plain WinForms forms.
-// Glass and border settings only style the frame; they are kept and change nothing.
+// Glass and border settings only style the frame; they are kept and change nothing. A title may carry the
+// suite's markup (<b>…</b>); the frame shows it without the tags, as the buttons do.
 using System.Windows.Forms;
 
 namespace DevComponents.DotNetBar
@@ -8,6 +9,12 @@ namespace DevComponents.DotNetBar
     {
         public bool EnableGlass { get; set; } = true;
         public bool FlattenMDIBorder { get; set; } = true;
+
+        public override string Text
+        {
+            get => base.Text;
+            set => base.Text = Marcado.Quitar(value);
+        }
     }
 
     public class Office2007RibbonForm : Office2007Form

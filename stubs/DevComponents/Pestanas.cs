@@ -1,6 +1,7 @@
 // Stands in for the DevComponents DotNetBar control suite: the tab controls (TabControl with TabItem and
 // TabControlPanel, SuperTabControl with SuperTabItem and SuperTabControlPanel). A row of tabs is drawn
-// above the panels; clicking a tab chooses it, and only the chosen tab's panel is shown.
+// above the panels; clicking a tab chooses it, and only the chosen tab's panel is shown. The tabs that don't
+// fit the row are chosen from the drop-down at its right end.
 using System;
 using System.Collections.Generic;
 using System.Collections.ObjectModel;
@@ -17,6 +18,7 @@ namespace DevComponents.DotNetBar
         private readonly Func<int> elegida;
         private readonly Action<int> elegir;
         private readonly List<(Rectangle area, int indice)> areas = new List<(Rectangle, int)>();
+        private readonly ContextMenuStrip ocultas = new ContextMenuStrip();
 
         public FilaPestanas(Func<IList<(string, bool)>> pestanas, Func<int> elegida, Action<int> elegir)
         {
@@ -35,6 +37,7 @@ namespace DevComponents.DotNetBar
             e.Graphics.Clear(BackColor);
             areas.Clear();
             var lista = pestanas();
+            ocultas.Items.Clear();
             int x = 2, actual = elegida();
             for (int i = 0; i < lista.Count; i++)
             {
@@ -42,6 +45,12 @@ namespace DevComponents.DotNetBar
                 var fuente = i == actual && FuenteElegida != null ? FuenteElegida : Font;
                 string texto = lista[i].texto ?? "";
                 int ancho = AnchoFijo.Width > 0 ? AnchoFijo.Width : TextRenderer.MeasureText(texto, fuente).Width + 16;
+                int j = i;
+                if (ocultas.Items.Count > 0 || x + ancho > Width - 18)
+                {
+                    ((ToolStripMenuItem)ocultas.Items.Add(texto, null, (s, a) => elegir(j))).Checked = i == actual;
+                    continue;
+                }
                 var area = new Rectangle(x, i == actual ? 1 : 3, ancho, Height - (i == actual ? 1 : 3));
                 using (var fondo = new SolidBrush(i == actual ? SystemColors.Window : SystemColors.Control))
                     e.Graphics.FillRectangle(fondo, area);
@@ -50,6 +59,11 @@ namespace DevComponents.DotNetBar
                 areas.Add((area, i));
                 x += ancho + 1;
             }
+            if (ocultas.Items.Count > 0)
+            {
+                areas.Add((new Rectangle(Width - 17, 3, 16, Height - 3), -1));
+                TextRenderer.DrawText(e.Graphics, "»", Font, areas[areas.Count - 1].area, ForeColor, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
+            }
             e.Graphics.DrawLine(SystemPens.ControlDark, 0, Height - 1, Width, Height - 1);
         }
 
@@ -57,7 +71,7 @@ namespace DevComponents.DotNetBar
         {
             base.OnMouseDown(e);
             foreach (var (area, indice) in areas)
-                if (area.Contains(e.Location)) { elegir(indice); return; }
+                if (area.Contains(e.Location)) { if (indice < 0) ocultas.Show(this, area.Left, area.Bottom); else elegir(indice); return; }
         }
     }
 
