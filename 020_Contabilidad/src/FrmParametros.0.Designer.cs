@@ -1367,6 +1367,7 @@ namespace Contabilidad
             this.Bar2.Items.Add(this.ButtonItem5);
             this.ButtonItem4.Click += this.btn_Grabar_Click;
             this.ButtonItem5.Click += this.btn_Cancelar_Click;
+            this.ButtonX2.Click += this.ButtonX2_Click;
             this.LabelItem2.Name = "LabelItem2";
             this.LabelItem2.Text = "    ";
             this.Bar2.Items.Add(this.LabelItem2);
