@@ -52,7 +52,8 @@ namespace Reports
             PageHeaderBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             PageHeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text73 = new Stimulsoft.Report.Components.StiText();
-            Text73.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.6, 0.4);
+            Text73.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15, 0.05, 4, 0.4);
+            Text73.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text73.Name = "Text73";
             Text73.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text73__GetValue);
             Text73.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -64,7 +65,7 @@ namespace Reports
             Text73.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
             Text73.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text22 = new Stimulsoft.Report.Components.StiText();
-            Text22.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 6, 0.4);
+            Text22.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 7.5, 0.4);
             Text22.Name = "Text22";
             Text22.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text22__GetValue);
             Text22.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -75,7 +76,8 @@ namespace Reports
             Text22.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text22.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text23 = new Stimulsoft.Report.Components.StiText();
-            Text23.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.6, 0.05, 4.6, 0.4);
+            Text23.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.5, 1.55, 6.5, 0.4);
+            Text23.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text23.Name = "Text23";
             Text23.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text23__GetValue);
             Text23.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -86,7 +88,7 @@ namespace Reports
             Text23.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text23.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text27 = new Stimulsoft.Report.Components.StiText();
-            Text27.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 4.6, 0.4);
+            Text27.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.05, 7.5, 0.4);
             Text27.Name = "Text27";
             Text27.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text27__GetValue);
             Text27.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -97,7 +99,7 @@ namespace Reports
             Text27.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text27.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text41 = new Stimulsoft.Report.Components.StiText();
-            Text41.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.55, 4.6, 0.4);
+            Text41.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.55, 7.5, 0.4);
             Text41.Name = "Text41";
             Text41.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text41__GetValue);
             Text41.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -108,7 +110,8 @@ namespace Reports
             Text41.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text41.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text1 = new Stimulsoft.Report.Components.StiText();
-            Text1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.55, 4.6, 0.4);
+            Text1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15, 0.55, 4, 0.4);
+            Text1.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text1.Name = "Text1";
             Text1.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text1__GetValue);
             Text1.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -120,7 +123,8 @@ namespace Reports
             Text1.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
             Text1.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text20 = new Stimulsoft.Report.Components.StiText();
-            Text20.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.8, 0.55, 4.6, 0.4);
+            Text20.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.5, 1.05, 5, 0.4);
+            Text20.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text20.Name = "Text20";
             Text20.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text20__GetValue);
             Text20.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -131,7 +135,8 @@ namespace Reports
             Text20.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text20.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text15 = new Stimulsoft.Report.Components.StiText();
-            Text15.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.05, 4.6, 0.4);
+            Text15.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.5, 0.05, 5, 0.4);
+            Text15.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text15.Name = "Text15";
             Text15.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text15__GetValue);
             Text15.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -142,7 +147,8 @@ namespace Reports
             Text15.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text15.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text155 = new Stimulsoft.Report.Components.StiText();
-            Text155.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 1.05, 4.6, 0.4);
+            Text155.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.5, 0.55, 5, 0.4);
+            Text155.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text155.Name = "Text155";
             Text155.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text155__GetValue);
             Text155.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -153,7 +159,8 @@ namespace Reports
             Text155.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text155.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text57 = new Stimulsoft.Report.Components.StiText();
-            Text57.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 1.05, 6, 0.4);
+            Text57.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.5, 1.05, 6.5, 0.4);
+            Text57.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text57.Name = "Text57";
             Text57.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text57__GetValue);
             Text57.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -164,7 +171,7 @@ namespace Reports
             Text57.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text57.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text59 = new Stimulsoft.Report.Components.StiText();
-            Text59.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.55, 4.6, 0.4);
+            Text59.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 7.5, 0.4);
             Text59.Name = "Text59";
             Text59.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text59__GetValue);
             Text59.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -180,7 +187,7 @@ namespace Reports
             HeaderBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             HeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text2 = new Stimulsoft.Report.Components.StiText();
-            Text2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.6, 0.4);
+            Text2.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4, 0.4);
             Text2.Name = "Text2";
             Text2.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text2__GetValue);
             Text2.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -191,7 +198,8 @@ namespace Reports
             Text2.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text2.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text3 = new Stimulsoft.Report.Components.StiText();
-            Text3.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 4.6, 0.4);
+            Text3.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
+            Text3.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text3.Name = "Text3";
             Text3.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text3__GetValue);
             Text3.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -202,7 +210,8 @@ namespace Reports
             Text3.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text3.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text4 = new Stimulsoft.Report.Components.StiText();
-            Text4.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.05, 4.6, 0.4);
+            Text4.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
+            Text4.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text4.Name = "Text4";
             Text4.BeforePrint += new System.EventHandler(this.Text4_Conditions);
             Text4.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text4__GetValue);
@@ -214,7 +223,7 @@ namespace Reports
             Text4.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text4.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text24 = new Stimulsoft.Report.Components.StiText();
-            Text24.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.8, 0.05, 4.6, 0.4);
+            Text24.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 4, 0.4);
             Text24.Name = "Text24";
             Text24.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text24__GetValue);
             Text24.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -225,7 +234,7 @@ namespace Reports
             Text24.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text24.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text45 = new Stimulsoft.Report.Components.StiText();
-            Text45.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 4.6, 0.4);
+            Text45.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.55, 3.4, 0.4);
             Text45.Name = "Text45";
             Text45.BeforePrint += new System.EventHandler(this.Text45_Conditions);
             Text45.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
@@ -254,7 +263,7 @@ namespace Reports
             DataBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             DataBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text5 = new Stimulsoft.Report.Components.StiText();
-            Text5.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6, 0.4);
+            Text5.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.8, 0.05, 10, 0.4);
             Text5.Name = "Text5";
             Text5.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text5__GetValue);
             Text5.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -265,7 +274,7 @@ namespace Reports
             Text5.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text5.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text6 = new Stimulsoft.Report.Components.StiText();
-            Text6.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6, 0.05, 3, 0.4);
+            Text6.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text6.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text6.Name = "Text6";
             Text6.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text6__GetValue);
@@ -278,7 +287,7 @@ namespace Reports
             Text6.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text6.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text7 = new Stimulsoft.Report.Components.StiText();
-            Text7.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9, 0.05, 3, 0.4);
+            Text7.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text7.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text7.Name = "Text7";
             Text7.BeforePrint += new System.EventHandler(this.Text7_Conditions);
@@ -292,7 +301,7 @@ namespace Reports
             Text7.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text7.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text19 = new Stimulsoft.Report.Components.StiText();
-            Text19.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12, 0.05, 2, 0.4);
+            Text19.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.8, 0.4);
             Text19.Name = "Text19";
             Text19.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text19__GetValue);
             Text19.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -309,7 +318,7 @@ namespace Reports
             GroupFooterBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             GroupFooterBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text8 = new Stimulsoft.Report.Components.StiText();
-            Text8.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.6, 0.4);
+            Text8.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.8, 0.4);
             Text8.Name = "Text8";
             Text8.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text8__GetValue);
             Text8.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -320,7 +329,7 @@ namespace Reports
             Text8.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text8.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text9 = new Stimulsoft.Report.Components.StiText();
-            Text9.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 6, 0.4);
+            Text9.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.8, 0.05, 10, 0.4);
             Text9.Name = "Text9";
             Text9.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text9__GetValue);
             Text9.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -331,7 +340,7 @@ namespace Reports
             Text9.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text9.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text10 = new Stimulsoft.Report.Components.StiText();
-            Text10.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.6, 0.05, 3, 0.4);
+            Text10.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text10.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text10.Name = "Text10";
             Text10.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text10__GetValue);
@@ -345,7 +354,7 @@ namespace Reports
             Text10.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text10_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text12 = new Stimulsoft.Report.Components.StiText();
-            Text12.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.6, 0.05, 3, 0.4);
+            Text12.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text12.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text12.Name = "Text12";
             Text12.BeforePrint += new System.EventHandler(this.Text12_Conditions);
@@ -360,7 +369,7 @@ namespace Reports
             Text12.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text12_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text18 = new Stimulsoft.Report.Components.StiText();
-            Text18.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 4.6, 0.4);
+            Text18.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.55, 3.4, 0.4);
             Text18.Name = "Text18";
             Text18.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Text18.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
@@ -369,7 +378,7 @@ namespace Reports
             Text18.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text18.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text21 = new Stimulsoft.Report.Components.StiText();
-            Text21.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.55, 4.6, 0.4);
+            Text21.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.55, 3.4, 0.4);
             Text21.Name = "Text21";
             Text21.BeforePrint += new System.EventHandler(this.Text21_Conditions);
             Text21.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
@@ -385,7 +394,7 @@ namespace Reports
             FooterBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             FooterBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text54 = new Stimulsoft.Report.Components.StiText();
-            Text54.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.6, 0.4);
+            Text54.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 11.8, 0.4);
             Text54.Name = "Text54";
             Text54.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text54__GetValue);
             Text54.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -396,7 +405,7 @@ namespace Reports
             Text54.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text54.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text55 = new Stimulsoft.Report.Components.StiText();
-            Text55.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 4.6, 0.4);
+            Text55.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.55, 3.4, 0.4);
             Text55.Name = "Text55";
             Text55.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Text55.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
@@ -405,7 +414,7 @@ namespace Reports
             Text55.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text55.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text56 = new Stimulsoft.Report.Components.StiText();
-            Text56.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.05, 4.6, 0.4);
+            Text56.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.55, 3.4, 0.4);
             Text56.Name = "Text56";
             Text56.BeforePrint += new System.EventHandler(this.Text56_Conditions);
             Text56.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
@@ -415,7 +424,7 @@ namespace Reports
             Text56.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text56.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text74 = new Stimulsoft.Report.Components.StiText();
-            Text74.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.8, 0.05, 3, 0.4);
+            Text74.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text74.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text74.Name = "Text74";
             Text74.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text74__GetValue);
@@ -429,7 +438,7 @@ namespace Reports
             Text74.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text74_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text75 = new Stimulsoft.Report.Components.StiText();
-            Text75.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 3, 0.4);
+            Text75.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text75.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text75.Name = "Text75";
             Text75.BeforePrint += new System.EventHandler(this.Text75_Conditions);
@@ -463,7 +472,7 @@ namespace Reports
             DataBand3.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             DataBand3.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text60 = new Stimulsoft.Report.Components.StiText();
-            Text60.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6, 0.4);
+            Text60.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.8, 0.05, 10, 0.4);
             Text60.Name = "Text60";
             Text60.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text60__GetValue);
             Text60.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -474,7 +483,7 @@ namespace Reports
             Text60.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text60.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text61 = new Stimulsoft.Report.Components.StiText();
-            Text61.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6, 0.05, 3, 0.4);
+            Text61.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text61.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text61.Name = "Text61";
             Text61.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text61__GetValue);
@@ -487,7 +496,7 @@ namespace Reports
             Text61.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text61.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text62 = new Stimulsoft.Report.Components.StiText();
-            Text62.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9, 0.05, 3, 0.4);
+            Text62.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text62.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text62.Name = "Text62";
             Text62.BeforePrint += new System.EventHandler(this.Text62_Conditions);
@@ -501,7 +510,7 @@ namespace Reports
             Text62.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text62.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text63 = new Stimulsoft.Report.Components.StiText();
-            Text63.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12, 0.05, 2, 0.4);
+            Text63.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.8, 0.4);
             Text63.Name = "Text63";
             Text63.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text63__GetValue);
             Text63.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -518,7 +527,7 @@ namespace Reports
             GroupFooterBand3.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             GroupFooterBand3.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text64 = new Stimulsoft.Report.Components.StiText();
-            Text64.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.6, 0.4);
+            Text64.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.8, 0.4);
             Text64.Name = "Text64";
             Text64.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text64__GetValue);
             Text64.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -529,7 +538,7 @@ namespace Reports
             Text64.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text64.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text65 = new Stimulsoft.Report.Components.StiText();
-            Text65.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 6, 0.4);
+            Text65.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.8, 0.05, 10, 0.4);
             Text65.Name = "Text65";
             Text65.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text65__GetValue);
             Text65.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -540,7 +549,7 @@ namespace Reports
             Text65.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text65.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text66 = new Stimulsoft.Report.Components.StiText();
-            Text66.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.6, 0.05, 3, 0.4);
+            Text66.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text66.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text66.Name = "Text66";
             Text66.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text66__GetValue);
@@ -554,7 +563,7 @@ namespace Reports
             Text66.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text66_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text67 = new Stimulsoft.Report.Components.StiText();
-            Text67.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.6, 0.05, 3, 0.4);
+            Text67.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text67.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text67.Name = "Text67";
             Text67.BeforePrint += new System.EventHandler(this.Text67_Conditions);
@@ -569,7 +578,7 @@ namespace Reports
             Text67.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text67_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text68 = new Stimulsoft.Report.Components.StiText();
-            Text68.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 4.6, 0.4);
+            Text68.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.55, 3.4, 0.4);
             Text68.Name = "Text68";
             Text68.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Text68.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
@@ -578,7 +587,7 @@ namespace Reports
             Text68.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text68.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text69 = new Stimulsoft.Report.Components.StiText();
-            Text69.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.55, 4.6, 0.4);
+            Text69.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.55, 3.4, 0.4);
             Text69.Name = "Text69";
             Text69.BeforePrint += new System.EventHandler(this.Text69_Conditions);
             Text69.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
@@ -594,7 +603,7 @@ namespace Reports
             FooterBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             FooterBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text70 = new Stimulsoft.Report.Components.StiText();
-            Text70.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.6, 0.4);
+            Text70.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 11.8, 0.4);
             Text70.Name = "Text70";
             Text70.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text70__GetValue);
             Text70.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -605,7 +614,7 @@ namespace Reports
             Text70.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text70.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text71 = new Stimulsoft.Report.Components.StiText();
-            Text71.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 4.6, 0.4);
+            Text71.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.55, 3.4, 0.4);
             Text71.Name = "Text71";
             Text71.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Text71.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
@@ -614,7 +623,7 @@ namespace Reports
             Text71.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text71.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text72 = new Stimulsoft.Report.Components.StiText();
-            Text72.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.05, 4.6, 0.4);
+            Text72.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.55, 3.4, 0.4);
             Text72.Name = "Text72";
             Text72.BeforePrint += new System.EventHandler(this.Text72_Conditions);
             Text72.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
@@ -624,7 +633,7 @@ namespace Reports
             Text72.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text72.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text76 = new Stimulsoft.Report.Components.StiText();
-            Text76.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.8, 0.05, 3, 0.4);
+            Text76.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text76.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text76.Name = "Text76";
             Text76.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text76__GetValue);
@@ -638,7 +647,7 @@ namespace Reports
             Text76.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text76_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text77 = new Stimulsoft.Report.Components.StiText();
-            Text77.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 3, 0.4);
+            Text77.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text77.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text77.Name = "Text77";
             Text77.BeforePrint += new System.EventHandler(this.Text77_Conditions);
@@ -658,7 +667,7 @@ namespace Reports
             ReportSummaryBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             ReportSummaryBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text11 = new Stimulsoft.Report.Components.StiText();
-            Text11.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.6, 0.4);
+            Text11.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 11.8, 0.4);
             Text11.Name = "Text11";
             Text11.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text11__GetValue);
             Text11.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -669,7 +678,7 @@ namespace Reports
             Text11.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text11.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text13 = new Stimulsoft.Report.Components.StiText();
-            Text13.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 3, 0.4);
+            Text13.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text13.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text13.Name = "Text13";
             Text13.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text13__GetValue);
@@ -684,7 +693,7 @@ namespace Reports
             Text13_Sum1 = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text13_Sum2 = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text14 = new Stimulsoft.Report.Components.StiText();
-            Text14.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.6, 0.05, 3, 0.4);
+            Text14.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text14.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text14.Name = "Text14";
             Text14.BeforePrint += new System.EventHandler(this.Text14_Conditions);
@@ -700,7 +709,7 @@ namespace Reports
             Text14_Sum1 = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text14_Sum2 = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text35 = new Stimulsoft.Report.Components.StiText();
-            Text35.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.6, 0.05, 4.6, 0.4);
+            Text35.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.55, 3.4, 0.4);
             Text35.Name = "Text35";
             Text35.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Text35.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
@@ -709,7 +718,7 @@ namespace Reports
             Text35.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text35.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text36 = new Stimulsoft.Report.Components.StiText();
-            Text36.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 4.6, 0.4);
+            Text36.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.55, 3.4, 0.4);
             Text36.Name = "Text36";
             Text36.BeforePrint += new System.EventHandler(this.Text36_Conditions);
             Text36.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
@@ -744,7 +753,8 @@ namespace Reports
             PageHeaderBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             PageHeaderBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text46 = new Stimulsoft.Report.Components.StiText();
-            Text46.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.6, 0.4);
+            Text46.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15, 0.05, 4, 0.4);
+            Text46.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text46.Name = "Text46";
             Text46.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text46__GetValue);
             Text46.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -756,7 +766,8 @@ namespace Reports
             Text46.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
             Text46.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text51 = new Stimulsoft.Report.Components.StiText();
-            Text51.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 4.6, 0.4);
+            Text51.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15, 0.55, 4, 0.4);
+            Text51.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text51.Name = "Text51";
             Text51.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text51__GetValue);
             Text51.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -768,7 +779,8 @@ namespace Reports
             Text51.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
             Text51.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text52 = new Stimulsoft.Report.Components.StiText();
-            Text52.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.05, 4.6, 0.4);
+            Text52.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.5, 1.05, 5, 0.4);
+            Text52.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text52.Name = "Text52";
             Text52.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text52__GetValue);
             Text52.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -779,7 +791,8 @@ namespace Reports
             Text52.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text52.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text16 = new Stimulsoft.Report.Components.StiText();
-            Text16.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.8, 0.05, 4.6, 0.4);
+            Text16.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.5, 0.05, 5, 0.4);
+            Text16.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text16.Name = "Text16";
             Text16.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text16__GetValue);
             Text16.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -790,7 +803,8 @@ namespace Reports
             Text16.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text16.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text17 = new Stimulsoft.Report.Components.StiText();
-            Text17.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 4.6, 0.4);
+            Text17.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.5, 0.55, 5, 0.4);
+            Text17.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text17.Name = "Text17";
             Text17.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text17__GetValue);
             Text17.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -801,7 +815,7 @@ namespace Reports
             Text17.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text17.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text47 = new Stimulsoft.Report.Components.StiText();
-            Text47.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.55, 6, 0.4);
+            Text47.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 7.5, 0.4);
             Text47.Name = "Text47";
             Text47.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text47__GetValue);
             Text47.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -812,7 +826,8 @@ namespace Reports
             Text47.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text47.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text48 = new Stimulsoft.Report.Components.StiText();
-            Text48.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.6, 0.55, 4.6, 0.4);
+            Text48.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.5, 1.55, 6.5, 0.4);
+            Text48.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text48.Name = "Text48";
             Text48.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text48__GetValue);
             Text48.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -823,7 +838,7 @@ namespace Reports
             Text48.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text48.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text49 = new Stimulsoft.Report.Components.StiText();
-            Text49.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.05, 4.6, 0.4);
+            Text49.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.05, 7.5, 0.4);
             Text49.Name = "Text49";
             Text49.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text49__GetValue);
             Text49.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -834,7 +849,7 @@ namespace Reports
             Text49.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text49.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text50 = new Stimulsoft.Report.Components.StiText();
-            Text50.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 1.05, 4.6, 0.4);
+            Text50.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.55, 7.5, 0.4);
             Text50.Name = "Text50";
             Text50.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text50__GetValue);
             Text50.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -845,7 +860,8 @@ namespace Reports
             Text50.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text50.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text58 = new Stimulsoft.Report.Components.StiText();
-            Text58.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 1.05, 6, 0.4);
+            Text58.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.5, 1.05, 6.5, 0.4);
+            Text58.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text58.Name = "Text58";
             Text58.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text58__GetValue);
             Text58.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -856,7 +872,7 @@ namespace Reports
             Text58.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text58.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text119 = new Stimulsoft.Report.Components.StiText();
-            Text119.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 1.55, 4.6, 0.4);
+            Text119.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 7.5, 0.4);
             Text119.Name = "Text119";
             Text119.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text119__GetValue);
             Text119.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -872,7 +888,7 @@ namespace Reports
             HeaderBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             HeaderBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text25 = new Stimulsoft.Report.Components.StiText();
-            Text25.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.6, 0.4);
+            Text25.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4, 0.4);
             Text25.Name = "Text25";
             Text25.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text25__GetValue);
             Text25.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -883,7 +899,8 @@ namespace Reports
             Text25.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text25.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text26 = new Stimulsoft.Report.Components.StiText();
-            Text26.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 4.6, 0.4);
+            Text26.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
+            Text26.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text26.Name = "Text26";
             Text26.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text26__GetValue);
             Text26.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -894,7 +911,8 @@ namespace Reports
             Text26.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text26.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text28 = new Stimulsoft.Report.Components.StiText();
-            Text28.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.05, 4.6, 0.4);
+            Text28.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
+            Text28.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text28.Name = "Text28";
             Text28.BeforePrint += new System.EventHandler(this.Text28_Conditions);
             Text28.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text28__GetValue);
@@ -906,7 +924,7 @@ namespace Reports
             Text28.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text28.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text31 = new Stimulsoft.Report.Components.StiText();
-            Text31.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.8, 0.05, 4.6, 0.4);
+            Text31.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 4, 0.4);
             Text31.Name = "Text31";
             Text31.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text31__GetValue);
             Text31.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -917,7 +935,7 @@ namespace Reports
             Text31.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text31.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text53 = new Stimulsoft.Report.Components.StiText();
-            Text53.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 4.6, 0.4);
+            Text53.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.55, 3.4, 0.4);
             Text53.Name = "Text53";
             Text53.BeforePrint += new System.EventHandler(this.Text53_Conditions);
             Text53.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
@@ -946,7 +964,7 @@ namespace Reports
             DataBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             DataBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text32 = new Stimulsoft.Report.Components.StiText();
-            Text32.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6, 0.4);
+            Text32.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.8, 0.05, 10, 0.4);
             Text32.Name = "Text32";
             Text32.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text32__GetValue);
             Text32.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -957,7 +975,7 @@ namespace Reports
             Text32.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text32.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text33 = new Stimulsoft.Report.Components.StiText();
-            Text33.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6, 0.05, 3, 0.4);
+            Text33.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text33.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text33.Name = "Text33";
             Text33.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text33__GetValue);
@@ -970,7 +988,7 @@ namespace Reports
             Text33.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text33.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text34 = new Stimulsoft.Report.Components.StiText();
-            Text34.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9, 0.05, 3, 0.4);
+            Text34.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text34.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text34.Name = "Text34";
             Text34.BeforePrint += new System.EventHandler(this.Text34_Conditions);
@@ -984,7 +1002,7 @@ namespace Reports
             Text34.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text34.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text37 = new Stimulsoft.Report.Components.StiText();
-            Text37.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12, 0.05, 2, 0.4);
+            Text37.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.8, 0.4);
             Text37.Name = "Text37";
             Text37.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text37__GetValue);
             Text37.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -1001,7 +1019,7 @@ namespace Reports
             GroupFooterBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             GroupFooterBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text38 = new Stimulsoft.Report.Components.StiText();
-            Text38.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.6, 0.4);
+            Text38.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.8, 0.4);
             Text38.Name = "Text38";
             Text38.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text38__GetValue);
             Text38.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1012,7 +1030,7 @@ namespace Reports
             Text38.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text38.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text39 = new Stimulsoft.Report.Components.StiText();
-            Text39.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 6, 0.4);
+            Text39.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.8, 0.05, 10, 0.4);
             Text39.Name = "Text39";
             Text39.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text39__GetValue);
             Text39.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -1023,7 +1041,7 @@ namespace Reports
             Text39.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text39.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text40 = new Stimulsoft.Report.Components.StiText();
-            Text40.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.6, 0.05, 3, 0.4);
+            Text40.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text40.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text40.Name = "Text40";
             Text40.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text40__GetValue);
@@ -1037,7 +1055,7 @@ namespace Reports
             Text40.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text40_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text42 = new Stimulsoft.Report.Components.StiText();
-            Text42.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.6, 0.05, 3, 0.4);
+            Text42.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text42.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text42.Name = "Text42";
             Text42.BeforePrint += new System.EventHandler(this.Text42_Conditions);
@@ -1052,7 +1070,7 @@ namespace Reports
             Text42.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text42_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text29 = new Stimulsoft.Report.Components.StiText();
-            Text29.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 4.6, 0.4);
+            Text29.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.55, 3.4, 0.4);
             Text29.Name = "Text29";
             Text29.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Text29.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
@@ -1061,7 +1079,7 @@ namespace Reports
             Text29.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text29.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text30 = new Stimulsoft.Report.Components.StiText();
-            Text30.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.55, 4.6, 0.4);
+            Text30.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.55, 3.4, 0.4);
             Text30.Name = "Text30";
             Text30.BeforePrint += new System.EventHandler(this.Text30_Conditions);
             Text30.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
@@ -1077,7 +1095,7 @@ namespace Reports
             FooterBand3.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             FooterBand3.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text78 = new Stimulsoft.Report.Components.StiText();
-            Text78.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.6, 0.4);
+            Text78.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 11.8, 0.4);
             Text78.Name = "Text78";
             Text78.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text78__GetValue);
             Text78.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1088,7 +1106,7 @@ namespace Reports
             Text78.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text78.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text79 = new Stimulsoft.Report.Components.StiText();
-            Text79.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 4.6, 0.4);
+            Text79.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.55, 3.4, 0.4);
             Text79.Name = "Text79";
             Text79.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Text79.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
@@ -1097,7 +1115,7 @@ namespace Reports
             Text79.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text79.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text80 = new Stimulsoft.Report.Components.StiText();
-            Text80.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.05, 4.6, 0.4);
+            Text80.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.55, 3.4, 0.4);
             Text80.Name = "Text80";
             Text80.BeforePrint += new System.EventHandler(this.Text80_Conditions);
             Text80.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
@@ -1107,7 +1125,7 @@ namespace Reports
             Text80.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text80.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text81 = new Stimulsoft.Report.Components.StiText();
-            Text81.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.8, 0.05, 3, 0.4);
+            Text81.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text81.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text81.Name = "Text81";
             Text81.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text81__GetValue);
@@ -1121,7 +1139,7 @@ namespace Reports
             Text81.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text81_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text82 = new Stimulsoft.Report.Components.StiText();
-            Text82.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 3, 0.4);
+            Text82.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text82.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text82.Name = "Text82";
             Text82.BeforePrint += new System.EventHandler(this.Text82_Conditions);
@@ -1155,7 +1173,7 @@ namespace Reports
             DataBand4.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             DataBand4.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text83 = new Stimulsoft.Report.Components.StiText();
-            Text83.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6, 0.4);
+            Text83.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.8, 0.05, 10, 0.4);
             Text83.Name = "Text83";
             Text83.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text83__GetValue);
             Text83.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -1166,7 +1184,7 @@ namespace Reports
             Text83.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text83.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text84 = new Stimulsoft.Report.Components.StiText();
-            Text84.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6, 0.05, 3, 0.4);
+            Text84.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text84.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text84.Name = "Text84";
             Text84.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text84__GetValue);
@@ -1179,7 +1197,7 @@ namespace Reports
             Text84.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text84.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text85 = new Stimulsoft.Report.Components.StiText();
-            Text85.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9, 0.05, 3, 0.4);
+            Text85.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text85.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text85.Name = "Text85";
             Text85.BeforePrint += new System.EventHandler(this.Text85_Conditions);
@@ -1193,7 +1211,7 @@ namespace Reports
             Text85.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text85.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text86 = new Stimulsoft.Report.Components.StiText();
-            Text86.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12, 0.05, 2, 0.4);
+            Text86.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.8, 0.4);
             Text86.Name = "Text86";
             Text86.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text86__GetValue);
             Text86.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -1210,7 +1228,7 @@ namespace Reports
             GroupFooterBand4.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             GroupFooterBand4.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text87 = new Stimulsoft.Report.Components.StiText();
-            Text87.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.6, 0.4);
+            Text87.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.8, 0.4);
             Text87.Name = "Text87";
             Text87.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text87__GetValue);
             Text87.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1221,7 +1239,7 @@ namespace Reports
             Text87.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text87.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text88 = new Stimulsoft.Report.Components.StiText();
-            Text88.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 6, 0.4);
+            Text88.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.8, 0.05, 10, 0.4);
             Text88.Name = "Text88";
             Text88.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text88__GetValue);
             Text88.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -1232,7 +1250,7 @@ namespace Reports
             Text88.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text88.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text89 = new Stimulsoft.Report.Components.StiText();
-            Text89.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.6, 0.05, 3, 0.4);
+            Text89.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text89.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text89.Name = "Text89";
             Text89.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text89__GetValue);
@@ -1246,7 +1264,7 @@ namespace Reports
             Text89.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text89_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text90 = new Stimulsoft.Report.Components.StiText();
-            Text90.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.6, 0.05, 3, 0.4);
+            Text90.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text90.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text90.Name = "Text90";
             Text90.BeforePrint += new System.EventHandler(this.Text90_Conditions);
@@ -1261,7 +1279,7 @@ namespace Reports
             Text90.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text90_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text91 = new Stimulsoft.Report.Components.StiText();
-            Text91.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 4.6, 0.4);
+            Text91.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.55, 3.4, 0.4);
             Text91.Name = "Text91";
             Text91.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Text91.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
@@ -1270,7 +1288,7 @@ namespace Reports
             Text91.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text91.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text92 = new Stimulsoft.Report.Components.StiText();
-            Text92.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.55, 4.6, 0.4);
+            Text92.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.55, 3.4, 0.4);
             Text92.Name = "Text92";
             Text92.BeforePrint += new System.EventHandler(this.Text92_Conditions);
             Text92.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
@@ -1286,7 +1304,7 @@ namespace Reports
             FooterBand4.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             FooterBand4.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text93 = new Stimulsoft.Report.Components.StiText();
-            Text93.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.6, 0.4);
+            Text93.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 11.8, 0.4);
             Text93.Name = "Text93";
             Text93.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text93__GetValue);
             Text93.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1297,7 +1315,7 @@ namespace Reports
             Text93.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text93.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text94 = new Stimulsoft.Report.Components.StiText();
-            Text94.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 4.6, 0.4);
+            Text94.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.55, 3.4, 0.4);
             Text94.Name = "Text94";
             Text94.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Text94.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
@@ -1306,7 +1324,7 @@ namespace Reports
             Text94.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text94.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text95 = new Stimulsoft.Report.Components.StiText();
-            Text95.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.05, 4.6, 0.4);
+            Text95.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.55, 3.4, 0.4);
             Text95.Name = "Text95";
             Text95.BeforePrint += new System.EventHandler(this.Text95_Conditions);
             Text95.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
@@ -1316,7 +1334,7 @@ namespace Reports
             Text95.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text95.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text96 = new Stimulsoft.Report.Components.StiText();
-            Text96.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.8, 0.05, 3, 0.4);
+            Text96.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text96.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text96.Name = "Text96";
             Text96.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text96__GetValue);
@@ -1330,7 +1348,7 @@ namespace Reports
             Text96.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text96_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text97 = new Stimulsoft.Report.Components.StiText();
-            Text97.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 3, 0.4);
+            Text97.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text97.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text97.Name = "Text97";
             Text97.BeforePrint += new System.EventHandler(this.Text97_Conditions);
@@ -1351,7 +1369,7 @@ namespace Reports
             FooterBand5.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             FooterBand5.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text98 = new Stimulsoft.Report.Components.StiText();
-            Text98.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.6, 0.4);
+            Text98.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 11.8, 0.4);
             Text98.Name = "Text98";
             Text98.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text98__GetValue);
             Text98.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1362,7 +1380,7 @@ namespace Reports
             Text98.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text98.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text99 = new Stimulsoft.Report.Components.StiText();
-            Text99.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 4.6, 0.4);
+            Text99.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.55, 3.4, 0.4);
             Text99.Name = "Text99";
             Text99.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Text99.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
@@ -1371,7 +1389,7 @@ namespace Reports
             Text99.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text99.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text100 = new Stimulsoft.Report.Components.StiText();
-            Text100.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.05, 4.6, 0.4);
+            Text100.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.55, 3.4, 0.4);
             Text100.Name = "Text100";
             Text100.BeforePrint += new System.EventHandler(this.Text100_Conditions);
             Text100.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
@@ -1381,7 +1399,7 @@ namespace Reports
             Text100.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text100.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text101 = new Stimulsoft.Report.Components.StiText();
-            Text101.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.8, 0.05, 3, 0.4);
+            Text101.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text101.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text101.Name = "Text101";
             Text101.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text101__GetValue);
@@ -1396,7 +1414,7 @@ namespace Reports
             Text101_Sum1 = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text101_Sum2 = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text102 = new Stimulsoft.Report.Components.StiText();
-            Text102.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 3, 0.4);
+            Text102.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text102.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text102.Name = "Text102";
             Text102.BeforePrint += new System.EventHandler(this.Text102_Conditions);
@@ -1431,7 +1449,7 @@ namespace Reports
             DataBand5.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             DataBand5.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text103 = new Stimulsoft.Report.Components.StiText();
-            Text103.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6, 0.4);
+            Text103.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.8, 0.05, 10, 0.4);
             Text103.Name = "Text103";
             Text103.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text103__GetValue);
             Text103.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -1442,7 +1460,7 @@ namespace Reports
             Text103.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text103.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text104 = new Stimulsoft.Report.Components.StiText();
-            Text104.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6, 0.05, 3, 0.4);
+            Text104.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text104.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text104.Name = "Text104";
             Text104.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text104__GetValue);
@@ -1455,7 +1473,7 @@ namespace Reports
             Text104.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text104.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text105 = new Stimulsoft.Report.Components.StiText();
-            Text105.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9, 0.05, 3, 0.4);
+            Text105.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text105.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text105.Name = "Text105";
             Text105.BeforePrint += new System.EventHandler(this.Text105_Conditions);
@@ -1469,7 +1487,7 @@ namespace Reports
             Text105.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text105.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text106 = new Stimulsoft.Report.Components.StiText();
-            Text106.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12, 0.05, 2, 0.4);
+            Text106.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.8, 0.4);
             Text106.Name = "Text106";
             Text106.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text106__GetValue);
             Text106.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -1486,7 +1504,7 @@ namespace Reports
             GroupFooterBand5.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             GroupFooterBand5.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text107 = new Stimulsoft.Report.Components.StiText();
-            Text107.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.6, 0.4);
+            Text107.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.8, 0.4);
             Text107.Name = "Text107";
             Text107.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text107__GetValue);
             Text107.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1497,7 +1515,7 @@ namespace Reports
             Text107.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text107.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text108 = new Stimulsoft.Report.Components.StiText();
-            Text108.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 6, 0.4);
+            Text108.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.8, 0.05, 10, 0.4);
             Text108.Name = "Text108";
             Text108.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text108__GetValue);
             Text108.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -1508,7 +1526,7 @@ namespace Reports
             Text108.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text108.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text109 = new Stimulsoft.Report.Components.StiText();
-            Text109.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.6, 0.05, 3, 0.4);
+            Text109.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text109.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text109.Name = "Text109";
             Text109.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text109__GetValue);
@@ -1522,7 +1540,7 @@ namespace Reports
             Text109.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text109_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text110 = new Stimulsoft.Report.Components.StiText();
-            Text110.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.6, 0.05, 3, 0.4);
+            Text110.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text110.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text110.Name = "Text110";
             Text110.BeforePrint += new System.EventHandler(this.Text110_Conditions);
@@ -1537,7 +1555,7 @@ namespace Reports
             Text110.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text110_Sum = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text111 = new Stimulsoft.Report.Components.StiText();
-            Text111.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 4.6, 0.4);
+            Text111.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.55, 3.4, 0.4);
             Text111.Name = "Text111";
             Text111.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Text111.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
@@ -1546,7 +1564,7 @@ namespace Reports
             Text111.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text111.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text112 = new Stimulsoft.Report.Components.StiText();
-            Text112.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.55, 4.6, 0.4);
+            Text112.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.55, 3.4, 0.4);
             Text112.Name = "Text112";
             Text112.BeforePrint += new System.EventHandler(this.Text112_Conditions);
             Text112.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
@@ -1563,7 +1581,7 @@ namespace Reports
             DataBand6.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             DataBand6.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text126 = new Stimulsoft.Report.Components.StiText();
-            Text126.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.6, 0.4);
+            Text126.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 11.8, 0.4);
             Text126.Name = "Text126";
             Text126.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text126__GetValue);
             Text126.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1574,7 +1592,7 @@ namespace Reports
             Text126.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text126.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text127 = new Stimulsoft.Report.Components.StiText();
-            Text127.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 3, 0.4);
+            Text127.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text127.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text127.Name = "Text127";
             Text127.BeforePrint += new System.EventHandler(this.Text127_Conditions);
@@ -1588,7 +1606,7 @@ namespace Reports
             Text127.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 0, ".", 3, true, false, " ");
             Text127.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text120 = new Stimulsoft.Report.Components.StiText();
-            Text120.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.6, 0.05, 3, 0.4);
+            Text120.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text120.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text120.Name = "Text120";
             Text120.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text120__GetValue);
@@ -1607,7 +1625,7 @@ namespace Reports
             FooterBand6.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             FooterBand6.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text113 = new Stimulsoft.Report.Components.StiText();
-            Text113.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.6, 0.4);
+            Text113.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 11.8, 0.4);
             Text113.Name = "Text113";
             Text113.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text113__GetValue);
             Text113.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1618,7 +1636,7 @@ namespace Reports
             Text113.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text113.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text114 = new Stimulsoft.Report.Components.StiText();
-            Text114.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 4.6, 0.4);
+            Text114.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.55, 3.4, 0.4);
             Text114.Name = "Text114";
             Text114.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Text114.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
@@ -1627,7 +1645,7 @@ namespace Reports
             Text114.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text114.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text115 = new Stimulsoft.Report.Components.StiText();
-            Text115.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.05, 4.6, 0.4);
+            Text115.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.55, 3.4, 0.4);
             Text115.Name = "Text115";
             Text115.BeforePrint += new System.EventHandler(this.Text115_Conditions);
             Text115.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
@@ -1637,7 +1655,7 @@ namespace Reports
             Text115.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text115.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text116 = new Stimulsoft.Report.Components.StiText();
-            Text116.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.8, 0.05, 3, 0.4);
+            Text116.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text116.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text116.Name = "Text116";
             Text116.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text116__GetValue);
@@ -1652,7 +1670,7 @@ namespace Reports
             Text116_Sum1 = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text116_Sum2 = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text117 = new Stimulsoft.Report.Components.StiText();
-            Text117.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 3, 0.4);
+            Text117.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text117.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text117.Name = "Text117";
             Text117.BeforePrint += new System.EventHandler(this.Text117_Conditions);
@@ -1673,7 +1691,7 @@ namespace Reports
             ReportSummaryBand2.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             ReportSummaryBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text43 = new Stimulsoft.Report.Components.StiText();
-            Text43.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.6, 0.4);
+            Text43.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.55, 3.4, 0.4);
             Text43.Name = "Text43";
             Text43.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             Text43.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
@@ -1682,7 +1700,7 @@ namespace Reports
             Text43.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text43.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text44 = new Stimulsoft.Report.Components.StiText();
-            Text44.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 4.6, 0.4);
+            Text44.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.55, 3.4, 0.4);
             Text44.Name = "Text44";
             Text44.BeforePrint += new System.EventHandler(this.Text44_Conditions);
             Text44.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
@@ -1692,7 +1710,7 @@ namespace Reports
             Text44.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text44.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text118 = new Stimulsoft.Report.Components.StiText();
-            Text118.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.05, 4.6, 0.4);
+            Text118.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 11.8, 0.4);
             Text118.Name = "Text118";
             Text118.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text118__GetValue);
             Text118.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1703,7 +1721,7 @@ namespace Reports
             Text118.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text118.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text121 = new Stimulsoft.Report.Components.StiText();
-            Text121.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.8, 0.05, 3, 0.4);
+            Text121.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 3.4, 0.4);
             Text121.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text121.Name = "Text121";
             Text121.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text121__GetValue);
@@ -1720,7 +1738,7 @@ namespace Reports
             Text121_Sum3 = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text121_Sum4 = new Stimulsoft.Report.Dictionary.StiSumDecimalFunctionService();
             Text122 = new Stimulsoft.Report.Components.StiText();
-            Text122.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.55, 3, 0.4);
+            Text122.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.6, 0.05, 3.4, 0.4);
             Text122.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text122.Name = "Text122";
             Text122.BeforePrint += new System.EventHandler(this.Text122_Conditions);

@@ -83,7 +83,7 @@ namespace Reports
             this.PageHeaderBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text8 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text8)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text8)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text8)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.05, 9.3, 0.6);
             ((Stimulsoft.Report.StiBase)(Text8)).Name = "Text8";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text8)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text8__GetValue);
             Text8.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -98,7 +98,7 @@ namespace Reports
             Text8.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text17 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text17)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text17)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.77, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text17)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.65, 1.3, 0.6);
             ((Stimulsoft.Report.StiBase)(Text17)).Name = "Text17";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text17)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text17__GetValue);
             Text17.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -113,7 +113,7 @@ namespace Reports
             Text17.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text18 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text18)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text18)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text18)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.5, 0.65, 1.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text18)).Name = "Text18";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text18)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text18__GetValue);
             Text18.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -128,7 +128,7 @@ namespace Reports
             Text18.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text28 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text28)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text28)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.31, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text28)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.3, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text28)).Name = "Text28";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text28)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text28__GetValue);
             Text28.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -144,7 +144,7 @@ namespace Reports
             Text28.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text29 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text29)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text29)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text29)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.4, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text29)).Name = "Text29";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text29)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text29__GetValue);
             Text29.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -160,7 +160,7 @@ namespace Reports
             Text29.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text30 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text30)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text30)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.85, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text30)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text30)).Name = "Text30";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text30)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text30__GetValue);
             Text30.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -176,7 +176,7 @@ namespace Reports
             Text30.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text38 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text38)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text38)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.62, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text38)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.1, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text38)).Name = "Text38";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text38)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text38__GetValue);
             Text38.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -192,7 +192,7 @@ namespace Reports
             Text38.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text39 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text39)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text39)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.39, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text39)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.2, 0.65, 2.8, 0.6);
             ((Stimulsoft.Report.StiBase)(Text39)).Name = "Text39";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text39)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text39__GetValue);
             Text39.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -207,7 +207,7 @@ namespace Reports
             Text39.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text40 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text40)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text40)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.16, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text40)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14, 0.65, 1, 0.6);
             ((Stimulsoft.Report.StiBase)(Text40)).Name = "Text40";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text40)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text40__GetValue);
             Text40.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -223,7 +223,7 @@ namespace Reports
             Text40.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text41 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text41)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text41)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.93, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text41)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.5, 0.65, 1, 0.6);
             ((Stimulsoft.Report.StiBase)(Text41)).Name = "Text41";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text41)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text41__GetValue);
             Text41.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -239,7 +239,7 @@ namespace Reports
             Text41.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text42 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text42)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text42)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text42)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.9, 0.65, 0.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text42)).Name = "Text42";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text42)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text42__GetValue);
             Text42.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -254,7 +254,7 @@ namespace Reports
             Text42.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text43 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text43)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text43)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.77, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text43)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.6, 0.65, 0.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text43)).Name = "Text43";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text43)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text43__GetValue);
             Text43.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -269,7 +269,7 @@ namespace Reports
             Text43.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text44 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text44)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text44)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text44)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15, 0.65, 0.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text44)).Name = "Text44";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text44)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text44__GetValue);
             Text44.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -284,7 +284,7 @@ namespace Reports
             Text44.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text45 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text45)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text45)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.31, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text45)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 9.2, 0.6);
             ((Stimulsoft.Report.StiBase)(Text45)).Name = "Text45";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text45)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text45__GetValue);
             Text45.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -299,7 +299,8 @@ namespace Reports
             Text45.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text46 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text46)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text46)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text46)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.7, 0.05, 4, 0.6);
+            Text46.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text46)).Name = "Text46";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text46)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text46__GetValue);
             Text46.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -354,7 +355,8 @@ namespace Reports
             this.HeaderBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text52 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text52)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text52)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text52)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.6);
+            Text52.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text52)).Name = "Text52";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text52)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text52__GetValue);
             Text52.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -369,7 +371,7 @@ namespace Reports
             Text52.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text53 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text53)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text53)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text53)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.4, 0.05, 5.3, 0.6);
             ((Stimulsoft.Report.StiBase)(Text53)).Name = "Text53";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text53)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text53__GetValue);
             Text53.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -384,7 +386,8 @@ namespace Reports
             Text53.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text54 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text54)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text54)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text54)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.6);
+            Text54.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text54)).Name = "Text54";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text54)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text54__GetValue);
             Text54.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -399,7 +402,8 @@ namespace Reports
             Text54.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text56 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text56)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text56)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text56)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.6);
+            Text56.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text56)).Name = "Text56";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text56)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text56__GetValue);
             Text56.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -470,7 +474,7 @@ namespace Reports
             this.DataBand1.Sort = new string[0];
             Text61 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text61)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text61)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text61)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.4, 0.05, 1.6, 0.5);
             ((Stimulsoft.Report.StiBase)(Text61)).Name = "Text61";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text61)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text61__GetValue);
             Text61.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -486,7 +490,8 @@ namespace Reports
             Text61.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text62 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text62)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text62)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.08, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text62)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3, 0.05, 1, 0.5);
+            Text62.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text62)).Name = "Text62";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text62)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text62__GetValue);
             ((Stimulsoft.Report.Components.StiComponent)(Text62)).GetTag += new Stimulsoft.Report.Events.StiValueEventHandler(this.Text62__GetTag);
@@ -502,7 +507,7 @@ namespace Reports
             Text62.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text63 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text63)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text63)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.16, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text63)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 1.6, 0.5);
             ((Stimulsoft.Report.StiBase)(Text63)).Name = "Text63";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text63)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text63__GetValue);
             Text63.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -517,7 +522,7 @@ namespace Reports
             Text63.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text64 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text64)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text64)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.24, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text64)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.2, 0.05, 6.8, 0.5);
             ((Stimulsoft.Report.StiBase)(Text64)).Name = "Text64";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text64)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text64__GetValue);
             Text64.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -532,7 +537,7 @@ namespace Reports
             Text64.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text65 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text65)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text65)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.32, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text65)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text65.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text65)).Name = "Text65";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text65)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text65__GetValue);
@@ -549,7 +554,7 @@ namespace Reports
             Text65.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text66 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text66)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text66)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text66)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Text66.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text66)).Name = "Text66";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text66)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text66__GetValue);
@@ -566,7 +571,8 @@ namespace Reports
             Text66.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text67 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text67)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text67)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18.48, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text67)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4, 0.05, 0.6, 0.5);
+            Text67.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text67)).Name = "Text67";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text67)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text67__GetValue);
             Text67.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -581,7 +587,7 @@ namespace Reports
             Text67.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text68 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text68)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text68)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(21.56, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text68)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text68.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text68)).Name = "Text68";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text68)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text68__GetValue);
@@ -598,7 +604,7 @@ namespace Reports
             Text68.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text69 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text69)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text69)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.64, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text69)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.4, 0.5);
             ((Stimulsoft.Report.StiBase)(Text69)).Name = "Text69";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text69)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text69__GetValue);
             Text69.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -617,7 +623,7 @@ namespace Reports
             this.GroupFooterBand6.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text10 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text10)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text10)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text10)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text10.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text10)).Name = "Text10";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text10)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text10__GetValue);
@@ -634,7 +640,7 @@ namespace Reports
             Text10.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text11 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text11)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text11)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text11)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Text11.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text11)).Name = "Text11";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text11)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text11__GetValue);
@@ -651,7 +657,7 @@ namespace Reports
             Text11.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text12 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text12)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text12)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text12)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text12.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text12)).Name = "Text12";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text12)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text12__GetValue);
@@ -668,7 +674,7 @@ namespace Reports
             Text12.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text15 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text15)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text15)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text15)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.4, 0.05, 5.3, 0.5);
             ((Stimulsoft.Report.StiBase)(Text15)).Name = "Text15";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text15)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text15__GetValue);
             Text15.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -688,7 +694,7 @@ namespace Reports
             this.GroupFooterBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text82 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text82)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text82)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text82)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 13, 0.5);
             ((Stimulsoft.Report.StiBase)(Text82)).Name = "Text82";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text82)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text82__GetValue);
             Text82.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -704,7 +710,7 @@ namespace Reports
             Text82.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text70 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text70)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text70)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text70)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text70.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text70)).Name = "Text70";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text70)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text70__GetValue);
@@ -721,7 +727,7 @@ namespace Reports
             Text70.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text80 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text80)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text80)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text80)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Text80.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text80)).Name = "Text80";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text80)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text80__GetValue);
@@ -738,7 +744,7 @@ namespace Reports
             Text80.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text81 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text81)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text81)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text81)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text81.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text81)).Name = "Text81";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text81)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text81__GetValue);
@@ -759,7 +765,7 @@ namespace Reports
             this.GroupFooterBand4.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text86 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text86)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text86)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text86)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 13, 0.5);
             ((Stimulsoft.Report.StiBase)(Text86)).Name = "Text86";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text86)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text86__GetValue);
             Text86.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -775,7 +781,7 @@ namespace Reports
             Text86.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text83 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text83)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text83)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text83)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text83.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text83)).Name = "Text83";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text83)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text83__GetValue);
@@ -792,7 +798,7 @@ namespace Reports
             Text83.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text84 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text84)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text84)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text84)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Text84.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text84)).Name = "Text84";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text84)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text84__GetValue);
@@ -809,7 +815,7 @@ namespace Reports
             Text84.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text85 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text85)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text85)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text85)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text85.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text85)).Name = "Text85";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text85)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text85__GetValue);
@@ -830,7 +836,7 @@ namespace Reports
             this.FooterBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text87 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text87)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text87)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text87)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text87.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text87)).Name = "Text87";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text87)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text87__GetValue);
@@ -847,7 +853,7 @@ namespace Reports
             Text87.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text90 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text90)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text90)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text90)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Text90.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text90)).Name = "Text90";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text90)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text90__GetValue);
@@ -864,7 +870,7 @@ namespace Reports
             Text90.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text91 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text91)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text91)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text91)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text91.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text91)).Name = "Text91";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text91)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text91__GetValue);
@@ -881,7 +887,7 @@ namespace Reports
             Text91.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text94 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text94)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text94)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text94)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 13, 0.5);
             ((Stimulsoft.Report.StiBase)(Text94)).Name = "Text94";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text94)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text94__GetValue);
             Text94.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -914,7 +920,7 @@ namespace Reports
             this.PageHeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text1 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text1)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text1)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text1)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.2, 0.05, 9.3, 0.6);
             ((Stimulsoft.Report.StiBase)(Text1)).Name = "Text1";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text1)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text1__GetValue);
             Text1.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -929,7 +935,7 @@ namespace Reports
             Text1.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text2 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text2)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text2)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.77, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text2)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.65, 1.3, 0.6);
             ((Stimulsoft.Report.StiBase)(Text2)).Name = "Text2";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text2)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text2__GetValue);
             Text2.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -944,7 +950,7 @@ namespace Reports
             Text2.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text3 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text3)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text3)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text3)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.5, 0.65, 1.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text3)).Name = "Text3";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text3)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text3__GetValue);
             Text3.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -959,7 +965,7 @@ namespace Reports
             Text3.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text4 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text4)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text4)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.31, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text4)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.3, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text4)).Name = "Text4";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text4)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text4__GetValue);
             Text4.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -975,7 +981,7 @@ namespace Reports
             Text4.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text5 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text5)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text5)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text5)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.4, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text5)).Name = "Text5";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text5)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text5__GetValue);
             Text5.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -991,7 +997,7 @@ namespace Reports
             Text5.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text6 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text6)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text6)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.85, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text6)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text6)).Name = "Text6";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text6)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text6__GetValue);
             Text6.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1007,7 +1013,7 @@ namespace Reports
             Text6.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text7 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text7)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text7)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.62, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text7)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.1, 0.65, 1.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text7)).Name = "Text7";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text7)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text7__GetValue);
             Text7.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1023,7 +1029,7 @@ namespace Reports
             Text7.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text19 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text19)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text19)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.39, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text19)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.2, 0.65, 2.8, 0.6);
             ((Stimulsoft.Report.StiBase)(Text19)).Name = "Text19";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text19)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text19__GetValue);
             Text19.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1038,7 +1044,7 @@ namespace Reports
             Text19.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text22 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text22)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text22)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.16, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text22)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14, 0.65, 1, 0.6);
             ((Stimulsoft.Report.StiBase)(Text22)).Name = "Text22";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text22)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text22__GetValue);
             Text22.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1054,7 +1060,7 @@ namespace Reports
             Text22.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text23 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text23)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text23)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.93, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text23)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.5, 0.65, 1, 0.6);
             ((Stimulsoft.Report.StiBase)(Text23)).Name = "Text23";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text23)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text23__GetValue);
             Text23.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1070,7 +1076,7 @@ namespace Reports
             Text23.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text27 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text27)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text27)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text27)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.9, 0.65, 0.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text27)).Name = "Text27";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text27)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text27__GetValue);
             Text27.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1085,7 +1091,7 @@ namespace Reports
             Text27.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text35 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text35)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text35)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.77, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text35)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.6, 0.65, 0.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text35)).Name = "Text35";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text35)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text35__GetValue);
             Text35.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1100,7 +1106,7 @@ namespace Reports
             Text35.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text36 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text36)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text36)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text36)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15, 0.65, 0.5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text36)).Name = "Text36";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text36)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text36__GetValue);
             Text36.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1115,7 +1121,7 @@ namespace Reports
             Text36.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text37 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text37)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text37)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.31, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text37)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 9.2, 0.6);
             ((Stimulsoft.Report.StiBase)(Text37)).Name = "Text37";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text37)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text37__GetValue);
             Text37.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1130,7 +1136,8 @@ namespace Reports
             Text37.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text73 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text73)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text73)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text73)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.7, 0.05, 4, 0.6);
+            Text73.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text73)).Name = "Text73";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text73)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text73__GetValue);
             Text73.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1185,7 +1192,8 @@ namespace Reports
             this.HeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text13 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text13)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text13)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text13)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.6);
+            Text13.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text13)).Name = "Text13";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text13)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text13__GetValue);
             Text13.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1200,7 +1208,7 @@ namespace Reports
             Text13.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text9 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text9)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text9)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text9)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.4, 0.05, 5.3, 0.6);
             ((Stimulsoft.Report.StiBase)(Text9)).Name = "Text9";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text9)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text9__GetValue);
             Text9.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1215,7 +1223,8 @@ namespace Reports
             Text9.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text14 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text14)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text14)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text14)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.6);
+            Text14.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text14)).Name = "Text14";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text14)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text14__GetValue);
             Text14.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1230,7 +1239,8 @@ namespace Reports
             Text14.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text20 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text20)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text20)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text20)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.6);
+            Text20.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text20)).Name = "Text20";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text20)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text20__GetValue);
             Text20.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1266,14 +1276,14 @@ namespace Reports
             ((Stimulsoft.Report.Components.StiText)(Text26)).TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
             Text26.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             this.GroupHeaderBand3 = new Stimulsoft.Report.Components.StiGroupHeaderBand();
-            this.GroupHeaderBand3.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 4.1, 27.7, 0.6);
+            this.GroupHeaderBand3.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 4.1, 27.7, 1);
             this.GroupHeaderBand3.Name = "GroupHeaderBand3";
             this.GroupHeaderBand3.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             this.GroupHeaderBand3.GetValue += new Stimulsoft.Report.Events.StiValueEventHandler(this.GroupHeaderBand3__GetValue);
             this.GroupHeaderBand3.GetBookmark += new Stimulsoft.Report.Events.StiValueEventHandler(this.GroupHeaderBand3__GetBookmark);
             Text93 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text93)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text93)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 27.7, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text93)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 27.7, 0.9);
             ((Stimulsoft.Report.StiBase)(Text93)).Name = "Text93";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text93)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text93__GetValue);
             Text93.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1301,7 +1311,7 @@ namespace Reports
             this.Datasp_conAnalisisCtaCte.Sort = new string[0];
             Datasp_conAnalisisCtaCte_fecha = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_fecha)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_fecha)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_fecha)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.4, 0.05, 1.6, 0.5);
             ((Stimulsoft.Report.StiBase)(Datasp_conAnalisisCtaCte_fecha)).Name = "Datasp_conAnalisisCtaCte_fecha";
             ((Stimulsoft.Report.Components.StiSimpleText)(Datasp_conAnalisisCtaCte_fecha)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Datasp_conAnalisisCtaCte_fecha__GetValue);
             Datasp_conAnalisisCtaCte_fecha.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1317,7 +1327,8 @@ namespace Reports
             Datasp_conAnalisisCtaCte_fecha.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Datasp_conAnalisisCtaCte_numero = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_numero)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_numero)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.08, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_numero)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3, 0.05, 1, 0.5);
+            Datasp_conAnalisisCtaCte_numero.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Datasp_conAnalisisCtaCte_numero)).Name = "Datasp_conAnalisisCtaCte_numero";
             ((Stimulsoft.Report.Components.StiSimpleText)(Datasp_conAnalisisCtaCte_numero)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Datasp_conAnalisisCtaCte_numero__GetValue);
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_numero)).GetTag += new Stimulsoft.Report.Events.StiValueEventHandler(this.Datasp_conAnalisisCtaCte_numero__GetTag);
@@ -1333,7 +1344,7 @@ namespace Reports
             Datasp_conAnalisisCtaCte_numero.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Datasp_conAnalisisCtaCte_TipoComprobante = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_TipoComprobante)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_TipoComprobante)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.16, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_TipoComprobante)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.6, 0.05, 1.6, 0.5);
             ((Stimulsoft.Report.StiBase)(Datasp_conAnalisisCtaCte_TipoComprobante)).Name = "Datasp_conAnalisisCtaCte_TipoComprobante";
             ((Stimulsoft.Report.Components.StiSimpleText)(Datasp_conAnalisisCtaCte_TipoComprobante)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Datasp_conAnalisisCtaCte_TipoComprobante__GetValue);
             Datasp_conAnalisisCtaCte_TipoComprobante.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1348,7 +1359,7 @@ namespace Reports
             Datasp_conAnalisisCtaCte_TipoComprobante.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Datasp_conAnalisisCtaCte_glosa_linea = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_glosa_linea)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_glosa_linea)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.24, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_glosa_linea)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.2, 0.05, 6.8, 0.5);
             ((Stimulsoft.Report.StiBase)(Datasp_conAnalisisCtaCte_glosa_linea)).Name = "Datasp_conAnalisisCtaCte_glosa_linea";
             ((Stimulsoft.Report.Components.StiSimpleText)(Datasp_conAnalisisCtaCte_glosa_linea)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Datasp_conAnalisisCtaCte_glosa_linea__GetValue);
             Datasp_conAnalisisCtaCte_glosa_linea.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1363,7 +1374,7 @@ namespace Reports
             Datasp_conAnalisisCtaCte_glosa_linea.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Datasp_conAnalisisCtaCte_debe = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_debe)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_debe)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.32, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_debe)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Datasp_conAnalisisCtaCte_debe.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Datasp_conAnalisisCtaCte_debe)).Name = "Datasp_conAnalisisCtaCte_debe";
             ((Stimulsoft.Report.Components.StiSimpleText)(Datasp_conAnalisisCtaCte_debe)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Datasp_conAnalisisCtaCte_debe__GetValue);
@@ -1380,7 +1391,7 @@ namespace Reports
             Datasp_conAnalisisCtaCte_debe.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Datasp_conAnalisisCtaCte_haber = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_haber)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_haber)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_haber)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Datasp_conAnalisisCtaCte_haber.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Datasp_conAnalisisCtaCte_haber)).Name = "Datasp_conAnalisisCtaCte_haber";
             ((Stimulsoft.Report.Components.StiSimpleText)(Datasp_conAnalisisCtaCte_haber)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Datasp_conAnalisisCtaCte_haber__GetValue);
@@ -1397,7 +1408,8 @@ namespace Reports
             Datasp_conAnalisisCtaCte_haber.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text16 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text16)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text16)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18.48, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text16)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4, 0.05, 0.6, 0.5);
+            Text16.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text16)).Name = "Text16";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text16)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text16__GetValue);
             Text16.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1412,7 +1424,7 @@ namespace Reports
             Text16.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text21 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text21)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text21)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(21.56, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text21)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text21.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text21)).Name = "Text21";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text21)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text21__GetValue);
@@ -1429,7 +1441,7 @@ namespace Reports
             Text21.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text25 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text25)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text25)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.64, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text25)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.4, 0.5);
             ((Stimulsoft.Report.StiBase)(Text25)).Name = "Text25";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text25)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text25__GetValue);
             Text25.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1448,7 +1460,7 @@ namespace Reports
             this.GroupFooterBand5.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text95 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text95)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text95)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text95)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text95.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text95)).Name = "Text95";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text95)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text95__GetValue);
@@ -1465,7 +1477,7 @@ namespace Reports
             Text95.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text96 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text96)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text96)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text96)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Text96.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text96)).Name = "Text96";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text96)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text96__GetValue);
@@ -1482,7 +1494,7 @@ namespace Reports
             Text96.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text97 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text97)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text97)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text97)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text97.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text97)).Name = "Text97";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text97)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text97__GetValue);
@@ -1499,7 +1511,7 @@ namespace Reports
             Text97.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text98 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text98)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text98)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text98)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.4, 0.05, 5.3, 0.5);
             ((Stimulsoft.Report.StiBase)(Text98)).Name = "Text98";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text98)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text98__GetValue);
             Text98.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1519,7 +1531,7 @@ namespace Reports
             this.GroupFooterBand3.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text75 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text75)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text75)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text75)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 13, 0.5);
             ((Stimulsoft.Report.StiBase)(Text75)).Name = "Text75";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text75)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text75__GetValue);
             Text75.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1535,7 +1547,7 @@ namespace Reports
             Text75.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text71 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text71)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text71)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text71)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text71.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text71)).Name = "Text71";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text71)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text71__GetValue);
@@ -1552,7 +1564,7 @@ namespace Reports
             Text71.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text72 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text72)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text72)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text72)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Text72.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text72)).Name = "Text72";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text72)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text72__GetValue);
@@ -1569,7 +1581,7 @@ namespace Reports
             Text72.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text74 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text74)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text74)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text74)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text74.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text74)).Name = "Text74";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text74)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text74__GetValue);
@@ -1590,7 +1602,7 @@ namespace Reports
             this.GroupFooterBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text34 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text34)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text34)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text34)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 13, 0.5);
             ((Stimulsoft.Report.StiBase)(Text34)).Name = "Text34";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text34)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text34__GetValue);
             Text34.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1606,7 +1618,7 @@ namespace Reports
             Text34.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text31 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text31)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text31)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text31)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text31.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text31)).Name = "Text31";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text31)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text31__GetValue);
@@ -1623,7 +1635,7 @@ namespace Reports
             Text31.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text32 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text32)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text32)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text32)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Text32.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text32)).Name = "Text32";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text32)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text32__GetValue);
@@ -1640,7 +1652,7 @@ namespace Reports
             Text32.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text33 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text33)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text33)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text33)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text33.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text33)).Name = "Text33";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text33)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text33__GetValue);
@@ -1661,7 +1673,7 @@ namespace Reports
             this.FooterBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text76 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text76)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text76)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text76)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13, 0.05, 3, 0.5);
             Text76.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text76)).Name = "Text76";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text76)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text76__GetValue);
@@ -1678,7 +1690,7 @@ namespace Reports
             Text76.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text77 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text77)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text77)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text77)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16, 0.05, 3, 0.5);
             Text77.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text77)).Name = "Text77";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text77)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text77__GetValue);
@@ -1695,7 +1707,7 @@ namespace Reports
             Text77.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text78 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text78)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text78)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text78)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19, 0.05, 3, 0.5);
             Text78.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text78)).Name = "Text78";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text78)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text78__GetValue);
@@ -1712,7 +1724,7 @@ namespace Reports
             Text78.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text79 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text79)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text79)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text79)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 13, 0.5);
             ((Stimulsoft.Report.StiBase)(Text79)).Name = "Text79";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text79)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text79__GetValue);
             Text79.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;

@@ -17,7 +17,7 @@ namespace Reports
         {
             Text146 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text146)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text146)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.86, 0.05, 4.62, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text146)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18, 0.1, 2.6, 0.4);
             Text146.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text146)).Name = "Text146";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text146)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text146__GetValue);
@@ -34,7 +34,7 @@ namespace Reports
             Text146.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text147 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text147)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text147)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18.48, 0.05, 4.62, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text147)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.4, 0.1, 12.2, 0.4);
             ((Stimulsoft.Report.StiBase)(Text147)).Name = "Text147";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text147)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text147__GetValue);
             Text147.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -50,7 +50,7 @@ namespace Reports
             Text147.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text148 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text148)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text148)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.1, 0.05, 4.62, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text148)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.1, 1.4, 0.4);
             ((Stimulsoft.Report.StiBase)(Text148)).Name = "Text148";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text148)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text148__GetValue);
             Text148.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -65,12 +65,12 @@ namespace Reports
             ((Stimulsoft.Report.Components.StiText)(Text148)).TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
             Text148.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             this.GroupFooterBand6 = new Stimulsoft.Report.Components.StiGroupFooterBand();
-            this.GroupFooterBand6.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 7.3, 27.7, 0.6);
+            this.GroupFooterBand6.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 7.3, 20.6, 0.6);
             this.GroupFooterBand6.Name = "GroupFooterBand6";
             this.GroupFooterBand6.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text149 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text149)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text149)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text149)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.1, 3, 0.4);
             ((Stimulsoft.Report.StiBase)(Text149)).Name = "Text149";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text149)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text149__GetValue);
             Text149.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -86,7 +86,7 @@ namespace Reports
             Text149.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text150 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text150)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text150)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text150)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.6, 0.1, 2.2, 0.4);
             Text150.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text150)).Name = "Text150";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text150)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text150__GetValue);
@@ -103,7 +103,7 @@ namespace Reports
             Text150.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text151 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text151)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text151)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text151)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.8, 0.1, 2.2, 0.4);
             Text151.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text151)).Name = "Text151";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text151)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text151__GetValue);
@@ -120,7 +120,7 @@ namespace Reports
             Text151.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text152 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text152)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text152)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.62, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text152)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18, 0.1, 2.6, 0.4);
             Text152.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text152)).Name = "Text152";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text152)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text152__GetValue);
@@ -137,7 +137,7 @@ namespace Reports
             Text152.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text162 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text162)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text162)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.16, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text162)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3, 0.1, 10.6, 0.4);
             ((Stimulsoft.Report.StiBase)(Text162)).Name = "Text162";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text162)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text162__GetValue);
             Text162.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -152,12 +152,12 @@ namespace Reports
             ((Stimulsoft.Report.Components.StiText)(Text162)).TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
             Text162.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             this.GroupFooterBand7 = new Stimulsoft.Report.Components.StiGroupFooterBand();
-            this.GroupFooterBand7.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 8.1, 27.7, 0.6);
+            this.GroupFooterBand7.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 8.1, 20.6, 0.6);
             this.GroupFooterBand7.Name = "GroupFooterBand7";
             this.GroupFooterBand7.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text158 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text158)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text158)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text158)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.1, 3, 0.4);
             ((Stimulsoft.Report.StiBase)(Text158)).Name = "Text158";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text158)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text158__GetValue);
             Text158.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -173,7 +173,7 @@ namespace Reports
             Text158.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text159 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text159)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text159)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text159)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.6, 0.1, 2.2, 0.4);
             Text159.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text159)).Name = "Text159";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text159)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text159__GetValue);
@@ -190,7 +190,7 @@ namespace Reports
             Text159.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text160 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text160)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text160)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text160)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.8, 0.1, 2.2, 0.4);
             Text160.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text160)).Name = "Text160";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text160)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text160__GetValue);
@@ -207,7 +207,7 @@ namespace Reports
             Text160.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text161 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text161)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text161)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.62, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text161)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18, 0.1, 2.6, 0.4);
             Text161.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text161)).Name = "Text161";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text161)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text161__GetValue);
@@ -224,7 +224,7 @@ namespace Reports
             Text161.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text163 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text163)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text163)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.16, 0.05, 5.54, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text163)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3, 0.1, 10.6, 0.4);
             ((Stimulsoft.Report.StiBase)(Text163)).Name = "Text163";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text163)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text163__GetValue);
             Text163.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -239,12 +239,12 @@ namespace Reports
             ((Stimulsoft.Report.Components.StiText)(Text163)).TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
             Text163.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             this.FooterBand3 = new Stimulsoft.Report.Components.StiFooterBand();
-            this.FooterBand3.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 8.9, 27.7, 0.6);
+            this.FooterBand3.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 8.9, 20.6, 0.6);
             this.FooterBand3.Name = "FooterBand3";
             this.FooterBand3.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text153 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text153)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text153)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text153)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.1, 13.6, 0.4);
             ((Stimulsoft.Report.StiBase)(Text153)).Name = "Text153";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text153)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text153__GetValue);
             Text153.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -260,7 +260,7 @@ namespace Reports
             Text153.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text154 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text154)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text154)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text154)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.6, 0.1, 2.2, 0.4);
             Text154.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text154)).Name = "Text154";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text154)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text154__GetValue);
@@ -277,7 +277,7 @@ namespace Reports
             Text154.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text155 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text155)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text155)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text155)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.8, 0.1, 2.2, 0.4);
             Text155.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text155)).Name = "Text155";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text155)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text155__GetValue);
@@ -294,7 +294,7 @@ namespace Reports
             Text155.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text156 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text156)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text156)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text156)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18, 0.1, 2.6, 0.4);
             Text156.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text156)).Name = "Text156";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text156)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text156__GetValue);
@@ -347,7 +347,7 @@ namespace Reports
             this.PageHeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text98 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text98)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text98)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text98)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 27.7, 1.2);
             ((Stimulsoft.Report.StiBase)(Text98)).Name = "Text98";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text98)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text98__GetValue);
             Text98.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -362,7 +362,7 @@ namespace Reports
             Text98.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text1 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text1)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text1)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.77, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text1)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 8.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text1)).Name = "Text1";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text1)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text1__GetValue);
             Text1.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -377,7 +377,8 @@ namespace Reports
             Text1.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text4 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text4)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text4)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text4)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.6, 0.05, 1.8, 0.6);
+            Text4.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text4)).Name = "Text4";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text4)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text4__GetValue);
             Text4.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -393,7 +394,8 @@ namespace Reports
             Text4.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text5 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text5)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text5)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.31, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text5)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 1.8, 0.6);
+            Text5.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text5)).Name = "Text5";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text5)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text5__GetValue);
             Text5.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -409,7 +411,8 @@ namespace Reports
             Text5.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text6 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text6)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text6)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text6)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.6, 0.65, 1.8, 0.6);
+            Text6.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text6)).Name = "Text6";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text6)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text6__GetValue);
             Text6.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -425,7 +428,8 @@ namespace Reports
             Text6.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text7 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text7)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text7)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.85, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text7)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.65, 1.8, 0.6);
+            Text7.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text7)).Name = "Text7";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text7)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text7__GetValue);
             Text7.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -441,7 +445,8 @@ namespace Reports
             Text7.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text22 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text22)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text22)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.62, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text22)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.2, 0.65, 1.6, 0.6);
+            Text22.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text22)).Name = "Text22";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text22)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text22__GetValue);
             Text22.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -457,7 +462,8 @@ namespace Reports
             Text22.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text23 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text23)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text23)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.39, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text23)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.2, 0.65, 1.6, 0.6);
+            Text23.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text23)).Name = "Text23";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text23)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text23__GetValue);
             Text23.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -473,7 +479,8 @@ namespace Reports
             Text23.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text36 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text36)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text36)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.16, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text36)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.4, 0.05, 0.4, 0.6);
+            Text36.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text36)).Name = "Text36";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text36)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text36__GetValue);
             Text36.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -488,7 +495,8 @@ namespace Reports
             Text36.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text37 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text37)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text37)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.93, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text37)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.9, 0.05, 6.8, 0.6);
+            Text37.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text37)).Name = "Text37";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text37)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text37__GetValue);
             Text37.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -503,7 +511,8 @@ namespace Reports
             Text37.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text73 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text73)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text73)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text73)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.3, 0.65, 5.4, 0.6);
+            Text73.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text73)).Name = "Text73";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text73)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text73__GetValue);
             Text73.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -519,7 +528,7 @@ namespace Reports
             Text73.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text99 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text99)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text99)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.77, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text99)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8, 0.05, 1, 0.6);
             ((Stimulsoft.Report.StiBase)(Text99)).Name = "Text99";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text99)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text99__GetValue);
             Text99.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -534,7 +543,7 @@ namespace Reports
             Text99.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text100 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text100)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text100)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text100)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8, 0.65, 1.4, 0.6);
             ((Stimulsoft.Report.StiBase)(Text100)).Name = "Text100";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text100)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text100__GetValue);
             Text100.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -549,7 +558,8 @@ namespace Reports
             Text100.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text105 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text105)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text105)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.31, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text105)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.4, 0.65, 0.4, 0.6);
+            Text105.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text105)).Name = "Text105";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text105)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text105__GetValue);
             Text105.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -564,7 +574,8 @@ namespace Reports
             Text105.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text106 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text106)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text106)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text106)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.8, 0.65, 0.4, 0.6);
+            Text106.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text106)).Name = "Text106";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text106)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text106__GetValue);
             Text106.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -579,7 +590,8 @@ namespace Reports
             Text106.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text107 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text107)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text107)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.85, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text107)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.4, 0.05, 0.2, 0.6);
+            Text107.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text107)).Name = "Text107";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text107)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text107__GetValue);
             Text107.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -594,7 +606,8 @@ namespace Reports
             Text107.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text108 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text108)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text108)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.62, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text108)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.4, 0.65, 0.2, 0.6);
+            Text108.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text108)).Name = "Text108";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text108)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text108__GetValue);
             Text108.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -609,7 +622,7 @@ namespace Reports
             Text108.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text2 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text2)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text2)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.39, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text2)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.65, 2.2, 0.6);
             ((Stimulsoft.Report.StiBase)(Text2)).Name = "Text2";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text2)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text2__GetValue);
             Text2.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -628,7 +641,7 @@ namespace Reports
             this.PageFooterBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text88 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text88)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text88)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 13.85, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text88)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4, 0.6);
             ((Stimulsoft.Report.StiBase)(Text88)).Name = "Text88";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text88)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text88__GetValue);
             Text88.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -644,7 +657,8 @@ namespace Reports
             Text88.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text89 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text89)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text89)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.85, 0.05, 13.85, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text89)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.7, 0.05, 4, 0.6);
+            Text89.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text89)).Name = "Text89";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text89)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text89__GetValue);
             Text89.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -685,7 +699,8 @@ namespace Reports
             this.HeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text11 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text11)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text11)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 3.08, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text11)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.8, 0.05, 1, 0.6);
+            Text11.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text11)).Name = "Text11";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text11)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text11__GetValue);
             Text11.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -700,7 +715,8 @@ namespace Reports
             Text11.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text10 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text10)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text10)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.08, 0.05, 3.08, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text10)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.4, 0.05, 1.4, 0.6);
+            Text10.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text10)).Name = "Text10";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text10)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text10__GetValue);
             Text10.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -715,7 +731,8 @@ namespace Reports
             Text10.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text12 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text12)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text12)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.16, 0.05, 3.08, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text12)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.8, 0.05, 1.4, 0.6);
+            Text12.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text12)).Name = "Text12";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text12)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text12__GetValue);
             Text12.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -730,7 +747,8 @@ namespace Reports
             Text12.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text13 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text13)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text13)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.24, 0.05, 3.08, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text13)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.7, 0.05, 2.2, 0.6);
+            Text13.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text13)).Name = "Text13";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text13)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text13__GetValue);
             Text13.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -745,7 +763,8 @@ namespace Reports
             Text13.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text9 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text9)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text9)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.32, 0.05, 3.08, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text9)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6, 0.05, 14.7, 0.6);
+            Text9.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text9)).Name = "Text9";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text9)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text9__GetValue);
             Text9.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -760,7 +779,8 @@ namespace Reports
             Text9.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text14 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text14)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text14)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 0.05, 3.08, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text14)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.9, 0.05, 2.2, 0.6);
+            Text14.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text14)).Name = "Text14";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text14)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text14__GetValue);
             Text14.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -775,7 +795,8 @@ namespace Reports
             Text14.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text15 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text15)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text15)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18.48, 0.05, 3.08, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text15)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.2, 0.05, 0.8, 0.6);
+            Text15.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text15)).Name = "Text15";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text15)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text15__GetValue);
             Text15.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -790,7 +811,8 @@ namespace Reports
             Text15.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text20 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text20)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text20)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(21.56, 0.05, 3.08, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text20)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(25.1, 0.05, 2.6, 0.6);
+            Text20.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text20)).Name = "Text20";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text20)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text20__GetValue);
             Text20.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -805,7 +827,8 @@ namespace Reports
             Text20.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text24 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text24)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text24)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.64, 0.05, 3.08, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text24)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.4, 0.6);
+            Text24.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text24)).Name = "Text24";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text24)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text24__GetValue);
             Text24.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -848,7 +871,7 @@ namespace Reports
             this.Datasp_conAnalisisCtaCte.Sort = new string[0];
             Datasp_conAnalisisCtaCte_fecha = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_fecha)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_fecha)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_fecha)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.4, 0.05, 1.4, 0.5);
             ((Stimulsoft.Report.StiBase)(Datasp_conAnalisisCtaCte_fecha)).Name = "Datasp_conAnalisisCtaCte_fecha";
             ((Stimulsoft.Report.Components.StiSimpleText)(Datasp_conAnalisisCtaCte_fecha)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Datasp_conAnalisisCtaCte_fecha__GetValue);
             Datasp_conAnalisisCtaCte_fecha.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -864,7 +887,8 @@ namespace Reports
             Datasp_conAnalisisCtaCte_fecha.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Datasp_conAnalisisCtaCte_numero = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_numero)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_numero)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.08, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_numero)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.8, 0.05, 0.8, 0.5);
+            Datasp_conAnalisisCtaCte_numero.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Datasp_conAnalisisCtaCte_numero)).Name = "Datasp_conAnalisisCtaCte_numero";
             ((Stimulsoft.Report.Components.StiSimpleText)(Datasp_conAnalisisCtaCte_numero)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Datasp_conAnalisisCtaCte_numero__GetValue);
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_numero)).GetTag += new Stimulsoft.Report.Events.StiValueEventHandler(this.Datasp_conAnalisisCtaCte_numero__GetTag);
@@ -880,7 +904,7 @@ namespace Reports
             Datasp_conAnalisisCtaCte_numero.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Datasp_conAnalisisCtaCte_TipoComprobante = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_TipoComprobante)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_TipoComprobante)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.16, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_TipoComprobante)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.8, 0.05, 1.4, 0.5);
             ((Stimulsoft.Report.StiBase)(Datasp_conAnalisisCtaCte_TipoComprobante)).Name = "Datasp_conAnalisisCtaCte_TipoComprobante";
             ((Stimulsoft.Report.Components.StiSimpleText)(Datasp_conAnalisisCtaCte_TipoComprobante)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Datasp_conAnalisisCtaCte_TipoComprobante__GetValue);
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_TipoComprobante)).GetTag += new Stimulsoft.Report.Events.StiValueEventHandler(this.Datasp_conAnalisisCtaCte_TipoComprobante__GetTag);
@@ -896,7 +920,7 @@ namespace Reports
             Datasp_conAnalisisCtaCte_TipoComprobante.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Datasp_conAnalisisCtaCte_glosa_linea = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_glosa_linea)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_glosa_linea)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.24, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_glosa_linea)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6, 0.05, 14.7, 0.5);
             ((Stimulsoft.Report.StiBase)(Datasp_conAnalisisCtaCte_glosa_linea)).Name = "Datasp_conAnalisisCtaCte_glosa_linea";
             ((Stimulsoft.Report.Components.StiSimpleText)(Datasp_conAnalisisCtaCte_glosa_linea)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Datasp_conAnalisisCtaCte_glosa_linea__GetValue);
             Datasp_conAnalisisCtaCte_glosa_linea.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -911,7 +935,7 @@ namespace Reports
             Datasp_conAnalisisCtaCte_glosa_linea.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Datasp_conAnalisisCtaCte_debe = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_debe)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_debe)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.32, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_debe)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.7, 0.05, 2.2, 0.5);
             Datasp_conAnalisisCtaCte_debe.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Datasp_conAnalisisCtaCte_debe)).Name = "Datasp_conAnalisisCtaCte_debe";
             ((Stimulsoft.Report.Components.StiSimpleText)(Datasp_conAnalisisCtaCte_debe)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Datasp_conAnalisisCtaCte_debe__GetValue);
@@ -928,7 +952,7 @@ namespace Reports
             Datasp_conAnalisisCtaCte_debe.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Datasp_conAnalisisCtaCte_haber = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_haber)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_haber)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.4, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Datasp_conAnalisisCtaCte_haber)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.9, 0.05, 2.2, 0.5);
             Datasp_conAnalisisCtaCte_haber.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Datasp_conAnalisisCtaCte_haber)).Name = "Datasp_conAnalisisCtaCte_haber";
             ((Stimulsoft.Report.Components.StiSimpleText)(Datasp_conAnalisisCtaCte_haber)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Datasp_conAnalisisCtaCte_haber__GetValue);
@@ -945,7 +969,8 @@ namespace Reports
             Datasp_conAnalisisCtaCte_haber.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text16 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text16)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text16)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18.48, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text16)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.2, 0.05, 0.8, 0.5);
+            Text16.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text16)).Name = "Text16";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text16)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text16__GetValue);
             Text16.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -960,7 +985,7 @@ namespace Reports
             Text16.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text21 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text21)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text21)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(21.56, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text21)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(25.1, 0.05, 2.6, 0.5);
             Text21.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text21)).Name = "Text21";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text21)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text21__GetValue);
@@ -977,7 +1002,7 @@ namespace Reports
             Text21.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text25 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text25)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text25)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.64, 0.05, 3.08, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text25)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.4, 0.5);
             ((Stimulsoft.Report.StiBase)(Text25)).Name = "Text25";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text25)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text25__GetValue);
             Text25.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -996,7 +1021,7 @@ namespace Reports
             this.GroupFooterBand3.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text75 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text75)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text75)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4.62, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text75)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 27.7, 0.5);
             ((Stimulsoft.Report.StiBase)(Text75)).Name = "Text75";
             Text75.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
             Text75.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -1010,7 +1035,7 @@ namespace Reports
             Text75.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text71 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text71)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text71)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.62, 0.05, 4.62, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text71)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.7, 0.05, 2.2, 0.5);
             Text71.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text71)).Name = "Text71";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text71)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text71__GetValue);
@@ -1027,7 +1052,7 @@ namespace Reports
             Text71.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text72 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text72)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text72)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.24, 0.05, 4.62, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text72)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.9, 0.05, 2.2, 0.5);
             Text72.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text72)).Name = "Text72";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text72)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text72__GetValue);
@@ -1044,7 +1069,7 @@ namespace Reports
             Text72.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text74 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text74)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text74)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.86, 0.05, 4.62, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text74)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(25.1, 0.05, 2.6, 0.5);
             Text74.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text74)).Name = "Text74";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text74)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text74__GetValue);
@@ -1061,7 +1086,7 @@ namespace Reports
             Text74.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text3 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text3)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text3)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18.48, 0.05, 4.62, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text3)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.4, 0.05, 19.3, 0.5);
             ((Stimulsoft.Report.StiBase)(Text3)).Name = "Text3";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text3)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text3__GetValue);
             Text3.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1077,7 +1102,7 @@ namespace Reports
             Text3.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text19 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text19)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text19)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.1, 0.05, 4.62, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text19)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.4, 0.5);
             ((Stimulsoft.Report.StiBase)(Text19)).Name = "Text19";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text19)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text19__GetValue);
             Text19.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1097,7 +1122,7 @@ namespace Reports
             this.GroupFooterBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text34 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text34)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text34)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text34)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 20.7, 0.5);
             ((Stimulsoft.Report.StiBase)(Text34)).Name = "Text34";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text34)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text34__GetValue);
             Text34.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1113,7 +1138,7 @@ namespace Reports
             Text34.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text31 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text31)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text31)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text31)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.7, 0.05, 2.2, 0.5);
             Text31.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text31)).Name = "Text31";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text31)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text31__GetValue);
@@ -1130,7 +1155,7 @@ namespace Reports
             Text31.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text32 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text32)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text32)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text32)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.9, 0.05, 2.2, 0.5);
             Text32.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text32)).Name = "Text32";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text32)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text32__GetValue);
@@ -1147,7 +1172,7 @@ namespace Reports
             Text32.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text33 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text33)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text33)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text33)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(25.1, 0.05, 2.6, 0.5);
             Text33.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text33)).Name = "Text33";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text33)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text33__GetValue);
@@ -1168,7 +1193,7 @@ namespace Reports
             this.FooterBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text79 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text79)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text79)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text79)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 20.7, 0.5);
             ((Stimulsoft.Report.StiBase)(Text79)).Name = "Text79";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text79)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text79__GetValue);
             Text79.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1184,7 +1209,7 @@ namespace Reports
             Text79.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text76 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text76)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text76)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text76)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.7, 0.05, 2.2, 0.5);
             Text76.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text76)).Name = "Text76";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text76)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text76__GetValue);
@@ -1201,7 +1226,7 @@ namespace Reports
             Text76.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text77 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text77)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text77)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text77)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.9, 0.05, 2.2, 0.5);
             Text77.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text77)).Name = "Text77";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text77)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text77__GetValue);
@@ -1218,7 +1243,7 @@ namespace Reports
             Text77.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text78 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text78)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text78)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text78)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(25.1, 0.05, 2.6, 0.5);
             Text78.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text78)).Name = "Text78";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text78)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text78__GetValue);
@@ -1271,7 +1296,7 @@ namespace Reports
             this.PageHeaderBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text8 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text8)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text8)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text8)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 27.7, 1.2);
             ((Stimulsoft.Report.StiBase)(Text8)).Name = "Text8";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text8)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text8__GetValue);
             Text8.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1286,7 +1311,7 @@ namespace Reports
             Text8.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text17 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text17)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text17)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.77, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text17)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8, 0.05, 1, 0.6);
             ((Stimulsoft.Report.StiBase)(Text17)).Name = "Text17";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text17)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text17__GetValue);
             Text17.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1301,7 +1326,7 @@ namespace Reports
             Text17.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text18 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text18)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text18)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text18)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8, 0.65, 1.4, 0.6);
             ((Stimulsoft.Report.StiBase)(Text18)).Name = "Text18";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text18)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text18__GetValue);
             Text18.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1316,7 +1341,8 @@ namespace Reports
             Text18.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text28 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text28)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text28)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.31, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text28)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.6, 0.05, 1.8, 0.6);
+            Text28.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text28)).Name = "Text28";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text28)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text28__GetValue);
             Text28.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1332,7 +1358,8 @@ namespace Reports
             Text28.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text29 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text29)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text29)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text29)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.05, 1.8, 0.6);
+            Text29.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text29)).Name = "Text29";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text29)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text29__GetValue);
             Text29.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1348,7 +1375,8 @@ namespace Reports
             Text29.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text30 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text30)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text30)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.85, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text30)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.6, 0.65, 1.8, 0.6);
+            Text30.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text30)).Name = "Text30";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text30)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text30__GetValue);
             Text30.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1364,7 +1392,8 @@ namespace Reports
             Text30.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text38 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text38)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text38)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.62, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text38)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.8, 0.65, 1.8, 0.6);
+            Text38.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text38)).Name = "Text38";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text38)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text38__GetValue);
             Text38.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1380,7 +1409,7 @@ namespace Reports
             Text38.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text39 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text39)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text39)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.39, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text39)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.65, 2.2, 0.6);
             ((Stimulsoft.Report.StiBase)(Text39)).Name = "Text39";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text39)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text39__GetValue);
             Text39.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1395,7 +1424,8 @@ namespace Reports
             Text39.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text40 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text40)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text40)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.16, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text40)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.2, 0.65, 1.6, 0.6);
+            Text40.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text40)).Name = "Text40";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text40)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text40__GetValue);
             Text40.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1411,7 +1441,8 @@ namespace Reports
             Text40.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text41 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text41)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text41)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.93, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text41)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4.2, 0.65, 1.6, 0.6);
+            Text41.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text41)).Name = "Text41";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text41)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text41__GetValue);
             Text41.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1427,7 +1458,8 @@ namespace Reports
             Text41.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text42 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text42)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text42)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text42)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.4, 0.05, 0.4, 0.6);
+            Text42.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text42)).Name = "Text42";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text42)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text42__GetValue);
             Text42.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1442,7 +1474,8 @@ namespace Reports
             Text42.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text43 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text43)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text43)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.77, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text43)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.4, 0.65, 0.4, 0.6);
+            Text43.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text43)).Name = "Text43";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text43)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text43__GetValue);
             Text43.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1457,7 +1490,8 @@ namespace Reports
             Text43.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text44 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text44)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text44)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text44)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.8, 0.65, 0.4, 0.6);
+            Text44.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text44)).Name = "Text44";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text44)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text44__GetValue);
             Text44.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1472,7 +1506,8 @@ namespace Reports
             Text44.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text45 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text45)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text45)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.31, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text45)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.9, 0.05, 6.8, 0.6);
+            Text45.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text45)).Name = "Text45";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text45)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text45__GetValue);
             Text45.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1487,7 +1522,8 @@ namespace Reports
             Text45.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text46 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text46)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text46)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text46)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.3, 0.65, 5.4, 0.6);
+            Text46.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text46)).Name = "Text46";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text46)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text46__GetValue);
             Text46.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1503,7 +1539,7 @@ namespace Reports
             Text46.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text95 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text95)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text95)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.85, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text95)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 8.6, 0.6);
             ((Stimulsoft.Report.StiBase)(Text95)).Name = "Text95";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text95)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text95__GetValue);
             Text95.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1518,7 +1554,8 @@ namespace Reports
             Text95.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text96 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text96)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text96)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.62, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text96)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.4, 0.05, 0.2, 0.6);
+            Text96.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text96)).Name = "Text96";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text96)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text96__GetValue);
             Text96.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1533,7 +1570,8 @@ namespace Reports
             Text96.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text97 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text97)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text97)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.39, 0.65, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text97)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.4, 0.65, 0.2, 0.6);
+            Text97.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text97)).Name = "Text97";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text97)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text97__GetValue);
             Text97.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1552,7 +1590,7 @@ namespace Reports
             this.PageFooterBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text90 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text90)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text90)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 13.85, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text90)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 4, 0.6);
             ((Stimulsoft.Report.StiBase)(Text90)).Name = "Text90";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text90)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text90__GetValue);
             Text90.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1568,7 +1606,8 @@ namespace Reports
             Text90.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text91 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text91)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text91)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.85, 0.05, 13.85, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text91)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.7, 0.05, 4, 0.6);
+            Text91.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text91)).Name = "Text91";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text91)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text91__GetValue);
             Text91.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1609,7 +1648,8 @@ namespace Reports
             this.HeaderBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text48 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text48)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text48)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text48)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.8, 0.05, 1, 0.6);
+            Text48.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text48)).Name = "Text48";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text48)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text48__GetValue);
             Text48.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1624,7 +1664,8 @@ namespace Reports
             Text48.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text49 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text49)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text49)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.77, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text49)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.4, 0.05, 1.4, 0.6);
+            Text49.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text49)).Name = "Text49";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text49)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text49__GetValue);
             Text49.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1639,7 +1680,8 @@ namespace Reports
             Text49.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text50 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text50)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text50)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.54, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text50)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.8, 0.05, 1.4, 0.6);
+            Text50.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text50)).Name = "Text50";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text50)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text50__GetValue);
             Text50.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1654,7 +1696,8 @@ namespace Reports
             Text50.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text51 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text51)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text51)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.31, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text51)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.7, 0.05, 2.2, 0.6);
+            Text51.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text51)).Name = "Text51";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text51)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text51__GetValue);
             Text51.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1669,7 +1712,8 @@ namespace Reports
             Text51.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text52 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text52)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text52)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11.08, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text52)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6, 0.05, 9.7, 0.6);
+            Text52.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text52)).Name = "Text52";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text52)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text52__GetValue);
             Text52.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1684,7 +1728,8 @@ namespace Reports
             Text52.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text53 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text53)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text53)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.85, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text53)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.9, 0.05, 2.2, 0.6);
+            Text53.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text53)).Name = "Text53";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text53)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text53__GetValue);
             Text53.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1699,7 +1744,8 @@ namespace Reports
             Text53.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text54 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text54)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text54)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.62, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text54)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.2, 0.05, 0.8, 0.6);
+            Text54.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text54)).Name = "Text54";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text54)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text54__GetValue);
             Text54.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1714,7 +1760,8 @@ namespace Reports
             Text54.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text55 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text55)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text55)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.39, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text55)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(25.1, 0.05, 2.6, 0.6);
+            Text55.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text55)).Name = "Text55";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text55)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text55__GetValue);
             Text55.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1729,7 +1776,7 @@ namespace Reports
             Text55.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text56 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text56)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text56)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.16, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text56)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.7, 0.05, 5, 0.6);
             ((Stimulsoft.Report.StiBase)(Text56)).Name = "Text56";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text56)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text56__GetValue);
             Text56.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1744,7 +1791,8 @@ namespace Reports
             Text56.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text93 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text93)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text93)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(24.93, 0.05, 2.77, 0.6);
+            ((Stimulsoft.Report.Components.StiComponent)(Text93)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.4, 0.6);
+            Text93.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text93)).Name = "Text93";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text93)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text93__GetValue);
             Text93.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1771,7 +1819,7 @@ namespace Reports
             this.DataBand1.Sort = new string[0];
             Text57 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text57)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text57)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 2.52, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text57)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.4, 0.05, 1.4, 0.5);
             ((Stimulsoft.Report.StiBase)(Text57)).Name = "Text57";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text57)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text57__GetValue);
             Text57.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1787,7 +1835,8 @@ namespace Reports
             Text57.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text58 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text58)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text58)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.52, 0.05, 2.52, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text58)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(2.8, 0.05, 0.8, 0.5);
+            Text58.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text58)).Name = "Text58";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text58)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text58__GetValue);
             ((Stimulsoft.Report.Components.StiComponent)(Text58)).GetTag += new Stimulsoft.Report.Events.StiValueEventHandler(this.Text58__GetTag);
@@ -1803,7 +1852,7 @@ namespace Reports
             Text58.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text59 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text59)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text59)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.04, 0.05, 2.52, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text59)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.8, 0.05, 1.4, 0.5);
             ((Stimulsoft.Report.StiBase)(Text59)).Name = "Text59";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text59)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text59__GetValue);
             Text59.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1818,7 +1867,7 @@ namespace Reports
             Text59.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text60 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text60)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text60)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(7.56, 0.05, 2.52, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text60)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6, 0.05, 9.7, 0.5);
             ((Stimulsoft.Report.StiBase)(Text60)).Name = "Text60";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text60)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text60__GetValue);
             Text60.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1833,7 +1882,7 @@ namespace Reports
             Text60.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text61 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text61)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text61)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(10.08, 0.05, 2.52, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text61)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.7, 0.05, 2.2, 0.5);
             Text61.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text61)).Name = "Text61";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text61)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text61__GetValue);
@@ -1850,7 +1899,7 @@ namespace Reports
             Text61.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text62 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text62)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text62)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(12.6, 0.05, 2.52, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text62)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.9, 0.05, 2.2, 0.5);
             Text62.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text62)).Name = "Text62";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text62)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text62__GetValue);
@@ -1867,7 +1916,8 @@ namespace Reports
             Text62.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text63 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text63)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text63)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.12, 0.05, 2.52, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text63)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(5.2, 0.05, 0.8, 0.5);
+            Text63.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             ((Stimulsoft.Report.StiBase)(Text63)).Name = "Text63";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text63)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text63__GetValue);
             Text63.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1882,7 +1932,7 @@ namespace Reports
             Text63.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text64 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text64)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text64)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.64, 0.05, 2.52, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text64)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(25.1, 0.05, 2.6, 0.5);
             Text64.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text64)).Name = "Text64";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text64)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text64__GetValue);
@@ -1899,7 +1949,7 @@ namespace Reports
             Text64.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text65 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text65)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text65)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.16, 0.05, 2.52, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text65)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(15.7, 0.05, 0.6, 0.5);
             ((Stimulsoft.Report.StiBase)(Text65)).Name = "Text65";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text65)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text65__GetValue);
             Text65.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1914,7 +1964,7 @@ namespace Reports
             Text65.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text70 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text70)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text70)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.68, 0.05, 2.52, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text70)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.3, 0.05, 4.4, 0.5);
             ((Stimulsoft.Report.StiBase)(Text70)).Name = "Text70";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text70)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text70__GetValue);
             Text70.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1929,7 +1979,7 @@ namespace Reports
             Text70.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text94 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text94)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text94)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(25.2, 0.05, 2.52, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text94)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 1.4, 0.5);
             ((Stimulsoft.Report.StiBase)(Text94)).Name = "Text94";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text94)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text94__GetValue);
             Text94.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1948,7 +1998,7 @@ namespace Reports
             this.GroupFooterBand4.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text83 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text83)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text83)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text83)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 20.7, 0.5);
             ((Stimulsoft.Report.StiBase)(Text83)).Name = "Text83";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text83)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text83__GetValue);
             Text83.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -1964,7 +2014,7 @@ namespace Reports
             Text83.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text80 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text80)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text80)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text80)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.7, 0.05, 2.2, 0.5);
             Text80.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text80)).Name = "Text80";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text80)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text80__GetValue);
@@ -1981,7 +2031,7 @@ namespace Reports
             Text80.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text81 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text81)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text81)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text81)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.9, 0.05, 2.2, 0.5);
             Text81.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text81)).Name = "Text81";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text81)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text81__GetValue);
@@ -1998,7 +2048,7 @@ namespace Reports
             Text81.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text82 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text82)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text82)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text82)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(25.1, 0.05, 2.6, 0.5);
             Text82.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text82)).Name = "Text82";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text82)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text82__GetValue);
@@ -2019,7 +2069,7 @@ namespace Reports
             this.GroupFooterBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text69 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text69)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text69)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text69)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 20.7, 0.5);
             ((Stimulsoft.Report.StiBase)(Text69)).Name = "Text69";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text69)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text69__GetValue);
             Text69.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2035,7 +2085,7 @@ namespace Reports
             Text69.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text66 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text66)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text66)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text66)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.7, 0.05, 2.2, 0.5);
             Text66.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text66)).Name = "Text66";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text66)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text66__GetValue);
@@ -2052,7 +2102,7 @@ namespace Reports
             Text66.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text67 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text67)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text67)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text67)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.9, 0.05, 2.2, 0.5);
             Text67.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text67)).Name = "Text67";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text67)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text67__GetValue);
@@ -2069,7 +2119,7 @@ namespace Reports
             Text67.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text68 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text68)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text68)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text68)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(25.1, 0.05, 2.6, 0.5);
             Text68.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text68)).Name = "Text68";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text68)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text68__GetValue);
@@ -2090,7 +2140,7 @@ namespace Reports
             this.FooterBand2.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text87 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text87)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text87)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text87)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 0.05, 20.7, 0.5);
             ((Stimulsoft.Report.StiBase)(Text87)).Name = "Text87";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text87)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text87__GetValue);
             Text87.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -2106,7 +2156,7 @@ namespace Reports
             Text87.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text84 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text84)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text84)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.92, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text84)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.7, 0.05, 2.2, 0.5);
             Text84.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text84)).Name = "Text84";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text84)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text84__GetValue);
@@ -2123,7 +2173,7 @@ namespace Reports
             Text84.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text85 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text85)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text85)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.84, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text85)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.9, 0.05, 2.2, 0.5);
             Text85.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text85)).Name = "Text85";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text85)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text85__GetValue);
@@ -2140,7 +2190,7 @@ namespace Reports
             Text85.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text86 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text86)).CanGrow = true;
-            ((Stimulsoft.Report.Components.StiComponent)(Text86)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.76, 0.05, 6.92, 0.5);
+            ((Stimulsoft.Report.Components.StiComponent)(Text86)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(25.1, 0.05, 2.6, 0.5);
             Text86.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             ((Stimulsoft.Report.StiBase)(Text86)).Name = "Text86";
             ((Stimulsoft.Report.Components.StiSimpleText)(Text86)).GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(Text86__GetValue);
