@@ -141,10 +141,7 @@ namespace Reports
         public void Text67__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
         
-            // The text names GroupHeaderBand1, but the printed value comes from Text67_Sum.
-            // GroupHeaderBand2__BeginRender resets that accumulator per account, so Text67_Sum is
-            // what decides the range.
-            e.Value = "#%#{Sum(GroupHeaderBand1,sp_conAnalisisUnidad.haber)}";
+            e.Value = "#%#{Sum(GroupHeaderBand2,sp_conAnalisisUnidad.haber)}";
             e.StoreToPrinted = true;
         }
         public string Text67_GetValue_End(Stimulsoft.Report.Components.StiComponent sender)

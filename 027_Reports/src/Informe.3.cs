@@ -50,7 +50,6 @@ namespace Reports
 			this.Text32_Sum.CalcItem(sp_conAnalisisUnidad.haber);
 			this.Text33_Sum1.CalcItem(sp_conAnalisisUnidad.haber);
 			this.Text33_Sum2.CalcItem(sp_conAnalisisUnidad.debe);
-			// Text67 is one more haber total that only this band feeds.
 			this.Text67_Sum.CalcItem(sp_conAnalisisUnidad.haber);
 		}
 
@@ -72,9 +71,8 @@ namespace Reports
 
 		public void GroupHeaderBand2__Rendering(object sender, System.EventArgs e)
 		{
-			// This group feeds no separate haber sum, only the debe total and the pair used for
-			// the difference.
 			this.Text66_Sum.CalcItem(sp_conAnalisisUnidad.debe);
+			this.Text67_Sum.CalcItem(sp_conAnalisisUnidad.haber);
 			this.Text68_Sum1.CalcItem(sp_conAnalisisUnidad.haber);
 			this.Text68_Sum2.CalcItem(sp_conAnalisisUnidad.debe);
 		}

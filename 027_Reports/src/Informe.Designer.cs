@@ -15,6 +15,9 @@ namespace Reports
         /// </summary>
         private void InitializeComponent2()
         {
+            Text145.Font = new System.Drawing.Font("Arial", 7F, System.Drawing.FontStyle.Bold);
+            ((Stimulsoft.Report.Components.StiText)(Text145)).TextFormat = new Stimulsoft.Report.Components.TextFormats.StiNumberFormatService(1, ",", 2, ".", 3, true, true, " ");
+            Text145.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
             Text146 = new Stimulsoft.Report.Components.StiText();
             ((Stimulsoft.Report.Components.StiComponent)(Text146)).CanGrow = true;
             ((Stimulsoft.Report.Components.StiComponent)(Text146)).ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18, 0.1, 2.6, 0.4);
@@ -2210,6 +2213,7 @@ namespace Reports
             this.PorCuenta.Watermark = this.PorCuenta_Watermark;
             this.Informe_PrinterSettings = new Stimulsoft.Report.Print.StiPrinterSettings();
             this.PrinterSettings = this.Informe_PrinterSettings;
+            this.PorAnalisis.Report = this;
             this.PageHeaderBand3.Page = this.PorAnalisis;
             this.PageHeaderBand3.Parent = this.PorAnalisis;
             this.Text27.Page = this.PorAnalisis;
