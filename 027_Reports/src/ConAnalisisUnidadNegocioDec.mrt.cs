@@ -175,9 +175,8 @@ namespace Reports
         }
         public void GroupHeaderBand2__GetValue(object sender, Stimulsoft.Report.Events.StiValueEventArgs e)
         {
-            // The account code is the grouping key. A new group starts when this value changes
-            // between consecutive rows, so rows must arrive ordered by cuenta within each business
-            // unit. Otherwise one account splits into several groups with separate subtotals.
+            // The account code is the grouping key. The group orders its rows by it (ascending)
+            // before the data band's own sort, so each account prints once with all its rows.
             e.Value = this.sp_conAnalisisUnidad.cuenta;
         }
         public void Text47__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
@@ -234,8 +233,8 @@ namespace Reports
         }
         public void GroupHeaderBand4__GetValue(object sender, Stimulsoft.Report.Events.StiValueEventArgs e)
         {
-            // The business unit code is the grouping key. Rows with the same uni_negocio must be
-            // contiguous for "Total Unidad de Negocio" to cover the whole unit.
+            // The business unit code is the grouping key. The group orders its rows by it, so
+            // "Total Unidad de Negocio" covers the whole unit.
             e.Value = this.sp_conAnalisisUnidad.uni_negocio;
         }
         public void Text57__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)

@@ -317,9 +317,8 @@ namespace Reports
             e.Value = ToString(sp_conAnalisisUnidad.uni_negocio) + " - " + ToString(sp_conAnalisisUnidad.UnidadNegocio);
         }
         /// <summary>
-        /// Unit groups break on the code uni_negocio. A group header starts a new group whenever
-        /// this value changes between consecutive rows, so rows must arrive ordered by it.
-        /// Otherwise one unit prints as several groups, each with its own subtotals.
+        /// Unit groups break on the code uni_negocio. The group header orders its rows by this
+        /// value (ascending) before the data band's own sort, so each unit prints once.
         /// </summary>
         public void GroupHeaderBand1__GetValue(object sender, Stimulsoft.Report.Events.StiValueEventArgs e)
         {
@@ -373,8 +372,8 @@ namespace Reports
         }
         public void GroupHeaderBand3__GetValue(object sender, Stimulsoft.Report.Events.StiValueEventArgs e)
         {
-            // Account groups break on cuenta, and the same ordering rule as the unit groups
-            // applies: rows for one account must be consecutive.
+            // Account groups break on cuenta; the group orders its rows by it within each unit,
+            // so each account prints once.
             e.Value = sp_conAnalisisUnidad.cuenta;
         }
         public void Text92__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)

@@ -690,10 +690,8 @@ namespace Reports
 
 		/// <summary>
 		/// Outermost grouping key: analysis code. GroupHeaderBand5 (business unit) and
-		/// GroupHeaderBand6 (account) nest inside it. A new group starts whenever the key changes
-		/// between consecutive rows, so the data must arrive ordered by analisis, then uni_negocio,
-		/// then cuenta. Otherwise the same unit or account splits into several groups with separate
-		/// subtotals.
+		/// GroupHeaderBand6 (account) nest inside it. The groups order the rows by analisis, then
+		/// uni_negocio, then cuenta before DataBand2's own sort by date, so each prints once.
 		/// </summary>
 		public void GroupHeaderBand7__GetValue(object sender, StiValueEventArgs e)
 		{

@@ -156,7 +156,7 @@ namespace Stimulsoft.Report
         {
             if (!datos.Enabled) return;
             var ds = FuenteDe(datos, informe);
-            var filas = FilasDe(datos, informe);
+            var filas = PorGrupos(FilasDe(datos, informe), ds, grupos);
             if (filas.Count == 0)
             {
                 datos.FilasActuales = filas;
@@ -237,6 +237,16 @@ namespace Stimulsoft.Report
             }
             ds.Position = guarda;
             return pasan;
+        }
+
+        /// <summary>Rows ordered by their groups' conditions (outermost first, ascending); within a group they keep their order.</summary>
+        private static List<int> PorGrupos(List<int> filas, StiDataSource ds, List<StiGroupHeaderBand> grupos)
+        {
+            if (ds == null || grupos.Count == 0) return filas;
+            var claves = filas.ToDictionary(f => f, f => { Posicionar(ds, f); return grupos.Select(g => g.ValorGrupo() is object v && !(v is DBNull) ? v : null).ToArray(); });
+            var ordenadas = filas.OrderBy(f => 0);
+            for (int n = 0; n < grupos.Count; n++) { int k = n; ordenadas = ordenadas.ThenBy(f => claves[f][k], new ComparadorValores()); }
+            return ordenadas.ToList();
         }
 
         /// <summary>Consecutive runs of rows with the same group condition.</summary>
