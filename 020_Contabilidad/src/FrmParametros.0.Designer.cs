@@ -3,7 +3,9 @@
 // pestañas de SuperTabControl1; los textos se toman del nombre del control, y los de las etiquetas y
 // pestañas del campo que tienen al lado o de lo que reúnen. La pestaña Panamá (StiPanama, oculta fuera
 // de Panamá) lleva solo sus datos; las dos opciones de foliación van en GroupPanel1, aparte de las del
-// IVA. Grabar y Cancelar de la barra inferior llaman a btn_Grabar_Click y btn_Cancelar_Click.
+// IVA, y cada opción dice lo que graba. LabelX1, Button1 y los GroupPanel vacíos, que ningún código lee, escribe
+// ni maneja, y RadioButton1 y 2, que el código solo habilita, sin leerlos ni grabarlos, se crean sin pestaña.
+// Grabar y Cancelar de la barra inferior llaman a btn_Grabar_Click y btn_Cancelar_Click.
 using System.Windows.Forms;
 using DevComponents.DotNetBar;
 using DevComponents.DotNetBar.Controls;
@@ -552,12 +554,10 @@ namespace Contabilidad
             this.RadioButton2.Text = "2";
             this.RadioButton2.Location = new System.Drawing.Point(488, 8);
             this.RadioButton2.Size = new System.Drawing.Size(230, 24);
-            this.SuperTabControlPanel3.Controls.Add(this.RadioButton2);
             this.RadioButton1.Name = "RadioButton1";
             this.RadioButton1.Text = "1";
             this.RadioButton1.Location = new System.Drawing.Point(728, 8);
             this.RadioButton1.Size = new System.Drawing.Size(230, 24);
-            this.SuperTabControlPanel3.Controls.Add(this.RadioButton1);
             this.Label22.Name = "Label22";
             this.Label22.Text = "Servidor Acepta";
             this.Label22.Location = new System.Drawing.Point(8, 38);
@@ -630,7 +630,6 @@ namespace Contabilidad
             this.Button1.Text = "1";
             this.Button1.Location = new System.Drawing.Point(248, 8);
             this.Button1.Size = new System.Drawing.Size(230, 24);
-            this.SuperTabControlPanel4.Controls.Add(this.Button1);
             this.Label25.Name = "Label25";
             this.Label25.Text = "";
             this.Label25.Location = new System.Drawing.Point(488, 8);
@@ -672,7 +671,6 @@ namespace Contabilidad
             this.GroupPanel2.Text = "Group Panel2";
             this.GroupPanel2.Location = new System.Drawing.Point(488, 68);
             this.GroupPanel2.Size = new System.Drawing.Size(230, 24);
-            this.SuperTabControlPanel4.Controls.Add(this.GroupPanel2);
             this.TxtUltAct.Name = "TxtUltAct";
             this.TxtUltAct.Location = new System.Drawing.Point(728, 68);
             this.TxtUltAct.Size = new System.Drawing.Size(230, 24);
@@ -681,7 +679,6 @@ namespace Contabilidad
             this.GroupPanel4.Text = "Group Panel4";
             this.GroupPanel4.Location = new System.Drawing.Point(8, 98);
             this.GroupPanel4.Size = new System.Drawing.Size(230, 24);
-            this.SuperTabControlPanel4.Controls.Add(this.GroupPanel4);
             this.TxtObs.Name = "TxtObs";
             this.TxtObs.Location = new System.Drawing.Point(248, 98);
             this.TxtObs.Size = new System.Drawing.Size(230, 24);
@@ -714,7 +711,6 @@ namespace Contabilidad
             this.GroupPanel5.Text = "Group Panel5";
             this.GroupPanel5.Location = new System.Drawing.Point(248, 8);
             this.GroupPanel5.Size = new System.Drawing.Size(230, 24);
-            this.SuperTabControlPanel5.Controls.Add(this.GroupPanel5);
             this.ButtonX2.Name = "ButtonX2";
             this.ButtonX2.Text = "Logo Documento";
             this.ButtonX2.Location = new System.Drawing.Point(488, 8);
@@ -967,12 +963,12 @@ namespace Contabilidad
             this.Label43.Size = new System.Drawing.Size(230, 24);
             this.SuperTabControlPanel7.Controls.Add(this.Label43);
             this.RadioButton3.Name = "RadioButton3";
-            this.RadioButton3.Text = "3";
+            this.RadioButton3.Text = "No";
             this.RadioButton3.Location = new System.Drawing.Point(248, 38);
             this.RadioButton3.Size = new System.Drawing.Size(230, 24);
             this.SuperTabControlPanel7.Controls.Add(this.RadioButton3);
             this.RbtncyvIvaConsolidado.Name = "RbtncyvIvaConsolidado";
-            this.RbtncyvIvaConsolidado.Text = "Rbtncyv Iva Consolidado";
+            this.RbtncyvIvaConsolidado.Text = "Sí";
             this.RbtncyvIvaConsolidado.Location = new System.Drawing.Point(488, 38);
             this.RbtncyvIvaConsolidado.Size = new System.Drawing.Size(230, 24);
             this.SuperTabControlPanel7.Controls.Add(this.RbtncyvIvaConsolidado);
@@ -999,30 +995,29 @@ namespace Contabilidad
             this.TxtAjusteCentralizacion.Size = new System.Drawing.Size(230, 24);
             this.SuperTabControlPanel7.Controls.Add(this.TxtAjusteCentralizacion);
             this.GroupPanel1.Name = "GroupPanel1";
-            this.GroupPanel1.Text = "Group Panel1";
+            this.GroupPanel1.Text = "Foliación";
             this.GroupPanel1.Location = new System.Drawing.Point(8, 98);
             this.GroupPanel1.Size = new System.Drawing.Size(710, 24);
             this.SuperTabControlPanel7.Controls.Add(this.GroupPanel1);
             this.RadioButton4.Name = "RadioButton4";
-            this.RadioButton4.Text = "4";
+            this.RadioButton4.Text = "Por Tipo";
             this.RadioButton4.Location = new System.Drawing.Point(240, 0);
             this.RadioButton4.Size = new System.Drawing.Size(230, 24);
             this.GroupPanel1.Controls.Add(this.RadioButton4);
             this.RadioButton5.Name = "RadioButton5";
-            this.RadioButton5.Text = "5";
+            this.RadioButton5.Text = "Única";
             this.RadioButton5.Location = new System.Drawing.Point(480, 0);
             this.RadioButton5.Size = new System.Drawing.Size(230, 24);
             this.GroupPanel1.Controls.Add(this.RadioButton5);
             this.Label40.Name = "Label40";
             this.Label40.Text = "Foliación";
-            this.Label40.Location = new System.Drawing.Point(728, 98);
+            this.Label40.Location = new System.Drawing.Point(0, 0);
             this.Label40.Size = new System.Drawing.Size(230, 24);
-            this.SuperTabControlPanel7.Controls.Add(this.Label40);
+            this.GroupPanel1.Controls.Add(this.Label40);
             this.GroupPanel3.Name = "GroupPanel3";
             this.GroupPanel3.Text = "Group Panel3";
             this.GroupPanel3.Location = new System.Drawing.Point(8, 128);
             this.GroupPanel3.Size = new System.Drawing.Size(230, 24);
-            this.SuperTabControlPanel7.Controls.Add(this.GroupPanel3);
             this.CheckCredProp.Name = "CheckCredProp";
             this.CheckCredProp.Text = "Check Cred Prop";
             this.CheckCredProp.Location = new System.Drawing.Point(248, 128);
@@ -1243,7 +1238,6 @@ namespace Contabilidad
             this.GroupPanel6.Text = "Group Panel6";
             this.GroupPanel6.Location = new System.Drawing.Point(248, 68);
             this.GroupPanel6.Size = new System.Drawing.Size(230, 24);
-            this.SuperTabControlPanel11.Controls.Add(this.GroupPanel6);
             this.LblIdentificadorUnicoEmp.Name = "LblIdentificadorUnicoEmp";
             this.LblIdentificadorUnicoEmp.Text = "Identificador Unico Emp";
             this.LblIdentificadorUnicoEmp.Location = new System.Drawing.Point(488, 68);
@@ -1260,20 +1254,19 @@ namespace Contabilidad
             this.SuperTabControlPanel11.Controls.Add(this.LblNombreImpuesto);
             this.LblIdentificadorUnicoPer.Name = "LblIdentificadorUnicoPer";
             this.LblIdentificadorUnicoPer.Text = "Identificador Unico Per";
-            this.LblIdentificadorUnicoPer.Location = new System.Drawing.Point(248, 98);
+            this.LblIdentificadorUnicoPer.Location = new System.Drawing.Point(488, 98);
             this.LblIdentificadorUnicoPer.Size = new System.Drawing.Size(230, 24);
             this.SuperTabControlPanel11.Controls.Add(this.LblIdentificadorUnicoPer);
             this.LabelX1.Name = "LabelX1";
             this.LabelX1.Text = "X1";
             this.LabelX1.Location = new System.Drawing.Point(488, 98);
             this.LabelX1.Size = new System.Drawing.Size(230, 24);
-            this.SuperTabControlPanel11.Controls.Add(this.LabelX1);
             this.TxbNombreImpuesto.Name = "TxbNombreImpuesto";
-            this.TxbNombreImpuesto.Location = new System.Drawing.Point(728, 98);
+            this.TxbNombreImpuesto.Location = new System.Drawing.Point(248, 98);
             this.TxbNombreImpuesto.Size = new System.Drawing.Size(230, 24);
             this.SuperTabControlPanel11.Controls.Add(this.TxbNombreImpuesto);
             this.TxbIdentificadorUnicoPer.Name = "TxbIdentificadorUnicoPer";
-            this.TxbIdentificadorUnicoPer.Location = new System.Drawing.Point(8, 128);
+            this.TxbIdentificadorUnicoPer.Location = new System.Drawing.Point(728, 98);
             this.TxbIdentificadorUnicoPer.Size = new System.Drawing.Size(230, 24);
             this.SuperTabControlPanel11.Controls.Add(this.TxbIdentificadorUnicoPer);
             this.ChkBetaCtaCte.Name = "ChkBetaCtaCte";
@@ -1332,7 +1325,6 @@ namespace Contabilidad
             this.GroupPanel7.Text = "Group Panel7";
             this.GroupPanel7.Location = new System.Drawing.Point(488, 68);
             this.GroupPanel7.Size = new System.Drawing.Size(230, 24);
-            this.SuperTabControlPanel12.Controls.Add(this.GroupPanel7);
             this.ChkMineduc.Name = "ChkMineduc";
             this.ChkMineduc.Text = "Mineduc";
             this.ChkMineduc.Location = new System.Drawing.Point(728, 68);
