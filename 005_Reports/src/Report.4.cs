@@ -110,16 +110,16 @@ namespace Reports
         public void Text306__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
             // The "#%#" text is a placeholder kept on the printed component (StoreToPrinted). The
-            // value shown comes from Text306_GetValue_End once the sum over GroupHeaderBand10 is
+            // value shown comes from Text306_GetValue_End once the sum over GroupHeaderBand23 is
             // complete. Every "#%#" value below pairs with its _GetValue_End method in the same
             // way.
-            e.Value = "#%#{Sum(GroupHeaderBand10,sp_conAnalisisCtaCte.debe)}";
+            e.Value = "#%#{Sum(GroupHeaderBand23,sp_conAnalisisCtaCte.debe)}";
             e.StoreToPrinted = true;
         }
         public string Text306_GetValue_End(Stimulsoft.Report.Components.StiComponent sender) { return this.Text306.TextFormat.Format((base.CheckExcelValue(sender, (decimal)StiReport.ChangeType(Text306_Sum.GetValue(), typeof(decimal), true)))); }
         public void Text307__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
-            e.Value = "#%#{Sum(GroupHeaderBand10,sp_conAnalisisCtaCte.haber)}";
+            e.Value = "#%#{Sum(GroupHeaderBand23,sp_conAnalisisCtaCte.haber)}";
             e.StoreToPrinted = true;
         }
         public string Text307_GetValue_End(Stimulsoft.Report.Components.StiComponent sender) { return this.Text307.TextFormat.Format((base.CheckExcelValue(sender, (decimal)StiReport.ChangeType(Text307_Sum.GetValue(), typeof(decimal), true)))); }
@@ -140,14 +140,14 @@ namespace Reports
         public void Text311__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
             // Same debit and credit totals as Text306 and Text307, but taken over
-            // GroupHeaderBand9.
-            e.Value = "#%#{Sum(GroupHeaderBand9,sp_conAnalisisCtaCte.debe)}";
+            // GroupHeaderBand22.
+            e.Value = "#%#{Sum(GroupHeaderBand22,sp_conAnalisisCtaCte.debe)}";
             e.StoreToPrinted = true;
         }
         public string Text311_GetValue_End(Stimulsoft.Report.Components.StiComponent sender) { return this.Text311.TextFormat.Format((base.CheckExcelValue(sender, (decimal)StiReport.ChangeType(Text311_Sum.GetValue(), typeof(decimal), true)))); }
         public void Text312__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
-            e.Value = "#%#{Sum(GroupHeaderBand9,sp_conAnalisisCtaCte.haber)}";
+            e.Value = "#%#{Sum(GroupHeaderBand22,sp_conAnalisisCtaCte.haber)}";
             e.StoreToPrinted = true;
         }
         public string Text312_GetValue_End(Stimulsoft.Report.Components.StiComponent sender) { return this.Text312.TextFormat.Format((base.CheckExcelValue(sender, (decimal)StiReport.ChangeType(Text312_Sum.GetValue(), typeof(decimal), true)))); }

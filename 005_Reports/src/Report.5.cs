@@ -506,8 +506,8 @@ namespace Reports
         
         public void Text240__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
-            // Debe total for the account footer, scoped to the GroupHeaderBand1 group like Text31.
-            e.Value = @"#%#{Sum(GroupHeaderBand1,sp_conAnalisisCtaCte.debe)}";
+            // Debe total for the account footer, scoped to the GroupHeaderBand18 group.
+            e.Value = @"#%#{Sum(GroupHeaderBand18,sp_conAnalisisCtaCte.debe)}";
             e.StoreToPrinted = true;
         }
         
@@ -518,7 +518,7 @@ namespace Reports
 
         public void Text241__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
-            e.Value = @"#%#{Sum(GroupHeaderBand1,sp_conAnalisisCtaCte.haber)}";
+            e.Value = @"#%#{Sum(GroupHeaderBand18,sp_conAnalisisCtaCte.haber)}";
             e.StoreToPrinted = true;
         }
         
@@ -589,7 +589,7 @@ namespace Reports
         
         public void Text263__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
-            e.Value = @"#%#{Sum(GroupHeaderBand1,sp_conAnalisisCtaCte.debe)}";
+            e.Value = @"#%#{Sum(GroupHeaderBand21,sp_conAnalisisCtaCte.debe)}";
             e.StoreToPrinted = true;
         }
         
@@ -600,7 +600,7 @@ namespace Reports
 
         public void Text264__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
-            e.Value = @"#%#{Sum(GroupHeaderBand1,sp_conAnalisisCtaCte.haber)}";
+            e.Value = @"#%#{Sum(GroupHeaderBand21,sp_conAnalisisCtaCte.haber)}";
             e.StoreToPrinted = true;
         }
         

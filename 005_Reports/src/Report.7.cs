@@ -116,12 +116,16 @@ namespace Reports
         
         public void GroupHeaderBand23__Rendering(object sender, System.EventArgs e)
         {
+            this.Text306_Sum.CalcItem(this.sp_conAnalisisCtaCte.debe);
+            this.Text307_Sum.CalcItem(this.sp_conAnalisisCtaCte.haber);
             this.Text308_Sum1.CalcItem(this.sp_conAnalisisCtaCte.debe);
             this.Text308_Sum2.CalcItem(this.sp_conAnalisisCtaCte.haber);
         }
         
         public void GroupHeaderBand22__Rendering(object sender, System.EventArgs e)
         {
+            this.Text311_Sum.CalcItem(this.sp_conAnalisisCtaCte.debe);
+            this.Text312_Sum.CalcItem(this.sp_conAnalisisCtaCte.haber);
             this.Text313_Sum1.CalcItem(this.sp_conAnalisisCtaCte.debe);
             this.Text313_Sum2.CalcItem(this.sp_conAnalisisCtaCte.haber);
         }
@@ -168,9 +172,6 @@ namespace Reports
         
         public void GroupHeaderBand1__Rendering(object sender, System.EventArgs e)
         {
-            // This group header feeds the most aggregates, including Text263 and Text264, whose
-            // final values are written by GroupHeaderBand21__EndRender; a row skipped here would
-            // leave those closing fields short.
             this.Text53_Sum.CalcItem(this.sp_conAnalisisCtaCte.debe);
             this.Text54_Sum.CalcItem(this.sp_conAnalisisCtaCte.haber);
             this.Text31_Sum.CalcItem(this.sp_conAnalisisCtaCte.debe);
@@ -179,9 +180,6 @@ namespace Reports
             this.Text33_Sum2.CalcItem(this.sp_conAnalisisCtaCte.haber);
             this.Text240_Sum.CalcItem(this.sp_conAnalisisCtaCte.debe);
             this.Text241_Sum.CalcItem(this.sp_conAnalisisCtaCte.haber);
-            // Text263 and Text264 are accumulated here, while Text265 is accumulated in
-            // GroupHeaderBand21__Rendering, yet all three are finalised together in
-            // GroupHeaderBand21__EndRender.
             this.Text263_Sum.CalcItem(this.sp_conAnalisisCtaCte.debe);
             this.Text264_Sum.CalcItem(this.sp_conAnalisisCtaCte.haber);
         }
@@ -206,6 +204,8 @@ namespace Reports
         
         public void GroupHeaderBand18__Rendering(object sender, System.EventArgs e)
         {
+            this.Text240_Sum.CalcItem(this.sp_conAnalisisCtaCte.debe);
+            this.Text241_Sum.CalcItem(this.sp_conAnalisisCtaCte.haber);
             this.Text242_Sum1.CalcItem(this.sp_conAnalisisCtaCte.debe);
             this.Text242_Sum2.CalcItem(this.sp_conAnalisisCtaCte.haber);
         }
@@ -218,6 +218,8 @@ namespace Reports
         {
             this.Text246_Sum.CalcItem(this.sp_conAnalisisCtaCte.debe);
             this.Text248_Sum.CalcItem(this.sp_conAnalisisCtaCte.haber);
+            this.Text263_Sum.CalcItem(this.sp_conAnalisisCtaCte.debe);
+            this.Text264_Sum.CalcItem(this.sp_conAnalisisCtaCte.haber);
             this.Text265_Sum1.CalcItem(this.sp_conAnalisisCtaCte.debe);
             this.Text265_Sum2.CalcItem(this.sp_conAnalisisCtaCte.haber);
         }
