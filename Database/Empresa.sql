@@ -1472,8 +1472,9 @@ BEGIN
 END
 GO
 
--- 013_Reports (issue 11): the general balance (ConBalanceGeneral, "Balance General"): one row per posting account of
--- the plan of @fecini's year with movements between @fecini and @fecfin: Debitos/Creditos the sums of debe/haber,
+-- 013_Reports (issue 11): the general balance (ConBalanceGeneral, "Balance General"): one row per account of the plan
+-- of @fecini's year, the title accounts (Imputacion 0) too, whose rows the report's group headers print (it hides them
+-- as detail lines), with the movements between @fecini and @fecfin: Debitos/Creditos the sums of debe/haber,
 -- Deudor/Acreedor the balance on its side, Activo/Pasivo that balance for the balance accounts (Naturaleza 1 and 2),
 -- Perdida/Ganancia for the result accounts (the others). @solosaldo 1 leaves out the accounts with no balance,
 -- @solomov 1 those with no movement.
@@ -1481,7 +1482,7 @@ CREATE PROCEDURE sp_ConBalanceGeneral @fecini DATETIME, @fecfin DATETIME, @solos
 AS
 BEGIN
     SELECT p.cuenta, p.descripcion,
-           SUM(c.debe) AS Debitos, SUM(c.haber) AS Creditos,
+           ISNULL(SUM(c.debe), 0) AS Debitos, ISNULL(SUM(c.haber), 0) AS Creditos,
            CASE WHEN SUM(c.debe - c.haber) > 0 THEN SUM(c.debe - c.haber) ELSE 0 END AS Deudor,
            CASE WHEN SUM(c.haber - c.debe) > 0 THEN SUM(c.haber - c.debe) ELSE 0 END AS Acreedor,
            CASE WHEN p.Naturaleza IN (1, 2) AND SUM(c.debe - c.haber) > 0 THEN SUM(c.debe - c.haber) ELSE 0 END AS Activo,
@@ -1491,8 +1492,8 @@ BEGIN
            ISNULL(p.tipoNaturaleza, 0) AS TipoNaturaleza, p.Naturaleza AS naturaleza, p.Clase AS clase,
            p.Subclase AS subclase, p.Imputacion AS imputacion
     FROM conPlanCuentas p
-    INNER JOIN conComprobantes c ON c.periodo = p.periodo AND c.cuenta = p.cuenta
-    WHERE p.periodo = YEAR(@fecini) AND c.fecha >= @fecini AND c.fecha <= @fecfin
+    LEFT JOIN conComprobantes c ON c.periodo = p.periodo AND c.cuenta = p.cuenta AND c.fecha >= @fecini AND c.fecha <= @fecfin
+    WHERE p.periodo = YEAR(@fecini)
     GROUP BY p.cuenta, p.descripcion, p.tipoNaturaleza, p.Naturaleza, p.Clase, p.Subclase, p.Imputacion
     HAVING (@solosaldo = 0 OR SUM(c.debe - c.haber) <> 0) AND (@solomov = 0 OR SUM(c.debe) + SUM(c.haber) <> 0)
     ORDER BY p.Naturaleza, p.Clase, p.Subclase, p.cuenta
