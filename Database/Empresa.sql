@@ -1476,7 +1476,7 @@ GO
 -- of @fecini's year, the title accounts (Imputacion 0) too, whose rows the report's group headers print (it hides them
 -- as detail lines), with the movements between @fecini and @fecfin: Debitos/Creditos the sums of debe/haber,
 -- Deudor/Acreedor the balance on its side, Activo/Pasivo that balance for the balance accounts (Naturaleza 1 and 2),
--- Perdida/Ganancia for the result accounts (the others). @solosaldo 1 leaves out the accounts with no balance,
+-- Perdida/Ganancia for the result accounts (the others). @solosaldo 1 leaves out the posting accounts with no balance,
 -- @solomov 1 those with no movement.
 CREATE PROCEDURE sp_ConBalanceGeneral @fecini DATETIME, @fecfin DATETIME, @solosaldo INT, @solomov INT
 AS
@@ -1495,7 +1495,7 @@ BEGIN
     LEFT JOIN conComprobantes c ON c.periodo = p.periodo AND c.cuenta = p.cuenta AND c.fecha >= @fecini AND c.fecha <= @fecfin
     WHERE p.periodo = YEAR(@fecini)
     GROUP BY p.cuenta, p.descripcion, p.tipoNaturaleza, p.Naturaleza, p.Clase, p.Subclase, p.Imputacion
-    HAVING (@solosaldo = 0 OR SUM(c.debe - c.haber) <> 0) AND (@solomov = 0 OR SUM(c.debe) + SUM(c.haber) <> 0)
+    HAVING p.Imputacion = 0 OR ((@solosaldo = 0 OR SUM(c.debe - c.haber) <> 0) AND (@solomov = 0 OR SUM(c.debe) + SUM(c.haber) <> 0))
     ORDER BY p.Naturaleza, p.Clase, p.Subclase, p.cuenta
 END
 GO
