@@ -1158,6 +1158,7 @@ namespace Reports
             GroupHeaderBand2.GetValue += new Stimulsoft.Report.Events.StiValueEventHandler(this.GroupHeaderBand2__GetValue);
             GroupHeaderBand2.BeginRender += new System.EventHandler(this.GroupHeaderBand2__BeginRender);
             GroupHeaderBand2.EndRender += new System.EventHandler(this.GroupHeaderBand2__EndRender);
+            GroupHeaderBand2.Rendering += new System.EventHandler(this.GroupHeaderBand2__Rendering);
             this.EndRender += new System.EventHandler(this.ReportWordsToEnd__EndRender);
             PageHeaderBand1.Components.Clear();
             PageHeaderBand1.Components.AddRange(new Stimulsoft.Report.Components.StiComponent[] {

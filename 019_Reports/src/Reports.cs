@@ -524,7 +524,7 @@ namespace Reports
 		{
 			// This is the summary page's copy of the type subtotal. It is resolved in
 			// GroupHeaderBand2__EndRender from Text43_Sum.
-			e.Value = "#%#{Sum(GroupHeaderBand1,sp_conLibro_Honorarios.monto_total)}";
+			e.Value = "#%#{Sum(GroupHeaderBand2,sp_conLibro_Honorarios.monto_total)}";
 			e.StoreToPrinted = true;
 		}
 
@@ -539,7 +539,7 @@ namespace Reports
 
 		public void Text44__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
 		{
-			e.Value = "#%#{Sum(GroupHeaderBand1,sp_conLibro_Honorarios.monto_retencion)}";
+			e.Value = "#%#{Sum(GroupHeaderBand2,sp_conLibro_Honorarios.monto_retencion)}";
 			e.StoreToPrinted = true;
 		}
 
@@ -554,7 +554,7 @@ namespace Reports
 
 		public void Text45__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
 		{
-			e.Value = "#%#{Sum(GroupHeaderBand1,sp_conLibro_Honorarios.monto_liquido)}";
+			e.Value = "#%#{Sum(GroupHeaderBand2,sp_conLibro_Honorarios.monto_liquido)}";
 			e.StoreToPrinted = true;
 		}
 
@@ -598,7 +598,7 @@ namespace Reports
 
 		/// <summary>
 		/// This resets the summary-page accumulators. They are filled from
-		/// GroupHeaderBand1__Rendering, not from a handler on this group.
+		/// GroupHeaderBand2__Rendering.
 		/// </summary>
 		public void GroupHeaderBand2__BeginRender(object sender, System.EventArgs e)
 		{
@@ -646,9 +646,8 @@ namespace Reports
 		/// <summary>
 		/// Each row rendered under the receipt-type group adds its gross, withholding and net
 		/// amounts to two sets of sums. The first set (Text41, Text40, Text42) feeds the type
-		/// subtotal on the main page. The second set (Text43, Text44, Text45) feeds the summary
-		/// page. The summary sums are not fed from DataBand1's own rendering, so they only see rows
-		/// that pass through this group.
+		/// subtotal on the main page. The second set (Text43, Text44, Text45) is started again
+		/// and fed by the summary page's own group.
 		/// </summary>
 		public void GroupHeaderBand1__Rendering(object sender, System.EventArgs e)
 		{
@@ -658,8 +657,13 @@ namespace Reports
 			this.Text41_Sum.CalcItem(this.sp_conLibro_Honorarios.monto_total);
 			this.Text40_Sum.CalcItem(this.sp_conLibro_Honorarios.monto_retencion);
 			this.Text42_Sum.CalcItem(this.sp_conLibro_Honorarios.monto_liquido);
-			// These sums are cleared only in GroupHeaderBand2__BeginRender. Between two such
-			// resets they keep accumulating across every receipt-type group rendered here.
+			this.Text43_Sum.CalcItem(this.sp_conLibro_Honorarios.monto_total);
+			this.Text44_Sum.CalcItem(this.sp_conLibro_Honorarios.monto_retencion);
+			this.Text45_Sum.CalcItem(this.sp_conLibro_Honorarios.monto_liquido);
+		}
+
+		public void GroupHeaderBand2__Rendering(object sender, System.EventArgs e)
+		{
 			this.Text43_Sum.CalcItem(this.sp_conLibro_Honorarios.monto_total);
 			this.Text44_Sum.CalcItem(this.sp_conLibro_Honorarios.monto_retencion);
 			this.Text45_Sum.CalcItem(this.sp_conLibro_Honorarios.monto_liquido);
