@@ -72,7 +72,8 @@ namespace Reports
             PageHeaderBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             PageHeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text29 = new Stimulsoft.Report.Components.StiText();
-            Text29.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 3.25, 0.4);
+            Text29.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.5, 0.05, 9.0, 0.4);
+            Text29.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Center;
             Text29.Name = "Text29";
             Text29.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text29__GetValue);
             Text29.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -87,7 +88,7 @@ namespace Reports
             Text29.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text29.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text50 = new Stimulsoft.Report.Components.StiText();
-            Text50.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.25, 0.05, 3.25, 0.4);
+            Text50.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.05, 8.5, 0.4);
             Text50.Name = "Text50";
             Text50.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text50__GetValue);
             Text50.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
@@ -102,7 +103,8 @@ namespace Reports
             Text50.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text50.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text51 = new Stimulsoft.Report.Components.StiText();
-            Text51.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.5, 0.05, 3.25, 0.4);
+            Text51.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(17.5, 0.05, 8.5, 0.4);
+            Text51.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text51.Name = "Text51";
             Text51.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text51__GetValue);
             Text51.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -118,7 +120,7 @@ namespace Reports
             Text51.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
             Text51.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text38 = new Stimulsoft.Report.Components.StiText();
-            Text38.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(9.75, 0.05, 3.25, 0.4);
+            Text38.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.5, 1.5, 0.4);
             Text38.Name = "Text38";
             Text38.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text38__GetValue);
             Text38.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -133,7 +135,7 @@ namespace Reports
             Text38.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text38.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text40 = new Stimulsoft.Report.Components.StiText();
-            Text40.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.0, 0.05, 3.25, 0.4);
+            Text40.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(1.5, 0.5, 5.0, 0.4);
             Text40.Name = "Text40";
             Text40.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text40__GetValue);
             Text40.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -149,7 +151,7 @@ namespace Reports
             Text40.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiDateFormatService("dd/MM/yyyy", " ");
             Text40.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text39 = new Stimulsoft.Report.Components.StiText();
-            Text39.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.25, 0.05, 3.25, 0.4);
+            Text39.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.5, 0.5, 1.8, 0.4);
             Text39.Name = "Text39";
             Text39.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text39__GetValue);
             Text39.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -164,7 +166,7 @@ namespace Reports
             Text39.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text39.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text42 = new Stimulsoft.Report.Components.StiText();
-            Text42.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(19.5, 0.05, 3.25, 0.4);
+            Text42.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(8.3, 0.5, 4.7, 0.4);
             Text42.Name = "Text42";
             Text42.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text42__GetValue);
             Text42.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -180,7 +182,7 @@ namespace Reports
             Text42.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
             Text42.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text44 = new Stimulsoft.Report.Components.StiText();
-            Text44.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.75, 0.05, 3.25, 0.4);
+            Text44.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(13.0, 0.5, 1.5, 0.4);
             Text44.Name = "Text44";
             Text44.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text44__GetValue);
             Text44.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -195,7 +197,7 @@ namespace Reports
             Text44.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text44.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text45 = new Stimulsoft.Report.Components.StiText();
-            Text45.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0.0, 0.5, 3.25, 0.4);
+            Text45.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(14.5, 0.5, 5.0, 0.4);
             Text45.Name = "Text45";
             Text45.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text45__GetValue);
             Text45.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -211,7 +213,7 @@ namespace Reports
             Text45.TextFormat = new Stimulsoft.Report.Components.TextFormats.StiGeneralFormatService();
             Text45.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text77 = new Stimulsoft.Report.Components.StiText();
-            Text77.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(3.25, 0.5, 3.25, 0.4);
+            Text77.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.0, 0.5, 2.0, 0.4);
             Text77.Name = "Text77";
             Text77.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text77__GetValue);
             Text77.Type = Stimulsoft.Report.Components.StiSystemTextType.Expression;
@@ -226,7 +228,7 @@ namespace Reports
             Text77.TextBrush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black);
             Text77.TextOptions = new Stimulsoft.Base.Drawing.StiTextOptions(false, false, false, 0F, System.Drawing.Text.HotkeyPrefix.None, System.Drawing.StringTrimming.None);
             Text78 = new Stimulsoft.Report.Components.StiText();
-            Text78.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(6.5, 0.5, 3.25, 0.4);
+            Text78.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(22.0, 0.5, 4.0, 0.4);
             Text78.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text78.Name = "Text78";
             Text78.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text78__GetValue);

@@ -24,7 +24,7 @@ namespace Stimulsoft.Report
                     DibujarTexto(g, t, r, zoomFuente);
                 else if (c is StiSimpleText st)
                     using (var f = new Font("Arial", 8f * zoomFuente))
-                        g.DrawString(st.Text ?? "", f, Brushes.Black, r);
+                        g.DrawString(st is StiRichText ? TextoRtf(st.Text) : st.Text ?? "", f, Brushes.Black, r);
                 else if (c is StiHorizontalLinePrimitive hl)
                     using (var p = new Pen(hl.Color, (float)Math.Max(1, hl.Size * zoomFuente)))
                         g.DrawLine(p, r.Left, r.Top, r.Right, r.Top);
@@ -34,6 +34,13 @@ namespace Stimulsoft.Report
                 else if (!(c is StiPointPrimitive))
                     DibujarBorde(g, c.Border, r, zoomFuente);
             }
+        }
+
+        /// <summary>The plain text of a rich text's RTF (its braces may come written as __LP__ / __RP__).</summary>
+        private static string TextoRtf(string rtf)
+        {
+            using (var caja = new RichTextBox { Rtf = (rtf ?? "").Replace("__LP__", "{").Replace("__RP__", "}") })
+                return caja.Text;
         }
 
         public static RectangleF Rect(RectangleD r, double factor, float x0, float y0)
