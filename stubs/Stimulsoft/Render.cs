@@ -1,5 +1,6 @@
 // Stand-in for the Stimulsoft report engine: the renderer. For each enabled page it lays its bands out
-// top to bottom (page header and footer on every page, data bands over the rows of their data source,
+// top to bottom (page header and footer on every page, data bands over the rows of their data source
+// with their header bands again at the top of each page they continue on,
 // groups broken on their condition, headers and footers around them), raises the components' events
 // (BeforePrint, GetValue, GetTag, AfterPrint, the bands' BeginRender/Rendering/EndRender) and leaves
 // the rendered pages, made of positioned copies of the components, in RenderedPages.
@@ -26,6 +27,7 @@ namespace Stimulsoft.Report
         private double limite;
         private bool paginaConContenido;
         private bool saltoPendiente;
+        private List<StiBand> repetidas;
 
         public StiMotorInforme(StiReport informe)
         {
@@ -172,7 +174,9 @@ namespace Stimulsoft.Report
             Posicionar(ds, filas.FirstOrDefault());
             datos.InvokeBeginRender();
             foreach (var h in encabezados) ImprimirBanda(h);
+            repetidas = encabezados;
             Grupo(0, filas, ds, grupos, datos, piesGrupo);
+            repetidas = null;
             datos.FilasActuales = filas;
             if (filas.Count > 0) Posicionar(ds, filas[filas.Count - 1]);
             foreach (var f in piesDatos) ImprimirBanda(f);
@@ -379,6 +383,10 @@ namespace Stimulsoft.Report
             {
                 CerrarPagina();
                 NuevaPagina();
+                var encabezados = repetidas;
+                repetidas = null;
+                foreach (var h in encabezados ?? new List<StiBand>()) ImprimirBanda(h);
+                repetidas = encabezados;
             }
             saltoPendiente = false;
             ColocarComponentes(banda, margenes.Left + banda.Left, y);
