@@ -2253,10 +2253,12 @@ namespace Contabilidad
             this.dtpFecIniHon.Name = "dtpFecIniHon";
             this.dtpFecIniHon.Location = new System.Drawing.Point(666, 32);
             this.dtpFecIniHon.Size = new System.Drawing.Size(104, 22);
+            this.dtpFecIniHon.Format = DateTimePickerFormat.Short;
             this.SuperTabControlPanel2.Controls.Add(this.dtpFecIniHon);
             this.dtpFecfinHon.Name = "dtpFecfinHon";
             this.dtpFecfinHon.Location = new System.Drawing.Point(776, 32);
             this.dtpFecfinHon.Size = new System.Drawing.Size(104, 22);
+            this.dtpFecfinHon.Format = DateTimePickerFormat.Short;
             this.SuperTabControlPanel2.Controls.Add(this.dtpFecfinHon);
             this.DgvListadoHonorarios.Location = new System.Drawing.Point(0, 88);
             this.DgvListadoHonorarios.Size = new System.Drawing.Size(1000, 300);
