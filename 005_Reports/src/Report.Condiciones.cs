@@ -50,7 +50,7 @@ namespace Reports
 
         private void Text117_Conditions(object sender, System.EventArgs e)
         {
-            // Detail cells Text117 to Text120 all disappear when Resumen is 0. The red text and
+            // Detail cells Text117 to Text128 all disappear when Resumen is 0. The red text and
             // font applied before that are overridden by Enabled = false.
             if ((this.Resumen == 0)) {
                 ((Stimulsoft.Report.Components.IStiTextBrush)(sender)).TextBrush = new StiSolidBrush(System.Drawing.Color.Red);

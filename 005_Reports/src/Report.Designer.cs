@@ -3579,6 +3579,7 @@ namespace Reports
             Text121.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(16.8, 0, 2, 0.4);
             Text121.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text121.Name = "Text121";
+            Text121.BeforePrint += new System.EventHandler(this.Text117_Conditions);
             Text121.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text121__GetValue);
             Text121.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
             Text121.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -3596,6 +3597,7 @@ namespace Reports
             Text122.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(18.8, 0, 2, 0.4);
             Text122.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text122.Name = "Text122";
+            Text122.BeforePrint += new System.EventHandler(this.Text117_Conditions);
             Text122.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text122__GetValue);
             Text122.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
             Text122.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -3612,6 +3614,7 @@ namespace Reports
             Text123 = new Stimulsoft.Report.Components.StiText();
             Text123.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23, 0, 0.8, 0.4);
             Text123.Name = "Text123";
+            Text123.BeforePrint += new System.EventHandler(this.Text117_Conditions);
             Text123.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text123__GetValue);
             Text123.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
             Text123.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -3627,6 +3630,7 @@ namespace Reports
             Text124 = new Stimulsoft.Report.Components.StiText();
             Text124.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(23.8, 0, 1.4, 0.4);
             Text124.Name = "Text124";
+            Text124.BeforePrint += new System.EventHandler(this.Text117_Conditions);
             Text124.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text124__GetValue);
             Text124.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
             Text124.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -3642,6 +3646,7 @@ namespace Reports
             Text125 = new Stimulsoft.Report.Components.StiText();
             Text125.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(25.2, 0, 1.7, 0.4);
             Text125.Name = "Text125";
+            Text125.BeforePrint += new System.EventHandler(this.Text117_Conditions);
             Text125.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text125__GetValue);
             Text125.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
             Text125.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -3658,6 +3663,7 @@ namespace Reports
             Text126 = new Stimulsoft.Report.Components.StiText();
             Text126.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(4, 0, 0.8, 0.4);
             Text126.Name = "Text126";
+            Text126.BeforePrint += new System.EventHandler(this.Text117_Conditions);
             Text126.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text126__GetValue);
             Text126.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
             Text126.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -3674,6 +3680,7 @@ namespace Reports
             Text127.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(20.8, 0, 2, 0.4);
             Text127.HorAlignment = Stimulsoft.Base.Drawing.StiTextHorAlignment.Right;
             Text127.Name = "Text127";
+            Text127.BeforePrint += new System.EventHandler(this.Text117_Conditions);
             Text127.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text127__GetValue);
             Text127.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
             Text127.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
@@ -3690,6 +3697,7 @@ namespace Reports
             Text128 = new Stimulsoft.Report.Components.StiText();
             Text128.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(11, 0, 2.2, 0.4);
             Text128.Name = "Text128";
+            Text128.BeforePrint += new System.EventHandler(this.Text117_Conditions);
             Text128.GetValue += new Stimulsoft.Report.Events.StiGetValueEventHandler(this.Text128__GetValue);
             Text128.Type = Stimulsoft.Report.Components.StiSystemTextType.DataColumn;
             Text128.VertAlignment = Stimulsoft.Base.Drawing.StiVertAlignment.Center;
