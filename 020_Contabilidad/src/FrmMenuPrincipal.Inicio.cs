@@ -303,6 +303,9 @@ namespace Contabilidad
                     var DT = new DataTable("Tabla");
                     da.Fill(DT);
                     dgvDetCom.DataSource = DT;
+                    // Las columnas AllCells de DetComConfigurarColumnas se ajustan al contenido recien cargado.
+                    foreach (DataGridViewColumn c in dgvDetCom.Columns)
+                        if (c.AutoSizeMode == DataGridViewAutoSizeColumnMode.AllCells) dgvDetCom.AutoResizeColumn(c.Index);
                     object debe = DT.Compute("Sum(debe)", ""), haber = DT.Compute("Sum(haber)", "");
                     double d = Information.IsDBNull(debe) ? 0 : Conversions.ToDouble(debe), h = Information.IsDBNull(haber) ? 0 : Conversions.ToDouble(haber);
                     txtDetComTotalDebe.Text = string.Format("{0:n0}", d);
