@@ -1460,6 +1460,10 @@ namespace Contabilidad
             this.ButtonItem4.Click += this.btn_Grabar_Click;
             this.ButtonItem5.Click += this.btn_Cancelar_Click;
             this.ButtonX2.Click += this.ButtonX2_Click;
+            this.ButtonX1.Click += this.ButtonX1_Click;
+            this.BackgroundWorker1.WorkerReportsProgress = true;
+            this.BackgroundWorker1.DoWork += this.BackgroundWorker1_DoWork;
+            this.BackgroundWorker1.ProgressChanged += this.BackgroundWorker1_ProgressChanged;
             this.LabelItem2.Name = "LabelItem2";
             this.LabelItem2.Text = "    ";
             this.Bar2.Items.Add(this.LabelItem2);
