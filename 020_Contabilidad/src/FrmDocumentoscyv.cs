@@ -244,6 +244,8 @@ namespace Contabilidad
                 return;
             if (!Eliminar())
                 MdlVariables.Alerta_Msgbox("No se pudo eliminar el documento", "Alerta");
+            else
+                My.MyProject.Forms.FrmMenuPrincipal.RecargaCompraVentas();
         }
 
         private void BtnNuevo_Click(object sender, EventArgs e)

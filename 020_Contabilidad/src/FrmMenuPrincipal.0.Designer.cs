@@ -2840,6 +2840,7 @@ namespace Contabilidad
             this.DgvVerBienes.Location = new System.Drawing.Point(0, 62);
             this.DgvVerBienes.Size = new System.Drawing.Size(1000, 300);
             this.DgvVerBienes.Anchor = AnchorStyles.Top | AnchorStyles.Bottom | AnchorStyles.Left | AnchorStyles.Right;
+            this.DgvVerBienes.AllowUserToAddRows = false;
             this.SuperTabControlPanelVerBienes.Controls.Add(this.DgvVerBienes);
             this.SuperTabItemDepreciaciones.Text = "Depreciaciones";
             this.SuperTabItemDepreciaciones.Name = "SuperTabItemDepreciaciones";
@@ -2885,6 +2886,7 @@ namespace Contabilidad
             this.DgvDepreciaciones.Location = new System.Drawing.Point(0, 36);
             this.DgvDepreciaciones.Size = new System.Drawing.Size(1000, 300);
             this.DgvDepreciaciones.Anchor = AnchorStyles.Top | AnchorStyles.Bottom | AnchorStyles.Left | AnchorStyles.Right;
+            this.DgvDepreciaciones.AllowUserToAddRows = false;
             this.SuperTabControlPanelDepreciaciones.Controls.Add(this.DgvDepreciaciones);
             this.SuperTabItemMovimientos.Text = "Movimientos";
             this.SuperTabItemMovimientos.Name = "SuperTabItemMovimientos";
