@@ -3164,7 +3164,7 @@ namespace Contabilidad
             this.dgvCyV_DetallesCuentas.Size = new System.Drawing.Size(1000, 300);
             this.dgvCyV_DetallesCuentas.Anchor = AnchorStyles.Top | AnchorStyles.Bottom | AnchorStyles.Left | AnchorStyles.Right;
             this.SuperTabControlPanelCyV_DetallesCuentas.Controls.Add(this.dgvCyV_DetallesCuentas);
-            this.stiDetCom.Text = "Det Com";
+            this.stiDetCom.Text = "Detalles Comprobantes";
             this.stiDetCom.Name = "stiDetCom";
             this.SuperTabControlPanelDetCom.Dock = DockStyle.Fill;
             this.SuperTabControlPanelDetCom.Name = "SuperTabControlPanelDetCom";

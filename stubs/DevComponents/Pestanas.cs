@@ -284,6 +284,11 @@ namespace DevComponents.DotNetBar
             }
         }
 
+        // The panels fill the control as they are added, and an anchored grid keeps the distances to the edges its
+        // panel had then: the control starts as large as the main window's grid panels, so their grids (and scroll
+        // bars) stay inside them.
+        protected override Size DefaultSize => new Size(1000, 490);
+
         protected override void OnLayout(LayoutEventArgs levent)
         {
             fila.SetBounds(0, 0, Width, fila.Height);
