@@ -111,8 +111,11 @@ namespace Stimulsoft.Report
                 int actual = desde;
                 doc.PrintPage += (s, e) =>
                 {
+                    // In points, 0.72 per hundredth of an inch, as the viewer draws in pixels at 0.96: Mono's
+                    // printer Graphics places its texts in points whatever its PageUnit.
+                    e.Graphics.PageUnit = GraphicsUnit.Point;
                     if (actual <= hasta && actual - 1 < informe.RenderedPages.Count)
-                        StiDibujo.DibujarPagina(e.Graphics, informe.RenderedPages[actual - 1], informe, 0, 0, 1f, 1f);
+                        StiDibujo.DibujarPagina(e.Graphics, informe.RenderedPages[actual - 1], informe, 0, 0, 0.72f, 1f);
                     actual++;
                     e.HasMorePages = actual <= hasta;
                 };
