@@ -130,6 +130,7 @@ namespace Reports
             GroupHeaderBand1 = new Stimulsoft.Report.Components.StiGroupHeaderBand();
             GroupHeaderBand1.ClientRectangle = new Stimulsoft.Base.Drawing.RectangleD(0, 2, 20.6, 3.3);
             GroupHeaderBand1.Name = "GroupHeaderBand1";
+            GroupHeaderBand1.NewPageBefore = true;
             GroupHeaderBand1.Border = new Stimulsoft.Base.Drawing.StiBorder(Stimulsoft.Base.Drawing.StiBorderSides.None, System.Drawing.Color.Black, 1, Stimulsoft.Base.Drawing.StiPenStyle.Solid, false, 4, new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Black), false);
             GroupHeaderBand1.Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
             Text40 = new Stimulsoft.Report.Components.StiText();
