@@ -226,6 +226,18 @@ namespace DevComponents.DotNetBar.Controls
     {
         public ElementStyle BackgroundStyle { get; } = new ElementStyle();
         public eDotNetBarStyle Style { get; set; }
+        public eCheckBoxStyle CheckBoxStyle { get; set; }
+
+        // RadioButton: one choice of its container; ticking it unticks the other RadioButton boxes there
+        // before its own CheckedChanged runs.
+        protected override void OnCheckedChanged(EventArgs e)
+        {
+            if (CheckBoxStyle == eCheckBoxStyle.RadioButton && Checked && Parent != null)
+                foreach (Control c in Parent.Controls)
+                    if (c != this && c is CheckBoxX otro && otro.CheckBoxStyle == eCheckBoxStyle.RadioButton)
+                        otro.Checked = false;
+            base.OnCheckedChanged(e);
+        }
     }
 
     /// <summary>A panel framed by its style.</summary>

@@ -15,6 +15,7 @@ namespace DevComponents.DotNetBar
     }
     public enum eDotNetBarStyle { OfficeXP, Office2003, VS2005, Office2007, StyleManagerControlled }
     public enum eButtonStyle { Default, TextOnlyAlways, ImageAndText }
+    public enum eCheckBoxStyle { CheckBox, RadioButton }
     public enum eButtonColor { Blue, BlueOrb, BlueWithBackground, Magenta, MagentaWithBackground, Orange, OrangeWithBackground, Office2007WithBackground }
     public enum eButtonImageListSelection { NotSet, Default, Small, Medium, Large }
     public enum eButtonTextAlignment { Center, Left, Right }
