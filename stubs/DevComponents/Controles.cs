@@ -238,6 +238,15 @@ namespace DevComponents.DotNetBar.Controls
                         otro.Checked = false;
             base.OnCheckedChanged(e);
         }
+
+        // A ticked RadioButton box stays ticked when clicked again, as an option button does.
+        protected override void OnClick(EventArgs e)
+        {
+            bool marca = AutoCheck;
+            if (CheckBoxStyle == eCheckBoxStyle.RadioButton && Checked) AutoCheck = false;
+            base.OnClick(e);
+            AutoCheck = marca;
+        }
     }
 
     /// <summary>A panel framed by its style.</summary>
