@@ -11,6 +11,7 @@ namespace Reports
             this.Text74_Sum1.Init();
             this.Text74_Sum2.Init();
             this.Text74.TextValue = "";
+            this.Saldoenlinea = 0m;
         }
 
         public void GroupHeaderBand4__Rendering(object sender, System.EventArgs e)
