@@ -2108,7 +2108,7 @@ BEGIN
       AND (@rut = '0' OR CONVERT(VARCHAR(20), c.rut) = @rut)
       AND ISNULL(CASE k.codigo WHEN 1 THEN c.monto_afecto WHEN 2 THEN c.monto_exento WHEN 3 THEN c.monto_iva WHEN 4 THEN c.monto_adicional
                 WHEN 5 THEN c.imp_especifico WHEN 6 THEN c.iva_ret WHEN 7 THEN c.iva_rec ELSE c.monto_total END, 0) <> 0
-    ORDER BY c.periodo, c.mes, c.correlativo, k.codigo
+    ORDER BY c.periodo, c.mes, c.correlativo, c.tipo_documento, k.codigo
 END
 GO
 -- sp_ConLibro_ElectronicoCompraVenta (ClsLibroCompraConta / ClsLibroVentaConta, the SII electronic books): the purchase
