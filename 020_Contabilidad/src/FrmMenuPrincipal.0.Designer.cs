@@ -1615,6 +1615,7 @@ namespace Contabilidad
             this.bd_ON.Text = "BD Conectada";
             this.bd_ON.Name = "bd_ON";
             this.Bar1.Items.Add(this.bd_ON);
+            this.bd_ON.Visible = false;
             this.bd_OFF.Text = "BD Desconectada";
             this.bd_OFF.Name = "bd_OFF";
             this.Bar1.Items.Add(this.bd_OFF);

@@ -99,7 +99,8 @@ namespace DevComponents.DotNetBar
             if (Marcado.EsNegrita(Text) != Vista.Font.Bold)
                 Vista.Font = new Font(Vista.Font, Marcado.EsNegrita(Text) ? FontStyle.Bold : FontStyle.Regular);
             Vista.Enabled = Enabled;
-            Vista.Available = Visible;
+            // Visible, not Available: Mono lays the bar out again only for Visible, so an item shown later shows.
+            Vista.Visible = Visible;
             Vista.ToolTipText = TextoAyuda;
             if (!(Vista.Owner is ToolStripDropDown))
                 Vista.Alignment = ItemAlignment == eItemAlignment.Far ? ToolStripItemAlignment.Right : ToolStripItemAlignment.Left;
