@@ -3090,6 +3090,7 @@ namespace Contabilidad
             this.cmbCyV_DetCtaConcepto.Name = "cmbCyV_DetCtaConcepto";
             this.cmbCyV_DetCtaConcepto.Location = new System.Drawing.Point(446, 58);
             this.cmbCyV_DetCtaConcepto.Size = new System.Drawing.Size(104, 22);
+            this.cmbCyV_DetCtaConcepto.DropDownWidth = 170;
             this.SuperTabControlPanelCyV_DetallesCuentas.Controls.Add(this.cmbCyV_DetCtaConcepto);
             this.LblCyV_DetCtaConcepto.Name = "LblCyV_DetCtaConcepto";
             this.LblCyV_DetCtaConcepto.Text = "Concepto";
@@ -3108,6 +3109,7 @@ namespace Contabilidad
             this.cmbCyV_DetCtaTipDoc.Name = "cmbCyV_DetCtaTipDoc";
             this.cmbCyV_DetCtaTipDoc.Location = new System.Drawing.Point(336, 32);
             this.cmbCyV_DetCtaTipDoc.Size = new System.Drawing.Size(104, 22);
+            this.cmbCyV_DetCtaTipDoc.DropDownWidth = 300;
             this.SuperTabControlPanelCyV_DetallesCuentas.Controls.Add(this.cmbCyV_DetCtaTipDoc);
             this.LblCyV_DetCtaTipDoc.Name = "LblCyV_DetCtaTipDoc";
             this.LblCyV_DetCtaTipDoc.Text = "Tipo Documento";
@@ -3227,6 +3229,7 @@ namespace Contabilidad
             this.cmbDetComCtaCon.Name = "cmbDetComCtaCon";
             this.cmbDetComCtaCon.Location = new System.Drawing.Point(336, 32);
             this.cmbDetComCtaCon.Size = new System.Drawing.Size(104, 22);
+            this.cmbDetComCtaCon.DropDownWidth = 400;
             this.SuperTabControlPanelDetCom.Controls.Add(this.cmbDetComCtaCon);
             this.LblDetComCtaCon.Name = "LblDetComCtaCon";
             this.LblDetComCtaCon.Text = "Cuenta";
@@ -3282,6 +3285,7 @@ namespace Contabilidad
             this.dgvDetCom.Location = new System.Drawing.Point(0, 114);
             this.dgvDetCom.Size = new System.Drawing.Size(1000, 300);
             this.dgvDetCom.Anchor = AnchorStyles.Top | AnchorStyles.Bottom | AnchorStyles.Left | AnchorStyles.Right;
+            this.dgvDetCom.AllowUserToAddRows = false;
             // El panel toma su tamaño antes de recibir la grilla anclada, que así queda dentro de él (en tamaño 0 la grilla lo excedía en 1000 x 414).
             this.SuperTabControlPanelDetCom.Size = new System.Drawing.Size(1000, 414);
             this.SuperTabControlPanelDetCom.Controls.Add(this.dgvDetCom);
@@ -3380,11 +3384,13 @@ namespace Contabilidad
             this.dgvDetComDebe.DataPropertyName = "debe";
             this.dgvDetComDebe.HeaderText = "DEBE";
             this.dgvDetComDebe.DefaultCellStyle.Format = "###,###,###,##0";
+            this.dgvDetComDebe.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight;
             this.dgvDetCom.Columns.Add(this.dgvDetComDebe);
             this.dgvDetComHaber.Name = "dgvDetComHaber";
             this.dgvDetComHaber.DataPropertyName = "haber";
             this.dgvDetComHaber.HeaderText = "HABER";
             this.dgvDetComHaber.DefaultCellStyle.Format = "###,###,###,##0";
+            this.dgvDetComHaber.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight;
             this.dgvDetCom.Columns.Add(this.dgvDetComHaber);
             this.CmbMes.Items.AddRange(new object[] { "Enero", "Febrero", "Marzo", "Abril", "Mayo", "Junio", "Julio", "Agosto", "Septiembre", "Octubre", "Noviembre", "Diciembre" });
             this.cmbCyV_DetCtaMes.Items.AddRange(new object[] { "Enero", "Febrero", "Marzo", "Abril", "Mayo", "Junio", "Julio", "Agosto", "Septiembre", "Octubre", "Noviembre", "Diciembre" });
