@@ -112,10 +112,10 @@ namespace Stimulsoft.Report
                 doc.PrintPage += (s, e) =>
                 {
                     // In points, 0.72 per hundredth of an inch, as the viewer draws in pixels at 0.96: Mono's
-                    // printer Graphics places its texts in points whatever its PageUnit.
+                    // printer Graphics places its texts in points whatever its PageUnit, and draws fonts at 96/72 of their size.
                     e.Graphics.PageUnit = GraphicsUnit.Point;
                     if (actual <= hasta && actual - 1 < informe.RenderedPages.Count)
-                        StiDibujo.DibujarPagina(e.Graphics, informe.RenderedPages[actual - 1], informe, 0, 0, 0.72f, 1f);
+                        StiDibujo.DibujarPagina(e.Graphics, informe.RenderedPages[actual - 1], informe, 0, 0, 0.72f, 0.75f);
                     actual++;
                     e.HasMorePages = actual <= hasta;
                 };
