@@ -17,7 +17,8 @@ bash stubs/SqlServer/servidor.sh start
 bash stubs/Portal/portal.sh start
 
 # The password is kept as the program reads it (Clase_EncDec.DecryptText): "peldarex" encrypted with the
-# program's own TripleDES.
+# program's own TripleDES. The label printer that Opciones › Grabar keeps in [ACTIVO FIJO] stays.
+AF=$(awk '/^\[/{s=($0=="[ACTIVO FIJO]")} s' "$EXE/CONFIG.INI" 2>/dev/null || true)
 cat > "$EXE/CONFIG.INI" <<INI
 [CONEXION]
 SERVIDOR=127.0.0.1
@@ -34,6 +35,7 @@ BASE=RINDEONLINE
 URL=http://127.0.0.1:${PORTAL_PORT:-18330}/
 USER=contabilidad
 PASS=m4/2g3Ql4Lu156Dm/FjsHQ==
+$AF
 INI
 
 if [ -z "${DISPLAY:-}" ]; then

@@ -95,7 +95,8 @@ namespace Contabilidad
 
         /// <summary>
         /// Los servicios de fuera, de CONFIG.INI como [CONEXION]: la base de Rinde Online ([RINDEONLINE]: SERVIDOR, USER,
-        /// PASS cifrada, PUERTO y BASE, el catalogo) y el portal de documentos ([PORTAL]: URL, USER y PASS cifrada).
+        /// PASS cifrada, PUERTO y BASE, el catalogo), el portal de documentos ([PORTAL]: URL, USER y PASS cifrada) y la
+        /// impresora de etiquetas de activo fijo ([ACTIVO FIJO]: IMPRESORA_ETIQUETA).
         /// </summary>
         private void carga_servicios_config()
         {
@@ -110,6 +111,7 @@ namespace Contabilidad
             MdlConsumoApi.urlPortal = ini.LeeIni("PORTAL", "URL", "").Trim();
             MdlConsumoApi.usuarioPortal = ini.LeeIni("PORTAL", "USER", "").Trim();
             MdlConsumoApi.clavePortal = desCifrar.DecryptText(ini.LeeIni("PORTAL", "PASS", "").Trim());
+            MdlVariables.activo_printer_Eti = ini.LeeIni("ACTIVO FIJO", "IMPRESORA_ETIQUETA", "").Trim();
         }
 
         #region Rendiciones
