@@ -1,11 +1,13 @@
 // Stand-in for the Excel program as FrmFormulario29 (020_Contabilidad/src/FrmFormulario29.cs) starts it once the
 // workbook is written: Process.Start("EXCEL", "\"file\""). The script EXCEL beside this file is what the PATH finds;
 // it runs this program, which shows each sheet of the workbook (read with ClosedXML) as a grid of its used cells.
+// The desktop's opener (xdg-open beside this file) starts it too with the ';'-separated .csv that Exportar writes.
 using System;
 using System.Drawing;
 using System.IO;
 using System.Windows.Forms;
 using ClosedXML.Excel;
+using Microsoft.VisualBasic.FileIO;
 
 namespace Excel
 {
@@ -27,7 +29,7 @@ namespace Excel
             Text = Path.GetFileName(archivo) + " - Excel";
             Size = new Size(1000, 700);
             var hojas = new TabControl { Dock = DockStyle.Fill };
-            using (var libro = new XLWorkbook(archivo))
+            using (var libro = archivo.EndsWith(".csv", StringComparison.OrdinalIgnoreCase) ? LibroCsv(archivo) : new XLWorkbook(archivo))
             {
                 foreach (var hoja in libro.Worksheets)
                 {
@@ -57,6 +59,22 @@ namespace Excel
             Controls.Add(cerrar);
             AcceptButton = cerrar;
             CancelButton = cerrar;
+        }
+
+        // Un .csv separado por ';' como lo abre Excel: un libro de una hoja con el nombre del archivo.
+        private static XLWorkbook LibroCsv(string archivo)
+        {
+            var libro = new XLWorkbook();
+            var nombre = Path.GetFileNameWithoutExtension(archivo);
+            var hoja = libro.Worksheets.Add(nombre.Length > 31 ? nombre.Substring(0, 31) : nombre);
+            using (var csv = new TextFieldParser(archivo) { Delimiters = new[] { ";" } })
+                for (int f = 1; !csv.EndOfData; f++)
+                {
+                    var valores = csv.ReadFields();
+                    for (int c = 0; c < valores.Length; c++)
+                        hoja.Cell(f, c + 1).Value = valores[c];
+                }
+            return libro;
         }
     }
 }
