@@ -553,7 +553,7 @@ namespace Contabilidad
                         writer.WriteLine(string.Join(";", list3));
                     }
                 }
-                Process.Start(text);
+                Process.Start("xdg-open", "\"" + text + "\"");
             }
             catch (Exception ex)
             {

@@ -275,7 +275,7 @@ namespace Contabilidad
                         // else, such as file paths or other schemes, is ignored without a message.
                         if (Uri.TryCreate(url.Trim(), UriKind.Absolute, out uri) && (uri.Scheme == Uri.UriSchemeHttp || uri.Scheme == Uri.UriSchemeHttps))
                         {
-                            System.Diagnostics.Process.Start(uri.AbsoluteUri);
+                            System.Diagnostics.Process.Start("xdg-open", "\"" + uri.AbsoluteUri + "\"");
                         }
                     }
                 }

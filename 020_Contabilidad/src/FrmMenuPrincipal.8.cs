@@ -468,7 +468,7 @@ namespace Contabilidad
                     // selection, so the clicked row becomes current.
                     string url = Conversions.ToString(dg.CurrentRow?.Cells["imagenURL"]?.Value);
                     if ((url is object) && !string.IsNullOrWhiteSpace(url))
-                        Process.Start(url);
+                        Process.Start("xdg-open", "\"" + url + "\"");
                 }
             }
         }

@@ -139,7 +139,7 @@ namespace Contabilidad
             if (ruta == "")
                 MdlVariables.Alerta_Msgbox("No existe el archivo", "Alerta");
             else if (ver || editar)
-                System.Diagnostics.Process.Start(ruta);
+                System.Diagnostics.Process.Start("xdg-open", "\"" + ruta + "\"");
             return ruta;
         }
 
