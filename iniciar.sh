@@ -17,8 +17,9 @@ bash stubs/SqlServer/servidor.sh start
 bash stubs/Portal/portal.sh start
 
 # The password is kept as the program reads it (Clase_EncDec.DecryptText): "peldarex" encrypted with the
-# program's own TripleDES. The label printer that Opciones › Grabar keeps in [ACTIVO FIJO] stays.
-AF=$(awk '/^\[/{s=($0=="[ACTIVO FIJO]")} s' "$EXE/CONFIG.INI" 2>/dev/null || true)
+# program's own TripleDES. What Opciones › Grabar keeps in the file's other sections ([DEFAULT], [ACTIVO FIJO],
+# [ADD_ON_1]…) stays.
+AF=$(awk '/^\[/{s=($0!="[CONEXION]" && $0!="[RINDEONLINE]" && $0!="[PORTAL]")} s' "$EXE/CONFIG.INI" 2>/dev/null || true)
 cat > "$EXE/CONFIG.INI" <<INI
 [CONEXION]
 SERVIDOR=127.0.0.1

@@ -3350,7 +3350,7 @@ BEGIN
       AND (@ubicaciones = 0 OR b.ubicacion = @ubicaciones)
       AND ((@estado = 999 AND ISNULL(b.deBaja, 0) = 1) OR (@estado <> 999 AND ISNULL(b.deBaja, 0) = 0 AND (@estado = -1 OR b.estado = @estado)))
       AND (@uniNeg = 0 OR b.uniNeg = @uniNeg) AND (@loging = '(All)' OR b.loging = @loging)
-      AND (YEAR(@fechaIni) < 1900 OR b.fechaIngreso >= @fechaIni) AND (YEAR(@fechaFin) < 1900 OR b.fechaIngreso < DATEADD(day, 1, @fechaFin))
+      AND (YEAR(@fechaIni) < 1900 OR b.fechaIngreso >= CONVERT(DATE, @fechaIni)) AND (YEAR(@fechaFin) < 1900 OR b.fechaIngreso < DATEADD(day, 1, CONVERT(DATE, @fechaFin)))
     ORDER BY b.id
 END
 GO
