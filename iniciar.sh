@@ -19,7 +19,7 @@ bash stubs/Portal/portal.sh start
 # The password is kept as the program reads it (Clase_EncDec.DecryptText): "peldarex" encrypted with the
 # program's own TripleDES. What Opciones › Grabar keeps in the file's other sections ([DEFAULT], [ACTIVO FIJO],
 # [ADD_ON_1]…) stays.
-AF=$(awk '/^\[/{s=($0!="[CONEXION]" && $0!="[RINDEONLINE]" && $0!="[PORTAL]")} s' "$EXE/CONFIG.INI" 2>/dev/null || true)
+OTRAS=$(awk '/^\[/{s=($0!="[CONEXION]" && $0!="[RINDEONLINE]" && $0!="[PORTAL]")} s' "$EXE/CONFIG.INI" 2>/dev/null || true)
 cat > "$EXE/CONFIG.INI" <<INI
 [CONEXION]
 SERVIDOR=127.0.0.1
@@ -36,7 +36,7 @@ BASE=RINDEONLINE
 URL=http://127.0.0.1:${PORTAL_PORT:-18330}/
 USER=contabilidad
 PASS=m4/2g3Ql4Lu156Dm/FjsHQ==
-$AF
+$OTRAS
 INI
 
 if [ -z "${DISPLAY:-}" ]; then
