@@ -17,8 +17,8 @@ bash stubs/SqlServer/servidor.sh start
 bash stubs/Portal/portal.sh start
 
 # The password is kept as the program reads it (Clase_EncDec.DecryptText): "peldarex" encrypted with the
-# program's own TripleDES. What Opciones › Grabar keeps in the file's other sections ([DEFAULT], [ACTIVO FIJO],
-# [ADD_ON_1]…) stays.
+# program's own TripleDES. The file's other sections stay: [DEFAULT] and [ACTIVO FIJO], which Opciones › Grabar
+# writes, and any put in by hand ([ADD_ON_1]…, which no screen writes).
 OTRAS=$(awk '/^\[/{s=($0!="[CONEXION]" && $0!="[RINDEONLINE]" && $0!="[PORTAL]")} s' "$EXE/CONFIG.INI" 2>/dev/null || true)
 cat > "$EXE/CONFIG.INI" <<INI
 [CONEXION]

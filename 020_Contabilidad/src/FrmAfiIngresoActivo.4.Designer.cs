@@ -183,7 +183,7 @@ namespace Contabilidad
                             clsAfiStock.Ubicacion = clsAfiBienes.Ubicacion;
                             clsAfiStock.CantidadDisponible = cantidad;
                             clsAfiStock.FechaUltimaActualizacion = fechaHora;
-                            if (clsAfiStock.Grabar() & ChkPermiteMovimientos.Checked == true)
+                            if (clsAfiStock.Grabar())
                             {
                                 ClsAfiMovimientos clsAfiMovimientos = new ClsAfiMovimientos();
                                 clsAfiMovimientos.Id = clsAfiMovimientos.ObtenerUltimoId();
@@ -197,7 +197,7 @@ namespace Contabilidad
                                 clsAfiMovimientos.Stock = 0;
 
                                 clsAfiMovimientos.Motivo = -1;
-                                if (clsAfiMovimientos.Grabar())
+                                if (ChkPermiteMovimientos.Checked != true || clsAfiMovimientos.Grabar())
                                 {
                                     MdlVariables.Info_Msgbox("Grabado con éxito", "Información");
                                     TxbID.Text = Conversions.ToString(clsAfiBienes.Id);
@@ -225,7 +225,7 @@ namespace Contabilidad
                             clsAfiStock.Ubicacion = clsAfiBienes.Ubicacion;
                             clsAfiStock.CantidadDisponible = 1;
                             clsAfiStock.FechaUltimaActualizacion = DateAndTime.Now;
-                            if (clsAfiStock.Grabar() & ChkPermiteMovimientos.Checked == true)
+                            if (clsAfiStock.Grabar())
                             {
                                 ClsAfiMovimientos clsAfiMovimientos = new ClsAfiMovimientos();
                                 clsAfiMovimientos.Id = clsAfiMovimientos.ObtenerUltimoId();
@@ -239,7 +239,7 @@ namespace Contabilidad
                                 clsAfiMovimientos.Stock = 0;
                                 clsAfiMovimientos.Motivo = -1;
 
-                                if (clsAfiMovimientos.Grabar())
+                                if (ChkPermiteMovimientos.Checked != true || clsAfiMovimientos.Grabar())
                                 {
                                     MdlVariables.Info_Msgbox("Grabado con éxito", "Información");
                                     TxbID.Text = Conversions.ToString(clsAfiBienes.Id);
