@@ -435,9 +435,9 @@ namespace Contabilidad
 
                     if (!Information.IsNothing(urlValue) && !string.IsNullOrWhiteSpace(urlValue))
                     {
-                        // Process.Start is called late-bound with the desktop's opener and the cell
+                        // Process.Start is called late-bound with the desktop's opener and that
                         // value, so the url opens with its default handler.
-                        NewLateBinding.LateCall(null, typeof(Process), "Start", new object[] { "xdg-open", "\"" + Conversions.ToString(grid.CurrentRow.Cells["url"].Value) + "\"" }, null, null, null, true);
+                        NewLateBinding.LateCall(null, typeof(Process), "Start", new object[] { "xdg-open", "\"" + urlValue + "\"" }, null, null, null, true);
                     }
                 }
             }
