@@ -571,9 +571,9 @@ namespace Reports
 
         public void Text81__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
-            // This account footer reuses the item-group aggregation over GroupHeaderBand4, with
-            // the sum deferred and resolved in Text81_GetValue_End.
-            e.Value = "#%#{Sum(GroupHeaderBand4,sp_conAnalisisItem.debe)}";
+            // This account footer sums the debit over the whole account group, with the sum
+            // deferred and resolved in Text81_GetValue_End.
+            e.Value = "#%#{Sum(sp_conAnalisisItem.debe)}";
             e.StoreToPrinted = true;
         }
 
@@ -584,9 +584,9 @@ namespace Reports
 
         public void Text82__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
-            // Like the debit figure beside it, this credit sum is aggregated over GroupHeaderBand4
-            // and resolved after rendering in Text82_GetValue_End.
-            e.Value = "#%#{Sum(GroupHeaderBand4,sp_conAnalisisItem.haber)}";
+            // Like the debit figure beside it, this credit sum is aggregated over the whole account
+            // group and resolved after rendering in Text82_GetValue_End.
+            e.Value = "#%#{Sum(sp_conAnalisisItem.haber)}";
             e.StoreToPrinted = true;
         }
 
