@@ -364,12 +364,12 @@ namespace Reports
             e.Value = ToString(sp_conAnalisisUnidad.coditem) + " - " + ToString(sp_conAnalisisUnidad.item);
         }
         /// <summary>
-        /// Breaks on the item name, while the bookmark and Text15 use coditem as well, so two codes
-        /// with the same item name merge into one group and one subtotal.
+        /// Breaks on the item code coditem, which the bookmark and Text15 also show, so two codes
+        /// with the same item name still form separate groups and subtotals.
         /// </summary>
         public void GroupHeaderBand6__GetValue(object sender, Stimulsoft.Report.Events.StiValueEventArgs e)
         {
-            e.Value = sp_conAnalisisUnidad.item;
+            e.Value = sp_conAnalisisUnidad.coditem;
         }
         public void Text61__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
