@@ -624,7 +624,7 @@ namespace Reports
 		{
 			// Credit total shown in the report footer. It is deferred and read from Text137_Sum in
 			// Text137_GetValue_End.
-			e.Value = "#%#{Sum(GroupHeaderBand6,sp_conAnalisisUnidad.haber)}";
+			e.Value = "#%#{Sum(sp_conAnalisisUnidad.haber)}";
 			e.StoreToPrinted = true;
 		}
 		/// <summary>
