@@ -205,9 +205,10 @@ namespace Contabilidad
             if (_isondatabase)
             {
                 var sql = " DELETE conAnalisis ";
-                // The delete filters by code only, so matching codes under every analysis type are
+                // The delete filters by code and analysis type, so only the row read by Leer is
                 // removed.
                 sql = sql + " WHERE  codigoAnalisis = " + ValorNumerico(_codana);
+                sql = sql + " AND  tipoanalisis = " + ValorNumerico(_tipo);
                 _bd.EjecutarSQL(sql, false, true);
                 blnResult = true;
             }
@@ -223,8 +224,8 @@ namespace Contabilidad
             if (_isondatabase)
             {
                 var sql = " DELETE conTipoAnalisis ";
-                // The type to delete is taken from _codana, not _tipo.
-                sql = sql + " WHERE  tipoanalisis = " + ValorNumerico(_codana);
+                // The type to delete is taken from _tipo.
+                sql = sql + " WHERE  tipoanalisis = " + ValorNumerico(_tipo);
                 _bd.EjecutarSQL(sql, false, true);
                 blnResult = true;
             }
