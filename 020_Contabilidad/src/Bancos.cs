@@ -107,10 +107,10 @@ namespace Contabilidad
             {
                 string strSql = " SELECT * FROM cobMisBancos ";
                 if (porid)
-                    strSql += " WHERE id_MisBancos = " + _id_misbancos;
+                    strSql += " WHERE id_MisBancos = '" + EscaparTexto(_id_misbancos) + "'";
                 else
                 {
-                    strSql += " WHERE codban = " + _codban;
+                    strSql += " WHERE codban = '" + EscaparTexto(_codban) + "'";
                     strSql += " AND ctacorriente = '" + EscaparTexto(_ctacorriente) + "'";
                 }
 
@@ -118,6 +118,10 @@ namespace Contabilidad
 
                 if (dr.Read())
                 {
+                    if ((dr["codban"] != DBNull.Value))
+                        _codban = Conversions.ToString(dr["codban"]);
+                    if ((dr["ctacorriente"] != DBNull.Value))
+                        _ctacorriente = Conversions.ToString(dr["ctacorriente"]);
                     if ((dr["nomban"] != DBNull.Value))
                         _nomban = Conversions.ToString(dr["nomban"]);
                     if ((dr["ndepositos"] != DBNull.Value))
@@ -169,16 +173,16 @@ namespace Contabilidad
                     strSql = " UPDATE cobMisBancos ";
                     strSql += " SET    nomban = '" + EscaparTexto(_nomban) + "'";
                     strSql += "        , ndepositos = " + Conversions.ToString(_ndepositos);
-                    strSql += "        , ctacontable = " + _cuenta;
+                    strSql += "        , ctacontable = '" + EscaparTexto(_cuenta) + "'";
                     strSql += "        , nomejecutivo = '" + EscaparTexto(_nomejecutivo) + "'";
                     strSql += "        , fonoejecutivo = '" + EscaparTexto(_fonoejecutivo) + "'";
                     strSql += "        , saldoInicial = " + _saldoInicial.ToString().Replace(",", ".");
-                    strSql += "        , mes = " + _mes;
-                    strSql += "        , agno = " + _agno;
-                    strSql += "        , cuentaafecha = " + _cuentaafecha;
+                    strSql += "        , mes = '" + EscaparTexto(_mes) + "'";
+                    strSql += "        , agno = '" + EscaparTexto(_agno) + "'";
+                    strSql += "        , cuentaafecha = '" + EscaparTexto(_cuentaafecha) + "'";
                     strSql += "        , unineg = " + Conversions.ToString(_unineg);
-                    strSql += "        , itemgasto = " + _itemgasto;
-                    strSql += "        , tipodocto = " + _tipodocto;
+                    strSql += "        , itemgasto = '" + EscaparTexto(_itemgasto) + "'";
+                    strSql += "        , tipodocto = '" + EscaparTexto(_tipodocto) + "'";
 
                     strSql += " WHERE codban = " + _codban;
                     strSql += " AND ctacorriente = '" + EscaparTexto(_ctacorriente) + "'";
@@ -204,16 +208,16 @@ namespace Contabilidad
                     strSql += "         ,'" + EscaparTexto(_ctacorriente) + "'";
                     strSql += "         ,'" + EscaparTexto(_nomban) + "'";
                     strSql += "        , " + Conversions.ToString(_ndepositos);
-                    strSql += "         ," + _cuenta;
+                    strSql += "         ,'" + EscaparTexto(_cuenta) + "'";
                     strSql += "         ,'" + EscaparTexto(_nomejecutivo) + "'";
                     strSql += "         ,'" + EscaparTexto(_fonoejecutivo) + "'";
                     strSql += "         ," + _saldoInicial.ToString().Replace(",", ".");
-                    strSql += "         ," + _mes;
-                    strSql += "         ," + _agno;
-                    strSql += "         ," + _cuentaafecha;
+                    strSql += "         ,'" + EscaparTexto(_mes) + "'";
+                    strSql += "         ,'" + EscaparTexto(_agno) + "'";
+                    strSql += "         ,'" + EscaparTexto(_cuentaafecha) + "'";
                     strSql += "         ," + Conversions.ToString(_unineg);
-                    strSql += "        ," + _itemgasto;
-                    strSql += "        ," + _tipodocto;
+                    strSql += "        ,'" + EscaparTexto(_itemgasto) + "'";
+                    strSql += "        ,'" + EscaparTexto(_tipodocto) + "'";
 
                     strSql += " )";
                 }
@@ -245,7 +249,7 @@ namespace Contabilidad
                     _bd.EjecutarSQL(strSql);
                     functionReturnValue = true;
                 }
-                _isondatabase = true;
+                _isondatabase = false;
             }
             catch (Exception)
             {
