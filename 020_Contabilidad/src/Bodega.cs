@@ -37,7 +37,7 @@ namespace Contabilidad
         {
             bool functionReturnValue = false;
             var strSql = " SELECT * FROM InvBodega ";
-            strSql += "WHERE codbod = " + _codbod;
+            strSql += "WHERE codbod = '" + EscaparTexto(_codbod) + "'";
 
             if (Operators.CompareString(_codbod, "", false) != 0)
             {
@@ -108,10 +108,9 @@ namespace Contabilidad
                 string strSql = " DELETE InvBodega ";
                 strSql += " WHERE  codbod = " + _codbod;
 
-                _bd.EjecutarSQL(strSql);
-                functionReturnValue = true;
+                functionReturnValue = _bd.EjecutarSQL(strSql);
             }
-            _isondatabase = true;
+            _isondatabase = _isondatabase && !functionReturnValue;
             return functionReturnValue;
         }
         public string Uso(int codcon)
