@@ -1051,7 +1051,7 @@ namespace Contabilidad
                             _medpag = Conversions.ToString(RsGen["medpag"]);
                         else
                         {
-                            _cobrador = Conversions.ToString(-1);
+                            _medpag = Conversions.ToString(-1);
                         }
 
                         if (!Information.IsDBNull(RsGen["ciudad"]))
@@ -1069,7 +1069,7 @@ namespace Contabilidad
                             _norequiereaprobacion = Conversions.ToInteger(RsGen["norequiereaprobacion"]);
                         else
                         {
-                            fantasia = "";
+                            _norequiereaprobacion = 0;
                         }
 
                         if (!Information.IsDBNull(RsGen["exento"]))
@@ -1346,9 +1346,10 @@ namespace Contabilidad
                            Conversions.ToString(Convert.ToByte(Exento));
                 InstrSql = InstrSql + ")";
 
-                // The result of this insert is not checked. The method's return value reflects
-                // only the last insert, into condirecciones.
-                _bd.EjecutarSQL(InstrSql, false);
+                // If this insert fails, the method returns false without inserting the branch or
+                // the address. The result of the branch insert is not checked.
+                if (!_bd.EjecutarSQL(InstrSql, false))
+                    return default;
                 InstrSql = " INSERT INTO ConSucursales (";
                 InstrSql = InstrSql + "rutcte ";
                 InstrSql = InstrSql + ",codsuc ";
@@ -1416,8 +1417,8 @@ namespace Contabilidad
         /// <summary>
         /// Saves the full account, including country, supplier payment term, accounts, approval
         /// flag, after-sales owner and person type. Unlike Grabar_Cliente it does not create a
-        /// branch or an address. It returns true and notifies sync whatever the database call
-        /// reports.
+        /// branch or an address. It returns false without notifying sync when the database call
+        /// fails.
         /// </summary>
         public bool Grabar()
         {
@@ -1564,8 +1565,9 @@ namespace Contabilidad
                 InstrSql = InstrSql + ")";
             }
 
-            _bd.EjecutarSQL(InstrSql, false);
-            // The flag is set even if the statement failed, so a following save becomes an UPDATE.
+            if (!_bd.EjecutarSQL(InstrSql, false))
+                return false;
+            // After a successful save the flag is set, so a following save becomes an UPDATE.
             _isondatabase = true;
 
             NotificarSync("upsert");
