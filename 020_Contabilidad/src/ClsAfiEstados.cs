@@ -85,14 +85,16 @@ namespace Contabilidad
                         // keep their earlier values and the result is false.
                         if (reader.Read())
                         {
-                            // A NULL column leaves the field as it was, so values from an earlier
-                            // read or from the caller can survive a read.
+                            // A NULL id or nombre leaves the field as it was, so values from an earlier
+                            // read or from the caller can survive a read; a NULL descripcion clears it.
                             if (!IsDBNull(RuntimeHelpers.GetObjectValue(reader["id"])))
                                 _id = Conversions.ToInteger(reader["id"]);
                             if (!IsDBNull(RuntimeHelpers.GetObjectValue(reader["nombre"])))
                                 _nombre = Conversions.ToString(reader["nombre"]);
                             if (!IsDBNull(RuntimeHelpers.GetObjectValue(reader["descripcion"])))
                                 _descripcion = Conversions.ToString(reader["descripcion"]);
+                            else
+                                _descripcion = null;
                             // Leer has no try/catch, unlike the other methods, so connection and
                             // SQL errors reach the caller as exceptions.
                             return true;
@@ -148,11 +150,10 @@ namespace Contabilidad
                         {
                             cmd.CommandType = CommandType.StoredProcedure;
                             cmd.Parameters.AddWithValue("@id", Id);
-                            // A null Nombre or Descripcion makes AddWithValue add a parameter with
-                            // no value, and SQL Server then rejects the call as a missing
-                            // parameter, so Grabar returns false.
-                            cmd.Parameters.AddWithValue("@nombre", Nombre);
-                            cmd.Parameters.AddWithValue("@descripcion", Descripcion);
+                            // A null Nombre or Descripcion is sent as DBNull.Value, so the
+                            // parameter is always supplied to the procedure.
+                            cmd.Parameters.AddWithValue("@nombre", (object)Nombre ?? DBNull.Value);
+                            cmd.Parameters.AddWithValue("@descripcion", (object)Descripcion ?? DBNull.Value);
                             conexion.Open();
                             cmd.ExecuteNonQuery();
                             return true;
