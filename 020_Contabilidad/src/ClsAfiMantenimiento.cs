@@ -215,10 +215,10 @@ namespace Contabilidad
                         // AddWithValue infers the decimal type and precision from the value, so
                         // Costo is sent with the scale it holds.
                         cmd.Parameters.AddWithValue("@costo", Costo);
-                        // Null strings add a parameter with no value, which SQL Server reports as
-                        // missing, so the save returns false.
-                        cmd.Parameters.AddWithValue("@proveedor", Proveedor);
-                        cmd.Parameters.AddWithValue("@notas", Notas);
+                        // Null optional strings are sent as DBNull so the procedure receives SQL
+                        // NULL.
+                        cmd.Parameters.AddWithValue("@proveedor", (object)Proveedor ?? DBNull.Value);
+                        cmd.Parameters.AddWithValue("@notas", (object)Notas ?? DBNull.Value);
                         conexion.Open();
                         cmd.ExecuteNonQuery();
                         return true;
