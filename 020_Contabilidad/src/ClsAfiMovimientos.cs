@@ -275,9 +275,8 @@ namespace Contabilidad
                         cmd.Parameters.AddWithValue("@fechaMovimiento", FechaMovimiento);
                         cmd.Parameters.AddWithValue("@responsable", Responsable);
                         cmd.Parameters.AddWithValue("@cantidadMov", Cantidad);
-                        // A null Notas adds a parameter with no value, which SQL Server treats as
-                        // missing, so the save fails and returns false.
-                        cmd.Parameters.AddWithValue("@notas", Notas);
+                        // A null Notas is sent as DBNull, so the procedure receives SQL NULL.
+                        cmd.Parameters.AddWithValue("@notas", (object)Notas ?? DBNull.Value);
                         cmd.Parameters.AddWithValue("@stock", Stock);
                         cmd.Parameters.AddWithValue("@motivo", Motivo);
                         conexion.Open();
