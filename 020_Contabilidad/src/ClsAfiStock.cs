@@ -259,7 +259,7 @@ namespace Contabilidad
 		}
 
 		/// <summary>
-		/// Sends only Id to the delete procedure. Any exception becomes a false return.
+		/// Deletes the stock row by Id only. Any exception becomes a false return.
 		/// </summary>
 		public bool Eliminar()
 		{
@@ -267,9 +267,9 @@ namespace Contabilidad
 			{
 				using (var cnn = new SqlConnection(MdlVariables.StrCon))
 				{
-					using (var cmd = new SqlCommand("sp_AfiBienes_Del", cnn))
+					using (var cmd = new SqlCommand("DELETE FROM afiStock WHERE id = @id", cnn))
 					{
-						cmd.CommandType = System.Data.CommandType.StoredProcedure;
+						cmd.CommandType = System.Data.CommandType.Text;
 
 						cmd.Parameters.AddWithValue("@id", Id);
 
