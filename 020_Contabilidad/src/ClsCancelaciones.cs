@@ -386,7 +386,7 @@ namespace Contabilidad {
                 string sql = ("UPDATE cobPagoDocumentos SET");
                 // Adds to the stored amount instead of replacing it, so running this twice with
                 // the same monto counts it twice; a negative monto lowers it.
-                sql = sql + " monto = monto + " + Conversions.ToString(_monto);
+                sql = sql + " monto = monto + " + _monto.ToString(System.Globalization.CultureInfo.InvariantCulture);
                 sql = sql + " WHERE serie = '" + Texto(_serie) + "' ";
                 // The bank goes in unquoted and passes Numero; a null or empty bank leaves "banco
                 // =" without a value, the statement fails and the method returns false.
@@ -466,7 +466,7 @@ namespace Contabilidad {
                 // point, e.g. 1234.5 becomes 1234.50, whatever the machine's culture is.
                 sql = sql + " , " + _monto.ToString("F2", new System.Globalization.CultureInfo("en-US"));
                 sql = sql + " , '" + Texto(_serie) + "' ";
-                sql = sql + " , '" + Conversions.ToString(_fecha) + "' ";
+                sql = sql + " , '" + _fecha.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) + "' ";
                 sql = sql + ", " + Conversions.ToString(_rut);
                 sql = sql + ", '" + Texto(_dv) + "' ";
                 sql = sql + ", " + Conversions.ToString(_tippag);
