@@ -3,6 +3,7 @@ using System.Collections.Generic;
 using System.Data;
 using System.Data.SqlClient;
 using System.Diagnostics;
+using System.Globalization;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using static Contabilidad.MdlVariables;
@@ -504,20 +505,20 @@ public class ClsComprobante
         Sql = Sql + ", '" + SqlTexto(_glosa) + "'";
         Sql = Sql + ",  " + SqlEntero(_linea);
         Sql = Sql + ",  " + SqlEntero(_cuenta);
-        Sql = Sql + ",  0" + _debe;
-        Sql = Sql + ",  0" + _haber;
+        Sql = Sql + ",  0" + SqlNumero(_debe);
+        Sql = Sql + ",  0" + SqlNumero(_haber);
         Sql = Sql + ", '" + SqlTexto(_glosa_linea) + "'";
         Sql = Sql + ",  " + SqlEntero(_ctacte.Replace(".", ""));
-        Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_item), 0, _item))));
-        Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_tipo_docto), 0, _tipo_docto))));
-        Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_num_docto), 0, _num_docto))));
+        Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_item), 0, SqlNumero(_item)))));
+        Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_tipo_docto), 0, SqlNumero(_tipo_docto)))));
+        Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_num_docto), 0, SqlNumero(_num_docto)))));
         Sql = Sql + ", '" + SqlTexto(_vencimiento) + "'";
-        Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_analisis), 0, _analisis))));
+        Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_analisis), 0, SqlNumero(_analisis)))));
         Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_uni_negocio), 0, _uni_negocio))));
-        Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_moneda), 0, _moneda))));
-        Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf((Information.IsNothing(_tasa_cambio) | Conversions.ToDouble(_tasa_cambio) == 0d), 1, _tasa_cambio))));
-        Sql = Sql + ",  0" + _grupo;
-        Sql = Sql + ",  0" + _flujo;
+        Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_moneda), 0, SqlNumero(_moneda)))));
+        Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf((Information.IsNothing(_tasa_cambio) | Conversions.ToDouble(_tasa_cambio) == 0d), 1, SqlNumero(_tasa_cambio)))));
+        Sql = Sql + ",  0" + SqlNumero(_grupo);
+        Sql = Sql + ",  0" + SqlNumero(_flujo);
         Sql = Sql + ", '" + SqlTexto(Conversions.ToString(login_id)) + "'";
         Sql = Sql + ", '" + SqlTexto(_loging) + "'";
         Sql = Sql + ", '" + Conversions.ToString(_fecing) + "'";
@@ -955,25 +956,25 @@ public class ClsComprobante
     Sql = Sql + ", '" + SqlTexto(_fecha) + "'";
     Sql = Sql + ", '" + SqlTexto(_glosa) + "'";
     Sql = Sql + ",  " + SqlEntero(_cuenta);
-    Sql = Sql + ",  0" + _debe;
-    Sql = Sql + ",  0" + _haber;
+    Sql = Sql + ",  0" + SqlNumero(_debe);
+    Sql = Sql + ",  0" + SqlNumero(_haber);
     Sql = Sql + ", '" + SqlTexto(_glosa_linea) + "'";
     Sql = Sql + ",  " + SqlEntero(_ctacte.Replace(".", ""));
-    Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_item), 0, _item))));
-    Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_tipo_docto), 0, _tipo_docto))));
-    Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_num_docto), 0, _num_docto))));
+    Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_item), 0, SqlNumero(_item)))));
+    Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_tipo_docto), 0, SqlNumero(_tipo_docto)))));
+    Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_num_docto), 0, SqlNumero(_num_docto)))));
     Sql = Sql + ", '" + SqlTexto(_vencimiento) + "'";
-    Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_analisis), 0, _analisis))));
+    Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_analisis), 0, SqlNumero(_analisis)))));
     Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_uni_negocio), 0, _uni_negocio))));
-    Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_moneda), 0, _moneda))));
-    Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_tasa_cambio), 0, _tasa_cambio))));
-    Sql = Sql + ",  0" + _grupo;
-    Sql = Sql + ",  0" + _flujo;
+    Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_moneda), 0, SqlNumero(_moneda)))));
+    Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_tasa_cambio), 0, SqlNumero(_tasa_cambio)))));
+    Sql = Sql + ",  0" + SqlNumero(_grupo);
+    Sql = Sql + ",  0" + SqlNumero(_flujo);
     Sql = Sql + ", '" + SqlTexto(_sistema) + "'";
     Sql = Sql + ", '" + SqlTexto(Conversions.ToString(login_id)) + "'";
     Sql = Sql + ", '" + Conversions.ToString(_fecing) + "'";
     Sql = Sql + ",  " + Conversions.ToString(nuevo);
-    Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_total_adicional), 0, _total_adicional))));
+    Sql = Conversions.ToString(Operators.AddObject(Sql, Operators.ConcatenateObject(",  ", Interaction.IIf(Information.IsNothing(_total_adicional), 0, SqlNumero(_total_adicional)))));
 
     pkregistro = false;
     functionReturnValue = _bd.EjecutarSQL(Sql, nuevo != 0, false);
@@ -1061,7 +1062,7 @@ public class ClsComprobante
                         _bd.CerrarBD();
 
                         consulta = "DISABLE TRIGGER dbo.conComprobante_Delete\r\nON dbo.conComprobantes;";
-                        _bd.EjecutarSQL(consulta, false, true);
+                        desactivoTrigger = _bd.EjecutarSQL(consulta, false, true);
                     }
                     drOper.Close();
                 }
@@ -1074,7 +1075,7 @@ public class ClsComprobante
         else
         {
             consulta = "ENABLE TRIGGER dbo.conComprobante_Delete\r\nON dbo.conComprobantes;";
-            _bd.EjecutarSQL(consulta, false, true);
+            desactivoTrigger = _bd.EjecutarSQL(consulta, false, true);
         }
     }
     catch (Exception ex)
@@ -1096,6 +1097,14 @@ public class ClsComprobante
     private static string SqlEntero(string valor)
     {
         return Conversions.ToString(Conversions.ToLong(valor));
+    }
+
+    private static string SqlNumero(string valor)
+    {
+        if (string.IsNullOrEmpty(valor))
+            return "";
+        decimal.Parse(valor, NumberStyles.Float, CultureInfo.InvariantCulture);
+        return valor;
     }
 }
 }
