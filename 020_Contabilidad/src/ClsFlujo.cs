@@ -168,7 +168,7 @@ namespace Contabilidad
                 Borrar = true;
             }
 
-            _isondatabase = true;
+            _isondatabase = false;
             return Borrar;
         }
         public bool Uso()
@@ -189,6 +189,7 @@ namespace Contabilidad
                         if (Conversions.ToInteger(dr["Total"]) > 0)
                         {
                             Uso = true;
+                            dr.Close();
                             return Uso;
                         }
                     }
