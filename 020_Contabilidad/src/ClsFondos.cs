@@ -4,6 +4,7 @@ using System;
 using System.Collections.Generic;
 using System.Data;
 using System.Data.SqlClient;
+using System.Globalization;
 namespace Contabilidad
 {
 	/// <summary>
@@ -396,15 +397,15 @@ namespace Contabilidad
 			{
 				string _cadena = "sp_rendFondo_Ins ";
 				_cadena += "\'" + EscaparTexto(Strings.Trim(_codigoFondo)) + "\'";
-				// Dates and decimals are converted with the current culture, so the text the
+				// Dates are converted with the current culture, so the text the
 				// server receives depends on the machine's regional settings.
 				_cadena += ", \'" + Conversions.ToString(_fecha) + "\'";
 				_cadena += ", \'" + EscaparTexto(Strings.Trim(_descripcionFondo)) + "\'";
 				_cadena += ", \'" + EscaparTexto(Strings.Trim(_colaborador)) + "\'";
 				_cadena += ", \'" + EscaparTexto(_codigoTipoFondo) + "\'";
-				_cadena += ", " + Conversions.ToString(_monto);
+				_cadena += ", " + _monto.ToString(CultureInfo.InvariantCulture);
 				_cadena += ", \'" + EscaparTexto(_estado) + "\'";
-				_cadena += ", " + Conversions.ToString(_saldo);
+				_cadena += ", " + _saldo.ToString(CultureInfo.InvariantCulture);
 				_cadena += ", \'" + Conversions.ToString(_fecing) + "\'";
 				_cadena += ", \'" + EscaparTexto(Strings.Trim(MdlVariables.login_id)) + "\'";
 				_cadena += ", \'" + Conversions.ToString(_fecmod) + "\'";
