@@ -125,8 +125,7 @@ namespace Contabilidad
             {
                 string sql = " DELETE congrupo ";
                 sql = sql + " WHERE  codigo = " + NumeroSql(_codgrupo);
-                _bd.EjecutarSQL(sql, false, true);
-                Borrar = true;
+                Borrar = _bd.EjecutarSQL(sql, false, true);
             }
 
             _isondatabase = true;
@@ -150,6 +149,7 @@ namespace Contabilidad
                         if (Conversions.ToInteger(dr["Total"]) > 0)
                         {
                             Uso = true;
+                            dr.Close();
                             return Uso;
                         }
                     }
