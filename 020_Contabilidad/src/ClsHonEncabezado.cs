@@ -683,16 +683,16 @@ namespace Contabilidad
           strSQL = strSQL + "," + Conversions.ToString(this._num_documento_Doc_Ref);
           strSQL = strSQL + ",'" + Texto(_glosa) + "'";
           strSQL = strSQL + "," + Conversions.ToString(this._Unidad_Negocio);
-          strSQL = strSQL + "," + _monto_Afecto.ToString().Replace(".", "").Replace(",", ".");
-          strSQL = strSQL + "," + _monto_Exento.ToString().Replace(".", "").Replace(",", ".");
-          strSQL = strSQL + "," + _iva.ToString().Replace(".", "").Replace(",", ".");
-          strSQL = strSQL + "," + _monto_Iva.ToString().Replace(".", "").Replace(",", ".");
-          strSQL = strSQL + "," + _imp_Especifico.ToString().Replace(".", "").Replace(",", ".");
-          strSQL = strSQL + "," + _iva_Ret.ToString().Replace(".", "").Replace(",", ".");
-          strSQL = strSQL + "," + _iva_Rec.ToString().Replace(".", "").Replace(",", ".");
-          strSQL = strSQL + "," + _monto_Adicional.ToString().Replace(".", "").Replace(",", ".");
-          strSQL = strSQL + "," + _monto_Total.ToString().Replace(".", "").Replace(",", ".");
-          strSQL = strSQL + "," + _monto_Retencion.ToString().Replace(".", "").Replace(",", ".");
+          strSQL = strSQL + "," + _monto_Afecto.ToString(CultureInfo.InvariantCulture);
+          strSQL = strSQL + "," + _monto_Exento.ToString(CultureInfo.InvariantCulture);
+          strSQL = strSQL + "," + _iva.ToString(CultureInfo.InvariantCulture);
+          strSQL = strSQL + "," + _monto_Iva.ToString(CultureInfo.InvariantCulture);
+          strSQL = strSQL + "," + _imp_Especifico.ToString(CultureInfo.InvariantCulture);
+          strSQL = strSQL + "," + _iva_Ret.ToString(CultureInfo.InvariantCulture);
+          strSQL = strSQL + "," + _iva_Rec.ToString(CultureInfo.InvariantCulture);
+          strSQL = strSQL + "," + _monto_Adicional.ToString(CultureInfo.InvariantCulture);
+          strSQL = strSQL + "," + _monto_Total.ToString(CultureInfo.InvariantCulture);
+          strSQL = strSQL + "," + _monto_Retencion.ToString(CultureInfo.InvariantCulture);
           strSQL = strSQL + ",0" + Conversions.ToString(this._CreditoProporcional);
           strSQL = strSQL + ",0" + Conversions.ToString(this._SinDerechoCredito);
           strSQL = strSQL + ",'" + Texto(_loging) + "'";
@@ -701,9 +701,9 @@ namespace Contabilidad
           strSQL = strSQL + ",'" + Conversions.ToString(this._fecmod) + "'";
           strSQL = strSQL + "," + Conversions.ToString(_origenActualizado);
       
-        this._bd.EjecutarSQL(strSQL, false, true);
-        this._isondatabase = true;
-        return true;
+        bool ok = this._bd.EjecutarSQL(strSQL, false, true);
+        this._isondatabase = ok;
+        return ok;
     }
 
     public string UltimoDocto()
