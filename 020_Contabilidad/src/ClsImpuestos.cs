@@ -120,7 +120,7 @@ namespace Contabilidad
 
         /// <summary>
         /// Deletes the row only when it is known to exist, and returns whether a delete was sent.
-        /// After the call _isondatabase is true either way, so a following Grabar takes the UPDATE
+        /// After the call _isondatabase is false either way, so a following Grabar takes the INSERT
         /// path.
         /// </summary>
         public bool Borrar()
@@ -133,7 +133,7 @@ namespace Contabilidad
                 _bd.EjecutarSQL(SQL, false, true);
                 retVal = true;
             }
-            _isondatabase = true;
+            _isondatabase = false;
 
             return retVal;
         }
