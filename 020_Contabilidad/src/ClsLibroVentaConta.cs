@@ -275,8 +275,8 @@ namespace Contabilidad
 
             bool Create_Dir = Create_Directory(unParametro.directorio3);
             // Unlike the other methods, the year in the name comes from the Periodo argument and
-            // not from unParametro.año. The period written on the cover line below still uses
-            // unParametro.año.
+            // not from unParametro.año. The period written on the cover line below also uses
+            // Periodo.
             string csArch1 = unParametro.directorio3 + "\\LVENTA" + Mes.ToString().PadLeft(2, '0') + Periodo.ToString() + ".TXT";
 
             if (System.IO.File.Exists(csArch1))
@@ -458,7 +458,7 @@ namespace Contabilidad
                 string StRutreper = unRegistro.rutrep.ToString() + "-" + unRegistro.digrep.ToString();
                 string StRutemisor = unRegistro.rutemp.ToString() + "-" + unRegistro.digemp.ToString();
                 // The period here is year first. For example, 2024 and month 3 give "2024-03".
-                string Stpertri = unParametro.año+"-"+Mes.ToString().PadLeft(2, '0');
+                string Stpertri = Periodo.ToString()+"-"+Mes.ToString().PadLeft(2, '0');
                 string Stplazoenvio = "2007-12-28";
                 string Strecpet = Convert.ToString(Totaldoc);
                 string Sttipoenv = "VENTA";
@@ -610,7 +610,7 @@ namespace Contabilidad
             }
             if (!flag1)
                 Microsoft.VisualBasic.Interaction.MsgBox(Str_Error, Microsoft.VisualBasic.MsgBoxStyle.Exclamation, "Mensaje");
-            return flag;
+            return flag1;
         }
 
         /// <summary>
