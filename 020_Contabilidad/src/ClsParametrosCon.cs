@@ -1171,6 +1171,11 @@ namespace Contabilidad
 					// INSERT.
 					_isondatabase = true;
 				}
+				else
+				{
+					// Closed here too, so the INSERT of the next Grabar can use the connection.
+					dr.Close();
+				}
 				
 			}
 			return retorno;
@@ -1372,8 +1377,8 @@ namespace Contabilidad
 				consulta = consulta + "         ,'" + Conversions.ToString(_betaCtaCte) + "'";
 				consulta = consulta + "         ," + Conversions.ToString(_ubiAutomatico);
 				consulta = consulta + "         ," + Conversions.ToString(_activaMINEDUC);
-				// Unlike the UPDATE branch, this boolean is written without quotes.
-				consulta = consulta + "         ," + Conversions.ToString(_guardaDirectoImpCV) + ")";
+				// As in the UPDATE branch, this boolean is written inside quotes.
+				consulta = consulta + "         ,'" + Conversions.ToString(_guardaDirectoImpCV) + "')";
 			}
 			
 			retorno = _bd.EjecutarSQL(consulta, false, true);
@@ -1428,8 +1433,8 @@ namespace Contabilidad
 		
 		/// <summary>
 		/// Updates or inserts the year's month flags depending on the last read, and stamps the
-		/// login and today's date. The return value is always true, whatever EjecutarSQL reports,
-		/// and _isondatabase is set to true afterwards.
+		/// login and today's date. The return value is what EjecutarSQL reports, and
+		/// _isondatabase is set to true only when it succeeds.
 		/// </summary>
 		public bool Grabar_Periodo()
 		{
@@ -1505,10 +1510,10 @@ namespace Contabilidad
 				
 			}
 			
-			_bd.EjecutarSQL(consulta, false, true);
+			bool retorno = _bd.EjecutarSQL(consulta, false, true);
 			
-			_isondatabase = true;
-			return true;
+			if (retorno) _isondatabase = true;
+			return retorno;
 			
 		}
 		
