@@ -735,7 +735,7 @@ namespace Contabilidad
         public bool Leer_Resultado()
         {
             bool resul;
-            string sql = " SELECT * FROM conPlanEstadoResultado WHERE ";
+            string sql = " SELECT * FROM ConPlanEstadoResultados WHERE ";
             sql = sql + "     cuenta = '" + SqlTexto(_cuenta) + "'";
             sql = sql + " AND periodo = " + _periodo;
 
@@ -836,7 +836,7 @@ namespace Contabilidad
 					sql = sql + "  ,[loging] = 'admin'";
 					sql = sql + "  ,[logmod] = 'admin'";
 					sql = sql + "  ,[fecmod] =getdate()";
-					sql = sql + "    WHERE cuenta = '" + Convert.ToDouble(_cuenta) + "'";
+					sql = sql + "    WHERE cuenta = '" + SqlTexto(_cuenta) + "'";
 					sql = sql + "    AND periodo= " + _periodo;
 				}
 				else
@@ -907,7 +907,7 @@ namespace Contabilidad
 		}
 
         /// <summary>
-        /// Writes the income statement row. The return value and isondatabase are true whatever
+        /// Writes the income statement row. The return value and isondatabase follow what
         /// EjecutarSQL reports.
         /// </summary>
         public bool Grabar_Resultado()
@@ -936,7 +936,7 @@ namespace Contabilidad
                 sql = sql + "  ,[loging] = 'admin'";
                 sql = sql + "  ,[logmod] = 'admin'";
                 sql = sql + "  ,[fecmod] =getdate()";
-                sql = sql + "    WHERE cuenta = '" + Convert.ToDouble(_cuenta) + "'";
+                sql = sql + "    WHERE cuenta = '" + SqlTexto(_cuenta) + "'";
                 sql = sql + "    AND periodo= " + _periodo;
             }
             else
@@ -985,15 +985,22 @@ namespace Contabilidad
                 sql = sql + " ,getdate()";
                 sql = sql + ")";
             }
-            _bd.EjecutarSQL(sql);
-            _isondatabase = true;
-            resul = true;
+            if (_bd.EjecutarSQL(sql))
+            {
+                _isondatabase = true;
+                resul = true;
+            }
+            else
+            {
+                _isondatabase = false;
+                resul = false;
+            }
             return resul;
         }
 
         /// <summary>
-        /// Writes the classified balance sheet row. As in Grabar_Resultado, the result of
-        /// EjecutarSQL is not checked and the method always returns true.
+        /// Writes the classified balance sheet row. As in Grabar_Resultado, the return value and
+        /// isondatabase follow what EjecutarSQL reports.
         /// </summary>
         public bool Grabar_Clasificado()
         {
@@ -1021,7 +1028,7 @@ namespace Contabilidad
                 sql = sql + "  ,[loging] = 'admin'";
                 sql = sql + "  ,[logmod] = 'admin'";
                 sql = sql + "  ,[fecmod] =getdate()";
-                sql = sql + "    WHERE cuenta = '" + Convert.ToDouble(_cuenta) + "'";
+                sql = sql + "    WHERE cuenta = '" + SqlTexto(_cuenta) + "'";
                 sql = sql + "    AND periodo= " + _periodo;
             }
             else
@@ -1070,9 +1077,16 @@ namespace Contabilidad
                 sql = sql + " ,getdate()";
                 sql = sql + ")";
             }
-            _bd.EjecutarSQL(sql);
-            _isondatabase = true;
-            resul = true;
+            if (_bd.EjecutarSQL(sql))
+            {
+                _isondatabase = true;
+                resul = true;
+            }
+            else
+            {
+                _isondatabase = false;
+                resul = false;
+            }
             return resul;
         }
         /// <summary>
@@ -1278,6 +1292,7 @@ namespace Contabilidad
 			string sql;
 			sql = (tipo == 1 ? " DELETE conPlanCuentas " : "DELETE conPlanIFRS ");
 			sql = sql + " WHERE  Naturaleza = " + _naturaleza;
+			sql = sql + " AND periodo = " + periodo;
 			resultado = _bd.EjecutarSQL(sql);
 			return resultado;
 		}
@@ -1292,6 +1307,7 @@ namespace Contabilidad
 			sql = (tipo == 1 ? " DELETE conPlanCuentas " : "DELETE conPlanIFRS ");
 			sql = sql + " WHERE Naturaleza = " + _naturaleza;
 			sql = sql + " AND Clase = " + _clase;
+			sql = sql + " AND periodo = " + periodo;
 			resultado = _bd.EjecutarSQL(sql);
 			return resultado;
 		}
@@ -1307,6 +1323,7 @@ namespace Contabilidad
 			sql = sql + " WHERE Naturaleza = " + _naturaleza;
 			sql = sql + " AND Clase = " + _clase;
 			sql = sql + " AND SubClase = " + _subclase;
+			sql = sql + " AND periodo = " + periodo;
 			resultado = _bd.EjecutarSQL(sql);
 			return resultado;
 		}
