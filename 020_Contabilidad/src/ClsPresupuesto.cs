@@ -218,7 +218,7 @@ namespace Contabilidad
                 Borrar = true;
             }
 
-            _isondatabase = true;
+            _isondatabase = false;
             return Borrar;
         }
         public bool Uso()
@@ -239,6 +239,7 @@ namespace Contabilidad
                         if (Conversions.ToInteger(dr["Total"]) > 0)
                         {
                             Uso = true;
+                            dr.Close();
                             return Uso;
                         }
                     }
