@@ -200,8 +200,8 @@ namespace Contabilidad
         }
 
         /// <summary>
-        /// Inserts a fund row. Amounts use the current culture's decimal text, so a comma separator
-        /// would split the value into two SQL values.
+        /// Inserts a fund row. Amounts use invariant decimal text, so the separator is always a
+        /// point.
         /// </summary>
         public bool GrabarFondo()
         {
@@ -218,9 +218,9 @@ namespace Contabilidad
             sql += ", prixusId";
             sql += ")";
             sql += " VALUES ( ";
-            sql += " " + Convert.ToString(_monto);
-            sql += ", " + Convert.ToString(_saldo);
-            sql += ", '" + Convert.ToString(_fecing) + "'";
+            sql += " " + Convert.ToString(_monto, CultureInfo.InvariantCulture);
+            sql += ", " + Convert.ToString(_saldo, CultureInfo.InvariantCulture);
+            sql += ", '" + _fecing.ToString("yyyy-MM-ddTHH:mm:ss", CultureInfo.InvariantCulture) + "'";
             sql += ", '" + TextoSql(Strings.Trim(_descripcionFondo)) + "'";
 
             // Only "0" and "1" add a status value. Any other estado drops that column from VALUES,
