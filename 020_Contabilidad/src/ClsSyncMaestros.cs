@@ -35,7 +35,7 @@ namespace Contabilidad
         private static readonly HttpClient _httpClient = CrearHttpClient();
         /// <summary>
         /// Cached for the life of the process; changing EsMaestro in the table has no effect until
-        /// restart, and a read failure is cached too.
+        /// restart. A read failure is logged and not cached, so the next call reads again.
         /// </summary>
         private static int _rolCache = -1;          // -1 = sin leer todavía
         private static readonly object _candadoRol = new object();
@@ -106,9 +106,14 @@ namespace Contabilidad
                         }
                     }
                 }
-                catch
+                catch (Exception ex)
                 {
-                    rol = ROL_SIN_TABLA;
+                    try
+                    {
+                        MdlVariables.Log(MdlVariables.dirdellog, "[SYNC] No se pudo leer PriSyncConfig: " + ex.Message);
+                    }
+                    catch { }
+                    return ROL_SIN_TABLA;
                 }
                 _rolCache = rol;
                 return _rolCache;
@@ -249,14 +254,14 @@ namespace Contabilidad
             return sb.ToString();
         }
 
-        /// <summary>Devuelve el valor recortado si es numérico; si no, "0".</summary>
+        /// <summary>Devuelve el valor en formato numérico JSON si es numérico; si no, "0".</summary>
         public static string NumeroJson(string valor)
         {
             if (String.IsNullOrWhiteSpace(valor)) return "0";
             double d;
-            // Parsing uses the current culture, so "1,5" may be accepted and returned as is, which
-            // is not a valid JSON number.
-            if (double.TryParse(valor, out d)) return valor.Trim();
+            // Parsing uses the current culture; the result is written with the invariant culture
+            // so it is always a valid JSON number.
+            if (double.TryParse(valor, out d)) return d.ToString("R", System.Globalization.CultureInfo.InvariantCulture);
             return "0";
         }
     }
