@@ -41,7 +41,7 @@ namespace Contabilidad
 
             set
             {
-                _codigo = value;
+                _isondatabase = Conversions.ToBoolean(value);
             }
         }
 
