@@ -1539,7 +1539,7 @@ namespace Contabilidad
 			string cSQLString;
 			if (this._tipo_ingreso != 1)
 			{
-				cSQLString = "SELECT    COALESCE(MAX(correlativo),0) as numero ";
+				cSQLString = "SELECT    COALESCE(MAX(correlativo),0) as corrinicial ";
 				cSQLString = cSQLString + " FROM cyvencabezado";
 				cSQLString = cSQLString + " WHERE tipo_ingreso =2 ";
 				cSQLString = cSQLString + " AND tipo_documento = " + Conversions.ToString(this.tipo_documento);
