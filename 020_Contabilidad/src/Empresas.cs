@@ -406,7 +406,9 @@ namespace Contabilidad
         {
             const NumberStyles estilo = NumberStyles.AllowLeadingWhite | NumberStyles.AllowTrailingWhite
                 | NumberStyles.AllowLeadingSign | NumberStyles.AllowDecimalPoint;
-            if (string.IsNullOrEmpty(valor) || decimal.TryParse(valor, estilo, CultureInfo.InvariantCulture, out _))
+            if (string.IsNullOrEmpty(valor))
+                return "NULL";
+            if (decimal.TryParse(valor, estilo, CultureInfo.InvariantCulture, out _))
                 return valor;
             return "'" + EscaparSql(valor) + "'";
         }
@@ -570,6 +572,7 @@ namespace Contabilidad
                 strsql = strsql + "       ,giro = '" + EscaparSql(_giro) + "'";
                 strsql = strsql + "       ,nombre_fantasia = '" + EscaparSql(_nombrefantasia) + "'";
                 strsql = strsql + "       ,pais = '" + EscaparSql(_pais) + "'";
+                strsql = strsql + "       ,num_legal = '" + EscaparSql(_num_legal) + "'";
                 strsql = strsql + " WHERE  rut = " + NumeroSql(_rut);
                 strsql = strsql + " AND  rut_cliente = " + MdlVariables.rutconexion;
 
