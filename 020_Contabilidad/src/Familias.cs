@@ -320,9 +320,9 @@ namespace Contabilidad
                 NotificarSync("delete");
                 retorno = true;
             }
-            // Set to true even when nothing was deleted, so a Grabar after Borrar issues an UPDATE
-            // against a row that no longer exists and changes nothing.
-            _isondatabase = true;
+            // Set to false after Borrar, so a later Grabar issues an INSERT rather than an UPDATE
+            // against a row that no longer exists.
+            _isondatabase = false;
             return retorno;
         }
     }
