@@ -2450,9 +2450,9 @@ namespace Contabilidad
                         return functionReturnValue;
                     }
 
-                    // A second check compares the whole new quantity with the origin stock, so an
-                    // edit must pass both this test and the difference test above.
-                    if (Conversions.ToInteger(TxbOrigenStock.Text) < Conversions.ToInteger(TxbCantidad.Text))
+                    // When the origin changed, a second check compares the whole new quantity with
+                    // the new origin's stock, so such an edit must pass both tests.
+                    if (ubiOrigen != Conversions.ToInteger(TxbUbiOrigen.Text) & Conversions.ToInteger(TxbOrigenStock.Text) < Conversions.ToInteger(TxbCantidad.Text))
                     {
                         MdlVariables.Alerta_Msgbox("La nueva Ubicacion de Origen no posee el Stock suficiente", "Alerta");
                         functionReturnValue = false;
@@ -2734,6 +2734,8 @@ namespace Contabilidad
                         if (Conversions.ToInteger(TxbCantidad.Text) != cantidadMovida)
                         {
                             var objBien = new ClsAfiBienes();
+                            int destinoAnterior = ubiDestino;
+                            int cantidadAnterior = cantidadMovida;
                             // The origin changed. The stored quantity goes back to the old origin,
                             // and the new quantity is taken from the new origin.
                             if (objAfiMovimiento.UbicacionOrigen != ubiOrigen)
@@ -2779,14 +2781,13 @@ namespace Contabilidad
                                 }
                             }
 
-                            // ubiDestino may already have been reloaded from the form by the
-                            // origin branch above. In that case this comparison is false and the
-                            // else branch runs instead.
-                            if (objAfiMovimiento.UbicacionDestino != ubiDestino)
+                            // The origin branch above reloads the cached values from the form, so
+                            // the destination and quantity saved before it are used here.
+                            if (objAfiMovimiento.UbicacionDestino != destinoAnterior)
                             {
                                 objBien.Id = Conversions.ToInteger(TxbIDActivo.Text);
-                                objBien.Ubicacion = ubiDestino;
-                                objBien.ActualizarStock(cantidadMovida, false);
+                                objBien.Ubicacion = destinoAnterior;
+                                objBien.ActualizarStock(cantidadAnterior, false);
                                 var objStock = new ClsAfiStock();
                                 objStock.IdActivo = Conversions.ToInteger(TxbIDActivo.Text);
                                 objStock.Ubicacion = Conversions.ToInteger(TxbUbiDestino.Text);
@@ -2825,7 +2826,7 @@ namespace Contabilidad
                                 // The destination is unchanged, so the destination stock moves by
                                 // the quantity difference. It rises when dif is positive and falls
                                 // when dif is negative.
-                                int dif = Conversions.ToInteger(TxbCantidad.Text) - cantidadMovida;
+                                int dif = Conversions.ToInteger(TxbCantidad.Text) - cantidadAnterior;
                                 if (dif > 0)
                                 {
                                     var objStock = new ClsAfiStock();
@@ -2896,24 +2897,27 @@ namespace Contabilidad
                             // Same quantity, but a location changed. The full stored quantity is
                             // moved between the old and new locations.
                             var objBien = new ClsAfiBienes();
+                            int destinoAnterior = ubiDestino;
                             if (objAfiMovimiento.UbicacionOrigen != ubiOrigen)
                             {
                                 objBien.Id = Conversions.ToInteger(TxbIDActivo.Text);
                                 objBien.Ubicacion = ubiOrigen;
-                                objBien.ActualizarStock(cantidadMovida, false);
+                                objBien.ActualizarStock(cantidadMovida, true);
                                 objBien.Id = Conversions.ToInteger(TxbIDActivo.Text);
                                 objBien.Ubicacion = Conversions.ToInteger(TxbUbiOrigen.Text);
-                                objBien.ActualizarStock(cantidadMovida, true);
+                                objBien.ActualizarStock(cantidadMovida, false);
                                 MdlVariables.Info_Msgbox("Movimiento grabado con exito", "Información");
                                 ubiOrigen = Conversions.ToInteger(TxbUbiOrigen.Text);
                                 ubiDestino = Conversions.ToInteger(TxbUbiDestino.Text);
                                 cantidadMovida = Conversions.ToInteger(TxbCantidad.Text);
                             }
 
-                            if (objAfiMovimiento.UbicacionDestino != ubiDestino)
+                            // The origin branch above reloads ubiDestino from the form, so the
+                            // destination saved before it is used here.
+                            if (objAfiMovimiento.UbicacionDestino != destinoAnterior)
                             {
                                 objBien.Id = Conversions.ToInteger(TxbIDActivo.Text);
-                                objBien.Ubicacion = ubiDestino;
+                                objBien.Ubicacion = destinoAnterior;
                                 objBien.ActualizarStock(cantidadMovida, false);
                                 var objStock = new ClsAfiStock();
                                 objStock.IdActivo = Conversions.ToInteger(TxbIDActivo.Text);
@@ -3113,6 +3117,8 @@ namespace Contabilidad
                 {
                     var objAfiMovimiento = new ClsAfiMovimientos();
                     objAfiMovimiento.Id = Conversions.ToInteger(TxbID.Text);
+                    objAfiMovimiento.IdActivo = 0;
+                    objAfiMovimiento.Leer();
                     var objAfiBienes = new ClsAfiBienes();
                     objAfiBienes.Id = Conversions.ToInteger(TxbIDActivo.Text);
                     objAfiBienes.Ubicacion = ubiOrigen;
@@ -3132,9 +3138,8 @@ namespace Contabilidad
 
                     if (objAfiMovimiento.Eliminar())
                     {
-                        // Calls ActualizarDatosActivo with the UbicacionOrigen and Responsable of
-                        // a movement object that was never read, so they hold whatever the class
-                        // gives an unread instance.
+                        // Calls ActualizarDatosActivo with the UbicacionOrigen and Responsable
+                        // read from the stored movement before it was deleted.
                         objAfiMovimiento.ActualizarDatosActivo(objAfiMovimiento.UbicacionOrigen, objAfiMovimiento.Responsable);
                         MdlVariables.Info_Msgbox("Movimiento Eliminado correctamente", "Información");
                         Limpiar();
@@ -3254,8 +3259,10 @@ namespace Contabilidad
                 if (TxbIDActivo.Text.Length != 13)
                 {
                     var objBien = new ClsAfiBienes();
-                    objBien.Id = Conversions.ToInteger(TxbIDActivo.Text);
-                    if (!objBien.Leer())
+                    int idBien;
+                    bool idValido = int.TryParse(TxbIDActivo.Text, out idBien);
+                    objBien.Id = idBien;
+                    if (!idValido || !objBien.Leer())
                     {
                         MdlVariables.Alerta_Msgbox("Activo no Existe", "Alerta");
                         TxbIDActivo.Focus();
