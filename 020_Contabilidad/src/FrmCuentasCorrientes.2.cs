@@ -549,7 +549,11 @@ namespace Contabilidad
                             this.unCliente.comdes = this.CmbComcte.Text;
                             this.unCliente.regdes = this.TxtRegion.Text;
                             this.unCliente.ciudes = this.TxtCiudad.Text;
-                            this.unCliente.LeerDespachoNombre(Conversions.ToInteger(this.txtCodigoCte.Text), this.txtDircte.Text);
+                            // A code that is not a number is looked up as 0, which finds no
+                            // address, so the address is inserted.
+                            int codigoDespacho;
+                            int.TryParse(this.txtCodigoCte.Text.Trim(), out codigoDespacho);
+                            this.unCliente.LeerDespachoNombre(codigoDespacho, this.txtDircte.Text);
                             this.unCliente.GrabarDespacho();
                         }
                     }
