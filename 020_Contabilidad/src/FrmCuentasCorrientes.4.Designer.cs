@@ -333,6 +333,7 @@ namespace Contabilidad
                     ButtonItem3.Visible = false;
                     ButtonItem9.Visible = false;
                 }
+                CmbComcte.SelectedValueChanged += new System.EventHandler(this.CmbComcte_SelectedValueChanged);
             }
             else
             {
