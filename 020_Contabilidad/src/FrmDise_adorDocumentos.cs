@@ -27,6 +27,14 @@ namespace Contabilidad
 			Stimulsoft.Report.StiOptions.Engine.GlobalEvents.SavingReportInDesigner += this.GlobalEvents_SavingReportInDesigner;
 			Stimulsoft.Report.StiOptions.Engine.GlobalEvents.LoadingReportInDesigner += this.GlobalEvents_LoadingReportInDesigner;
 			Stimulsoft.Report.StiOptions.Engine.GlobalEvents.ClosingDesigner += this.GlobalEvents_ClosingReportInDesigner;
+			this.FormClosed += this.FrmDiseñadorDocumentos_FormClosed;
+		}
+
+		private void FrmDiseñadorDocumentos_FormClosed(object sender, FormClosedEventArgs e)
+		{
+			Stimulsoft.Report.StiOptions.Engine.GlobalEvents.SavingReportInDesigner -= this.GlobalEvents_SavingReportInDesigner;
+			Stimulsoft.Report.StiOptions.Engine.GlobalEvents.LoadingReportInDesigner -= this.GlobalEvents_LoadingReportInDesigner;
+			Stimulsoft.Report.StiOptions.Engine.GlobalEvents.ClosingDesigner -= this.GlobalEvents_ClosingReportInDesigner;
 		}
 
 		/// <summary>
@@ -233,6 +241,7 @@ namespace Contabilidad
 					// Waits for the command to finish before closing the connection, because
 					// closing first would cut the write short.
 					while (resultado.IsCompleted == false) {}
+					filasAfectadas = cmd.EndExecuteNonQuery(resultado);
 
 					cnn.Close();
 					//Actualizo Fecha de Cambio
@@ -268,6 +277,7 @@ namespace Contabilidad
                     // Waits for the same reason as above: the connection must stay open until the
                     // task completes.
                     while (resultado.IsCompleted == false) { } 
+                    filasAfectadas = resultado.GetAwaiter().GetResult();
                     cnn.Close();
 
                     fecha_cambio = designerControl1.Report.ReportChanged;
