@@ -50,6 +50,9 @@ namespace Contabilidad
             dgvDetalle.Rows.Clear();
             string strSql;
             var strCon = new SqlConnection(MdlVariables.StrCon);
+            var dtFacturas = new DataTable();
+            try
+            {
             strCon.Open();
             strSql = " SELECT        P.login, C.periodo, C.mes, C.tipo_docto, C.usuario, C.corrinicial, C.corrfinal, C.correlativo, C.loging, C.fecing, C.logmod, C.fecmod";
             // The right outer join keeps every user, so users with no range for the chosen period
@@ -60,8 +63,12 @@ namespace Contabilidad
             // index 2 becomes month 3.
             strSql += " AND C.mes = " + Conversions.ToString(checked(CmbMes.SelectedIndex + 1));
             var daC = new SqlDataAdapter(strSql, strCon);
-            var dtFacturas = new DataTable();
             daC.Fill(dtFacturas);
+            }
+            finally
+            {
+                strCon.Dispose();
+            }
             foreach (DataRow dr in dtFacturas.Rows)
                 dgvDetalle.Rows.Add(dr["login"], dr["corrinicial"], dr["corrfinal"], dr["correlativo"]);
             gridok = true;
@@ -76,6 +83,8 @@ namespace Contabilidad
         {
             string strSql;
             var strCon = new SqlConnection(MdlVariables.StrCon);
+            try
+            {
             strCon.Open();
             SqlCommand cmd;
             SqlTransaction trn;
@@ -122,6 +131,12 @@ namespace Contabilidad
             // All edited rows are committed together; if any command throws, Commit is never
             // reached and nothing from this save is written.
             trn.Commit();
+            }
+            finally
+            {
+                // Closing the connection also rolls back a transaction that was not committed.
+                strCon.Dispose();
+            }
             MdlVariables.Info_Msgbox("Folios Actualizados Correctamente", "Información");
         }
 
