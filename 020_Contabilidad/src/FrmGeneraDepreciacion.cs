@@ -130,7 +130,7 @@ namespace Contabilidad
 			unBien.Periodo = Conversions.ToInteger(TxtPeriodoDepreciacion.Value);
 			unBien.BienDesde = Conversions.ToInteger(txtBienDesdeDepreciacion.Text);
 			unBien.BienHasta = Conversions.ToInteger(TxtBienHastaDepreciacion.Text);
-			unBien.UniNegocio = CmbUniNegocioDepreciacion.SelectedIndex;
+			unBien.UniNegocio = Conversions.ToInteger(CmbUniNegocioDepreciacion.SelectedValue);
 			try
 			{
 				if (unBien.GeneraDepreciacion())
