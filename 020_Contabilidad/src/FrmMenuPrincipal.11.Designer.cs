@@ -704,6 +704,7 @@ namespace Contabilidad
             {
                 ProjectData.SetProjectError(ex);
                 Exception ex2 = ex;
+                MdlVariables.Alerta_Msgbox("Error al grabar Movimiento: " + ex2.Message, "Error al grabar Movimiento");
                 ProjectData.ClearProjectError();
             }
 
@@ -712,7 +713,7 @@ namespace Contabilidad
 
         private void DgvBienes_CellClick(object sender, System.Windows.Forms.DataGridViewCellEventArgs e)
         {
-            if (e.RowIndex >= 0 && DgvBienes.Columns.Contains("Seleccionar") && StringType.StrCmp(DgvBienes.Columns[e.ColumnIndex].Name, "Seleccionar", false) == 0)
+            if (e.RowIndex >= 0 && e.ColumnIndex >= 0 && DgvBienes.Columns.Contains("Seleccionar") && StringType.StrCmp(DgvBienes.Columns[e.ColumnIndex].Name, "Seleccionar", false) == 0)
             {
                 var _checked = DgvBienes.Rows[e.RowIndex].Cells["Seleccionar"];
                 bool isChecked = false;
