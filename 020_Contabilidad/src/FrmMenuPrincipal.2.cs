@@ -184,7 +184,7 @@ namespace Contabilidad
             List<string> EmployeeIDs = new List<string>();
 
             SqlConnection Connection = new SqlConnection(connectionString);
-            SqlCommand Command = new SqlCommand("SELECT SELECT ID, Name, Address FROM dbo.employee", Connection);
+            SqlCommand Command = new SqlCommand("SELECT ID, Name, Address FROM dbo.employee", Connection);
             try
             {
                 SqlDependency dependency = new SqlDependency(Command);
