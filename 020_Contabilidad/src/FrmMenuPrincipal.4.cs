@@ -64,7 +64,7 @@ namespace Contabilidad
             {
                 // If a pipe with this company's name is already listed, another instance is
                 // serving this company, and this worker returns without starting a second server.
-                servers = System.IO.Directory.GetFiles(@"\\.\pipe\", Conversions.ToString(0));
+                servers = System.IO.Directory.GetFiles(@"\\.\pipe\");
                 checked
                 {
                     var loopTo = servers.Length - 1;
@@ -97,7 +97,8 @@ namespace Contabilidad
                     // msg is a shared field read later by BackgroundWorker1_ProgressChanged on the
                     // UI thread, so it must be set before ReportProgress is called.
                     msg = request;
-                    pipeok = true;
+                    pipeok = false;
+                    resppipe = "";
 
                     // Order matters: "CON@CEN" is tested before the plain "CON" test, because any
                     // message containing "CON@CEN" also contains "CON" and would otherwise be
@@ -119,6 +120,10 @@ namespace Contabilidad
                     else if (msg.Contains("CON"))
                     {
                         BackgroundWorker1.ReportProgress(1);
+                    }
+                    else
+                    {
+                        pipeok = true;
                     }
 
                     // The wait is capped at 10 seconds in half-second steps, which is at most 20
@@ -170,6 +175,7 @@ namespace Contabilidad
                     // Code 10 reloads every open document window whose Cmb_TipoIngreso is at index
                     // 0 and that is printing a DTE, restoring it from minimized first.
                     resp = msg.Split('@');
+                    pipeok = true;
                     fc = new FormCollection();
                     fc = Application.OpenForms;
                     try
@@ -622,7 +628,9 @@ namespace Contabilidad
                 }
             }
             catch (Exception ex)
-            { }
+            {
+                MdlVariables.Log(MdlVariables.dirdellog, string.Format("ERROR – «{0}»", "al filtrar detalles " + ex.Message), this.Name + " " + ex.StackTrace.ToString(), true, MessageBoxIcon.Exclamation, "Alerta", true);
+            }
 
         }
 
