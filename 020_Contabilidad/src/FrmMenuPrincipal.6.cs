@@ -101,6 +101,7 @@ namespace Contabilidad
                     if (unEncabezadoRendicion.guardar())
                     {
                         idLinea = 1;
+                        Sincroniza = true;
                         // Por cada encabezado Buscar su cabezera
                         foreach (var d in ds.Tables["Detalle"].Rows)
                         {
@@ -214,7 +215,10 @@ namespace Contabilidad
                             }
                         }
 
-                        Sincroniza = true;
+                        if (!Sincroniza)
+                        {
+                            break;
+                        }
                         // Actualiza Tabla Externa
                         cantidadSincronizado = checked(cantidadSincronizado + 1);
                         // The external record is tagged with the local report code so the two
