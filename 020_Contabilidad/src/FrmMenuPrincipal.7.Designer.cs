@@ -419,7 +419,7 @@ namespace Contabilidad
                 dictionary["porfecdoc"] = Conversions.ToString(Interaction.IIf(CheckFechaHon.Checked, 1, 0));
                 DgvListadoHonorarios.BackgroundColor = Color.White;
                 LblnfoHonorarios.Text = "Cargando Datos Espere un Momento ... ";
-                DgvListadoCompraVentas.DataSource = null;
+                DgvListadoHonorarios.DataSource = null;
                 Application.DoEvents();
                 DataSet dataSet = EncabezadoHon.Honorarios(dictionary);
                 bool flag3 = dataSet.Tables.Count > 0;
