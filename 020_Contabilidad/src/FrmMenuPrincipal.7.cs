@@ -123,10 +123,10 @@ namespace Contabilidad
                 cargaComboUniNegocioBien();
                 dtpFecIniBien.Value = DateAndTime.Now.Date;
                 dtpFecFinBien.Value = DateAndTime.Now.Date;
-                chkFecRangoFondo.Checked = false;
+                ChkRangoBien.Checked = false;
                 SuperTabItemVerBienes.Tag = 1;
                 SuperTabItemVerBienes.Text = "Ver Bienes";
-                chkHoyFondos.Checked = true;
+                ChkHoyBien.Checked = true;
                 SuperTabItemVerBienes.Visible = true;
             }
         }
