@@ -470,9 +470,9 @@ namespace Contabilidad
         private void CargaComboSucursales()
         {
             CmbCodSuc.DataSource = null;
-            string consulta = " 0 AS  codsuc,'TODAS' AS nomsuc";
-            consulta = " UNION";
-            consulta = " SELECT codsuc,nomsuc FROM priSucursales";
+            string consulta = "SELECT 0 AS  codsuc,'TODAS' AS nomsuc";
+            consulta += " UNION";
+            consulta += " SELECT codsuc,nomsuc FROM priSucursales";
 
             try
             {
