@@ -125,9 +125,9 @@ namespace Contabilidad
                     DgvGastos.Columns.Add(buttonColumnEditar);
                     LblTotalGastos.Visible = true;
                     TxtTotalGastos.Visible = true;
-                    int total = 0;
+                    decimal total = 0;
                     foreach (DataGridViewRow item in DgvGastos.Rows)
-                        total = checked(total + Conversions.ToInteger(item.Cells["monto"].Value));
+                        total = checked(total + Conversions.ToDecimal(item.Cells["monto"].Value));
                     TxtTotalGastos.Text = Conversions.ToString(Interaction.IIf(Parametros.PermitirDecimales, Strings.Format(total, "###,###,###,##0.00"), Strings.Format(total, "###,###,###,##0")));
                     LblInfoGastos.Text = Strings.Format(DgvGastos.RowCount, "###,###,###,##0") + " Resultados";
                 }
@@ -435,9 +435,10 @@ namespace Contabilidad
                 MdlVariables.Log(MdlVariables.dirdellog, string.Format("ERROR – «{0}»", "al cargar combo " + ex.Source), this.Name + " " + ex.StackTrace.ToString(), true, MessageBoxIcon.Warning, "Alerta");
             }
 
-            // The binding is outside the try, so it runs even after a logged failure.
+            // The binding is outside the try; the source is set only when the query returned a table.
             ComboBox cb = CmbTipoDocGasto;
-            cb.DataSource = miDataSet.Tables[0];
+            if (miDataSet.Tables.Count > 0)
+                cb.DataSource = miDataSet.Tables[0];
             cb.DisplayMember = "Desdocsii";
             cb.ValueMember = "codSII";
             cb = null;
