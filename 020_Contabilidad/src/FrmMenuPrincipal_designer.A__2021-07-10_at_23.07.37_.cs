@@ -197,22 +197,22 @@ namespace Contabilidad
                     formatGridFondos();
 
                     // calculamos los totales
-                    int total = 0; int totalSaldo = 0;
+                    decimal total = 0; decimal totalSaldo = 0;
                     // Totals are summed from the grid rows instead of the table, so they follow
-                    // what the grid holds. Convert.ToInt32 rounds any decimal amounts and fails on
-                    // a DBNull cell.
+                    // what the grid holds. Decimal amounts are kept and DBNull cells are
+                    // skipped.
                     foreach (System.Windows.Forms.DataGridViewRow row in this.dgvFondos.Rows)
                     {
-                        total += System.Convert.ToInt32(row.Cells["monto"].Value);
-                        totalSaldo += System.Convert.ToInt32(row.Cells["saldo"].Value);
+                        if (!(row.Cells["monto"].Value is DBNull)) total += System.Convert.ToDecimal(row.Cells["monto"].Value);
+                        if (!(row.Cells["saldo"].Value is DBNull)) totalSaldo += System.Convert.ToDecimal(row.Cells["saldo"].Value);
                     }
 
 
                     // cargamos parametros para poder ver si tiene decimales o no 
                     Parametros = new ClsParametrosCon(MdlVariables.StrCon);
                     Parametros.Leer();
-                    // The sums are integers, so with decimals allowed the format only appends
-                    // ".00", for example 1234567 shows as 1,234,567.00.
+                    // The sums keep their decimals, so with decimals allowed they show two
+                    // decimal places.
                     this.txtTotMontos.Text = System.Convert.ToString(Interaction.IIf(Parametros.PermitirDecimales, Strings.Format(total, "###,###,###,##0.00"), Strings.Format(total, "###,###,###,##0")));
                     this.txtTotSaldos.Text = System.Convert.ToString(Interaction.IIf(Parametros.PermitirDecimales, Strings.Format(totalSaldo, "###,###,###,##0.00"), Strings.Format(totalSaldo, "###,###,###,##0")));
 
