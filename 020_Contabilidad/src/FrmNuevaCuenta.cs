@@ -126,9 +126,11 @@ namespace Contabilidad
                 unacuenta.Clase = Conversions.ToInteger(Clase);
                 unacuenta.Subclase = Conversions.ToInteger(Subclase);
                 unacuenta.Imputacion = Conversions.ToInteger(cta);
+                bool grabada;
                 if (tipo == 1)
                 {
-                    if (unacuenta.Grabar())
+                    grabada = unacuenta.Grabar();
+                    if (grabada)
                     {
                         // The first character of the code is the nature digit.
                         string natu = unacuenta.Cuenta.ToString().Substring(0, 1);
@@ -138,7 +140,14 @@ namespace Contabilidad
                 }
                 else
                 {
-                    unacuenta.Grabar_IFRS();
+                    grabada = unacuenta.Grabar_IFRS();
+                }
+
+                if (!grabada)
+                {
+                    TopMost = false;
+                    MdlVariables.Alerta_Msgbox("No se pudo grabar la Cuenta", "Alerta");
+                    return;
                 }
 
                 // Returns the new code to the caller through Tag.
