@@ -181,15 +181,18 @@ namespace Contabilidad
         /// </summary>
         private void mostrar_imagen(object ruta_imagen)
         {
-            FileStream fileStream = new FileStream(Conversions.ToString(ruta_imagen), FileMode.Open);
-            FileInfo fileInfo = new FileInfo(Conversions.ToString(ruta_imagen));
-            long length = fileInfo.Length;
-            long len = Convert.ToInt32(length);
-            // The buffer is one byte longer than the file, and the last byte stays zero. Files
-            // over int.MaxValue bytes throw at Convert.ToInt32 before anything is read.
-            byte[] buf = new byte[checked((int)len + 1)];
-            fileStream.Read(buf, 0, checked((int)len));
-            fileStream.Close();
+            byte[] buf;
+            using(FileStream fileStream = new FileStream(Conversions.ToString(ruta_imagen), FileMode.Open, FileAccess.Read))
+            {
+                FileInfo fileInfo = new FileInfo(Conversions.ToString(ruta_imagen));
+                long length = fileInfo.Length;
+                long len = Convert.ToInt32(length);
+                // The buffer is one byte longer than the file, and the last byte stays zero. Files
+                // over int.MaxValue bytes throw at Convert.ToInt32 before anything is read.
+                buf = new byte[checked((int)len + 1)];
+                fileStream.Read(buf, 0, checked((int)len));
+                fileStream.Close();
+            }
             MemoryStream memoryStream = new MemoryStream(buf);
             Image foto = new Bitmap(memoryStream);
             // A 245x58 copy is drawn here, but the box gets the full-size image foto, so the
@@ -459,9 +462,8 @@ namespace Contabilidad
             // the search still runs and can fill Ruta.
             if(Operators.CompareString(DialogForm.SelectedPath, "", false) == 0 || Information.IsDBNull(DialogForm.SelectedPath)) Ruta = ""; else
             {
-                // FindInFiles returns files whose contents contain the text ".exe", ignoring case.
-                // It does not filter by extension, so the first match may be any kind of file.
-                ReadOnlyCollection<string> Archivos = My.MyProject.Computer.FileSystem.FindInFiles(DialogForm.SelectedPath, ".exe", true, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly);
+                // GetFiles returns the top-level files whose names end in ".exe".
+                ReadOnlyCollection<string> Archivos = My.MyProject.Computer.FileSystem.GetFiles(DialogForm.SelectedPath, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.exe");
                 if(Archivos.Count == 0)
                 {
                     MessageBox.Show("No se encontraron Archivos", "Alerta", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
