@@ -311,7 +311,7 @@ namespace Contabilidad
         {
             SqlTransaction tran = null;
             string consulta = null;
-            SqlConnection sqlconexion;
+            SqlConnection sqlconexion = null;
             var table = new DataTable("Tabla");
             try
             {
@@ -529,6 +529,13 @@ namespace Contabilidad
                 }
 
                 ProjectData.ClearProjectError();
+                MessageBox.Show(ex5.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error);
+                Close();
+            }
+            finally
+            {
+                if (sqlconexion != null)
+                    sqlconexion.Dispose();
             }
         }
 
