@@ -63,10 +63,14 @@ namespace Contabilidad
         }
 
         /// <summary>
-        /// Decides UPDATE versus INSERT in both Grabar and Grabar_Periodo; the flag is shared, so
-        /// whichever of Leer or Leer_Periodo ran last controls what the next save does.
+        /// Decides UPDATE versus INSERT in Grabar; set by Leer and Grabar.
         /// </summary>
         private bool _isondatabase;
+
+        /// <summary>
+        /// Decides UPDATE versus INSERT in Grabar_Periodo; set by Leer_Periodo and Grabar_Periodo.
+        /// </summary>
+        private bool _periodoondatabase;
        
         public string larfam
         {
@@ -446,8 +450,8 @@ namespace Contabilidad
         /// </summary>
         public bool Leer_Periodo()
         {
-            // Reads from Periodos, while Grabar_Periodo writes to InvPeriodos.
-            string _strSQL = " SELECT * FROM Periodos WHERE año = '" + Texto(_año) + "'";
+            // Reads from InvPeriodos, the same table Grabar_Periodo writes to.
+            string _strSQL = " SELECT * FROM InvPeriodos WHERE año = '" + Texto(_año) + "'";
             SqlDataReader dr = _bd.obtenerDatos(_strSQL, 45);
             if ((dr.Read()))
             {
@@ -463,14 +467,14 @@ namespace Contabilidad
                 if (!Information.IsDBNull(RuntimeHelpers.GetObjectValue(dr["mes10"]))) _mes10 = Conversions.ToString(dr["mes10"]);
                 if (!Information.IsDBNull(RuntimeHelpers.GetObjectValue(dr["mes11"]))) _mes11 = Conversions.ToString(dr["mes11"]);
                 if (!Information.IsDBNull(RuntimeHelpers.GetObjectValue(dr["mes12"]))) _mes12 = Conversions.ToString(dr["mes12"]);
-                _isondatabase = true;
+                _periodoondatabase = true;
                 // The connection is not closed here, only the reader.
                 dr.Close();
                 return true;
             }
             else
             {
-                _isondatabase = false;
+                _periodoondatabase = false;
                 dr.Close();
                 return false;
             }
@@ -547,7 +551,7 @@ namespace Contabilidad
         public bool Grabar_Periodo()
         {
             string _strSQL;
-            if (_isondatabase)
+            if (_periodoondatabase)
             {
                 _strSQL = " UPDATE InvPeriodos ";
                 _strSQL = _strSQL + " SET    mes01 = '" + Texto(_mes01) + "'";
@@ -615,7 +619,7 @@ namespace Contabilidad
             }
             // As in Grabar, the result is ignored and true is always returned.
             _bd.EjecutarSQL(_strSQL, false, true);
-            _isondatabase = true;
+            _periodoondatabase = true;
             return true;
         }
 
