@@ -248,9 +248,9 @@ namespace Contabilidad
                 NotificarSync("delete");
                 flag = true;
             }
-            // Set to true whether or not a delete happened. A following Grabar on this object will
-            // therefore attempt an UPDATE.
-            _isondatabase = true;
+            // Set to false whether or not a delete happened. A following Grabar on this object will
+            // therefore attempt an INSERT.
+            _isondatabase = false;
             return flag;
         }
         /// <summary>
