@@ -242,6 +242,10 @@ namespace Contabilidad
 
         private void dgvAyuda_KeyPress(System.Object sender, System.Windows.Forms.KeyPressEventArgs e)
         {
+            if (dgvAyuda.CurrentCell == null)
+            {
+                return;
+            }
             DataGridViewRow drow = dgvAyuda.CurrentRow;
             int Columna = dgvAyuda.CurrentCell.ColumnIndex;
             char keyAscii = e.KeyChar;
