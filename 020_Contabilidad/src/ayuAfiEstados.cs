@@ -244,11 +244,12 @@ namespace Contabilidad
         private void dgvAyuda_KeyPress(System.Object sender, System.Windows.Forms.KeyPressEventArgs e)
         {
             DataGridViewRow drow = dgvAyuda.CurrentRow;
-            int Columna = dgvAyuda.CurrentCell.ColumnIndex;
+            int Columna = dgvAyuda.CurrentCell == null ? -1 : dgvAyuda.CurrentCell.ColumnIndex;
             char keyAscii = e.KeyChar;
             if (keyAscii >= 32 & keyAscii <= 126)
             {
-                colum = Conversions.ToString(Columna);
+                if (Columna >= 0)
+                    colum = Conversions.ToString(Columna);
                 Pn_Buscar.Visible = true;
                 txtBuscar.Text = Conversions.ToString(e.KeyChar);
                 txtBuscar.Focus();
@@ -327,8 +328,11 @@ namespace Contabilidad
         {
             if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape)
             {
-                DataGridViewRow drow = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
-                MdlVariables.retornoInteger = Conversions.ToLong(drow.Cells[0].Value);
+                if (dgvAyuda.CurrentRow != null)
+                {
+                    DataGridViewRow drow = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
+                    MdlVariables.retornoInteger = Conversions.ToLong(drow.Cells[0].Value);
+                }
                 this.Close();
             }
         }
