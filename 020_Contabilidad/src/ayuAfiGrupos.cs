@@ -204,11 +204,12 @@ namespace Contabilidad
 		private void dgvAyuda_KeyPress(object sender, KeyPressEventArgs e)
 		{
 			var fila = dgvAyuda.CurrentRow;
-			int col = dgvAyuda.CurrentCell.ColumnIndex;
+			int col = dgvAyuda.CurrentCell != null ? dgvAyuda.CurrentCell.ColumnIndex : -1;
 
 			char tecla = e.KeyChar;
 			if (tecla >= 32 & tecla <= 126){
-				colum = Conversions.ToString(col);
+				if (col >= 0)
+					colum = Conversions.ToString(col);
 				Pn_Buscar.Visible = true;
 				txtBuscar.Text = e.KeyChar + "";
 				txtBuscar.Focus();
@@ -274,8 +275,10 @@ namespace Contabilidad
 		private void dgvAyuda_KeyDown(object sender, KeyEventArgs e)
 		{
 			if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape) {
-				var fila = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
-                MdlVariables.retornoInteger = Conversions.ToLong(fila.Cells[0].Value);
+				if (dgvAyuda.CurrentRow != null) {
+					var fila = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
+					MdlVariables.retornoInteger = Conversions.ToLong(fila.Cells[0].Value);
+				}
 				this.Close();
 			}
 		}
