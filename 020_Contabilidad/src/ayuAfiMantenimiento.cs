@@ -233,7 +233,7 @@ namespace Contabilidad
 		private void dgvAyuda_KeyPress(object sender, KeyPressEventArgs e)
 		{
 			var fila = dgvAyuda.CurrentRow;
-			int col = dgvAyuda.CurrentCell.ColumnIndex;
+			int col = dgvAyuda.CurrentCell != null ? dgvAyuda.CurrentCell.ColumnIndex : Conversions.ToInteger(colum);
 
 			char tecla = e.KeyChar;
 			if (tecla >= 32 & tecla <= 126) {
@@ -302,8 +302,10 @@ namespace Contabilidad
 		private void dgvAyuda_KeyDown(object sender, KeyEventArgs e)
 		{
 			if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape) {
-				var fila = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
-                MdlVariables.retornoInteger = Conversions.ToLong(fila.Cells["id"].Value);
+				if (dgvAyuda.CurrentRow != null) {
+					var fila = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
+					MdlVariables.retornoInteger = Conversions.ToLong(fila.Cells["id"].Value);
+				}
 				this.Close();
 			}
 		}
