@@ -236,7 +236,7 @@ namespace Contabilidad {
 		private void dgvAyuda_KeyPress(System.Object sender, System.Windows.Forms.KeyPressEventArgs e)
 		{
 			DataGridViewRow R = dgvAyuda.CurrentRow;
-			int C = dgvAyuda.CurrentCell.ColumnIndex;
+			int C = dgvAyuda.CurrentCell == null ? -1 : dgvAyuda.CurrentCell.ColumnIndex;
 			
             // Only printable ASCII (32 to 126) opens the search box; Enter, Escape and control
             // keys fall through to KeyDown.
@@ -327,6 +327,10 @@ namespace Contabilidad {
 			// Escape also picks the current row and closes, just like Enter; there is no cancel
 			// that leaves the return value untouched.
 			if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape) {
+				if (dgvAyuda.CurrentRow == null) {
+					Close();
+					return;
+				}
 				DataGridViewRow R = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
                 // Picks the value by column name, while the double-click handler uses index 0;
                 // both assume id comes first in the query.
