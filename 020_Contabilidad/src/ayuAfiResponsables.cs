@@ -205,6 +205,7 @@ namespace Contabilidad {
 		private void dgvAyuda_KeyPress(System.Object sender, System.Windows.Forms.KeyPressEventArgs e)
 		{
 			DataGridViewRow R = dgvAyuda.CurrentRow;
+			if (dgvAyuda.CurrentCell == null) return;
 			int C = dgvAyuda.CurrentCell.ColumnIndex;
 			
             // Printable keys typed on the grid start a search on the current column, with that
@@ -220,7 +221,8 @@ namespace Contabilidad {
 	
 		private void dgvAyuda_CellDoubleClick(System.Object sender, System.Windows.Forms.DataGridViewCellEventArgs e)
 		{
-			DataGridViewRow R = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
+			if (e.RowIndex < 0) return;
+			DataGridViewRow R = dgvAyuda.Rows[e.RowIndex];
 			MdlVariables.retornoInteger = Convert.ToInt64(R.Cells[0].Value);
 			Close();
 		}
@@ -288,8 +290,10 @@ namespace Contabilidad {
 		{
 			// Enter and Escape both return the current row's id and close the window.
 			if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape) {
-				DataGridViewRow R = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
-                MdlVariables.retornoInteger = Convert.ToInt64(R.Cells[0].Value);
+				if (dgvAyuda.CurrentRow != null) {
+					DataGridViewRow R = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
+					MdlVariables.retornoInteger = Convert.ToInt64(R.Cells[0].Value);
+				}
                 Close();
 			}
 		}
