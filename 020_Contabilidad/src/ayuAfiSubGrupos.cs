@@ -272,8 +272,10 @@ namespace Contabilidad
         private void dgvAyuda_KeyPress(System.Object sender, KeyPressEventArgs e)
         {
             var row = dgvAyuda.CurrentRow;
-            // CurrentCell is null when the grid has no rows, so this line throws on an empty
+            // CurrentCell is null when the grid has no rows, so nothing is done on an empty
             // result.
+            if (dgvAyuda.CurrentCell == null)
+                return;
             var index = dgvAyuda.CurrentCell.ColumnIndex;
 
             // Only printable ASCII (space through tilde) opens the search box. Enter, Escape and
@@ -294,6 +296,8 @@ namespace Contabilidad
 
         private void dgvAyuda_CellDoubleClick(System.Object sender, DataGridViewCellEventArgs e)
         {
+            if (dgvAyuda.CurrentRow == null)
+                return;
             var row = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
             // The returned id is always cell 0, which is the id column whatever display order the
             // user has dragged.
@@ -360,8 +364,11 @@ namespace Contabilidad
             // picks the row too.
             if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape)
             {
-                var row = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
-                MdlVariables.retornoInteger = Conversions.ToLong(row.Cells[0].Value);
+                if (dgvAyuda.CurrentRow != null)
+                {
+                    var row = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
+                    MdlVariables.retornoInteger = Conversions.ToLong(row.Cells[0].Value);
+                }
                 this.Close();
             }
         }
