@@ -255,8 +255,8 @@ namespace Contabilidad
         private void dgvAyuda_KeyPress(System.Object sender, KeyPressEventArgs e)
         {
             var row = dgvAyuda.CurrentRow;
-            // Throws when the grid is empty, because there is no current cell then.
-            var index = dgvAyuda.CurrentCell.ColumnIndex;
+            // When the grid is empty there is no current cell, so the last search column is kept.
+            var index = dgvAyuda.CurrentCell != null ? Conversions.ToString(dgvAyuda.CurrentCell.ColumnIndex) : colum;
 
             // Only printable ASCII opens the search panel, with the typed character as its first
             // letter.
@@ -337,8 +337,11 @@ namespace Contabilidad
             // Enter and Escape both select the current row and close the dialog.
             if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape)
             {
-                var row = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
-                MdlVariables.retornoInteger = Conversions.ToLong(row.Cells[0].Value);
+                if (dgvAyuda.CurrentRow != null)
+                {
+                    var row = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
+                    MdlVariables.retornoInteger = Conversions.ToLong(row.Cells[0].Value);
+                }
                 this.Close();
             }
         }
