@@ -170,7 +170,7 @@ namespace Contabilidad
         private void dgvAyuda_KeyPress(object sender, KeyPressEventArgs e)
         {
             DataGridViewRow _Row = dgvAyuda.CurrentRow;
-            int _colAct = dgvAyuda.CurrentCell.ColumnIndex;
+            int _colAct = dgvAyuda.CurrentCell == null ? 0 : dgvAyuda.CurrentCell.ColumnIndex;
             switch (e.KeyChar)
             {
                 // Any printable ASCII key opens the search box with that character already typed.
@@ -272,6 +272,7 @@ namespace Contabilidad
                 // The grid columns are created from this table, so FormatGrid only works after the
                 // data is bound.
                 dgvAyuda.DataSource = _ds.Tables[0];
+                FormatGrid();
                 Pn_Buscar.Visible = false;
                 dgvAyuda.Focus();
                 _cn.Close();
@@ -297,8 +298,11 @@ namespace Contabilidad
             // Return and Escape both return the current row's first cell and close the form.
             if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape)
             {
-                DataGridViewRow _R = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
-                MdlVariables.retornoInteger = Conversions.ToLong(_R.Cells[0].Value);
+                if (dgvAyuda.CurrentRow != null)
+                {
+                    DataGridViewRow _R = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
+                    MdlVariables.retornoInteger = Conversions.ToLong(_R.Cells[0].Value);
+                }
                 Close();
             }
         }
