@@ -223,7 +223,7 @@ namespace Contabilidad
         {
             var fila = dgvAyuda.CurrentRow;
             int cl;
-            cl = dgvAyuda.CurrentCell.ColumnIndex;
+            cl = dgvAyuda.CurrentCell?.ColumnIndex ?? dgvAyuda.CurrentCellAddress.X;
             char letra;
             letra = e.KeyChar;
             if ((letra >= ' ') & (letra <= '~'))
