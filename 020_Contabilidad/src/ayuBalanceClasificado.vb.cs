@@ -460,7 +460,7 @@ namespace Contabilidad
             int cont = 0;
             // Only subclass nodes (level 3) are tested. Natures and classes are never highlighted
             // themselves.
-            foreach (DevComponents.AdvTree.Node n0 in AdvTree2.Nodes[0].Nodes)
+            foreach (DevComponents.AdvTree.Node n0 in AdvTree2.Nodes)
             {
                 foreach (DevComponents.AdvTree.Node n1 in n0.Nodes)
                 {
