@@ -253,6 +253,8 @@ namespace Contabilidad
         private void dgvAyuda_KeyPress(object sender, KeyPressEventArgs e)
         {
             DataGridViewRow row = dgvAyuda.CurrentRow;
+            if (dgvAyuda.CurrentCell == null)
+                return;
             int col = dgvAyuda.CurrentCell.ColumnIndex;
             // Only printable ASCII from space to tilde opens the search box. Enter, Escape and F5
             // are handled in KeyDown instead.
