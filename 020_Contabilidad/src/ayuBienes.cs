@@ -208,7 +208,7 @@ namespace Contabilidad
 		private void dgvAyuda_KeyPress(object sender, System.Windows.Forms.KeyPressEventArgs e)
 		{
 			int ColumnaActual = 0;
-			ColumnaActual = dgvAyuda.CurrentCell.ColumnIndex;
+			if (dgvAyuda.CurrentCell != null) ColumnaActual = dgvAyuda.CurrentCell.ColumnIndex;
 
 			char chrCharCode = e.KeyChar;
 			if (chrCharCode >= 32 & chrCharCode <= 126)
@@ -288,9 +288,12 @@ namespace Contabilidad
 		{
 			if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape)
 			{
-				DataGridViewRow dgvFila = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
+				if (dgvAyuda.CurrentRow != null)
+				{
+					DataGridViewRow dgvFila = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
 
-				MdlVariables.retornoInteger = Conversions.ToLong(dgvFila.Cells[0].Value);
+					MdlVariables.retornoInteger = Conversions.ToLong(dgvFila.Cells[0].Value);
+				}
 				Close();
 			}
 		}
