@@ -205,7 +205,7 @@ namespace Contabilidad
                 strSql = strSql + " WHERE MCE.estado = 1";
                 // Only closings whose type and voucher number are both zero are listed.
                 strSql = strSql + " AND (MCE.tipocomprobante = 0 AND MCE.numerocomprobante = 0)";
-                strSql = strSql + " AND MCE.fechacierre BETWEEN @fecinicio AND @fectermino";
+                strSql = strSql + " AND MCE.fechacierre >= @fecinicio AND MCE.fechacierre < @fectermino";
                 if (Strings.Trim(txtBuscar.Text) != "")
                 {
                     // colum is the index the user was on when typing started. Only 0 (closing
@@ -232,8 +232,9 @@ namespace Contabilidad
     
                 var da = new SqlDataAdapter(strSql, cnn);
                 da.SelectCommand.Parameters.Add("@fecinicio", SqlDbType.Date).Value = FecInicio.Date;
-                // The end date is moved one day later, so BETWEEN also includes that next calendar
-                // day. For example, a range of 1 to 5 matches closings dated 1 through 6.
+                // The end date is moved one day later and left out of the range, so closings at any
+                // time of the end day are listed. For example, a range of 1 to 5 matches closings
+                // dated 1 through 5, whatever their time, and none dated 6.
                 da.SelectCommand.Parameters.Add("@fectermino", SqlDbType.Date).Value = FecTermino.AddDays(1d).Date;
                 // Added on every run even when the SQL has no @buscar. The % wrapping makes it a
                 // contains-match.
@@ -258,7 +259,7 @@ namespace Contabilidad
         private int colum;
         private void dgvAyuda_KeyPress(object sender, KeyPressEventArgs e)
         {
-            int col = dgvAyuda.CurrentCell.ColumnIndex;
+            int col = dgvAyuda.CurrentCell != null ? dgvAyuda.CurrentCell.ColumnIndex : colum;
             if (e.KeyChar >= ' ' && e.KeyChar <= '~')
             {
                 colum = col;
