@@ -168,9 +168,8 @@ namespace Contabilidad
             int row = e.RowIndex;
             if (col >= 0 & row >= 0)
             {
-                // Converting to an integer and back drops leading zeros, so "0012345" comes back
-                // as "12345".
-                MdlVariables.codigocte = Conversions.ToInteger(dgvAyuda.Rows[row].Cells["rutcte"].Value).ToString();
+                // The tax id is handed back as its raw text, so leading zeros are kept.
+                MdlVariables.codigocte = Conversions.ToString(dgvAyuda.Rows[row].Cells["rutcte"].Value);
                 Close();
             }
         }
@@ -212,7 +211,7 @@ namespace Contabilidad
                 // no WHERE clause is added and the first 500 rows come back unsorted. Index 0
                 // searches codcte, 1 rutcte, 3 nomcte and 4 fantasia, following the order of the
                 // SELECT list.
-                if (!Information.IsNothing(colum) & (Conversions.ToDouble(colum) >= 0d & Conversions.ToDouble(colum) <= 4d))
+                if (!Information.IsNothing(colum) && (Conversions.ToDouble(colum) >= 0d & Conversions.ToDouble(colum) <= 4d & Conversions.ToDouble(colum) != 2d))
                 {
                     SQL = SQL + "WHERE ";
                     string argexpr = colum;
@@ -259,6 +258,7 @@ namespace Contabilidad
                 var ds = new DataSet();
                 ADP.Fill(ds);
                 dgvAyuda.DataSource = ds.Tables[0];
+                FormatGrid();
                 Pn_Buscar.Visible = false;
                 dgvAyuda.Focus();
                 SQLConn.Close();
@@ -301,8 +301,7 @@ namespace Contabilidad
                 DataGridViewRow fila = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
                 // Cells[1] is taken by position, which is rutcte in the SELECT order. Users can
                 // drag columns, but that changes only DisplayIndex, not the cell index. This path
-                // hands back the raw text, while a double-click hands back the value converted to
-                // an integer.
+                // hands back the raw text, as a double-click does.
                 MdlVariables.codigocte = Conversions.ToString(fila.Cells[1].Value);
                 Close();
             }
