@@ -367,15 +367,15 @@ namespace Contabilidad
             eS.Font = new Font(AdvTree2.Font.FontFamily, AdvTree2.Font.Size, FontStyle.Bold);
             string descripcion, codigo;
             int n = 0;
-            // The loops walk four levels below the root, and matches are looked for only at the
-            // innermost level.
+            // The loops walk three levels below the root, and matches are looked for only at the
+            // innermost (subclass) level.
             foreach (DevComponents.AdvTree.Node nodo in AdvTree2.Nodes[0].Nodes) // recorre las naturalezas
             {
                 foreach (DevComponents.AdvTree.Node clase in nodo.Nodes)  // recorre las clases
                 {
                     foreach (DevComponents.AdvTree.Node subC in clase.Nodes) // recorre las subclases 
                     {
-                        foreach (DevComponents.AdvTree.Node subSubC in subC.Nodes) // recorre las cuentas de la subclase
+                        DevComponents.AdvTree.Node subSubC = subC; // la subclase actual
                         {
                             // By description, the match ignores case and looks for the search text
                             // anywhere in cell 1. An empty search text matches every node reached.
