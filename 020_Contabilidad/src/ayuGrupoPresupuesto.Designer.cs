@@ -240,6 +240,8 @@ namespace Contabilidad
         private void dgvAyuda_CellDoubleClick(object sender, DataGridViewCellEventArgs e)
         {
             System.Windows.Forms.DataGridViewRow _row = null;
+            if (e.RowIndex < 0 || dgvAyuda.CurrentRow == null)
+                return;
             _row = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
 
             MdlVariables.retornoInteger = (long)(Conversions.ToLong(_row.Cells["codigo"].Value));
