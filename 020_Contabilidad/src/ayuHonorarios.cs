@@ -338,7 +338,9 @@ namespace Contabilidad
 		{
 			//retornar en la variable el numero del documento seleccionado
 			
-			DataGridViewRow fi = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
+			if (e.RowIndex < 0 || e.RowIndex >= dgvAyuda.Rows.Count)
+				return;
+			DataGridViewRow fi = dgvAyuda.Rows[e.RowIndex];
 			//no requiere el Return, Close cierra el fromulario actual
 			//la siguiente variable queda lista para recuperar su valor una vez cerrada la ventana actual
 			MdlVariables.retornoInteger = Conversions.ToLong(fi.Cells["numero"].Value);
