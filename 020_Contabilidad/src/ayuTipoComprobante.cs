@@ -268,6 +268,8 @@ namespace Contabilidad
 		//*********************************************************************************
 		private void dgvAyuda_CellDoubleClick(object sender, DataGridViewCellEventArgs e)
 		{
+			if (dgvAyuda.CurrentRow == null)
+				return;
 			DataGridViewRow fila = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
 			MdlVariables.retornoInteger = Conversions.ToLong(fila.Cells[0].Value);
 			Close();
