@@ -490,14 +490,15 @@ namespace Contabilidad
                 {
                     impresoraSel = array[2];
                     int.TryParse(array[3], out result2);
+                    result2 += 1;
                 }
                 else
                 {
                     impresoraSel = array[0];
                     int.TryParse(array[1], out result2);
-                    // Only the document-entry path shifts the layout mode up by one, so 1 becomes
-                    // 2 (first layout only) and 2 becomes 3 (second and third layouts). Point of
-                    // sale keeps 1, which previews both the first and second layouts. Any other
+                    // Both paths shift the layout mode up by one, so 1 becomes 2 (first layout
+                    // only) and 2 becomes 3 (second and third layouts). A mode of 0 becomes 1,
+                    // which previews both the first and second layouts. Any other
                     // value matches no case below, leaves the adapter null and ends in the logged
                     // error.
                     result2 += 1;
@@ -580,7 +581,7 @@ namespace Contabilidad
                 dataSet = new DataSet();
                 dataSet = Ds_Plantilla();
                 // The first layout is shown for modes 1 and 2, and the second for modes 1 and 3.
-                // So point of sale mode 1 can open two viewers.
+                // So a configured layout mode of 0 can open two viewers.
                 flag = (!Information.IsNothing(stiReport) & ((result2 == 1) | (result2 == 2)));
                 if (flag)
                 {
