@@ -36,7 +36,7 @@ public partial class FrmCuentasCorrientes : DevComponents.DotNetBar.Office2007Ri
 				}
 				if (Operators.CompareString(MdlVariables.rutCliente, "", TextCompare: false) != 0)
 				{
-					txtNumLegalCte.Text = MdlVariables.codigocte;
+					txtNumLegalCte.Text = MdlVariables.rutCliente;
 				}
 			}
 			else
