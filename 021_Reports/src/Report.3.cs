@@ -183,7 +183,7 @@ public partial class Report : Stimulsoft.Report.StiReport
         // Renaming one side without the other leaves those sources with no database to run
         // against. The connection string sets a 200-second connect timeout, separate from the 30
         // passed to each source's base constructor.
-        this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPeldarexAlremex", "ConexiónPeldarexAlremex", @"Connect Timeout=200;Initial Catalog=CONTABILIDAD_DEMO;Integrated Security=False;Password=<password>;User ID=sa;Data Source=db.example,49172;Persist Security Info=False", false));
+        this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPeldarexAlremex", "ConexiónPeldarexAlremex", @"Connect Timeout=200;Initial Catalog=CONTABILIDAD_DEMO;Integrated Security=False;Password=" + Environment.GetEnvironmentVariable("CONTABILIDAD_DB_PASSWORD") + ";User ID=" + Environment.GetEnvironmentVariable("CONTABILIDAD_DB_USER") + ";Data Source=db.example,49172;Persist Security Info=False", false));
         ((Stimulsoft.Report.Dictionary.StiDataSource)this.sp_Registro_Sel).Connecting += new System.EventHandler(this.Getsp_Registro_Sel_SqlCommand);
         ((Stimulsoft.Report.Dictionary.StiDataSource)this.sp_conTestDatosCuentasComprobantes).Connecting += new System.EventHandler(this.Getsp_conTestDatosCuentasComprobantes_SqlCommand);
         ((Stimulsoft.Report.Dictionary.StiDataSource)this.sp_conTestDatosItemComprobantes).Connecting += new System.EventHandler(this.Getsp_conTestDatosItemComprobantes_SqlCommand);
