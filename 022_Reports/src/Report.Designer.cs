@@ -302,7 +302,7 @@ namespace Reports
         #region StiGroupFooterBand handlers
         private void GroupFooterBand2_Conditions(object sender, System.EventArgs e)
         {
-            if (Stimulsoft.Report.Totals.Sum(GroupHeaderBand2, this, "GetTotal3") == 0 || (sp_conEstadoResultadoDetallado.descripcionER).ToString().ToLower() == ToString("").ToLower())
+            if ((Stimulsoft.Report.Totals.Sum(GroupHeaderBand2, this, "GetTotal3") == 0 && (acumulado != 1 || (decimal)ChangeType(Text47_Sum.GetValue(), typeof(decimal), true) == 0)) || (sp_conEstadoResultadoDetallado.descripcionER).ToString().ToLower() == ToString("").ToLower())
             {
                 ((Stimulsoft.Report.Components.IStiBrush)sender).Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(System.Drawing.Color.Transparent);
                 ((Stimulsoft.Report.Components.IStiBorder)sender).Border = (Stimulsoft.Base.Drawing.StiBorder)((Stimulsoft.Report.Components.IStiBorder)sender).Border.Clone();
