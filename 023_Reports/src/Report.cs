@@ -255,10 +255,10 @@ namespace Reports
 
         private void GroupFooterBand5_Conditions(object sender, System.EventArgs e)
         {
-            // The type-total footer reuses the GroupHeaderBand5 (cuentaER) total and not a total
-            // per codTipoTotal. Its visibility therefore depends on the last account group read
-            // before it, plus whether descTipoTotal matches the text of ToString("").
-            if (((Stimulsoft.Report.Totals.Sum(this.GroupHeaderBand5, this, "GetTotal7") == ((decimal)(0))) 
+            // The type-total footer uses the GroupHeaderBand4 (codTipoTotal) total. Its visibility
+            // therefore depends on the whole type's month sum, plus whether descTipoTotal matches
+            // the text of ToString("").
+            if (((Stimulsoft.Report.Totals.Sum(this.GroupHeaderBand4, this, "GetTotal7") == ((decimal)(0))) 
                         || (this.sp_conEstadoResultadoDetallado.descTipoTotal.ToString().ToLower() == this.ToString("").ToLower())))
             {
                 ((IStiBrush)(sender)).Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(Color.Transparent);
@@ -282,9 +282,9 @@ namespace Reports
         public void Text90__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
             // This uses the deferred total from Text85 over saldoMes, but it sits in the footer
-            // driven by descTipoTotal. It is still scoped to GroupHeaderBand5, so the reset point
-            // follows that band and not the codTipoTotal header.
-            e.Value = ("#%#{Sum(GroupHeaderBand5,sp_conEstadoResultadoDetallado.saldoMes)}");
+            // driven by descTipoTotal. It is scoped to GroupHeaderBand4, so the reset point
+            // follows the codTipoTotal header.
+            e.Value = ("#%#{Sum(GroupHeaderBand4,sp_conEstadoResultadoDetallado.saldoMes)}");
             e.StoreToPrinted = true;
         }
 
@@ -310,9 +310,9 @@ namespace Reports
 
         public void Text91__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
-            // This is the accumulated counterpart of Text90, scoped to GroupHeaderBand5 in the
+            // This is the accumulated counterpart of Text90, scoped to GroupHeaderBand4 in the
             // same way.
-            e.Value = ("#%#{Sum(GroupHeaderBand5,sp_conEstadoResultadoDetallado.saldoAcumulado)}");
+            e.Value = ("#%#{Sum(GroupHeaderBand4,sp_conEstadoResultadoDetallado.saldoAcumulado)}");
             e.StoreToPrinted = true;
         }
 
