@@ -36,8 +36,8 @@ namespace SentPrecioPrioridad
             codPrioridad = checked((int)max.MaximoMas1("CODPrioridad", "PRECIOPrioridad", cnn));
             if (codPrioridad == 0)
                 codPrioridad = 1;
-            b = DateTime.Parse(DateAndTime.Now.ToString(),formato);
-            strFecha = b.ToString();
+            b = DateAndTime.Now;
+            strFecha = b.ToString("s");
             myTrans = cnn.BeginTransaction(IsolationLevel.ReadCommitted, "PrecioPrioridadInsertar");
             comandotrans.Connection = cnn;
             comandotrans.Transaction = myTrans;
@@ -47,7 +47,8 @@ namespace SentPrecioPrioridad
                 if (ordenant > 0)
                 {
                     sql = "";
-                    sql = "UPDATE PRECIOPrioridad SET ORDEN = ORDEN+1 WHERE ORDEN >= " + orden + " and ORDEN < " + ordenant + " ";
+                    sql = "UPDATE PRECIOPrioridad SET ORDEN = ORDEN+1 WHERE ORDEN >= " + orden + " and ORDEN < " + ordenant + " AND CODEMPRESA = @codEmpresaOrden ";
+                    comandotrans.Parameters.AddWithValue("@codEmpresaOrden", codEmpresa ?? "");
                     comandotrans.CommandText = sql;
                     comandotrans.ExecuteNonQuery();
                 }
@@ -113,8 +114,8 @@ namespace SentPrecioPrioridad
             cnn = new SqlConnection();
             cnn = ser.Abrir();
             SqlCommand comandotrans = cnn.CreateCommand();
-            b = DateTime.Parse(DateAndTime.Now.ToString(),formato);
-            strFecha = b.ToString();
+            b = DateAndTime.Now;
+            strFecha = b.ToString("s");
             myTrans = cnn.BeginTransaction(IsolationLevel.ReadCommitted, "PrecioPrioridadModificar");
             comandotrans.Connection = cnn;
             comandotrans.Transaction = myTrans;
@@ -126,14 +127,14 @@ namespace SentPrecioPrioridad
                     if (ordenant < orden)
                     {
                         sql = "";
-                        sql = "UPDATE PRECIOPrioridad SET ORDEN = ORDEN-1 WHERE ORDEN > " + ordenant + " and ORDEN <= " + orden + " ";
+                        sql = "UPDATE PRECIOPrioridad SET ORDEN = ORDEN-1 WHERE ORDEN > " + ordenant + " and ORDEN <= " + orden + " AND CODEMPRESA = (SELECT CODEMPRESA FROM PRECIOPrioridad WHERE CODPrioridad = " + codPrioridad + ") ";
                         comandotrans.CommandText = sql;
                         comandotrans.ExecuteNonQuery();
                     }
                     else
                     {
                         sql = "";
-                        sql = "UPDATE PRECIOPrioridad SET ORDEN = ORDEN+1 WHERE ORDEN >= " + orden + " and ORDEN < " + ordenant + " ";
+                        sql = "UPDATE PRECIOPrioridad SET ORDEN = ORDEN+1 WHERE ORDEN >= " + orden + " and ORDEN < " + ordenant + " AND CODEMPRESA = (SELECT CODEMPRESA FROM PRECIOPrioridad WHERE CODPrioridad = " + codPrioridad + ") ";
                         comandotrans.CommandText = sql;
                         comandotrans.ExecuteNonQuery();
                     }
@@ -222,6 +223,7 @@ namespace SentPrecioPrioridad
             }
             finally
             {
+                cnn.Close();
             }
         }
     }
