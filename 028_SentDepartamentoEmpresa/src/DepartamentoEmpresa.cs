@@ -59,10 +59,8 @@ namespace SentDepartamentoEmpresa
             if (codDepartamento == 0)
                 codDepartamento = 1;
 
-            // Round-trips the current time through text in the es-PY culture and stores it as a
-            // string. FECGRA therefore receives whatever Conversions.ToString produces, not a
-            // typed date parameter.
-            b = DateTime.Parse(Conversions.ToString(DateAndTime.Now), formato);
+            // Takes the current time directly. FECGRA receives it as a typed date parameter.
+            b = DateAndTime.Now;
             strFecha = Conversions.ToString(b);
 
             try
@@ -81,13 +79,14 @@ namespace SentDepartamentoEmpresa
                 "'" + Conversions.ToString(codEmpresa) + "', " +
                 "@codigo," +
                 "@descripcion," +
-                "'" + strFecha + "')";
+                "@fecgra)";
 
                 cmd = new SqlCommand(sql, cnn);
                 // A null codigo or descripcion is sent as DBNull, so the column stores NULL rather
                 // than an empty string.
                 cmd.Parameters.AddWithValue("@codigo", (object)codigo ?? DBNull.Value);
                 cmd.Parameters.AddWithValue("@descripcion", (object)descripcion ?? DBNull.Value);
+                cmd.Parameters.AddWithValue("@fecgra", b);
                 cmd.ExecuteNonQuery();
 
                 // codDepartamento was forced to at least 1 above, so a successful insert reports
@@ -120,7 +119,7 @@ namespace SentDepartamentoEmpresa
             cnn = new SqlConnection();
             cnn = ser.Abrir();
 
-            b = DateTime.Parse(Conversions.ToString(DateAndTime.Now), formato);
+            b = DateAndTime.Now;
             strFecha = Conversions.ToString(b);
             try
             {
@@ -128,11 +127,12 @@ namespace SentDepartamentoEmpresa
                 sql = "UPDATE DEPARTAMENTOEMPRESA " +
                 "SET CODUSUARIO = '" + Conversions.ToString(codUsuario) + "', " +
                 "DESDEPARTAMENTO = @desdepartamento, " +
-                "FECGRA = '" + strFecha + "' " +
+                "FECGRA = @fecgra " +
                 "WHERE CODDEPARTAMENTO ='" + Conversions.ToString(coddepartamento) + "'";
 
                 cmd = new SqlCommand(sql, cnn);
                 cmd.Parameters.AddWithValue("@desdepartamento", (object)desdepartamento ?? DBNull.Value);
+                cmd.Parameters.AddWithValue("@fecgra", b);
                 cmd.ExecuteNonQuery();
 
                 // Returns true even when the WHERE matches no row, because the affected-row count
