@@ -226,7 +226,7 @@ namespace SentEmpresa
                 // only skips that one letterhead, and the method still returns true.
                 try
                 {
-                    if (!string.IsNullOrEmpty(direccionImagen))
+                    if (!string.IsNullOrEmpty(direccionImagen) && !cmd.Parameters.Contains("@IMAGEN"))
                     {
                         file = new FileStream(direccionImagen, FileMode.Open);
                         datos = new Byte[file.Length + 1];
@@ -245,6 +245,7 @@ namespace SentEmpresa
                 }
                 catch (Exception e2)
                 {
+                    if (file != null) file.Close();
                     
                 }
 
@@ -270,6 +271,7 @@ namespace SentEmpresa
                 }
                 catch (Exception e2)
                 {
+                    if (file2 != null) file2.Close();
                     
                 }
 
@@ -294,6 +296,7 @@ namespace SentEmpresa
                 }
                 catch (Exception e2)
                 {
+                    if (file3 != null) file3.Close();
                     
                 }
 
@@ -317,6 +320,7 @@ namespace SentEmpresa
                 }
                 catch (Exception e2)
                 {
+                    if (file4 != null) file4.Close();
                  
                 }
 
@@ -340,6 +344,7 @@ namespace SentEmpresa
                 }
                 catch (Exception e2)
                 {
+                    if (file5 != null) file5.Close();
                   
                 }
                 try
@@ -362,6 +367,7 @@ namespace SentEmpresa
                 }
                 catch (Exception e2)
                 {
+                    if (file6 != null) file6.Close();
                 
                 }
 
@@ -385,11 +391,13 @@ namespace SentEmpresa
                 }
                 catch (Exception e2)
                 {
+                    if (file8 != null) file8.Close();
                
                 }
             }
             catch (Exception e1)
             {
+                if (file != null) file.Close();
                 // Only failures outside the per-image blocks get here. The full exception text is
                 // shown to the user before returning false.
                 Interaction.MsgBox("" + e1.ToString(), MsgBoxStyle.OkOnly, null);
@@ -456,8 +464,8 @@ namespace SentEmpresa
 
         /// <summary>
         /// Returns an open SqlDataReader of code and trimmed trade name, sorted by trade name. The
-        /// connection is not closed here. The caller must close the reader, and closing it does not
-        /// close the connection unless the command is changed to use
+        /// connection is not closed here. The caller must close the reader, and closing it also
+        /// closes the connection, because the command uses
         /// CommandBehavior.CloseConnection.
         /// </summary>
         public SqlDataReader TodosLasEmpresas()
@@ -474,7 +482,7 @@ namespace SentEmpresa
                 cmd = new SqlCommand(sql, cnn);
                 // The reader keeps using cnn. Any later method on this same instance reassigns cnn
                 // and cmd, so the reader should be consumed first.
-                dr = cmd.ExecuteReader();
+                dr = cmd.ExecuteReader(CommandBehavior.CloseConnection);
 
                 return dr;
             }
