@@ -118,8 +118,8 @@ namespace Reports
         /// </summary>
         public void GetGrupoiNFO_SqlCommand(object sender, System.EventArgs e)
         {
-            // The group is looked up by code only, using the value of GrupoI.
-            this.GrupoiNFO.SqlCommand = "SELECT codigo, descripcion\r\nFROM preGrupos WHERE codigo=" + SqlLiteral(this.ToString(GrupoI));
+            // The group is looked up by code within the selected period, using the value of GrupoI.
+            this.GrupoiNFO.SqlCommand = "SELECT codigo, descripcion\r\nFROM preGrupos WHERE codigo=" + SqlLiteral(this.ToString(GrupoI)) + " AND periodo=" + SqlLiteral(this.ToString(periodo));
         }
         /// <summary>
         /// This holds one row of company data from sp_Registro_Sel, used for the report header.
