@@ -52,7 +52,7 @@ namespace SentActivoFijo
 					codactivo = Conversions.ToLong ("NULL");
 				}
 				
-				if (Conversions.ToDouble(codcomprobante) == 0) {
+				if (Conversion.Val(codcomprobante) == 0) {
 					codcomprobante = "NULL";
 				}
 				
@@ -297,9 +297,9 @@ namespace SentActivoFijo
 				cmd.Connection = cnn;
 				cmd.Transaction = myTrans;
 
-				// As on insert, this conversion sits outside the try block, so a non-numeric
-				// voucher code raises an exception to the caller instead of returning false.
-				if (Conversions.ToDouble(codcomprobante) == 0)
+				// As on insert, Val yields 0 for empty text, so an empty or zero voucher code
+				// is stored as NULL.
+				if (Conversion.Val(codcomprobante) == 0)
 				{
 					codcomprobante = "NULL";
 				}
