@@ -37,11 +37,11 @@ namespace SentContactoC
         {
             cnn = new SqlConnection();
             cnn = ser.Abrir();
-            // The current time is turned into text and parsed back with es-PY rules. Below,
-            // strFecha is built from b with the current culture, not es-PY, and is pasted into the
-            // SQL as a quoted literal.
-            b = DateTime.Parse(Conversions.ToString(DateAndTime.Now), formato);
-            strFecha = Conversions.ToString(b);
+            // The current time is taken directly. Below, strFecha is built from b in the sortable
+            // ISO form, which the server reads the same whatever the culture, and is pasted into
+            // the SQL as a quoted literal.
+            b = DateAndTime.Now;
+            strFecha = b.ToString("s");
             int functionReturnValue = 0;
             try
             {
@@ -108,8 +108,8 @@ namespace SentContactoC
         {
             cnn = new SqlConnection();
             cnn = ser.Abrir();
-            b = DateTime.Parse(Conversions.ToString(DateAndTime.Now), formato);
-            strFecha = Conversions.ToString(b);
+            b = DateAndTime.Now;
+            strFecha = b.ToString("s");
             bool functionReturnValue = false;
             try
             {
