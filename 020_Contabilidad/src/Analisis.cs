@@ -213,8 +213,8 @@ namespace Contabilidad
                 blnResult = true;
             }
 
-            // The flag is set to true even when nothing was deleted.
-            _isondatabase = true;
+            // After the delete the record is no longer stored, so a following Grabar inserts it.
+            _isondatabase = false;
             return blnResult;
         }
 
@@ -230,7 +230,7 @@ namespace Contabilidad
                 blnResult = true;
             }
 
-            _isondatabase = true;
+            _isondatabase = false;
             return blnResult;
         }
 
