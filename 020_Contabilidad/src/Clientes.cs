@@ -1740,7 +1740,7 @@ namespace Contabilidad
                 resultado = true;
             }
 
-            _isondatabase = true;
+            _isondatabase = false;
 
             return resultado;
         }
