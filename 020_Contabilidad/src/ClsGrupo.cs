@@ -128,7 +128,7 @@ namespace Contabilidad
                 Borrar = _bd.EjecutarSQL(sql, false, true);
             }
 
-            _isondatabase = true;
+            _isondatabase = false;
             return Borrar;
         }
         public bool Uso()
