@@ -279,8 +279,8 @@ namespace Contabilidad
 			return true;
 		}
 		/// <summary>
-		/// Deletes only when the record was read or saved; returns false otherwise. The flag stays
-		/// true either way.
+		/// Deletes only when the record was read or saved; returns false otherwise. The flag is
+		/// false afterwards, so a following Grabar inserts.
 		/// </summary>
 		public bool Borrar()
 		{
@@ -292,7 +292,7 @@ namespace Contabilidad
 				_bd.EjecutarSQL(_cadena);
 				_Borrar = true;
 			}
-			_isondatabase = true;
+			_isondatabase = false;
 			return _Borrar;
 		}
 		/// <summary>
