@@ -236,7 +236,7 @@ namespace Contabilidad
                 _bd.EjecutarSQL(sql, false, true);
                 function = true;
             }
-            _isondatabase = true;
+            _isondatabase = false;
             return function;
         }
 
