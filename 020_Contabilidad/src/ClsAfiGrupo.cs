@@ -182,10 +182,10 @@ namespace Contabilidad
                         {
                             cmd.CommandType = CommandType.StoredProcedure;
                             cmd.Parameters.AddWithValue("@id", Id);
-                            // A null Nombre or Descripcion adds a parameter with no value, which
-                            // SQL Server treats as missing, so the save fails and returns false.
-                            cmd.Parameters.AddWithValue("@nombre", Nombre);
-                            cmd.Parameters.AddWithValue("@descripcion", Descripcion);
+                            // A null Nombre or Descripcion is sent as DBNull.Value, so the
+                            // parameter is always supplied to the procedure.
+                            cmd.Parameters.AddWithValue("@nombre", (object)Nombre ?? DBNull.Value);
+                            cmd.Parameters.AddWithValue("@descripcion", (object)Descripcion ?? DBNull.Value);
                             conexion.Open();
                             cmd.ExecuteNonQuery();
                             return true;
