@@ -109,8 +109,8 @@ namespace Contabilidad
 					{
 						cmd.CommandType = System.Data.CommandType.StoredProcedure;
 						cmd.Parameters.AddWithValue("@id", Id);
-						cmd.Parameters.AddWithValue("@nombre", Nombre);
-						cmd.Parameters.AddWithValue("@descripcion", Descripcion);
+						cmd.Parameters.AddWithValue("@nombre", (object)Nombre ?? DBNull.Value);
+						cmd.Parameters.AddWithValue("@descripcion", (object)Descripcion ?? DBNull.Value);
 
 						cnn.Open();
 						cmd.ExecuteNonQuery();
