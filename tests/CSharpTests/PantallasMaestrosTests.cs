@@ -206,6 +206,20 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void AnalisisSeEliminaSoloEnSuTipo()
+        {
+            SentBaseDatos.Ejecutar("DELETE FROM conAnalisis WHERE codigoAnalisis = 991");
+            // El mismo codigo 991 en dos tipos de analisis: se elimina el del tipo leido.
+            SentBaseDatos.Ejecutar("INSERT INTO conAnalisis (tipoAnalisis, codigoAnalisis, descripcion) VALUES (98, 991, 'CENTRO A'), (99, 991, 'PROYECTO A')");
+            var leido = new Analisis(MdlVariables.StrCon) { tipo = "99", codana = "991" };
+            Assert.True(leido.Leer());
+            Assert.True(leido.Borrar());
+            Assert.Null(Ejecutar("SELECT descripcion FROM conAnalisis WHERE tipoAnalisis = 99 AND codigoAnalisis = 991"));
+            Assert.Equal("CENTRO A", Ejecutar("SELECT descripcion FROM conAnalisis WHERE tipoAnalisis = 98 AND codigoAnalisis = 991"));
+            SentBaseDatos.Ejecutar("DELETE FROM conAnalisis WHERE codigoAnalisis = 991");
+        }
+
+        [Fact]
         public void AnalisisYFormaDePagoEnUsoNoSeEliminanConMensaje()
         {
             const string borrar = "DELETE FROM conAnalisis WHERE codigoAnalisis = 991; DELETE FROM conComprobantes WHERE analisis = 991;" +
