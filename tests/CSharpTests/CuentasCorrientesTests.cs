@@ -332,5 +332,17 @@ namespace CSharpTests
             Assert.Equal("SERVICIOS", Leer("SELECT gircte FROM conCtacte WHERE rutcte = " + Rut).Rows[0][0]);
             Assert.Equal(1, Leer("SELECT rutcte FROM conCtacte WHERE rutcte = " + Rut).Rows.Count);
         }
+
+        [Fact]
+        public void CuentaCorrienteSinMarcaDeAprobacionSeLeeConSuNombreDeFantasia()
+        {
+            MdlVariables.StrCon = Conexion;
+            Leer("DELETE FROM conCtacte WHERE rutcte = " + Rut);
+            // Una cuenta con nombre de fantasia y sin la marca norequiereaprobacion (NULL).
+            Leer("INSERT INTO conCtacte (rutcte, digcte, nomcte, fantasia) VALUES (" + Rut + ", '5', 'PROVEEDOR DE PRUEBA', 'FERRETERIA CENTRAL')");
+            var leida = new Clientes(MdlVariables.StrCon) { rutcte = Rut.ToString() };
+            Assert.True(leida.Leer());
+            Assert.Equal("FERRETERIA CENTRAL", leida.fantasia);
+        }
     }
 }
