@@ -160,6 +160,22 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void FondoConMontoConDecimalesSeGraba()
+        {
+            EnPantalla(() =>
+            {
+                Ejecutar("DELETE FROM rendFondos WHERE codigoFondo = '9032'");
+                // Como FrmFondos.Grabar con el monto 1500,5
+                var fondo = new ClsFondos(MdlVariables.StrCon) { codigoFondo = "9032", fecha = new DateTime(2032, 3, 1), descripcionFondo = "CAJA CHICA",
+                    colaborador = "77100100", codigoTipoFondo = "1", monto = 1500.5m, saldo = 1500.5m, estado = "0", nuevo = 1,
+                    fecing = new DateTime(2032, 3, 1), fecmod = new DateTime(2032, 3, 1) };
+                Assert.True(fondo.guardarFondo());
+                Assert.Equal(1500.5m, Convert.ToDecimal(Ejecutar("SELECT monto FROM rendFondos WHERE codigoFondo = '9032'")));
+                Ejecutar("DELETE FROM rendFondos WHERE codigoFondo = '9032'");
+            });
+        }
+
+        [Fact]
         public void LineaDigitadaDeLaRendicionMuestraLaDescripcionDeSuConcepto()
         {
             EnPantalla(() =>
