@@ -155,7 +155,7 @@ namespace Contabilidad
                 Borrar = true;
             }
 
-            _isondatabase = true;
+            _isondatabase = false;
             return Borrar;
         }
         public string Uso()
