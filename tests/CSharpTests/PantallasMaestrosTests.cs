@@ -45,6 +45,22 @@ namespace CSharpTests
             InformesContables.Limpiar(2091);
         }
 
+        [Fact]
+        public void EliminarUnaClaseDelPlanDejaLaMismaClaseDeOtroAño()
+        {
+            InformesContables.Limpiar(2089);
+            InformesContables.Limpiar(2091);
+            foreach (int año in new[] { 2089, 2091 })
+                InformesContables.Clasificacion("conPlanCuentas", año, "1010000", "ACTIVO CIRCULANTE", 1, 1, 0);
+            // Como FrmPlandeCuentas.BtnEliminar_Click con una clase (nivel 2) del periodo 2091.
+            var clase = new ClsPlandeCuentas(MdlVariables.StrCon) { Periodo = 2091, Cuenta = "1010000", Naturaleza = 1, Clase = 1 };
+            Assert.True(clase.Eliminar_Clase(2091, 1));
+            Assert.Null(Ejecutar("SELECT descripcion FROM conPlanCuentas WHERE periodo = 2091 AND cuenta = '1010000'"));
+            Assert.Equal("ACTIVO CIRCULANTE", Ejecutar("SELECT descripcion FROM conPlanCuentas WHERE periodo = 2089 AND cuenta = '1010000'"));
+            InformesContables.Limpiar(2089);
+            InformesContables.Limpiar(2091);
+        }
+
         /// <summary>Muestra el dialogo, comprueba que su boton Aceptar esta a la vista, escribe la descripcion y acepta.</summary>
         private static string Dialogo(System.Windows.Forms.Form frm, string descripcion)
         {
