@@ -149,6 +149,27 @@ namespace CSharpTests
             }
         }
 
+        [Fact]
+        public void OpcionesDeUnaEmpresaSinFilaSeGrabanComoFilaNueva()
+        {
+            MdlVariables.StrCon = Conexion;
+            DataTable parametros = Leer("SELECT * FROM conParametros");
+            try
+            {
+                Leer("DELETE FROM conParametros");
+                var nuevos = new ClsParametrosCon(MdlVariables.StrCon);
+                Assert.False(nuevos.Leer());
+                nuevos.Periodo = 2026;
+                nuevos.Mes = 7;
+                Assert.True(nuevos.Grabar());
+                Assert.Equal(new[] { 2026, 7 }, Leer("SELECT periodo, mes FROM conParametros").Rows[0].ItemArray.Select(Convert.ToInt32).ToArray());
+            }
+            finally
+            {
+                Reponer("conParametros", parametros);
+            }
+        }
+
         /// <summary>
         /// Tablas > Tabla Ctas Corrientes (FrmCuentasCorrientes con su Load); con un rut, la cuenta de prueba (cliente,
         /// comuna 1) queda en conCtacte y la ficha la muestra como despues de la ayuda (Consulta).
