@@ -249,6 +249,9 @@ namespace CSharpTests
             string Archivo(string nombre) => Path.Combine(carpeta, nombre + "04" + año + (nombre.Contains("_NPG_") ? ".SPF" : ".TXT"));
             foreach (string nombre in new[] { "LCOMPRA", "LC_NPG_", "LVENTA", "LV_NPG_" })
                 File.Delete(Archivo(nombre));
+            // Ventas en Acepta de un año que no es el de VenParametros: el nombre y la caratula llevan el año pedido
+            string otroAño = Path.Combine(carpeta, "LVENTA04" + (año + 1) + ".TXT");
+            File.Delete(otroAño);
             var escritos = new Dictionary<string, string>();
             EnPantalla(() =>
             {
@@ -262,6 +265,7 @@ namespace CSharpTests
                 libros.Generar(1, 0, año, Mes);
                 escritos["acepta"] = File.ReadAllText(Archivo("LVENTA"));
                 File.Delete(Archivo("LVENTA"));
+                libros.Generar(1, 0, año + 1, Mes);
                 libros.Generar(1, 1, año, Mes);
                 libros.Generar(1, 2, año, Mes);
                 libros.Close();
@@ -270,6 +274,7 @@ namespace CSharpTests
             Assert.Contains("|0000000501|", File.ReadAllText(Archivo("LC_NPG_")));
             Assert.Contains("33|9001|", escritos["acepta"]);
             Assert.Contains("|" + año + "-04|", escritos["acepta"]);
+            Assert.Contains("|" + (año + 1) + "-04|", File.ReadAllText(otroAño));
             Assert.Contains("|04-" + año + "|VENTA|", File.ReadAllText(Archivo("LV_NPG_")));
             Assert.Contains("d:   033|0000009001|", File.ReadAllText(Archivo("LV_NPG_")));
             Assert.Contains("B;33;;1;0;0;2000;;380;", File.ReadAllText(Archivo("LVENTA")));
