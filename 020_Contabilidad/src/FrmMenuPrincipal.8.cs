@@ -535,8 +535,8 @@ namespace Contabilidad
         {
             try
             {
-                int total = 0;
-                int difer = 0;
+                decimal total = 0;
+                decimal difer = 0;
                 int cont0 = 0;
                 txtTotRendicion.Text = Conversions.ToString(0);
                 foreach (DataGridViewRow row in dgvRendiciones.Rows)
@@ -547,9 +547,9 @@ namespace Contabilidad
                         // DBNull becomes 0 before the comparison, so null amounts fail the > 0
                         // test and are not added.
                         if (Operators.ConditionalCompareObjectGreater(Interaction.IIf(Information.IsDBNull(row.Cells["totalrendicion"].Value), 0, row.Cells["totalrendicion"].Value), 0, false))
-                            total = Conversions.ToInteger(Operators.AddObject(total, row.Cells["totalrendicion"].Value));
+                            total = Conversions.ToDecimal(Operators.AddObject(total, row.Cells["totalrendicion"].Value));
                         if (Operators.ConditionalCompareObjectGreater(Interaction.IIf(Information.IsDBNull(row.Cells["diferencia"].Value), 0, row.Cells["diferencia"].Value), 0, false))
-                            difer = Conversions.ToInteger(Operators.AddObject(difer, row.Cells["diferencia"].Value));
+                            difer = Conversions.ToDecimal(Operators.AddObject(difer, row.Cells["diferencia"].Value));
                     }
                 }
 
