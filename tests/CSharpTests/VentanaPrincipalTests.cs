@@ -171,6 +171,27 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void GrillaGastosSumaLosMontosConSusDecimales()
+        {
+            object decimales = SentBaseDatos.Ejecutar("SELECT permitirDecimales FROM conParametros");
+            SentBaseDatos.Ejecutar("DELETE FROM rendGastos WHERE codigo IN (95023, 95024)");
+            SentBaseDatos.Ejecutar("INSERT INTO rendGastos (codigo, titulo, fecha, concepto, rut, tipoDocumento, numeroDocumento, monto, Estado, loging) VALUES " +
+                                   "(95023, 'TAXI', @p0, 0, '95021009', 33, 3, 1000.50, '1', 'admin'), (95024, 'TAXI', @p0, 0, '95021009', 33, 4, 1000.50, '1', 'admin')", DateTime.Today);
+            SentBaseDatos.Ejecutar("UPDATE conParametros SET permitirDecimales = 'True'");
+            try
+            {
+                EnVentana(menu =>
+                {
+                    Clic(Campo<object>(menu, "BtnGrillaGastos"));
+                    Campo<TextBox>(menu, "TxtRutGasto").Text = "95021009";
+                    Clic(Campo<object>(menu, "ButtonX17"));
+                    Assert.Equal("2.001,00", Campo<TextBox>(menu, "TxtTotalGastos").Text);
+                });
+            }
+            finally { SentBaseDatos.Ejecutar("UPDATE conParametros SET permitirDecimales = @p0", decimales); }
+        }
+
+        [Fact]
         public void FondosEmitidosListaElFondoDeHoyConSusRendiciones()
         {
             SentBaseDatos.Ejecutar("DELETE FROM rendEncabezado WHERE fondo = 'F95021'; DELETE FROM rendFondos WHERE codigoFondo = 'F95021'");
