@@ -207,6 +207,28 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void FondosEmitidosSumaMontosYSaldosConSusDecimales()
+        {
+            object decimales = SentBaseDatos.Ejecutar("SELECT permitirDecimales FROM conParametros");
+            SentBaseDatos.Ejecutar("DELETE FROM rendFondos WHERE codigoFondo IN ('F95024', 'F95025')");
+            SentBaseDatos.Ejecutar("INSERT INTO rendFondos (codigoFondo, fecha, descripcionFondo, colaborador, codigoTipoFondo, monto, estado, saldo) VALUES " +
+                                   "('F95024', @p0, 'VIAJE', '95021009', '1', 1000.50, '0', 250.25), ('F95025', @p0, 'VIAJE', '95021009', '1', 1000.50, '0', 250.25)", DateTime.Today);
+            SentBaseDatos.Ejecutar("UPDATE conParametros SET permitirDecimales = 'True'");
+            try
+            {
+                EnVentana(menu =>
+                {
+                    Clic(Campo<object>(menu, "btnFondoEmitidos"));
+                    Campo<TextBox>(menu, "txtColaboradorFondo").Text = "95021009";
+                    Clic(Campo<object>(menu, "btnFiltrarFondos"));
+                    Assert.Equal("2.001,00", Campo<TextBox>(menu, "txtTotMontos").Text);
+                    Assert.Equal("500,50", Campo<TextBox>(menu, "txtTotSaldos").Text);
+                });
+            }
+            finally { SentBaseDatos.Ejecutar("UPDATE conParametros SET permitirDecimales = @p0", decimales); }
+        }
+
+        [Fact]
         public void RendDetalladaMuestraLasLineasDeLaRendicion()
         {
             SentBaseDatos.Ejecutar("DELETE FROM rendDetalle WHERE codigorendicion = 95022; DELETE FROM rendEncabezado WHERE codigo = 95022");
