@@ -314,6 +314,24 @@ namespace CSharpTests
             }, new List<string>());
         }
 
+        [Fact]
+        public void ListadoHonorariosDejaLaGrillaDeComprasConSusDocumentos()
+        {
+            SentBaseDatos.Ejecutar("DELETE FROM cyvEncabezado WHERE periodo = 2095");
+            SentBaseDatos.Ejecutar("INSERT INTO cyvEncabezado (tipo_ingreso, mes, periodo, tipo_documento, correlativo, num_documento, rut, fecha_ing, fecha_vto, monto_afecto, monto_exento, monto_iva, monto_total) " +
+                                   "VALUES (1, 4, 2095, 33, 1, 502, 95021006, '2095-04-10', '2095-04-10', 1000, 0, 190, 1190)");
+            EnVentana(menu =>
+            {
+                Clic(Campo<object>(menu, "BtnGrillaCompras"));
+                Campo<NumericUpDown>(menu, "TxtAño").Value = 2095;
+                Campo<ComboBox>(menu, "CmbMes").SelectedIndex = 3;
+                Clic(Campo<object>(menu, "BtnFiltrarCompraVenta"));
+                var grilla = Campo<DataGridView>(menu, "DgvListadoCompraVentas");
+                Clic(Campo<object>(menu, "BtnListadoHonorarios"));
+                Assert.Equal(1190m, Convert.ToDecimal(grilla.Rows[0].Cells["monto_total"].Value));
+            }, new List<string>());
+        }
+
         /// <summary>La ventana se muestra como al iniciar el programa (su Shown llama a Inicio), sin sesion leida.</summary>
         private static void Abrir(FrmMenuPrincipal menu)
         {
