@@ -214,6 +214,26 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void ProveedorNuevoConCodigoDeLetrasGrabaSuDireccionDeDespachoConMensaje()
+        {
+            EnPantalla(() =>
+            {
+                using (var frm = AbrirFicha())
+                {
+                    // Un proveedor se graba sin validar; su codigo interno lleva letras.
+                    Control<ComboBox>(frm, "cmbTipoCuenta").SelectedValue = 2;
+                    Control<TextBox>(frm, "txtNumLegalCte").Text = Rut.ToString();
+                    Control<TextBox>(frm, "txtCodigoCte").Text = "PRV-1";
+                    Control<TextBox>(frm, "txtNomcte").Text = "PROVEEDOR UNO";
+                    Control<TextBox>(frm, "txtDircte").Text = "CALLE DOS 456";
+                    Control<TextBox>(frm, "TxtCiudad").Text = "SANTIAGO";
+                    Llamar(frm, "btn_Grabar_Click", null, EventArgs.Empty);
+                }
+            });
+            Assert.Equal("CALLE DOS 456", Leer("SELECT dirdes FROM condirecciones WHERE rutcte = " + Rut).Rows[0][0]);
+        }
+
+        [Fact]
         public void SucursalDelBotonDeLaFichaSeGrabaConElRutDelClienteConMensaje()
         {
             EnPantalla(() =>
