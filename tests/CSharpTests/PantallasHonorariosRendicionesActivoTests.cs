@@ -325,6 +325,50 @@ namespace CSharpTests
             });
         }
         [Fact]
+        public void MovimientoEditadoAOtroOrigenDevuelveLaCantidadAlOrigenAnteriorConMensaje()
+        {
+            EnPantalla(() =>
+            {
+                Ejecutar("DELETE FROM afiMovimientos; DELETE FROM afiStock; DELETE FROM afiBienes; DELETE FROM afiUbicaciones WHERE id IN (81, 82, 83)");
+                Ejecutar("INSERT INTO afiUbicaciones (id, nombre, sucursal, tipoUbicacion) VALUES (81, 'SALA 1', 0, 0), (82, 'SALA 2', 0, 0), (83, 'SALA 3', 0, 0)");
+                Ejecutar("INSERT INTO afiBienes (id, nombre, fechaCompra, costoCompra, grupo, ubicacion) VALUES (1, 'SILLA', '20320201', 30000, 1, 82)");
+                Ejecutar("INSERT INTO afiStock (id, idActivo, ubicacion, cantidadDisponible, cantidadMovida, fechaUltimaActualizacion) VALUES (1, 1, 81, 3, 3, GETDATE()), (2, 1, 82, 2, 2, GETDATE()), (3, 1, 83, 4, 4, GETDATE())");
+                // El traslado de 2 sillas de la sala 1 a la 2, ya grabado
+                Ejecutar("INSERT INTO afiMovimientos (id, idActivo, ubicacionOrigen, ubicacionDestino, fechaMovimiento, cantidadMovida, responsable, notas, stock, motivo)" +
+                         " VALUES (1, 1, 81, 82, '20320301', 2, 1, 'TRASLADO', 5, -1)");
+                // Se abre, se le cambia el origen a la sala 3 (la misma cantidad) y se graba
+                var frm = new FrmAfiMovimientos();
+                Campo<TextBox>(frm, "TxbID").Text = "1";
+                Llamar(frm, "Consulta");
+                Campo<TextBox>(frm, "TxbUbiOrigen").Text = "83";
+                Campo<TextBox>(frm, "TxbOrigenStock").Text = "4";
+                Llamar(frm, "Grabar");
+                Func<int, int> stock = ubicacion => Convert.ToInt32(Ejecutar("SELECT cantidadMovida FROM afiStock WHERE idActivo = 1 AND ubicacion = @p0", ubicacion));
+                Assert.Equal(new[] { 5, 2, 2 }, new[] { stock(81), stock(82), stock(83) });
+            });
+        }
+        [Fact]
+        public void MovimientoQueSubeLaCantidadDentroDelStockDelOrigenSeGrabaConMensaje()
+        {
+            EnPantalla(() =>
+            {
+                Ejecutar("DELETE FROM afiMovimientos; DELETE FROM afiStock; DELETE FROM afiBienes; DELETE FROM afiUbicaciones WHERE id IN (81, 82)");
+                Ejecutar("INSERT INTO afiUbicaciones (id, nombre, sucursal, tipoUbicacion) VALUES (81, 'SALA 1', 0, 0), (82, 'SALA 2', 0, 0)");
+                Ejecutar("INSERT INTO afiBienes (id, nombre, fechaCompra, costoCompra, grupo, ubicacion) VALUES (1, 'SILLA', '20320201', 30000, 1, 82)");
+                Ejecutar("INSERT INTO afiStock (id, idActivo, ubicacion, cantidadDisponible, cantidadMovida, fechaUltimaActualizacion) VALUES (1, 1, 81, 1, 1, GETDATE()), (2, 1, 82, 2, 2, GETDATE())");
+                Ejecutar("INSERT INTO afiMovimientos (id, idActivo, ubicacionOrigen, ubicacionDestino, fechaMovimiento, cantidadMovida, responsable, notas, stock, motivo)" +
+                         " VALUES (1, 1, 81, 82, '20320301', 2, 1, 'TRASLADO', 3, -1)");
+                // De 2 a 3 sillas: la sala 1 tiene la que falta, aunque no las 3
+                var frm = new FrmAfiMovimientos();
+                Campo<TextBox>(frm, "TxbID").Text = "1";
+                Llamar(frm, "Consulta");
+                Assert.Equal("1", Campo<TextBox>(frm, "TxbOrigenStock").Text);
+                Campo<TextBox>(frm, "TxbCantidad").Text = "3";
+                Llamar(frm, "Grabar");
+                Assert.Equal(3, Convert.ToInt32(Ejecutar("SELECT cantidadMovida FROM afiMovimientos WHERE id = 1")));
+            });
+        }
+        [Fact]
         public void PlanillaMineducPreguntaUnaVezCreaSuFormatoYLoImprimeConLosBienes()
         {
             EnPantalla(() =>
