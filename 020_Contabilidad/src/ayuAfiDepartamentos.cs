@@ -330,8 +330,11 @@ namespace Contabilidad
         {
             if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape)
             {
-                DataGridViewRow drow = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
-                MdlVariables.retornoInteger = Conversions.ToLong(drow.Cells[0].Value);
+                if (dgvAyuda.CurrentRow != null)
+                {
+                    DataGridViewRow drow = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
+                    MdlVariables.retornoInteger = Conversions.ToLong(drow.Cells[0].Value);
+                }
                 this.Close();
             }
         }
