@@ -260,6 +260,8 @@ namespace Contabilidad
 
         private void dgvAyuda_CellDoubleClick(System.Object sender, System.Windows.Forms.DataGridViewCellEventArgs e)
         {
+            if (dgvAyuda.CurrentRow == null)
+                return;
             DataGridViewRow drow = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
             MdlVariables.retornoInteger = Conversions.ToLong(drow.Cells[0].Value);
             this.Close();
