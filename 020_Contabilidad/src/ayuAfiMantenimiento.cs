@@ -247,6 +247,8 @@ namespace Contabilidad
 
 		private void dgvAyuda_CellDoubleClick(System.Object sender, DataGridViewCellEventArgs e)
 		{
+			if (dgvAyuda.CurrentRow == null)
+				return;
 			var fila = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
             MdlVariables.retornoInteger = Conversions.ToLong(fila.Cells[0].Value);
 			this.Close();
