@@ -253,6 +253,9 @@ namespace Contabilidad {
 	
 		private void dgvAyuda_CellDoubleClick(System.Object sender, System.Windows.Forms.DataGridViewCellEventArgs e)
 		{
+			if (dgvAyuda.CurrentRow == null) {
+				return;
+			}
 			DataGridViewRow R = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
 			MdlVariables.retornoInteger = Convert.ToInt64(R.Cells[0].Value);
             Close();
