@@ -274,6 +274,8 @@ namespace Contabilidad
 
         private void dgvAyuda_CellDoubleClick(System.Object sender, DataGridViewCellEventArgs e)
         {
+            if (dgvAyuda.CurrentRow == null)
+                return;
             var row = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
             // Cell 0 is the id column, so the id is returned even if the columns have been
             // reordered on screen.
