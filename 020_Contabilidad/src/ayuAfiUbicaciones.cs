@@ -190,6 +190,8 @@ namespace Contabilidad
 
         private void dgvAyuda_CellDoubleClick(object sender, DataGridViewCellEventArgs e)
         {
+            if (dgvAyuda.CurrentRow == null)
+                return;
             DataGridViewRow _R = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
             // The first cell of the current row is returned as a long through
             // MdlVariables.retornoInteger, then the form closes.
