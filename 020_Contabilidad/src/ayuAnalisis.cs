@@ -238,6 +238,8 @@ namespace Contabilidad
 
         private void dgvAyuda_CellDoubleClick(object sender, DataGridViewCellEventArgs e)
         {
+            if (dgvAyuda.CurrentRow is null)
+                return;
             var r = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
             MdlVariables.retornoInteger = Conversions.ToLong(r.Cells[0].Value);
             Close();
