@@ -282,6 +282,8 @@ namespace Contabilidad
 		//*********************************************************************************
 		private void dgvAyuda_CellDoubleClick(object sender, DataGridViewCellEventArgs e)
 		{
+			if (Information.IsNothing(dgvAyuda.CurrentRow))
+				return;
 			DataGridViewRow f = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
 			MdlVariables.retornoInteger = Conversions.ToLong(f.Cells[0].Value);
 			MdlVariables.retornoString = Conversions.ToString(f.Cells[1].Value);
