@@ -306,6 +306,7 @@ namespace Contabilidad
                     System.Data.DataSet DataSet1 = new System.Data.DataSet();
                     SqlDataAdapter1.Fill(DataSet1);
                     dgvAyuda.DataSource = DataSet1.Tables[0];
+                    FormatGrid();
                     Pn_Buscar.Visible = false;
                     dgvAyuda.Focus();
                 }
