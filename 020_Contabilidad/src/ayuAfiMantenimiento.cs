@@ -283,6 +283,7 @@ namespace Contabilidad
 				DataSet Ds = new DataSet();
 				Adap.Fill(Ds);
 				dgvAyuda.DataSource = Ds.Tables[0];
+				FormatGrid();
 				Pn_Buscar.Visible = false;
 				dgvAyuda.Focus();
 
