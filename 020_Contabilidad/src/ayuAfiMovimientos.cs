@@ -305,6 +305,7 @@ namespace Contabilidad {
 				dAdapter.Fill(Ds);
 				
 				dgvAyuda.DataSource = Ds.Tables[0];
+				FormatGrid();
 				
 				// Hiding the panel and focusing the grid here means every reload, including the
 				// first one, puts the user back into the list.
