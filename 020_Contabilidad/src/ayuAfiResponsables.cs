@@ -266,6 +266,7 @@ namespace Contabilidad {
 				dAdapter.Fill(Ds);
 				
 				dgvAyuda.DataSource = Ds.Tables[0];
+				FormatGrid();
 				
 				Pn_Buscar.Visible = false;
 				dgvAyuda.Focus();
