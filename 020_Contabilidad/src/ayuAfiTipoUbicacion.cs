@@ -315,6 +315,7 @@ namespace Contabilidad
                 var ds = new DataSet();
                 Da.Fill(ds);
                 dgvAyuda.DataSource = ds.Tables[0];
+                FormatGrid();
                 Pn_Buscar.Visible = false;
                 dgvAyuda.Focus();
                 Cn.Close();
