@@ -272,6 +272,7 @@ namespace Contabilidad
                 var ds = new DataSet();
                 adr.Fill(ds);
                 dgvAyuda.DataSource = ds.Tables[0];
+                FormatGrid();
                 Pn_Buscar.Visible = false;
                 dgvAyuda.Focus();
                 conect.Close();
