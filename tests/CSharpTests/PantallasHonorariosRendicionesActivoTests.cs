@@ -286,6 +286,37 @@ namespace CSharpTests
                 Assert.Equal(1, Convert.ToInt32(Ejecutar("SELECT tipoUbicacion FROM afiUbicaciones WHERE id = 1")));
             });
         }
+
+        /// <summary>Busca en la ayuda por la columna dada (como al escribir sobre ella y dar Enter) y devuelve su grilla.</summary>
+        private static DataGridView Buscar(Form ayuda, string columna, string texto)
+        {
+            ayuda.GetType().GetField("colum", BindingFlags.Instance | BindingFlags.NonPublic).SetValue(ayuda, columna);
+            Campo<TextBox>(ayuda, "txtBuscar").Text = texto;
+            Llamar(ayuda, "FILTRAR");
+            return Campo<DataGridView>(ayuda, "dgvAyuda");
+        }
+
+        [Fact]
+        public void AyudasDeActivoSinFilasAceptanUnaTeclaYSeCierranConEscapeSinElegir()
+        {
+            EnPantalla(() =>
+            {
+                foreach (Form ayuda in new Form[] { new ayuAfiDepartamentos(), new ayuAfiEstados(), new ayuAfiGrupos(), new ayuAfiSubGrupos(), new ayuAfiResponsables(),
+                                                    new ayuAfiTipoUbicacion(), new ayuAfiUbicaciones(), new ayuAfiMovimientos(), new ayuAnalisis() })
+                {
+                    MdlVariables.retornoInteger = 0;
+                    ayuda.Show();
+                    // Una busqueda por codigo sin coincidencias deja la grilla sin filas
+                    var grilla = Buscar(ayuda, "0", "987654321");
+                    Assert.Equal(0, grilla.Rows.Count);
+                    Llamar(ayuda, "dgvAyuda_KeyPress", grilla, new KeyPressEventArgs('9'));
+                    Llamar(ayuda, "dgvAyuda_KeyDown", grilla, new KeyEventArgs(Keys.Escape));
+                    Assert.True(ayuda.IsDisposed, ayuda.Name);
+                    Assert.Equal(0L, MdlVariables.retornoInteger);
+                }
+            });
+        }
+
         [Fact]
         public void ActivoSeIngresaSeMueveYSaleEnLaPlanillaMineduc()
         {
