@@ -318,6 +318,32 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void AyudasDeActivoMantienenSusColumnasTrasBuscar()
+        {
+            EnPantalla(() =>
+            {
+                Ejecutar("DELETE FROM afiUbicaciones WHERE id IN (83, 84); DELETE FROM priSucursales WHERE codsuc = 83");
+                Ejecutar("INSERT INTO priSucursales (codsuc, nomsuc) VALUES (83, 'CENTRAL')");
+                Ejecutar("INSERT INTO afiUbicaciones (id, nombre, sucursal, tipoUbicacion) VALUES (83, 'PATIO NORTE', 83, 0), (84, 'PATIO SUR', 83, 0)");
+                foreach (Form ayuda in new Form[] { new ayuAfiUbicaciones(), new ayuAfiDepartamentos(), new ayuAfiEstados(), new ayuAfiGrupos(), new ayuAfiSubGrupos(),
+                                                    new ayuAfiResponsables(), new ayuAfiTipoUbicacion(), new ayuAfiMovimientos(), new ayuAnalisis() })
+                    using (ayuda)
+                    {
+                        ayuda.Show();
+                        var grilla = Campo<DataGridView>(ayuda, "dgvAyuda");
+                        Func<string[]> visibles = () => grilla.Columns.Cast<DataGridViewColumn>().Where(c => c.Visible).Select(c => c.HeaderText).ToArray();
+                        string[] antes = visibles();
+                        Assert.NotEmpty(antes);
+                        // Buscar por la segunda columna deja las mismas columnas a la vista, con sus titulos
+                        Buscar(ayuda, "1", "PATIO");
+                        Assert.Equal(antes, visibles());
+                        if (ayuda is ayuAfiUbicaciones)
+                            Assert.Equal(new[] { "ID Ubicacion", "Nombre", "Sucursal" }, antes);
+                    }
+                Ejecutar("DELETE FROM afiUbicaciones WHERE id IN (83, 84); DELETE FROM priSucursales WHERE codsuc = 83");
+            });
+        }
+        [Fact]
         public void ActivoSeIngresaSeMueveYSaleEnLaPlanillaMineduc()
         {
             EnPantalla(() =>
