@@ -206,10 +206,9 @@ namespace Reports
 
         public void GroupHeaderBand5__GetValue(object sender, Stimulsoft.Report.Events.StiValueEventArgs e)
         {
-            // This group breaks on the item name and not coditem. Rows with the same item name but
-            // different codes fall into one group, and that group shows the code of the row that
-            // is current when the header prints.
-            e.Value = sp_conAnalisisUnidad.item;
+            // This group breaks on the item code coditem, which its bookmark also shows, so two
+            // codes with the same item name still form separate groups.
+            e.Value = sp_conAnalisisUnidad.coditem;
         }
 
         public void Datasp_conAnalisisCtaCte_fecha__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
