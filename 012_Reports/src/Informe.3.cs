@@ -200,8 +200,6 @@ namespace Reports
             Text132.TextValue = "";
             Text133_Sum.Init();
             Text133.TextValue = "";
-            Text137_Sum.Init();
-            Text137.TextValue = "";
         }
 
         public void DataBand2__BeginRender(object sender, EventArgs e)
@@ -212,6 +210,8 @@ namespace Reports
             Text138.TextValue = "";
             Text139_Sum.Init();
             Text139.TextValue = "";
+            Text137_Sum.Init();
+            Text137.TextValue = "";
         }
 
         public void GroupHeaderBand3__BeginRender(object sender, EventArgs e)
@@ -298,7 +298,6 @@ namespace Reports
         public void GroupHeaderBand6__EndRender(object sender, EventArgs e)
         {
             Text117.SetText(new StiGetValue(Text117_GetValue_End));
-            Text137.SetText(new StiGetValue(Text137_GetValue_End));
             Text133.SetText(new StiGetValue(Text133_GetValue_End));
             Text132.SetText(new StiGetValue(Text132_GetValue_End));
             Text131.SetText(new StiGetValue(Text131_GetValue_End));
@@ -310,6 +309,7 @@ namespace Reports
         {
             Text138.SetText(new StiGetValue(Text138_GetValue_End));
             Text139.SetText(new StiGetValue(Text139_GetValue_End));
+            Text137.SetText(new StiGetValue(Text137_GetValue_End));
         }
 
         public void GroupHeaderBand3__EndRender(object sender, EventArgs e)
@@ -361,7 +361,7 @@ namespace Reports
 
         /// <summary>
         /// Text117 and Text131 take both columns and print a balance; Text132 and Text133 take a
-        /// single column each. Text137 sums only haber.
+        /// single column each.
         /// </summary>
         public void GroupHeaderBand6__Rendering(object sender, EventArgs e)
         {
@@ -371,7 +371,6 @@ namespace Reports
             Text131_Sum2.CalcItem(sp_conAnalisisUnidad.debe);
             Text132_Sum.CalcItem(sp_conAnalisisUnidad.debe);
             Text133_Sum.CalcItem(sp_conAnalisisUnidad.haber);
-            Text137_Sum.CalcItem(sp_conAnalisisUnidad.haber);
         }
 
         /// <summary>
@@ -386,13 +385,14 @@ namespace Reports
         }
 
         /// <summary>
-        /// Text138 takes both columns for a balance. Text139 sums only debe.
+        /// Text138 takes both columns for a balance. Text139 sums only debe and Text137 only haber.
         /// </summary>
         public void DataBand2__Rendering(object sender, EventArgs e)
         {
             Text138_Sum1.CalcItem(sp_conAnalisisUnidad.haber);
             Text138_Sum2.CalcItem(sp_conAnalisisUnidad.debe);
             Text139_Sum.CalcItem(sp_conAnalisisUnidad.debe);
+            Text137_Sum.CalcItem(sp_conAnalisisUnidad.haber);
         }
 
         public void GroupHeaderBand3__Rendering(object sender, EventArgs e)
