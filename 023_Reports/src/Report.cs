@@ -160,9 +160,9 @@ namespace Reports
         private void GroupFooterBand4_Conditions(object sender, System.EventArgs e)
         {
             // The footer is hidden when its account's month total is exactly zero or its
-            // descripcionER matches the text of ToString(""). Only saldoMes is tested here, so a
-            // group whose month sum is zero stays hidden even if its accumulated sum is not zero.
-            if (((Stimulsoft.Report.Totals.Sum(this.GroupHeaderBand5, this, "GetTotal5") == ((decimal)(0))) 
+            // descripcionER matches the text of ToString(""). With acumulado 1 a zero month total
+            // hides it only when the accumulated total (Text86_Sum) is zero too.
+            if (((Stimulsoft.Report.Totals.Sum(this.GroupHeaderBand5, this, "GetTotal5") == ((decimal)(0)) && (this.acumulado != 1 || ((decimal)(StiReport.ChangeType(this.Text86_Sum.GetValue(), typeof(decimal), true))) == ((decimal)(0)))) 
                         || (this.sp_conEstadoResultadoDetallado.descripcionER.ToString().ToLower() == this.ToString("").ToLower())))
             {
                 ((IStiBrush)(sender)).Brush = new Stimulsoft.Base.Drawing.StiSolidBrush(Color.Transparent);
