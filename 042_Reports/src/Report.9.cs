@@ -89,7 +89,7 @@ FROM conItem";
 
         public void GetGrupoiNFO_SqlCommand(object sender, System.EventArgs e)
         {
-            this.GrupoiNFO.SqlCommand = "SELECT codigo, descripcion\r\nFROM preGrupos WHERE codigo=" + ToString(this.Grupo);
+            this.GrupoiNFO.SqlCommand = "SELECT codigo, descripcion\r\nFROM preGrupos WHERE codigo=" + ToString(this.Grupo) + " AND periodo=" + ToString(this.periodo);
         }
 
         public class sp_Registro_SelDataSource : Stimulsoft.Report.Dictionary.StiSqlSource
