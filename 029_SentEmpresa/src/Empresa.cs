@@ -77,11 +77,10 @@ namespace SentEmpresa
            
             try
             {
-                // Now is turned into text and parsed back with the es-PY culture. strFecha is then
-                // placed as a quoted literal in the statement, so its text must be a date that SQL
-                // Server can read.
-                b = DateTime.Parse(Conversions.ToString(DateAndTime.Now), formato);
-                strFecha = Conversions.ToString(b);
+                // strFecha is placed as a quoted literal in the statement, in the sortable ISO
+                // form, which SQL Server reads the same whatever the culture.
+                b = DateAndTime.Now;
+                strFecha = b.ToString("s");
 
                 sql = "";
                 sql = "INSERT INTO Empresa(CODEMPRESA, USUGRA, NOMFANTASIA, " +
@@ -171,8 +170,8 @@ namespace SentEmpresa
             cnn = ser.Abrir();
             try
             {
-                b = DateTime.Parse(Conversions.ToString(DateAndTime.Now), formato);
-                strFecha = Conversions.ToString(b);
+                b = DateAndTime.Now;
+                strFecha = b.ToString("s");
                 sql = "";
 
                 sql = "UPDATE Empresa SET USUGRA='" + usugra + "', " +
