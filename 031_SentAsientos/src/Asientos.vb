@@ -87,10 +87,10 @@ Public Class Asientos
         Dim Resultado(1) As String
 
 
-        ' Now is converted to text and parsed back with es-PY. strFecha is then written as FECGRA
-        ' using the current culture's date format.
-        b = DateTime.Parse(Now, formato)
-        strFecha = b
+        ' strFecha is written as FECGRA in the sortable ISO form, which SQL Server reads the same
+        ' whatever the culture.
+        b = Now
+        strFecha = b.ToString("s")
 
         ' The same name must be given to Rollback below.
         myTran = cnn.BeginTransaction(IsolationLevel.ReadCommitted, "AsientosContables")
@@ -218,8 +218,8 @@ Public Class Asientos
         Dim cmd As SqlClient.SqlCommand = cnn.CreateCommand()
         Dim cmd1 As SqlClient.SqlCommand = cnn.CreateCommand()
 
-        b = DateTime.Parse(Now, formato)
-        strFecha = b
+        b = Now
+        strFecha = b.ToString("s")
 
         codA = sentFuncion.Maximo("CODASIENTO", "ASIENTOS") + 1
         Dim codigo_modifica_asiento As Long
@@ -442,8 +442,8 @@ Public Class Asientos
         Dim myTran As SqlClient.SqlTransaction
         Dim codigo_elimi_asiento As Long
 
-        b = DateTime.Parse(Now, formato)
-        strFecha = b
+        b = Now
+        strFecha = b.ToString("s")
 
         myTran = cnn.BeginTransaction(IsolationLevel.ReadCommitted, "AsientosContablesEliminar")
         cmd.Connection = cnn
