@@ -23,9 +23,6 @@ Public Class FacturaAPagar
     Private ds As DataSet
     Private myTrans As SqlTransaction
     Private strFecha As String
-    ''' <summary>
-    ''' This culture is used only to parse Now back into b.
-    ''' </summary>
     Private formato As System.Globalization.CultureInfo = New System.Globalization.CultureInfo("es-PY", True)
     Private fecha As DateTime
     Private b As DateTime
@@ -54,11 +51,11 @@ Public Class FacturaAPagar
             codcompras = 1
         End If
 
-        b = DateTime.Parse(Now(), formato)
-        ' CStr formats the time in the thread's culture, and it is pasted into FECGRA as a
-        ' literal. SQL Server must therefore read dates in that same order. fecha_compra is pasted
-        ' the same way.
-        strFecha = CStr(b)
+        b = Now
+        ' The time is written in the sortable ISO form, which SQL Server reads the same whatever
+        ' the culture, and it is pasted into FECGRA as a literal. fecha_compra is pasted in the
+        ' thread's culture.
+        strFecha = b.ToString("s")
 
         Dim x As Integer
 
@@ -364,8 +361,8 @@ Public Class FacturaAPagar
         cmd.Connection = cnn
         cmd.Transaction = myTrans
 
-        b = DateTime.Parse(Now(), formato)
-        strFecha = CStr(b)
+        b = Now
+        strFecha = b.ToString("s")
 
         Try
             sql = ""
