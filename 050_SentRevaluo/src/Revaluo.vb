@@ -144,8 +144,8 @@ Public Class Revaluo
             cmd = cnn.CreateCommand()
             codrevaluo = sentFuncion.MaximoMas1("codrevaluo", "Revaluo", cnn)
 
-            b = DateTime.Parse(Now(), formato)
-            strFecha = b
+            b = Now
+            strFecha = b.ToString("s")
             ' abro la transa
             myTrans = cnn.BeginTransaction(IsolationLevel.ReadCommitted, "RevaluoInsertar")
             cmd.Connection = cnn
@@ -449,7 +449,7 @@ Public Class Revaluo
         cnn = cnnn.Abrir
         Dim cmd As SqlCommand = cnn.CreateCommand()
 
-        b = DateTime.Parse(Now(), formato)
+        b = Now
         strFecha = b
 
         ' abro la transa
@@ -504,7 +504,7 @@ Public Class Revaluo
         cnn = cnnn.Abrir
         Dim cmd As SqlCommand = cnn.CreateCommand()
 
-        b = DateTime.Parse(Now(), formato)
+        b = Now
         strFecha = b
 
         myTrans = cnn.BeginTransaction(IsolationLevel.ReadCommitted, "RevaluoModificar")
