@@ -31,7 +31,7 @@ Public Class COA
         cnn = New SqlConnection
         cnn = ser.Abrir
         Try
-            b = DateTime.Parse(Now, formato)
+            b = Now
             strFecha = b
 
             sql = ""
@@ -59,7 +59,7 @@ Public Class COA
         cnn = ser.Abrir
         Try
 
-            b = DateTime.Parse(Now, formato)
+            b = Now
             strFecha = b
             'x factura
             sql = ""
