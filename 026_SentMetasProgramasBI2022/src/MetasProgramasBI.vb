@@ -109,7 +109,7 @@ Public Class MetasProgramasBI
         cnn = ser.Abrir
         Dim cmd As SqlClient.SqlCommand
         cmd = cnn.CreateCommand
-        b = DateTime.Parse(Now, formato)
+        b = Now
         strFecha = b
         myTrans = cnn.BeginTransaction(IsolationLevel.ReadCommitted, "MetasBIModificar")
         cmd.Connection = cnn
