@@ -105,7 +105,7 @@ Public Class Planes
 
         cnn = New SqlConnection
         cnn = ser.Abrir
-        b = DateTime.Parse(CStr(Now), formato)
+        b = Now
         strFecha = CStr(b)
         Try
             sql = ""
