@@ -41,5 +41,17 @@ namespace CSharpTests
             Assert.Equal(2, Convert.ToInt32(p.DsRecorrerDescripcion(primero, Emp).Tables[0].Rows[0]["ORDEN"]));
             Assert.Equal(1, Convert.ToInt32(p.DsRecorrerDescripcion(segundo, Emp).Tables[0].Rows[0]["ORDEN"]));
         }
+
+        [Fact]
+        public void InsertarEnUnOrdenOcupadoNoCorreLosDeOtraEmpresa()
+        {
+            var p = new PrecioPrioridad();
+            SentBaseDatos.Ejecutar("DELETE FROM PRECIOPRIORIDAD WHERE CODEMPRESA = @p0", Emp + 1);
+            int otra = p.Insertar(0, 1, (Emp + 1).ToString(), "P1", "Otra", 1, 0);
+            p.Insertar(0, 1, Emp.ToString(), "P1", "Uno", 1, 0);
+            p.Insertar(0, 1, Emp.ToString(), "P2", "Dos", 1, 2);
+            Assert.Equal(1, Convert.ToInt32(p.DsRecorrerDescripcion(otra, Emp + 1).Tables[0].Rows[0]["ORDEN"]));
+            SentBaseDatos.Ejecutar("DELETE FROM PRECIOPRIORIDAD WHERE CODEMPRESA = @p0", Emp + 1);
+        }
     }
 }
