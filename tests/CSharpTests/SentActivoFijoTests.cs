@@ -41,6 +41,16 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void InsertaSinComprobanteConElCodigoVacio()
+        {
+            var a = new ActivoFijo();
+            int cod = a.Insertar(1, Emp, Emp, "A-2", "Notebook", "15/03/2024", 1, "1", "1", "0", "0", "0", 0, "900000", "1",
+                                 0, "", "", Emp, "", 0, "10");
+            Assert.True(cod > 0);
+            Assert.Equal(DBNull.Value, SentBaseDatos.Ejecutar("SELECT CODCOMPROBANTE FROM ACTIVOFIJO WHERE CODACTIVO = @p0", cod));
+        }
+
+        [Fact]
         public void EliminarBorraTambienSusRevaluos()
         {
             var a = new ActivoFijo();
