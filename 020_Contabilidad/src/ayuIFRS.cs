@@ -203,7 +203,7 @@ namespace Contabilidad
 			int count = 0;
 			// The four nested loops reach only level-3 nodes, so naturalezas and clases are never
 			// matched or counted.
-			foreach (Node AdvNode in AdvTree2.Nodes[0].Nodes)
+			foreach (Node AdvNode in AdvTree2.Nodes)
 			{
 				foreach (Node AdvNode1 in AdvNode.Nodes)
 				{
