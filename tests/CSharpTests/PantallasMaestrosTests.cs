@@ -303,5 +303,31 @@ namespace CSharpTests
             Assert.Equal(99102L, MdlVariables.retornoInteger);
             SentBaseDatos.Ejecutar("DELETE FROM cyvEncabezado WHERE rut = 99100100");
         }
+
+        [Fact]
+        public void AyudasDelBalanceYDelEstadoDeResultadosEncuentranLaSubclasePorDescripcion()
+        {
+            InformesContables.Limpiar(2091);
+            InformesContables.Clasificacion("ConPlanBalanceClasificado", 2091, "100000", "ACTIVOS", 1, 0, 0);
+            InformesContables.Clasificacion("ConPlanBalanceClasificado", 2091, "110000", "ACTIVO CIRCULANTE", 1, 1, 0);
+            InformesContables.Clasificacion("ConPlanBalanceClasificado", 2091, "110100", "DISPONIBLE", 1, 1, 1);
+            InformesContables.Clasificacion("ConPlanEstadoResultados", 2091, "400000", "RESULTADO", 4, 0, 0);
+            InformesContables.Clasificacion("ConPlanEstadoResultados", 2091, "410000", "INGRESOS DE EXPLOTACION", 4, 1, 0);
+            InformesContables.Clasificacion("ConPlanEstadoResultados", 2091, "410100", "VENTAS", 4, 1, 1);
+            // Buscar por descripcion marca la subclase y cuenta un resultado.
+            string Buscar(System.Windows.Forms.Form ayuda, string texto)
+            {
+                using (ayuda)
+                {
+                    ayuda.Show();
+                    Campo<System.Windows.Forms.TextBox>(ayuda, "TextBox1").Text = texto;
+                    Llamar(ayuda, "Button1_Click", null, EventArgs.Empty);
+                    return Campo<System.Windows.Forms.Control>(ayuda, "LblInfo").Text;
+                }
+            }
+            Assert.Equal("1 Resultados", Buscar(new ayuBalanceClasificado { Tag = 2091 }, "disponible"));
+            Assert.Equal("1 Resultados", Buscar(new ayuEstadoResultado { Tag = 2091 }, "ventas"));
+            InformesContables.Limpiar(2091);
+        }
     }
 }
