@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Partial Public Class Informes
 
-#Region " Partial 10 "
+#Region " Libro Diario "
     ''' <summary>
     ''' Builds the journal book dataset with one header row plus one detail row per entry line.
     ''' Amounts go through CalculoMoneda, and TipoDePlan selects account or subaccount columns.
