@@ -3545,7 +3545,7 @@ ALTER TABLE COMPRAS ADD NROORDEN NUMERIC(18,0) NULL
 GO
 ALTER TABLE CREDITOS ADD NROORDEN NUMERIC(18,0) NULL
 GO
--- 049_TalnoTec (Informes.45 InfRangoLibroVentasIvaConDevolucionComprasUltimo, informes.47 InfRangoLibroComprasIvaMatricial):
+-- 049_TalnoTec (Informes.LibroVentasIvaConDevolucionCompras InfRangoLibroVentasIvaConDevolucionComprasUltimo, Informes.LibroComprasIvaMatricial InfRangoLibroComprasIvaMatricial):
 -- las devoluciones de compra leen la segunda cotizacion y los totales gravado, de IVA y de descuento.
 ALTER TABLE DEVOLUCIONCOMPRA ADD COTIZACION2 NUMERIC(18,5) NULL, TOTALGRAVADA NUMERIC(18,5) NULL, TOTALIVA NUMERIC(18,5) NULL, TOTALDESCUENTO NUMERIC(18,5) NULL
 GO
