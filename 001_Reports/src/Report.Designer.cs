@@ -1,4 +1,4 @@
-// Creation of the report's pages, bands, texts and data sources, in the generator's form; InitializeComponent4 (Report.6.cs) finishes the setup.
+// Creation of the report's pages, bands, texts and data sources, in the generator's form; InitializeComponent4 (Report.Contenedores.Designer.cs) finishes the setup.
 namespace Reports
 {
     public partial class Report : Stimulsoft.Report.StiReport
