@@ -1,6 +1,6 @@
 // The condition handlers of 004_Reports (another copy of this report's handlers, left out of the build) that 005 lacked:
 // they hide the per-customer header, the column headers and detail cells by Resumen (0 totals only, 1 detail). Moved here
-// from 004_Reports/src/Report.2.cs (Por_Cuenta page) and Report.cs (PorRutVertical page); Report.Designer.cs wires them, but for
+// from 004_Reports/src/Report.PorCuentaYPorRutVertical.cs (Por_Cuenta page) and Report.cs (PorRutVertical page); Report.Designer.cs wires them, but for
 // HeaderBand3, Text210 and Text255, which in 005 are other components (the business-unit page's headings, Fecha cell and
 // debe total).
 using System;
