@@ -2,7 +2,7 @@ namespace Reports
 {
     /// <summary>
     /// Flujo de Vencimientos de Documentos: los campos del informe (variables, paginas, bandas, textos, totales y fuentes de
-    /// datos) y su constructor, que Report.cs, Report.2.cs y Report.3.cs usan y ninguna pieza declara. Los textos de un
+    /// datos) y su constructor, que Report.cs, Report.PorCuenta.cs y Report.Rendering.cs usan y ninguna pieza declara. Los textos de un
     /// diseño anterior (los totales sobre GroupHeaderBand1 y Datasp_conAnalisisCtaCte, bandas que este diseño no tiene) se
     /// declaran para sus manejadores y no se colocan.
     /// </summary>

@@ -4,9 +4,9 @@ namespace Reports
 {
     /// <summary>
     /// Flujo de Vencimientos de Documentos: los eventos de render que las piezas suponen. Cada total "#%#{Sum(...)}" empieza
-    /// con su grupo o banda (BeginRender) y toma su valor al terminar (EndRender); Report.3.cs los acumula fila a fila. Text74,
+    /// con su grupo o banda (BeginRender) y toma su valor al terminar (EndRender); Report.Rendering.cs los acumula fila a fila. Text74,
     /// que ReportWordsToEnd__EndRender completa, es el "Pagina N de M" de un diseño anterior, como Text12 y Text139. Los totales
-    /// del informe por cuenta de tramo2 a tramo6 y vencido (Text186 a Text190, Text198) faltan en Report.2.cs: se escriben
+    /// del informe por cuenta de tramo2 a tramo6 y vencido (Text186 a Text190, Text198) faltan en Report.PorCuenta.cs: se escriben
     /// como sus pares Text184 y Text185.
     /// </summary>
     public partial class Report : Stimulsoft.Report.StiReport
