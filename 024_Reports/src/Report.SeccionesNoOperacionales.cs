@@ -7,7 +7,7 @@ namespace Reports
 {
     /// <summary>
     /// The handlers of the non-operating sections (DataBand3, DataBand2) that no piece holds, written from their
-    /// DataBand1 siblings, and the group and section totals whose accumulators, resets and SetText calls Report.2.cs
+    /// DataBand1 siblings, and the group and section totals whose accumulators, resets and SetText calls Report.TipoTotal5YRender.cs
     /// holds: each total prints a
     /// placeholder that its _GetValue_End replaces once the band has ended, like Text98 and Text54.
     /// </summary>
