@@ -1,6 +1,6 @@
 // Creation of the report's pages, bands, texts and data sources (the Stimulsoft generator's InitializeComponent and
-// InitializeComponent2, absent from the first commit); InitializeComponent3 (Report.6.cs) and InitializeComponent4
-// (Report.7.cs) finish the setup.
+// InitializeComponent2, absent from the first commit); InitializeComponent3 (Report.PorRutYPage1.Designer.cs) and InitializeComponent4
+// (Report.Contenedores.Designer.cs) finish the setup.
 namespace Reports
 {
     public partial class Report : Stimulsoft.Report.StiReport
