@@ -1,5 +1,6 @@
 // The head of the report's InitializeComponent, in the generator's form: settings, data sources, variables and the
-// components of Page1 and Page2 up to DataBand2; InitializeComponent2 (Report.5.cs) goes on from there.
+// components of Page1 and Page2 up to DataBand2; InitializeComponent2 (Report.Page2YResultadoOperacional.Designer.cs)
+// goes on from there.
 namespace Reports
 {
     public partial class Report : Stimulsoft.Report.StiReport
