@@ -1,5 +1,5 @@
 // The head of the report's InitializeComponent, in the generator's form: settings, data sources, variables and the
-// components up to Text42; InitializeComponent2 (Reportconbalancegeneral2designer_17.cs) goes on from there.
+// components up to Text42; InitializeComponent2 (Report.InitializeComponent2.Designer.cs) goes on from there.
 namespace Reports
 {
     public partial class Report : Stimulsoft.Report.StiReport
