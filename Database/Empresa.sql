@@ -1287,7 +1287,7 @@ GO
 -- 042/043_Reports (issue 11, Presupuesto Anual / Informe Comparativo): the budget groups (preGrupos, as
 -- ClsPresupuesto.LeerGrupo reads them: a group of the period on one account), the items (conItem, as
 -- ClsPresupuesto.Grabar writes them), the monthly budget of each group, item and business unit (preValores, the
--- rows FrmrealupuestoValoresReales keys on periodo, grupo, item, unineg) and sp_preInformeAnual.
+-- rows FrmPresupuestoValoresReales keys on periodo, grupo, item, unineg) and sp_preInformeAnual.
 CREATE TABLE conItem (
     codigo INT NOT NULL PRIMARY KEY, descripcion VARCHAR(100) NULL, cuenta VARCHAR(20) NULL, activo INT NULL,
     loging VARCHAR(50) NULL, fecing DATETIME NULL, logmod VARCHAR(50) NULL, fecmod DATETIME NULL)

@@ -8,7 +8,7 @@ namespace Contabilidad
 {
     /// <summary>
     /// Valores del presupuesto: los doce montos presupuestados (enepres ... dicpres de preValores) de un grupo, item y
-    /// unidad de negocio del periodo. FrmrealupuestoValoresReales llena las columnas reales de las mismas filas.
+    /// unidad de negocio del periodo. FrmPresupuestoValoresReales llena las columnas reales de las mismas filas.
     /// </summary>
     public partial class FrmPresupuestoValores : DevComponents.DotNetBar.Office2007Form
     {

@@ -12,7 +12,7 @@ using System.Windows.Forms;
 namespace Contabilidad
 {
     [Microsoft.VisualBasic.CompilerServices.DesignerGenerated()]
-    public class FrmrealupuestoValoresReales : DevComponents.DotNetBar.Office2007Form
+    public class FrmPresupuestoValoresReales : DevComponents.DotNetBar.Office2007Form
     {
         // Form overrides dispose to clean up the component list.
         [System.Diagnostics.DebuggerNonUserCode()]
@@ -218,7 +218,7 @@ namespace Contabilidad
             ButtonX1.TabIndex = 77;
             ButtonX1.Text = "Cancelar";
             // 
-            // FrmrealupuestoValoresReales
+            // FrmPresupuestoValoresReales
             // 
             ClientSize = new Size(448, 77);
             Controls.Add(ButtonX1);
@@ -228,7 +228,7 @@ namespace Contabilidad
             MaximizeBox = false;
             MaximumSize = new Size(454, 105);
             MinimumSize = new Size(454, 105);
-            Name = "FrmrealupuestoValoresReales";
+            Name = "FrmPresupuestoValoresReales";
             Text = "Actualizacion Valores Reales";
             ResumeLayout(false);
 
@@ -289,10 +289,10 @@ namespace Contabilidad
         /// The handlers are attached before InitializeComponent, which also wires ButtonX1_Click
         /// through the ButtonX1 setter.
         /// </summary>
-        public FrmrealupuestoValoresReales()
+        public FrmPresupuestoValoresReales()
         {
             Load += Frmrealupuesto_Load;
-            Shown += FrmrealupuestoValoresReales_Shown;
+            Shown += FrmPresupuestoValoresReales_Shown;
             nuevo = true;
             InitializeComponent();
         }
@@ -543,7 +543,7 @@ namespace Contabilidad
         /// The work starts on Shown rather than Load, so the dialog is visible before the blocking
         /// loop begins.
         /// </summary>
-        private void FrmrealupuestoValoresReales_Shown(object sender, EventArgs e)
+        private void FrmPresupuestoValoresReales_Shown(object sender, EventArgs e)
         {
             Actualizar();
         }
