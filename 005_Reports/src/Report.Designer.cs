@@ -1,5 +1,5 @@
 // Creation of the report's pages, bands, texts and data sources (the Stimulsoft generator's InitializeComponent to
-// InitializeComponent8, absent from the first commit); InitializeComponent9 (Report_conAnalisisCtaCte.cs) and
+// InitializeComponent8); InitializeComponent9 (Report_conAnalisisCtaCte.cs) and
 // InitializeComponent10 (Report.ContenedoresYFuentesDeDatos.Designer.cs) finish the setup.
 namespace Reports
 {

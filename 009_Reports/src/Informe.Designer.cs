@@ -1,5 +1,5 @@
-// Report "Análisis de Item de Gasto" (AnalisisItemGasto.dll; no Informe case names it, FrmInformeItem is another issue): the
-// designer's InitializeComponent chain, which no piece of the first commit holds (pages, bands and texts in the tree order of
+// Report "Análisis de Item de Gasto" (AnalisisItemGasto.dll; no Informe case names it): the
+// designer's InitializeComponent chain (pages, bands and texts in the tree order of
 // the fields, the handlers wired by their names, the data sources with their columns and parameters).
 namespace Reports
 {

@@ -1,4 +1,4 @@
-// Report "Análisis de Item de Gasto": what the handlers read and no piece of the first commit holds: the data-source classes,
+// Report "Análisis de Item de Gasto": what the handlers read: the data-source classes,
 // their SqlCommand handlers and the render-time totals of the texts that print "#%#{Sum(...)}" values.
 using System;
 using Stimulsoft.Report;

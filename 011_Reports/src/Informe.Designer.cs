@@ -1,5 +1,4 @@
-// Report "Análisis por U. de Negocio / Item" (AnalisisUnidadItem.dll; no Informe case names it, FrmInformeUnidadItem is another
-// issue): the designer's InitializeComponent chain, which no piece of the first commit holds (pages, bands and texts in the tree
+// Report "Análisis por U. de Negocio / Item" (AnalisisUnidadItem.dll; no Informe case names it): the designer's InitializeComponent chain (pages, bands and texts in the tree
 // order of the fields, the handlers wired by their names, the data dictionary).
 namespace Reports
 {

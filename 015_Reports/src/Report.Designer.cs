@@ -1,5 +1,4 @@
-// Creation of the report's page, bands, texts and data sources (the Stimulsoft generator's InitializeComponent, absent
-// from the first commit), with the handlers of Report.cs, Report.Eventos.cs and 006_Reports/src/conAnalisisCtaCteReservas.mrt.cs wired.
+// Creation of the report's page, bands, texts and data sources (the Stimulsoft generator's InitializeComponent), with the handlers of Report.cs, Report.Eventos.cs and 006_Reports/src/conAnalisisCtaCteReservas.mrt.cs wired.
 namespace Reports
 {
     public partial class Report : Stimulsoft.Report.StiReport

@@ -1,5 +1,4 @@
-// Creation of the report's pages, bands, texts and data sources (the Stimulsoft generator's InitializeComponent, absent
-// from the first commit), with the handlers of Report.cs, Report.PorCuenta.cs, Report.Rendering.cs, Report.Eventos.cs and Report.DataSources.cs
+// Creation of the report's pages, bands, texts and data sources (the Stimulsoft generator's InitializeComponent), with the handlers of Report.cs, Report.PorCuenta.cs, Report.Rendering.cs, Report.Eventos.cs and Report.DataSources.cs
 // wired: the page by RUT (Condicion 2) and the page by account (Condicion 3) of the same aged documents.
 namespace Reports
 {

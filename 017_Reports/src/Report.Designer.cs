@@ -1,5 +1,5 @@
 // Creation of the report's pages, bands, texts and data sources (the Stimulsoft generator's InitializeComponent and
-// InitializeComponent2, absent from the first commit); InitializeComponent3 (Report.Contenedores.Designer.cs) finishes the setup.
+// InitializeComponent2); InitializeComponent3 (Report.Contenedores.Designer.cs) finishes the setup.
 namespace Reports
 {
     public partial class Report : Stimulsoft.Report.StiReport

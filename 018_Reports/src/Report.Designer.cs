@@ -1,5 +1,5 @@
 // Report "Libro de Caja" (LibroDeCaja.dll): InitializeComponent (page 1, Libro de Caja) and InitializeComponent3 (the rest of
-// page 3, Libro de Egreso), which the first commit lacks, in the form of its InitializeComponent2; page 1 and page 3 follow the
+// page 3, Libro de Egreso), in the form of its InitializeComponent2; page 1 and page 3 follow the
 // layout of page 2 where they have the same texts.
 namespace Reports
 {

@@ -1,4 +1,4 @@
-// Report "Libro de Caja" (LibroDeCaja.dll): the handlers the components are wired to and no piece of the first commit defines
+// Report "Libro de Caja" (LibroDeCaja.dll): the handlers the components are wired to
 // (the data and totals of page 2, Libro de Ingreso, and all of page 3, Libro de Egreso, written like page 2's).
 using System;
 using System.Drawing;

@@ -1,6 +1,5 @@
-// Report "Test de Datos" (conTestDatos.dll): the parts of the designer's InitializeComponent chain the first commit
-// lacks: InitializeComponent (Descuadre, Cuenta, start of Ctacte), InitializeComponent3 (rest of Marcas, Item) and
-// InitializeComponent4 (Unineg); InitializeComponent2 and InitializeComponent5 are the first commit's.
+// Report "Test de Datos" (conTestDatos.dll): the parts of the designer's InitializeComponent chain: InitializeComponent (Descuadre, Cuenta, start of Ctacte), InitializeComponent3 (rest of Marcas, Item) and
+// InitializeComponent4 (Unineg); InitializeComponent2 (Report.CtacteYMarcas.Designer.cs) and InitializeComponent5 (Report.ContenedoresYFuentesDeDatos.Designer.cs) go with them.
 namespace Reports
 {
     using System;

@@ -1,5 +1,5 @@
 // Report "Test de Datos" (conTestDatos.dll): the handlers the components of the Marcas, Item and Unineg pages are
-// wired to and the first commit does not define, written like the Descuadre, Cuenta and Ctacte ones.
+// wired to, written like the Descuadre, Cuenta and Ctacte ones.
 using System;
 using Stimulsoft.Report;
 using Stimulsoft.Report.Dictionary;

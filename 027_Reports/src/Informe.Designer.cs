@@ -1,5 +1,4 @@
-// Report "Análisis por Unidad de Negocio" (ConAnalisisUnidadNegocioDec.dll, its ReportFile): InitializeComponent2, 3 and 4,
-// which the first commit lacks (the components InitializeComponent leaves uncreated, in the tree order of the fields, their
+// Report "Análisis por Unidad de Negocio" (ConAnalisisUnidadNegocioDec.dll, its ReportFile): InitializeComponent2, 3 and 4 (the components InitializeComponent leaves uncreated, in the tree order of the fields, their
 // handlers wired by name, and the Page and Parent InitializeComponent5 does not set).
 namespace Reports
 {

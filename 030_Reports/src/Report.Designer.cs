@@ -1,5 +1,4 @@
-// Creation of the report's pages, bands, texts and data sources (the Stimulsoft generator's InitializeComponent,
-// absent from the first commit), with the handlers of Report_ConLibro_Venta.cs, Report.cs and Report.FuentesDeDatos.cs wired.
+// Creation of the report's pages, bands, texts and data sources (the Stimulsoft generator's InitializeComponent), with the handlers of Report_ConLibro_Venta.cs, Report.cs and Report.FuentesDeDatos.cs wired.
 namespace Reports
 {
     public partial class Report : Stimulsoft.Report.StiReport

@@ -1,5 +1,5 @@
 // Creation of the report's pages, bands, texts and data sources (the Stimulsoft generator's InitializeComponent and
-// InitializeComponent2, absent from the first commit); InitializeComponent3 (Report.PorRutYPage1.Designer.cs) and InitializeComponent4
+// InitializeComponent2); InitializeComponent3 (Report.PorRutYPage1.Designer.cs) and InitializeComponent4
 // (Report.Contenedores.Designer.cs) finish the setup.
 namespace Reports
 {

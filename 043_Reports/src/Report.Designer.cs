@@ -1,5 +1,4 @@
-// Report "INFORME COMPARATIVO" (PreInformeComparativo.dll): the designer's InitializeComponent chain, which the
-// first commit lacks (page, bands and texts in the designer's tree order, totals, data dictionary).
+// Report "INFORME COMPARATIVO" (PreInformeComparativo.dll): the designer's InitializeComponent chain (page, bands and texts in the designer's tree order, totals, data dictionary).
 namespace Reports
 {
     using System;
