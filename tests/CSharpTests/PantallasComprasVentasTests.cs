@@ -9,7 +9,7 @@ using static CSharpTests.SentBaseDatos;
 namespace CSharpTests
 {
     /// <summary>
-    /// Pantallas de compras y ventas (issue 15): documentos ingresados por FrmDocumentoscyv, listados en la grilla
+    /// Pantallas de compras y ventas: documentos ingresados por FrmDocumentoscyv, listados en la grilla
     /// de compras y ventas de FrmMenuPrincipal (sp_conListadoCompraVentas) y abiertos desde ella; saldos de los
     /// documentos referenciados (FrmActualizaSaldosDoc) y libros electronicos del mes (FrmLibrosElectronico).
     /// </summary>

@@ -12,7 +12,7 @@ using static CSharpTests.SentBaseDatos;
 namespace CSharpTests
 {
     /// <summary>
-    /// Pantallas de honorarios, fondos y rendiciones y maestros de activo fijo (issue 17): boletas
+    /// Pantallas de honorarios, fondos y rendiciones y maestros de activo fijo: boletas
     /// (FrmHonorarios) listadas y centralizadas (FrmCentralizacionHonorarios), fondo y rendicion de
     /// dos lineas (FrmFondos, FrmRendicion) y los maestros de activo (FrmAfi*). Usan el año 2032.
     /// </summary>

@@ -13,7 +13,7 @@ using static CSharpTests.SentBaseDatos;
 namespace CSharpTests
 {
     /// <summary>
-    /// Pantallas de libros, estados, IFRS y presupuesto (issue 16): el Libro Mayor que abre el Balance General, los
+    /// Pantallas de libros, estados, IFRS y presupuesto: el Libro Mayor que abre el Balance General, los
     /// grupos y notas IFRS que ClsComprobante.Ds_PlantillaEstadoResultado entrega a la plantilla del estado, los grupos y
     /// valores del presupuesto y el informe que pide el estado de resultados. Usan los años 2080 a 2083.
     /// </summary>

@@ -9,7 +9,7 @@ using static CSharpTests.SentBaseDatos;
 namespace CSharpTests
 {
     /// <summary>
-    /// Las pantallas de las tablas maestras (issue 13): cada una crea, cambia y elimina una fila por la clase que
+    /// Las pantallas de las tablas maestras: cada una crea, cambia y elimina una fila por la clase que
     /// llama, con el control de uso donde la clase lo tiene; las reglas del plan de cuentas y una ayuda.
     /// </summary>
     [Collection("SentBaseDatos")]

@@ -11,7 +11,7 @@ using static CSharpTests.SentBaseDatos;
 namespace CSharpTests
 {
     /// <summary>
-    /// La ventana principal (issue 21): botones de la cinta que abren su pantalla, grillas de gastos, fondos,
+    /// La ventana principal: botones de la cinta que abren su pantalla, grillas de gastos, fondos,
     /// rendiciones, detalle de comprobantes y de compras y ventas, activo fijo y depreciaciones, y el inicio sin
     /// CONFIG.INI o sin servidor. Cada prueba va por el manejador que la ventana llama, en una ventana con lo que
     /// le deja Inicio. Usan el año 2095 (o el periodo de los parametros de la empresa) y ruts 9502xxxx.
