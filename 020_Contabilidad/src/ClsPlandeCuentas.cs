@@ -985,16 +985,8 @@ namespace Contabilidad
                 sql = sql + " ,getdate()";
                 sql = sql + ")";
             }
-            if (_bd.EjecutarSQL(sql))
-            {
-                _isondatabase = true;
-                resul = true;
-            }
-            else
-            {
-                _isondatabase = false;
-                resul = false;
-            }
+            resul = _bd.EjecutarSQL(sql);
+            _isondatabase = resul;
             return resul;
         }
 
@@ -1077,16 +1069,8 @@ namespace Contabilidad
                 sql = sql + " ,getdate()";
                 sql = sql + ")";
             }
-            if (_bd.EjecutarSQL(sql))
-            {
-                _isondatabase = true;
-                resul = true;
-            }
-            else
-            {
-                _isondatabase = false;
-                resul = false;
-            }
+            resul = _bd.EjecutarSQL(sql);
+            _isondatabase = resul;
             return resul;
         }
         /// <summary>
