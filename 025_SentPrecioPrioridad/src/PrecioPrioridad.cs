@@ -11,7 +11,6 @@ namespace SentPrecioPrioridad
         {
             ser = new BD.ABD();
             max = new Funcion.Funcion();
-            formato = new System.Globalization.CultureInfo("es-PY", true);
         }
             private string sql;
             private BD.ABD ser;
@@ -23,7 +22,6 @@ namespace SentPrecioPrioridad
             private SqlConnection cnn;
             private SqlTransaction myTrans;
             private string strFecha;            
-            private System.Globalization.CultureInfo formato;
             private DateTime fecha, b;
 
 

@@ -14,7 +14,6 @@ Public Class MetasProgramasBI
     Dim dtMetasBI As DataTable
     Private ser As BD.ABD
     Dim strFecha As String
-    Dim formato As New Globalization.CultureInfo("es-PY", True)
     Dim fecha As DateTime
     Dim b As DateTime
 

@@ -28,8 +28,6 @@ namespace SentDepartamentoEmpresa
 
         private SqlDataReader dr;
         private SqlDataAdapter da;
-        private string strFecha;
-        CultureInfo formato;
         private DateTime fecha;
         private DateTime b;
 
@@ -38,7 +36,6 @@ namespace SentDepartamentoEmpresa
             funcion = new Funcion.Funcion();
             ser = new BD.ABD();
             max = new Funcion.Funcion();
-            formato = new CultureInfo("es-PY", true);
         }
 
         public bool Insertar
@@ -61,7 +58,6 @@ namespace SentDepartamentoEmpresa
 
             // Takes the current time directly. FECGRA receives it as a typed date parameter.
             b = DateAndTime.Now;
-            strFecha = Conversions.ToString(b);
 
             try
             {
@@ -120,7 +116,6 @@ namespace SentDepartamentoEmpresa
             cnn = ser.Abrir();
 
             b = DateAndTime.Now;
-            strFecha = Conversions.ToString(b);
             try
             {
                 sql = "";

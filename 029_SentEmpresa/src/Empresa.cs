@@ -20,7 +20,6 @@ namespace SentEmpresa
         SqlConnection cnn;
 
         string strFecha;
-        System.Globalization.CultureInfo formato;
         DateTime fecha;
         DateTime b;
 
@@ -49,7 +48,6 @@ namespace SentEmpresa
         {
             ser = new BD.ABD();
             sentFuncion = new Funcion.Funcion();
-            formato = new System.Globalization.CultureInfo("es-PY", true);
         }
 
 

@@ -23,7 +23,6 @@ Public Class Asientos
     Dim ds As DataSet
     Dim myTrans As SqlClient.SqlTransaction
     Dim strFecha As String
-    Dim formato As New CultureInfo("es-PY", True)
     Dim fecha As DateTime
     Dim b As Date
 

@@ -17,7 +17,6 @@ Public Class COA
     Dim da As SqlDataAdapter
     Dim cnn As SqlConnection
     Dim strFecha As String
-    Dim formato As New Globalization.CultureInfo("es-PY", True)
     Dim fecha As DateTime
     Dim b As DateTime
 

@@ -18,7 +18,6 @@ Public Class Planes
     Private cnn As SqlConnection
     Private codPlanes As Long
     Private strFecha As String
-    Private formato As New System.Globalization.CultureInfo("es-PY", True)
     Private fecha As DateTime
     Private b As DateTime
 

@@ -23,7 +23,6 @@ Public Class FacturaAPagar
     Private ds As DataSet
     Private myTrans As SqlTransaction
     Private strFecha As String
-    Private formato As System.Globalization.CultureInfo = New System.Globalization.CultureInfo("es-PY", True)
     Private fecha As DateTime
     Private b As DateTime
     '==insertar COMPRAS

@@ -23,7 +23,6 @@ namespace SentContactoC
         SqlDataAdapter da;
         SqlConnection cnn;
         string strFecha;
-        CultureInfo formato;
         DateTime fecha;
         DateTime b;
 
@@ -31,7 +30,6 @@ namespace SentContactoC
         {
             ser = new BD.ABD();
             sentFuncion = new Funcion.Funcion();
-            formato = new CultureInfo("es-PY", true);
         }
         public int Insertar(string numcontacto, string desnombrecontacto2, int usugra, int codempresa, int codcargo, int codcliente)
         {

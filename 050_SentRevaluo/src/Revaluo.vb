@@ -26,7 +26,6 @@ Public Class Revaluo
     Dim cuotadepre As Decimal
     Dim sentActivo As New SentActivoFijo.ActivoFijo
     Dim strFecha As String
-    Dim formato As New System.Globalization.CultureInfo("es-PY", True)
     Dim fecha As Date
     Dim b As Date
 
