@@ -3549,9 +3549,9 @@ GO
 -- las devoluciones de compra leen la segunda cotizacion y los totales gravado, de IVA y de descuento.
 ALTER TABLE DEVOLUCIONCOMPRA ADD COTIZACION2 NUMERIC(18,5) NULL, TOTALGRAVADA NUMERIC(18,5) NULL, TOTALIVA NUMERIC(18,5) NULL, TOTALDESCUENTO NUMERIC(18,5) NULL
 GO
--- 026_SentMetasProgramasBI2022 (MetasProgramasBI.DsRecorrerDescripcionDet) y 020_Contabilidad (ClaseMeta.DsRecorrerDescripcionDet):
--- el detalle del tipo de gasto se lee de TIPOGASTO por CODTIPOGASTODET, con su numero, descripcion y marca de predeterminado.
-ALTER TABLE TIPOGASTO ADD CODTIPOGASTODET NUMERIC(18,0) NULL, NUMTIPOGASTODET VARCHAR(20) NULL, DESTIPOGASTODET VARCHAR(100) NULL, PREDETERMINADO INT NULL
+-- 026_SentMetasProgramasBI2022 (MetasProgramasBI.DsRecorrerDescripcionDet), 020_Contabilidad (ClaseMeta.DsRecorrerDescripcionDet) y
+-- 049_TalnoTec (Informes.RangoTipoGasto): la marca de predeterminado del detalle del tipo de gasto.
+ALTER TABLE TIPOGASTODET ADD PREDETERMINADO INT NULL
 GO
 -- 020_Contabilidad (ClsParametrosCon.LeerUninegocioUsuario, la grilla de compras y ventas del menu principal):
 -- la unidad de negocio asignada a cada usuario.

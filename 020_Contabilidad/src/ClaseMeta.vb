@@ -493,11 +493,11 @@ Public Class ClaseMeta
                 sql = ""
                 sql = " SELECT MAX(CODTIPOGASTODET) AS maximo 
  FROM TIPOGASTODET 
- WHERE NUMTIPOGASTODET = @DESCRIPCION AND CODEMPRESA = " & Codigo_De_Empresa & " "
+ WHERE NUMTIPOGASTODET = @CODIGO AND CODEMPRESA = " & Codigo_De_Empresa & " "
 
                 Try
-                    cmd2 = New SqlClient.SqlCommand(sql, cnn)
-                    cmd2.Parameters.AddWithValue("@DESCRIPCION", Detalle.Rows(i)("Descripcion").ToString())
+                    cmd2 = New SqlClient.SqlCommand(sql, cnn, myTrans)
+                    cmd2.Parameters.AddWithValue("@CODIGO", Detalle.Rows(i)("Codigo").ToString())
                     ' Any failure of this lookup counts as "not found" and leads to an insert,
                     ' including a NULL maximum that cannot be assigned to a Long.
                     dr = cmd2.ExecuteReader
@@ -635,7 +635,7 @@ Public Class ClaseMeta
 
         sql = " SELECT 
  RTRIM(NUMTIPOGASTODET) AS NUMTIPOGASTODET, RTRIM(DESTIPOGASTODET) AS DESTIPOGASTODET, ISNULL(PREDETERMINADO, 0) AS PREDETERMINADO 
- FROM TIPOGASTO 
+ FROM TIPOGASTODET 
 WHERE CODTIPOGASTODET = " & codigo_de_busqueda & " AND CODEMPRESA = " & codigo_empresa & " "
         da = New SqlClient.SqlDataAdapter(sql, cnn)
         Dim ds As New DataSet
@@ -666,8 +666,8 @@ WHERE CODTIPOGASTODET = " & codigo_de_busqueda & " AND CODEMPRESA = " & codigo_e
         Try
             cmd = New SqlClient.SqlCommand(sql, cnn)
             ' The reader is returned open, and Cerrar is not called because reading needs the
-            ' connection. The caller must close the reader, and closing it does not close cnn.
-            dr = cmd.ExecuteReader
+            ' connection. The caller must close the reader, and closing it also closes cnn.
+            dr = cmd.ExecuteReader(CommandBehavior.CloseConnection)
             Return dr
         Finally
 
@@ -739,7 +739,9 @@ WHERE CODTIPOGASTODET = " & codigo_de_busqueda & " AND CODEMPRESA = " & codigo_e
                 bd.Cerrar(cnn)
             End Try
         Finally
-
+            If cnn.State <> ConnectionState.Closed Then
+                bd.Cerrar(cnn)
+            End If
         End Try
 
     End Function
