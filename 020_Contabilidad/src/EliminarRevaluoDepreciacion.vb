@@ -233,7 +233,7 @@ Public Class EliminarRevaluoDepreciacion
         End If
 
         Dim strComentario As String = Label4.Text.LastIndexOf("DEPRECIACION")
-        If Label4.Text.LastIndexOf("REVALUO") > 0 Then
+        If Label4.Text.LastIndexOf("REVALUO") >= 0 Then
             If MsgBox("¿Está seguro de eliminar este Asiento?", 36, "Asiento de Cierre") = 6 Then
                 If sentAsientos.EliminarAsiento(TextBox4.Tag, UsuCodigo, EmpCodigo, 0) Then
                     Mensaje("Registro Eliminado")
@@ -242,7 +242,7 @@ Public Class EliminarRevaluoDepreciacion
                     Mensaje("Registro no fue eliminado")
                 End If
             End If
-        ElseIf Label4.Text.LastIndexOf("DEPRECIACION") > 0 Then
+        ElseIf Label4.Text.LastIndexOf("DEPRECIACION") >= 0 Then
             If MsgBox("¿Está seguro de eliminar este Asiento?", 36, "Asiento de Cierre") = 6 Then
                 If sentAsientos.EliminarAsiento(TextBox4.Tag, UsuCodigo, EmpCodigo, 0) Then
                     Mensaje("Registro Eliminado")
@@ -281,11 +281,10 @@ Public Class EliminarRevaluoDepreciacion
                 TextBox4.Text = sentFuncion.Descripcion_Tabla("NUMASIENTO", "ASIENTOS", "CODASIENTO", Campo_clave_tablas, EmpCodigo)
                 Label4.Text = Campo_descripcion_tablas
 
+                TxtMoneda4.ResetText()
                 TxtMoneda4.Text = sentFuncion.Descripcion_Tabla("''), SUM(IMPORTED", "DETASIENTO D INNER JOIN ASIENTOS A  ON D.CODASIENTO = A.CODASIENTO", "A.CODASIENTO", Val(TextBox4.Tag), EmpCodigo)
 
                 moneda = sentFuncion.Validar_Tabla("CODMONEDA", "ASIENTOS", "CODASIENTO", TextBox4.Tag, EmpCodigo)
-
-                TxtMoneda4.ResetText()
 
                 If sentFuncion.Descripcion_Tabla("DECIMALES", "MONEDA", "CODMONEDA", moneda, EmpCodigo) = 0 Then
                     TxtMoneda4.TxtMonedaDecimales = 0
