@@ -374,7 +374,7 @@ Public Class Hechauka211_JALVORIA
         If Dlexportar.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Me.TextBox3.Text = Dlexportar.SelectedPath
         End If
-        If Me.TextBox3.Text Is Nothing Then
+        If Me.TextBox3.Text.Trim.Length = 0 Then
             Me.Mensaje("No ha Seleccionado directorio para exportar", 5000)
         Else
         End If
@@ -545,10 +545,11 @@ Public Class Hechauka211_JALVORIA
                 End If
             Catch ex As Exception
                 MsgBox(ex.ToString)
+                Exit Sub
             End Try
 
-            ' This runs after a successful load and also after an exception in the block above, so
-            ' export can be enabled with partial totals.
+            ' This runs only after a successful load; an exception in the block above leaves
+            ' export disabled.
             Me.cmdExportar.Enabled = True
             Me.cmdCargar.Enabled = False
             Me.TextBox3.Enabled = True
