@@ -179,10 +179,10 @@ Public Class Hechauka221_JALVORIA
                         Cont = Cont + 1
                         If Val(dt.Rows(I).Item("TIPO")) = 1 Then
                             'Imprimir cabecera
-                            If dt.Rows(I).Item("HAYEXENTOS") > 1 Then temp12 = Val(temp12) + 1
+                            If OPCIONHECHAUKA = "1" AndAlso dt.Rows(I).Item("HAYEXENTOS") > 0 Then temp12 = Val(temp12) + 1
                             ' A header row (TIPO 1) is written with 14 tab-separated fields. The
-                            ' last field is the constant in temp25, and the count may first be
-                            ' raised by one when HAYEXENTOS is above 1.
+                            ' last field is the constant in temp25, and with option "1" the count
+                            ' is first raised by one when HAYEXENTOS is above 0.
                             PrintLine(1, temp1.Trim & vbTab & temp2.Trim & vbTab & temp3.Trim & vbTab & temp4.Trim & vbTab & _
                                                 temp5.Trim & vbTab & _
                                                 temp6.Trim & vbTab & temp7.Trim & vbTab & temp8.Trim & vbTab & temp9.Trim & vbTab & _
@@ -593,9 +593,10 @@ Public Class Hechauka221_JALVORIA
                         End If
                     Catch ex As Exception
                         MsgBox(ex.ToString)
+                        Exit Sub
                     End Try
-                    ' These buttons are enabled even when building the summary threw and only the
-                    ' error box was shown.
+                    ' These buttons are enabled only when the summary was built without an
+                    ' error.
                     cmdExportar.Enabled = True
                     cmdCargar.Enabled = False
                     TextBox3.Enabled = True
