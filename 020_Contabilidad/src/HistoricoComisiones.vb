@@ -44,7 +44,7 @@ Public Class HistoricoComisiones
 #End Region
     ''' <summary>
     ''' Color.Name is kept because _Closing writes it to the settings file and Configuraciones reads
-    ''' it back with Color.FromName.
+    ''' it back with ColorDesdeNombre.
     ''' </summary>
     Private Sub ColorChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TopLeftColor.ColorChanged, BottomRightColor.ColorChanged
         Me.Refresh()
@@ -96,16 +96,28 @@ Public Class HistoricoComisiones
         For Each nodo As System.Xml.XmlNode In xmlConfigNet("configuration")("Usuario")
             If nodo.Name = "add" Then
                 If nodo.Attributes.GetNamedItem("key").Value = Me.Name.ToString & "Color1" Then
-                    Me.TopLeftColor.Color = Color.FromName(nodo.Attributes.GetNamedItem("value").Value.ToString())
+                    Me.TopLeftColor.Color = ColorDesdeNombre(nodo.Attributes.GetNamedItem("value").Value.ToString())
                 End If
                 If (nodo.Attributes.GetNamedItem("key").Value = Me.Name.ToString & "Color2") Then
-                    Me.BottomRightColor.Color = Color.FromName(nodo.Attributes.GetNamedItem("value").Value.ToString())
+                    Me.BottomRightColor.Color = ColorDesdeNombre(nodo.Attributes.GetNamedItem("value").Value.ToString())
                 End If
 
             End If
         Next
 
     End Sub
+
+    ''' <summary>
+    ''' Known names go through Color.FromName; a hex ARGB name, as Color.Name gives for a custom
+    ''' colour, is parsed as that value.
+    ''' </summary>
+    Private Function ColorDesdeNombre(ByVal nombre As String) As Color
+        Dim c As Color = Color.FromName(nombre)
+        If c.IsKnownColor Then Return c
+        Dim argb As Integer
+        If Integer.TryParse(nombre, System.Globalization.NumberStyles.HexNumber, Nothing, argb) Then Return Color.FromArgb(argb)
+        Return c
+    End Function
 
     ''' <summary>
     ''' Writes the colours to the same keys and saves the whole file. Only keys already present are
@@ -857,7 +869,7 @@ Public Class HistoricoComisiones
 
                 Catch ex As Exception
                     ' Any exception from the delete call ends up here.
-                    Mensaje("Seleccione una Linea!")
+                    Mensaje(ex.Message)
                 End Try
                 estadoDetalle = 0
             Else
