@@ -86,15 +86,25 @@ Public Class Modulos
                     End If
                 End If
                 If xmlnode.Attributes.GetNamedItem("key").Value = "AccesoColor1" Then
-                    Me.TopLeftColor.Color = Drawing.Color.FromName(xmlnode.Attributes.GetNamedItem("value").Value.ToString)
+                    Me.TopLeftColor.Color = ColorDesdeNombre(xmlnode.Attributes.GetNamedItem("value").Value.ToString)
                 End If
                 If xmlnode.Attributes.GetNamedItem("key").Value = "AccesoColor2" Then
-                    Me.BottomRightColor.Color = Drawing.Color.FromName(xmlnode.Attributes.GetNamedItem("value").Value.ToString)
+                    Me.BottomRightColor.Color = ColorDesdeNombre(xmlnode.Attributes.GetNamedItem("value").Value.ToString)
                 End If
             End If
         Next
 
     End Sub
+
+    ' Names of colours with no predefined name are their ARGB value in hexadecimal.
+    Private Function ColorDesdeNombre(ByVal nombre As String) As Drawing.Color
+        Dim c As Drawing.Color = Drawing.Color.FromName(nombre)
+        Dim argb As Integer
+        If Not c.IsKnownColor AndAlso Integer.TryParse(nombre, Globalization.NumberStyles.HexNumber, Nothing, argb) Then
+            Return Drawing.Color.FromArgb(argb)
+        End If
+        Return c
+    End Function
 
     ''' <summary>
     ''' Writes the window state and colours back into the same file on every close. It only updates
@@ -380,7 +390,7 @@ Public Class Modulos
         End If
 
         If Me.cmdGrabar.Text = "&Grabar Mod." Then
-            If Me.sentModulos.Modificar(CLng(Me.TextBox1.Text), Me.TextBox2.Text, CLng(Me.TextBox3.Tag), Principal.UsuCodigo) Then
+            If Me.sentModulos.Modificar(CLng(Val(Me.TextBox1.Text)), Me.TextBox2.Text, CLng(Me.TextBox3.Tag), Principal.UsuCodigo) Then
                 Me.Mensaje("Registro Modificado")
             Else
                 Me.Mensaje("Registro No se Modifico")
@@ -438,6 +448,7 @@ Public Class Modulos
             End If
 
 		End If
+		frm.Dispose()
 
 	End Sub
 
