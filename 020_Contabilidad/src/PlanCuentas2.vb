@@ -1,6 +1,7 @@
 Imports System.Drawing.Drawing2D
 Imports System.Xml
 Imports System.IO
+Imports System.Globalization
 
 Namespace Contabilidad
 Public Class PlanCuentas2
@@ -99,14 +100,24 @@ Public Class PlanCuentas2
                     End If
                 End If
                 If xmlnode.Attributes.GetNamedItem("key").Value = Me.Name.ToString & "Color1" Then
-                    TopLeftColor.Color = System.Drawing.Color.FromName(xmlnode.Attributes.GetNamedItem("value").Value.ToString())
+                    TopLeftColor.Color = ColorDesdeNombre(xmlnode.Attributes.GetNamedItem("value").Value.ToString())
                 End If
                 If xmlnode.Attributes.GetNamedItem("key").Value = Me.Name.ToString & "Color2" Then
-                    BottomRightColor.Color = System.Drawing.Color.FromName(xmlnode.Attributes.GetNamedItem("value").Value.ToString())
+                    BottomRightColor.Color = ColorDesdeNombre(xmlnode.Attributes.GetNamedItem("value").Value.ToString())
                 End If
             End If
         Next
     End Sub
+
+    ' Named colours are stored by name; custom colours are stored as their ARGB hex value.
+    Private Function ColorDesdeNombre(ByVal nombre As String) As Color
+        Dim c As Color = System.Drawing.Color.FromName(nombre)
+        Dim argb As Integer
+        If Not c.IsKnownColor AndAlso Integer.TryParse(nombre, NumberStyles.HexNumber, CultureInfo.InvariantCulture, argb) Then
+            c = System.Drawing.Color.FromArgb(argb)
+        End If
+        Return c
+    End Function
 
     ''' <summary>
     ''' Writes back only the keys that already exist in the file. Missing entries are never added,
@@ -400,10 +411,13 @@ Public Class PlanCuentas2
         Me.HabilitarBotones()
         cmdNuevo.Focus()
         CargarDatos = True
-        ' In modify mode the fields keep the record as it was shown. In new mode they are cleared
-        ' and the list is reloaded.
+        ' In modify mode the stored record and its detail are reloaded. In new mode the fields
+        ' are cleared and the list is reloaded.
         If cmdGrabar.Text = "&Grabar Mod." Then
             cmdGrabar.Text = "&Grabar"
+            AsignarDataBindsBuscar(Val(TxtConta1.Tag))
+            CargarDetalle()
+            AgregarNuevoDetalle()
         Else
             Me.Limpiar()
             Me.VerificarDatos()
@@ -713,7 +727,7 @@ Public Class PlanCuentas2
         SaveFileDialog1.AddExtension = True
         SaveFileDialog1.Title = "ElriVo guardar el plan de cuentas a archivo GR"
         SaveFileDialog1.Filter = "Archivos de Trust-Py (*.gr)|*.gr"
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
         Dim ndx As Long
 
@@ -832,7 +846,7 @@ Public Class PlanCuentas2
                         Dim cta_exist As Double
                         ' Rejects an account of the other chart that is already linked in
                         ' PLANCUENTASDETALLE to a different account than the one being edited.
-                        cta_exist = funcion.ExecuteScalar("SELECT CODPLANCUENTASANITARIOS FROM PLANCUENTASDETALLE WHERE CODPLANCUENTAELRIVO = " & CLng(Val(TextBox1.Tag)) & " AND CODPLANCUENTASANITARIOS <> " & CLng(Val(TxtConta1.Cuenta)) & "")
+                        cta_exist = funcion.ExecuteScalar("SELECT CODPLANCUENTASANITARIOS FROM PLANCUENTASDETALLE WHERE CODPLANCUENTAELRIVO = " & CLng(Val(TextBox1.Tag)) & " AND CODPLANCUENTASANITARIOS <> " & CLng(Val(TxtConta1.Tag)) & "")
                         If cta_exist > 0 Then
                             TextBox1.Text = ""
                             TextBox1.Tag = ""
