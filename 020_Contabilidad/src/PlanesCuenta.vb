@@ -1,3 +1,4 @@
+Imports System.Data
 Imports System.Data.SqlClient
 Imports System.Data.SqlClient.SqlCommand
 Imports System.Data.SqlClient.SqlDataAdapter
@@ -125,9 +126,12 @@ Public Class PlanesCuenta
 
         da = New SqlDataAdapter("SELECT CODMODELO, DESMODELO FROM MODELO", cnn)
         ds = New DataSet
-        da.Fill(ds)
-        cnn.Close()
-        ser.Cerrar(cnn)
+        Try
+            da.Fill(ds)
+        Finally
+            cnn.Close()
+            ser.Cerrar(cnn)
+        End Try
         Return ds
     End Function
     Public Function DsRecorrerCodigo(ByVal codigo_empresa As Long) As DataSet
@@ -138,9 +142,12 @@ Public Class PlanesCuenta
         sql = "SELECT CODPLANCUENTA  FROM PLANCUENTAS WHERE CODEMPRESA = " & codigo_empresa & ""
         da = New SqlDataAdapter(sql, cnn)
         ds = New DataSet
-        da.Fill(ds)
-        cnn.Close()
-        ser.Cerrar(cnn)
+        Try
+            da.Fill(ds)
+        Finally
+            cnn.Close()
+            ser.Cerrar(cnn)
+        End Try
         Return ds
 
     End Function
@@ -156,8 +163,11 @@ Public Class PlanesCuenta
         sql = "SELECT * FROM PLANCUENTAS WHERE CODPLANCUENTA = " & codigo_de_busqueda & " AND CODEMPRESA = " & codigo_empresa & ""
         da = New SqlDataAdapter(sql, cnn)
         ds = New DataSet
-        da.Fill(ds)
-        cnn.Close()
+        Try
+            da.Fill(ds)
+        Finally
+            cnn.Close()
+        End Try
         Return ds
     End Function
     ''' <summary>
@@ -173,8 +183,11 @@ Public Class PlanesCuenta
         sql = "SELECT CODPLANCUENTA, NUMPLANCUENTA, DESPLANCUENTA, TIPOCUENTA, ASENTABLE, NIVELCUENTA, SUBCUENTA, ISNULL(DESSUBCUENTA, ' ') AS DESSUBCUENTA  FROM PLANCUENTAS WHERE CODEMPRESA = " & Codigo_De_Empresa & ""
         Try
             cmd = New SqlClient.SqlCommand(sql, cnn)
-            dr = cmd.ExecuteReader()
+            dr = cmd.ExecuteReader(CommandBehavior.CloseConnection)
             Return dr
+        Catch
+            cnn.Close()
+            Throw
         Finally
 
         End Try
