@@ -853,7 +853,7 @@ Public Class RangoLibroVentasNotaCredito
         reporte.SetDataSource(talnoTec.InfLibroVentasMIVA_2(Direccion, EmpCodigo, EmpDescripcion, SucCodigo, SucDescripcion, Me.Fecha1.Text.Trim, Me.Fecha2.Text.Trim, _
                                                             Me.ComboBox1.SelectedIndex, Me.CheckBox3.Checked, Me.ComboBox3.SelectedIndex + 1, Me.CheckBox4.Checked, _
                                                             Me.ComboDCC.SelectedValue, Me.ComboHCC.SelectedValue, Me.ComboDS.SelectedValue, Me.ComboHS.SelectedValue, _
-                                                            TAMANO4, Me.CanDecimales, CInt(Me.TxtMoneda1.Text), CInt(Me.TextBox10.Tag), _
+                                                            TAMANO4, Me.CanDecimales, CDbl(Me.TxtMoneda1.Text), CInt(Me.TextBox10.Tag), _
                                                             Mon1, Mon2))
         Ver.MyCrystalReportViewer1.DisplayGroupTree = False
         Ver.MyCrystalReportViewer1.ReportSource = reporte
@@ -911,7 +911,7 @@ Public Class RangoLibroVentasNotaCredito
         frm = New VerInformes
         Dim rd As New InfLibroVentasMatri_2
 
-        frm.CrystalReportViewer1.DisplayGroupTree = frm.CrystalReportViewer1.DisplayGroupTree
+        frm.CrystalReportViewer1.DisplayGroupTree = False
         rd.SetDataSource(talnoTec.InfLibroVenta(Direccion, EmpCodigo, EmpDescripcion, SucCodigo, SucDescripcion, Me.Fecha1.Text.Trim, Me.Fecha2.Text.Trim, _
                                                             Me.ComboBox1.SelectedIndex, Me.CheckBox3.Checked, Me.ComboBox3.SelectedIndex + 1, Me.CheckBox4.Checked, _
                                                             Me.ComboDCC.SelectedValue, Me.ComboHCC.SelectedValue, Me.ComboDS.SelectedValue, Me.ComboHS.SelectedValue, _
@@ -1044,9 +1044,9 @@ Public Class RangoLibroVentasNotaCredito
         End If
     End Sub
     Private Sub TxtMoneda1_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtMoneda1.Validated
-        ' A blank entry or a lone separator would make the CDbl below throw, so it is turned into
-        ' "0" first.
-        If Me.TxtMoneda1.Text.Trim = "" Or Me.TxtMoneda1.Text.Trim = "." Or Me.TxtMoneda1.Text.Trim = "," Then Me.TxtMoneda1.Text = CStr(0)
+        ' A blank entry, a lone separator or any other text that is not a number would make the
+        ' CDbl below throw, so it is turned into "0" first.
+        If Me.TxtMoneda1.Text.Trim = "" Or Me.TxtMoneda1.Text.Trim = "." Or Me.TxtMoneda1.Text.Trim = "," Or Not IsNumeric(Me.TxtMoneda1.Text) Then Me.TxtMoneda1.Text = CStr(0)
         If Me.TextBox10.Text.Trim = "" Then Exit Sub
         ' CDbl reads the text with the current culture's decimal separator.
         If CDbl(Me.TxtMoneda1.Text) = 0 Then

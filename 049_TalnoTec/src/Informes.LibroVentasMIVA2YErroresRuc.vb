@@ -7,7 +7,7 @@ Partial Public Class Informes
     ''' diseño): los datos son los de InfLibroVentasMIVA, con los mismos argumentos.
     ''' </summary>
     Function InfLibroVentasMIVA_2(ByVal Direccion As String, ByVal EmpCodigo As Long, ByVal EmpDescripcion As String, ByVal SucCodigo As Long, ByVal SucDescripcion As String, ByVal Fecha_Desde As String, ByVal Fecha_Hasta As String, ByVal Nulo As Integer, ByVal MostrarCabecera As Boolean, ByVal Filtro_No_Generar As Integer _
-                                    , ByVal Mostrar_Marca_No_Generar As Boolean, ByVal Desde_Centro_De_Costos As Long, ByVal Hasta_Centro_De_Costos As Long, ByVal Desde_Sucursal As Long, ByVal Hasta_Sucursal As Long, ByVal Tamano_Titulo As String, ByVal candecimales As Integer, Optional ByVal FactorCambio As Integer = 0, Optional ByVal MonInforme As Integer = 1 _
+                                    , ByVal Mostrar_Marca_No_Generar As Boolean, ByVal Desde_Centro_De_Costos As Long, ByVal Hasta_Centro_De_Costos As Long, ByVal Desde_Sucursal As Long, ByVal Hasta_Sucursal As Long, ByVal Tamano_Titulo As String, ByVal candecimales As Integer, Optional ByVal FactorCambio As Double = 0, Optional ByVal MonInforme As Integer = 1 _
                                     , Optional ByVal MonPrincipal As Integer = 0, Optional ByVal MonSecundaria As Integer = 0) As DataSet
         Return InfLibroVentasMIVA(Direccion, EmpCodigo, EmpDescripcion, SucCodigo, SucDescripcion, Fecha_Desde, Fecha_Hasta, Nulo, MostrarCabecera, Filtro_No_Generar, _
                                   Mostrar_Marca_No_Generar, Desde_Centro_De_Costos, Hasta_Centro_De_Costos, Desde_Sucursal, Hasta_Sucursal, Tamano_Titulo, candecimales, FactorCambio, MonInforme, _
