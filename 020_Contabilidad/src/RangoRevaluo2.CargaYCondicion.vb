@@ -152,11 +152,11 @@ Partial Public Class RangoRevaluo2
                 Dim cuentaDepreciacion As String = dr("CUENTADEPRECIACION")
                 If cuentaRevaluo = 0 Then
                     Mensaje("Debe cargar la cuenta de Revaluo en Parametros del Sistema")
-                    Exit Sub
+                    Exit Do
                 End If
                 If cuentaDepreciacion = 0 Then
                     Mensaje("Debe cargar la cuenta de Depreciación en Parametros del Sistema")
-                    Exit Sub
+                    Exit Do
                 End If
             Catch ex As Exception
             End Try
@@ -641,7 +641,8 @@ Partial Public Class RangoRevaluo2
 
 
         Catch
-
+            TxtMoneda1.Text = ""
+            TxtMoneda2.Text = ""
         Finally
             If TxtMoneda1.Text.Length = 0 Or TxtMoneda2.Text.Length = 0 Then
                 Mensaje("No existe una cotización cargada para la fecha " & TextBox2.Text & " , por favor ingrese una")
