@@ -43,7 +43,8 @@ Partial Public Class RangoRevaluo2
             ' This runs only after the bindings succeed, so TextBox7 already holds the default
             ' currency when it is called.
             MonedaCotizacion()
-        Catch
+        Catch ex As Exception
+            Mensaje(ex.Message)
         Finally
             If TextBox7.Text = "" Then
                 Mensaje("No existe una moneda predeterminada, por favor ingrese una")
