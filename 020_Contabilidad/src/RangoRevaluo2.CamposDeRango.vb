@@ -373,7 +373,7 @@ Partial Public Class RangoRevaluo2
             Label38.Text = sentFuncion.Descripcion_Tabla("DESDEPARTAMENTO", "DEPARTAMENTOEMPRESA", "NUMDEPARTAMENTO", TextBox16.Text.Trim, EmpCodigo)
             ' TextBox15 is the Desde department and TextBox16 the Hasta, compared as trimmed text.
             If TextBox16.Text.Trim < TextBox15.Text.Trim Then
-                Mensaje("El Desde Estado es mayor que el Hasta Estado. Favor verificar.")
+                Mensaje("El Desde Departamento es mayor que el Hasta Departamento. Favor verificar.")
                 TextBox15.Focus()
             End If
         Else
