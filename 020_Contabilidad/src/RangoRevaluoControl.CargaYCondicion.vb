@@ -120,10 +120,12 @@ Partial Public Class RangoRevaluoControl
                 ' non-numeric or null column throws, and the Catch below skips that row.
                 If cuentaActivo = 0 Then
                     Mensaje("Debe cargar la cuenta de Revaluo en Parametros del Sistema")
+                    dr.Close()
                     Exit Sub
                 End If
                 If cuentaDepre = 0 Then
                     Mensaje("Debe cargar la cuenta de Depreciación en Parametros del Sistema")
+                    dr.Close()
                     Exit Sub
                 End If
 
