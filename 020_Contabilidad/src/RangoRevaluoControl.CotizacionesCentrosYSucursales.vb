@@ -15,6 +15,7 @@ Partial Public Class RangoRevaluoControl
         TxtMoneda2.TextoSQL(TxtMoneda2.Text)
     End Sub
     Private Sub MonedaPredeterminada()
+        Dim ErrorCarga As Boolean = False
         Try
 
             'MONEDA PREDETERMINADA 
@@ -34,12 +35,14 @@ Partial Public Class RangoRevaluoControl
 
             MonedaCotizacion()
 
-        Catch
+        Catch ex As Exception
+            ErrorCarga = True
+            Mensaje(ex.Message)
         Finally
-            ' Finally runs even after the empty Catch swallows an error. An empty TextBox7
-            ' therefore raises the same message whether the lookup failed or found no default
-            ' currency. If the error comes before MonedaCotizacion, that call is skipped.
-            If TextBox7.Text = "" Then Mensaje("No existe una moneda predeterminada, por favor ingrese una")
+            ' Finally runs even after an error. The no-default message is shown only when the
+            ' lookup did not fail and TextBox7 is still empty. If the error comes before
+            ' MonedaCotizacion, that call is skipped.
+            If Not ErrorCarga AndAlso TextBox7.Text = "" Then Mensaje("No existe una moneda predeterminada, por favor ingrese una")
         End Try
     End Sub
     Public Sub decimalmoneda()
