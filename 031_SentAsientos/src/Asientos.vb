@@ -59,6 +59,7 @@ Public Class Asientos
                 dr.Close()
             End Try
         Finally
+            cnn.Close()
         End Try
     End Function
 
@@ -575,6 +576,8 @@ Public Class Asientos
 
         Catch ex As Exception
             Try
+                ' Closes any reader left open so that the rollback can run on the connection.
+                If dr IsNot Nothing Then dr.Close()
                 myTran.Rollback("AsientosContablesEliminar")
             Catch exc As SqlClient.SqlException
                 If myTran.Connection IsNot Nothing Then
@@ -601,6 +604,7 @@ Public Class Asientos
         ' conexion e inserciones sql para grabar el detalle de los asientos
         cnn = New SqlClient.SqlConnection
         cnn = ser.Abrir
+        Try
         Dim t As Integer
         Dim h As Integer = detalles.Rows.Count
         For t = 1 To h
@@ -618,7 +622,9 @@ Public Class Asientos
             cmd.Parameters.AddWithValue("@comentario", detalles.Rows(t - 1).Item("Comentario") & "")
             cmd.ExecuteNonQuery()
         Next
-        cnn.Close()
+        Finally
+            cnn.Close()
+        End Try
 
     End Function
 #End Region
@@ -637,7 +643,7 @@ Public Class Asientos
         ' Adds the start-of-day and end-of-day times so that BETWEEN covers both the first and the
         ' last day of the period.
         fec_inicio = "" & "'" & fec_inicio & " 00:00:00.000'" & ""
-        fec_fin = "" & "'" & fec_fin & " 23:59:59.999'" & ""
+        fec_fin = "" & "'" & fec_fin & " 23:59:59.997'" & ""
         cnn = New SqlClient.SqlConnection
         cnn = ser.Abrir
         'buscamos los debitos y creditos de una cuenta 
@@ -666,7 +672,7 @@ Public Class Asientos
         Dim fec_inicio As String = sentFuncion.Periodo_Fecha_Inicio(codigo_empresa)
         Dim fec_fin As String = sentFuncion.Periodo_Fecha_Fin(codigo_empresa)
         fec_inicio = "" & "'" & fec_inicio & " 00:00:00.000'" & ""
-        fec_fin = "" & "'" & fec_fin & " 23:59:59.999'" & ""
+        fec_fin = "" & "'" & fec_fin & " 23:59:59.997'" & ""
         cnn = New SqlClient.SqlConnection
         cnn = ser.Abrir
         da = New SqlClient.SqlDataAdapter
@@ -725,7 +731,7 @@ Public Class Asientos
 
         Try
             cmd = New SqlClient.SqlCommand(sql, cnn)
-            dr = cmd.ExecuteReader()
+            dr = cmd.ExecuteReader(CommandBehavior.CloseConnection)
             Return dr
         Finally
         End Try
