@@ -113,7 +113,7 @@ Public Class SentRangoComprobanteDetalle
             ' maximum. For example, an empty table gives 1, and a highest CODRANGO of 41 gives 42.
             sql = "DECLARE @CODRANGO NUMERIC(9,0) " &
                   "SET @CODRANGO = (SELECT ISNULL(MAX(CODRANGO),0) + 1 " &
-                  "FROM RANGOSACTIVOS )" &
+                  "FROM RANGOSACTIVOS WITH (UPDLOCK, HOLDLOCK) )" &
                   "INSERT INTO RANGOSACTIVOS(CODRANGO,CODEMPRESA,CODSUCURSAL,CODCOMPROBANTE, RANGO1, RANGO2, ULTIMO, IMPRESORA,PUNTOEXPEDICION,NroTimbrado,FechaValidez,ACTIVO) " &
                   "VALUES (@CODRANGO, " & Codigo_Empresa & ", " & Codigo_Sucursal & ", " & Codigo_Comprobante & " ," & Rango1 & ", " & Rango2 & "," & ULTIMO & ",@IMPRESORA,@PUNTOEXP,@NROTIMBRADO,@FECHAVALIDEZ," & Activo & ")"
             cmd.Parameters.Clear()
@@ -184,7 +184,7 @@ Public Class SentRangoComprobanteDetalle
                 ser.Cerrar(sqlc)
             End Try
         Finally
-
+            If sqlc.State <> ConnectionState.Closed Then ser.Cerrar(sqlc)
         End Try
 
     End Function
@@ -419,7 +419,7 @@ Public Class SentRangoComprobanteDetalle
         Catch ex As Exception
             MsgBox("Error en consulta a base de datos")
         Finally
-            ser.Abrir(sqlc)
+            ser.Cerrar(sqlc)
         End Try
 
         Return dt
@@ -465,7 +465,7 @@ Public Class SentRangoComprobanteDetalle
         Catch ex As Exception
             MsgBox("Error en consulta a base de datos")
         Finally
-            ser.Abrir(sqlc)
+            ser.Cerrar(sqlc)
         End Try
 
         Return dt
@@ -508,7 +508,7 @@ Public Class SentRangoComprobanteDetalle
         Catch ex As Exception
             MsgBox("Error en consulta a base de datos")
         Finally
-            ser.Abrir(sqlc)
+            ser.Cerrar(sqlc)
         End Try
 
         Return dt
@@ -987,7 +987,7 @@ Public Class SentRangoComprobanteDetalle
         Catch ex As Exception
             MsgBox("Error en consulta a base de datos")
         Finally
-            ser.Abrir(sqlc)
+            ser.Cerrar(sqlc)
         End Try
 
         Return dt
@@ -1018,7 +1018,7 @@ Public Class SentRangoComprobanteDetalle
         Catch ex As Exception
             MsgBox("Error en consulta a base de datos")
         Finally
-            ser.Abrir(sqlc)
+            ser.Cerrar(sqlc)
         End Try
 
         Return dt
