@@ -48,9 +48,13 @@ Partial Public Class Hechauka
               " FROM CONCOMPRAS C " & vbCrLf & _
               " INNER JOIN TIPOCOMPROBANTE TC ON TC.CODCOMPROBANTE = C.CODCOMPROBANTE " & vbCrLf & _
               " INNER JOIN PROVEEDOR PR ON PR.CODPROVEEDOR = C.CODPROVEEDOR " & vbCrLf & _
-              " WHERE C.ACCION = 0 AND FECCOMPROBANTE BETWEEN @FECHA1 AND @FECHA2),0) " & vbCrLf & _
-              " + ISNULL((SELECT SUM(CO.TOTALCOMPRA * CO.COTIZACION1) FROM COMPRAS CO INNER JOIN CONCOMPRAS CC ON CC.CODCONCOMPRA = CO.CODCONCOMPRA " & vbCrLf & _
-              " WHERE CC.ACCION = 2 AND CC.FECCOMPROBANTE BETWEEN @FECHA1 AND @FECHA2),0) " & vbCrLf & _
+              " WHERE C.ACCION = 0 AND FECCOMPROBANTE BETWEEN @FECHA1 AND @FECHA2 " & vbCrLf & _
+              " " & condicionComprobantes & " " & condicionProveedores & "),0) " & vbCrLf & _
+              " + ISNULL((SELECT SUM(CO.TOTALCOMPRA * CO.COTIZACION1) FROM COMPRAS CO INNER JOIN CONCOMPRAS C ON C.CODCONCOMPRA = CO.CODCONCOMPRA " & vbCrLf & _
+              " INNER JOIN TIPOCOMPROBANTE TC ON TC.CODCOMPROBANTE = C.CODCOMPROBANTE " & vbCrLf & _
+              " INNER JOIN PROVEEDOR PR ON PR.CODPROVEEDOR = C.CODPROVEEDOR " & vbCrLf & _
+              " WHERE C.ACCION = 2 AND C.FECCOMPROBANTE BETWEEN @FECHA1 AND @FECHA2 " & vbCrLf & _
+              " " & condicionComprobantes & " " & condicionProveedores & "),0) " & vbCrLf & _
               " ),20,0))),0) AS MONTOTOTAL, " & vbCrLf & _
               " '0000000000' AS NROTIMBRADO, " & vbCrLf & _
               " 1 AS TIPODOCUMENTO, " & vbCrLf & _
@@ -182,7 +186,7 @@ Partial Public Class Hechauka
               " ELSE " & vbCrLf & _
               " CASE CL.CLIENTEEXENTO " & vbCrLf & _
               " WHEN 1 THEN '77777701' " & vbCrLf & _
-              " ELSE SUBSTRING(RTRIM(LTRIM(CL.RUC)),1,LEN(RTRIM(LTRIM(CL.RUC))) - 1) " & vbCrLf & _
+              " ELSE SUBSTRING(RTRIM(LTRIM(CL.RUC)),1,LEN(RTRIM(LTRIM(CL.RUC))) - 2) " & vbCrLf & _
               " END " & vbCrLf & _
               " END AS RUC, " & vbCrLf & _
               " CASE " & vbCrLf & _
@@ -213,22 +217,22 @@ Partial Public Class Hechauka
               " LTRIM(RTRIM(STR((ISNULL((SELECT SUM((DVD.PRECIOBRUTO * DVD.CANTIDADDEVUELTA) - (DVD.PRECIOBRUTO * DVD.CANTIDADDEVUELTA / I.COHEFICIENTE * I.PORCENTAJEIVA / 100)) " & vbCrLf & _
               " FROM DEVOLUCIONDETALLE DVD " & vbCrLf & _
               " INNER JOIN PRODUCTOS P ON DVD.CODPRODUCTO = P.CODPRODUCTO " & vbCrLf & _
-              " INNER JOIN IVA I ON DVD.IVA = I.PORCENTAJEIVA " & vbCrLf & _
+              " INNER JOIN IVA I ON DVD.IVA = I.PORCENTAJEIVA AND I.CODEMPRESA = @CODEMPRESA " & vbCrLf & _
               " WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION AND DVD.IVA = 10), 0) * DV.COTIZACION1),20,0)))  AS TOTALCOMPRA10, " & vbCrLf & _
               " LTRIM(RTRIM(STR((ISNULL((SELECT SUM(DVD.PRECIOBRUTO * DVD.CANTIDADDEVUELTA / I.COHEFICIENTE * I.PORCENTAJEIVA / 100) " & vbCrLf & _
               " FROM DEVOLUCIONDETALLE DVD " & vbCrLf & _
               " INNER JOIN PRODUCTOS P ON DVD.CODPRODUCTO = P.CODPRODUCTO " & vbCrLf & _
-              " INNER JOIN IVA I ON DVD.IVA = I.PORCENTAJEIVA " & vbCrLf & _
+              " INNER JOIN IVA I ON DVD.IVA = I.PORCENTAJEIVA AND I.CODEMPRESA = @CODEMPRESA " & vbCrLf & _
               " WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION AND DVD.IVA = 10), 0) * DV.COTIZACION1),20,0))) AS TOTALIVA10, " & vbCrLf & _
               " LTRIM(RTRIM(STR((ISNULL((SELECT SUM((DVD.PRECIOBRUTO * DVD.CANTIDADDEVUELTA) - (DVD.PRECIOBRUTO * DVD.CANTIDADDEVUELTA / I.COHEFICIENTE * I.PORCENTAJEIVA / 100)) " & vbCrLf & _
               " FROM DEVOLUCIONDETALLE DVD " & vbCrLf & _
               " INNER JOIN PRODUCTOS P ON DVD.CODPRODUCTO = P.CODPRODUCTO " & vbCrLf & _
-              " INNER JOIN IVA I ON DVD.IVA = I.PORCENTAJEIVA " & vbCrLf & _
+              " INNER JOIN IVA I ON DVD.IVA = I.PORCENTAJEIVA AND I.CODEMPRESA = @CODEMPRESA " & vbCrLf & _
               " WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION AND DVD.IVA = 5), 0) * DV.COTIZACION1),20,0))) AS TOTALCOMPRA5, " & vbCrLf & _
               " LTRIM(RTRIM(STR((ISNULL((SELECT SUM(DVD.PRECIOBRUTO * DVD.CANTIDADDEVUELTA / I.COHEFICIENTE * I.PORCENTAJEIVA / 100) " & vbCrLf & _
               " FROM DEVOLUCIONDETALLE DVD " & vbCrLf & _
               " INNER JOIN PRODUCTOS P ON DVD.CODPRODUCTO = P.CODPRODUCTO " & vbCrLf & _
-              " INNER JOIN IVA I ON DVD.IVA = I.PORCENTAJEIVA " & vbCrLf & _
+              " INNER JOIN IVA I ON DVD.IVA = I.PORCENTAJEIVA AND I.CODEMPRESA = @CODEMPRESA " & vbCrLf & _
               " WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION AND DVD.IVA = 5), 0) * DV.COTIZACION1),20,0))) AS TOTALIVA5, " & vbCrLf & _
               " LTRIM(RTRIM(STR(ISNULL(DV.TOTALEXENTA * DV.COTIZACION1,0),20,0))) AS IMPORTEEXENTA, " & vbCrLf & _
               " '10' AS CONDICIONCOMPRA, 0 AS ACCION, 0 AS IMPORT " & vbCrLf & _
@@ -254,6 +258,7 @@ Partial Public Class Hechauka
             cnn.Close()
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         Finally
             cnn.Close()
             ser.Cerrar(cnn)
