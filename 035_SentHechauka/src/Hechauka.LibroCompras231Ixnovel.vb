@@ -89,16 +89,16 @@ Partial Public Class Hechauka
              " dbo.fnNumeroRetencion(R.CODRETEN) AS NUMRETENCION, " & _
              " CONVERT(VARCHAR(10),R.FECHA,103) AS FECHARETEN, " & _
              " CASE  " & _
-             " WHEN ISNULL(R.VALORRENTA,0) > 0 THEN LTRIM(RTRIM(STR(ISNULL(R.MONTORENTA,0),20,0))) " & _
+             " WHEN ISNULL(R.VALORRENTA,0) > 0 THEN CAST(LTRIM(RTRIM(STR(ISNULL(R.MONTORENTA,0),20,0))) AS BIGINT) " & _
              " ELSE 0 " & _
              " END AS BASERENTA, " & _
              " CASE " & _
-             " WHEN ISNULL(R.VALORIVA,0) > 0 THEN LTRIM(RTRIM(STR(ISNULL(R.BASE,0),20,0))) " & _
+             " WHEN ISNULL(R.VALORIVA,0) > 0 THEN CAST(LTRIM(RTRIM(STR(ISNULL(R.BASE,0),20,0))) AS BIGINT) " & _
              " ELSE 0 " & _
              " END AS BASEIVA, " & _
-             " LTRIM(RTRIM(STR((ISNULL(R.VALORRENTA,0) + ISNULL(R.VALORRENTA2,0)),20,0))) " & _
+             " CAST(LTRIM(RTRIM(STR((ISNULL(R.VALORRENTA,0) + ISNULL(R.VALORRENTA2,0)),20,0))) AS BIGINT) " & _
              " AS  VALORRENTA, " & _
-             " LTRIM(RTRIM(STR(ISNULL(R.IMPORTE,0),20,0))) AS  VALORIVA " & _
+             " CAST(LTRIM(RTRIM(STR(ISNULL(R.IMPORTE,0),20,0))) AS BIGINT) AS  VALORIVA " & _
              " FROM PROVEEDOR PR INNER JOIN PAGORETENCION R ON PR.CODPROVEEDOR = R.CODPROVEEDOR " & _
              " WHERE ISNULL(R.ESTADO,0) = 0 AND R.FECHA BETWEEN @FECHA1 AND @FECHA2 " & _
              " AND (SELECT COUNT(RF.CODRETEN) FROM PAGORETENFACTURA RF WHERE " & _
@@ -179,7 +179,7 @@ Partial Public Class Hechauka
              " 0 AS  VALORIVA " & _
              " FROM PROVEEDOR PR INNER JOIN CONCOMPRAS C ON PR.CODPROVEEDOR = C.CODPROVEEDOR " & _
              " WHERE C.CODCOMPRA IS NULL AND (ISNULL(C.TIPOOPERACION,0) = 2 OR ISNULL(C.TIPOOPERACION,0) = 3) " & _
-             " AND C.CODCOMPRA NOT IN(SELECT CODCOMPRA FROM PAGORETENFACTURA) " & _
+             " AND NOT EXISTS(SELECT 1 FROM PAGORETENFACTURA PRF WHERE PRF.CODCOMPRA = C.CODCOMPRA) " & _
              " AND C.FECCOMPROBANTE BETWEEN @FECHA1 AND @FECHA2 " & _
              " ORDER BY TIPO "
 
@@ -199,9 +199,10 @@ Partial Public Class Hechauka
             da.Fill(dt)
             cnn.Close()
         Catch ex As Exception
-            ' Errors are only shown to the user and the table is still returned, empty or partly
-            ' filled, so a caller cannot tell a failure from a period with no rows.
+            ' Errors are shown to the user and then passed on to the caller, so a failure is not
+            ' returned as an empty or partly filled table.
             MsgBox(ex.ToString)
+            Throw
         Finally
             cnn.Close()
             ' This runs on success and on error, so the connection always goes back through
