@@ -62,14 +62,14 @@ Partial Public Class Hechauka
             & " WHERE CV.ANULADO = 0 AND CC.RUC <> '' AND (CV.CODCLIENTE <> @CODCLIENTEGENERAL " & ComprobantesVentas & " )" & vbCrLf _
             & " AND CV.FECCOMPROBANTE BETWEEN @FECHA1 AND @FECHA2),0) " & vbCrLf _
             & " + " & vbCrLf _
-            & " ISNULL((SELECT COUNT(*) FROM DEVOLUCIONCOMPRA WHERE FECHADEVOLUCION BETWEEN @FECHA1 AND @FECHA2),0) " & vbCrLf _
+            & " ISNULL((SELECT COUNT(*) FROM DEVOLUCIONCOMPRA DV INNER JOIN TIPOCOMPROBANTE TC ON DV.CODCOMPROBANTE = TC.CODCOMPROBANTE WHERE DV.FECHADEVOLUCION BETWEEN @FECHA1 AND @FECHA2 AND DV.CODEMPRESA = @CODEMPRESA AND TC.OTROS=0),0) " & vbCrLf _
             & " AS CANTIDADREGISTROS, " & vbCrLf _
-            & " ISNULL((SELECT LTRIM(RTRIM(STR(SUM((IMPORTEGRABADA+IMPORTEEXENTA)*COTIZACION1),20,0)))  " & vbCrLf _
+            & " LTRIM(RTRIM(STR(ISNULL((SELECT SUM((IMPORTEGRABADA+IMPORTEEXENTA)*COTIZACION1)  " & vbCrLf _
             & " FROM CONVENTAS V INNER JOIN TIPOCOMPROBANTE TC ON TC.CODCOMPROBANTE = V.CODCOMPROBANTE " & vbCrLf _
             & " WHERE ANULADO = 0 AND FECCOMPROBANTE BETWEEN @FECHA1 AND @FECHA2 " & ComprobantesVentas & " ),0) " & vbCrLf _
             & " + " & vbCrLf _
-            & " ISNULL((SELECT LTRIM(RTRIM(STR(SUM((TOTALDEVOLUCION)* COTIZACION1),20,0)))  " & vbCrLf _
-            & " FROM DEVOLUCIONCOMPRA WHERE FECHADEVOLUCION BETWEEN @FECHA1 AND @FECHA2),0) " & vbCrLf _
+            & " ISNULL((SELECT SUM((DV.TOTALDEVOLUCION)* DV.COTIZACION1)  " & vbCrLf _
+            & " FROM DEVOLUCIONCOMPRA DV INNER JOIN TIPOCOMPROBANTE TC ON DV.CODCOMPROBANTE = TC.CODCOMPROBANTE WHERE DV.FECHADEVOLUCION BETWEEN @FECHA1 AND @FECHA2 AND DV.CODEMPRESA = @CODEMPRESA AND TC.OTROS=0),0),20,0))) " & vbCrLf _
             & " AS MONTOTOTAL, " & vbCrLf _
             & " 1 AS TIPOTRANSACCION, " & vbCrLf _
             & " 1 AS TIPODOCUMENTO, " & vbCrLf _
@@ -226,9 +226,10 @@ Partial Public Class Hechauka
             da.Fill(dt)
             cnn.Close()
         Catch ex As Exception
-            ' On any failure the error is shown to the user and the method still returns dt, which
-            ' may be empty or hold only the rows filled before the error.
+            ' On any failure the error is shown to the user and then passed on to the caller, so no
+            ' empty or partial table is returned.
             MsgBox(ex.ToString)
+            Throw
         Finally
             ' This runs on success and on failure, so the connection is closed and handed back to
             ' ser even after an exception.
