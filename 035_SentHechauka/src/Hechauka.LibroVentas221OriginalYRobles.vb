@@ -50,14 +50,14 @@ Partial Public Class Hechauka
         " WHERE CV.ANULADO = 0 AND CC.RUC <> '' AND (CV.CODCLIENTE <> @CODCLIENTEGENERAL " & ComprobantesVentas & " )" & vbCrLf & _
         " AND CV.FECCOMPROBANTE BETWEEN @FECHA1 AND @FECHA2),0) " & vbCrLf & _
         " + " & vbCrLf & _
-        " ISNULL((SELECT COUNT(*) FROM DEVOLUCIONCOMPRA WHERE FECHADEVOLUCION BETWEEN @FECHA1 AND @FECHA2),0) " & vbCrLf & _
+        " ISNULL((SELECT COUNT(*) FROM DEVOLUCIONCOMPRA WHERE FECHADEVOLUCION BETWEEN @FECHA1 AND @FECHA2 AND CODEMPRESA = @CODEMPRESA),0) " & vbCrLf & _
         " AS CANTIDADREGISTROS, " & vbCrLf & _
-        " ISNULL((SELECT LTRIM(RTRIM(STR(SUM((IMPORTEGRABADA+IMPORTEEXENTA)*COTIZACION1),20,0)))  " & vbCrLf & _
+        " LTRIM(RTRIM(STR(ISNULL((SELECT SUM((IMPORTEGRABADA+IMPORTEEXENTA)*COTIZACION1)  " & vbCrLf & _
         " FROM CONVENTAS V INNER JOIN TIPOCOMPROBANTE TC ON TC.CODCOMPROBANTE = V.CODCOMPROBANTE " & vbCrLf & _
         " WHERE ANULADO = 0 AND FECCOMPROBANTE BETWEEN @FECHA1 AND @FECHA2 " & ComprobantesVentas & " ),0) " & vbCrLf & _
         " + " & vbCrLf & _
-        " ISNULL((SELECT LTRIM(RTRIM(STR(SUM((TOTALDEVOLUCION)* COTIZACION1),20,0)))  " & vbCrLf & _
-        " FROM DEVOLUCIONCOMPRA WHERE FECHADEVOLUCION BETWEEN @FECHA1 AND @FECHA2),0) " & vbCrLf & _
+        " ISNULL((SELECT SUM((TOTALDEVOLUCION)* COTIZACION1)  " & vbCrLf & _
+        " FROM DEVOLUCIONCOMPRA WHERE FECHADEVOLUCION BETWEEN @FECHA1 AND @FECHA2 AND CODEMPRESA = @CODEMPRESA),0),20,0))) " & vbCrLf & _
         " AS MONTOTOTAL, " & vbCrLf & _
         " 1 AS TIPOTRANSACCION, " & vbCrLf & _
         " 1 AS TIPODOCUMENTO, " & vbCrLf & _
@@ -205,6 +205,7 @@ Partial Public Class Hechauka
             cnn.Close()
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         Finally
             cnn.Close()
             ser.Cerrar(cnn)
@@ -364,6 +365,7 @@ Partial Public Class Hechauka
 
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         Finally
             cnn.Close()
             ser.Cerrar(cnn)
