@@ -196,16 +196,17 @@ Partial Public Class Hechauka
             cnn.Close()
 
         Catch ex As Exception
-            ' Errors are shown in a message box and not rethrown, so this needs an interactive
-            ' session, and the caller still gets dt, empty or partly filled.
+            ' Errors are shown in a message box and then rethrown, so this needs an interactive
+            ' session, and the caller gets the exception instead of dt.
             MsgBox(ex.ToString)
+            Throw
 
         Finally
             cnn.Close()
             ser.Cerrar(cnn)
 
         End Try
-        ' A result without a TIPO 1 row means the query failed or no EMPRESA row matched
+        ' A result without a TIPO 1 row means no EMPRESA row matched
         ' codempresa.
         Return dt
 
@@ -379,7 +380,7 @@ Partial Public Class Hechauka
               " ORDER BY TIPO " & vbCrLf
 
         ' Execution, timeout and error handling are the same as in CargarLibroCompras231Molinos,
-        ' including the message box and the return of dt after a failure.
+        ' including the message box and the rethrow after a failure.
         Try
             cmd = New SqlCommand
             cmd.Connection = cnn
@@ -394,6 +395,7 @@ Partial Public Class Hechauka
 
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
 
         Finally
             cnn.Close()
