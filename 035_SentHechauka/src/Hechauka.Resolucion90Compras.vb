@@ -176,17 +176,17 @@ Partial Public Class Hechauka
             "WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 10), 0) * DV.COTIZACION1),20,0))) AS TOTALIVA10," + vbCrLf + _
             "---------------------------------------------------------------------------------------------------" + vbCrLf + _
             "LTrim(RTrim(Str((ISNULL((" + vbCrLf + _
-            "SELECT SUM((DVD.PRECIOBRUTO * DVD.CANTIDADDEVUELTA) - (DVD.PRECIOBRUTO * DVD.CANTIDADDEVUELTA / I.COHEFICIENTE * I.PORCENTAJEIVA / 100)) " + vbCrLf + _
+            "SELECT SUM((DVD.PRECIOBRUTO * DVD.CANTIDADDEVUELTA) - (DVD.PRECIOBRUTO * DVD.CANTIDADDEVUELTA * DVD.[DESC] / 100)) " + vbCrLf + _
             "From DEVOLUCIONDETALLE DVD " + vbCrLf + _
             "INNER Join PRODUCTOS P ON DVD.CODPRODUCTO = P.CODPRODUCTO " + vbCrLf + _
-            "INNER Join IVA I ON DVD.IVA = I.PORCENTAJEIVA " + vbCrLf + _
+            "INNER Join IVA I ON DVD.IVA = I.PORCENTAJEIVA And I.CODEMPRESA = P.CODEMPRESA " + vbCrLf + _
             "WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 5), 0) * DV.COTIZACION1),20,0))) AS _10_TOTALCOMPRA5," + vbCrLf + _
             "---------------------------------------------------------------------------------------------------" + vbCrLf + _
             "LTrim(RTrim(Str((ISNULL((" + vbCrLf + _
             "SELECT SUM(DVD.PRECIOBRUTO * DVD.CANTIDADDEVUELTA / I.COHEFICIENTE * I.PORCENTAJEIVA / 100) " + vbCrLf + _
             "From DEVOLUCIONDETALLE DVD " + vbCrLf + _
             "INNER Join PRODUCTOS P ON DVD.CODPRODUCTO = P.CODPRODUCTO " + vbCrLf + _
-            "INNER Join IVA I ON DVD.IVA = I.PORCENTAJEIVA " + vbCrLf + _
+            "INNER Join IVA I ON DVD.IVA = I.PORCENTAJEIVA And I.CODEMPRESA = P.CODEMPRESA " + vbCrLf + _
             "WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 5), 0) * DV.COTIZACION1),20,0))) AS TOTALIVA5, " + vbCrLf + _
             "---------------------------------------------------------------------------------------------------" + vbCrLf + _
             "LTrim(RTrim(Str(ISNULL(DV.TOTALEXENTA * DV.COTIZACION1, 0), 20, 0))) As IMPORTEEXENTA, " + vbCrLf + _
@@ -262,7 +262,7 @@ Partial Public Class Hechauka
             "THEN" + vbCrLf + _
             "'0'" + vbCrLf + _
             "ELSE" + vbCrLf + _
-            "CAST(Str((CO.TOTALGRAVADA * CO.COTIZACION1), 20, 0) AS INTEGER) + CAST(Str((CO.TOTALIVA * CO.COTIZACION1), 20, 0) AS INTEGER) END As _9_TOTALCOMPRA10,  " + vbCrLf + _
+            "CAST(Str((CO.TOTALGRAVADA * CO.COTIZACION1), 20, 0) AS BIGINT) + CAST(Str((CO.TOTALIVA * CO.COTIZACION1), 20, 0) AS BIGINT) END As _9_TOTALCOMPRA10,  " + vbCrLf + _
             "-------------------------------------------------------------------------------------------------- " + vbCrLf + _
             "Str((CO.TOTALIVA * CO.COTIZACION1), 20, 0) As TOTALIVA10,  " + vbCrLf + _
             "--------------------------------------------------------------------------------------------------- " + vbCrLf + _
@@ -270,7 +270,7 @@ Partial Public Class Hechauka
             "THEN" + vbCrLf + _
             "'0'" + vbCrLf + _
             "ELSE" + vbCrLf + _
-            " ISNULL((SELECT LTRIM(RTRIM(STR(SUM((M.IMPORTE/1.05)*CC.COTIZACION1),20,0))) FROM MAGICIVA M, CONCOMPRAS CC " + vbCrLf + _
+            " ISNULL((SELECT LTRIM(RTRIM(STR(SUM((M.IMPORTE)*CC.COTIZACION1),20,0))) FROM MAGICIVA M, CONCOMPRAS CC " + vbCrLf + _
             " WHERE M.CODCONCOMPRA = CC.CODCONCOMPRA And CC.CODCONCOMPRA = C.CODCONCOMPRA  " + vbCrLf + _
             " And M.CODIVA IN(SELECT CODIVA FROM IVA WHERE NUMIVA = '5' AND CODEMPRESA = @CODEMPRESA)),0) END AS _10_TOTALCOMPRA5,  " + vbCrLf + _
             "--------------------------------------------------------------------------------------------------- " + vbCrLf + _
