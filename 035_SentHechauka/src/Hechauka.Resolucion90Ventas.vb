@@ -186,8 +186,8 @@ Partial Public Class Hechauka
         ' 2 and currency 'N'.
         sql = sql & "LEFT JOIN VENTAS VEN On VEN.CODVENTA  = CV.CODVENTA  " & vbCrLf
 
-        ' Only vouchers that are not annulled and whose type has TXT = 1 are listed.
-        sql = sql & "WHERE CV.ANULADO = 0 And CV.FECCOMPROBANTE BETWEEN @FECHA1 And @FECHA2   " & vbCrLf
+        ' Only vouchers of the company that are not annulled and whose type has TXT = 1 are listed.
+        sql = sql & "WHERE CV.ANULADO = 0 And CV.CODEMPRESA = @CODEMPRESA And CV.FECCOMPROBANTE BETWEEN @FECHA1 And @FECHA2   " & vbCrLf
         ' A voucher is dropped when its NUMVENTA matches any voucher in the same date range whose
         ' exempt, taxed, tax and withholding amounts are all zero. The match is on the number, not
         ' on the voucher key.
@@ -267,18 +267,18 @@ Partial Public Class Hechauka
         ' Detail lines whose product is not in PRODUCTOS are not counted.
         sql = sql & " INNER JOIN PRODUCTOS P On DVD.CODPRODUCTO = P.CODPRODUCTO  " & vbCrLf
         sql = sql & " INNER JOIN IVA I On DVD.IVA = I.PORCENTAJEIVA  " & vbCrLf
-        sql = sql & " WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 10), 0) * DV.COTIZACION1),20,0))) As bigint) + " & vbCrLf
+        sql = sql & " WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 10 And I.CODEMPRESA = @CODEMPRESA), 0) * DV.COTIZACION1),20,0))) As bigint) + " & vbCrLf
         sql = sql & "CAST(LTRIM(RTRIM(STR((ISNULL((SELECT SUM(DVD.COSTOBRUTO * DVD.CANTIDADDEVUELTA / I.COHEFICIENTE * I.PORCENTAJEIVA / 100)  " & vbCrLf
         sql = sql & " FROM DEVOLUCIONCOMPRADETALLE DVD  " & vbCrLf
         sql = sql & " INNER JOIN PRODUCTOS P On DVD.CODPRODUCTO = P.CODPRODUCTO  " & vbCrLf
         sql = sql & " INNER JOIN IVA I On DVD.IVA = I.PORCENTAJEIVA  " & vbCrLf
-        sql = sql & "WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 10), 0) * DV.COTIZACION1),20,0))) As bigint) end As _9_TOTALVENTA10, " & vbCrLf
+        sql = sql & "WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 10 And I.CODEMPRESA = @CODEMPRESA), 0) * DV.COTIZACION1),20,0))) As bigint) end As _9_TOTALVENTA10, " & vbCrLf
         sql = sql & "------------------------------------------------------------------------------------------------------------- " & vbCrLf
         sql = sql & "LTRIM(RTRIM(STR((ISNULL((SELECT SUM(DVD.COSTOBRUTO * DVD.CANTIDADDEVUELTA / I.COHEFICIENTE * I.PORCENTAJEIVA / 100)  " & vbCrLf
         sql = sql & "FROM DEVOLUCIONCOMPRADETALLE DVD  " & vbCrLf
         sql = sql & "INNER JOIN PRODUCTOS P On DVD.CODPRODUCTO = P.CODPRODUCTO  " & vbCrLf
         sql = sql & "INNER JOIN IVA I On DVD.IVA = I.PORCENTAJEIVA  " & vbCrLf
-        sql = sql & "WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 10), 0) * DV.COTIZACION1),20,0))) As TOTALIVA10,  " & vbCrLf
+        sql = sql & "WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 10 And I.CODEMPRESA = @CODEMPRESA), 0) * DV.COTIZACION1),20,0))) As TOTALIVA10,  " & vbCrLf
         sql = sql & "------------------------------------------------------------------------------------------------------------ " & vbCrLf
         sql = sql & "CASE WHEN ISNULL(TC.CODCOMPROBANTESET,0)  IN (101,112,104,105)" & vbCrLf
         sql = sql & "THEN" & vbCrLf
@@ -288,18 +288,18 @@ Partial Public Class Hechauka
         sql = sql & "FROM DEVOLUCIONCOMPRADETALLE DVD  " & vbCrLf
         sql = sql & "INNER JOIN PRODUCTOS P On DVD.CODPRODUCTO = P.CODPRODUCTO  " & vbCrLf
         sql = sql & "INNER JOIN IVA I On DVD.IVA = I.PORCENTAJEIVA  " & vbCrLf
-        sql = sql & "WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 5), 0) * DV.COTIZACION1),20,0)))As bigint) + " & vbCrLf
+        sql = sql & "WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 5 And I.CODEMPRESA = @CODEMPRESA), 0) * DV.COTIZACION1),20,0)))As bigint) + " & vbCrLf
         sql = sql & "CAST(LTRIM(RTRIM(STR((ISNULL((SELECT SUM(DVD.COSTOBRUTO * DVD.CANTIDADDEVUELTA / I.COHEFICIENTE * I.PORCENTAJEIVA / 100)  " & vbCrLf
         sql = sql & "FROM DEVOLUCIONCOMPRADETALLE DVD  " & vbCrLf
         sql = sql & "INNER JOIN PRODUCTOS P On DVD.CODPRODUCTO = P.CODPRODUCTO  " & vbCrLf
         sql = sql & "INNER JOIN IVA I On DVD.IVA = I.PORCENTAJEIVA  " & vbCrLf
-        sql = sql & "WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 5), 0) * DV.COTIZACION1),20,0))) As bigint) end As _10_TOTALVENTA5, " & vbCrLf
+        sql = sql & "WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 5 And I.CODEMPRESA = @CODEMPRESA), 0) * DV.COTIZACION1),20,0))) As bigint) end As _10_TOTALVENTA5, " & vbCrLf
         sql = sql & "------------------------------------------------------------------------------------------------------------- " & vbCrLf
         sql = sql & " LTRIM(RTRIM(STR((ISNULL((SELECT SUM(DVD.COSTOBRUTO * DVD.CANTIDADDEVUELTA / I.COHEFICIENTE * I.PORCENTAJEIVA / 100)  " & vbCrLf
         sql = sql & "FROM DEVOLUCIONCOMPRADETALLE DVD  " & vbCrLf
         sql = sql & "INNER JOIN PRODUCTOS P On DVD.CODPRODUCTO = P.CODPRODUCTO  " & vbCrLf
         sql = sql & "INNER JOIN IVA I On DVD.IVA = I.PORCENTAJEIVA  " & vbCrLf
-        sql = sql & "WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 5), 0) * DV.COTIZACION1),20,0))) As TOTALIVA5, " & vbCrLf
+        sql = sql & "WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 5 And I.CODEMPRESA = @CODEMPRESA), 0) * DV.COTIZACION1),20,0))) As TOTALIVA5, " & vbCrLf
         sql = sql & "------------------------------------------------------------------------------------------------------------- " & vbCrLf
         sql = sql & "CASE WHEN ISNULL(TC.CODCOMPROBANTESET,0)  IN (101,112,104,105)" & vbCrLf
         sql = sql & "THEN" & vbCrLf
@@ -360,9 +360,10 @@ Partial Public Class Hechauka
             da.Fill(dt)
             cnn.Close()
         Catch ex As Exception
-            ' Any error is shown in a message box and the function still returns dt, which can be
-            ' empty or partly filled. Callers cannot tell this from a range with no data.
+            ' Any error is shown in a message box and then raised again to the caller, so an
+            ' empty or partly filled dt is not returned as if it were valid.
             MsgBox(ex.ToString)
+            Throw
 
         Finally
 
