@@ -409,9 +409,9 @@ Public Class FacturaAPagar
             'Recorremos la tabla detanterior
             For contador = 0 To tabla.Rows.Count - 1
                 sql = ""
-                ' Stock is taken from the branch passed in, which is also the branch written to
-                ' COMPRAS below.
-                sql = "UPDATE PRODUCTOSUCURSAL SET CANTIDAD = CANTIDAD - @cantidad WHERE CODSUCURSAL = " & CStr(codigo_sucursal) & " AND CODPRODUCTO = @codproducto"
+                ' Stock is taken from the branch stored in COMPRAS, read before the header is
+                ' updated below.
+                sql = "UPDATE PRODUCTOSUCURSAL SET CANTIDAD = CANTIDAD - @cantidad WHERE CODSUCURSAL = (SELECT CODSUCURSAL FROM COMPRAS WHERE CODCOMPRA = " & CStr(cod_compra) & ") AND CODPRODUCTO = @codproducto"
                 cmd.CommandText = sql
                 cmd.Parameters.Clear()
                 cmd.Parameters.AddWithValue("@cantidad", Cadenas.Reemplazar(CType(tabla.Rows(contador)("Cantidad"), String), ",", "."))
@@ -664,7 +664,7 @@ Public Class FacturaAPagar
               "p.codproducto"
         Try
             cmd = New SqlClient.SqlCommand(sql, cnn)
-            dr = cmd.ExecuteReader()
+            dr = cmd.ExecuteReader(CommandBehavior.CloseConnection)
             Return dr
         Finally
 
@@ -685,7 +685,7 @@ Public Class FacturaAPagar
              " f.fechavcto as vencimiento from facturapagar f where f.codcompra = " & CStr(codigo_compra) & " "
         Try
             cmd = New SqlClient.SqlCommand(sql, cnn)
-            dr = cmd.ExecuteReader()
+            dr = cmd.ExecuteReader(CommandBehavior.CloseConnection)
             Return dr
         Finally
 
