@@ -109,7 +109,16 @@ Partial Public Class Generar
 
         sk.CommandText = STR
         sk.CommandTimeout = 300000
-        dr = sk.ExecuteReader
+        Try
+            dr = sk.ExecuteReader
+        Catch ex As Exception
+            Try
+                Tran.Rollback("RevertirAsiento")
+            Finally
+                cnn.Close()
+            End Try
+            Throw
+        End Try
         ''UNA VEZ OBTENIO EL CURSOR DE LIBRO PROCEDA CON ESTA PROCESO
         Dim i As Long = 1
         Dim ultimoasiento As Long
@@ -134,6 +143,7 @@ Partial Public Class Generar
         Catch ex As Exception
             Try
                 Tran.Rollback("RevertirAsiento")
+                a(1) = -1
             Catch ex2 As SqlException
                 If Not Tran.Connection Is Nothing Then
                     MsgBox(ex2.ToString)
@@ -249,7 +259,16 @@ Partial Public Class Generar
 
         sk.CommandText = STR
         sk.CommandTimeout = 300000
-        dr = sk.ExecuteReader
+        Try
+            dr = sk.ExecuteReader
+        Catch ex As Exception
+            Try
+                Tran.Rollback("RevertirAsiento")
+            Finally
+                cnn.Close()
+            End Try
+            Throw
+        End Try
         ''UNA VEZ OBTENIO EL CURSOR DE LIBRO PROCEDA CON ESTA PROCESO
         Dim i As Long = 1
         Dim ultimoasiento As Long
@@ -274,6 +293,7 @@ Partial Public Class Generar
         Catch ex As Exception
             Try
                 Tran.Rollback("RevertirAsiento")
+                a(1) = -1
             Catch ex2 As SqlException
                 If Not Tran.Connection Is Nothing Then
                     MsgBox(ex2.ToString)
