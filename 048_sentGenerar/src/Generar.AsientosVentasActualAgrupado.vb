@@ -211,7 +211,7 @@ Partial Public Class Generar
                 AsientoInicio = dr.Item("ASIENTOINICIO")
                 AsientoFin = dr.Item("ASIENTOFIN")
             Catch ex As Exception
-                MsgBox(ex.ToString)
+                Throw
             Finally
                 dr.Close()
             End Try
@@ -230,6 +230,8 @@ Partial Public Class Generar
 
                 Trans.Commit()
             Catch ex As Exception
+                arr(1) = -1
+                arr(2) = -1
                 Try
                     Trans.Rollback("GenerarAsiento")
                 Catch exRoll As SqlException
@@ -248,7 +250,14 @@ Partial Public Class Generar
             End Try
         Catch ex As Exception
             MsgBox(ex.ToString)
+            arr(1) = -1
+            arr(2) = -1
+            Try
+                If Trans IsNot Nothing Then Trans.Rollback()
+            Catch
+            End Try
         Finally
+            cnn.Close()
         End Try
 
         GenerarAsientosVentasActualAgrupado = arr
