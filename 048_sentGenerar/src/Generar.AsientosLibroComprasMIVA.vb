@@ -318,6 +318,7 @@ Partial Public Class Generar
 
             Catch ex As Exception
                 MsgBox(ex.Message)
+                Throw
             End Try
 
             Indice = 1
@@ -330,13 +331,14 @@ Partial Public Class Generar
 
                 End Try
                 ' Builds one journal entry per group number, from 1 to CanAsientos. Centre and
-                ' rates come from row Indice-1 of detAsiento3, and the lines come from
+                ' rates come from the detAsiento3 row whose Actual is Indice, and the lines come from
                 ' CrearDataTable(Indice).
                 detAsiento2 = New DataTable
                 MakeTable2()
                 CrearDataTable(Indice)
                 asientoNuevo = sentAsientos.NuevoAsiento(EmpCodigo)
-                Dim codasi As Long = sentAsientos.GrabarAsiento(Codigo_De_Moneda, UsuCodigo, detAsiento3.Rows(Indice - 1)("Centro"), SucCodigo, asientoNuevo, EmpCodigo, Fecha_Asiento, detAsiento3.Rows(Indice - 1)("Cotizacion1"), detAsiento3.Rows(Indice - 1)("Cotizacion2"), 0, 1, 0, detAsiento2)(0)
+                Dim filaGrupo As DataRow = detAsiento3.Select("Actual = " & Indice)(0)
+                Dim codasi As Long = sentAsientos.GrabarAsiento(Codigo_De_Moneda, UsuCodigo, filaGrupo("Centro"), SucCodigo, asientoNuevo, EmpCodigo, Fecha_Asiento, filaGrupo("Cotizacion1"), filaGrupo("Cotizacion2"), 0, 1, 0, detAsiento2)(0)
 
                 ' A zero code means the entry was not saved. The transaction is rolled back and
                 ' the array is returned as filled so far.
@@ -353,7 +355,9 @@ Partial Public Class Generar
             Return asientos
 
         Catch ex As Exception
-            ' A failing rollback is swallowed, and the array is returned either way.
+            ' A failing rollback is swallowed, and the array is returned either way, with -1 in
+            ' slot 1 so the caller sees that the generation failed.
+            asientos(1) = -1
             Try
                 transaction.Rollback("GenerarAsientosLibroCompras")
             Catch sqlEx As SqlClient.SqlException
@@ -364,6 +368,8 @@ Partial Public Class Generar
             Return asientos
         Finally
             cnn.Close()
+            cnn2.Close()
+            cnn3.Close()
         End Try
     End Function
 
