@@ -239,7 +239,7 @@ Partial Public Class Generar
         Dim centrocosto As String : Dim centrocostoanterior As String : Dim a(999999) As String
         Dim cuentaboleta As String : Dim debeboleta As String : Dim haberboleta As String
 
-        cnn = New SqlConnection : Dim nexos As New BD.ABD : cnn = nexos.Abrir()
+        cnn = New SqlConnection : Dim nexos As New BD.ABD : cnn = nexos.Abrir() : Dim cnnEnvio As SqlConnection = cnn
         cnn2 = New SqlConnection : nexos = New BD.ABD : cnn2 = nexos.Abrir()
         Dim transaccionActivo As SqlCommand = cnn.CreateCommand
         Dim envio As SqlTransaction = cnn.BeginTransaction(IsolationLevel.ReadCommitted, "GenerarAsientoRevaluo")
@@ -344,7 +344,7 @@ Partial Public Class Generar
                 End If
 
             Catch ex As Exception
-
+                Throw
             End Try
 
             ' i is the entry index used when the detail rows were built, and it ties each saved
@@ -397,6 +397,8 @@ Partial Public Class Generar
             envio.Commit()
             Return a
         Catch ex As Exception
+            ' -1 in a(1) tells the caller that the generation failed.
+            a(1) = -1
             Try
                 envio.Rollback("GenerarAsientoRevaluo")
             Catch exRollback As SqlException
@@ -405,7 +407,7 @@ Partial Public Class Generar
             End Try
             Return a
         Finally
-            cnn.Close()
+            cnn.Close() : cnn2.Close() : cnnEnvio.Close()
         End Try
     End Function
 
