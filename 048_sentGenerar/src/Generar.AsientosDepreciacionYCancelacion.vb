@@ -45,6 +45,7 @@ Partial Public Class Generar
         cnn = New SqlConnection()
         Dim baseDatos As New BD.ABD
         cnn = baseDatos.Abrir()
+        Dim cnnTransaccion As SqlConnection = cnn
 
         cnn2 = New SqlConnection
         baseDatos = New BD.ABD
@@ -128,6 +129,7 @@ Partial Public Class Generar
                 End If
 
 
+                cnn.Close()
                 ' The reader is forward-only, so the same query is run again for the credit pass.
                 ' This also replaces cnn and dr again.
                 snCuentas = LeerDepreciacion(UsuCodigo, EmpCodigo, fecini, fecfin, agruparCC)
@@ -232,6 +234,7 @@ Partial Public Class Generar
 
 
             Catch ex As Exception
+                Throw
             End Try
 
             'recorrido de cada asiento
@@ -295,6 +298,8 @@ Partial Public Class Generar
             ' Closes whichever connection the cnn field holds at this point, which is the one set
             ' by the last LeerDepreciacion call.
             cnn.Close()
+            cnnTransaccion.Close()
+            cnn2.Close()
         End Try
 
     End Function
@@ -468,6 +473,7 @@ Partial Public Class Generar
                         MakeDataSet(CanAsientos, "1010101001", "Carlos Benitez", ingre, 0, Comentario_Asiento, snCuentasDebe.Item("codplancuenta"), 1) ' para determinar la cuenta de cancelacion
                     End If
                 End While
+                snCuentasDebe.Close()
 
                 Dim dtr As DataRow = Nothing
                 Dim wBd As Decimal
@@ -507,6 +513,7 @@ Partial Public Class Generar
                 End If
 
             Catch ex As Exception
+                Throw
             End Try
 
             'recorrido de cada asiento
@@ -534,7 +541,7 @@ Partial Public Class Generar
 
                 ' Si no se creo el asiento se sale de la funcion
                 If CodigoDeAsiento = 0 Then
-                    transaction.Rollback("GenerarAsientoCierre")
+                    transaction.Rollback("GenerarAsientoCancelacion")
                     Return AsientosGenerados
                 End If
 
@@ -553,6 +560,7 @@ Partial Public Class Generar
             Return AsientosGenerados
         Finally
             cnn.Close()
+            cnn2.Close()
         End Try
 
     End Function
