@@ -1,3 +1,4 @@
+Imports System.Data
 Imports System.Data.SqlClient
 Imports BD
 
@@ -30,8 +31,8 @@ Partial Public Class Generar
         cmd1.Transaction = transaccion
 
         Try
-            ' Any error while reading or building lines is swallowed here. The save loop below
-            ' still runs with whatever lines were built before the error.
+            ' Any error while reading or building lines is passed on to the outer handler, which
+            ' rolls the transaction back.
             Try
                 Dim SaldoACD As Decimal = 0
                 Dim SaldoACH As Decimal = 0
@@ -58,8 +59,8 @@ Partial Public Class Generar
                     OrdenCuenta = drA.Item("NUMPLANCUENTA")
                     ' This compares the leading digits of the account number with the group code.
                     ' Example: Patrimonio "3" and account "30105" give 3 = 3. An account number
-                    ' shorter than the code makes Substring throw, which the empty Catch below
-                    ' swallows, ending the read.
+                    ' shorter than the code makes Substring throw, which the Catch below
+                    ' passes on, ending the generation.
                     Orden = Val(OrdenCuenta.Substring(0, Len(Patrimonio)))
 
                     ' Patrimonio is tested before Pasivo, so an account matching both prefixes is
@@ -82,6 +83,7 @@ Partial Public Class Generar
                     End If
 
                 End While
+                drA.Close()
 
                 Dim dr1 As SqlDataReader
                 dr1 = LeerCuentasHaber(UsuCodigo, EmpCodigo, fecini, fecfin)
@@ -98,6 +100,7 @@ Partial Public Class Generar
                         Call MakeDataSet(CanAsientos, "1010101001", "Pablo Rios", "0", SaldoACH, Comentario_Asiento2, dr1.Item("codplancuenta"), 1)
                     End If
                 End While
+                dr1.Close()
                 ' Assets were collected as credits, and liabilities and equity as debits. This is
                 ' the amount the result account must take on the debit side to balance them.
                 ' Example: assets 1000, liabilities 600 and equity 300 give debits 900 and credits
@@ -110,7 +113,7 @@ Partial Public Class Generar
                 End If
 
             Catch ex As Exception
-
+                Throw
             End Try
 
 
@@ -163,6 +166,7 @@ Partial Public Class Generar
             Return codAsientos
         Finally
             cnn.Close()
+            cnn2.Close()
         End Try
 
 
@@ -176,7 +180,7 @@ Partial Public Class Generar
     Private Function LeerCuentasDebe(ByVal UsuCodigo As Long, ByVal EmpCodigo As String, ByVal fecini As String, ByVal fecfin As String, ByVal SinCierre As Boolean) As SqlDataReader
 
         Dim oBD As New ABD
-        cnn = oBD.Abrir
+        Dim cnn As SqlConnection = oBD.Abrir
 
         sql = ""
         ' Saldo here is credit minus debit, the reverse of LeerCuentasHaber. A liability or equity
@@ -195,7 +199,7 @@ Partial Public Class Generar
             cmd.Parameters.AddWithValue("@fecini", If(fecini, ""))
             cmd.Parameters.AddWithValue("@fecfin", If(fecfin, ""))
             cmd.Parameters.AddWithValue("@empcodigo", If(EmpCodigo, ""))
-            dr = cmd.ExecuteReader()
+            dr = cmd.ExecuteReader(CommandBehavior.CloseConnection)
         Finally
 
         End Try
@@ -257,7 +261,7 @@ Partial Public Class Generar
     Private Function LeerCuentasHaber(ByVal UsuCodigo As Long, ByVal EmpCodigo As String, ByVal fecini As String, ByVal fecfin As String, ByVal SinCierre As Boolean) As SqlDataReader
 
         Dim oBD As New ABD
-        cnn = oBD.Abrir
+        Dim cnn As SqlConnection = oBD.Abrir
 
         sql = ""
         ' Saldo here is debit minus credit, so an asset with a normal balance comes out positive.
@@ -279,7 +283,7 @@ Partial Public Class Generar
             cmd.Parameters.AddWithValue("@fecini", If(fecini, ""))
             cmd.Parameters.AddWithValue("@fecfin", If(fecfin, ""))
             cmd.Parameters.AddWithValue("@empcodigo", If(EmpCodigo, ""))
-            dr = cmd.ExecuteReader()
+            dr = cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
         Finally
 
@@ -344,6 +348,7 @@ Partial Public Class Generar
                         Call MakeDataSet(CanAsientos, "1010101001", "Pablo Rios", SaldoACD, "0", Comentario_Asiento, drA.Item("codplancuenta"), 1)
                     End If
                 End While
+                drA.Close()
 
                 Dim dr1 As SqlDataReader
                 dr1 = LeerCuentasDebe(UsuCodigo, CStr(EmpCodigo), fecini, fecfin, True)
@@ -369,6 +374,7 @@ Partial Public Class Generar
                     End If
 
                 End While
+                dr1.Close()
 
                 ' This mirrors the closing entry. Assets are now debits, liabilities and equity
                 ' are credits, and the difference goes to the credit of chm. Example: assets 1000
@@ -380,7 +386,7 @@ Partial Public Class Generar
                 End If
 
             Catch ex As Exception
-
+                Throw
             End Try
 
 
@@ -430,6 +436,7 @@ Partial Public Class Generar
             Return codAsientos
         Finally
             cnn.Close()
+            cnn2.Close()
         End Try
 
 
