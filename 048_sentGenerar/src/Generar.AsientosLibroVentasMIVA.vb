@@ -243,9 +243,10 @@ Partial Public Class Generar
                 DRLibroVentas.Close()
 
             Catch ex As Exception
-                ' After an error is shown, the save loop below still runs with the lines built so
-                ' far.
+                ' After an error is shown, the work is rolled back and no entry is saved.
                 MsgBox(ex.Message)
+                Trans1.Rollback("GenerarAsientosLibroVentas")
+                Return NumAsiento
             End Try
 
             'INSERTO LAS FILAS EN LA TABLA ASIENTOS_DETALLE
@@ -271,7 +272,8 @@ Partial Public Class Generar
                 'añadir los datos a la tabla
                 CrearDataTable(x) 'Asignacion.Variables.Tabla.
                 NumAs = sentAsientos.NuevoAsiento(EmpCodigo)
-                CodAsiento = sentAsientos.GrabarAsiento(Codigo_De_Moneda, UsuCodigo, detAsiento3.Rows.Item(x - 1).Item("Centro"), SucCodigo, NumAs, EmpCodigo, Fecha_Asiento, detAsiento3.Rows.Item(x - 1).Item("Cotizacion1"), detAsiento3.Rows.Item(x - 1).Item("Cotizacion2"), 0, 1, 0, detAsiento2)(0)
+                Dim filaAsiento As DataRow = detAsiento3.Select("Actual = " & x)(0)
+                CodAsiento = sentAsientos.GrabarAsiento(Codigo_De_Moneda, UsuCodigo, filaAsiento.Item("Centro"), SucCodigo, NumAs, EmpCodigo, Fecha_Asiento, filaAsiento.Item("Cotizacion1"), filaAsiento.Item("Cotizacion2"), 0, 1, 0, detAsiento2)(0)
 
                 ' A code of 0 means the save failed. The work is rolled back and the array is
                 ' returned holding only the numbers of the entries saved before it.
@@ -292,6 +294,7 @@ Partial Public Class Generar
             Return NumAsiento
         Finally
             cnn.Close()
+            cnn2.Close()
         End Try
     End Function
 
