@@ -207,7 +207,7 @@ Partial Public Class Generar
             End Try
 
         Finally
-
+            a.Close()
         End Try
 
         Return nroasientos
@@ -258,10 +258,16 @@ Partial Public Class Generar
         cm.CommandTimeout = 600000000
 
         dr = cm.ExecuteReader
-        While dr.Read
-            rsinicio = dr!inicio
-            rsfin = dr!fin
-        End While
+        Try
+            While dr.Read
+                rsinicio = dr!inicio
+                rsfin = dr!fin
+            End While
+        Catch
+            dr.Close()
+            a.Close()
+            Throw
+        End Try
         dr.Close()
 
 
@@ -445,8 +451,10 @@ Partial Public Class Generar
 
         Catch Ex As Exception
             MsgBox(Ex.ToString)
+            nroasientos(1) = -1
+            nroasientos(2) = -1
         Finally
-
+            a.Close()
         End Try
 
         Return nroasientos
