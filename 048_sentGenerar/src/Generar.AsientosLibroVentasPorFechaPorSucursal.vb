@@ -205,6 +205,8 @@ Partial Public Class Generar
                 End If
                 tr.Commit()
             Catch ex As Exception
+                res(1) = -1
+                res(2) = -1
                 Try
                     tr.Rollback("GenerarAsiento")
                 Catch ex2 As SqlException
@@ -223,6 +225,7 @@ Partial Public Class Generar
         Catch ex As Exception
             MsgBox(ex.ToString)
         Finally
+            cnn.Close()
         End Try
         Return res
     End Function
@@ -304,6 +307,8 @@ Partial Public Class Generar
                         " DELETE FROM ASIENTOS WHERE " & vbCrLf & _
                         " CODASIENTO NOT IN " & vbCrLf & _
                         " (SELECT CODASIENTO FROM DETASIENTO) " & vbCrLf & _
+                        " AND CODEMPRESA = @CODEMPRESA AND FECHAASIENTO BETWEEN @FECHAINICIO AND @FECHAFIN " & vbCrLf & _
+                        " AND NUMASIENTO IN (SELECT NUMERO FROM @TABLEASIENTO) " & vbCrLf & _
                         " SELECT NUMERO, (SELECT COUNT(*) FROM @TABLEASIENTO) AS CANTIDAD FROM @TABLEASIENTO "
         Dim tr As SqlTransaction
         Dim cmd As New SqlCommand
@@ -335,6 +340,7 @@ Partial Public Class Generar
                 End If
                 tr.Commit()
             Catch ex As Exception
+                a(1) = -1
                 Try
                     tr.Rollback("RevertirAsiento")
                 Catch ex2 As SqlException
@@ -350,6 +356,7 @@ Partial Public Class Generar
                 cnn.Close()
             End Try
         Finally
+            cnn.Close()
         End Try
         Return a
     End Function
