@@ -174,7 +174,7 @@ Partial Public Class Generar
 
         Next i
 
-        Return dr
+        Return detAsiento2
     End Function
 
 #Region "LEER TABLAS TEMPORALES LIBRO DE COMPRAS"
