@@ -87,14 +87,14 @@ Partial Public Class Generar
         sql = ""
         ' COTI1 and COTI2 average the rates over every unposted debit voucher that passes the same
         ' filters and has this row's currency. They are not limited to this voucher, and ISNULL
-        ' turns an empty set into 0. Header amounts are summed once per joined detail line, so a
-        ' voucher with IVA 21 and two detail lines in one group yields 42.
+        ' turns an empty set into 0. Header amounts are taken once per group, so a voucher with
+        ' IVA 21 and two detail lines in one group yields 21.
         sql = " SELECT C.CODCONCOMPRA, C.CODCENTRO, C.CODCOMPROBANTE, C.CODMONEDA, C.COTIZACION1, C.COTIZACION2, RTRIM(CD.COMENTARIO) AS COMENTARIO, CD.CODPLANCUENTA AS CODPLANCUENTA,  " & vbCrLf & _
                  " SUM(CD.IMPORTEEXENTO)   AS IMPORTEEXENTA, " & vbCrLf & _
                  " SUM(CD.IMPORTENETOGRAVADO)  AS IMPORTEGRABADA, " & vbCrLf & _
-                 " SUM(C.IMPORTEIVA)      AS IMPORTEIVA,  " & vbCrLf & _
-                 " SUM(C.IMPORTERETENCION)AS IMPORTERETENCION,  " & vbCrLf & _
-                 " SUM(C.IMPORTEBASEIMPO) AS IMPORTEBASEIMPO, " & vbCrLf & _
+                 " MAX(C.IMPORTEIVA)      AS IMPORTEIVA,  " & vbCrLf & _
+                 " MAX(C.IMPORTERETENCION)AS IMPORTERETENCION,  " & vbCrLf & _
+                 " MAX(C.IMPORTEBASEIMPO) AS IMPORTEBASEIMPO, " & vbCrLf & _
                  " ISNULL((SELECT AVG(CD.COTIZACION1) FROM CONCOMPRAS CD, CONCOMPRASDETALLE CDE WHERE CD.CODCONCOMPRA=CDE.CODCONCOMPRA AND CDE.TIPOMOVIMIENTO=0 AND CD.ACCION <> 2 AND CD.ACCION <> 1 AND CD.CODASIENTO IS NULL AND CD.CODEMPRESA =" & EmpCodigo & " AND C.CODMONEDA=CD.CODMONEDA AND CD.CODIVA IS NULL AND CD.CODCONCOMPRA IN(SELECT CODCONCOMPRA FROM CONCOMPRASDETALLE) " & sql_Ante_2 & "),0) AS COTI1, " & vbCrLf & _
                  " ISNULL((SELECT AVG(CD.COTIZACION2) FROM CONCOMPRAS CD, CONCOMPRASDETALLE CDE WHERE CD.CODCONCOMPRA=CDE.CODCONCOMPRA AND CDE.TIPOMOVIMIENTO=0 AND CD.ACCION <> 2 AND CD.ACCION <> 1 AND CD.CODASIENTO IS NULL AND CD.CODEMPRESA =" & EmpCodigo & " AND C.CODMONEDA=CD.CODMONEDA AND CD.CODIVA IS NULL AND CD.CODCONCOMPRA IN(SELECT CODCONCOMPRA FROM CONCOMPRASDETALLE) " & sql_Ante_2 & "),0) AS COTI2 " & vbCrLf & _
                  " FROM CONCOMPRAS C, CONCOMPRASDETALLE CD  " & vbCrLf & _
@@ -133,6 +133,9 @@ Partial Public Class Generar
             cmd.Parameters.AddWithValue("@FechaDesde", If(Fecha_Comprobante_Desde, ""))
             cmd.Parameters.AddWithValue("@FechaHasta", If(Fecha_Comprobante_Hasta, ""))
             dr = cmd.ExecuteReader
+        Catch
+            cnn.Close()
+            Throw
         Finally
 
         End Try
@@ -167,9 +170,9 @@ Partial Public Class Generar
         sql = " SELECT C.CODCONCOMPRA, C.CODCENTRO, C.CODCOMPROBANTE, C.CODMONEDA, C.COTIZACION1, C.COTIZACION2, RTRIM(CD.COMENTARIO) AS COMENTARIO, CD.CODPLANCUENTA,  " & vbCrLf & _
                 " SUM(CD.IMPORTEEXENTO)   AS IMPORTEEXENTA, " & vbCrLf & _
                 " SUM(CD.IMPORTENETOGRAVADO)  AS IMPORTEGRABADA, " & vbCrLf & _
-                " SUM(C.IMPORTEIVA)      AS IMPORTEIVA,  " & vbCrLf & _
-                " SUM(C.IMPORTERETENCION)AS IMPORTERETENCION,  " & vbCrLf & _
-                " SUM(C.IMPORTEBASEIMPO) AS IMPORTEBASEIMPO " & vbCrLf & _
+                " MAX(C.IMPORTEIVA)      AS IMPORTEIVA,  " & vbCrLf & _
+                " MAX(C.IMPORTERETENCION)AS IMPORTERETENCION,  " & vbCrLf & _
+                " MAX(C.IMPORTEBASEIMPO) AS IMPORTEBASEIMPO " & vbCrLf & _
                 " FROM CONCOMPRAS C, CONCOMPRASDETALLE CD  " & vbCrLf & _
                 " WHERE C.CODCONCOMPRA=CD.CODCONCOMPRA AND CD.TIPOMOVIMIENTO = 1 AND C.ACCION <> 2 AND C.ACCION <> 1  " & vbCrLf & _
                 " AND C.CODIVA IS NULL AND C.CODCONCOMPRA IN(SELECT CODCONCOMPRA FROM CONCOMPRASDETALLE) " & vbCrLf & _
@@ -230,6 +233,9 @@ Partial Public Class Generar
             cmd.Parameters.AddWithValue("@FechaDesde", If(Fecha_Comprobante_Desde, ""))
             cmd.Parameters.AddWithValue("@FechaHasta", If(Fecha_Comprobante_Hasta, ""))
             dr = cmd.ExecuteReader
+        Catch
+            cnn.Close()
+            Throw
         Finally
 
         End Try
@@ -313,10 +319,11 @@ Partial Public Class Generar
         End If
         sql &= " AND CONVERT(DATETIME, C.FECCOMPROBANTE, 103) BETWEEN (CAST('" & FechaInicio & "'  AS DATETIME)) AND (CAST('" & FechaHasta & "'  AS DATETIME))   "
 
-        ' Only the first query requires ACCION = 0, and its rows only decide the "-1" result.
+        ' Both queries require ACCION = 0, and the rows of this one decide the "-1" result.
         sql &= " AND C.ACCION = 0 "
 
         Dim intCount As Long
+        dr = Nothing
 
         Try
             Try
@@ -380,6 +387,7 @@ Partial Public Class Generar
                 sql &= " AND C.NUMCOMPROBANTE >=@DesdeC"
             End If
             sql &= " AND CONVERT(DATETIME, C.FECCOMPROBANTE, 103) BETWEEN (CAST('" & FechaInicio & "'  AS DATETIME)) AND (CAST('" & FechaHasta & "'  AS DATETIME))   "
+            sql &= " AND C.ACCION = 0 "
 
             cmd = New SqlCommand(sql, cnn)
             cmd.Parameters.AddWithValue("@DesdeFecha", If(Desde_Fecha, ""))
@@ -401,8 +409,8 @@ Partial Public Class Generar
                 sentAsientos.EliminarAsiento(dr("codasiento"), UsuCodigo, EmpCodigo, 3)
                 intCount = intCount + 1
             End While
-            ' This check runs after the deletions. Any entries found by the second query are
-            ' deleted even when the first query returned nothing, and a(1) is then overwritten.
+            ' This check runs after the deletions. Both queries share the ACCION filter, so when
+            ' the first query returned nothing, no entry was deleted before a(1) is set.
             If detAsiento3.Rows.Count = 0 Then
                 a(1) = -1
             End If
@@ -411,7 +419,7 @@ Partial Public Class Generar
         Finally
             ' The reader and connection close here on success and on error. The connection was
             ' opened inside this method, so nothing outside depends on it.
-            dr.Close()
+            If dr IsNot Nothing Then dr.Close()
             cnn.Close()
         End Try
         ' With Option Strict Off, the -1 is stored as the string "-1".
