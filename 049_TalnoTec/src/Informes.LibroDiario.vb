@@ -187,7 +187,7 @@ Partial Public Class Informes
                     cont += 1
                 Loop
             Catch ex As Exception
-
+                Throw
             End Try
 
         Finally
@@ -336,7 +336,7 @@ Partial Public Class Informes
         Order = ""
         Select Case Criterio
             Case 1
-                Where = " AND CONVERT(DATETIME, ASIE.FECHAASIENTO, 103) BETWEEN (CAST(@Desde_Fecha AS DATETIME)) AND (CAST(@Hasta_Fecha AS DATETIME))"
+                Where = Where & " AND CONVERT(DATETIME, ASIE.FECHAASIENTO, 103) BETWEEN (CAST(@Desde_Fecha AS DATETIME)) AND (CAST(@Hasta_Fecha AS DATETIME))"
                 Order = Order & _
                 "  ORDER BY asie.numasiento, CONVERT(DATETIME, asie.fechaasiento, 103), d.coddetasiento"
             Case 2
@@ -454,7 +454,7 @@ Partial Public Class Informes
                     cont += 1
                 Loop
             Catch ex As Exception
-
+                Throw
             End Try
 
         Finally
