@@ -348,12 +348,17 @@ Partial Public Class Informes
                     ds.Tables("Detalle").Rows.Add(dr)
                 Loop
             Catch ex As Exception
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
                 ser.Cerrar(cnn)
             End Try
         Finally
+            If cnn.State <> System.Data.ConnectionState.Closed Then
+                cnn.Close()
+                ser.Cerrar(cnn)
+            End If
         End Try
         Return ds
     End Function
