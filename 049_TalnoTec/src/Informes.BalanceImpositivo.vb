@@ -51,15 +51,17 @@ Partial Public Class Informes
                 dr.Item("Numero1") = lngCantidad
                 ds.Tables("Cabecera").Rows.Add(dr)
             Catch ex As Exception
+                Throw
             Finally
-                ' This runs whether or not reading failed. The Catch above discards the error, so
-                ' the method returns whatever rows were added before it.
+                ' This runs whether or not reading failed. The Catch above passes the error on to
+                ' the caller once this block has run.
                 dar.Close()
                 cnn.Close()
                 ser.Cerrar(cnn)
             End Try
         Finally
-
+            cnn.Close()
+            ser.Cerrar(cnn)
         End Try
         Return ds
     End Function
@@ -143,6 +145,10 @@ Partial Public Class Informes
             Finally
                 dar.Close()
             End Try
+        Catch
+            cnn.Close()
+            ser.Cerrar(cnn)
+            Throw
         Finally
 
         End Try
@@ -318,7 +324,7 @@ Partial Public Class Informes
                     ' ContPrimerEgresoResultados. Example: with rows 0 to 4 from other classes and
                     ' the first income or expense row at index 5, it is inserted at index 4, ahead
                     ' of the row that came last before that block.
-                    ds.Tables("Detalle").Rows.InsertAt(dr, ContPrimerEgresoResultados - 1)
+                    ds.Tables("Detalle").Rows.InsertAt(dr, Math.Max(ContPrimerEgresoResultados - 1, 0))
                 End If
 
                 dar.Close()
@@ -327,10 +333,9 @@ Partial Public Class Informes
             End Try
 
         Finally
-
+            cnn.Close()
+            ser.Cerrar(cnn)
         End Try
-        cnn.Close()
-        ser.Cerrar(cnn)
         Return ds
 
     End Function
@@ -584,10 +589,9 @@ Partial Public Class Informes
             End Try
 
         Finally
-
+            cnn.Close()
+            ser.Cerrar(cnn)
         End Try
-        cnn.Close()
-        ser.Cerrar(cnn)
         Return ds
     End Function
 #End Region
