@@ -182,7 +182,7 @@ Partial Public Class Informes
                             Drow.Item("Numero2") = dar.Item("IMPUESTOS")
                             Drow.Item("Numero3") = dar.Item("EXENTAS")
                             Drow.Item("Numero5") = dar.Item("TOTAL")
-                        Else
+                        ElseIf tempCotizacion2 <> 0 Then
                             aux.Text = 0
                             aux.Text = dar.Item("GRAVADASINF")
                             aux.TextoSQL(aux.Text)
@@ -212,15 +212,14 @@ Partial Public Class Informes
                 Drow.Item("Numero1") = NumReg
                 InfMayorCompendio.Tables("Cabecera").Rows.Add(Drow)
             Catch
-
+                Throw
             Finally
                 ' The reader and connection close whether or not reading succeeded.
                 dar.Close()
-                cnn.Close()
-                ser.Cerrar(cnn)
             End Try
         Finally
-
+            cnn.Close()
+            ser.Cerrar(cnn)
         End Try
     End Function
 
