@@ -116,13 +116,13 @@ Partial Public Class Informes
             ' Cuenta pads numplancuenta to 13 characters only for lengths 1, 3, 5, 7 and 10 (e.g.
             ' a 5-digit number plus 8 zeros). Any other length yields NULL, which fails both range
             ' tests, so that account is never listed. Only posting accounts (asentable = 1) are
-            ' returned, ordered by the padded code. The transport sums cover entries dated on or
+            ' returned, ordered by the padded code. The transport sums cover entries dated strictly
             ' before @Desde that also fall inside the @Inicio..@Fin period.
             sql = RpN & " /*Todas las cuentas asentables de mi Plan de Cuentas*/ " & vbCrLf & _
          " select c.codplancuenta,(c.NUMPLANCUENTA) AS NUMPLANCUENTA, (c.SUBCUENTA) AS SUBCUENTA,ISNULL(rtrim(c.Desplancuenta), '') as Desplancuenta, ISNULL(rtrim(c.DESSUBCUENTA), '') as DESSUBCUENTA,    " & vbCrLf & _
          " (select case len(ppp.numplancuenta) when 1 then cast(ppp.numplancuenta as varchar(18)) + '000000000000' when 3 then cast(ppp.numplancuenta as varchar(18)) + '0000000000' when 5 then cast(ppp.numplancuenta as varchar(18)) + '00000000' when 7 then cast(ppp.numplancuenta as varchar(18)) + '000000' when 10 then cast(ppp.numplancuenta as varchar(18)) + '000' end as Cuenta from plancuentas ppp where ppp.codempresa = @Empre and ppp.codplancuenta = c.codplancuenta) as  Cuenta, " & vbCrLf & _
-         " isnull((select sum(d.ImporteD) from detasiento d, asientos a where a.codempresa = @empre and a.codasiento = d.codasiento AND d.codplancuenta = c.codplancuenta AND (a.fechaasiento <= @Desde) AND (a.fechaasiento between @Inicio and @Fin)), 0) as TransporteSumasDebe,  " & vbCrLf & _
-         " isnull((select sum(d.ImporteH) from detasiento d, asientos a where a.codempresa = @empre and a.codasiento = d.codasiento AND d.codplancuenta = c.codplancuenta AND (a.fechaasiento <= @Desde) AND (a.fechaasiento between @Inicio and @Fin)), 0) as TransporteSumasHaber " & vbCrLf & _
+         " isnull((select sum(d.ImporteD) from detasiento d, asientos a where a.codempresa = @empre and a.codasiento = d.codasiento AND d.codplancuenta = c.codplancuenta AND (a.fechaasiento < @Desde) AND (a.fechaasiento between @Inicio and @Fin)), 0) as TransporteSumasDebe,  " & vbCrLf & _
+         " isnull((select sum(d.ImporteH) from detasiento d, asientos a where a.codempresa = @empre and a.codasiento = d.codasiento AND d.codplancuenta = c.codplancuenta AND (a.fechaasiento < @Desde) AND (a.fechaasiento between @Inicio and @Fin)), 0) as TransporteSumasHaber " & vbCrLf & _
          " from plancuentas c where c.codempresa = @Empre  " & vbCrLf & _
          " and (select case len(p.numplancuenta) when 1 then cast(p.numplancuenta as varchar(18)) + '000000000000' when 3 then cast(p.numplancuenta as varchar(18)) + '0000000000' when 5 then cast(p.numplancuenta as varchar(18)) + '00000000' when 7 then cast(p.numplancuenta as varchar(18)) + '000000' when 10 then cast(p.numplancuenta as varchar(18)) + '000' end as Cuenta from plancuentas p where p.codempresa = @Empre and p.codplancuenta = c.codplancuenta ) >= @CuentaDesde  " & vbCrLf & _
          " and (select case len(p.numplancuenta) when 1 then cast(p.numplancuenta as varchar(18)) + '000000000000' when 3 then cast(p.numplancuenta as varchar(18)) + '0000000000' when 5 then cast(p.numplancuenta as varchar(18)) + '00000000' when 7 then cast(p.numplancuenta as varchar(18)) + '000000' when 10 then cast(p.numplancuenta as varchar(18)) + '000' end as Cuenta from plancuentas p where p.codempresa = @Empre and p.codplancuenta = c.codplancuenta ) <= @CuentaHasta  " & vbCrLf & _
@@ -371,6 +371,7 @@ Partial Public Class Informes
                         Loop
 
                     Catch ex As Exception
+                        Throw
 
                     Finally
                         ''''''''''''''/* Para visualizar todas las cuentas y no solo los */''''''''''''''''''
@@ -400,7 +401,7 @@ Partial Public Class Informes
                             End If
                             ''''''----Se marca o setea el'Incluir cuentas s/ movimientos'
                             If Incluir_excluir_Cuentas = True And Incluir_excluir_Movimientos = True Then
-                                If AcumuladoImporteDebe = 0 And AcumuladoImporteHaber = 0 Then
+                                If AcumuladoImporteDebe = 0 And AcumuladoImporteHaber = 0 And Not dar2.HasRows Then
                                     'Detalle de las cuentas s/ mov.
                                     rowDetalle = ds.Tables("Detalle").NewRow()
                                     rowDetalle("Campo1") = dar("NumPlanCuenta")
@@ -435,6 +436,8 @@ Partial Public Class Informes
             End Try
 
         Finally
+            cnn.Close()
+            cnn2.Close()
         End Try
         Return ds
     End Function
@@ -502,16 +505,16 @@ Partial Public Class Informes
          "where p.codplancuenta = d.codplancuenta and d.codasiento = asie.codasiento  " & _
          "and asie.codempresa = " & EmpCodigo & " "
         Select Case Criterio
-            ' Criterio 1 also filters by Desde_Fecha..Hasta_Fecha. With their empty defaults,
-            ' CAST('' AS DATETIME) yields 1900-01-01 on SQL Server, so only entries of that date
-            ' would match. @pDesde and @pHasta must be numeric text here to compare with
+            ' Criterio 1 also filters by Desde_Fecha..Hasta_Fecha; a bound left empty, as with
+            ' the defaults, is not applied.
+            ' @pDesde and @pHasta must be numeric text here to compare with
             ' NUMASIENTO.
-            Case 1 : sql = sql & "  AND ASIE.NUMASIENTO BETWEEN @pDesde AND @pHasta " : sql = sql & " AND CONVERT(DATETIME, ASIE.FECHAASIENTO, 103) BETWEEN (CAST(@pDesdeFecha AS DATETIME)) AND (CAST(@pHastaFecha AS DATETIME))"
+            Case 1 : sql = sql & "  AND ASIE.NUMASIENTO BETWEEN @pDesde AND @pHasta " : sql = sql & " AND (@pDesdeFecha = '' OR CONVERT(DATETIME, ASIE.FECHAASIENTO, 103) >= (CAST(@pDesdeFecha AS DATETIME))) AND (@pHastaFecha = '' OR CONVERT(DATETIME, ASIE.FECHAASIENTO, 103) <= (CAST(@pHastaFecha AS DATETIME)))"
             Case 2 : sql = sql & " AND CONVERT(DATETIME, ASIE.FECHAASIENTO, 103) BETWEEN (CAST(@pDesde AS DATETIME)) AND (CAST(@pHasta AS DATETIME))"
             ' FECGRA is cut to its date by formatting it as dd/mm/yyyy and casting back, so any
-            ' time on the Hasta day still falls in range. The cast reads that text under the
-            ' session's date format.
-            Case 3 : sql = sql & " AND (CAST(CONVERT(char(10), ASIE.FECGRA, 103) AS DATETIME)) BETWEEN (CAST(@pDesde AS DATETIME)) AND (CAST(@pHasta AS DATETIME))"
+            ' time on the Hasta day still falls in range. That text is read back with the same
+            ' style 103.
+            Case 3 : sql = sql & " AND (CONVERT(DATETIME, CONVERT(char(10), ASIE.FECGRA, 103), 103)) BETWEEN (CAST(@pDesde AS DATETIME)) AND (CAST(@pHasta AS DATETIME))"
         End Select
         If Desde_Centro_De_Costos <> 0 And Hasta_Centro_De_Costos <> 0 Then
             sql = sql & " AND asie.codcentro between " & Desde_Centro_De_Costos & " AND " & Hasta_Centro_De_Costos & ""
@@ -571,8 +574,9 @@ Partial Public Class Informes
                     Loop
 
                 Catch ex As Exception
+                    Throw
                 Finally
-                    ' On any read error the loop stops and the rows added so far are returned. The
+                    ' On any read error the loop stops and the error is passed on. The
                     ' reader is closed before its connection.
                     dar.Close()
                     cnn.Close()
@@ -581,6 +585,7 @@ Partial Public Class Informes
             Finally
             End Try
         Finally
+            cnn.Close()
         End Try
 
         Return ds
