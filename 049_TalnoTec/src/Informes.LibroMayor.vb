@@ -50,6 +50,7 @@ Partial Public Class Informes
         Dim cuenta As String
         Dim v_importeD As Decimal
         Dim v_importeH As Decimal
+        Dim esDeudora As Boolean
 
         Dim d As String
 
@@ -324,7 +325,12 @@ Partial Public Class Informes
                     cmd3 = New SqlClient.SqlCommand(sql2, cnn3)
                     AgregarParametrosLibroMayor(cmd3, Inicio, Fin, Desde, Hasta, CodigoCuentaDesde, CodigoCuentaHasta)
                     cmd3.CommandTimeout = Integer.MaxValue
-                    dar2 = cmd3.ExecuteReader
+                    Try
+                        dar2 = cmd3.ExecuteReader
+                    Catch
+                        cnn3.Close()
+                        Throw
+                    End Try
 
                     Try
 
@@ -355,6 +361,7 @@ Partial Public Class Informes
 
                         diferenciaDebeHaber = 0
                         diferenciaDebeHaberM2 = 0
+                        esDeudora = False
                         While dar2.Read
 
                             nueva_fila = ds.Tables("Detalle").NewRow
@@ -478,6 +485,7 @@ Partial Public Class Informes
                                 If Orden = Val(Activo) Then
                                     'Activo
                                     MonInformeLocal = 0
+                                    esDeudora = True
                                     ' On the account's first line this turns the opening sums into
                                     ' a net opening balance, so debit 1000 and credit 400 give
                                     ' 600. Both values are zeroed after every row, so on later
@@ -523,6 +531,7 @@ Partial Public Class Informes
                                             Else
                                                 Orden = Val(cuenta.Substring(0, Len(Egresos)))
                                                 If Orden = Val(Egresos) Then
+                                                    esDeudora = True
                                                     v_importeD = v_importeD - v_importeH
                                                     acumDebe_activo = acumDebe_activo + (Convert.ToDecimal(local_debe) - Convert.ToDecimal(local_haber))
                                                     nueva_fila.Item("Numero11") = acumDebe_activo - acumHaber_activo
@@ -542,6 +551,7 @@ Partial Public Class Informes
                                                         ' stay at 0.
                                                         Orden = Val(cuenta.Substring(0, 3))
                                                         If Orden = 550 Then
+                                                            esDeudora = True
                                                             v_importeD = v_importeD - v_importeH
 
                                                             acumDebe_activo = acumDebe_activo + (Convert.ToDecimal(local_debe) - Convert.ToDecimal(local_haber))
@@ -590,11 +600,12 @@ Partial Public Class Informes
                                 nueva_fila.Item("Numero4") = Convert.ToDecimal(local_haber)
                             End If
 
-                            ' A non-zero debit-side balance goes to Numero5; anything else goes to
+                            ' A non-zero debit-side balance, or with arrastre = 0 any debit-natured
+                            ' account, goes to Numero5; anything else goes to
                             ' Numero6. With arrastre = 0 the opening balance is added, so an
                             ' opening of 600 plus a running balance of 70 prints 670. Any other
                             ' arrastre value prints the running balance alone.
-                            If Not acumDebe_activo = 0 Then
+                            If Not acumDebe_activo = 0 Or (arrastre = 0 And esDeudora) Then
                                 If arrastre = 0 Then
                                     nueva_fila.Item("Numero5") = acumDebe_activo + diferenciaDebeHaberM2
                                 Else
@@ -631,10 +642,10 @@ Partial Public Class Informes
                             acumHaber_pasivo = 0
 
 
-                            ' When either opening sum is zero, the carried opening is cleared
+                            ' When both opening sums are zero, the carried opening is cleared
                             ' after the first row. From the second row on, the balance is then
                             ' shown without it.
-                            If local_imported = 0 Or local_importeh = 0 Then
+                            If local_imported = 0 And local_importeh = 0 Then
                                 diferenciaDebeHaber = 0
                                 diferenciaDebeHaberM2 = 0
                             End If
@@ -712,7 +723,8 @@ Partial Public Class Informes
             ' rows were filled.
             MsgBox(ex.ToString)
         Finally
-
+            cnn.Close()
+            cnn2.Close()
         End Try
         Return ds
 
