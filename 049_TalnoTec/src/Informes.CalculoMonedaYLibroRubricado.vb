@@ -57,7 +57,7 @@ Partial Public Class Informes
         ' (Campo1, Campo2).
         ds.ReadXml(Direccion)
 
-' Any error ends the work silently, and the DataSet is returned as far as it was filled.
+' An error outside the header query is passed on to the caller.
 Try
 
         Dim Folio As Long
@@ -121,6 +121,7 @@ Try
         Next
 
     Catch
+        Throw
     End Try
         Return ds
 
