@@ -24,16 +24,18 @@ Partial Public Class Informes
         ds.ReadXml(Direccion)
         ser = New BD.ABD
         Dim AccionClase As Integer
+        ' The rate keeps its decimals here; the class field of the same name is an Integer.
+        Dim tempCotizacion2 As Double
         cnn = ser.Abrir()
         Try
             sql = ""
-            ' COTIZACION2 and COTIZACION3 are cast to NUMERIC with no precision or scale, which in
-            ' SQL Server is NUMERIC(18,0), so any fraction of the rate is dropped. The *INF
+            ' COTIZACION2 and COTIZACION3 are cast to FLOAT, so any
+            ' fraction of the rate is kept. The *INF
             ' columns are the amounts multiplied by COTIZACION1 and turned into 15-character
             ' strings by STR. STR pads with leading spaces, and returns asterisks when the number
             ' does not fit.
             sql = "  SELECT COM.NUMCOMPROBANTE,ISNULL (COM.COTIZACION1,0) AS COTIZACION1," + _
-            "ISNULL (CAST (COM.COTIZACION2 AS NUMERIC),0) AS COTIZACION2, ISNULL (COM.CODMONEDA,0) AS CODMONEDA, " + _
+            "ISNULL (CAST (COM.COTIZACION2 AS FLOAT),0) AS COTIZACION2, ISNULL (COM.CODMONEDA,0) AS CODMONEDA, " + _
             "CONVERT(char(10), COM.FECCOMPROBANTE, 103) AS FECCOMPROBANTE, COM.CODCONCOMPRA, COM.NUMCOMPRA,   " + _
             vbCrLf + _
             " (RTRIM(PRO.APELLIDO) + ' ' + RTRIM(PRO.NOMBRE)) AS PROVEEDOR, PRO.RUC, " + vbCrLf + _
@@ -48,7 +50,7 @@ Partial Public Class Informes
             " WHERE COM.CODEMPRESA = " & EmpCodigo & " And PRO.CODPROVEEDOR = COM.CODPROVEEDOR " + vbCrLf + _
             " AND CONVERT(datetime, COM.FECCOMPROBANTE, 103) BETWEEN  " + vbCrLf + _
             " (cast(@FechaDesde AS DATETIME)) AND  " + vbCrLf + _
-            " (cast(@FechaHasta AS DATETIME))),0)AS NUMERIC) AS COTIZACION3" + vbCrLf + _
+            " (cast(@FechaHasta AS DATETIME))),0)AS FLOAT) AS COTIZACION3" + vbCrLf + _
             "  FROM CONCOMPRAS COM, PROVEEDOR PRO  " + vbCrLf + _
             "   WHERE COM.CODEMPRESA = " & EmpCodigo & " And PRO.CODPROVEEDOR = COM.CODPROVEEDOR "
 
@@ -463,6 +465,8 @@ Partial Public Class Informes
             ' On any error the message is shown and the DataSet is returned with whatever rows
             ' were added before the failure.
             MsgBox(ex.ToString)
+            If dar IsNot Nothing AndAlso Not dar.IsClosed Then dar.Close()
+            If cnn IsNot Nothing Then cnn.Close()
         End Try
         Return ds
     End Function
