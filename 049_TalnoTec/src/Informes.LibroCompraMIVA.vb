@@ -145,7 +145,6 @@ Partial Public Class Informes
                     fila.Item("Campo5") = "XXXXX"
                 Else : fila.Item("Campo5") = dar("RUC")
                 End If
-                fila.Item("Campo5") = dar("RUC")
                 ' The month name follows the current culture's language.
                 fila.Item("Campo6") = Format(Fecha1, "MMMM")
                 fila.Item("Campo7") = Format(Fecha1, "yyyy")
@@ -206,6 +205,7 @@ Partial Public Class Informes
                                     ' Iva5 at 0.
                                     For als = 0 To ds2.Tables("Table").Rows.Count - 1
                                         gravadas2 = 0
+                                        Gravadas1 = 0
                                         ' tipoiva is text compared with a number, so the test is
                                         ' numeric and both "10" and "10.00" match. A rate other
                                         ' than 5 or 10 writes neither VAT column.
@@ -219,7 +219,7 @@ Partial Public Class Informes
                                             ' candecimales 0, 2.5 becomes 2 and 3.5 becomes 4.
                                             ' Base and VAT are each rounded from the unrounded
                                             ' quotient, not derived from one another.
-                                            Iva10 = Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                            Iva10 = Iva10 + Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                             Gravadas1 = Math.Round((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE, candecimales)
                                             aux.Text = Math.Round(Iva10, candecimales)
                                             aux.TextoSQL(aux.Text)
@@ -231,7 +231,7 @@ Partial Public Class Informes
                                         End If
 
                                         If tipoiva = 5 Then
-                                            Iva5 = Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                            Iva5 = Iva5 + Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                             Gravadas1 = Math.Round((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE, candecimales)
                                             aux.Text = Math.Round(Iva5, candecimales)
                                             aux.TextoSQL(aux.Text)
@@ -1104,6 +1104,11 @@ Partial Public Class Informes
             ' Any error in the main block shows the full exception text. It still returns ds with
             ' the Detalle rows added before the error and no Cabecera row.
             MsgBox(ex.ToString)
+            If dar IsNot Nothing AndAlso Not dar.IsClosed Then dar.Close()
+            If cnn IsNot Nothing Then
+                cnn.Close()
+                ser.Cerrar(cnn)
+            End If
         End Try
         Return ds
     End Function
