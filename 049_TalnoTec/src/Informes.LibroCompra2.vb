@@ -53,7 +53,7 @@ Partial Public Class Informes
         Dim tiposiva As Long
         Dim siva As String
         Dim dr As DataRow
-        Dim mes, tipogasto As Integer
+        Dim mes, tipogasto, anio As Integer
         Dim Fecha As Date
         Dim ACCION As Integer
         Dim numero As String
@@ -64,7 +64,7 @@ Partial Public Class Informes
             ' Style 103 reads FECCOMPROBANTE as dd/mm/yyyy. The date parameters are cast with the
             ' session's date settings, so they must be in a form the server parses that way.
             sql = " /*MESES*/ " & vbCrLf
-            sql = sql & " select distinct(month(CONVERT(datetime, FECCOMPROBANTE, 103))) as Meses from concompras where CONVERT(datetime, FECCOMPROBANTE, 103) BETWEEN " & vbCrLf
+            sql = sql & " select distinct(month(CONVERT(datetime, FECCOMPROBANTE, 103))) as Meses, year(CONVERT(datetime, FECCOMPROBANTE, 103)) as Anio from concompras where CONVERT(datetime, FECCOMPROBANTE, 103) BETWEEN " & vbCrLf
             sql = sql & "(cast(@Fecha_Desde AS DATETIME)) AND " & vbCrLf
             sql = sql & "(cast(@Fecha_Hasta AS DATETIME)) AND " & vbCrLf
             sql = sql & " CODEMPRESA = " & EmpCodigo & " "
@@ -88,6 +88,7 @@ Partial Public Class Informes
             dar = cmd.ExecuteReader
             While dar.Read
                 mes = dar("Meses")
+                anio = dar("Anio")
 
                 sql = ""
                 sql = " /*Tipos de comprobantes*/ " & vbCrLf
@@ -96,7 +97,7 @@ Partial Public Class Informes
                 sql = sql & " select distinct(codtipogastodet) from concompras where CONVERT(datetime, FECCOMPROBANTE, 103) BETWEEN " & vbCrLf
                 sql = sql & " (CAST(@Fecha_Desde AS DATETIME)) AND " & vbCrLf
                 sql = sql & " (CAST(@Fecha_Hasta AS DATETIME)) AND " & vbCrLf
-                sql = sql & " (MONTH(CONVERT(datetime, FECCOMPROBANTE, 103))) = " & mes & " " & vbCrLf
+                sql = sql & " (MONTH(CONVERT(datetime, FECCOMPROBANTE, 103))) = " & mes & " AND (YEAR(CONVERT(datetime, FECCOMPROBANTE, 103))) = " & anio & " " & vbCrLf
                 sql = sql & " AND CODEMPRESA = " & EmpCodigo & " "
                 Select Case Nulo
                     Case Is = 1
@@ -144,7 +145,7 @@ Partial Public Class Informes
                     sql = sql & " AND CONVERT(datetime, COM.FECCOMPROBANTE, 103) BETWEEN  " & vbCrLf
                     sql = sql & " (cast(@Fecha_Desde AS DATETIME)) AND   " & vbCrLf
                     sql = sql & " (cast(@Fecha_Hasta AS DATETIME)) AND  " & vbCrLf
-                    sql = sql & " (month(CONVERT(datetime, FECCOMPROBANTE, 103))) = " & mes & " AND  " & vbCrLf
+                    sql = sql & " (month(CONVERT(datetime, FECCOMPROBANTE, 103))) = " & mes & " AND (year(CONVERT(datetime, FECCOMPROBANTE, 103))) = " & anio & " AND  " & vbCrLf
                     sql = sql & " COM.CODTIPOGASTODET = " & tipogasto & "   "
                     Select Case Nulo
                         Case Is = 1
@@ -188,10 +189,9 @@ Partial Public Class Informes
                     While dar3.Read
                         dr = ds.Tables("Detalle").NewRow
                         dr("Campo1") = dar3("FECCOMPROBANTE")
-                        ' FECCOMPROBANTE arrives as a char(10) dd/mm/yyyy string, and this
-                        ' conversion follows the thread culture, so the day is read first only
-                        ' under a day-first culture.
-                        Fecha = dar3("FECCOMPROBANTE")
+                        ' FECCOMPROBANTE arrives as a char(10) dd/mm/yyyy string, and it is
+                        ' parsed day first whatever the thread culture.
+                        Fecha = Date.ParseExact(CStr(dar3("FECCOMPROBANTE")).Trim, "d/M/yyyy", System.Globalization.CultureInfo.InvariantCulture)
                         dr("Campo2") = dar3("NUMCOMPROBANTE")
                         dr("Campo3") = dar3("PROVEEDOR")
                         dr("Campo4") = dar3("RUC")
@@ -279,7 +279,7 @@ Partial Public Class Informes
                 sql = sql & " AND CONVERT(DATETIME, COM.FECCOMPROBANTE, 103) BETWEEN " & vbCrLf
                 sql = sql & " (CAST(@Fecha_Desde AS DATETIME)) AND " & vbCrLf
                 sql = sql & " (CAST(@Fecha_Hasta AS DATETIME)) AND " & vbCrLf
-                sql = sql & " (MONTH(CONVERT(DATETIME, FECCOMPROBANTE, 103))) = " & mes & " "
+                sql = sql & " (MONTH(CONVERT(DATETIME, FECCOMPROBANTE, 103))) = " & mes & " AND (YEAR(CONVERT(DATETIME, FECCOMPROBANTE, 103))) = " & anio & " "
                 Select Case Nulo
                     Case Is = 1
                         sql = sql & " AND COM.CODASIENTO IS NOT NULL "
@@ -380,7 +380,7 @@ Partial Public Class Informes
                 dar2.Close()
 
             End While
-            ' The connections are closed only on this path; the header row below is added only
+            ' On success the connections are closed here; the header row below is added only
             ' when every query has succeeded.
             dar.Close()
             ser.Cerrar(cnn)
@@ -411,6 +411,9 @@ Partial Public Class Informes
             ' Errors are shown to the user instead of being thrown, and the partly filled dataset
             ' is still returned.
             MsgBox(ex.ToString)
+            cnn.Close()
+            cnn2.Close()
+            cnn3.Close()
         End Try
 
         Return ds
