@@ -61,6 +61,10 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
+            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
+                cnn.Close()
+                ser.Cerrar(cnn)
+            End If
         End Try
         Return M_Dataset
     End Function
@@ -113,7 +117,7 @@ Partial Public Class Informes
                 x = 0
                 ' With no matching model the function leaves here, before any Cabecera row is
                 ' written.
-                If dar.HasRows = False Then : Exit Function : End If
+                If dar.HasRows = False Then : Return M_Dataset : End If
                 While dar.Read
                     Nombre_Del_Informe = dar("Descripcion")
                     CodigoAdecuacion = dar("codadecuacion")
@@ -127,7 +131,7 @@ Partial Public Class Informes
                     cmd2 = New SqlCommand(sql2, cnn2)
                     dar2 = cmd2.ExecuteReader
                     ' A model with no lines in that column also leaves here without a header row.
-                    If dar2.HasRows = False Then : Exit Function : End If
+                    If dar2.HasRows = False Then : Return M_Dataset : End If
                     While dar2.Read
                         Linea = dar2("Linea")
                         ColAdecuacion = dar2("colAdecuacion")
@@ -163,6 +167,7 @@ Partial Public Class Informes
                             ' Campo8.
                             drow("Numero3") = 1
                             M_Dataset.Tables("Detalle").Rows.Add(drow)
+                            x = x + 1
                             Existe_Detalla = True
                         End While
                         ' A line without accounts still appears once, with Numero3 = 0 and Campo5
@@ -177,6 +182,7 @@ Partial Public Class Informes
                             drow("Numero2") = Linea
                             drow("Numero3") = 0
                             M_Dataset.Tables("Detalle").Rows.Add(drow)
+                            x = x + 1
                         End If
 
                         ' dar3 must be closed before the next line runs ExecuteReader on cnn3,
@@ -195,19 +201,33 @@ Partial Public Class Informes
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
             Catch ex As Exception
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
                 ser.Cerrar(cnn)
-                dar2.Close()
+                If dar2 IsNot Nothing Then dar2.Close()
                 cnn2.Close()
                 ser2.Cerrar(cnn2)
-                dar3.Close()
+                If dar3 IsNot Nothing Then dar3.Close()
                 cnn3.Close()
                 ser3.Cerrar(cnn3)
             End Try
         Catch ex As Exception
+            Throw
         Finally
+            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
+                cnn.Close()
+                ser.Cerrar(cnn)
+            End If
+            If cnn2 IsNot Nothing AndAlso cnn2.State <> ConnectionState.Closed Then
+                cnn2.Close()
+                ser2.Cerrar(cnn2)
+            End If
+            If cnn3 IsNot Nothing AndAlso cnn3.State <> ConnectionState.Closed Then
+                cnn3.Close()
+                ser3.Cerrar(cnn3)
+            End If
         End Try
         Return M_Dataset
     End Function
@@ -257,6 +277,10 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
+            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
+                cnn.Close()
+                ser.Cerrar(cnn)
+            End If
         End Try
         Return M_Dataset
     End Function
@@ -309,6 +333,10 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
+            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
+                cnn.Close()
+                ser.Cerrar(cnn)
+            End If
         End Try
         Return M_Dataset
     End Function
@@ -360,6 +388,10 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
+            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
+                cnn.Close()
+                ser.Cerrar(cnn)
+            End If
         End Try
         Return M_Dataset
     End Function
@@ -418,6 +450,10 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
+            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
+                cnn.Close()
+                ser.Cerrar(cnn)
+            End If
         End Try
         Return M_Dataset
     End Function
@@ -462,6 +498,10 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
+            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
+                cnn.Close()
+                ser.Cerrar(cnn)
+            End If
         End Try
         Return M_Dataset
     End Function
@@ -507,6 +547,10 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
+            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
+                cnn.Close()
+                ser.Cerrar(cnn)
+            End If
         End Try
         Return M_Dataset
     End Function
@@ -576,6 +620,10 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
+            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
+                cnn.Close()
+                ser.Cerrar(cnn)
+            End If
         End Try
         Return M_Dataset
     End Function
@@ -651,6 +699,10 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
+            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
+                cnn.Close()
+                ser.Cerrar(cnn)
+            End If
         End Try
         Return M_Dataset
     End Function
