@@ -292,6 +292,9 @@ Partial Public Class Informes
             ser.Cerrar(cnn)
             ds.Tables("Cabecera").Rows.Add(r)
         Catch ex As Exception
+            If dar IsNot Nothing AndAlso Not dar.IsClosed Then dar.Close()
+            cnn.Close()
+            ser.Cerrar(cnn)
             MsgBox(ex.ToString)
         End Try
         Return ds
