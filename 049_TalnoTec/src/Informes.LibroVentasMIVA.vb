@@ -47,6 +47,8 @@ Partial Public Class Informes
         aux2.TxtMonedaDecimales = candecimales
         Dim fecha As Date
         Dim MontoIva10, MontoIva5, cohef, porcIva, montoiva As Decimal
+        ' The invoice rate keeps its decimals here; the class field of the same name is an Integer.
+        Dim tempCotizacion2 As Decimal
         Dim porcentajeIva As String
 
         Try
@@ -54,14 +56,14 @@ Partial Public Class Informes
             sql = ""
             ' COTIZACION1 falls back to 1 only in its own output column. The *INF products use the
             ' raw column inside ISNULL, so a null rate makes those amounts 0 rather than
-            ' unconverted. CAST AS NUMERIC with no precision is NUMERIC(18,0), so COTIZACION2 and
-            ' COTIZACION3 carry no decimal places. The COTIZACION3 subquery declares its own COM
+            ' unconverted. COTIZACION2 and COTIZACION3 keep the decimal places of the stored
+            ' rates. The COTIZACION3 subquery declares its own COM
             ' and PRO aliases and does not refer to the outer row. It is therefore one average of
             ' COTIZACION2 for the company over the whole date range, the same on every row. It
             ' ignores the Nulo, ACCION, cost-centre and branch filters added below. AVG skips null
             ' rates, and ISNULL turns an empty result into 0.
             sql = " SELECT COM.NUMCOMPROBANTE, ISNULL(COM.COTIZACION1,1) AS COTIZACION1, " & vbCrLf & _
-" ISNULL (CAST (COM.COTIZACION2 AS NUMERIC),0) AS COTIZACION2, " & vbCrLf & _
+" ISNULL (COM.COTIZACION2,0) AS COTIZACION2, " & vbCrLf & _
 " ISNULL (COM.CODMONEDA,0) AS CODMONEDA, " & vbCrLf & _
 " CONVERT(CHAR(10), COM.FECCOMPROBANTE, 103) AS FECCOMPROBANTE, COM.CODCONVENTAS,COM.CODIVA, COM.NUMVENTA, " & vbCrLf & _
 " (RTRIM(PRO.APELLIDO) + ' ' + RTRIM(PRO.NOMBRE)) AS CLIENTE, PRO.RUC, " & vbCrLf & _
@@ -70,12 +72,12 @@ Partial Public Class Informes
 " ISNULL (((COM.IMPORTEBASEIMPO * COM.COTIZACION1)),0) AS GRAVADASINF,ISNULL(((COM.IMPORTEIVA * COM.COTIZACION1)),0) AS IMPUESTOSINF, " & vbCrLf & _
 " ISNULL (((((COM.COTIZACION1 * COM.IMPORTEBASEIMPO) + (COM.COTIZACION1 * COM.IMPORTEIVA) + (COM.IMPORTEEXENTA * COM.COTIZACION1)))),0) AS TOTALINF, " & vbCrLf & _
 " ISNULL (((COM.IMPORTEEXENTA * COM.COTIZACION1)),0)  AS EXENTASINF, " & vbCrLf & _
-" CAST (ISNULL ((SELECT AVG (COM.COTIZACION2) " & vbCrLf & _
+" ISNULL ((SELECT AVG (COM.COTIZACION2) " & vbCrLf & _
 " FROM CONVENTAS COM, CLIENTES PRO " & vbCrLf & _
 " WHERE COM.CODEMPRESA = " & EmpCodigo & " AND PRO.CODCLIENTE = COM.CODCLIENTE " & vbCrLf & _
 " AND CONVERT(DATETIME, COM.FECCOMPROBANTE, 103) BETWEEN " & vbCrLf & _
 " (CAST(@FechaDesde AS DATETIME)) AND " & vbCrLf & _
-" (CAST(@FechaHasta AS DATETIME))),0)AS NUMERIC) AS COTIZACION3 " & vbCrLf & _
+" (CAST(@FechaHasta AS DATETIME))),0) AS COTIZACION3 " & vbCrLf & _
 " FROM CONVENTAS COM, CLIENTES PRO " & vbCrLf & _
 " WHERE COM.CODEMPRESA = " & EmpCodigo & "  AND PRO.CODCLIENTE = COM.CODCLIENTE "
 
@@ -203,6 +205,7 @@ Partial Public Class Informes
                                     For indice1 = 0 To cuantos
 
                                         precio = 0
+                                        MontoGravItem = 0
                                         porcentajeIva = dsIva.Tables("Table").Rows(indice1).Item("PORCENTAJEIVA")
                                         precio = dsIva.Tables("Table").Rows(indice1).Item("IMPORTE")
                                         cohef = dsIva.Tables("Table").Rows(indice1).Item("COHEFICIENTE")
@@ -219,7 +222,7 @@ Partial Public Class Informes
                                             ' * rate / 100, both rounded to candecimales. Example:
                                             ' IMPORTE 1100, COTIZACION1 1, COHEFICIENTE 1.1, rate
                                             ' 10 gives base 1000 and tax 100.
-                                            MontoIva10 = Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
+                                            MontoIva10 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
                                             MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
 
                                             aux.Text = Math.Round(MontoIva10, candecimales)
@@ -239,7 +242,7 @@ Partial Public Class Informes
 
                                         If porcentajeIva = 5 Then
 
-                                            MontoIva5 = Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
+                                            MontoIva5 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
                                             MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
 
                                             aux.Text = Math.Round(MontoIva5, candecimales)
@@ -308,6 +311,7 @@ Partial Public Class Informes
                                     Dim cuantos As Decimal
                                     cuantos = dsIva.Tables("Table").Rows.Count - 1
                                     For indice1 = 0 To cuantos
+                                        MontoGravItem = 0
 
                                         porcentajeIva = dsIva.Tables("Table").Rows(indice1).Item("PORCENTAJEIVA")
                                         precio = dsIva.Tables("Table").Rows(indice1).Item("IMPORTE")
@@ -316,7 +320,7 @@ Partial Public Class Informes
 
                                         If porcentajeIva = 10 Then
 
-                                            MontoIva10 = Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
+                                            MontoIva10 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
                                             MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
                                             fila.Item("Numero2") = Math.Round(MontoIva10, candecimales)
 
@@ -327,7 +331,7 @@ Partial Public Class Informes
                                         End If
                                         If porcentajeIva = 5 Then
 
-                                            MontoIva5 = Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
+                                            MontoIva5 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
                                             MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
                                             fila.Item("Numero7") = Math.Round(MontoIva5, candecimales)
 
@@ -381,6 +385,7 @@ Partial Public Class Informes
                                 Dim cuantos As Decimal
                                 cuantos = dsIva.Tables("Table").Rows.Count - 1
                                 For indice1 = 0 To cuantos
+                                    MontoGravItem = 0
 
                                     porcentajeIva = dsIva.Tables("Table").Rows(indice1).Item("PORCENTAJEIVA")
                                     precio = dsIva.Tables("Table").Rows(indice1).Item("IMPORTE")
@@ -389,7 +394,7 @@ Partial Public Class Informes
 
                                     If porcentajeIva = 10 Then
 
-                                        MontoIva10 = Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
+                                        MontoIva10 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
                                         MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
 
                                         aux.Text = Math.Round(MontoIva10, candecimales)
@@ -404,7 +409,7 @@ Partial Public Class Informes
 
                                     If porcentajeIva = 5 Then
 
-                                        MontoIva5 = Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
+                                        MontoIva5 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
                                         MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
 
                                         aux.Text = Math.Round(MontoIva5, candecimales)
@@ -479,6 +484,7 @@ Partial Public Class Informes
                                 Dim cuantos As Decimal
                                 cuantos = dsIva.Tables("Table").Rows.Count - 1
                                 For indice1 = 0 To cuantos
+                                    MontoGravItem = 0
 
                                     porcentajeIva = dsIva.Tables("Table").Rows(indice1).Item("PORCENTAJEIVA")
                                     precio = dsIva.Tables("Table").Rows(indice1).Item("IMPORTE")
@@ -486,7 +492,7 @@ Partial Public Class Informes
                                     porcIva = dsIva.Tables("Table").Rows(indice1).Item("PORCENTAJEIVA")
 
                                     If porcentajeIva = 10 Then
-                                        MontoIva10 = Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
+                                        MontoIva10 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
                                         MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
 
                                         fila.Item("Numero2") = Math.Round(MontoIva10, candecimales)
@@ -497,7 +503,7 @@ Partial Public Class Informes
 
                                     End If
                                     If porcentajeIva = 5 Then
-                                        MontoIva5 = Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
+                                        MontoIva5 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
                                         MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
                                         fila.Item("Numero7") = Math.Round(MontoIva5, candecimales)
 
@@ -547,6 +553,7 @@ Partial Public Class Informes
                                     Dim cuantos As Decimal
                                     cuantos = dsIva.Tables("Table").Rows.Count - 1
                                     For indice1 = 0 To cuantos
+                                        MontoGravItem = 0
 
                                         porcentajeIva = dsIva.Tables("Table").Rows(indice1).Item("PORCENTAJEIVA")
                                         precio = dsIva.Tables("Table").Rows(indice1).Item("IMPORTE")
@@ -555,7 +562,7 @@ Partial Public Class Informes
 
                                         If porcentajeIva = 10 Then
 
-                                            MontoIva10 = Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
+                                            MontoIva10 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
                                             MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
 
                                             aux.Text = Math.Round(MontoIva10, candecimales)
@@ -570,7 +577,7 @@ Partial Public Class Informes
 
                                         If porcentajeIva = 5 Then
 
-                                            MontoIva5 = Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
+                                            MontoIva5 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
                                             MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
                                             aux.Text = Math.Round(MontoIva5, candecimales)
                                             aux.TextoSQL(aux.Text)
@@ -634,6 +641,7 @@ Partial Public Class Informes
                                     Dim cuantos As Decimal
                                     cuantos = dsIva.Tables("Table").Rows.Count - 1
                                     For indice1 = 0 To cuantos
+                                        MontoGravItem = 0
 
                                         porcentajeIva = dsIva.Tables("Table").Rows(indice1).Item("PORCENTAJEIVA")
                                         precio = dsIva.Tables("Table").Rows(indice1).Item("IMPORTE")
@@ -642,7 +650,7 @@ Partial Public Class Informes
 
                                         If porcentajeIva = 10 Then
 
-                                            MontoIva10 = Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
+                                            MontoIva10 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
                                             MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
 
                                             aux.Text = Math.Round(MontoIva10, candecimales)
@@ -657,7 +665,7 @@ Partial Public Class Informes
 
                                         If porcentajeIva = 5 Then
 
-                                            MontoIva5 = Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
+                                            MontoIva5 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
                                             MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
 
                                             aux.Text = Math.Round(MontoIva5, candecimales)
@@ -736,6 +744,7 @@ Partial Public Class Informes
                                     Dim cuantos As Decimal
                                     cuantos = dsIva.Tables("Table").Rows.Count - 1
                                     For indice1 = 0 To cuantos
+                                        MontoGravItem = 0
 
                                         porcentajeIva = dsIva.Tables("Table").Rows(indice1).Item("PORCENTAJEIVA")
                                         precio = dsIva.Tables("Table").Rows(indice1).Item("IMPORTE")
@@ -744,7 +753,7 @@ Partial Public Class Informes
 
                                         If porcentajeIva = 10 Then
 
-                                            MontoIva10 = Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
+                                            MontoIva10 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
                                             MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
 
 
@@ -760,7 +769,7 @@ Partial Public Class Informes
 
                                         If porcentajeIva = 5 Then
 
-                                            MontoIva5 = Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
+                                            MontoIva5 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
                                             MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
 
 
@@ -823,6 +832,7 @@ Partial Public Class Informes
                                     Dim cuantos As Decimal
                                     cuantos = dsIva.Tables("Table").Rows.Count - 1
                                     For indice1 = 0 To cuantos
+                                        MontoGravItem = 0
 
                                         porcentajeIva = dsIva.Tables("Table").Rows(indice1).Item("PORCENTAJEIVA")
                                         precio = dsIva.Tables("Table").Rows(indice1).Item("IMPORTE")
@@ -831,7 +841,7 @@ Partial Public Class Informes
 
                                         If porcentajeIva = 10 Then
 
-                                            MontoIva10 = Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
+                                            MontoIva10 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
                                             MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
                                             fila.Item("Numero2") = Math.Round(MontoIva10, candecimales)
 
@@ -842,7 +852,7 @@ Partial Public Class Informes
                                         End If
                                         If porcentajeIva = 5 Then
 
-                                            MontoIva5 = Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
+                                            MontoIva5 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
                                             MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
                                             fila.Item("Numero7") = Math.Round(MontoIva5, candecimales)
 
@@ -889,6 +899,7 @@ Partial Public Class Informes
                                 Dim cuantos As Decimal
                                 cuantos = dsIva.Tables("Table").Rows.Count - 1
                                 For indice1 = 0 To cuantos
+                                    MontoGravItem = 0
 
                                     porcentajeIva = dsIva.Tables("Table").Rows(indice1).Item("PORCENTAJEIVA")
                                     precio = dsIva.Tables("Table").Rows(indice1).Item("IMPORTE")
@@ -897,7 +908,7 @@ Partial Public Class Informes
 
                                     If porcentajeIva = 10 Then
 
-                                        MontoIva10 = Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
+                                        MontoIva10 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
                                         MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
 
                                         aux.Text = Math.Round(MontoIva10, candecimales)
@@ -912,7 +923,7 @@ Partial Public Class Informes
 
                                     If porcentajeIva = 5 Then
 
-                                        MontoIva5 = Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
+                                        MontoIva5 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
                                         MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
 
                                         aux.Text = Math.Round(MontoIva5, candecimales)
@@ -989,6 +1000,7 @@ Partial Public Class Informes
                                 Dim cuantos As Decimal
                                 cuantos = dsIva.Tables("Table").Rows.Count - 1
                                 For indice1 = 0 To cuantos
+                                    MontoGravItem = 0
 
                                     porcentajeIva = dsIva.Tables("Table").Rows(indice1).Item("PORCENTAJEIVA")
                                     precio = dsIva.Tables("Table").Rows(indice1).Item("IMPORTE")
@@ -1000,7 +1012,7 @@ Partial Public Class Informes
                                         ' Invoice and report share a currency and there is no
                                         ' FactorCambio, so lines are split without any COTIZACION1
                                         ' factor.
-                                        MontoIva10 = Math.Round(((precio / cohef) * porcIva) / 100, candecimales)
+                                        MontoIva10 += Math.Round(((precio / cohef) * porcIva) / 100, candecimales)
                                         MontoGravItem = Math.Round((precio / cohef), candecimales)
 
                                         fila.Item("Numero2") = Math.Round(MontoIva10, candecimales)
@@ -1011,7 +1023,7 @@ Partial Public Class Informes
 
                                     End If
                                     If porcentajeIva = 5 Then
-                                        MontoIva5 = Math.Round(((precio / cohef) * porcIva) / 100, candecimales)
+                                        MontoIva5 += Math.Round(((precio / cohef) * porcIva) / 100, candecimales)
                                         MontoGravItem = Math.Round((precio / cohef), candecimales)
 
                                         fila.Item("Numero7") = Math.Round(MontoIva5, candecimales)
@@ -1055,6 +1067,7 @@ Partial Public Class Informes
                                     Dim cuantos As Decimal
                                     cuantos = dsIva.Tables("Table").Rows.Count - 1
                                     For indice1 = 0 To cuantos
+                                        MontoGravItem = 0
 
                                         porcentajeIva = dsIva.Tables("Table").Rows(indice1).Item("PORCENTAJEIVA")
                                         precio = dsIva.Tables("Table").Rows(indice1).Item("IMPORTE")
@@ -1072,7 +1085,7 @@ Partial Public Class Informes
                                             montoiva = Math.Round(((precio / cohef) * porcIva) / 100, 2)
                                             MontoGravItem = Math.Round((precio / cohef), 2)
 
-                                            MontoIva10 = CType(montoiva * dar.Item("COTIZACION1"), Decimal)
+                                            MontoIva10 += CType(montoiva * dar.Item("COTIZACION1"), Decimal)
                                             MontoGravItem = CType(MontoGravItem * dar.Item("COTIZACION1"), Decimal)
 
 
@@ -1092,7 +1105,7 @@ Partial Public Class Informes
                                             montoiva = Math.Round(((precio / cohef) * porcIva) / 100, 2)
                                             MontoGravItem = Math.Round((precio / cohef), 2)
 
-                                            MontoIva5 = CType(montoiva * dar.Item("COTIZACION1"), Decimal)
+                                            MontoIva5 += CType(montoiva * dar.Item("COTIZACION1"), Decimal)
                                             MontoGravItem = CType(MontoGravItem * dar.Item("COTIZACION1"), Decimal)
 
                                             aux.Text = MontoIva5
@@ -1156,6 +1169,7 @@ Partial Public Class Informes
                                     Dim cuantos As Decimal
                                     cuantos = dsIva.Tables("Table").Rows.Count - 1
                                     For indice1 = 0 To cuantos
+                                        MontoGravItem = 0
 
                                         porcentajeIva = dsIva.Tables("Table").Rows(indice1).Item("PORCENTAJEIVA")
                                         precio = dsIva.Tables("Table").Rows(indice1).Item("IMPORTE")
@@ -1169,7 +1183,7 @@ Partial Public Class Informes
                                             ' COTIZACION1 factor. Example: IMPORTE 7700,
                                             ' tempCotizacion2 7000, COHEFICIENTE 1.1, rate 10
                                             ' gives base 1 and tax 0.1.
-                                            MontoIva10 = Math.Round((((precio / tempCotizacion2) / cohef) * porcIva) / 100, candecimales)
+                                            MontoIva10 += Math.Round((((precio / tempCotizacion2) / cohef) * porcIva) / 100, candecimales)
                                             MontoGravItem = Math.Round(((precio / tempCotizacion2) / cohef), candecimales)
 
 
@@ -1185,7 +1199,7 @@ Partial Public Class Informes
 
                                         If porcentajeIva = 5 Then
 
-                                            MontoIva5 = Math.Round((((precio / tempCotizacion2) / cohef) * porcIva) / 100, candecimales)
+                                            MontoIva5 += Math.Round((((precio / tempCotizacion2) / cohef) * porcIva) / 100, candecimales)
                                             MontoGravItem = Math.Round(((precio / tempCotizacion2) / cohef), candecimales)
 
                                             aux.Text = Math.Round(MontoIva5, candecimales)
@@ -1207,7 +1221,7 @@ Partial Public Class Informes
                                     aux.TextoSQL(aux.Text)
                                     fila.Item("Numero2") = Math.Round(aux.Text / tempCotizacion2, candecimales)
 
-                                    MontoGrav = dar.Item("GRAVADASINF")
+                                    MontoGrav = Math.Round(CDec(dar.Item("GRAVADASINF")) / tempCotizacion2, candecimales)
                                     fila.Item("Numero7") = 0
                                 End If
                                 aux1.Text = 0
@@ -1218,7 +1232,7 @@ Partial Public Class Informes
                                 totalGenera1 = MontoGrav
                                 ' Numero1 gets MontoGrav as it stands. On the per-line path it is
                                 ' already divided by tempCotizacion2. On the CODIVA path it is
-                                ' GRAVADASINF.
+                                ' GRAVADASINF divided by tempCotizacion2.
                                 fila.Item("Numero1") = aux1.Text
                                 fila.Item("Numero6") = 0
 
@@ -1334,6 +1348,8 @@ Partial Public Class Informes
         Catch ex As Exception
             ' Any error shows the full exception text and falls through to return ds with the rows
             ' added so far. The Cabecera row is absent if the error came before it was added.
+            If dar IsNot Nothing AndAlso Not dar.IsClosed Then dar.Close()
+            If cnn IsNot Nothing Then cnn.Close()
             MsgBox(ex.ToString)
         End Try
 
