@@ -16,10 +16,11 @@ Partial Public Class Informes
         ser = New BD.ABD
         cnn = ser.Abrir()
 
-        ' Any error from here on is swallowed. The caller gets the dataset with whatever rows were
-        ' added before it, possibly with no header row.
+        ' Any error from here on is passed on to the caller. The reader and the connection are
+        ' closed either way.
         Try
 
+            Me.RangoFecha = ""
             If Desde_Fecha_Comprobante <> "" And Hasta_Fecha_Comprobante <> "" Then
                 ' The same date fragment goes into both the COTIZACION3 subquery and the outer
                 ' filter, so the average rate and the listed rows see one range.
@@ -234,7 +235,10 @@ Partial Public Class Informes
 
             ds.Tables("Cabecera").Rows.Add(dr)
         Catch
-
+            Throw
+        Finally
+            If dar IsNot Nothing Then dar.Close()
+            If cnn IsNot Nothing Then cnn.Close()
         End Try
         Return ds
     End Function
@@ -425,12 +429,12 @@ Partial Public Class Informes
                     Codigo_A_Buscar = dr_Registro.Item("codplancuenta")
                     Numero_Credito = dr_Registro.Item("numplancuenta")
                     Descripcion = dr_Registro.Item("desplancuenta")
-                    ' Each amount is divided by FC, so FC must be nonzero. The running totals are
+                    ' Each amount is divided by FC, or by 1 when FC is zero. The running totals are
                     ' rounded to Redondeo decimals after every row, not once at the end. With
                     ' Redondeo 0, three rows of 0.4 give 0, not 1. Math.Round rounds a midpoint to
                     ' even, so 2.5 becomes 2.
-                    Debe += dr_Registro.Item("debe") / FC
-                    Haber += dr_Registro.Item("haber") / FC
+                    Debe += dr_Registro.Item("debe") / If(FC = 0, 1, FC)
+                    Haber += dr_Registro.Item("haber") / If(FC = 0, 1, FC)
                     Debe = Math.Round(Convert.ToDouble(Debe), Redondeo)
                     Haber = Math.Round(Convert.ToDouble(Haber), Redondeo)
                     ' Only the last row's account number decides Lugar, through its first digit.
@@ -438,7 +442,7 @@ Partial Public Class Informes
                     Lugar = Numero_Credito.Substring(0, 1)
                 End While
             Catch
-                Return Saldos
+                Throw
             Finally
                 dr_Registro.Close()
             End Try
