@@ -141,6 +141,8 @@ Partial Public Class Informes
 
         For i = 0 To detalle.Rows.Count - 1
             Dim rowCurrent As DataRow = detalle.Rows(i)
+            Total = 0
+            Total2 = 0
             Try
                 Total = rowCurrent("Total")
                 Total2 = rowCurrent("Total2")
@@ -311,8 +313,8 @@ Partial Public Class Informes
         cmdTemp = New SqlCommand(sql, cnnTemp)
         ' A timeout of 0 lets the query run with no time limit.
         cmdTemp.CommandTimeout = 0
-        darTemp = cmdTemp.ExecuteReader
         Try
+            darTemp = cmdTemp.ExecuteReader
             While darTemp.Read
                 drTemp = dsTemp.Tables("Cabecera").NewRow
                 drTemp.Item("Campo1") = EmpDescripcion
@@ -337,10 +339,14 @@ Partial Public Class Informes
 
                 dsTemp.Tables("Cabecera").Rows.Add(drTemp)
             End While
+        Catch
+            cnnTemp.Close()
+            conexionBD.Cerrar(cnnTemp)
+            Throw
         Finally
             ' The reader must be closed before the next command runs on the same connection, which
             ' holds one open reader at a time.
-            darTemp.Close()
+            If darTemp IsNot Nothing Then darTemp.Close()
         End Try
 
 
@@ -525,8 +531,8 @@ Partial Public Class Informes
             ' The result row goes in at posicion - 1, one slot ahead of the row that was the first
             ' income or expense row when it was read. If that row got index 5, the result row is
             ' inserted at index 4. If no income or expense row was found, posicion is 0 and the
-            ' index is -1.
-            dsTemp.Tables("Detalle").Rows.InsertAt(drTemp, posicion - 1)
+            ' row goes in at index 0.
+            dsTemp.Tables("Detalle").Rows.InsertAt(drTemp, Math.Max(posicion - 1, 0))
             darTemp.Close()
             cnnTemp.Close()
             conexionBD.Cerrar(cnnTemp)
