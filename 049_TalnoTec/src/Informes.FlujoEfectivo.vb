@@ -136,10 +136,11 @@ Optional ByVal Redondeo As Integer = 0 _
         ' Any rows stored in the layout file are dropped, so Detalle holds only computed lines.
         ds.Tables("Detalle").Clear()
 
-        ' These two connections are closed at the end of the method, which is reached only when no
-        ' exception escapes the loops.
+        ' These two connections are closed at the end of the method, also when an exception
+        ' escapes the loops.
         cnn = ser.Abrir()
         cnn2 = ser.Abrir()
+        Try
 
         '
         Dim CambiosDentroDelMismoNivel As Integer
@@ -185,6 +186,7 @@ Optional ByVal Redondeo As Integer = 0 _
             LugarCampo = LugarCampo + 1
 
         Loop
+        dar.Close()
 
         '
         '*
@@ -903,6 +905,7 @@ Optional ByVal Redondeo As Integer = 0 _
 
                     Loop
 
+                    dar.Close()
 
                 Else
                     '
@@ -961,11 +964,13 @@ Optional ByVal Redondeo As Integer = 0 _
 
         End If
 
+        Finally
         cnn.Close()
         cnn2.Close()
 
         ser.Cerrar(cnn)
         ser.Cerrar(cnn2)
+        End Try
 
         FlujoEfectivo = ds
 
