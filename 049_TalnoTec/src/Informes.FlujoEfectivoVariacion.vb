@@ -62,6 +62,7 @@ Partial Public Class Informes
 
         cnn = ser.Abrir
         cnn2 = ser.Abrir
+        Try
 
         dr = ds.Tables("Cabecera").NewRow
         Dim ad As New Adecuacion
@@ -81,6 +82,7 @@ Partial Public Class Informes
             NumCol = NumCol + 1
             NumFila = NumFila + 1
         Loop
+        dar.Close()
 
         Dim str As String = ""
 
@@ -288,10 +290,9 @@ Partial Public Class Informes
                                 End Try
 
                                 Dim y As Integer
-                                ' "F" lines must have a description of at least six characters,
-                                ' because Substring(0, 6) raises on shorter text and this check
-                                ' has no Try around it.
-                                If DescripcCuenta.Substring(0, 6).ToUpper = "#LINEA" Then
+                                ' Only "F" lines whose description starts with "#LINEA" are
+                                ' parsed as a formula.
+                                If DescripcCuenta.ToUpper.StartsWith("#LINEA") Then
                                     Dim ln_Numero As String = ""
                                     Dim ln_Ultimali As String = ""
                                     Dim ln_Variable As String = ""
@@ -590,6 +591,7 @@ Partial Public Class Informes
                             End If
                         End If
                     Loop
+                    dar.Close()
                 Else
                     Dim TotAcumulado As Decimal = 0
                     Dim Sumaatras As String
@@ -643,10 +645,12 @@ Partial Public Class Informes
             cnnPer.Close()
         End If
 
+        Finally
         cnn.Close()
         cnn2.Close()
         ser.Cerrar(cnn)
         ser.Cerrar(cnn2)
+        End Try
 
         Return ds
     End Function
