@@ -48,6 +48,7 @@ Partial Public Class Informes
 
         ' Rounding is always to whole units, whatever Redondeo was passed.
         Redondeo = 0
+        If FactorCambio = 0 Then FactorCambio = 1
 
         ds.Dispose()
         ds = New DataSet
@@ -413,6 +414,7 @@ Partial Public Class Informes
 
                             End While ' llave del DAR2
                         Catch
+                            Throw
                         Finally
                             ' cierra la conexion para dejarla libre y obviar el tmw accedido-- NUNCA OLVIDAR CERRARLA
                             dar2.Close()
@@ -423,6 +425,12 @@ Partial Public Class Informes
                     dar.Close()
                 End Try
 
+            Catch
+                cnn.Close()
+                Clase.Cerrar(cnn)
+                cnn2.Close()
+                Clase.Cerrar(cnn2)
+                Throw
             Finally
 
             End Try
@@ -462,7 +470,6 @@ Partial Public Class Informes
             Vect_de_Ceros = Vect_de_Ceros.Insert(8, DesPlanCta)
             dr("Campo9") = Vect_de_Ceros
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-            dr = ds.Tables("Detalle").NewRow
             dr("Campo2") = CuentaHastaRes
             dr("Campo3") = Vect_de_Ceros
             dr("Campo15") = "Resultado"
