@@ -48,6 +48,7 @@ Partial Public Class Informes
         cnn = abd.Abrir()
         abd = New ABD
         cnn2 = abd.Abrir()
+        Try
 
         Dim OtroSigno As Integer
         Dim ResultadoDelPeriodo As Decimal
@@ -184,6 +185,7 @@ Partial Public Class Informes
                                 '---- Cálculo de moneda ----
                                 SumasHaber = CalculoMoneda(Moneda_del_informe, CotizacionAPU1, CotizacionAPU2, Importe, CodMoneda, Redondear, Moneda_Principal, Moneda_Secundaria)
                                 '----- FIN -----------------
+                                ASaldoDebe = 0
                                 Try
                                     'Para evitar los ceros 
                                     'Oredr pone 1 incluyendo los ceros y 10,200,300 pone 1 1 1 
@@ -216,10 +218,9 @@ Partial Public Class Informes
                                             Exit Try
                                         End If
                                     End If
-                                    ' With flag2 = 1, Orden still holds the Ingresos-length prefix
-                                    ' from the first test. And evaluates both operands, so this
-                                    ' Substring runs in every pass.
-                                    If flag2 = 1 And Orden <> Val(Cuenta.Substring(0, Len(Patrimonio))) Then
+                                    ' With flag2 = 1, accounts under Patrimonio are left out. And
+                                    ' evaluates both operands, so this Substring runs in every pass.
+                                    If flag2 = 1 And Val(Cuenta.Substring(0, Len(Patrimonio))) <> Val(Patrimonio) Then
                                         Orden = Val(Cuenta.Substring(0, Len(Pasivo)))
                                         If Orden = Val(Pasivo) Then
                                             ASaldoDebe = CDec(SumasHaber) - CDec(SumasDebe)
@@ -230,8 +231,8 @@ Partial Public Class Informes
 
                                 End Try
                                 ' Only HastaNivel filters rows; DesdeNivel goes only to the
-                                ' header. CDbl throws on a non-numeric HastaNivel, and the empty
-                                ' Catch around dar2 then skips the rest of this account.
+                                ' header. CDbl throws on a non-numeric HastaNivel, and the Catch
+                                ' around dar2 then passes the error on to the caller.
                                 If nivel <= CDbl(HastaNivel) Then
                                     If ASaldoDebe <> 0 Then
                                         'Guardo en el dataset 
@@ -278,9 +279,10 @@ Partial Public Class Informes
                                                 Rows("Campo3") = aux
                                                 Rows("Numero2") = ASaldoDebe
                                                 Rows("Numero1") = ASaldoDebe
-                                                ' This keeps only the first nonzero level-2 balance
-                                                ' of the pass, and level-5 rows repeat it in
-                                                ' Numero1. It is cleared after each pass.
+                                                ' This keeps the balance of the latest level-2
+                                                ' group, and level-5 rows repeat it in Numero1. It
+                                                ' is cleared after each pass.
+                                                Total_de_subtotales = 0
                                                 If Total_de_subtotales = 0 Then
                                                     Total_de_subtotales = ASaldoDebe
                                                 End If
@@ -341,7 +343,7 @@ Partial Public Class Informes
                                         Rows("Campo13") = DesdeNivel
                                         Rows("Campo14") = HastaNivel
 
-                                        ' ASaldoDebe is reset only here, once a row has been
+                                        ' ASaldoDebe is also reset here, once a row has been
                                         ' stored.
                                         ASaldoDebe = 0
 
@@ -350,6 +352,7 @@ Partial Public Class Informes
                                 End If
                             End While
                         Catch ex As Exception
+                            Throw
                         Finally
                             ' This closes in Finally so that cnn2 is free for the next account's
                             ' reader, even after an error.
@@ -366,10 +369,12 @@ Partial Public Class Informes
             End Try
             Total_de_subtotales = 0
         Next
-        cnn.Close()
-        abd.Cerrar(cnn)
-        cnn2.Close()
-        abd.Cerrar(cnn2)
+        Finally
+            cnn.Close()
+            abd.Cerrar(cnn)
+            cnn2.Close()
+            abd.Cerrar(cnn2)
+        End Try
         Return ds
     End Function
 
@@ -408,6 +413,7 @@ Partial Public Class Informes
         cnn = abd.Abrir()
         abd = New ABD
         cnn2 = abd.Abrir()
+        Try
         Dim s As Integer
         Dim OtroSigno As Integer
         Dim ResultadoDelPeriodo As Decimal
@@ -613,9 +619,10 @@ Partial Public Class Informes
                                                 Rows("Campo3") = aux
                                                 Rows("Numero2") = ASaldoDebe
                                                 Rows("Numero1") = ASaldoDebe
-                                                ' This keeps the first nonzero level-2 balance of
-                                                ' the pass, which level-5 rows repeat in Numero1. It
+                                                ' This keeps the balance of the latest level-2
+                                                ' group, which level-5 rows repeat in Numero1. It
                                                 ' is cleared after each pass.
+                                                CalculoPatrimonio = 0
                                                 If CalculoPatrimonio = 0 Then
                                                     CalculoPatrimonio = ASaldoDebe
                                                 End If
@@ -667,6 +674,7 @@ Partial Public Class Informes
                     End While
 
                 Catch ex As Exception
+                    Throw
                 Finally
                     dar.Close()
 
@@ -676,10 +684,12 @@ Partial Public Class Informes
             CalculoPatrimonio = 0
         Next
 
-        cnn.Close()
-        abd.Cerrar(cnn)
-        cnn2.Close()
-        abd.Cerrar(cnn2)
+        Finally
+            cnn.Close()
+            abd.Cerrar(cnn)
+            cnn2.Close()
+            abd.Cerrar(cnn2)
+        End Try
         Return ds
     End Function
 
