@@ -395,7 +395,9 @@ Partial Public Class Informes
                                     drCabecera.Item("Campo12") = Hasta
                                     drCabecera.Item("Campo13") = DesdeNivel
                                     drCabecera.Item("Campo14") = HastaNivel
-                                    ds.Tables("Detalle").Rows.Add(drCabecera)
+                                    ' Rows above DesdeNivel are built, so the section name and the level-2
+                                    ' amount still reach the rows below, but are not listed.
+                                    If Nivel >= Val(DesdeNivel) Then ds.Tables("Detalle").Rows.Add(drCabecera)
                                     ImpVenta = 0
                                 End If
 
@@ -410,10 +412,10 @@ Partial Public Class Informes
             Next
 
         Catch ex As Exception
-            ' Errors are shown in a message box and not rethrown. The caller then gets whatever ds
-            ' holds at that point: a partly filled report, or the DataSet from an earlier call if
-            ' date parsing failed.
+            ' Errors are shown in a message box and then rethrown, so the caller never receives a
+            ' partly filled report or the DataSet from an earlier call.
             MsgBox("ERROR AL GENERAR EL ESTADO DE RESULTADOS:" & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.Critical, "Estado de Resultados")
+            Throw
         Finally
             ' The connection is closed before it is passed to d.Cerrar. Any error raised during
             ' cleanup is discarded.
