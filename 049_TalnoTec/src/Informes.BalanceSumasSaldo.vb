@@ -117,9 +117,9 @@ Partial Public Class Informes
             ' The account reader stays open on cnn while each entry query runs on cnn3. A
             ' SqlConnection without MARS allows only one open reader, so the two must not share a
             ' connection.
-            cmd = New SqlCommand(txt, cnn)
-            dar = cmd.ExecuteReader
             Try
+                cmd = New SqlCommand(txt, cnn)
+                dar = cmd.ExecuteReader
                 drw = ds.Tables("Cabecera").NewRow
                 drw("Campo1") = EmpDescripcion
                 ' Val returns 0 for a blank or non-numeric title size, so the header then falls
@@ -309,7 +309,7 @@ sigue:
             Finally
                 ' Runs whether or not reading fails, so all three connections are released before
                 ' the exception, or the dataset, leaves the function.
-                dar.Close()
+                If dar IsNot Nothing Then dar.Close()
                 cnn.Close()
                 abd.Cerrar(cnn)
 
@@ -414,11 +414,11 @@ sigue:
             & " group by c.codplancuenta, c.NUMPLANCUENTA, c.DESPLANCUENTA, c.NIVELCUENTA " & vbCrLf _
             & " Order by Cuenta " & vbCrLf _
             & vbTab
-            cmd = New SqlCommand(txt, cnn)
-            ' CommandTimeout is in seconds, so 300000 allows each query about 83 hours.
-            cmd.CommandTimeout = 300000
-            dar = cmd.ExecuteReader
             Try
+                cmd = New SqlCommand(txt, cnn)
+                ' CommandTimeout is in seconds, so 300000 allows each query about 83 hours.
+                cmd.CommandTimeout = 300000
+                dar = cmd.ExecuteReader
                 drw = ds.Tables("Cabecera").NewRow
                 drw("Campo1") = EmpDescripcion
                 If Val(Tamano_Titulo) = 0 Then
@@ -600,7 +600,7 @@ sigue:
                 ' returns the rows filled so far. Other exceptions pass to the caller.
                 MsgBox(ex.ToString)
             Finally
-                dar.Close()
+                If dar IsNot Nothing Then dar.Close()
                 cnn.Close()
                 abd.Cerrar(cnn)
 
