@@ -15,6 +15,8 @@ Partial Public Class Informes
                                          , Optional ByVal Redondeo As Integer = 0) As DataSet
         ' Amounts are always rounded to whole units, whatever the caller passes.
         Redondeo = 0
+        ' A factor of 0 means no conversion.
+        If FactorCambio = 0 Then FactorCambio = 1
         Dim dr As DataRow
 
         ds.Dispose()
@@ -277,6 +279,9 @@ Registrar:
             End Try
 
         Finally
+            cnn.Close()
+            cnn2.Close()
+            cnn3.Close()
         End Try
 
         Return ds
@@ -340,8 +345,8 @@ Registrar:
                 Loop
 
                 ' The header is added after the loop because it carries the row count. Any error
-                ' while reading goes to the empty Catch, so the header is skipped and the dataset
-                ' returns with the rows read so far.
+                ' while reading skips the header and is passed on to the caller once the
+                ' connection is closed.
                 dr = ds.Tables("Cabecera").NewRow
 
                 dr("Campo1") = EmpDescripcion
@@ -350,6 +355,7 @@ Registrar:
                 ds.Tables("Cabecera").Rows.Add(dr)
 
             Catch
+                Throw
 
             Finally
                 dar.Close()
@@ -359,7 +365,7 @@ Registrar:
             End Try
 
         Finally
-
+            cnn.Close()
         End Try
 
         Return ds
@@ -424,6 +430,7 @@ Registrar:
                 ds.Tables("Cabecera").Rows.Add(dr)
 
             Catch
+                Throw
 
             Finally
                 dar.Close()
@@ -433,7 +440,7 @@ Registrar:
             End Try
 
         Finally
-
+            cnn.Close()
         End Try
 
         Return ds
@@ -499,6 +506,7 @@ Registrar:
                 ds.Tables("Cabecera").Rows.Add(dr)
 
             Catch
+                Throw
 
             Finally
                 dar.Close()
@@ -508,7 +516,7 @@ Registrar:
             End Try
 
         Finally
-
+            cnn.Close()
         End Try
 
         Return ds
@@ -581,7 +589,7 @@ Registrar:
             End Try
 
         Finally
-
+            cnn.Close()
         End Try
 
         Return ds
@@ -654,7 +662,7 @@ Registrar:
             End Try
 
         Finally
-
+            cnn.Close()
         End Try
 
         Return ds
@@ -727,7 +735,7 @@ Registrar:
             End Try
 
         Finally
-
+            cnn.Close()
         End Try
 
         Return ds
