@@ -447,7 +447,7 @@ Public Class MetasProgramasBI
                 Try
                     cmd2 = New SqlClient.SqlCommand(sql, cnn)
                     cmd2.Transaction = myTrans
-                    cmd2.Parameters.AddWithValue("@NumTipoGastoDet", Detalle.Rows(i).Item("Descripcion"))
+                    cmd2.Parameters.AddWithValue("@NumTipoGastoDet", Detalle.Rows(i).Item("Codigo"))
                     dr = cmd2.ExecuteReader
                     While dr.Read
                         Codigo_Existente = dr.Item("maximo")
@@ -562,7 +562,7 @@ Public Class MetasProgramasBI
 
         sql = " SELECT " & vbCrLf &
               " RTRIM(NUMTIPOGASTODET) AS NUMTIPOGASTODET, RTRIM(DESTIPOGASTODET) AS DESTIPOGASTODET, ISNULL(PREDETERMINADO, 0) AS PREDETERMINADO " & vbCrLf &
-              " FROM TIPOGASTO " & vbCrLf &
+              " FROM TIPOGASTODET " & vbCrLf &
               "WHERE CODTIPOGASTODET = " & codigo_de_busqueda & " AND CODEMPRESA = " & codigo_empresa & " "
         da = New SqlClient.SqlDataAdapter(sql, cnn)
         ds = New DataSet
@@ -589,7 +589,7 @@ Public Class MetasProgramasBI
 
         Try
             cmd = New SqlClient.SqlCommand(sql, cnn)
-            dr = cmd.ExecuteReader
+            dr = cmd.ExecuteReader(CommandBehavior.CloseConnection)
             Return dr
         Finally
         End Try
@@ -652,6 +652,7 @@ Public Class MetasProgramasBI
             End Try
 
         Finally
+            ser.Cerrar(cnn)
         End Try
 
     End Function
