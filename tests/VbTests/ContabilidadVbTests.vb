@@ -28,6 +28,35 @@ Public Class ContabilidadVbTests
     End Sub
 
     <Fact>
+    Public Sub ClaseMetaGrabarColumnasActualizaElDetalleExistente()
+        Preparar()
+        Ejecutar("DELETE FROM TIPOGASTODET WHERE CODEMPRESA = @p0", Empresa)
+        Dim detalle As New DataTable
+        detalle.Columns.Add("Codigo")
+        detalle.Columns.Add("Descripcion")
+        detalle.Rows.Add("101", "Papeleria")
+        Dim metas As New ClaseMeta
+        Assert.True(metas.GrabarColumnas(CInt(Empresa), 1, Empresa, detalle))
+        detalle.Rows(0)("Descripcion") = "Papeleria y utiles"
+        Assert.True(metas.GrabarColumnas(CInt(Empresa), 1, Empresa, detalle))
+        Assert.Equal(1, CInt(Ejecutar("SELECT COUNT(*) FROM TIPOGASTODET WHERE CODEMPRESA = @p0", Empresa)))
+        Assert.Equal("Papeleria y utiles", CStr(Ejecutar("SELECT DESTIPOGASTODET FROM TIPOGASTODET WHERE CODEMPRESA = @p0", Empresa)))
+        Ejecutar("DELETE FROM TIPOGASTODET WHERE CODEMPRESA = @p0", Empresa)
+    End Sub
+
+    <Fact>
+    Public Sub ClaseMetaLeeElDetalleDelTipoDeGasto()
+        Preparar()
+        Ejecutar("DELETE FROM TIPOGASTODET WHERE CODEMPRESA = @p0", Empresa)
+        Ejecutar("INSERT INTO TIPOGASTODET(CODTIPOGASTODET, CODTIPOGASTO, NUMTIPOGASTODET, DESTIPOGASTODET, CODEMPRESA) VALUES (@p0, @p0, '101', 'Papeleria', @p0)", Empresa)
+        Dim filas As DataTable = New ClaseMeta().DsRecorrerDescripcionDet(Empresa, Empresa).Tables(0)
+        Ejecutar("DELETE FROM TIPOGASTODET WHERE CODEMPRESA = @p0", Empresa)
+        Assert.Equal(1, filas.Rows.Count)
+        Assert.Equal("101", CStr(filas.Rows(0)("NUMTIPOGASTODET")))
+        Assert.Equal("Papeleria", CStr(filas.Rows(0)("DESTIPOGASTODET")))
+    End Sub
+
+    <Fact>
     Public Sub PlanesCuentaInsertaLeeYElimina()
         Preparar()
         Ejecutar("DELETE FROM PLANCUENTAS WHERE CODEMPRESA = @p0", Empresa)
