@@ -53,14 +53,24 @@ Public Class Madre
         For Each nodo As System.Xml.XmlNode In miDocumento.Item("configuration").Item("Usuario")
             If nodo.Name = "add" Then
                 If (nodo.Attributes.GetNamedItem("key").Value = "MadreColor1") Then
-                    Me.TopLeftColor.Color = System.Drawing.Color.FromName((nodo.Attributes.GetNamedItem("value").Value).ToString)
+                    Me.TopLeftColor.Color = LeerColor((nodo.Attributes.GetNamedItem("value").Value).ToString)
                 End If
                 If (nodo.Attributes.GetNamedItem("key").Value = "MadreColor2") Then
-                    Me.BottomRightColor.Color = System.Drawing.Color.FromName((nodo.Attributes.GetNamedItem("value").Value).ToString)
+                    Me.BottomRightColor.Color = LeerColor((nodo.Attributes.GetNamedItem("value").Value).ToString)
                 End If
             End If
         Next
     End Sub
+
+    ' Color.Name holds a known colour name or, for any other colour, its ARGB value in hex.
+    Private Function LeerColor(ByVal valor As String) As System.Drawing.Color
+        Dim argb As Integer
+        Dim c As System.Drawing.Color = System.Drawing.Color.FromName(valor)
+        If Not c.IsKnownColor AndAlso Integer.TryParse(valor, Globalization.NumberStyles.HexNumber, Globalization.CultureInfo.InvariantCulture, argb) Then
+            c = System.Drawing.Color.FromArgb(argb)
+        End If
+        Return c
+    End Function
 #End Region
 
 End Class
