@@ -348,9 +348,9 @@ Public Class InfVentas
     ''' built.
     ''' </summary>
     Private Function Validaciones() As Boolean
-        ' Only the Hasta date is required. An empty Desde date is allowed and skips the order
-        ' check below.
-        If TextBox2.Text = "" Then
+        ' At least one date is required. An empty date is allowed and skips the order check
+        ' below.
+        If TextBox1.Text.Trim = "" And TextBox2.Text.Trim = "" Then
             Mensaje("Ingrese una fecha") '0[518]
             TextBox2.Focus()
             Return False
