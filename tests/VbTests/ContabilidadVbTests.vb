@@ -57,6 +57,40 @@ Public Class ContabilidadVbTests
     End Sub
 
     <Fact>
+    Public Sub Hechauka221ExportaLaCantidadDeRegistrosQueMuestraLaCarga()
+        Preparar()
+        Principal.EmpCodigo = Empresa
+        Dim tablas As String() = {"EMPRESA", "CLIENTES", "CONVENTAS", "TIPOCOMPROBANTE"}
+        For Each t As String In tablas
+            Ejecutar("DELETE FROM " & t & " WHERE CODEMPRESA = @p0", Empresa)
+        Next
+        Ejecutar("INSERT INTO EMPRESA(CODEMPRESA, NOMCONTRIBUYENTE, RUCCONTRIBUYENTE, NOMREPRESENTANTE, RUCREPRESENTANTE) VALUES (@p0, 'Comercial SA', '80012345-6', 'Ana Perez', '1234567-8')", Empresa)
+        Ejecutar("INSERT INTO TIPOCOMPROBANTE(CODCOMPROBANTE, CODEMPRESA, NUMTIPOCOMPRO, DESCOMPROBANTE, OTROS) VALUES (@p0, @p0, 'FC', 'Factura', 0)", Empresa)
+        Ejecutar("INSERT INTO CLIENTES(CODCLIENTE, CODEMPRESA, NUMCLIENTE, NOMBRE, APELLIDO, RUC, CLIENTEEXENTO) VALUES (@p0, @p0, '1', 'Embajada', '', '77777701-0', 1)", Empresa)
+        Ejecutar("INSERT INTO CONVENTAS(CODCONVENTAS, CODEMPRESA, CODCLIENTE, CODCOMPROBANTE, NUMVENTA, FECCOMPROBANTE, ANULADO, EXPORTACION, IMPORTEGRABADA, IMPORTEEXENTA, COTIZACION1, MODALIDADPAGO) VALUES (@p0, @p0, @p0, @p0, '1', @p1, 0, 0, 0, 50000, 1, '0')", Empresa, New Date(2024, 3, 10))
+        Dim carpeta As String = IO.Path.Combine(IO.Path.GetTempPath(), "Hechauka221_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(carpeta)
+        Dim privado As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim cabecera As String()
+        Dim cargados As String
+        Using frm As New Hechauka221_JALVORIA
+            frm.TextBox1.Text = "01/03/2024"
+            frm.TextBox2.Text = "31/03/2024"
+            GetType(Hechauka221_JALVORIA).GetMethod("cmdCargar_Click_1", privado).Invoke(frm, {Nothing, EventArgs.Empty})
+            cargados = frm.TxtMoneda1.Text
+            frm.TextBox3.Text = carpeta
+            GetType(Hechauka221_JALVORIA).GetMethod("Exportar", privado).Invoke(frm, Nothing)
+            cabecera = IO.File.ReadAllLines(IO.Directory.GetFiles(carpeta)(0))(0).Split(ControlChars.Tab)
+        End Using
+        IO.Directory.Delete(carpeta, True)
+        For Each t As String In tablas
+            Ejecutar("DELETE FROM " & t & " WHERE CODEMPRESA = @p0", Empresa)
+        Next
+        Assert.Equal(2D, CDec(cargados))
+        Assert.Equal(CDec(cargados), CDec(cabecera(11)))
+    End Sub
+
+    <Fact>
     Public Sub PlanesCuentaInsertaLeeYElimina()
         Preparar()
         Ejecutar("DELETE FROM PLANCUENTAS WHERE CODEMPRESA = @p0", Empresa)
