@@ -572,11 +572,18 @@ Public Class RangoLibroVentasNotaCredito
             If nodo.Name = "add" Then
                 ' Color.FromName does not throw on an unknown name; it returns a colour with all
                 ' ARGB components zero.
-                If nodo.Attributes.GetNamedItem("key").Value = "RangoLibroVentasColor1" Then Me.TopLeftColor.Color = System.Drawing.Color.FromName(nodo.Attributes.GetNamedItem("value").Value.ToString)
-                If nodo.Attributes.GetNamedItem("key").Value = "RangoLibroVentasColor2" Then Me.BottomRightColor.Color = System.Drawing.Color.FromName(nodo.Attributes.GetNamedItem("value").Value.ToString)
+                If nodo.Attributes.GetNamedItem("key").Value = "RangoLibroVentasColor1" Then Me.TopLeftColor.Color = ColorDesdeNombre(nodo.Attributes.GetNamedItem("value").Value.ToString)
+                If nodo.Attributes.GetNamedItem("key").Value = "RangoLibroVentasColor2" Then Me.BottomRightColor.Color = ColorDesdeNombre(nodo.Attributes.GetNamedItem("value").Value.ToString)
             End If
         Next
     End Sub
+    ' A named colour is read by name; a custom colour's Name is its ARGB value in hex.
+    Private Function ColorDesdeNombre(ByVal nombre As String) As System.Drawing.Color
+        Dim c As System.Drawing.Color = System.Drawing.Color.FromName(nombre)
+        Dim argb As Integer
+        If Not c.IsKnownColor AndAlso Integer.TryParse(nombre, System.Globalization.NumberStyles.HexNumber, Nothing, argb) Then c = System.Drawing.Color.FromArgb(argb)
+        Return c
+    End Function
     ''' <summary>
     ''' Rewrites only keys that already exist in the file, and a missing key is not added. The whole
     ''' document is saved back to the same path.
