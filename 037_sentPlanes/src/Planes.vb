@@ -147,9 +147,12 @@ Public Class Planes
         ' DESMODELO is trimmed so the combo box shows names without padding.
         da = New SqlDataAdapter("SELECT CODMODELO, rtrim(DESMODELO) as DESMODELO FROM MODELO", cnn)
         ds = New DataSet
-        da.Fill(ds)
-        cnn.Close()
-        ser.Cerrar(cnn)
+        Try
+            da.Fill(ds)
+        Finally
+            cnn.Close()
+            ser.Cerrar(cnn)
+        End Try
         Return ds
     End Function
     ''' <summary>
@@ -164,9 +167,12 @@ Public Class Planes
         ' Gives one row per account line of the model, or an empty table if the model has none.
         da = New SqlDataAdapter("SELECT CODPLANCUENTAMOD FROM PLANES WHERE CODMODELO = " & Codigo_de_Modelo & "", cnn)
         ds = New DataSet
-        da.Fill(ds)
-        cnn.Close()
-        ser.Cerrar(cnn)
+        Try
+            da.Fill(ds)
+        Finally
+            cnn.Close()
+            ser.Cerrar(cnn)
+        End Try
         Return ds
     End Function
     ''' <summary>
@@ -195,8 +201,11 @@ Public Class Planes
         " FROM PLANES WHERE CODPLANCUENTAMOD = " & codigo_de_busqueda & ""
         da = New SqlDataAdapter(sql, cnn)
         ds = New DataSet
-        da.Fill(ds)
-        cnn.Close()
+        Try
+            da.Fill(ds)
+        Finally
+            cnn.Close()
+        End Try
         Return ds
     End Function
 
