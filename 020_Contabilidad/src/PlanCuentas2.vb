@@ -445,6 +445,7 @@ Public Class PlanCuentas2
                     Mensaje("Registro no fue Eliminado", Nothing)
                 End If
             End If
+            frmMensaje.Dispose()
         End If
         cmdNuevo.Focus()
     End Sub
