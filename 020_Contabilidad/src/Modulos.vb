@@ -418,10 +418,11 @@ Public Class Modulos
         Me.HabilitarBotones()
         Me.cmdNuevo.Focus()
         Me.CargarDatos = True
-        ' Cancelling a modification leaves the fields as they are. The reload flagged by
+        ' Cancelling a modification reloads the stored record shown. The list reload flagged by
         ' CargarDatos waits for the next navigation.
         If Me.cmdGrabar.Text = "&Grabar Mod." Then
             Me.cmdGrabar.Text = "&Grabar"
+            Me.AsignarDataBindsBuscarCodigo(CLng(Val(Me.TextBox1.Text)))
         Else
             Me.Limpiar()
             Me.VerificarDatos()
