@@ -174,4 +174,65 @@ Public Class ContabilidadVbTests
         Ejecutar("DELETE FROM SISTEMAS WHERE CODEMPRESA = @p0", Empresa)
     End Sub
 
+    ''' <summary>La cuenta 1010201 (902001) de la empresa, enlazada ya con la cuenta 902002 del otro plan.</summary>
+    Private Sub CuentaEnlazada()
+        Preparar()
+        Ejecutar("DELETE FROM PLANCUENTASDETALLE WHERE CODPLANCUENTASANITARIOS IN (SELECT CODPLANCUENTA FROM PLANCUENTAS WHERE CODEMPRESA = @p0)", Empresa)
+        Ejecutar("DELETE FROM PLANCUENTAS WHERE CODEMPRESA = @p0", Empresa)
+        Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (902001, @p0, '1010201', 'Banco Uno', 1, 4)", Empresa)
+        Ejecutar("INSERT INTO PLANCUENTASDETALLE(CODPLANCUENTASANITARIOS, CODPLANCUENTAELRIVO) VALUES (902001, 902002)")
+        Principal.EmpCodigo = Empresa
+    End Sub
+
+    <Fact>
+    Public Sub PlanCuentasAceptaElEnlaceQueYaEsDeLaCuentaModificada()
+        CuentaEnlazada()
+        Using frm As New PlanCuentas2
+            frm.Show()
+            GetType(PlanCuentas2).GetMethod("Modificar", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, Nothing)
+            frm.TextBox1.Text = "2010101"
+            frm.TextBox1.Tag = 902002
+            GetType(PlanCuentas2).GetMethod("TextBox1_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm.TextBox1, New Windows.Forms.KeyPressEventArgs(ChrW(13))})
+            Assert.Equal("2010101", frm.TextBox1.Text)
+        End Using
+        Ejecutar("DELETE FROM PLANCUENTASDETALLE WHERE CODPLANCUENTASANITARIOS = 902001")
+    End Sub
+
+    <Fact>
+    Public Sub PlanCuentasCancelarLaModificacionMuestraLaCuentaGrabada()
+        CuentaEnlazada()
+        Using frm As New PlanCuentas2
+            frm.Show()
+            GetType(PlanCuentas2).GetMethod("Modificar", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, Nothing)
+            frm.TextBox2.Text = "Banco Dos"
+            frm.cmdCancelar.PerformClick()
+            Assert.Equal("Banco Uno", frm.TextBox2.Text.Trim)
+        End Using
+        Ejecutar("DELETE FROM PLANCUENTASDETALLE WHERE CODPLANCUENTASANITARIOS = 902001")
+    End Sub
+
+    <Fact>
+    Public Sub PlanesCuentaCierraLaConexionConElLectorCompleto()
+        Preparar()
+        Dim plan As New PlanesCuenta
+        plan.Completo(Empresa).Close()
+        Dim cnn = CType(GetType(PlanesCuenta).GetField("cnn", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(plan), SqlClient.SqlConnection)
+        Assert.Equal(ConnectionState.Closed, cnn.State)
+    End Sub
+
+    <Fact>
+    Public Sub ModulosGrabarLaModificacionSinModuloMostradoNoSeCae()
+        Preparar()
+        Principal.EmpCodigo = Empresa
+        Using frm As New Modulos
+            frm.cmdGrabar.Text = "&Grabar Mod."
+            frm.TextBox1.Text = ""
+            frm.TextBox2.Text = "Compras"
+            frm.TextBox3.Text = "7"
+            frm.TextBox3.Tag = 902001
+            frm.Grabar()
+            Assert.Equal("&Grabar", frm.cmdGrabar.Text)
+        End Using
+    End Sub
+
 End Class

@@ -194,6 +194,15 @@ Public Class RangosTests
     End Sub
 
     <Fact>
+    Public Sub LibroDeVentasFactorConEspacioNoSeCae()
+        Using frm As New RangoLibroVentasNotaCredito
+            frm.TxtMoneda1.Text = "1 000"
+            GetType(RangoLibroVentasNotaCredito).GetMethod("TxtMoneda1_Validated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm.TxtMoneda1, EventArgs.Empty})
+            Assert.Equal("0", frm.TxtMoneda1.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LibroDeVentasMatricialConLosTicketsDeLaVenta()
         Venta()
         Ejecutar("INSERT INTO MONEDA(CODMONEDA, CODEMPRESA, NUMMONEDA, DESMONEDA, PRIORIDAD) VALUES (1, @p0, 'GS', 'Guaranies', 1)", Emp)
