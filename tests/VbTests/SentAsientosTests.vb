@@ -74,6 +74,12 @@ Public Class SentAsientosTests
     End Sub
 
     <Fact>
+    Public Sub EliminarAsientoInexistenteDevuelveCero()
+        ' Generar pasa también asientos de código 0: no hay fila que archivar y se devuelve 0.
+        Assert.Equal(0L, New Asientos().EliminarAsiento(0, 1, Emp, 3))
+    End Sub
+
+    <Fact>
     Public Sub DetalleInvalidoNoGrabaNada()
         Dim dt As DataTable = Detalle("10", "10")
         dt.Columns.Remove("Haber")

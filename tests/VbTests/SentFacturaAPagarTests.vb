@@ -11,7 +11,7 @@ Public Class SentFacturaAPagarTests
         For Each t As String In {"COMPRAS", "FACTURAPAGAR", "PRODUCTOS"}
             Ejecutar("DELETE FROM " & t & " WHERE CODEMPRESA = @p0", Emp)
         Next
-        Ejecutar("DELETE FROM PRODUCTOSUCURSAL WHERE CODSUCURSAL = @p0", Emp)
+        Ejecutar("DELETE FROM PRODUCTOSUCURSAL WHERE CODSUCURSAL IN (@p0, @p1)", Emp, Emp + 1)
         Ejecutar("INSERT INTO PRODUCTOS(CODPRODUCTO, CODEMPRESA, DESPRODUCTO, ULTIMOCOSTO) VALUES (@p0, @p0, 'Harina', 900)", Emp)
     End Sub
 
@@ -38,6 +38,17 @@ Public Class SentFacturaAPagarTests
         Assert.True(f.eliminar(cod, Emp, detalles, cuotas))
         Assert.Equal(0D, CDec(Ejecutar("SELECT CANTIDAD FROM PRODUCTOSUCURSAL WHERE CODSUCURSAL = @p0", Emp)))
         Assert.Equal(0, CInt(Ejecutar("SELECT COUNT(*) FROM COMPRAS WHERE CODCOMPRA = @p0", cod)))
+    End Sub
+
+    <Fact>
+    Public Sub ModificarAOtraSucursalDevuelveElStockALaOriginal()
+        Dim detalles As DataTable = Tabla({"Codproducto", "Cantidad", "costo", "poriva", "Ultimocosto"}, {CStr(Emp), "1.500", "1.000", "10", "1.000"})
+        Dim cuotas As DataTable = Tabla({"cuota", "vencimiento", "importe"}, {"1", "30/04/2024", "1.650.000"})
+        Dim f As New FacturaAPagar
+        Dim cod As Long = f.insertar(0, 1, 1, Emp, CInt(Emp), 1, 1, "001-001-0000046", New Date(2024, 3, 31), "1", "1", "0", "1500000", "150000", "1650000", "0", "", detalles, cuotas)
+        Assert.True(f.Modificar(cod, 1, 1, Emp, CInt(Emp) + 1, 1, 1, "001-001-0000046", New Date(2024, 3, 31), "1", "1", "0", "1500000", "150000", "1650000", "0", "", detalles, cuotas, True))
+        Assert.Equal(0D, CDec(Ejecutar("SELECT CANTIDAD FROM PRODUCTOSUCURSAL WHERE CODSUCURSAL = @p0", Emp)))
+        Assert.Equal(1500D, CDec(Ejecutar("SELECT CANTIDAD FROM PRODUCTOSUCURSAL WHERE CODSUCURSAL = @p0", Emp + 1)))
     End Sub
 
 End Class

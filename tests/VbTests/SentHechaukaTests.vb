@@ -35,4 +35,10 @@ Public Class SentHechaukaTests
         Assert.Equal("10/03/2024", compra("FECHACOMPRA"))
     End Sub
 
+    <Fact>
+    Public Sub LibroCompras211CabeceraSumaLasComprasDelMes()
+        Dim cabecera As DataRow = New Hechauka2().CargarLibroCompras211(Emp, 1, "01/03/2024", "31/03/2024").Select("TIPO = 1")(0)
+        Assert.Equal(100000D, CDec(cabecera("MONTOTOTAL")))
+    End Sub
+
 End Class
