@@ -212,7 +212,7 @@ Partial Public Class Hechauka
               " ELSE " & vbCrLf & _
               " CASE CL.CLIENTEEXENTO " & vbCrLf & _
               " WHEN 1 THEN '77777701' " & vbCrLf & _
-              " ELSE SUBSTRING(RTRIM(LTRIM(CL.RUC)),1,LEN(RTRIM(LTRIM(CL.RUC))) - 1) " & vbCrLf & _
+              " ELSE SUBSTRING(RTRIM(LTRIM(CL.RUC)),1,LEN(RTRIM(LTRIM(CL.RUC))) - 2) " & vbCrLf & _
               " END " & vbCrLf & _
               " END AS RUC, " & vbCrLf & _
               " CASE " & vbCrLf & _
