@@ -159,14 +159,14 @@ Partial Public Class Hechauka
             "From DEVOLUCIONDETALLE DVD " + vbCrLf + _
             "INNER Join PRODUCTOS P ON DVD.CODPRODUCTO = P.CODPRODUCTO " + vbCrLf + _
             "INNER Join IVA I ON DVD.IVA = I.PORCENTAJEIVA  And I.CODEMPRESA = P.CODEMPRESA " + vbCrLf + _
-            "WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 10), 0) * DV.COTIZACION1),20,0))) AS INTEGER)" + vbCrLf + _
+            "WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 10), 0) * DV.COTIZACION1),20,0))) AS BIGINT)" + vbCrLf + _
             "+  " + vbCrLf + _
             "CAST(LTrim(RTrim(Str((ISNULL((" + vbCrLf + _
             "SELECT SUM((((DVD.PRECIOBRUTO * DVD.CANTIDADDEVUELTA) - (DVD.PRECIOBRUTO * DVD.CANTIDADDEVUELTA * DVD.[DESC] / 100)) / I.COHEFICIENTE * I.PORCENTAJEIVA / 100))" + vbCrLf + _
             "From DEVOLUCIONDETALLE DVD " + vbCrLf + _
             "INNER Join PRODUCTOS P ON DVD.CODPRODUCTO = P.CODPRODUCTO " + vbCrLf + _
             "INNER Join IVA I ON DVD.IVA = I.PORCENTAJEIVA And I.CODEMPRESA = P.CODEMPRESA " + vbCrLf + _
-            "WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 10), 0) * DV.COTIZACION1),20,0))) AS INTEGER) AS FLOAT) AS _9_TOTALCOMPRA10, " + vbCrLf + _
+            "WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION And DVD.IVA = 10), 0) * DV.COTIZACION1),20,0))) AS BIGINT) AS FLOAT) AS _9_TOTALCOMPRA10, " + vbCrLf + _
             "--------------------------------------------------------------------------------------------------" + vbCrLf + _
             "LTrim(RTrim(Str((ISNULL((" + vbCrLf + _
             "SELECT SUM((((DVD.PRECIOBRUTO * DVD.CANTIDADDEVUELTA) - (DVD.PRECIOBRUTO * DVD.CANTIDADDEVUELTA * DVD.[DESC] / 100)) / I.COHEFICIENTE * I.PORCENTAJEIVA / 100))" + vbCrLf + _
