@@ -323,9 +323,10 @@ Partial Public Class Hechauka
             da.Fill(dt)
             cnn.Close()
         Catch ex As Exception
-            ' Errors are shown to the user and not rethrown. The method then returns dt with
-            ' whatever rows Fill had added, often none.
+            ' Errors are shown to the user and then rethrown, so dt is not returned empty or
+            ' partly filled as if it were valid.
             MsgBox(ex.ToString)
+            Throw
         Finally
             ' On success Close runs twice; calling Close on an already closed SqlConnection does
             ' not throw. ser.Cerrar receives the connection in both the success and the failure

@@ -288,6 +288,7 @@ Partial Public Class Hechauka
             cnn.Close()
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         Finally
             cnn.Close()
             ser.Cerrar(cnn)
