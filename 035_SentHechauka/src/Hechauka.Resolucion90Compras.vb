@@ -114,7 +114,7 @@ Partial Public Class Hechauka
             " From PROVEEDOR PR INNER Join CONCOMPRAS C ON PR.CODPROVEEDOR = C.CODPROVEEDOR " + vbCrLf + _
             " INNER Join TIPOCOMPROBANTE TC ON TC.CODCOMPROBANTE = C.CODCOMPROBANTE " + vbCrLf + _
             " INNER Join COMPRAS CO ON CO.CODCOMPRA = C.CODCOMPRA  " + vbCrLf + _
-            " WHERE C.FECCOMPROBANTE BETWEEN @FECHA1 And @FECHA2 And C.ACCION = 0 " + vbCrLf + _
+            " WHERE C.FECCOMPROBANTE BETWEEN @FECHA1 And @FECHA2 And C.ACCION = 0 And C.CODEMPRESA = @CODEMPRESA " + vbCrLf + _
             "  And TC.OTROS = 0 And TC.TXT=1 " + vbCrLf + _
             "/*DEVOLUCIONES DE VENTA*/" + vbCrLf + _
             "UNION ALL" + vbCrLf + _
@@ -303,7 +303,7 @@ Partial Public Class Hechauka
             "From PROVEEDOR PR INNER Join CONCOMPRAS C ON PR.CODPROVEEDOR = C.CODPROVEEDOR " + vbCrLf + _
             "INNER Join TIPOCOMPROBANTE TC ON TC.CODCOMPROBANTE =  C.CODCOMPROBANTE " + vbCrLf + _
             "INNER Join COMPRAS CO ON CO.CODCONCOMPRA  = C.CODCONCOMPRA " + vbCrLf + _
-            "WHERE C.FECCOMPROBANTE BETWEEN @FECHA1 And @FECHA2 And C.ACCION = 2 " + vbCrLf + _
+            "WHERE C.FECCOMPROBANTE BETWEEN @FECHA1 And @FECHA2 And C.ACCION = 2 And C.CODEMPRESA = @CODEMPRESA " + vbCrLf + _
             " And TC.OTROS = 0    " + vbCrLf + _
             "And  TC.TXT =1" + vbCrLf
         Try
