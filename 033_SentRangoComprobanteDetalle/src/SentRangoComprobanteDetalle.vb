@@ -647,7 +647,7 @@ Public Class SentRangoComprobanteDetalle
                 ser.Cerrar(sqlc)
             End Try
         Finally
-
+            ser.Cerrar(sqlc)
         End Try
 
     End Function
@@ -679,7 +679,7 @@ Public Class SentRangoComprobanteDetalle
                 ser.Cerrar(sqlc)
             End Try
         Finally
-
+            ser.Cerrar(sqlc)
         End Try
 
     End Function
@@ -768,7 +768,7 @@ Public Class SentRangoComprobanteDetalle
                 ser.Cerrar(sqlc)
             End Try
         Finally
-
+            ser.Cerrar(sqlc)
         End Try
 
     End Function
