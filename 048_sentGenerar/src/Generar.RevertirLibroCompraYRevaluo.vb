@@ -94,6 +94,7 @@ Partial Public Class Generar
                 sql &= " AND C.NUMCOMPROBANTE BETWEEN @DesdeC AND @HastaC "
             End If
 
+            sql &= " AND C.ACCION = 0 "
             cmd = New SqlCommand(sql, cnn) : AgregarParametrosFiltro(cmd, Desde_Fecha, Hasta_Fecha, Desde_C, Hasta_C) : dr = cmd.ExecuteReader
 
             Dim i As Long = 1
@@ -187,6 +188,7 @@ Partial Public Class Generar
                 sql &= " AND C.NUMCOMPROBANTE BETWEEN @DesdeC AND @HastaC "
             End If
 
+            sql &= " AND C.ACCION = 0 "
             cmd = New SqlCommand(sql, cnn) : AgregarParametrosFiltro(cmd, Desde_Fecha, Hasta_Fecha, Desde_C, Hasta_C) : dr = cmd.ExecuteReader
 
             Dim i As Long = 1
