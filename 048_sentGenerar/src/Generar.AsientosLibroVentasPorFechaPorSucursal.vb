@@ -191,6 +191,9 @@ Partial Public Class Generar
                 AsientoFin = dr("ASIENTOFIN")
             Catch ex As Exception
                 MsgBox(ex.ToString)
+                res(1) = -1
+                res(2) = -1
+                Return res
             Finally
                 dr.Close()
             End Try
