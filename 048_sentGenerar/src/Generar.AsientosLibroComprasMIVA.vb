@@ -86,6 +86,7 @@ Partial Public Class Generar
         cnn = New SqlConnection
         Dim Ac1 As New BD.ABD
         cnn = Ac1.Abrir()
+        Dim cnnTransaccion As SqlConnection = cnn
         cnn2 = New SqlConnection
         Dim Ac2 As New BD.ABD
         cnn2 = Ac2.Abrir()
@@ -273,6 +274,7 @@ Partial Public Class Generar
                         MakeDataSet(CanAsientos, "1010101001", "Marta Ruiz", ParamCadena.Rows(CInt(I))("Impuesto"), "0", Comentario_Asiento, ParamCadena.Rows(CInt(I))("CuentaDebe"), 1)
                     Next
                 End If
+                cnn.Close()
                 ' The credit pass resets the keys and restarts CanAsientos so its groups get the
                 ' same entry numbers as the debit pass. Both queries must return the same groups
                 ' in the same order, or credits land in the wrong entry.
@@ -370,6 +372,7 @@ Partial Public Class Generar
             cnn.Close()
             cnn2.Close()
             cnn3.Close()
+            cnnTransaccion.Close()
         End Try
     End Function
 

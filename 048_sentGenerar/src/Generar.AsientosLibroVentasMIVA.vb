@@ -22,6 +22,7 @@ Partial Public Class Generar
         cnn = New SqlConnection
         Dim ABD1 As New BD.ABD
         cnn = ABD1.Abrir
+        Dim cnnTransaccion As SqlConnection = cnn
 
         ' The second connection lets the per-group line query run while the grouped reader is
         ' still open. Without MARS, a SqlConnection allows only one open reader.
@@ -201,6 +202,7 @@ Partial Public Class Generar
                 End If
 
                 'GENERO EL ASIENTO PARA EL HABER.
+                cnn.Close()
                 DRLibroVentas = LeerLibroVentasHaberMIVA(UsuCodigo, EmpCodigo, Fecha_Comprobante_Desde, Fecha_Comprobante_Hasta, Numero_Comprobante_Desde, Numero_Comprobante_Hasta, Codigo_Cliente, Todos, agruparCC, agruparTC, agruparM, agruparFC)
                 ' Counters and keys are reset so the credit pass numbers entries from 1 again, in
                 ' the same order as the debit pass. Credit lines for group n then land on the same
@@ -295,6 +297,7 @@ Partial Public Class Generar
         Finally
             cnn.Close()
             cnn2.Close()
+            cnnTransaccion.Close()
         End Try
     End Function
 
