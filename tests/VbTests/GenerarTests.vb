@@ -89,6 +89,33 @@ Public Class GenerarTests
     End Sub
 
     <Fact>
+    Public Sub CadaAsientoLlevaElCentroDeSuGrupo()
+        ' Dos compras del centro 1 y una del centro 2: el segundo asiento es el del centro 2.
+        Compra(904881, 1)
+        Compra(904882, 1)
+        Compra(904883, 2)
+        Dim r As String() = GenerarCompras()
+        Assert.Equal({"1", "2"}, {r(1), r(2)})
+        Assert.Equal(2, CInt(Ejecutar("SELECT CODCENTRO FROM ASIENTOS WHERE CODEMPRESA = @p0 AND NUMASIENTO = 2", Emp)))
+    End Sub
+
+    <Fact>
+    Public Sub ElIvaDeLaCabeceraSeTomaUnaVezPorCuenta()
+        ' Una compra con IVA 100 y dos líneas de gasto de 500 a la misma cuenta y con el mismo comentario.
+        Compra(904891, 1)
+        For Each linea As Integer In {1, 2}
+            Ejecutar("INSERT INTO CONCOMPRASDETALLE(CODCONCOMPRA, CONLINEA, CODPLANCUENTA, IMPORTEEXENTO, IMPORTENETOGRAVADO, TIPOMOVIMIENTO, COMENTARIO) VALUES (904891, @p0, 51, 0, 500, 0, 'Gasto')", linea)
+        Next
+        Dim lector As SqlClient.SqlDataReader = New Generar().LeerLibroComprasDebeMIvaMCuenta(1, Emp, "", "", 0, 0, 0, True, False, False, False, False, False, 0)
+        Try
+            Assert.True(lector.Read())
+            Assert.Equal({1000D, 100D, 1000D}, {CDec(lector("IMPORTEGRABADA")), CDec(lector("IMPORTEIVA")), CDec(lector("IMPORTEBASEIMPO"))})
+        Finally
+            lector.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SinComprasPendientesNoHayAsiento()
         Assert.Equal("-1", GenerarCompras()(1))
         Assert.Equal(0, Contar("ASIENTOS WHERE CODEMPRESA = @p0"))
@@ -245,6 +272,21 @@ Public Class GenerarTests
         Assert.Equal(0, Contar("CONVENTAS WHERE CODEMPRESA = @p0 AND CODASIENTO IS NOT NULL"))
         Assert.Equal(0, Contar("ASIENTOS WHERE CODEMPRESA = @p0"))
         Assert.Equal(3, Contar("DETASIENTOELI WHERE CODASIENTOELI IN (SELECT CODASIENTOELI FROM ASIENTOSELI WHERE CODEMPRESA = @p0)"))
+    End Sub
+
+    <Fact>
+    Public Sub LaReversionNoBorraAsientosDeOtraEmpresa()
+        ' Un asiento sin líneas de otra empresa queda como está.
+        Ejecutar("INSERT INTO ASIENTOS(CODASIENTO, CODMONEDA, CODUSUARIO, CODCENTRO, CODSUCURSAL, NUMASIENTO, CODEMPRESA, FECHAASIENTO, COTIZACION1, COTIZACION2, MARCACIERRE, GENERADO, HISTORICO, ELIMINADO) " &
+                 "VALUES (904899, 1, 1, 1, 1, 1, @p0, @p1, 1, 1, 0, 0, 0, 0)", Emp + 100, New Date(2024, 3, 1))
+        Try
+            VentasConDetalle()
+            Call New Generar().GenerarAsientosLibroVentasMIvaMCuentaPorFechaPorSucursal(1, Emp, 1, 1, 0, "", 1)
+            Call New Generar().ReversionAsientosLibroVentasMIvaMCuentaPorFechaPorSucursal(1, Emp, "")
+            Assert.Equal(1, CInt(Ejecutar("SELECT COUNT(*) FROM ASIENTOS WHERE CODASIENTO = 904899 AND CODEMPRESA = @p0", Emp + 100)))
+        Finally
+            Ejecutar("DELETE FROM ASIENTOS WHERE CODASIENTO = 904899 AND CODEMPRESA = @p0", Emp + 100)
+        End Try
     End Sub
 
     <Fact>
