@@ -25,6 +25,7 @@ Partial Public Class Informes
         Dim TempCodigo As String
         Dim fila As DataRow
         Dim Total, Iva5, Iva10, Gravadas, Gravadas1 As Decimal
+        Dim tempCotizacion2 As Double
 
         Try
             ds2 = New DataSet
@@ -57,9 +58,9 @@ Partial Public Class Informes
             ' invoice without a rate keeps its stored amount. The INF columns are built with STR,
             ' so they arrive as right-aligned text with three decimals (EXENTASINF with none), and
             ' a value wider than 15 characters comes back as asterisks. COTIZACION2 and
-            ' COTIZACION3 are cast to NUMERIC with no scale, so their decimals are dropped.
+            ' COTIZACION3 are cast to FLOAT, so their decimals are kept.
             sql = "  SELECT COM.NUMCOMPROBANTE, ISNULL(COM.COTIZACION1,1) AS COTIZACION1," & _
-                  " ISNULL (CAST (COM.COTIZACION2 AS NUMERIC),0) AS COTIZACION2," & _
+                  " ISNULL (CAST (COM.COTIZACION2 AS FLOAT),0) AS COTIZACION2," & _
                   " ISNULL (COM.CODMONEDA,0) AS CODMONEDA, CONVERT(CHAR(10), COM.FECCOMPROBANTE, 103)" & _
                   " AS FECCOMPROBANTE, COM.CODCONCOMPRA,COM.CODIVA, COM.NUMCOMPRA,   " & vbCrLf & _
                   " (RTRIM(PRO.APELLIDO) + ' ' + RTRIM(PRO.NOMBRE)) AS PROVEEDOR, PRO.RUC, " & vbCrLf & _
@@ -74,7 +75,7 @@ Partial Public Class Informes
                   " AND PRO.CODPROVEEDOR = COM.CODPROVEEDOR  AND T.OTROS = 0 " & vbCrLf & _
                   " AND CONVERT(DATETIME, COM.FECCOMPROBANTE, 103) BETWEEN  " & vbCrLf & _
                   " (CAST(@FechaDesde AS DATETIME)) AND  " & vbCrLf & _
-                  " (CAST(@FechaHasta AS DATETIME))),0)AS NUMERIC) AS COTIZACION3" & vbCrLf & _
+                  " (CAST(@FechaHasta AS DATETIME))),0)AS FLOAT) AS COTIZACION3" & vbCrLf & _
                   " FROM CONCOMPRAS COM, PROVEEDOR PRO, TIPOCOMPROBANTE T  " & vbCrLf & _
                   " WHERE COM.CODCOMPROBANTE=T.CODCOMPROBANTE AND " & _
                   " COM.CODEMPRESA = " & EmpCodigo & " AND PRO.CODPROVEEDOR = COM.CODPROVEEDOR" & _

@@ -20,6 +20,7 @@ Partial Public Class Informes
         Dim ClsFunciones As New Funcion.Funcion
         Dim _dataset As DataSet
         Dim drrow As DataRow
+        Dim tempCotizacion2 As Double
         Try
             _dataset = New DataSet
         Catch ex As Exception
@@ -70,13 +71,12 @@ Partial Public Class Informes
 
             sql = ""
             ' COTIZACION1 defaults to 1 when null, so the ...INF columns equal the stored amounts
-            ' for rows without a rate. COTIZACION2 and COTIZACION3 are cast to NUMERIC with no
-            ' precision, which in SQL Server means a whole number, so their fractional part is
-            ' rounded away. COTIZACION3 is the average COTIZACION2 of all the company's purchases
+            ' for rows without a rate. COTIZACION2 and COTIZACION3 are cast to FLOAT, so their
+            ' fractional part is kept. COTIZACION3 is the average COTIZACION2 of all the company's purchases
             ' in the date range. The Nulo, ACCION, cost center and branch filters below do not
             ' apply to it. AVG skips null rates, and the value is 0 when there is nothing to
             ' average.
-            sql = "  SELECT COM.NUMCOMPROBANTE, ISNULL(COM.COTIZACION1,1) AS COTIZACION1, ISNULL (CAST (COM.COTIZACION2 AS NUMERIC),0) AS COTIZACION2, ISNULL (COM.CODMONEDA,0) AS CODMONEDA, CONVERT(char(10), COM.FECCOMPROBANTE, 103) AS FECCOMPROBANTE, COM.CODCONCOMPRA,COM.CODIVA, COM.NUMCOMPRA,   " & vbCrLf & _
+            sql = "  SELECT COM.NUMCOMPROBANTE, ISNULL(COM.COTIZACION1,1) AS COTIZACION1, ISNULL (CAST (COM.COTIZACION2 AS FLOAT),0) AS COTIZACION2, ISNULL (COM.CODMONEDA,0) AS CODMONEDA, CONVERT(char(10), COM.FECCOMPROBANTE, 103) AS FECCOMPROBANTE, COM.CODCONCOMPRA,COM.CODIVA, COM.NUMCOMPRA,   " & vbCrLf & _
                   " (RTRIM(PRO.APELLIDO) + ' ' + RTRIM(PRO.NOMBRE)) AS PROVEEDOR, rtrim(PRO.RUC) as RUC, " & vbCrLf & _
                   " COM.IMPORTEBASEIMPO AS GRAVADAS, COM.IMPORTEIVA  AS IMPUESTOS, COM.IMPORTEEXENTA  AS EXENTAS, " & vbCrLf & _
                   " (COM.IMPORTEBASEIMPO + COM.IMPORTEIVA + COM.IMPORTEEXENTA) AS TOTAL, COM.ACCION ," & vbCrLf & _
@@ -88,7 +88,7 @@ Partial Public Class Informes
                   " WHERE COM.CODEMPRESA = " & EmpCodigo & " And PRO.CODPROVEEDOR = COM.CODPROVEEDOR " & vbCrLf & _
                   " AND CONVERT(datetime, COM.FECCOMPROBANTE, 103) BETWEEN  " & vbCrLf & _
                   " (cast(@FechaDesde AS DATETIME)) AND  " & vbCrLf & _
-                  " (cast(@FechaHasta AS DATETIME))),0)AS NUMERIC) AS COTIZACION3" & vbCrLf & _
+                  " (cast(@FechaHasta AS DATETIME))),0)AS FLOAT) AS COTIZACION3" & vbCrLf & _
                   " FROM CONCOMPRAS COM, PROVEEDOR PRO  " & vbCrLf & _
                   " WHERE COM.CODEMPRESA = " & EmpCodigo & " And PRO.CODPROVEEDOR = COM.CODPROVEEDOR "
 

@@ -17,6 +17,7 @@ Partial Public Class Informes
         Dim obj As Funcion.Funcion
         obj = New Funcion.Funcion
         Dim dt As DataSet
+        Dim tempCotizacion2 As Double
         Try
             dt = New DataSet
         Catch ex As Exception
@@ -56,13 +57,12 @@ Partial Public Class Informes
             ' characters with three decimals. For example, 1234.5 becomes "       1234.500".
             ' EXENTASINF uses 0 decimals. A value too wide for 15 characters comes back as
             ' asterisks. The *INF products multiply by the raw COTIZACION1, so a null rate gives
-            ' '0' there, even though the COTIZACION1 column itself defaults to 1. CAST AS NUMERIC
-            ' without a precision has scale 0, so COTIZACION2 and COTIZACION3 arrive as whole
-            ' numbers. COTIZACION3 is the average COTIZACION2 over all of the company's vouchers
+            ' '0' there, even though the COTIZACION1 column itself defaults to 1. CAST AS FLOAT
+            ' keeps the decimals of COTIZACION2 and COTIZACION3. COTIZACION3 is the average COTIZACION2 over all of the company's vouchers
             ' in the date range. It ignores the Nulo, ACCION, cost centre and branch filters added
             ' below, and it is 0 when no voucher in the range has a COTIZACION2.
             sql = (" SELECT COM.NUMCOMPROBANTE, ISNULL(COM.COTIZACION1,1) AS COTIZACION1, " & vbCrLf & _
-             " ISNULL (CAST (COM.COTIZACION2 AS NUMERIC),0) AS COTIZACION2, COM.ANULADO, " & vbCrLf & _
+             " ISNULL (CAST (COM.COTIZACION2 AS FLOAT),0) AS COTIZACION2, COM.ANULADO, " & vbCrLf & _
              " ISNULL (COM.CODMONEDA,0) AS CODMONEDA, CONVERT(CHAR(10), COM.FECCOMPROBANTE, 103) AS FECCOMPROBANTE, COM.CODCONVENTAS,COM.CODIVA, COM.NUMVENTA, " & vbCrLf & _
              " (RTRIM(PRO.APELLIDO) + ' ' + RTRIM(PRO.NOMBRE)) AS CLIENTE, PRO.RUC, " & vbCrLf & _
              " COM.IMPORTEBASEIMPO AS GRAVADAS, COM.IMPORTEIVA  AS IMPUESTOS, COM.IMPORTEEXENTA  AS EXENTAS, " & vbCrLf & _
@@ -76,7 +76,7 @@ Partial Public Class Informes
              " WHERE COM.CODEMPRESA = " & EmpCodigo & "  AND PRO.CODCLIENTE = COM.CODCLIENTE " & vbCrLf & _
              " AND CONVERT(DATETIME, COM.FECCOMPROBANTE, 103) BETWEEN " & vbCrLf & _
              " (CAST(@FechaDesde AS DATETIME)) AND " & vbCrLf & _
-             " (CAST(@FechaHasta AS DATETIME))),0)AS NUMERIC) AS COTIZACION3 " & vbCrLf & _
+             " (CAST(@FechaHasta AS DATETIME))),0)AS FLOAT) AS COTIZACION3 " & vbCrLf & _
              " FROM CONVENTAS COM, CLIENTES PRO " & vbCrLf & _
              " WHERE COM.CODEMPRESA = " & EmpCodigo & "  AND PRO.CODCLIENTE = COM.CODCLIENTE ")
             ' Nulo 1 keeps vouchers that have a CODASIENTO, and 2 keeps those without one. Any

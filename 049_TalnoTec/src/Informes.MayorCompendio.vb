@@ -41,6 +41,7 @@ Partial Public Class Informes
 
         Dim Drow As DataRow
         Dim I As Integer
+        Dim tempCotizacion2 As Double
 
         If Len(CodigoCuentaDesde) < 14 Then
             For I = Len(CodigoCuentaDesde) To 1 + 11
@@ -74,7 +75,7 @@ Partial Public Class Informes
         sql = " DECLARE @EMPRE AS NUMERIC(9) " & vbCrLf & _
         " SET @EMPRE = " & EmpCodigo & vbTab & vbCrLf & _
         "  SELECT COM.NUMCOMPROBANTE, COM.CODCOMPROBANTE, RTRIM(COMPRO.DESCOMPROBANTE) AS DESCOMPROBANTE, " & vbCrLf & _
-        "  ISNULL (COM.COTIZACION1,0) AS COTIZACION1,ISNULL (CAST (COM.COTIZACION2 AS NUMERIC),0) AS COTIZACION2, " & _
+        "  ISNULL (COM.COTIZACION1,0) AS COTIZACION1,ISNULL (CAST (COM.COTIZACION2 AS FLOAT),0) AS COTIZACION2, " & _
         "ISNULL (COM.CODMONEDA,0) AS CODMONEDA,  " & vbCrLf & _
         "  CONVERT(DATETIME, COM.FECCOMPROBANTE, 103) AS FECCOMPROBANTE, COM.CODCONCOMPRA, COM.NUMCOMPRA, " & vbCrLf & _
         "  (RTRIM(PRO.APELLIDO) + ' ' + RTRIM(PRO.NOMBRE)) AS PROVEEDOR, PRO.RUC, " & vbCrLf & _
@@ -87,7 +88,7 @@ Partial Public Class Informes
         "  CAST (ISNULL ((select AVG (com.cotizacion2)  " & vbCrLf & _
         " FROM CONCOMPRAS COM, PROVEEDOR PRO " & vbCrLf & _
         "  WHERE COM.CODEMPRESA = @EMPRE And PRO.CODPROVEEDOR = COM.CODPROVEEDOR  " & vbCrLf & _
-        "  " & RangoFecha & " ),0)AS NUMERIC) AS COTIZACION3 , " & vbCrLf & _
+        "  " & RangoFecha & " ),0)AS FLOAT) AS COTIZACION3 , " & vbCrLf & _
         " ISNULL((SELECT PLA.NUMPLANCUENTA FROM PLANCUENTAS PLA WHERE PLA.CODPLANCUENTA = COM.CUENTAD AND PLA.CODEMPRESA = @EMPRE),0) AS DEBITO, " & vbCrLf & _
         " ISNULL((SELECT PLA.NUMPLANCUENTA FROM PLANCUENTAS PLA WHERE PLA.CODPLANCUENTA = COM.CUENTAH AND PLA.CODEMPRESA = @EMPRE),0) AS CREDITO, " & vbCrLf & _
         " RTRIM(COMENTARIOD) AS COMENTARIOD, " & vbCrLf & _
@@ -171,8 +172,7 @@ Partial Public Class Informes
 
                         ' Without a report factor, rows in another currency are divided by the
                         ' voucher's COTIZACION2. If it is zero or null, the average COTIZACION3 is
-                        ' used instead. Both arrive as whole numbers, because the SQL casts them
-                        ' to NUMERIC and they are stored in an Integer.
+                        ' used instead. Both keep their decimals.
                         tempCODMONEDA = dar("CODMONEDA")
                         tempCotizacion2 = dar("COTIZACION2")
                         If tempCotizacion2 = 0 Then tempCotizacion2 = dar("cotizacion3")

@@ -32,6 +32,7 @@ Partial Public Class Informes
 
         Dim count As Long
         Dim dstext As String = ""
+        Dim tempCotizacion2 As Double
         cnn = ser.Abrir()
         For count = 0 To 0
             Dim dr As System.Data.DataRow
@@ -150,10 +151,10 @@ Partial Public Class Informes
         " RTRIM(COM.COMENTARIOD) AS COMENTARIOD, ((COM.IMPORTEEXENTA * COM.COTIZACION1) + (COM.IMPORTEBASEIMPO * COM.COTIZACION1)) AS IMPORTEHINF, " & vbCrLf & _
         " COM.CUENTAI, RTRIM((SELECT PLA.NUMPLANCUENTA FROM PLANCUENTAS PLA WHERE PLA.CODPLANCUENTA = COM.CUENTAI)) AS NUMPLANCUENTAI, RTRIM((SELECT PLA.DESPLANCUENTA FROM PLANCUENTAS PLA WHERE PLA.CODPLANCUENTA = COM.CUENTAI)) AS DESPLANCUENTAI, " & vbCrLf & _
         " COM.IMPORTEIVA,  COM.IMPORTEIVA * COM.COTIZACION1 AS IMPORTEIVAINF, " & vbCrLf & _
-        " ISNULL (COM.COTIZACION1,0) AS COTIZACION1,ISNULL (CAST (COM.COTIZACION2 AS NUMERIC),0) AS COTIZACION2, ISNULL (COM.CODMONEDA,0) AS CODMONEDA, " & vbCrLf & _
+        " ISNULL (COM.COTIZACION1,0) AS COTIZACION1,ISNULL (CAST (COM.COTIZACION2 AS FLOAT),0) AS COTIZACION2, ISNULL (COM.CODMONEDA,0) AS CODMONEDA, " & vbCrLf & _
         " CAST (ISNULL ((select AVG (com.cotizacion2)  " & vbCrLf & _
         " FROM CONVENTAS COM  " & vbCrLf & _
-        " WHERE COM.CODEMPRESA = " & EmpCodigo & "  " & RangoFecha & "  ),0)AS NUMERIC) AS COTIZACION3 , " & vbCrLf & _
+        " WHERE COM.CODEMPRESA = " & EmpCodigo & "  " & RangoFecha & "  ),0)AS FLOAT) AS COTIZACION3 , " & vbCrLf & _
         " COM.CUENTAH, RTRIM((SELECT PLA.NUMPLANCUENTA FROM PLANCUENTAS PLA WHERE PLA.CODPLANCUENTA = COM.CUENTAH)) AS NUMPLANCUENTAH, RTRIM((SELECT PLA.DESPLANCUENTA FROM PLANCUENTAS PLA WHERE PLA.CODPLANCUENTA = COM.CUENTAH)) AS DESPLANCUENTAH, " & vbCrLf & _
         " (COM.IMPORTEEXENTA  + COM.IMPORTEBASEIMPO) AS IMPORTEH, RTRIM(COM.COMENTARIOH) AS COMENTARIOH " & vbCrLf & _
         " FROM CONVENTAS COM  " & vbCrLf & _
@@ -189,9 +190,9 @@ Partial Public Class Informes
                         End If
                     Else
                         tempCODMONEDA = CInt(dar("CODMONEDA"))
-                        tempCotizacion2 = CInt(dar("COTIZACION2"))
+                        tempCotizacion2 = CDbl(dar("COTIZACION2"))
                         If tempCotizacion2 = 0 Then
-                            tempCotizacion2 = CInt(dar("cotizacion3"))
+                            tempCotizacion2 = CDbl(dar("cotizacion3"))
                         End If
                         If MonInforme = dar("CODMONEDA") Then
                             dr("Debito") = dar("imported")
@@ -250,9 +251,9 @@ Partial Public Class Informes
                                 End If  'MONEDA
                             Else
                                 tempCODMONEDA = CInt(dar("CODMONEDA"))
-                                tempCotizacion2 = CInt(dar("COTIZACION2"))
+                                tempCotizacion2 = CDbl(dar("COTIZACION2"))
                                 If tempCotizacion2 = 0 Then
-                                    tempCotizacion2 = CInt(dar("cotizacion3"))
+                                    tempCotizacion2 = CDbl(dar("cotizacion3"))
                                 End If
                                 If MonInforme = dar("CODMONEDA") Then
                                     dr("Haber") = aux
@@ -290,9 +291,9 @@ Partial Public Class Informes
                                 End If
                             Else
                                 tempCODMONEDA = CInt(dar("CODMONEDA"))
-                                tempCotizacion2 = CInt(dar("COTIZACION2"))
+                                tempCotizacion2 = CDbl(dar("COTIZACION2"))
                                 If tempCotizacion2 = 0 Then
-                                    tempCotizacion2 = CInt(dar("cotizacion3"))
+                                    tempCotizacion2 = CDbl(dar("cotizacion3"))
                                 End If
                                 If MonInforme = dar("CODMONEDA") Then
                                     dr("Haber") = dar("importeiva")
@@ -332,9 +333,9 @@ Partial Public Class Informes
                         End If
                     Else
                         tempCODMONEDA = CInt(dar("CODMONEDA"))
-                        tempCotizacion2 = CInt(dar("COTIZACION2"))
+                        tempCotizacion2 = CDbl(dar("COTIZACION2"))
                         If tempCotizacion2 = 0 Then
-                            tempCotizacion2 = CInt(dar("cotizacion3"))
+                            tempCotizacion2 = CDbl(dar("cotizacion3"))
                         End If
                         If MonInforme = dar("CODMONEDA") Then
                             dr("Haber") = dar("importeh")
