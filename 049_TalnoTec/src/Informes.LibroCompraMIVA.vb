@@ -299,20 +299,21 @@ Partial Public Class Informes
                                     Iva10 = 0
                                     fin = False
                                     For als = 0 To ds2.Tables("Table").Rows.Count - 1
+                                        Gravadas1 = 0
                                         tipoiva = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
                                         TMPGRAVADA = ds2.Tables("Table").Rows(als).Item("IMPORTE")
                                         TMPCOHEFICIENTE = ds2.Tables("Table").Rows(als).Item("COHEFICIENTE")
                                         TMPPORCENTAJEIVA = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
 
                                         If tipoiva = 10 Then
-                                            Iva10 = Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                            Iva10 = Iva10 + Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                             Gravadas1 = Math.Round((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE, candecimales)
                                             fila.Item("Numero2") = Math.Round(Iva10, candecimales)
                                             If IsDBNull(fila.Item("Numero7")) Then fila.Item("Numero7") = 0
                                         End If
 
                                         If tipoiva = 5 Then
-                                            Iva5 = Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                            Iva5 = Iva5 + Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                             Gravadas1 = Math.Round((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE, candecimales)
                                             fila.Item("Numero7") = Math.Round(Iva5, candecimales)
                                             If IsDBNull(fila.Item("Numero2")) Then fila.Item("Numero2") = 0
@@ -357,13 +358,14 @@ Partial Public Class Informes
                                 Iva10 = 0
                                 fin = False
                                 For als = 0 To ds2.Tables("Table").Rows.Count - 1
+                                    Gravadas1 = 0
                                     tipoiva = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
                                     TMPGRAVADA = ds2.Tables("Table").Rows(als).Item("IMPORTE")
                                     TMPCOHEFICIENTE = ds2.Tables("Table").Rows(als).Item("COHEFICIENTE")
                                     TMPPORCENTAJEIVA = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
 
                                     If tipoiva = 10 Then
-                                        Iva10 = Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                        Iva10 = Iva10 + Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                         Gravadas1 = Math.Round((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE, candecimales)
                                         aux.Text = Math.Round(Iva10, candecimales)
                                         aux.TextoSQL(aux.Text)
@@ -373,7 +375,7 @@ Partial Public Class Informes
                                     End If
 
                                     If tipoiva = 5 Then
-                                        Iva5 = Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                        Iva5 = Iva5 + Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                         Gravadas1 = Math.Round((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE, candecimales)
                                         aux.Text = Math.Round(Iva5, candecimales)
                                         aux.TextoSQL(aux.Text)
@@ -437,20 +439,21 @@ Partial Public Class Informes
                                 Iva10 = 0
                                 fin = False
                                 For als = 0 To ds2.Tables("Table").Rows.Count - 1
+                                    Gravadas1 = 0
                                     tipoiva = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
                                     TMPGRAVADA = ds2.Tables("Table").Rows(als).Item("IMPORTE")
                                     TMPCOHEFICIENTE = ds2.Tables("Table").Rows(als).Item("COHEFICIENTE")
                                     TMPPORCENTAJEIVA = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
 
                                     If tipoiva = 10 Then
-                                        Iva10 = Math.Round((TMPGRAVADA / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                        Iva10 = Iva10 + Math.Round((TMPGRAVADA / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                         Gravadas1 = Math.Round(TMPGRAVADA / TMPCOHEFICIENTE, candecimales)
                                         fila.Item("Numero2") = Math.Round(Iva10, candecimales)
                                         If IsDBNull(fila.Item("Numero7")) Then fila.Item("Numero7") = 0
                                     End If
 
                                     If tipoiva = 5 Then
-                                        Iva5 = Math.Round((TMPGRAVADA / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                        Iva5 = Iva5 + Math.Round((TMPGRAVADA / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                         Gravadas1 = Math.Round(TMPGRAVADA / TMPCOHEFICIENTE, candecimales)
                                         fila.Item("Numero7") = Math.Round(Iva5, candecimales)
                                         If IsDBNull(fila.Item("Numero2")) Then fila.Item("Numero2") = 0
@@ -498,13 +501,14 @@ Partial Public Class Informes
                                     Iva10 = 0
                                     fin = False
                                     For als = 0 To ds2.Tables("Table").Rows.Count - 1
+                                        Gravadas1 = 0
                                         tipoiva = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
                                         TMPGRAVADA = ds2.Tables("Table").Rows(als).Item("IMPORTE")
                                         TMPCOHEFICIENTE = ds2.Tables("Table").Rows(als).Item("COHEFICIENTE")
                                         TMPPORCENTAJEIVA = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
 
                                         If tipoiva = 10 Then
-                                            Iva10 = Math.Round((TMPGRAVADA / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                            Iva10 = Iva10 + Math.Round((TMPGRAVADA / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                             Gravadas1 = Math.Round(TMPGRAVADA / TMPCOHEFICIENTE, candecimales)
                                             aux.Text = Math.Round(Iva10, candecimales)
                                             aux.TextoSQL(aux.Text)
@@ -513,7 +517,7 @@ Partial Public Class Informes
                                         End If
 
                                         If tipoiva = 5 Then
-                                            Iva5 = Math.Round((TMPGRAVADA / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                            Iva5 = Iva5 + Math.Round((TMPGRAVADA / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                             Gravadas1 = Math.Round(TMPGRAVADA / TMPCOHEFICIENTE, candecimales)
                                             aux.Text = Math.Round(Iva5, candecimales)
                                             aux.TextoSQL(aux.Text)
@@ -568,13 +572,14 @@ Partial Public Class Informes
                                     Iva10 = 0
                                     fin = False
                                     For als = 0 To ds2.Tables("Table").Rows.Count - 1
+                                        Gravadas1 = 0
                                         tipoiva = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
                                         TMPGRAVADA = ds2.Tables("Table").Rows(als).Item("IMPORTE")
                                         TMPCOHEFICIENTE = ds2.Tables("Table").Rows(als).Item("COHEFICIENTE")
                                         TMPPORCENTAJEIVA = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
 
                                         If tipoiva = 10 Then
-                                            Iva10 = Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                            Iva10 = Iva10 + Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
 
                                             Gravadas1 = Math.Round((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE, candecimales)
                                             aux.Text = Math.Round(Iva10, candecimales)
@@ -584,7 +589,7 @@ Partial Public Class Informes
                                         End If
 
                                         If tipoiva = 5 Then
-                                            Iva5 = Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                            Iva5 = Iva5 + Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                             Gravadas1 = Math.Round((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE, candecimales)
                                             aux.Text = Math.Round(Iva5, candecimales)
                                             aux.TextoSQL(aux.Text)
@@ -644,13 +649,14 @@ Partial Public Class Informes
                                     Iva10 = 0
                                     fin = False
                                     For als = 0 To ds2.Tables("Table").Rows.Count - 1
+                                        Gravadas1 = 0
                                         tipoiva = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
                                         TMPGRAVADA = ds2.Tables("Table").Rows(als).Item("IMPORTE")
                                         TMPCOHEFICIENTE = ds2.Tables("Table").Rows(als).Item("COHEFICIENTE")
                                         TMPPORCENTAJEIVA = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
 
                                         If tipoiva = 10 Then
-                                            Iva10 = Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                            Iva10 = Iva10 + Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                             Gravadas1 = Math.Round((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE, candecimales)
                                             aux.Text = Math.Round(Iva10, candecimales)
                                             aux.TextoSQL(aux.Text)
@@ -659,7 +665,7 @@ Partial Public Class Informes
                                         End If
 
                                         If tipoiva = 5 Then
-                                            Iva5 = Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                            Iva5 = Iva5 + Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                             Gravadas1 = Math.Round((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE, candecimales)
                                             aux.Text = Math.Round(Iva5, candecimales)
                                             aux.TextoSQL(aux.Text)
@@ -715,20 +721,21 @@ Partial Public Class Informes
                                     Iva10 = 0
                                     fin = False
                                     For als = 0 To ds2.Tables("Table").Rows.Count - 1
+                                        Gravadas1 = 0
                                         tipoiva = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
                                         TMPGRAVADA = ds2.Tables("Table").Rows(als).Item("IMPORTE")
                                         TMPCOHEFICIENTE = ds2.Tables("Table").Rows(als).Item("COHEFICIENTE")
                                         TMPPORCENTAJEIVA = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
 
                                         If tipoiva = 10 Then
-                                            Iva10 = Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                            Iva10 = Iva10 + Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                             Gravadas1 = Math.Round((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE, candecimales)
                                             fila.Item("Numero2") = Math.Round((Iva10), candecimales)
                                             If IsDBNull(fila.Item("Numero7")) Then fila.Item("Numero7") = 0
                                         End If
 
                                         If tipoiva = 5 Then
-                                            Iva5 = Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                            Iva5 = Iva5 + Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                             Gravadas1 = Math.Round((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE, candecimales)
                                             fila.Item("Numero7") = Math.Round((Iva5), candecimales)
                                             If IsDBNull(fila.Item("Numero2")) Then fila.Item("Numero2") = 0
@@ -770,13 +777,14 @@ Partial Public Class Informes
                                 Iva10 = 0
                                 fin = False
                                 For als = 0 To ds2.Tables("Table").Rows.Count - 1
+                                    Gravadas1 = 0
                                     tipoiva = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
                                     TMPGRAVADA = ds2.Tables("Table").Rows(als).Item("IMPORTE")
                                     TMPCOHEFICIENTE = ds2.Tables("Table").Rows(als).Item("COHEFICIENTE")
                                     TMPPORCENTAJEIVA = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
 
                                     If tipoiva = 10 Then
-                                        Iva10 = Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                        Iva10 = Iva10 + Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                         Gravadas1 = Math.Round((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE, candecimales)
                                         aux.Text = Math.Round(Iva10, candecimales)
                                         aux.TextoSQL(aux.Text)
@@ -785,7 +793,7 @@ Partial Public Class Informes
                                     End If
 
                                     If tipoiva = 5 Then
-                                        Iva5 = Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                        Iva5 = Iva5 + Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                         Gravadas1 = Math.Round((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE, candecimales)
                                         aux.Text = Math.Round(Iva5, candecimales)
                                         aux.TextoSQL(aux.Text)
@@ -846,13 +854,14 @@ Partial Public Class Informes
                                 Iva10 = 0
                                 fin = False
                                 For als = 0 To ds2.Tables("Table").Rows.Count - 1
+                                    Gravadas1 = 0
                                     tipoiva = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
                                     TMPGRAVADA = ds2.Tables("Table").Rows(als).Item("IMPORTE")
                                     TMPCOHEFICIENTE = ds2.Tables("Table").Rows(als).Item("COHEFICIENTE")
                                     TMPPORCENTAJEIVA = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
 
                                     If tipoiva = 10 Then
-                                        Iva10 = Math.Round((TMPGRAVADA / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                        Iva10 = Iva10 + Math.Round((TMPGRAVADA / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                         Gravadas1 = Math.Round((TMPGRAVADA / TMPCOHEFICIENTE), candecimales)
 
                                         fila.Item("Numero2") = Math.Round(Iva10, candecimales)
@@ -860,7 +869,7 @@ Partial Public Class Informes
                                     End If
 
                                     If tipoiva = 5 Then
-                                        Iva5 = Math.Round((TMPGRAVADA / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                        Iva5 = Iva5 + Math.Round((TMPGRAVADA / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                         Gravadas1 = Math.Round((TMPGRAVADA / TMPCOHEFICIENTE), candecimales)
 
                                         fila.Item("Numero7") = Math.Round(Iva5, candecimales)
@@ -903,13 +912,14 @@ Partial Public Class Informes
                                     Iva10 = 0
                                     fin = False
                                     For als = 0 To ds2.Tables("Table").Rows.Count - 1
+                                        Gravadas1 = 0
                                         tipoiva = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
                                         TMPGRAVADA = ds2.Tables("Table").Rows(als).Item("IMPORTE")
                                         TMPCOHEFICIENTE = ds2.Tables("Table").Rows(als).Item("COHEFICIENTE")
                                         TMPPORCENTAJEIVA = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
 
                                         If tipoiva = 10 Then
-                                            Iva10 = Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                            Iva10 = Iva10 + Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                             Gravadas1 = Math.Round((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE, candecimales)
                                             aux.Text = Math.Round(Iva10, candecimales)
                                             aux.TextoSQL(aux.Text)
@@ -918,7 +928,7 @@ Partial Public Class Informes
                                         End If
 
                                         If tipoiva = 5 Then
-                                            Iva5 = Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                            Iva5 = Iva5 + Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                             Gravadas1 = Math.Round((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE, candecimales)
 
                                             aux.Text = Math.Round(Iva5, candecimales)
@@ -974,13 +984,14 @@ Partial Public Class Informes
                                     Iva10 = 0
                                     fin = False
                                     For als = 0 To ds2.Tables("Table").Rows.Count - 1
+                                        Gravadas1 = 0
                                         tipoiva = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
                                         TMPGRAVADA = ds2.Tables("Table").Rows(als).Item("IMPORTE")
                                         TMPCOHEFICIENTE = ds2.Tables("Table").Rows(als).Item("COHEFICIENTE")
                                         TMPPORCENTAJEIVA = ds2.Tables("Table").Rows(als).Item("PORCENTAJEIVA")
 
                                         If tipoiva = 10 Then
-                                            Iva10 = Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                            Iva10 = Iva10 + Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                             Gravadas1 = Math.Round((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE, candecimales)
                                             aux.Text = Math.Round(Iva10, candecimales)
                                             aux.TextoSQL(aux.Text)
@@ -989,7 +1000,7 @@ Partial Public Class Informes
                                         End If
 
                                         If tipoiva = 5 Then
-                                            Iva5 = Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
+                                            Iva5 = Iva5 + Math.Round(((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE * TMPPORCENTAJEIVA) / 100, candecimales)
                                             Gravadas1 = Math.Round((TMPGRAVADA * dar("COTIZACION1")) / TMPCOHEFICIENTE, candecimales)
                                             aux.Text = Math.Round(Iva5, candecimales)
                                             aux.TextoSQL(aux.Text)
