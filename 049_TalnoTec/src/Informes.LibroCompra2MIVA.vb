@@ -59,12 +59,12 @@ Partial Public Class Informes
 
         Try
 
-            ' Only the month number is taken, so every later query selects that month with
-            ' MONTH(...) inside the date range, and the same month of two different years falls
-            ' into one block. FECCOMPROBANTE is parsed with style 103 (dd/mm/yyyy), while the two
-            ' range parameters are cast with the server's own date format.
+            ' The month and its year are taken, so every later query selects that month with
+            ' MONTH(...) and YEAR(...) inside the date range. FECCOMPROBANTE is parsed with style
+            ' 103 (dd/mm/yyyy), while the two range parameters are cast with the server's own date
+            ' format.
             sql = " /*MESES*/ " & vbCrLf & _
-                  " select distinct(month(CONVERT(datetime, FECCOMPROBANTE, 103))) as Meses from concompras where CONVERT(datetime, FECCOMPROBANTE, 103) BETWEEN " & vbCrLf & _
+                  " select distinct(month(CONVERT(datetime, FECCOMPROBANTE, 103))) as Meses, year(CONVERT(datetime, FECCOMPROBANTE, 103)) as Anio from concompras where CONVERT(datetime, FECCOMPROBANTE, 103) BETWEEN " & vbCrLf & _
                    "(cast(@FechaDesde AS DATETIME)) AND " & vbCrLf & _
                    "(cast(@FechaHasta AS DATETIME)) AND " & vbCrLf & _
                    " CODEMPRESA = " & EmpCodigo & " "
@@ -86,6 +86,8 @@ Partial Public Class Informes
             While dar.Read
                 Dim mesConsulta As Integer
                 mesConsulta = dar.Item("Meses")
+                Dim anioConsulta As Integer
+                anioConsulta = dar.Item("Anio")
 
                 sql = ""
                 ' The month and expense-type lists apply only the company and Nulo filters. The
@@ -95,7 +97,7 @@ Partial Public Class Informes
                       " select distinct(codtipogastodet) from concompras where CONVERT(datetime, FECCOMPROBANTE, 103) BETWEEN " & vbCrLf & _
                       " (CAST(@FechaDesde AS DATETIME)) AND " & vbCrLf & _
                       " (CAST(@FechaHasta AS DATETIME)) AND " & vbCrLf & _
-                      " (MONTH(CONVERT(datetime, FECCOMPROBANTE, 103))) = " & mesConsulta & " " & vbCrLf & _
+                      " (MONTH(CONVERT(datetime, FECCOMPROBANTE, 103))) = " & mesConsulta & " AND (YEAR(CONVERT(datetime, FECCOMPROBANTE, 103))) = " & anioConsulta & " " & vbCrLf & _
                       " AND CODEMPRESA = " & EmpCodigo & " "
                 Select Case Nulo
                     Case 1
@@ -128,7 +130,7 @@ Partial Public Class Informes
                           " AND CONVERT(datetime, COM.FECCOMPROBANTE, 103) BETWEEN  " & vbCrLf & _
                           " (cast(@FechaDesde AS DATETIME)) AND   " & vbCrLf & _
                           " (cast(@FechaHasta AS DATETIME)) AND  " & vbCrLf & _
-                          " (month(CONVERT(datetime, FECCOMPROBANTE, 103))) = " & mesConsulta & " AND  " & vbCrLf & _
+                          " (month(CONVERT(datetime, FECCOMPROBANTE, 103))) = " & mesConsulta & " AND (year(CONVERT(datetime, FECCOMPROBANTE, 103))) = " & anioConsulta & " AND  " & vbCrLf & _
                           " COM.CODTIPOGASTODET = " & tipoComprobante & "  ),0)AS NUMERIC) AS COTIZACION3 , " & vbCrLf & _
                           " ISNULL(COM.CODTIPOGASTODET, 0) AS CODTIPOGASTODET, " & vbCrLf & _
                           " ISNULL((SELECT RTRIM(TIG.NUMTIPOGASTODET) AS NUMTIPOGASTODET FROM TIPOGASTODET TIG WHERE  COM.CODTIPOGASTODET = TIG.CODTIPOGASTODET), '') AS NUMTIPOGASTODET,  " & vbCrLf & _
@@ -139,7 +141,7 @@ Partial Public Class Informes
                           " AND CONVERT(datetime, COM.FECCOMPROBANTE, 103) BETWEEN  " & vbCrLf & _
                           " (cast(@FechaDesde AS DATETIME)) AND   " & vbCrLf & _
                           " (cast(@FechaHasta AS DATETIME)) AND  " & vbCrLf & _
-                          " (month(CONVERT(datetime, FECCOMPROBANTE, 103))) = " & mesConsulta & " AND  " & vbCrLf & _
+                          " (month(CONVERT(datetime, FECCOMPROBANTE, 103))) = " & mesConsulta & " AND (year(CONVERT(datetime, FECCOMPROBANTE, 103))) = " & anioConsulta & " AND  " & vbCrLf & _
                           " COM.CODTIPOGASTODET = " & tipoComprobante & " "
                     Select Case Nulo
                         Case 1
@@ -359,19 +361,19 @@ Partial Public Class Informes
                       " ISNULL((SELECT SUM(M.IMPUESTO*C.COTIZACION1) FROM MAGICIVA M, IVA I,CONCOMPRAS C WHERE C.CODCONCOMPRA=M.CODCONCOMPRA AND M.CODIVA = I.CODIVA AND (I.PORCENTAJEIVA = 10.00000)  AND M.CODCONCOMPRA IN (SELECT CO.CODCONCOMPRA FROM CONCOMPRAS CO WHERE CO.CODTIPOGASTODET = COM.CODTIPOGASTODET  AND CONVERT(DATETIME, CO.FECCOMPROBANTE, 103) BETWEEN " & vbCrLf & _
                       " (CAST(@FechaDesde AS DATETIME)) AND " & vbCrLf & _
                       " (CAST(@FechaHasta AS DATETIME)) AND " & vbCrLf & _
-                      " (MONTH(CONVERT(DATETIME, CO.FECCOMPROBANTE, 103))) = " & mesConsulta & " )),0) AS MIVA10, " & vbCrLf & _
+                      " (MONTH(CONVERT(DATETIME, CO.FECCOMPROBANTE, 103))) = " & mesConsulta & " AND (YEAR(CONVERT(DATETIME, CO.FECCOMPROBANTE, 103))) = " & anioConsulta & " )),0) AS MIVA10, " & vbCrLf & _
                       " ISNULL((SELECT SUM(M.IMPORTE*C.COTIZACION1/I.COHEFICIENTE) FROM MAGICIVA M, IVA I,CONCOMPRAS C WHERE C.CODCONCOMPRA=M.CODCONCOMPRA AND M.CODIVA = I.CODIVA AND (I.PORCENTAJEIVA = 10.00000)  AND M.CODCONCOMPRA IN (SELECT CO.CODCONCOMPRA FROM CONCOMPRAS CO WHERE CO.CODTIPOGASTODET = COM.CODTIPOGASTODET  AND CONVERT(DATETIME, CO.FECCOMPROBANTE, 103) BETWEEN " & vbCrLf & _
                       " (CAST(@FechaDesde AS DATETIME)) AND " & vbCrLf & _
                       " (CAST(@FechaHasta AS DATETIME)) AND " & vbCrLf & _
-                      " (MONTH(CONVERT(DATETIME, CO.FECCOMPROBANTE, 103))) = " & mesConsulta & " )),0) AS GRAVADAINFRECALCULADO10, " & vbCrLf & _
+                      " (MONTH(CONVERT(DATETIME, CO.FECCOMPROBANTE, 103))) = " & mesConsulta & " AND (YEAR(CONVERT(DATETIME, CO.FECCOMPROBANTE, 103))) = " & anioConsulta & " )),0) AS GRAVADAINFRECALCULADO10, " & vbCrLf & _
                       " ISNULL((SELECT SUM(M.IMPUESTO*C.COTIZACION1) FROM MAGICIVA M, IVA I, CONCOMPRAS C WHERE C.CODCONCOMPRA=M.CODCONCOMPRA AND M.CODIVA = I.CODIVA AND (I.PORCENTAJEIVA = 5.00000)  AND M.CODCONCOMPRA IN (SELECT CO.CODCONCOMPRA FROM CONCOMPRAS CO WHERE CO.CODTIPOGASTODET = COM.CODTIPOGASTODET AND CONVERT(DATETIME, CO.FECCOMPROBANTE, 103) BETWEEN " & vbCrLf & _
                       " (CAST(@FechaDesde AS DATETIME)) AND " & vbCrLf & _
                       " (CAST(@FechaHasta AS DATETIME)) AND " & vbCrLf & _
-                      " (MONTH(CONVERT(DATETIME, CO.FECCOMPROBANTE, 103))) = " & mesConsulta & ")),0) AS MIVA5, " & vbCrLf & _
+                      " (MONTH(CONVERT(DATETIME, CO.FECCOMPROBANTE, 103))) = " & mesConsulta & " AND (YEAR(CONVERT(DATETIME, CO.FECCOMPROBANTE, 103))) = " & anioConsulta & ")),0) AS MIVA5, " & vbCrLf & _
                        " ISNULL((SELECT SUM(M.IMPORTE*C.COTIZACION1/I.COHEFICIENTE) FROM MAGICIVA M, IVA I, CONCOMPRAS C WHERE C.CODCONCOMPRA=M.CODCONCOMPRA AND M.CODIVA = I.CODIVA AND (I.PORCENTAJEIVA = 5.00000)  AND M.CODCONCOMPRA IN (SELECT CO.CODCONCOMPRA FROM CONCOMPRAS CO WHERE CO.CODTIPOGASTODET = COM.CODTIPOGASTODET AND CONVERT(DATETIME, CO.FECCOMPROBANTE, 103) BETWEEN " & vbCrLf & _
                       " (CAST(@FechaDesde AS DATETIME)) AND " & vbCrLf & _
                       " (CAST(@FechaHasta AS DATETIME)) AND " & vbCrLf & _
-                       " (MONTH(CONVERT(DATETIME, CO.FECCOMPROBANTE, 103))) = " & mesConsulta & ")),0) AS GRAVADAINFRECALCULADO5, " & vbCrLf & _
+                       " (MONTH(CONVERT(DATETIME, CO.FECCOMPROBANTE, 103))) = " & mesConsulta & " AND (YEAR(CONVERT(DATETIME, CO.FECCOMPROBANTE, 103))) = " & anioConsulta & ")),0) AS GRAVADAINFRECALCULADO5, " & vbCrLf & _
                       " SUM(COM.IMPORTEEXENTA) AS EXENTAS, SUM(COM.IMPORTEEXENTA * COM.COTIZACION1) AS EXENTASINF,  " & vbCrLf & _
                       " SUM((COM.IMPORTEBASEIMPO + COM.IMPORTEIVA + COM.IMPORTEEXENTA)) AS TOTAL,  " & vbCrLf & _
                       " SUM(((COM.IMPORTEBASEIMPO * COM.COTIZACION1) + (COM.IMPORTEIVA * COM.COTIZACION1) + (COM.IMPORTEEXENTA * COM.COTIZACION1))) AS TOTALINF  " & vbCrLf & _
@@ -380,7 +382,7 @@ Partial Public Class Informes
                       " AND CONVERT(DATETIME, COM.FECCOMPROBANTE, 103) BETWEEN " & vbCrLf & _
                       " (CAST(@FechaDesde AS DATETIME)) AND " & vbCrLf & _
                       " (CAST(@FechaHasta AS DATETIME)) AND " & vbCrLf & _
-                      " (MONTH(CONVERT(DATETIME, FECCOMPROBANTE, 103))) = " & mesConsulta & " "
+                      " (MONTH(CONVERT(DATETIME, FECCOMPROBANTE, 103))) = " & mesConsulta & " AND (YEAR(CONVERT(DATETIME, FECCOMPROBANTE, 103))) = " & anioConsulta & " "
                 Select Case Nulo
                     Case 1
                         sql = sql & " AND COM.CODASIENTO IS NOT NULL "
@@ -480,7 +482,7 @@ Partial Public Class Informes
                       "AND CONVERT(DATETIME, COM.FECCOMPROBANTE, 103) BETWEEN " & vbCrLf & _
                       "(CAST(@FechaDesde AS DATETIME)) AND " & vbCrLf & _
                       "(CAST(@FechaHasta AS DATETIME)) AND " & vbCrLf & _
-                      "(MONTH(CONVERT(DATETIME, FECCOMPROBANTE, 103))) = " & mesConsulta & " "
+                      "(MONTH(CONVERT(DATETIME, FECCOMPROBANTE, 103))) = " & mesConsulta & " AND (YEAR(CONVERT(DATETIME, FECCOMPROBANTE, 103))) = " & anioConsulta & " "
                 Select Case Nulo
                     Case 1
                         sql = sql & " AND COM.CODASIENTO IS NOT NULL "
