@@ -543,7 +543,7 @@ Partial Public Class Informes
                     ds.Tables("Detalle").Rows.Add(dr)
                 Loop
             Catch ex As Exception
-
+                Throw
             End Try
 
         Finally

@@ -41,8 +41,7 @@ Partial Public Class Informes
                     x = x + 1
                 End While
                 ' The Cabecera row is added only after every detail row has been read. If reading
-                ' fails, the empty Catch takes the error and the dataset comes back with the rows
-                ' added so far and no header row.
+                ' fails, the error is passed on to the caller.
                 drow = M_Dataset.Tables("Cabecera").NewRow
                 drow("Campo1") = EmpDescripcion
                 ' Val reads the leading number of the text. "" or "abc" gives 0 and falls back to
@@ -55,6 +54,7 @@ Partial Public Class Informes
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
             Catch ex As Exception
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -271,6 +271,7 @@ Partial Public Class Informes
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
             Catch ex As Exception
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -327,6 +328,7 @@ Partial Public Class Informes
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
             Catch ex As Exception
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -382,6 +384,7 @@ Partial Public Class Informes
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
             Catch ex As Exception
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -444,6 +447,7 @@ Partial Public Class Informes
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
             Catch ex As Exception
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -492,6 +496,7 @@ Partial Public Class Informes
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
             Catch ex As Exception
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -541,6 +546,7 @@ Partial Public Class Informes
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
             Catch ex As Exception
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -614,6 +620,7 @@ Partial Public Class Informes
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
             Catch ex As Exception
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -693,6 +700,7 @@ Partial Public Class Informes
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
             Catch ex As Exception
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
