@@ -413,6 +413,10 @@ Partial Public Class Informes
             Finally
                 dar.Close()
             End Try
+        Catch
+            cnn.Close()
+            ser.Cerrar(cnn)
+            Throw
         Finally
 
         End Try
