@@ -678,12 +678,12 @@ Partial Public Class Informes
                             Else
 
 
-                                ' With both flags set, an account whose running balances ended at
-                                ' zero gets an extra account-only row.
+                                ' With both flags set, an account that read no lines and whose
+                                ' running balances are zero gets an account-only row.
                                 If Incluir_excluir_Cuentas = True And Incluir_excluir_Movimientos = True Then
                                     'SOLO CUENTAS CON SALDOS(EXCLUIR CUENTAS SIN SALDOS)
 
-                                    If acumDebe_activo = 0 And acumHaber_activo = 0 Then
+                                    If acumDebe_activo = 0 And acumHaber_activo = 0 And Not dar2.HasRows Then
 
                                         nueva_fila = ds.Tables("Detalle").NewRow
                                         nueva_fila.Item("Campo1") = dar.Item("NumPlanCuenta")
