@@ -2,7 +2,8 @@ Imports TalnoTec
 
 ''' <summary>
 ''' Informes de TalnoTec.Informes sobre el esquema DsBalance.xsd (tablas Cabecera y Detalle) con
-''' filas que escribe cada prueba: el COA, el informe de errores de RUC y timbrado y el formulario 800.
+''' filas que escribe cada prueba: el COA, el informe de errores de RUC y timbrado, el libro diario y el
+''' formulario 800.
 ''' </summary>
 <Collection("SentBaseDatos")>
 Public Class InformesTests
@@ -66,6 +67,21 @@ Public Class InformesTests
         Assert.Equal(1, timbrado.Tables("Detalle").Rows.Count)
         Assert.Equal("Timbrado incorrecto", timbrado.Tables("Detalle").Rows(0)("Campo6"))
         Assert.Equal(1D, timbrado.Tables("Cabecera").Rows(0)("Numero1"))
+    End Sub
+
+    <Fact>
+    Public Sub LibroDiarioPorNumeroSoloDeLaSucursalElegida()
+        Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (904901, @p0, '1010101001', 'Caja', 1, 5)", Emp)
+        ' Asiento 1 en la sucursal 1 y asiento 2 en la sucursal 2, los dos del 15/03/2024.
+        For Each suc As Integer In {1, 2}
+            Ejecutar("INSERT INTO ASIENTOS(CODASIENTO, CODMONEDA, CODUSUARIO, CODCENTRO, CODSUCURSAL, NUMASIENTO, CODEMPRESA, FECHAASIENTO, COTIZACION1, COTIZACION2, MARCACIERRE, GENERADO, HISTORICO, FECGRA, ELIMINADO) " &
+                     "VALUES (@p0, 1, 1, 1, @p1, @p1, @p2, @p3, 1, 1, 0, 0, 0, @p3, 0)", 904900 + suc, suc, Emp, New Date(2024, 3, 15))
+            Ejecutar("INSERT INTO DETASIENTO(CODDETASIENTO, CODASIENTO, CODPLANCUENTA, IMPORTED, IMPORTEH, COMENTARIO, ELIMINADO) VALUES (@p0, @p0, 904901, 100, 0, 'Venta', 0)", 904900 + suc)
+        Next
+        ' Por Nro. de Asiento, del 1 al 9 de marzo de 2024, solo la sucursal 2.
+        Dim ds As DataSet = New Informes().InfLibroDiario(False, "1", Esquema, Emp, "Empresa de prueba", 1, "", 1, "1", "9", 0, 0, 2, 2, "14",
+                                                         "01/03/2024", "31/03/2024", True, 0, 1, 1, 0, 0)
+        Assert.Equal({"2"}, ds.Tables("Detalle").Rows.Cast(Of DataRow)().Select(Function(f) CStr(f("NroAsiento"))).ToArray())
     End Sub
 
     <Fact>

@@ -80,6 +80,29 @@ Public Class RangosTests
     End Sub
 
     <Fact>
+    Public Sub LibroMayorSumaElSaldoAnteriorEnCadaMovimiento()
+        Asiento()
+        ' Saldo anterior de Caja: 1000 al debe en febrero; el 20/03 vuelve a salir lo que entro el 15/03.
+        Ejecutar("INSERT INTO ASIENTOS(CODASIENTO, CODMONEDA, CODUSUARIO, CODCENTRO, CODSUCURSAL, NUMASIENTO, CODEMPRESA, FECHAASIENTO, COTIZACION1, COTIZACION2, MARCACIERRE, GENERADO, HISTORICO, FECGRA, ELIMINADO) " &
+                 "VALUES (901802, 1, 1, 1, 1, 5, @p0, @p1, 1, 1, 0, 0, 0, @p1, 0), (901803, 1, 1, 1, 1, 9, @p0, @p2, 1, 1, 0, 0, 0, @p2, 0)", Emp, New Date(2024, 2, 10), New Date(2024, 3, 20))
+        Ejecutar("INSERT INTO DETASIENTO(CODDETASIENTO, CODASIENTO, CODPLANCUENTA, IMPORTED, IMPORTEH, COMENTARIO, ELIMINADO) VALUES " &
+                 "(901803, 901802, 901801, 1000, 0, 'Aporte', 0), (901804, 901802, 901802, 0, 1000, 'Aporte', 0), " &
+                 "(901805, 901803, 901802, 500, 0, 'Devolucion', 0), (901806, 901803, 901801, 0, 500, 'Devolucion', 0)")
+        Using frm As New RangoLibroMayor
+            frm.Limpiar()
+            frm.ComboBox1.SelectedIndex = 0
+            ' Con saldo anterior (arrastre 0).
+            frm.CheckBox1.Checked = True
+            frm.Fecha1.Text = "01/03/2024"
+            frm.Fecha2.Text = "31/03/2024"
+            frm.TextBox3.Text = "1"
+            frm.TextBox4.Text = "19"
+            Dim filas As DataRow() = frm.Informe().Tables("Detalle").Select("Campo1 = '1010101001' AND Numero1 > 0", "Numero1")
+            Assert.Equal(New Object() {1500D, 1000D}, filas.Select(Function(f) f("Numero5")).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LibroDiarioPorFechaDeAsiento()
         Asiento()
         Using frm As New RangoLibroDiario
@@ -141,6 +164,16 @@ Public Class RangosTests
     End Sub
 
     <Fact>
+    Public Sub LibroDeComprasMivaSumaElIvaDeCadaLinea()
+        Compra()
+        ' Una segunda linea al 10%: base 2000 e IVA 200.
+        Ejecutar("INSERT INTO MAGICIVA(CODCONCOMPRA, CODIVA, IMPORTE, IMPUESTO) VALUES (901801, @p0, 2200, 200)", Emp)
+        Ejecutar("UPDATE CONCOMPRAS SET IMPORTEGRABADA = 3300, IMPORTEBASEIMPO = 3000, IMPORTEIVA = 300 WHERE CODCONCOMPRA = 901801")
+        Dim fila As DataRow = LibroDeCompras("Libro de Compras MIVA").Rows(0)
+        Assert.Equal({3000D, 300D, 3300D}, {CDec(fila("Numero1")), CDec(fila("Numero2")), CDec(fila("Numero4"))})
+    End Sub
+
+    <Fact>
     Public Sub LibroDeComprasTipoDeGastoConLaRetencionDeRenta()
         Compra()
         Ejecutar("INSERT INTO TIPOGASTO(CODTIPOGASTO, CODEMPRESA, NUMTIPOGASTO, DESTIPOGASTO) VALUES (@p0, @p0, '1', 'Gastos administrativos')", Emp)
@@ -150,6 +183,27 @@ Public Class RangosTests
         Dim fila As DataRow = detalle.Select("Campo2 = '001-001-901801'").Single()
         Assert.Equal({"Papeleria", "1000"}, {CStr(fila("Campo10")), CStr(CDec(fila("Numero1")))})
         Assert.Equal(30D, CDec(detalle.Select("Campo3 = 'IMPORTE RETENCION RENTA'").Single()("Numero3")))
+    End Sub
+
+    <Fact>
+    Public Sub LibroDeComprasTipoDeGastoSeparaElMismoMesDeDosAnios()
+        Compra()
+        Ejecutar("INSERT INTO TIPOGASTO(CODTIPOGASTO, CODEMPRESA, NUMTIPOGASTO, DESTIPOGASTO) VALUES (@p0, @p0, '1', 'Gastos administrativos')", Emp)
+        Ejecutar("INSERT INTO TIPOGASTODET(CODTIPOGASTODET, CODTIPOGASTO, NUMTIPOGASTODET, DESTIPOGASTODET, CODEMPRESA) VALUES (@p0, @p0, '101', 'Papeleria', @p0)", Emp)
+        ' La misma compra en marzo de 2023, con otra retencion de renta.
+        Ejecutar("INSERT INTO CONCOMPRAS(CODCONCOMPRA, CODEMPRESA, CODPROVEEDOR, CODCOMPROBANTE, CODCENTRO, CODSUCURSAL, CODMONEDA, NUMCOMPRA, NUMCOMPROBANTE, FECCOMPROBANTE, ACCION, " &
+                 "COTIZACION1, COTIZACION2, CUENTAD, CUENTAH, IMPORTEEXENTA, IMPORTEGRABADA, IMPORTEBASEIMPO, IMPORTEIVA, NROTIMBRADO) " &
+                 "VALUES (901802, @p0, 901801, @p0, 1, 1, 1, 32, '001-001-901802', @p1, 0, 1, 1, 51, 21, 0, 1100, 1000, 100, '12345678')", Emp, New Date(2023, 3, 10))
+        Ejecutar("UPDATE CONCOMPRAS SET CODTIPOGASTODET = @p0, IMPORTERETENCIONRENTA = CASE CODCONCOMPRA WHEN 901801 THEN 30 ELSE 20 END WHERE CODEMPRESA = @p0", Emp)
+        Using frm As New RangoLibroCompras
+            frm.Text = "Libro de Compras - Tipo de Gasto"
+            frm.ComboBox1.SelectedIndex = 0
+            frm.ComboBox3.SelectedIndex = 0
+            frm.Fecha1.Text = "01/03/2023"
+            frm.Fecha2.Text = "31/03/2024"
+            Dim rentas As DataRow() = frm.Informe().Tables("Detalle").Select("Campo3 = 'IMPORTE RETENCION RENTA'", "Numero3")
+            Assert.Equal({20D, 30D}, rentas.Select(Function(f) CDec(f("Numero3"))).ToArray())
+        End Using
     End Sub
 
     <Fact>
