@@ -38,7 +38,7 @@ Partial Public Class Informes
             sql = " DECLARE @EMPRE AS NUMERIC(9) " & vbCrLf & _
             " SET @EMPRE = " & EmpCodigo & " " & vbCrLf & _
             "  SELECT COM.NUMCOMPROBANTE, COM.CODCOMPROBANTE, RTRIM(COMPRO.DESCOMPROBANTE) AS DESCOMPROBANTE, " & vbCrLf & _
-            " ISNULL (COM.COTIZACION1,0) AS COTIZACION1,ISNULL (CAST (COM.COTIZACION2 AS NUMERIC),0) AS COTIZACION2, ISNULL (COM.CODMONEDA,0) AS CODMONEDA,  " & vbCrLf & _
+            " ISNULL (COM.COTIZACION1,0) AS COTIZACION1,ISNULL (COM.COTIZACION2,0) AS COTIZACION2, ISNULL (COM.CODMONEDA,0) AS CODMONEDA,  " & vbCrLf & _
             " CONVERT(char(10), COM.FECCOMPROBANTE, 103) AS FECCOMPROBANTE, COM.CODCONCOMPRA, COM.NUMCOMPRA,  " & vbCrLf & _
             " (RTRIM(PRO.APELLIDO) + ' ' + RTRIM(PRO.NOMBRE)) AS PROVEEDOR, PRO.RUC, " & vbCrLf & _
             " COM.IMPORTEBASEIMPO AS GRAVADAS, COM.IMPORTEIVA AS IMPUESTOS, COM.IMPORTEEXENTA AS EXENTAS, " & vbCrLf & _
@@ -49,10 +49,10 @@ Partial Public Class Informes
             " ISNULL (STR ((COM.IMPORTEBASEIMPO * COM.COTIZACION1),15,3),0) AS GRAVADASINF,ISNULL (STR ((COM.IMPORTEIVA * COM.COTIZACION1),15,3),0) AS IMPUESTOSINF, " & vbCrLf & _
             " ISNULL (STR (((COM.IMPORTEBASEIMPO + COM.IMPORTEIVA + COM.IMPORTEEXENTA)* (COM.COTIZACION1)),15,3),0) AS TOTALINF, " & vbCrLf & _
             " ISNULL (STR ((COM.IMPORTEEXENTA * COM.COTIZACION1),15,0),0)  AS EXENTASINF," & vbCrLf & _
-            " CAST (ISNULL ((select AVG (com.cotizacion2) " & vbCrLf & _
+            " ISNULL ((select AVG (com.cotizacion2) " & vbCrLf & _
             "  FROM CONCOMPRAS COM, PROVEEDOR PRO  " & vbCrLf & _
             "  WHERE COM.CODEMPRESA = @EMPRE And PRO.CODPROVEEDOR = COM.CODPROVEEDOR " & vbCrLf & _
-            "  " & Me.RangoFecha & "  ),0)AS NUMERIC) AS COTIZACION3 " & vbCrLf & _
+            "  " & Me.RangoFecha & "  ),0) AS COTIZACION3 " & vbCrLf & _
             "  FROM CONCOMPRAS COM, PROVEEDOR PRO, TIPOCOMPROBANTE COMPRO" & vbTab & vbCrLf & _
             "  WHERE COM.CODEMPRESA = @EMPRE AND PRO.CODPROVEEDOR = COM.CODPROVEEDOR" & vbTab & vbCrLf & _
             "  AND COM.CODCOMPROBANTE = COMPRO.CODCOMPROBANTE" & vbTab
@@ -104,6 +104,8 @@ Partial Public Class Informes
             cmd.CommandTimeout = 0
             dar = cmd.ExecuteReader()
             Dim Au As DateTime
+            ' The purchase's rate keeps its decimals here; the class field of the same name is an Integer.
+            Dim tempCotizacion2 As Decimal
             ' This local DataRow hides the class field dr, a SqlDataReader, for the rest of the
             ' method.
             Dim dr As DataRow
@@ -151,9 +153,9 @@ Partial Public Class Informes
                         dr("Numero3") = aux.Text / FactorCambio
                     End If
                 Else
-                    ' COTIZACION2 arrives as a whole number. When it is zero, the average rate
+                    ' COTIZACION2 keeps the decimals of the stored rate. When it is zero, the average rate
                     ' COTIZACION3 takes its place for the divisions below.
-                    Me.tempCotizacion2 = dar.Item("COTIZACION2")
+                    tempCotizacion2 = dar.Item("COTIZACION2")
                     If tempCotizacion2 = 0 Then
                         tempCotizacion2 = dar.Item("cotizacion3")
                     End If

@@ -43,6 +43,8 @@ Partial Public Class Informes
         ser = New ABD
         cnn = ser.Abrir
         Dim CodMoneda As Long
+        ' The document's rate keeps its decimals here; the class field of the same name is an Integer.
+        Dim tempCotizacion2 As Decimal
         Dim NumRef As String
         Dim r As DataRow
         Dim fecha As Date
@@ -50,20 +52,20 @@ Partial Public Class Informes
         Dim FechaDT As DateTime
         Try
             sql = ""
-            ' COTIZACION2 is cast to NUMERIC with no scale, so a rate of 7350.6 arrives as 7351.
+            ' COTIZACION2 keeps the decimals of the stored rate, so 7350.6 stays 7350.6.
             ' COTIZACION3 is the average rate over the same company and dates, ignoring the
             ' status, centre and branch filters. The *INF columns are amount times COTIZACION1,
             ' returned as text by STR with width 15 (3 decimals, exempt with 0).
-            sql = " SELECT COM.NUMCOMPROBANTE,ISNULL (COM.COTIZACION1,0) AS COTIZACION1,ISNULL (CAST (COM.COTIZACION2 AS NUMERIC),0) AS COTIZACION2, ISNULL (COM.CODMONEDA,0) AS CODMONEDA,CONVERT(char(10), COM.FECCOMPROBANTE, 103) AS FECCOMPROBANTE, COM.CODCONVENTAS, COM.NUMVENTA,   " & vbCrLf & _
+            sql = " SELECT COM.NUMCOMPROBANTE,ISNULL (COM.COTIZACION1,0) AS COTIZACION1,ISNULL (COM.COTIZACION2,0) AS COTIZACION2, ISNULL (COM.CODMONEDA,0) AS CODMONEDA,CONVERT(char(10), COM.FECCOMPROBANTE, 103) AS FECCOMPROBANTE, COM.CODCONVENTAS, COM.NUMVENTA,   " & vbCrLf & _
                                   " COM.DESDETICKET, COM.HASTATICKET, (RTRIM(CLI.APELLIDO) + ' ' + RTRIM(CLI.NOMBRE)) AS CLIENTES, RTRIM(CLI.RUC) AS RUC, RTRIM(CLI.NUMCEDULA) AS NUMCEDULA,  " & vbCrLf & _
                                   " COM.IMPORTEBASEIMPO  AS GRAVADAS, COM.IMPORTEIVA  AS IMPUESTOS, ISNULL(COM.ACCION, 0) AS ACCION, ISNULL(COM.ANULADO,0) AS ANULADO, COM.IMPORTEEXENTA  AS EXENTAS,  " & vbCrLf & _
                                   " (COM.IMPORTEBASEIMPO + COM.IMPORTEIVA + COM.IMPORTEEXENTA) AS TOTAL, " & vbCrLf & _
                                   " ISNULL (STR ((COM.IMPORTEBASEIMPO * COM.COTIZACION1),15,3),0) AS GRAVADASINF,ISNULL (STR ((COM.IMPORTEIVA * COM.COTIZACION1),15,3),0) AS IMPUESTOSINF, " & vbCrLf & _
                                   " ISNULL (STR (((COM.IMPORTEBASEIMPO + COM.IMPORTEIVA + COM.IMPORTEEXENTA)* (COM.COTIZACION1)),15,3),0) AS TOTALINF, " & vbCrLf & _
                                   "  ISNULL (STR ((COM.IMPORTEEXENTA * COM.COTIZACION1),15,0),0)  AS EXENTASINF, " & vbCrLf & _
-                                  " CAST (ISNULL ((select AVG (com.cotizacion2) " & vbCrLf & _
+                                  " ISNULL ((select AVG (com.cotizacion2) " & vbCrLf & _
                                   " FROM CONVENTAS COM, CLIENTES CLI  " & vbCrLf & _
-                                  " WHERE COM.CODEMPRESA = " & EmpCodigo & "  AND CLI.CODCLIENTE = COM.CODCLIENTE  AND cast(COM.FECCOMPROBANTE as datetime) BETWEEN cast(@FechaDesde as datetime) AND cast(@FechaHasta as datetime) ),0)AS NUMERIC) AS COTIZACION3  " & vbCrLf & _
+                                  " WHERE COM.CODEMPRESA = " & EmpCodigo & "  AND CLI.CODCLIENTE = COM.CODCLIENTE  AND cast(COM.FECCOMPROBANTE as datetime) BETWEEN cast(@FechaDesde as datetime) AND cast(@FechaHasta as datetime) ),0) AS COTIZACION3  " & vbCrLf & _
                                   " FROM CONVENTAS COM, CLIENTES CLI  " & vbCrLf & _
                                   " WHERE COM.CODEMPRESA = " & EmpCodigo & "  AND CLI.CODCLIENTE = COM.CODCLIENTE "
 
@@ -168,8 +170,7 @@ Partial Public Class Informes
                         End If
                     Else 'INFORME EN MONEDA LOCAL O EXTRANJERO
                         ' Without a fixed factor, the document's own rate is used, falling back to
-                        ' the period average when it is 0. The variable is an Integer, so the rate
-                        ' is a whole number.
+                        ' the period average when it is 0.
                         tempCotizacion2 = dar.Item("COTIZACION2")
                         If tempCotizacion2 = 0 Then tempCotizacion2 = dar.Item("cotizacion3")
                         If MonInforme = dar.Item("CODMONEDA") Then
