@@ -493,7 +493,7 @@ Optional ByVal Redondeo As Integer = 0 _
                                 Catch
                                 End Try
 
-                                If Descripcion.Substring(0, 6).ToUpper = "#LINEA" Then
+                                If Descripcion.ToUpper.StartsWith("#LINEA") Then
 
                                     Dim Numero As String
                                     Dim Numero2 As String
