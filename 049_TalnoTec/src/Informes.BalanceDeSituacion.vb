@@ -361,12 +361,10 @@ Partial Public Class Informes
                                                 dr("Campo3") = Vect_de_Ceros
                                                 dr("Numero2") = TOTALYGANANCIA
                                                 dr("Numero1") = TOTALYGANANCIA
-                                                ' Keeps the first nonzero level-2 balance of the
-                                                ' current pass. Level-5 rows repeat it in Numero1,
-                                                ' and the value is reset after each pass.
-                                                If TotalSubcuenta2 = 0 Then
-                                                    TotalSubcuenta2 = TOTALYGANANCIA
-                                                End If
+                                                ' Keeps the balance of the latest level-2 group.
+                                                ' Level-5 rows repeat it in Numero1, and the value
+                                                ' is reset after each pass.
+                                                TotalSubcuenta2 = TOTALYGANANCIA
                                                 ' Numero6 is filled only for level-2 rows whose
                                                 ' matched prefix is liabilities or equity.
                                                 If Orden = Val(Pasivo) Or Orden = Val(Patrimonio) Then
