@@ -580,6 +580,7 @@ Registrar:
                 ds.Tables("Cabecera").Rows.Add(dr)
 
             Catch
+                Throw
 
             Finally
                 dar.Close()
@@ -653,6 +654,7 @@ Registrar:
                 ds.Tables("Cabecera").Rows.Add(dr)
 
             Catch
+                Throw
 
             Finally
                 dar.Close()
@@ -726,6 +728,7 @@ Registrar:
                 ds.Tables("Cabecera").Rows.Add(dr)
 
             Catch
+                Throw
 
             Finally
                 dar.Close()
