@@ -37,6 +37,8 @@ Partial Public Class Informes
         Colum = "mes" & Str(Mes).Trim
 
         Redondeo = 0
+        ' A factor of 0 means no conversion.
+        If FactorCambio = 0 Then FactorCambio = 1
 
         ds.Dispose()
         ds = New DataSet
