@@ -392,7 +392,9 @@ Partial Public Class Informes
                                         End Select
 
                                         dr("Campo1") = TEXTOIMPHABER
-                                        ds.Tables("Detalle").Rows.Add(dr)
+                                        ' Rows above DesdeNivel are built, so their heading and
+                                        ' subtotal still reach the rows below, but are not listed.
+                                        If Nivel >= Val(DesdeNivel) Then ds.Tables("Detalle").Rows.Add(dr)
                                         ' These assignments still reach the row after Rows.Add,
                                         ' because the DataRow is already attached to the table.
                                         dr("Campo10") = EmpDescripcion

@@ -230,8 +230,8 @@ Partial Public Class Informes
                                 Catch ex As Exception
 
                                 End Try
-                                ' Only HastaNivel filters rows; DesdeNivel goes only to the
-                                ' header. CDbl throws on a non-numeric HastaNivel, and the Catch
+                                ' HastaNivel filters rows here and DesdeNivel where the row is
+                                ' listed. CDbl throws on a non-numeric HastaNivel, and the Catch
                                 ' around dar2 then passes the error on to the caller.
                                 If nivel <= CDbl(HastaNivel) Then
                                     If ASaldoDebe <> 0 Then
@@ -331,8 +331,10 @@ Partial Public Class Informes
                                         Rows("Campo1") = CtaTitulo
 
                                         ' The row is already in the table at this point, and the
-                                        ' fields set after Add still land in it.
-                                        ds.Tables("Detalle").Rows.Add(Rows)
+                                        ' fields set after Add still land in it. Rows above
+                                        ' DesdeNivel are built, so their heading and subtotal still
+                                        ' reach the rows below, but are not listed.
+                                        If nivel >= Val(DesdeNivel) Then ds.Tables("Detalle").Rows.Add(Rows)
                                         Rows("Campo10") = EmpDescripcion
                                         If Val(Tamano_Titulo) = 0 Then
                                             Tamano_Titulo = 14
@@ -648,7 +650,7 @@ Partial Public Class Informes
                                                 Rows("Numero1") = CalculoPatrimonio
                                         End Select
                                         Rows("Campo1") = Incio_Fin
-                                        ds.Tables("Detalle").Rows.Add(Rows)
+                                        If nivel >= Val(DesdeNivel) Then ds.Tables("Detalle").Rows.Add(Rows)
                                         Rows("Campo10") = EmpDescripcion
                                         If Val(Tamano_Titulo) = 0 Then
                                             Tamano_Titulo = 14
