@@ -2,8 +2,9 @@ Imports TalnoTec
 
 ''' <summary>
 ''' Informes de TalnoTec.Informes sobre el esquema DsBalance.xsd (tablas Cabecera y Detalle) con
-''' filas que escribe cada prueba: el COA, el informe de errores de RUC y timbrado, el libro diario y el
-''' formulario 800.
+''' filas que escribe cada prueba: el COA, el informe de errores de RUC y timbrado, el libro diario, el
+''' formulario 800, el libro de ventas con varios IVA, el saldo de una cuenta, el resultado del periodo
+''' y el balance de situacion PNUD.
 ''' </summary>
 <Collection("SentBaseDatos")>
 Public Class InformesTests
@@ -14,7 +15,8 @@ Public Class InformesTests
     Public Sub New()
         Preparar()
         For Each t As String In {"DETASIENTO WHERE CODASIENTO IN (SELECT CODASIENTO FROM ASIENTOS WHERE CODEMPRESA = @p0)", "ASIENTOS WHERE CODEMPRESA = @p0",
-                                 "MAGICIVA WHERE CODIVA = @p0", "CONCOMPRAS WHERE CODEMPRESA = @p0", "PROVEEDOR WHERE CODEMPRESA = @p0", "TIPOCOMPROBANTE WHERE CODEMPRESA = @p0",
+                                 "MAGICIVA WHERE CODIVA = @p0", "MAGICIVA WHERE CODCONVENTAS IN (SELECT CODCONVENTAS FROM CONVENTAS WHERE CODEMPRESA = @p0)",
+                                 "CONVENTAS WHERE CODEMPRESA = @p0", "CLIENTES WHERE CODEMPRESA = @p0", "CONCOMPRAS WHERE CODEMPRESA = @p0", "PROVEEDOR WHERE CODEMPRESA = @p0", "TIPOCOMPROBANTE WHERE CODEMPRESA = @p0",
                                  "IVA WHERE CODEMPRESA = @p0", "PLANCUENTAS WHERE CODEMPRESA = @p0", "CONPARAMETRO WHERE CODEMPRESA = @p0", "EMPRESA WHERE CODEMPRESA = @p0"}
             Ejecutar("DELETE FROM " & t, Emp)
         Next
@@ -35,6 +37,71 @@ Public Class InformesTests
                  "VALUES (@p0, @p1, @p2, @p1, 1, 1, 1, @p0, @p3, @p4, 0, 1, 1, 51, 21, 0, @p5, @p6, @p7, @p8)",
                  cod, Emp, proveedor, "001-001-" & cod, New Date(2024, 3, 10), base * 1.1D, base, base / 10, timbrado)
         Ejecutar("INSERT INTO MAGICIVA(CODCONCOMPRA, CODIVA, IMPORTE, IMPUESTO) VALUES (@p0, @p1, @p2, @p3)", cod, Emp, base * 1.1D, base / 10)
+    End Sub
+
+    ''' <summary>Caja (1010101001) al debe y Proveedores (2010101001) al haber, 500, el 15/03/2024.</summary>
+    Private Sub Asiento()
+        Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (904901, @p0, '1010101001', 'Caja', 1, 5)", Emp)
+        Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (904902, @p0, '2010101001', 'Proveedores', 1, 5)", Emp)
+        Ejecutar("INSERT INTO ASIENTOS(CODASIENTO, CODMONEDA, CODUSUARIO, CODCENTRO, CODSUCURSAL, NUMASIENTO, CODEMPRESA, FECHAASIENTO, COTIZACION1, COTIZACION2, MARCACIERRE, GENERADO, HISTORICO, FECGRA, ELIMINADO) " &
+                 "VALUES (904901, 1, 1, 1, 1, 7, @p0, @p1, 1, 1, 0, 0, 0, @p1, 0)", Emp, New Date(2024, 3, 15))
+        Ejecutar("INSERT INTO DETASIENTO(CODDETASIENTO, CODASIENTO, CODPLANCUENTA, IMPORTED, IMPORTEH, COMENTARIO, ELIMINADO) VALUES (904901, 904901, 904901, 500, 0, 'Pago', 0)")
+        Ejecutar("INSERT INTO DETASIENTO(CODDETASIENTO, CODASIENTO, CODPLANCUENTA, IMPORTED, IMPORTEH, COMENTARIO, ELIMINADO) VALUES (904902, 904901, 904902, 0, 500, 'Pago', 0)")
+    End Sub
+
+    ''' <summary>Venta del 20/03/2024 a su propio cliente, con ACCION 0 y sin asiento; codiva es el CODIVA en SQL (NULL: IVA por linea en MAGICIVA).</summary>
+    Private Sub Venta(ByVal cod As Long, ByVal moneda As Integer, ByVal cotizacion As Decimal, ByVal codiva As String, ByVal base As Decimal, ByVal iva As Decimal, ByVal exenta As Decimal)
+        Ejecutar("INSERT INTO CLIENTES(CODCLIENTE, CODEMPRESA, NUMCLIENTE, APELLIDO, NOMBRE, RUC) VALUES (@p0, @p1, '20', 'Cliente', 'Uno', '80054321-0')", cod, Emp)
+        Ejecutar("INSERT INTO CONVENTAS(CODCONVENTAS, CODEMPRESA, CODCLIENTE, CODCOMPROBANTE, CODCENTRO, CODSUCURSAL, CODMONEDA, CODIVA, NUMVENTA, NUMCOMPROBANTE, FECCOMPROBANTE, ANULADO, ACCION, " &
+                 "COTIZACION1, COTIZACION2, IMPORTEEXENTA, IMPORTEGRABADA, IMPORTEBASEIMPO, IMPORTEIVA) " &
+                 "VALUES (@p0, @p1, @p0, @p1, 1, 1, @p2, " & codiva & ", @p3, @p3, @p4, 0, 0, @p5, @p5, @p6, @p7, @p8, @p9)",
+                 cod, Emp, moneda, "001-001-" & cod, New Date(2024, 3, 20), cotizacion, exenta, base + iva, base, iva)
+    End Sub
+
+    ''' <summary>Libro de ventas con varios IVA en moneda 1, sin factor de cambio, con candecimales decimales.</summary>
+    Private Function LibroVentasMIVA(ByVal candecimales As Integer) As DataRow
+        Dim ds As DataSet = New Informes().InfLibroVentasMIVA(Esquema, Emp, "Empresa de prueba", 1, "", "01/03/2024", "31/03/2024", 0, True, 1, False, 0, 0, 0, 0, "14", candecimales, 0, 1, 1, 0)
+        Return ds.Tables("Detalle").Rows.Cast(Of DataRow)().Single()
+    End Function
+
+    <Fact>
+    Public Sub LibroVentasMIVASumaElIvaDeCadaLinea()
+        ' Dos lineas al 10% y una exenta (0%) en MAGICIVA.
+        Ejecutar("INSERT INTO IVA(CODIVA, CODEMPRESA, NUMIVA, DESIVA, PORCENTAJEIVA, COHEFICIENTE) VALUES (904990, @p0, 'EX', 'Exenta', 0, 1)", Emp)
+        Venta(904931, 1, 1, "NULL", 1500, 150, 200)
+        Ejecutar("INSERT INTO MAGICIVA(CODCONVENTAS, CODIVA, IMPORTE, IMPUESTO) VALUES (904931, @p0, 1100, 100)", Emp)
+        Ejecutar("INSERT INTO MAGICIVA(CODCONVENTAS, CODIVA, IMPORTE, IMPUESTO) VALUES (904931, @p0, 550, 50)", Emp)
+        Ejecutar("INSERT INTO MAGICIVA(CODCONVENTAS, CODIVA, IMPORTE, IMPUESTO) VALUES (904931, 904990, 200, 0)")
+        Dim fila As DataRow = LibroVentasMIVA(0)
+        Assert.Equal({1500D, 150D, 1850D}, {CDec(fila("Numero1")), CDec(fila("Numero2")), CDec(fila("Numero4"))})
+    End Sub
+
+    <Fact>
+    Public Sub LibroVentasMIVAConvierteConLaCotizacionConDecimales()
+        ' Venta en moneda 2 a 7350,5: base 1000 e IVA 100 en esa moneda.
+        Venta(904932, 2, 7350.5D, CStr(Emp), 1000, 100, 0)
+        Dim fila As DataRow = LibroVentasMIVA(2)
+        Assert.Equal({1000D, 100D}, {CDec(fila("Numero1")), CDec(fila("Numero2"))})
+    End Sub
+
+    <Fact>
+    Public Sub SaldoSinFactorDeCambio()
+        Asiento()
+        Dim saldos As Decimal() = New Informes().Saldo("101", Emp, 1, "01/01/2024", "31/12/2024", "1", "2", "3", "4", "5", "6", "7", "8", 0, 0, 0, 0)
+        Assert.Equal({500D, 500D, 0D, 1D}, {saldos(1), saldos(2), saldos(3), saldos(4)})
+    End Sub
+
+    <Fact>
+    Public Sub ResultadoDelPeriodoSinIngresosNiEgresos()
+        Asiento()
+        Assert.Equal(0D, New Informes().CalculoResultado(Esquema, Emp, "Empresa de prueba", 1, "", "01/01/2024", "31/12/2024", "1", "2", "3", "4", "5", "6", "7", "8", 0, 0, 0, 0, "14"))
+    End Sub
+
+    <Fact>
+    Public Sub BalanceDeSituacionPNUDConElPasivo()
+        Asiento()
+        Dim ds As DataSet = New Informes().InfBalandeDeSituacionPNUD(Esquema, Emp, "Empresa de prueba", 1, "", "01/01/2024", "31/12/2024", "1", "2", "4", "5", "6", "3", "7", "8", "1", "5", 0, 0, 0, 0, "14", 1, 1, 2)
+        Assert.Equal(500D, CDec(ds.Tables("Detalle").Select("Campo2 = '2010101001'").Single()("Numero5")))
     End Sub
 
     <Fact>
