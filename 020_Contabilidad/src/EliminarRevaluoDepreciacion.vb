@@ -164,24 +164,14 @@ Public Class EliminarRevaluoDepreciacion
         For Each Nodo As XmlNode In Doc("configuration")("Usuario")
             If Nodo.Name = "add" Then
                 If Nodo.Attributes.GetNamedItem("key").Value = "MadreColor1" Then
-                    TopLeftColor.Color = LeerColor(Nodo.Attributes.GetNamedItem("value").Value.ToString)
+                    TopLeftColor.Color = ColorDesdeNombre(Nodo.Attributes.GetNamedItem("value").Value.ToString)
                 End If
                 If Nodo.Attributes.GetNamedItem("key").Value = "MadreColor2" Then
-                    BottomRightColor.Color = LeerColor(Nodo.Attributes.GetNamedItem("value").Value.ToString)
+                    BottomRightColor.Color = ColorDesdeNombre(Nodo.Attributes.GetNamedItem("value").Value.ToString)
                 End If
             End If
         Next
     End Sub
-
-    ' Color.Name holds a known colour name or, for any other colour, its ARGB value in hex.
-    Private Function LeerColor(ByVal valor As String) As System.Drawing.Color
-        Dim argb As Integer
-        Dim c As System.Drawing.Color = System.Drawing.Color.FromName(valor)
-        If Not c.IsKnownColor AndAlso Integer.TryParse(valor, Globalization.NumberStyles.HexNumber, Globalization.CultureInfo.InvariantCulture, argb) Then
-            c = System.Drawing.Color.FromArgb(argb)
-        End If
-        Return c
-    End Function
 
     Private Sub _Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         '***  CONFIGURACIONES DEL FORM

@@ -108,18 +108,6 @@ Public Class HistoricoComisiones
     End Sub
 
     ''' <summary>
-    ''' Known names go through Color.FromName; a hex ARGB name, as Color.Name gives for a custom
-    ''' colour, is parsed as that value.
-    ''' </summary>
-    Private Function ColorDesdeNombre(ByVal nombre As String) As Color
-        Dim c As Color = Color.FromName(nombre)
-        If c.IsKnownColor Then Return c
-        Dim argb As Integer
-        If Integer.TryParse(nombre, System.Globalization.NumberStyles.HexNumber, Nothing, argb) Then Return Color.FromArgb(argb)
-        Return c
-    End Function
-
-    ''' <summary>
     ''' Writes the colours to the same keys and saves the whole file. Only keys already present are
     ''' updated; none are added.
     ''' </summary>

@@ -146,29 +146,19 @@ Public Class HistoricoComisionesUltimo
                     End If
                 End If
                 ' Color.FromName does not fail on an unknown name. It returns a colour whose
-                ' components are all zero; LeerColor also reads the hex name of a custom colour.
+                ' components are all zero; ColorDesdeNombre also reads the hex name of a custom colour.
                 If (nodo.Attributes.GetNamedItem("key").Value = Me.Name.ToString + "Color1") Then
-                    TopLeftColor.Color = LeerColor(nodo.Attributes.GetNamedItem("value").Value.ToString)
+                    TopLeftColor.Color = ColorDesdeNombre(nodo.Attributes.GetNamedItem("value").Value.ToString)
                 End If
 
                 If (nodo.Attributes.GetNamedItem("key").Value = Me.Name.ToString + "Color2") Then
-                    BottomRightColor.Color = LeerColor(nodo.Attributes.GetNamedItem("value").Value.ToString)
+                    BottomRightColor.Color = ColorDesdeNombre(nodo.Attributes.GetNamedItem("value").Value.ToString)
                 End If
 
             End If
         Next
         '*************************************************************************
     End Sub
-
-    ' Color.Name holds a known colour name or, for any other colour, its ARGB value in hex.
-    Private Function LeerColor(ByVal valor As String) As System.Drawing.Color
-        Dim argb As Integer
-        Dim c As System.Drawing.Color = System.Drawing.Color.FromName(valor)
-        If Not c.IsKnownColor AndAlso Integer.TryParse(valor, Globalization.NumberStyles.HexNumber, Globalization.CultureInfo.InvariantCulture, argb) Then
-            c = System.Drawing.Color.FromArgb(argb)
-        End If
-        Return c
-    End Function
 
     Private Sub _Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         'Funcion para escribir en el archivo xml

@@ -108,7 +108,7 @@ Public Class InfCompras
                 If elementoxml.Attributes.GetNamedItem("key").Value = "VentasContabilidadColor1" Then
                     ' Color.FromName expects a known colour name. An unknown name gives a colour
                     ' with all ARGB components zero.
-                    Me.TopLeftColor.Color = LeerColor(elementoxml.Attributes.GetNamedItem("value").Value.ToString)
+                    Me.TopLeftColor.Color = ColorDesdeNombre(elementoxml.Attributes.GetNamedItem("value").Value.ToString)
 
                 End If
 
@@ -116,22 +116,12 @@ Public Class InfCompras
                 'VERIFICA QUE HAYA EN EL ARCHIVO DATOS COMPLETOS
                 '   CASO CONTRARIO NO LEE
                 If elementoxml.Attributes.GetNamedItem("key").Value = "VentasContabilidadColor2" Then
-                    Me.BottomRightColor.Color = LeerColor(elementoxml.Attributes.GetNamedItem("value").Value.ToString)
+                    Me.BottomRightColor.Color = ColorDesdeNombre(elementoxml.Attributes.GetNamedItem("value").Value.ToString)
 
                 End If
             End If
         Next
     End Sub
-
-    ' Color.Name holds a known colour name or, for any other colour, its ARGB value in hex.
-    Private Function LeerColor(ByVal valor As String) As Color
-        Dim argb As Integer
-        Dim c As Color = Color.FromName(valor)
-        If Not c.IsKnownColor AndAlso Integer.TryParse(valor, Globalization.NumberStyles.HexNumber, Globalization.CultureInfo.InvariantCulture, argb) Then
-            c = Color.FromArgb(argb)
-        End If
-        Return c
-    End Function
 
     ''' <summary>
     ''' Fonts and handlers are set first, then the labels, then today's date in both boxes. The

@@ -32,7 +32,7 @@ Public Class InfVentas
     Private Sub ColorChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TopLeftColor.ColorChanged, BottomRightColor.ColorChanged
         Me.Refresh()
         ' Colour names are kept as text because Closing writes them back and Configuraciones reads
-        ' them with LeerColor, which also accepts the hex ARGB name of a custom colour.
+        ' them with ColorDesdeNombre, which also accepts the hex ARGB name of a custom colour.
         Color1 = Me.TopLeftColor.Color.Name.ToString
         Color2 = Me.BottomRightColor.Color.Name.ToString
     End Sub
@@ -90,22 +90,12 @@ Public Class InfVentas
                     End If
                 End If
                 If _node.Attributes.GetNamedItem("key").Value = "VentasContabilidadColor1" Then _
-                    Me.TopLeftColor.Color = LeerColor(_node.Attributes.GetNamedItem("value").Value.ToString)
+                    Me.TopLeftColor.Color = ColorDesdeNombre(_node.Attributes.GetNamedItem("value").Value.ToString)
                 If _node.Attributes.GetNamedItem("key").Value = "VentasContabilidadColor2" Then _
-                    Me.BottomRightColor.Color = LeerColor(_node.Attributes.GetNamedItem("value").Value.ToString)
+                    Me.BottomRightColor.Color = ColorDesdeNombre(_node.Attributes.GetNamedItem("value").Value.ToString)
             End If
         Next
     End Sub
-
-    Private Function LeerColor(ByVal valor As String) As System.Drawing.Color
-        ' A named colour is read by name; a custom colour's Name is its ARGB value in hex.
-        Dim c As System.Drawing.Color = System.Drawing.Color.FromName(valor)
-        Dim argb As Integer
-        If Not c.IsKnownColor AndAlso Integer.TryParse(valor, System.Globalization.NumberStyles.HexNumber, Nothing, argb) Then
-            c = System.Drawing.Color.FromArgb(argb)
-        End If
-        Return c
-    End Function
 
     Private Sub VentasContabilidad_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         AsignarEventos(Me)

@@ -14,7 +14,7 @@ Public Class Modulos
 
     ''' <summary>
     ''' Color1 and Color2 keep colour names for Modulos_Closing to write back, and Configuraciones
-    ''' reads the same names with Color.FromName.
+    ''' reads the same names with ColorDesdeNombre.
     ''' </summary>
     Private Sub ColorChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BottomRightColor.ColorChanged, TopLeftColor.ColorChanged
         Me.Refresh()
@@ -95,16 +95,6 @@ Public Class Modulos
         Next
 
     End Sub
-
-    ' Names of colours with no predefined name are their ARGB value in hexadecimal.
-    Private Function ColorDesdeNombre(ByVal nombre As String) As Drawing.Color
-        Dim c As Drawing.Color = Drawing.Color.FromName(nombre)
-        Dim argb As Integer
-        If Not c.IsKnownColor AndAlso Integer.TryParse(nombre, Globalization.NumberStyles.HexNumber, Nothing, argb) Then
-            Return Drawing.Color.FromArgb(argb)
-        End If
-        Return c
-    End Function
 
     ''' <summary>
     ''' Writes the window state and colours back into the same file on every close. It only updates

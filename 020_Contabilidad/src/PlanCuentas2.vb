@@ -78,7 +78,7 @@ Public Class PlanCuentas2
     ''' <summary>
     ''' Reads ElriVo.xml from the folder of the executing assembly. Under configuration/Usuario,
     ''' the "add" entry keyed by the form name holds "1" for maximized, and the keys name &amp;
-    ''' "Color1"/"Color2" hold colour names for Color.FromName.
+    ''' "Color1"/"Color2" hold colour names for ColorDesdeNombre.
     ''' </summary>
     Private Sub Configuraciones()
 
@@ -108,16 +108,6 @@ Public Class PlanCuentas2
             End If
         Next
     End Sub
-
-    ' Named colours are stored by name; custom colours are stored as their ARGB hex value.
-    Private Function ColorDesdeNombre(ByVal nombre As String) As Color
-        Dim c As Color = System.Drawing.Color.FromName(nombre)
-        Dim argb As Integer
-        If Not c.IsKnownColor AndAlso Integer.TryParse(nombre, NumberStyles.HexNumber, CultureInfo.InvariantCulture, argb) Then
-            c = System.Drawing.Color.FromArgb(argb)
-        End If
-        Return c
-    End Function
 
     ''' <summary>
     ''' Writes back only the keys that already exist in the file. Missing entries are never added,

@@ -100,6 +100,17 @@ Public Module Principal
         Next
     End Sub
 
+    ''' <summary>
+    ''' Color guardado en ElriVo.xml por su Color.Name: un nombre conocido, o el valor ARGB en
+    ''' hexadecimal de un color elegido fuera de ellos, que Color.FromName no lee.
+    ''' </summary>
+    Public Function ColorDesdeNombre(ByVal nombre As String) As Color
+        Dim c As Color = Color.FromName(nombre)
+        Dim argb As Integer
+        If Not c.IsKnownColor AndAlso Integer.TryParse(nombre, Globalization.NumberStyles.HexNumber, Globalization.CultureInfo.InvariantCulture, argb) Then c = Color.FromArgb(argb)
+        Return c
+    End Function
+
     ' Esc (27) closes the form that holds the control.
     Private Sub Salir(ByVal sender As Object, ByVal e As KeyPressEventArgs)
         If Asc(e.KeyChar) = 27 Then

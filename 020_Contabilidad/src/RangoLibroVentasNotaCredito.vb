@@ -577,13 +577,6 @@ Public Class RangoLibroVentasNotaCredito
             End If
         Next
     End Sub
-    ' A named colour is read by name; a custom colour's Name is its ARGB value in hex.
-    Private Function ColorDesdeNombre(ByVal nombre As String) As System.Drawing.Color
-        Dim c As System.Drawing.Color = System.Drawing.Color.FromName(nombre)
-        Dim argb As Integer
-        If Not c.IsKnownColor AndAlso Integer.TryParse(nombre, System.Globalization.NumberStyles.HexNumber, Nothing, argb) Then c = System.Drawing.Color.FromArgb(argb)
-        Return c
-    End Function
     ''' <summary>
     ''' Rewrites only keys that already exist in the file, and a missing key is not added. The whole
     ''' document is saved back to the same path.

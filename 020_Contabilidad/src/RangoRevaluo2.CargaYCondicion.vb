@@ -231,13 +231,6 @@ Partial Public Class RangoRevaluo2
         Next
 
     End Sub
-    ' A named colour is read by name; a custom colour's Name is its ARGB value in hex.
-    Private Function ColorDesdeNombre(ByVal nombre As String) As System.Drawing.Color
-        Dim c As System.Drawing.Color = System.Drawing.Color.FromName(nombre)
-        Dim argb As Integer
-        If Not c.IsKnownColor AndAlso Integer.TryParse(nombre, System.Globalization.NumberStyles.HexNumber, Nothing, argb) Then c = System.Drawing.Color.FromArgb(argb)
-        Return c
-    End Function
     ''' <summary>
     ''' Writes Color1 and Color2 back on every close. It only updates keys that already exist in the
     ''' file, and keys that are absent are not added.

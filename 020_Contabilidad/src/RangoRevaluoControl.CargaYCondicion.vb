@@ -210,13 +210,6 @@ Partial Public Class RangoRevaluoControl
             End If
         Next
     End Sub
-    ' A named colour is read by name; a custom colour's Name is its ARGB value in hex.
-    Private Function ColorDesdeNombre(ByVal nombre As String) As System.Drawing.Color
-        Dim c As System.Drawing.Color = System.Drawing.Color.FromName(nombre)
-        Dim argb As Integer
-        If Not c.IsKnownColor AndAlso Integer.TryParse(nombre, System.Globalization.NumberStyles.HexNumber, Nothing, argb) Then c = System.Drawing.Color.FromArgb(argb)
-        Return c
-    End Function
     Private Sub RangoRevaluo2_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         Dim appLocation As String
         Dim appLocation0 As String
