@@ -739,9 +739,7 @@ WHERE CODTIPOGASTODET = " & codigo_de_busqueda & " AND CODEMPRESA = " & codigo_e
                 bd.Cerrar(cnn)
             End Try
         Finally
-            If cnn.State <> ConnectionState.Closed Then
-                bd.Cerrar(cnn)
-            End If
+            bd.Cerrar(cnn)
         End Try
 
     End Function

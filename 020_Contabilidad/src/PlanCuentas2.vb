@@ -1,7 +1,6 @@
 Imports System.Drawing.Drawing2D
 Imports System.Xml
 Imports System.IO
-Imports System.Globalization
 
 Namespace Contabilidad
 Public Class PlanCuentas2

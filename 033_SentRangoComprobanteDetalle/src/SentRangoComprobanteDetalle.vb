@@ -184,7 +184,7 @@ Public Class SentRangoComprobanteDetalle
                 ser.Cerrar(sqlc)
             End Try
         Finally
-            If sqlc.State <> ConnectionState.Closed Then ser.Cerrar(sqlc)
+            ser.Cerrar(sqlc)
         End Try
 
     End Function

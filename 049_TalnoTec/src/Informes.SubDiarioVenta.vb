@@ -356,10 +356,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
-            If cnn.State <> System.Data.ConnectionState.Closed Then
-                cnn.Close()
-                ser.Cerrar(cnn)
-            End If
+            ser.Cerrar(cnn)
         End Try
         Return ds
     End Function

@@ -61,10 +61,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
-            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
-                cnn.Close()
-                ser.Cerrar(cnn)
-            End If
+            ser.Cerrar(cnn)
         End Try
         Return M_Dataset
     End Function
@@ -216,18 +213,9 @@ Partial Public Class Informes
         Catch ex As Exception
             Throw
         Finally
-            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
-                cnn.Close()
-                ser.Cerrar(cnn)
-            End If
-            If cnn2 IsNot Nothing AndAlso cnn2.State <> ConnectionState.Closed Then
-                cnn2.Close()
-                ser2.Cerrar(cnn2)
-            End If
-            If cnn3 IsNot Nothing AndAlso cnn3.State <> ConnectionState.Closed Then
-                cnn3.Close()
-                ser3.Cerrar(cnn3)
-            End If
+            ser.Cerrar(cnn)
+            ser2.Cerrar(cnn2)
+            ser3.Cerrar(cnn3)
         End Try
         Return M_Dataset
     End Function
@@ -278,10 +266,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
-            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
-                cnn.Close()
-                ser.Cerrar(cnn)
-            End If
+            ser.Cerrar(cnn)
         End Try
         Return M_Dataset
     End Function
@@ -335,10 +320,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
-            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
-                cnn.Close()
-                ser.Cerrar(cnn)
-            End If
+            ser.Cerrar(cnn)
         End Try
         Return M_Dataset
     End Function
@@ -391,10 +373,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
-            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
-                cnn.Close()
-                ser.Cerrar(cnn)
-            End If
+            ser.Cerrar(cnn)
         End Try
         Return M_Dataset
     End Function
@@ -454,10 +433,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
-            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
-                cnn.Close()
-                ser.Cerrar(cnn)
-            End If
+            ser.Cerrar(cnn)
         End Try
         Return M_Dataset
     End Function
@@ -503,10 +479,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
-            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
-                cnn.Close()
-                ser.Cerrar(cnn)
-            End If
+            ser.Cerrar(cnn)
         End Try
         Return M_Dataset
     End Function
@@ -553,10 +526,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
-            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
-                cnn.Close()
-                ser.Cerrar(cnn)
-            End If
+            ser.Cerrar(cnn)
         End Try
         Return M_Dataset
     End Function
@@ -627,10 +597,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
-            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
-                cnn.Close()
-                ser.Cerrar(cnn)
-            End If
+            ser.Cerrar(cnn)
         End Try
         Return M_Dataset
     End Function
@@ -707,10 +674,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
-            If cnn IsNot Nothing AndAlso cnn.State <> ConnectionState.Closed Then
-                cnn.Close()
-                ser.Cerrar(cnn)
-            End If
+            ser.Cerrar(cnn)
         End Try
         Return M_Dataset
     End Function
