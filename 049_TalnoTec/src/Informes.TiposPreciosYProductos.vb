@@ -39,12 +39,14 @@ Partial Public Class Informes
                 Dr.Item("Numero1") = Total
                 Ds.Tables("Cabecera").Rows.Add(Dr)
             Catch
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
                 ser.Cerrar(cnn)
             End Try
         Finally
+            ser.Cerrar(cnn)
         End Try
         Return Ds
     End Function
@@ -92,6 +94,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
+            ser.Cerrar(cnn)
         End Try
         Return Ds
     End Function
@@ -138,6 +141,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
+            ser.Cerrar(cnn)
         End Try
         Return Ds
     End Function
@@ -183,6 +187,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
+            ser.Cerrar(cnn)
         End Try
         Return Ds
     End Function
@@ -232,6 +237,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
+            ser.Cerrar(cnn)
         End Try
         Return Ds
     End Function
@@ -279,12 +285,14 @@ RTRIM (Z.DESZONA) AS DESZONA, RTRIM(C.FECGRA) AS FECGRA, RTRIM(U.DESUSUARIO) AS 
                 Dr.Item("Numero1") = Total
                 Ds.Tables("Cabecera").Rows.Add(Dr)
             Catch
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
                 ser.Cerrar(cnn)
             End Try
         Finally
+            ser.Cerrar(cnn)
         End Try
         Return Ds
     End Function
@@ -334,6 +342,7 @@ RTRIM (Z.DESZONA) AS DESZONA, RTRIM(C.FECGRA) AS FECGRA, RTRIM(U.DESUSUARIO) AS 
                 ser.Cerrar(cnn)
             End Try
         Finally
+            ser.Cerrar(cnn)
         End Try
         Return Ds
 
@@ -390,6 +399,7 @@ AND S.CODSUCURSAL = PR.CODSUCURSAL AND PP.CODPRIORIDAD = PR.CODPRIORIDAD AND M.C
                 ser.Cerrar(cnn)
             End Try
         Finally
+            ser.Cerrar(cnn)
         End Try
         Return Ds
 
@@ -462,13 +472,16 @@ AND P.CODDESCUENTO = D.CODDESCUENTO "
                 Dr.Item("Numero1") = tot
                 Ds.Tables("Cabecera").Rows.Add(Dr)
             Catch
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
                 ser.Cerrar(cnn)
             End Try
         Catch
+            Throw
         Finally
+            ser.Cerrar(cnn)
         End Try
 
         Return Ds
