@@ -56,6 +56,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
+            ser.Cerrar(cnn)
         End Try
         Return DsInforme
     End Function
@@ -84,9 +85,9 @@ Partial Public Class Informes
                     Dr("Campo1") = dar("NUMTIPOPAGO")
                     Dr("Campo2") = dar("DESTIPOPAGO")
                     ' Only a PRIORIDAD of exactly 1 is shown as "SI"; every other value shows
-                    ' "NO". A null PRIORIDAD makes this conversion throw. The empty Catch then
-                    ' stops the loop, and no header row is added.
-                    Dim Prioridadint As Integer = dar("PRIORIDAD")
+                    ' "NO". A null PRIORIDAD is shown as "NO".
+                    Dim Prioridadint As Integer = 0
+                    If Not IsDBNull(dar("PRIORIDAD")) Then Prioridadint = dar("PRIORIDAD")
                     If Prioridadint = 1 Then
                         Dr("Campo3") = "SI"
                     Else
@@ -136,7 +137,7 @@ Partial Public Class Informes
         ' Any Orden other than 0 or 1 adds no ORDER BY, so row order is not defined.
         Select Case Orden
             Case 0
-                sql = sql + " ORDER BY FECORDEN"
+                sql = sql + " ORDER BY CONVERT(DATETIME, O.FECORDEN, 103)"
             Case 1
                 sql = sql + " ORDER BY NROORDEN"
         End Select
@@ -171,6 +172,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
+            ser.Cerrar(cnn)
         End Try
         Return ds
     End Function
@@ -206,12 +208,12 @@ Partial Public Class Informes
         " COM.TOTALCOMPRA, COM.COTIZACION1, COM.COTIZACION2 " & vbCrLf & _
         " FROM COMPRAS COM, MONEDA M, PROVEEDOR P, TIPOCOMPROBANTE C " & vbCrLf & _
         " WHERE COM.CODMONEDA = M.CODMONEDA AND COM.CODPROVEEDOR = P.CODPROVEEDOR AND C.CODCOMPROBANTE = COM.CODCOMPROBANTE " & vbCrLf & _
-        " AND COM.CODEMPRESA = 1  " & vbCrLf & _
-        " AND CONVERT(DATETIME, COM.FECHACOMPRA, 103) BETWEEN (CAST('01/01/2005' AS DATETIME)) AND (CAST('31/12/2005' AS DATETIME))  " & vbCrLf & _
+        " AND COM.CODEMPRESA = @EmpCodigo  " & vbCrLf & _
+        " AND CONVERT(DATETIME, COM.FECHACOMPRA, 103) BETWEEN (CAST(@Desde AS DATETIME)) AND (CAST(@Hasta AS DATETIME))  " & vbCrLf & _
         " AND COM.CODPROVEEDOR BETWEEN 1 AND 99999999999 " & vbCrLf & _
         " AND COM.CODMONEDA BETWEEN 1 AND 3 " & vbCrLf & _
         " AND COM.CODCOMPROBANTE BETWEEN 1 AND 9999 " & vbCrLf & _
-        " AND COM.CODSUCURSAL BETWEEN 1 AND 2 "
+        " AND COM.CODSUCURSAL = @SucCodigo "
         Select Case Orden
             Case 0
                 sql = sql + " ORDER BY COM.FECHACOMPRA"
@@ -220,6 +222,10 @@ Partial Public Class Informes
         End Select
         Try
             cmd = New SqlCommand(sql, cnn)
+            cmd.Parameters.AddWithValue("@Desde", If(Desde, ""))
+            cmd.Parameters.AddWithValue("@Hasta", If(Hasta, ""))
+            cmd.Parameters.AddWithValue("@EmpCodigo", EmpCodigo)
+            cmd.Parameters.AddWithValue("@SucCodigo", SucCodigo)
             dar = cmd.ExecuteReader
             Try
                 Cont = 0
