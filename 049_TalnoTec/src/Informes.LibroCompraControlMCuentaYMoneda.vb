@@ -250,6 +250,10 @@ Partial Public Class Informes
             dr.Item("Numero15") = Val(Tamano_Titulo)
             ds.Tables("Cabecera").Rows.Add(dr)
         Catch ex As Exception
+            Throw
+        Finally
+            If dar IsNot Nothing Then dar.Close()
+            ser.Cerrar(cnn)
         End Try
         Return ds
 
@@ -303,7 +307,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
-
+            ser.Cerrar(cnn)
         End Try
         Return ds
     End Function
