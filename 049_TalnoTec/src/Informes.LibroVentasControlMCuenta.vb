@@ -88,7 +88,7 @@ Partial Public Class Informes
                 sql = sql & " AND VEN.CODCENTRO BETWEEN " & Desde_Centro_De_Costos & " AND " & Hasta_Centro_De_Costos & ""
             End If
             If Desde_Sucursal <> 0 And Hasta_Sucursal <> 0 Then
-                sql = sql & " AND COM.CODSUCURSAL BETWEEN " & Desde_Sucursal & " AND " & Hasta_Sucursal & ""
+                sql = sql & " AND VEN.CODSUCURSAL BETWEEN " & Desde_Sucursal & " AND " & Hasta_Sucursal & ""
             End If
             If Desde_Numero_Comprobante <> 0 And Hasta_Numero_Comprobante <> 0 Then
                 sql = sql & " AND VEN.NUMCOMPROBANTE BETWEEN " & Desde_Numero_Comprobante & "  AND " & Hasta_Numero_Comprobante & ""
