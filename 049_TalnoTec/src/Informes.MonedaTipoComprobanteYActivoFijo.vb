@@ -133,6 +133,7 @@ Partial Public Class Informes
                 InfTipoComprobante.Tables("Cabecera").Rows.Add(Cab)
 
             Catch ex As Exception
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -141,6 +142,7 @@ Partial Public Class Informes
         Catch ex As Exception
             MsgBox("Error" & vbNewLine & ex.Message)
         Finally
+            ser.Cerrar(cnn)
         End Try
 
     End Function
@@ -229,12 +231,14 @@ Partial Public Class Informes
                 Cab.Item("Numero1") = contador
                 InfActivoFijo.Tables("Cabecera").Rows.Add(Cab)
             Catch ex As Exception
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
                 ser.Cerrar(cnn)
             End Try
         Finally
+            ser.Cerrar(cnn)
         End Try
     End Function
 #End Region
