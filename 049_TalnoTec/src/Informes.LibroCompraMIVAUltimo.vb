@@ -80,9 +80,9 @@ Partial Public Class Informes
                   " (RTRIM(PRO.APELLIDO) + ' ' + RTRIM(PRO.NOMBRE)) AS PROVEEDOR, rtrim(PRO.RUC) as RUC, " & vbCrLf & _
                   " COM.IMPORTEBASEIMPO AS GRAVADAS, COM.IMPORTEIVA  AS IMPUESTOS, COM.IMPORTEEXENTA  AS EXENTAS, " & vbCrLf & _
                   " (COM.IMPORTEBASEIMPO + COM.IMPORTEIVA + COM.IMPORTEEXENTA) AS TOTAL, COM.ACCION ," & vbCrLf & _
-                  " ISNULL ((COM.IMPORTEBASEIMPO * COM.COTIZACION1),0) AS GRAVADASINF,ISNULL((COM.IMPORTEIVA * COM.COTIZACION1),0) AS IMPUESTOSINF,  " & vbCrLf & _
-                  " ISNULL (((((COM.COTIZACION1 * COM.IMPORTEBASEIMPO) + (COM.COTIZACION1 * COM.IMPORTEIVA) + (COM.IMPORTEEXENTA * COM.COTIZACION1)))),0) AS TOTALINF,  " & vbCrLf & _
-                  " ISNULL (((COM.IMPORTEEXENTA * COM.COTIZACION1)),0)  AS EXENTASINF," & vbCrLf & _
+                  " ISNULL ((COM.IMPORTEBASEIMPO * ISNULL(COM.COTIZACION1,1)),0) AS GRAVADASINF,ISNULL((COM.IMPORTEIVA * ISNULL(COM.COTIZACION1,1)),0) AS IMPUESTOSINF,  " & vbCrLf & _
+                  " ISNULL (((((ISNULL(COM.COTIZACION1,1) * COM.IMPORTEBASEIMPO) + (ISNULL(COM.COTIZACION1,1) * COM.IMPORTEIVA) + (COM.IMPORTEEXENTA * ISNULL(COM.COTIZACION1,1))))),0) AS TOTALINF,  " & vbCrLf & _
+                  " ISNULL (((COM.IMPORTEEXENTA * ISNULL(COM.COTIZACION1,1))),0)  AS EXENTASINF," & vbCrLf & _
                   " CAST (ISNULL ((select AVG (com.cotizacion2) " & vbCrLf & _
                   " FROM CONCOMPRAS COM, PROVEEDOR PRO          " & vbCrLf & _
                   " WHERE COM.CODEMPRESA = " & EmpCodigo & " And PRO.CODPROVEEDOR = COM.CODPROVEEDOR " & vbCrLf & _
@@ -252,6 +252,7 @@ Partial Public Class Informes
                                 ' Example: EXENTASINF 0, IMPUESTOS_10 70000, IMPUESTOS_5 0,
                                 ' GRAVADASINF 700000 and FactorCambio 7000 give Numero4 = 770000 /
                                 ' 7000 = 110.
+                                If Not IsDBNull(dar.Item("CODIVA")) Then IMPUESTOS_10 = dar.Item("IMPUESTOSINF")
                                 aux.Text = dar.Item("EXENTASINF") + IMPUESTOS_5 + IMPUESTOS_10 + dar.Item("GRAVADASINF")
                                 drrow.Item("Numero4") = aux.Text / FactorCambio
                             Else
@@ -291,6 +292,7 @@ Partial Public Class Informes
                                     drrow.Item("Numero7") = 0
                                 End If
                                 drrow.Item("Numero3") = dar.Item("EXENTAS")
+                                If Not IsDBNull(dar.Item("CODIVA")) Then IMPUESTOS_10 = dar.Item("IMPUESTOS")
                                 drrow.Item("Numero4") = (IMPUESTOS_5 + IMPUESTOS_10 + dar.Item("EXENTAS") + dar.Item("GRAVADAS"))
                             End If
                         Else
@@ -343,6 +345,7 @@ Partial Public Class Informes
                             aux1.Text = dar.Item("GRAVADASINF")
                             aux2.Text = dar.Item("EXENTASINF")
                             aux.Text = Val(aux.Text) + Val(aux2.Text) + Val(aux1.Text)
+                            If Not IsDBNull(dar.Item("CODIVA")) Then IMPUESTOS_10 = dar.Item("IMPUESTOSINF")
                             aux.Text = dar.Item("EXENTASINF") + IMPUESTOS_5 + IMPUESTOS_10 + dar.Item("GRAVADASINF")
                             drrow.Item("Numero4") = aux.Text / FactorCambio
                         End If
@@ -388,6 +391,7 @@ Partial Public Class Informes
                                 drrow.Item("Numero7") = 0
                             End If
                             drrow.Item("Numero3") = dar.Item("EXENTAS")
+                            If Not IsDBNull(dar.Item("CODIVA")) Then IMPUESTOS_10 = dar.Item("IMPUESTOS")
                             drrow.Item("Numero4") = (IMPUESTOS_5 + IMPUESTOS_10 + dar.Item("EXENTAS") + dar.Item("GRAVADAS"))
                         Else
                             ' Rows in the secondary currency keep the ...INF amounts as they are,
@@ -443,6 +447,7 @@ Partial Public Class Informes
                                 aux1.Text = dar.Item("GRAVADASINF")
                                 aux2.Text = dar.Item("EXENTASINF")
                                 aux.Text = Val(aux.Text) + Val(aux2.Text) + Val(aux1.Text)
+                                If Not IsDBNull(dar.Item("CODIVA")) Then IMPUESTOS_10 = dar.Item("IMPUESTOSINF")
                                 aux.Text = dar.Item("EXENTASINF") + IMPUESTOS_5 + IMPUESTOS_10 + dar.Item("GRAVADASINF")
                                 drrow.Item("Numero4") = aux.Text
                             Else
@@ -495,6 +500,7 @@ Partial Public Class Informes
                                 aux1.Text = dar.Item("GRAVADASINF")
                                 aux2.Text = dar.Item("EXENTASINF")
                                 aux.Text = Val(aux.Text) + Val(aux2.Text) + Val(aux1.Text)
+                                If Not IsDBNull(dar.Item("CODIVA")) Then IMPUESTOS_10 = dar.Item("IMPUESTOSINF")
                                 aux.Text = dar.Item("EXENTASINF") + IMPUESTOS_5 + IMPUESTOS_10 + dar.Item("GRAVADASINF")
                                 drrow.Item("Numero4") = aux.Text / tempCotizacion2
                             End If
@@ -558,6 +564,7 @@ Partial Public Class Informes
                                 aux1.Text = dar.Item("GRAVADASINF")
                                 aux2.Text = dar.Item("EXENTASINF")
                                 aux.Text = Val(aux.Text) + Val(aux2.Text) + Val(aux1.Text)
+                                If Not IsDBNull(dar.Item("CODIVA")) Then IMPUESTOS_10 = dar.Item("IMPUESTOSINF")
                                 aux.Text = dar.Item("EXENTASINF") + IMPUESTOS_5 + IMPUESTOS_10 + dar.Item("GRAVADASINF")
                                 drrow.Item("Numero4") = aux.Text / FactorCambio
                             Else
@@ -652,6 +659,7 @@ Partial Public Class Informes
                             aux1.Text = dar.Item("GRAVADASINF")
                             aux2.Text = dar.Item("EXENTASINF")
                             aux.Text = Val(aux.Text) + Val(aux2.Text) + Val(aux1.Text)
+                            If Not IsDBNull(dar.Item("CODIVA")) Then IMPUESTOS_10 = dar.Item("IMPUESTOSINF")
                             aux.Text = dar.Item("EXENTASINF") + IMPUESTOS_5 + IMPUESTOS_10 + dar.Item("GRAVADASINF")
                             drrow.Item("Numero4") = aux.Text / FactorCambio
                         End If
@@ -696,6 +704,7 @@ Partial Public Class Informes
                                 drrow.Item("Numero7") = 0
                             End If
                             drrow.Item("Numero3") = dar.Item("EXENTAS")
+                            If Not IsDBNull(dar.Item("CODIVA")) Then IMPUESTOS_10 = dar.Item("IMPUESTOS")
                             drrow.Item("Numero4") = (IMPUESTOS_5 + IMPUESTOS_10 + dar.Item("EXENTAS") + dar.Item("GRAVADAS"))
 
                         Else
@@ -751,6 +760,7 @@ Partial Public Class Informes
                                 aux2.Text = dar.Item("EXENTASINF")
                                 aux1.Text = Val(aux1.Text)
                                 aux.Text = Val(aux.Text) + Val(aux2.Text) + Val(aux1.Text)
+                                If Not IsDBNull(dar.Item("CODIVA")) Then IMPUESTOS_10 = dar.Item("IMPUESTOSINF")
                                 aux.Text = dar.Item("EXENTASINF") + IMPUESTOS_5 + IMPUESTOS_10 + dar.Item("GRAVADASINF")
                                 aux.TextoSQL(aux.Text)
                                 drrow.Item("Numero4") = aux.Text
@@ -804,9 +814,10 @@ Partial Public Class Informes
                                 aux1.Text = dar.Item("GRAVADASINF")
                                 aux2.Text = dar.Item("EXENTASINF")
                                 aux.Text = Val(aux.Text) + Val(aux2.Text) + Val(aux1.Text)
+                                If Not IsDBNull(dar.Item("CODIVA")) Then IMPUESTOS_10 = dar.Item("IMPUESTOSINF")
                                 aux.Text = dar.Item("EXENTASINF") + IMPUESTOS_5 + IMPUESTOS_10 + dar.Item("GRAVADASINF")
-                                ' IMPUESTOS_5 and IMPUESTOS_10 stay 0 whenever CODIVA is set. In
-                                ' that case this clears the Numero2 taken from IMPUESTOSINF above.
+                                ' With CODIVA set, IMPUESTOS_10 holds IMPUESTOSINF, so the taxes add
+                                ' up to 0 only when no tax was found and Numero2 is already 0.
                                 ' Only this branch does it.
                                 If (IMPUESTOS_5 + IMPUESTOS_10) = 0 Then
                                     drrow.Item("Numero2") = 0
@@ -890,6 +901,7 @@ Partial Public Class Informes
             ds.Tables("Cabecera").Rows.Add(drrow)
 
         Catch ex As Exception
+            ser.Cerrar(cnn)
             ' Any error reports the full exception text in a message box. The partly filled ds is
             ' still returned.
             MsgBox(ex.ToString)
