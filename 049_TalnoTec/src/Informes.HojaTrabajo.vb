@@ -392,8 +392,11 @@ Partial Public Class Informes
                     cmd2 = New SqlCommand(sqlinsert, cnn2)
                     cmd2.Parameters.AddWithValue("@fechaInicio", If(fecini, ""))
                     cmd2.Parameters.AddWithValue("@fechaFin", If(fecfin, ""))
-                    cmd2.ExecuteNonQuery()
-                    cnn2.Close()
+                    Try
+                        cmd2.ExecuteNonQuery()
+                    Finally
+                        cnn2.Close()
+                    End Try
                 End If
 
             Catch ex As SqlException
@@ -405,6 +408,7 @@ Partial Public Class Informes
                 cnn.Close()
             End Try
         Finally
+            cnn.Close()
         End Try
         Return ds
 
