@@ -45,7 +45,6 @@ Partial Public Class Informes
         Inicion = ""
         cnn = ser.Abrir
         ser = New BD.ABD
-        cnn2 = ser.Abrir
         aux1.TxtMonedaDecimales = Redondeo
         aux2.TxtMonedaDecimales = Redondeo
 
@@ -281,6 +280,8 @@ Partial Public Class Informes
         Catch ex As Exception
 
             MsgBox(ex.ToString)
+        Finally
+            ser.Cerrar(cnn)
         End Try
 
         Return ds
