@@ -129,10 +129,11 @@ Partial Public Class Informes
                         dr_cabecera("EmpDescripcion") = dar("NOMCONTRIBUYENTE")
                         dr_cabecera("RUC") = dar("RUCCONTRIBUYENTE")
                     End While
+                Finally
                     dar.Close()
-                Catch
                 End Try
-            Catch
+            Catch ex As Exception
+                MsgBox(ex.ToString)
             End Try
             '' cargar cuadros 
             dr_cabecera("Numero10") = 0
@@ -200,11 +201,11 @@ Partial Public Class Informes
         sql = ""
         ' Both halves of the UNION ALL take the same donde filter, the same company and ANULADO =
         ' 0. The second half adds one credit line (TIPOMOVI 1) per MAGICIVA tax row, posted to the
-        ' IVA.CUENTADEBE account. ISNULL wraps the sum, so a NULL in either CVD.IMPORTEEXENTO or
-        ' CVD.IMPORTENETOGRAVADO makes IMPORTE 0 for that line.
+        ' IVA.CUENTADEBE account. ISNULL wraps each of CVD.IMPORTEEXENTO and
+        ' CVD.IMPORTENETOGRAVADO, so a NULL in either counts as 0 in IMPORTE for that line.
         sql = " SELECT CV.NUMVENTA,RTRIM((SELECT PLA.NUMPLANCUENTA FROM PLANCUENTAS PLA WHERE PLA.CODPLANCUENTA = CVD.CODPLANCUENTA )) AS NUMPLANCUENTA, " & vbCrLf & _
               " RTRIM((SELECT PLA.DESPLANCUENTA FROM PLANCUENTAS PLA WHERE PLA.CODPLANCUENTA = CVD.CODPLANCUENTA )) AS DESPLANCUENTA, " & vbCrLf & _
-              " CVD.CODPLANCUENTA, ISNULL(CVD.IMPORTEEXENTO +CVD.IMPORTENETOGRAVADO,0) AS IMPORTE, " & vbCrLf & _
+              " CVD.CODPLANCUENTA, ISNULL(CVD.IMPORTEEXENTO,0) + ISNULL(CVD.IMPORTENETOGRAVADO,0) AS IMPORTE, " & vbCrLf & _
               " ISNULL(CVD.TIPOMOVIMIENTO,0)AS TIPOMOVI, ISNULL(CVD.COMENTARIO,'') AS COMENTARIO, " & vbCrLf & _
               " CV.COTIZACION1, CV.COTIZACION2, " & vbCrLf & _
               " CV.CODCONVENTAS,CV.CODMONEDA, CV.CODCLIENTE, CV.CODCENTRO, CV.FECCOMPROBANTE, CV.CODSUCURSAL " & vbCrLf & _
@@ -303,7 +304,7 @@ Partial Public Class Informes
         Catch ex As Exception
             MsgBox(ex.ToString)
         Finally
-
+            cnn.Close() : cnn2.Close()
         End Try
 
 
@@ -343,9 +344,9 @@ Partial Public Class Informes
               " MAX(RTRIM(P.APELLIDO)+RTRIM(P.NOMBRE)) AS NOMPROVEEDOR, MAX(E.RUCCONTRIBUYENTE) AS RUCEMPRESA, " & vbCrLf & _
               " MAX(C.FECCOMPROBANTE) AS FECHACOMPROBANTE, SUM(ROUND(C.IMPORTEGRABADA*C.COTIZACION1,0)) AS TOTALGRAVADA," & vbCrLf & _
               " SUM(ROUND(C.IMPORTEEXENTA*C.COTIZACION1,0)) AS TOTALEXENTA, SUM(ROUND(C.IMPORTEBASEIMPO*C.COTIZACION1,0)) AS BASEIMPONIBLE," & vbCrLf & _
-              " isnull((select sum(round(cc.importebaseimpo* cc.cotizacion1,0))  from concompras cc where cc.codproveedor = max(p.codproveedor) and cc.accion = 2 and cc.FECCOMPROBANTE BETWEEN CAST(@desde AS DATETIME) AND CAST(@hasta AS DATETIME) group by cc.codproveedor),0) as importacion," & vbCrLf & _
-              " isnull((select sum(round(cc.importebaseimpo* cc.cotizacion1,0))  from concompras cc where cc.codproveedor = max(p.codproveedor) and cc.accion = 0 and cc.FECCOMPROBANTE BETWEEN CAST(@desde AS DATETIME) AND CAST(@hasta AS DATETIME) group by cc.codproveedor),0) as NACIONALES,   " & vbCrLf & _
-              " isnull((select sum(round(i.impuesto* cc.cotizacion1,0))  from concompras cc, magiciva i where cc.codconcompra= i.codconcompra and cc.codproveedor = max(p.codproveedor) and cc.accion <> 1 and cc.feccomprobante BETWEEN CAST(@desde AS DATETIME) AND CAST(@hasta AS DATETIME) group by cc.codproveedor),0) as iva," & vbCrLf & _
+              " isnull((select sum(round(cc.importebaseimpo* cc.cotizacion1,0))  from concompras cc where cc.codproveedor = max(p.codproveedor) and cc.accion = 2 and cc.codempresa = @codempresa and cc.FECCOMPROBANTE BETWEEN CAST(@desde AS DATETIME) AND CAST(@hasta AS DATETIME) group by cc.codproveedor),0) as importacion," & vbCrLf & _
+              " isnull((select sum(round(cc.importebaseimpo* cc.cotizacion1,0))  from concompras cc where cc.codproveedor = max(p.codproveedor) and cc.accion = 0 and cc.codempresa = @codempresa and cc.FECCOMPROBANTE BETWEEN CAST(@desde AS DATETIME) AND CAST(@hasta AS DATETIME) group by cc.codproveedor),0) as NACIONALES,   " & vbCrLf & _
+              " isnull((select sum(round(i.impuesto* cc.cotizacion1,0))  from concompras cc, magiciva i where cc.codconcompra= i.codconcompra and cc.codproveedor = max(p.codproveedor) and cc.accion <> 1 and cc.codempresa = @codempresa and cc.feccomprobante BETWEEN CAST(@desde AS DATETIME) AND CAST(@hasta AS DATETIME) group by cc.codproveedor),0) as iva," & vbCrLf & _
               " MAX(C.COTIZACION1) AS COTIZACION1, MAX(C.COTIZACION2) AS COTIZACION2," & vbCrLf & _
               " MAX(C.CODMONEDA) AS CODMONEDA, MAX(C.ACCION) AS ACCION " & vbCrLf & _
               " FROM CONCOMPRAS C, PROVEEDOR P, Empresa E" & vbCrLf & _
@@ -361,6 +362,7 @@ Partial Public Class Informes
             cmd.CommandTimeout = 0
             cmd.Parameters.AddWithValue("@desde", If(desde, ""))
             cmd.Parameters.AddWithValue("@hasta", If(hasta, ""))
+            cmd.Parameters.AddWithValue("@codempresa", codigo_de_busqueda)
             dar = cmd.ExecuteReader()
             Try
                 Dim VARIABLE_GLOBAL_PARA_SUMAR_LOS_DETALLES As Long = 0
@@ -540,7 +542,7 @@ Partial Public Class Informes
             End Try
         Catch
         Finally
-
+            cnn.Close()
         End Try
 
 
