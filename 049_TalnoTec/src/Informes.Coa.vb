@@ -36,7 +36,7 @@ Partial Public Class Informes
 " SUM(ROUND(C.IMPORTEEXENTA*C.COTIZACION1,0)) AS TOTALEXENTA, SUM(ROUND(C.IMPORTEBASEIMPO*C.COTIZACION1,0)) AS BASEIMPONIBLE," & vbCrLf & _
 " isnull((select sum(round(cc.importebaseimpo* cc.cotizacion1,0))  from concompras cc where cc.codproveedor = max(p.codproveedor) and cc.accion = 2 and cc.FECCOMPROBANTE BETWEEN CAST(@desde + ' 00:00:00' AS DATETIME) AND CAST(@hasta + ' 23:59:59' AS DATETIME) group by cc.codproveedor),0) as importacion," & vbCrLf & _
 " isnull((select sum(round(cc.importebaseimpo* cc.cotizacion1,0))  from concompras cc where cc.codproveedor = max(p.codproveedor) and cc.accion = 0 and cc.FECCOMPROBANTE BETWEEN CAST(@desde + ' 00:00:00' AS DATETIME) AND CAST(@hasta + ' 23:59:59' AS DATETIME) group by cc.codproveedor),0) as NACIONALES,   " & vbCrLf & _
-" isnull((select sum(round(i.impuesto* cc.cotizacion1,0))  from concompras cc, magiciva i where cc.codconcompra= i.codconcompra and cc.codproveedor = max(p.codproveedor) and cc.accion <> 1 and cc.feccomprobante BETWEEN CAST(@desde AS DATETIME) AND CAST(@hasta AS DATETIME) group by cc.codproveedor),0) as iva," & vbCrLf & _
+" isnull((select sum(round(i.impuesto* cc.cotizacion1,0))  from concompras cc, magiciva i where cc.codconcompra= i.codconcompra and cc.codproveedor = max(p.codproveedor) and cc.accion <> 1 and cc.feccomprobante BETWEEN CAST(@desde + ' 00:00:00' AS DATETIME) AND CAST(@hasta + ' 23:59:59' AS DATETIME) group by cc.codproveedor),0) as iva," & vbCrLf & _
 " MAX(C.COTIZACION1) AS COTIZACION1, MAX(C.COTIZACION2) AS COTIZACION2," & vbCrLf & _
 " MAX(C.CODMONEDA) AS CODMONEDA, MAX(C.ACCION) AS ACCION " & vbCrLf & _
 " FROM CONCOMPRAS C, PROVEEDOR P, Empresa E" & vbCrLf & _
@@ -125,6 +125,7 @@ Partial Public Class Informes
         Catch ex As Exception
             MsgBox(ex.ToString)
         Finally
+            ser.Cerrar(cnn)
         End Try
         Return ds
     End Function
