@@ -186,6 +186,7 @@ UNION ALL
                     Dim gravada As Decimal = 0
                     Dim impuesto5 As Decimal = 0
                     Dim impuesto10 As Decimal = 0
+                    Dim convertido As Boolean = False
 
                     ' IMPORTEGRAVADA includes VAT. Dividing by COEFICIENTEIVA gives the net taxed
                     ' base, and the base times the rate/100 gives the VAT. For example, 110000
@@ -220,7 +221,8 @@ UNION ALL
                             End If
                         End If
 
-                    Else
+                    ElseIf MonInforme <> MonPrincipal Then
+                        convertido = True
                         ' Otherwise the amount is multiplied by COTIZACION1 and divided by
                         ' FactorCambio, rounding after each step. When FactorCambio is 0, this row
                         ' adds nothing.
@@ -275,7 +277,7 @@ UNION ALL
                             End If
                         End If
 
-                    Else
+                    ElseIf Not convertido AndAlso MonInforme <> MonSecundaria Then
                         If FactorCambio > 0 Then
                             If dar("PORCENTAJEIVA") = 10 Then
                                 impuesto10 = Math.Round(dar("IMPORTEGRAVADA") * dar("COTIZACION1") / dar("COEFICIENTEIVA") * dar("PORCENTAJEIVA") / 100, candecimales)
@@ -423,6 +425,8 @@ UNION ALL
 
         Catch ex As Exception
             MsgBox(ex.ToString)
+            cnn.Close()
+            ser.Cerrar(cnn)
         End Try
 
         Return ds
