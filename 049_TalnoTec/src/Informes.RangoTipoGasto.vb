@@ -59,12 +59,16 @@ Partial Public Class Informes
                 ds.Tables("Cabecera").Rows.Add(dw)
 
             Catch
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
                 ser.Cerrar(cnn)
             End Try
-        Catch : Finally
+        Catch
+            Throw
+        Finally
+            ser.Cerrar(cnn)
         End Try
 
         Return ds
