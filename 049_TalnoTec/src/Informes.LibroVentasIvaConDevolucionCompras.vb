@@ -268,6 +268,8 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Catch ex As Exception
+            cnn.Close()
+            ser.Cerrar(cnn)
             MsgBox(ex.ToString)
         Finally
         End Try
