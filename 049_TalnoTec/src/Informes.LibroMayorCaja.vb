@@ -96,10 +96,11 @@ Partial Public Class Informes
                         While rscab.Read
                             w("Campo4") = rscab("RUCCONTRIBUYENTE")
                         End While
+                    Finally
                         rscab.Close()
-                    Catch
                     End Try
                 Catch
+                    Throw
                 End Try
 
                 If MostrarCabecera = False Then
@@ -170,9 +171,9 @@ Partial Public Class Informes
                     " from MOVIASIENTO cv    inner join MOVIASIENTOMOVI v on cv.CODASIENTO = v.CODASIENTO   " & vbCrLf & _
                     " inner join COBRANZAS CO on CO.CODCOBRANZA = V.CODCOBRANZA   " & vbCrLf & _
                     " inner join CAJAFACTURASCREDITO cf on cf.CODCOBRANZA = CO.CODCOBRANZA   " & vbCrLf & _
-                    " --inner join CAJAINGRESOS ci on ci.CODINGRESO = cf.CODINGRESO   " & vbCrLf & _
+                    " inner join CAJAINGRESOS ci on ci.CODINGRESO = cf.CODINGRESO   " & vbCrLf & _
                     " inner join COBRADOR cb on cb.CODCOBRADOR = co.CODCOBRADOR  " & vbCrLf & _
-                     "  inner join CAJA c on cb.CODCOBRADOR = co.CODCOBRADOR   " & _
+                     "  inner join CAJA c on c.NUMCAJA = ci.NUMCAJA   " & _
                                     CondicionCaja3 & "),'') as cajaCobranza     " & vbCrLf & _
                     "" & vbCrLf & _
                     "" & vbCrLf & _
@@ -471,6 +472,7 @@ Partial Public Class Informes
                         End While
                     Catch ex As Exception
                         MsgBox(ex.ToString)
+                        Throw
                     End Try
                 Finally
                     Try
@@ -510,6 +512,8 @@ Partial Public Class Informes
                 BD1.Cerrar(cnn)
             End Try
         Finally
+            cnn.Close()
+            cnn2.Close()
         End Try
         Return ds
     End Function
