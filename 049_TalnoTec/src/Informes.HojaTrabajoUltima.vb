@@ -88,7 +88,7 @@ Partial Public Class Informes
         End If
 
 
-        sql = sql & " IA "
+        sql = sql & " "
 
         updaterevaluo = " update revaluo set "
         valorresidual = 0
@@ -302,7 +302,8 @@ Partial Public Class Informes
                                         ' into this year's quota, so the row closes with net 0.
                                         ra_neto = (ra_ejercicio) - (ra_depreacu)
                                         ra_cuotadepreciacion = ra_cuotadepreciacion + (ra_neto)
-                                        ra_depreacu = ra_cuotadepreciacion
+                                        VAlidardepre = dar("depreciaacumulada")
+                                        ra_depreacu = VAlidardepre + ra_cuotadepreciacion
                                         ra_neto = 0
                                         rowdetalle("Campo3") = "BIEN DEPRECIADO"
                                     End If
@@ -491,6 +492,7 @@ Partial Public Class Informes
                 cnn.Close()
             End Try
         Finally
+            cnn.Close()
         End Try
         Return ds
     End Function
