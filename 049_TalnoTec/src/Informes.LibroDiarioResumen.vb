@@ -114,8 +114,9 @@ Partial Public Class Informes
                         End If
 
                     End While
-                    dar.Close()
                 Catch
+                Finally
+                    dar.Close()
                 End Try
             Catch
             End Try
@@ -167,10 +168,10 @@ Partial Public Class Informes
 
         Select Case Criterio
             Case 1
-                ' For Criterio 1 this assignment replaces the cost-center and branch conditions
+                ' For Criterio 1 this condition is added to the cost-center and branch conditions
                 ' built above. Entries are filtered by number through @Desde/@Hasta and by date
                 ' through @DesdeFecha/@HastaFecha.
-                sql_centro_sucursal = " AND ASIE.NUMASIENTO BETWEEN @Desde AND @Hasta "
+                sql_centro_sucursal &= " AND ASIE.NUMASIENTO BETWEEN @Desde AND @Hasta "
                 sql_orden &= "  ORDER BY MONTH(FECHAASIENTO), FECHAASIENTO, ORDEN, NUMPLANCUENTA "
             Case 2
                 sql_orden &= "  ORDER BY MES, FECHAASIENTO, ORDEN, NUMPLANCUENTA "
@@ -346,7 +347,7 @@ Partial Public Class Informes
         Catch ex As Exception
             MsgBox(ex.ToString)
         Finally
-
+            ser.Cerrar(cnn)
         End Try
         ' The dataset is returned even when a query failed, possibly with an empty Detalle table.
         Return ds
