@@ -111,9 +111,11 @@ Partial Public Class Informes
                             End If
                         End If
                     End While
-                    dar.Close()
                     '***************************************************
                 Catch ex As Exception
+
+                Finally
+                    dar.Close()
 
                 End Try
             Catch ex As Exception
@@ -207,7 +209,7 @@ Partial Public Class Informes
             '-----------------NUMERO DE ASIENTO
             Case 1
 
-                Filtrar = " AND ASIE.NUMASIENTO BETWEEN @NumDesde AND @NumHasta "
+                Filtrar = Filtrar & " AND ASIE.NUMASIENTO BETWEEN @NumDesde AND @NumHasta "
                 OrderBy = OrderBy & " ORDER BY MES, FECHAASIENTO, ORDEN, NUMPLANCUENTA "
 
                 '-----------------FECHA DE ASIENTO
@@ -250,7 +252,7 @@ Partial Public Class Informes
        " FROM DETASIENTO D, PLANCUENTAS P, ASIENTOS ASIE " & vbCrLf & _
        " WHERE P.CODPLANCUENTA = D.CODPLANCUENTA " & vbCrLf & _
        " AND D.CODASIENTO = ASIE.CODASIENTO " & vbCrLf & _
-       " AND ASIE.CODEMPRESA = " & EmpCodigo & " " & Filtrar2 & "), 0) AS NUMERIC) AS COTIZACION4, " & vbCrLf & _
+       " AND ASIE.CODEMPRESA = " & EmpCodigo & " " & Filtrar2 & "), 0) AS FLOAT) AS COTIZACION4, " & vbCrLf & _
        " RTRIM(D.COMENTARIO) AS COMENTARIO, " & vbCrLf & _
        " ISNULL((D.IMPORTED * ASIE.COTIZACION1), 0) AS IMPORTEDINFORME, " & vbCrLf & _
        " ISNULL(D.IMPORTED, 0) AS IMPORTED, " & vbCrLf & _
@@ -286,7 +288,7 @@ Partial Public Class Informes
        " FROM DETASIENTO D, PLANCUENTAS P, ASIENTOS ASIE " & vbCrLf & _
        " WHERE P.CODPLANCUENTA = D.CODPLANCUENTA " & vbCrLf & _
        " AND D.CODASIENTO = ASIE.CODASIENTO " & vbCrLf & _
-       " AND ASIE.CODEMPRESA = " & EmpCodigo & " " & Filtrar2 & "), 0) AS NUMERIC) AS COTIZACION4, " & vbCrLf & _
+       " AND ASIE.CODEMPRESA = " & EmpCodigo & " " & Filtrar2 & "), 0) AS FLOAT) AS COTIZACION4, " & vbCrLf & _
        " RTRIM(D.COMENTARIO) AS COMENTARIO, " & vbCrLf & _
        " ISNULL((D.IMPORTED * ASIE.COTIZACION1), 0) AS IMPORTEDINFORME, " & vbCrLf & _
        " ISNULL(D.IMPORTED, 0) AS IMPORTED, " & vbCrLf & _
@@ -472,7 +474,7 @@ Partial Public Class Informes
         Catch exc As Exception
             MsgBox(exc.ToString)
         Finally
-
+            ser.Cerrar(cnn)
         End Try
 
         Return ds
