@@ -626,17 +626,17 @@ Partial Public Class Informes
 
                             If Not ImporteDinforme = 0 Then
                                 Replace(ImporteDinforme, ",", ".")
-                                rowExcel("Numero3") = Math.Round(CLng(ImporteDinforme))
+                                rowExcel("Numero3") = Math.Round(Convert.ToDecimal(ImporteDinforme), Redondeo)
                             End If
 
-                            If Not ImporteHinforme = 0 Then rowExcel("Numero4") = Math.Round(CLng(ImporteHinforme))
+                            If Not ImporteHinforme = 0 Then rowExcel("Numero4") = Math.Round(Convert.ToDecimal(ImporteHinforme), Redondeo)
 
                             If TotDebe <> 0 Then
 
                                 If arrastre = 0 Then
-                                    rowExcel("Numero5") = Math.Round(CLng(TotDebe + TransporteSaldoDebeSaldoInicial))
+                                    rowExcel("Numero5") = Math.Round(TotDebe + TransporteSaldoDebeSaldoInicial, Redondeo)
                                 Else
-                                    rowExcel("Numero5") = Math.Round(CLng(TotDebe))
+                                    rowExcel("Numero5") = Math.Round(TotDebe, Redondeo)
                                 End If
 
                             End If
@@ -743,7 +743,8 @@ Partial Public Class Informes
 
             End Try
         Finally
-
+            cnn.Close()
+            cnn2.Close()
         End Try
         Return ds
 
