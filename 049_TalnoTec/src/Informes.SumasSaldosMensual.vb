@@ -65,6 +65,8 @@ Partial Public Class Informes
             dar = cmd.ExecuteReader
         Catch ex As Exception
             MsgBox(ex.ToString)
+            cnn.Close()
+            Throw
         End Try
         Try
 
@@ -225,6 +227,7 @@ Partial Public Class Informes
             dser.Tables("Cabecera").Rows.Add(dr1)
         Catch exc As Exception
             MsgBox(exc.ToString)
+            Throw
         Finally
             ' Finally closes the reader and the connection even when filling the tables fails.
             dar.Close()
