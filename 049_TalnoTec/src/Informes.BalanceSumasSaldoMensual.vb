@@ -215,6 +215,7 @@ Partial Public Class Informes
 
                             Dim OrdenMoff As String, Enteross As String, Decimaless As String
                             OrdenCuenta = dar("NUMPLANCUENTA")
+                            Importe = 0
 
                             Try
                                 Orden = Val(OrdenCuenta.Substring(0, Len(Activo)))
@@ -229,7 +230,7 @@ Partial Public Class Informes
                                 Orden = Val(OrdenCuenta.Substring(0, Len(Egresos)))
                                 If Orden = Val(Egresos) Then ImporteDA = ImporteDA - ImporteHA : Importe23 = ImporteD - ImporteH : ImporteHA = 0 : Importe = Importe23 : Diferencia = ImporteDA : Exit Try
 
-                                Orden = Val(OrdenCuenta.Substring(0, Len(Egresos)))
+                                Orden = Val(OrdenCuenta.Substring(0, Len(Resultados)))
                                 If Orden = Val(Resultados) Then ImporteHA = ImporteHA - ImporteDA : Importe24 = ImporteH - ImporteD : ImporteDA = 0 : Importe = Importe24 : Diferencia = ImporteHA : Exit Try
 
                                 Orden = Val(OrdenCuenta.Substring(0, 3))
@@ -356,7 +357,9 @@ Partial Public Class Informes
             End Try
 
         Finally
-
+            cnn.Close()
+            cnn2.Close()
+            cnn3.Close()
         End Try
 
         Return ds
