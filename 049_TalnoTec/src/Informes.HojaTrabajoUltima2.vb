@@ -54,9 +54,9 @@ R.depreacu,
 rtrim(P.desplancuenta) as desplancuenta, 
 R.neto, R.inicio, R.fin,  
 isnull((select round(sum(montoejercicio),0) from revaluo rr where rr.codactivo=r.codactivo and rr.inicio < r.inicio),0) as revaluoacumulado, 
- (select round(sum(CUOTADEPRE),0) from revaluo rr where rr.codactivo=r.codactivo and 
- rr.inicio > convert(varchar(10),(DATEADD(yy, -1, r.inicio)),103)
- and rr.inicio <convert(varchar(10),(DATEADD(yy, -1,r.FIN)),103)) as CUOTADEPREANTERIOR ,
+ isnull((select round(sum(CUOTADEPRE),0) from revaluo rr where rr.codactivo=r.codactivo and 
+ rr.inicio >= DATEADD(yy, -1, r.inicio)
+ and rr.inicio < DATEADD(yy, -1,r.FIN)),0) as CUOTADEPREANTERIOR ,
  YEAR(@fecini) AS ANHOEJERCICIO, 
 CASE WHEN  year(A.fecadquisicion) < 2019 THEN (SELECT ISNULL(neto,0) FROM REVALUO R1 WHERE R1.CODACTIVO = R.CODACTIVO And YEAR(R1.INICIO) = 2019 And YEAR(R1.FIN) = 2019 
 ) ELSE 0 END AS SALDO2019 
@@ -107,6 +107,7 @@ AND A.CODCENTRO = C.CODCENTRO /*and desplancuenta like '%EQUIPOS DE INFORMATICA%
         Dim saldo As Decimal = 0D
 
         Dim Ruc, formularionro, nroorden2, rucContador, nomcontador As Object
+        Try
         ' Read once before the loop. If the company has no row, these stay Nothing.
         dar3 = Me.Funcion.DatosEmpresa(EmpCodigo, SucCodigo)
         If dar3.Read Then
@@ -118,7 +119,6 @@ AND A.CODCENTRO = C.CODCENTRO /*and desplancuenta like '%EQUIPOS DE INFORMATICA%
         End If
         dar3.Close()
 
-        Try
             cmd = New SqlClient.SqlCommand(sql, cnn)
             ' The SQL copies these into character(10), so a longer date string is cut to 10
             ' characters. fecini and fecfin must also be readable by both SQL Server's cast and
@@ -643,8 +643,10 @@ AND A.CODCENTRO = C.CODCENTRO /*and desplancuenta like '%EQUIPOS DE INFORMATICA%
                 dar.Close()
                 cnn.Close()
             End Try
+        Catch ex As Exception
+            MsgBox(sql & vbNewLine & ex.Message & vbNewLine & ex.ToString)
         Finally
-
+            cnn.Close()
         End Try
 
         Return ds
