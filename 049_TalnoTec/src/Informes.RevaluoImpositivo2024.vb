@@ -55,7 +55,7 @@ Partial Public Class Informes
             " MONTOEJERCICIO VResidual_6, " & vbCrLf &
             " V.CANTIDADANHO [AVIDAUTIL_7], " & vbCrLf &
             " CASE  " & vbCrLf &
-            " " & vbTab & "WHEN (YEAR(A.FECADQUISICION)+V.CANTIDADANHO)+1-(YEAR(INICIO))<0  " & vbCrLf &
+            " " & vbTab & "WHEN (YEAR(A.FECADQUISICION)+V.CANTIDADANHO)-(YEAR(INICIO))<0  " & vbCrLf &
             " " & vbTab & vbTab & "THEN 0 " & vbCrLf &
             " " & vbTab & vbTab & "ELSE (YEAR(A.FECADQUISICION)+V.CANTIDADANHO)-(YEAR(INICIO)) " & vbCrLf &
             " END [ARESTANTES_8], " & vbCrLf &
@@ -180,6 +180,7 @@ Partial Public Class Informes
                     dr("Numero17") = dar("CUENTAACTIVO")
                     dr("Campo5") = dar("DESVIDAUTIL")
                     ds.Tables("Detalle").Rows.Add(dr)
+                    Indice = Indice + 1
                 End While
 
                 ' fecini and fecfin are split into day, month and year for the header, and fecfin
@@ -230,6 +231,7 @@ Partial Public Class Informes
                 cnn.Close()
             End Try
         Finally
+            cnn.Close()
         End Try
         Return ds
 
