@@ -608,7 +608,8 @@ salir:
                 ABD.Cerrar(cnn)
             End Try
         Finally
-
+            cnn2.Close()
+            cnn.Close()
         End Try
 
 
