@@ -150,6 +150,7 @@ Partial Public Class Informes
 
         sql = sql & "ORDER BY fecadquisicion"
 
+        Try
         ' This is read before the main query. If no company row is found, Ruc, Formulario and
         ' Nroorden stay Nothing.
         darEmpresa = Funcion.DatosEmpresa(EmpCodigo, SucCodigo)
@@ -163,7 +164,6 @@ Partial Public Class Informes
         End If
         darEmpresa.Close()
 
-        Try
             cmd = New SqlCommand(sql, cnn)
             ' CommandTimeout is in seconds.
             cmd.CommandTimeout = 999999999
@@ -221,12 +221,14 @@ Partial Public Class Informes
                     ' when there is one. Numero16 above is only the default.
                     If Not dar("VnetoCierre_13") > 0 And dar("VResidual_6") > 0 Then
                         dr("Numero16") = dar("VResidual_6")
-                    Else
+                        dr("Campo3") = "BIEN DEPRECIADO"
+                    ElseIf Not dar("VnetoCierre_13") > 0 Then
                         dr("Campo3") = "BIEN DEPRECIADO"
                     End If
                     dr("Numero17") = dar("CUENTAACTIVO")
                     dr("Campo5") = dar("DESVIDAUTIL")
                     ds.Tables("Detalle").Rows.Add(dr)
+                    filas = filas + 1
                 End While
 
                 dr = ds.Tables("Cabecera").NewRow
@@ -260,6 +262,7 @@ Partial Public Class Informes
                 cnn.Close()
             End Try
         Finally
+            cnn.Close()
         End Try
 
         Return ds
@@ -314,13 +317,15 @@ Partial Public Class Informes
                 ds.Tables("Cabecera").Rows.Add(dr)
 
             Catch ex As Exception
+                MsgBox(ex.Message & vbCrLf & ex.ToString)
             Finally
-                ' The Catch above is empty. A failing row silently ends the loop, and the rows
+                ' The Catch above shows the error. A failing row ends the loop, and the rows
                 ' added so far are still returned.
                 dar.Close()
                 cnn.Close()
             End Try
         Finally
+            cnn.Close()
         End Try
 
         Return ds
@@ -374,8 +379,8 @@ Partial Public Class Informes
                 While dar.Read
                     dr = ds.Tables("Detalle").NewRow
                     dr("Campo1") = dar("ANHODEPRE")
-                    ' A MESDEPRE of 0 gives Nothing. A value above 12 throws, and the empty Catch
-                    ' ends the listing at that row.
+                    ' A MESDEPRE of 0 gives Nothing. A value above 12 throws, and the Catch shows
+                    ' the error and ends the listing at that row.
                     dr("Campo2") = meses(dar("MESDEPRE"), 1)
                     dr("Campo3") = dar("FECGRA")
                     dr("Campo4") = dar("DESUSUARIO")
@@ -392,11 +397,13 @@ Partial Public Class Informes
                 ds.Tables("Cabecera").Rows.Add(dr)
 
             Catch ex As Exception
+                MsgBox(ex.Message & vbCrLf & ex.ToString)
             Finally
                 dar.Close()
                 cnn.Close()
             End Try
         Finally
+            cnn.Close()
         End Try
 
         Return ds
