@@ -121,6 +121,8 @@ Partial Public Class Informes
                 dar = cmd.ExecuteReader()
             Catch ex As Exception
                 MsgBox(ex.ToString)
+                cnn.Close()
+                Return ds
             End Try
 
             Try
@@ -366,7 +368,7 @@ Partial Public Class Informes
                 ds.Tables("Cabecera").Rows.Add(drw)
 
             Catch ex As Exception
-
+                MsgBox(ex.ToString)
             Finally
                 dar.Close()
                 cnn.Close()
@@ -374,6 +376,7 @@ Partial Public Class Informes
             End Try
 
         Finally
+            ser.Cerrar(cnn)
         End Try
 
         Return ds
@@ -452,7 +455,7 @@ Partial Public Class Informes
                 End While
 
             Catch ex As Exception
-
+                MsgBox(ex.ToString)
             Finally
                 dar.Close()
                 cnn.Close()
@@ -460,6 +463,7 @@ Partial Public Class Informes
             End Try
 
         Finally
+            ser.Cerrar(cnn)
         End Try
 
         Dim ii As Integer = 0
@@ -559,7 +563,7 @@ Partial Public Class Informes
                 End While
 
             Catch ex As Exception
-
+                MsgBox(ex.ToString)
             Finally
                 dar.Close()
                 cnn.Close()
