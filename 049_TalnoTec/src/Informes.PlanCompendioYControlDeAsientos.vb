@@ -44,8 +44,8 @@ Partial Public Class Informes
             cmd = New SqlCommand(sql, cnn)
 
             dar = cmd.ExecuteReader
-            ' Any failure while reading is swallowed, and the dataset comes back holding whatever
-            ' rows were read before it.
+            ' Any failure while reading is passed on to the caller once the reader and the
+            ' connection are closed.
             Try
                 x = 0
                 While dar.Read
@@ -61,12 +61,14 @@ Partial Public Class Informes
                     x = x + 1
                 End While
             Catch
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
                 ser.Cerrar(cnn)
             End Try
         Finally
+            cnn.Close()
         End Try
 
         i2 = 0
@@ -142,12 +144,14 @@ Partial Public Class Informes
                     x = x + 1
                 End While
             Catch
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
                 ser.Cerrar(cnn)
             End Try
         Finally
+            cnn.Close()
         End Try
 
         i2 = 0
@@ -265,7 +269,7 @@ Partial Public Class Informes
             Case 2
                 SqlOrden = SqlOrden & "  ORDER BY CONVERT(DATETIME, asie.fechaasiento, 103), asie.numasiento, d.coddetasiento"
             Case 3
-                SqlOrden = SqlOrden & "  ORDER BY CONVERT(char(10), ASIE.FECGRA, 103), asie.numasiento, d.coddetasiento"
+                SqlOrden = SqlOrden & "  ORDER BY CONVERT(char(8), ASIE.FECGRA, 112), asie.numasiento, d.coddetasiento"
         End Select
 
 
@@ -349,6 +353,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
+            cnn.Close()
         End Try
         Return ds
 
