@@ -191,7 +191,7 @@ Partial Public Class Informes
             End Try
 
         Finally
-
+            ser.Cerrar(cnn)
         End Try
 
         Return ds
@@ -276,7 +276,7 @@ Partial Public Class Informes
                 Dim contador As Long = 0
                 Dim i As Integer = 0
                 Dim sumimporte As Decimal
-                Dim sumcantidad As Integer = 0
+                Dim sumcantidad As Decimal = 0
                 Dim parcod As String = " "
                 Dim totaldesc As Decimal = 0
                 Dim numventa As Long
@@ -306,7 +306,7 @@ Partial Public Class Informes
                 Dim impletras As String
                 Dim lote As String
                 Dim precvbruto, subtotalbruto As Decimal
-                Dim sumctdvbruto, candecimales As Integer
+                Dim sumctdvbruto As Decimal, candecimales As Integer
                 Dim grupo_actual As Integer
 
                 While dar.Read()
@@ -386,7 +386,7 @@ Partial Public Class Informes
                     precioventabruto = dar("precioventabruto")
                     subtotalbruto = dar("precioventabruto") * dar("cantidadventa")
                     sumcantidad = sumcantidad + dar("cantidadventa")
-                    sumctdvbruto = System.Convert.ToInt32(Decimal.Add(sumctdvbruto, subtotalbruto))
+                    sumctdvbruto = Decimal.Add(sumctdvbruto, subtotalbruto)
 
                     totalexenta = dar("totalexenta")
                     totalgravada = dar("totalgravada")
@@ -394,10 +394,12 @@ Partial Public Class Informes
                     impletras = Global.Funcion.Cadenas.NumeroaLetras(imptotal)
                     contador = contador + 1
                 End While
-                Call cargaDetalleNotaDebitoUltimo(fechaventa, nombrecliente, descomprobante, Direccion, telefono, numvendedor,
+                If contador > 0 Then
+                    Call cargaDetalleNotaDebitoUltimo(fechaventa, nombrecliente, descomprobante, Direccion, telefono, numvendedor,
                                                   ruc, eje1, desproducto, sumcantidad,
                                                   precioventabruto, sumctdvbruto, totaliva, totalexenta, totalgravada, imptotal,
                                                   impletras, numventa, candecimales, contcodventa, numcliente, grupo_actual)
+                End If
                 drow = ds.Tables("Cabecera").NewRow
                 drow("Campo1") = EmpDescripcion
                 ds.Tables("Cabecera").Rows.Add(drow)
@@ -405,7 +407,7 @@ Partial Public Class Informes
                 dar.Close()
 
             Catch ex1 As Exception
-
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -415,7 +417,7 @@ Partial Public Class Informes
         Catch ex As Exception
             MsgBox("Error" & vbCrLf & ex.Message)
         Finally
-
+            ser.Cerrar(cnn)
         End Try
 
         Return ds
