@@ -191,7 +191,8 @@ Partial Public Class Informes
         sql = sql & " - (ISNULL((SELECT SUM(DVD.COSTOBRUTO * DVD.CANTIDADDEVUELTA / I.COHEFICIENTE) " & vbCrLf
         sql = sql & " FROM DEVOLUCIONCOMPRADETALLE DVD " & vbCrLf
         sql = sql & " INNER JOIN PRODUCTOS P ON DVD.CODPRODUCTO = P.CODPRODUCTO " & vbCrLf
-        sql = sql & " INNER JOIN IVA I ON DVD.IVA = I.PORCENTAJEIVA " & vbCrLf
+        sql = sql & " INNER JOIN IVA I ON DVD.IVA = I.PORCENTAJEIVA " & _
+                    " AND I.CODEMPRESA = P.CODEMPRESA " & vbCrLf
         sql = sql & " WHERE DVD.CODDEVOLUCION = DV.CODDEVOLUCION AND DVD.IVA = 5), 0) * DV.COTIZACION1)  AS GRAVADA5INF, " & vbCrLf
         'MODALIDAD
         sql = sql & " 2 AS MODALIDAD " & vbCrLf
@@ -266,6 +267,7 @@ Partial Public Class Informes
 
         Catch ex As Exception
             MsgBox(ex.ToString)
+            ser.Cerrar(cnn)
         End Try
 
         Return Ds
