@@ -42,11 +42,11 @@ Partial Public Class Informes
         "isnull(sum(d.ImporteH),0) as haber, " & _
         " isnull ((sum(d.ImporteH) * max(isnull (a.cotizacion1,1))),0) as haberInf, " & _
         "max(isnull(MONTH(a.fechaasiento),0)) as mesmovi " & vbCrLf & _
-        "from plancuentas pl, presupuesto pr left join detasiento as d " & vbCrLf & _
-        "on d.codplancuenta = pr.codpresupuesto " & vbCrLf & _
-        "left join asientos a on a.fechaasiento between @fecini and @fecfin " & vbCrLf & _
+        "from plancuentas pl, presupuesto pr left join (detasiento as d " & vbCrLf & _
+        "inner join asientos a on a.fechaasiento between @fecini and @fecfin " & vbCrLf & _
         "AND MONTH(a.fechaasiento) <= " & ames & " " & vbCrLf & _
-        "and a.codasiento = d.codasiento and a.codempresa = " & EmpCodigo & " " & vbCrLf & _
+        "and a.codasiento = d.codasiento and a.codempresa = " & EmpCodigo & ") " & vbCrLf & _
+        "on d.codplancuenta = pr.codpresupuesto " & vbCrLf & _
         "where(pr.codpresupuesto = pl.codplancuenta) " & vbCrLf & _
         "and pr.codanho = year(@fecini) " & vbCrLf & _
         "and (Substring(cast(numplancuenta as VARCHAR(13)),1, len(@Ingresos)) = @Ingresos " & vbCrLf & _
@@ -234,7 +234,7 @@ Partial Public Class Informes
                         dr("Numero1") = ecantidad
                         dr("Numero2") = PE
                         dr("Numero3") = dr("numero1") - dr("numero2")
-                        PEv = (PE * 100) / ecantidad
+                        If ecantidad <> 0 Then PEv = (PE * 100) / ecantidad Else PEv = 0
                         dr("Numero7") = PEv
                         ' Numero4 is the full-year plan, Numero5 is execution up to ames, Numero6
                         ' is the difference, and Numero8 is the percentage of the year plan
@@ -242,7 +242,7 @@ Partial Public Class Informes
                         dr("Numero4") = t1 + t2 + t3 + t4 + t5 + t6 + t7 + t8 + t9 + t10 + t11 + t12
                         dr("Numero5") = F
                         dr("Numero6") = dr("numero4") - dr("numero5")
-                        FV = (F * 100) / (t1 + t2 + t3 + t4 + t5 + t6 + t7 + t8 + t9 + t10 + t11 + t12)
+                        If (t1 + t2 + t3 + t4 + t5 + t6 + t7 + t8 + t9 + t10 + t11 + t12) <> 0 Then FV = (F * 100) / (t1 + t2 + t3 + t4 + t5 + t6 + t7 + t8 + t9 + t10 + t11 + t12) Else FV = 0
                         dr("Numero8") = FV
                         ds.Tables("Detalle").Rows.Add(dr)
                         RegCant = RegCant + 1
@@ -594,12 +594,12 @@ Partial Public Class Informes
                 dr("Numero1") = ecantidad
                 dr("Numero2") = PE
                 dr("Numero3") = dr("numero1") - dr("numero2")
-                PEv = (PE * 100) / ecantidad
+                If ecantidad <> 0 Then PEv = (PE * 100) / ecantidad Else PEv = 0
                 dr("Numero7") = PEv
                 dr("Numero4") = t1 + t2 + t3 + t4 + t5 + t6 + t7 + t8 + t9 + t10 + t11 + t12
                 dr("Numero5") = F
                 dr("Numero6") = dr("numero4") - dr("numero5")
-                FV = (F * 100) / (t1 + t2 + t3 + t4 + t5 + t6 + t7 + t8 + t9 + t10 + t11 + t12)
+                If (t1 + t2 + t3 + t4 + t5 + t6 + t7 + t8 + t9 + t10 + t11 + t12) <> 0 Then FV = (F * 100) / (t1 + t2 + t3 + t4 + t5 + t6 + t7 + t8 + t9 + t10 + t11 + t12) Else FV = 0
                 dr("Numero8") = FV
                 ds.Tables("Detalle").Rows.Add(dr)
 
@@ -628,6 +628,7 @@ Partial Public Class Informes
                 dr("Numero1") = RegCant
                 ds.Tables("Cabecera").Rows.Add(dr)
             Catch ex As Exception
+                Throw
             Finally
                 ' The reader and connection are closed here whether or not filling the rows raised
                 ' an error.
@@ -636,6 +637,7 @@ Partial Public Class Informes
             End Try
         Finally
 
+            aBD.Cerrar(cnn)
         End Try
         Return ds
     End Function
