@@ -169,4 +169,59 @@ Public Class InformesTests
         Assert.Equal({"123", "Banco Uno", "Casa Central"}, {CStr(fila("Campo19")), CStr(fila("Campo20")), CStr(fila("Campo21"))})
     End Sub
 
+    ''' <summary>
+    ''' Tractor 904941 (vida util de 5 años) comprado el 15/03 de anho, con su REVALUO de 2024 y, si se da la
+    ''' cuota, el de 2023.
+    ''' </summary>
+    Private Sub Activo(ByVal anho As Integer, ByVal anterior As Decimal, ByVal acumulada As Decimal, ByVal neto As Decimal, Optional ByVal cuota2023 As Decimal = 0)
+        For Each t As String In {"REVALUO", "ACTIVOFIJO", "VIDAUTIL", "CENTROCOSTO"}
+            Ejecutar("DELETE FROM " & t & " WHERE CODEMPRESA = @p0", Emp)
+        Next
+        Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (904903, @p0, '1230101001', 'Rodados', 1, 5)", Emp)
+        Ejecutar("INSERT INTO CENTROCOSTO(CODCENTRO, CODEMPRESA, NUMCENTRO, DESCENTRO) VALUES (@p0, @p0, '1', 'Planta')", Emp)
+        Ejecutar("INSERT INTO VIDAUTIL(CODVIDAUTIL, CODEMPRESA, DESVIDAUTIL, CANTIDADANHO) VALUES (@p0, @p0, 'Rodados', 5)", Emp)
+        Ejecutar("INSERT INTO ACTIVOFIJO(CODACTIVO, CODEMPRESA, CODSUCURSAL, CODCENTRO, CODVIDAUTIL, CUENTAACTIVO, NUMACTIVO, DESACTIVO, FECADQUISICION, COSTO, COHEFIACTUAL, PORCENTAJEVALORRESIDUAL, VALORRESIDUAL) " &
+                 "VALUES (904941, @p0, 1, @p0, @p0, 904903, 'A1', 'Tractor', @p1, 1000000, 1, 0, 0)", Emp, New Date(anho, 3, 15))
+        Ejecutar("INSERT INTO REVALUO(CODREVALUO, CODACTIVO, CODEMPRESA, COHEFICIENTE, RAVALUOANTERIOR, DEPRECIAACUMULADA, VALORREVALUO, MONTOEJERCICIO, CUOTADEPRE, DEPREACU, NETO, INICIO, FIN) " &
+                 "VALUES (904942, 904941, @p0, 1, @p1, @p2, @p1, 0, @p1 - @p3, @p2, @p3, @p4, @p5)", Emp, anterior, acumulada, neto, New Date(2024, 1, 1), New Date(2024, 12, 31))
+        If cuota2023 <> 0 Then
+            Ejecutar("INSERT INTO REVALUO(CODREVALUO, CODACTIVO, CODEMPRESA, COHEFICIENTE, RAVALUOANTERIOR, DEPRECIAACUMULADA, CUOTADEPRE, NETO, INICIO, FIN) " &
+                     "VALUES (904943, 904941, @p0, 1, @p1, 0, @p2, @p3, @p4, @p5)", Emp, anterior + cuota2023, cuota2023, anterior, New Date(2023, 1, 1), New Date(2023, 12, 31))
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub HojaTrabajoUltimaGuardaLaDepreciacionAcumuladaDelBienYaDepreciado()
+        ' Comprado en 2018 con 5 años de vida: en 2024 ya no le queda valor neto.
+        Activo(2018, 0, 1000000, 0)
+        Dim ds As DataSet = New Informes().InfHojaTrabajoUltima(Esquema, Emp, "Empresa de prueba", 1, "", "01/01/2024", "31/12/2024", 0, 0, 0, 0, 0, True, "1", False, True)
+        Assert.Equal(1000000D, CDec(ds.Tables("Detalle").Rows.Cast(Of DataRow)().Single()("Numero14")))
+        Assert.Equal(1000000D, CDec(Ejecutar("SELECT DEPREACU FROM REVALUO WHERE CODREVALUO = 904942")))
+    End Sub
+
+    <Fact>
+    Public Sub HojaTrabajoUltima2ConLaCuotaDelAnioAnterior()
+        Activo(2022, 800000, 200000, 600000, 200000)
+        Dim ds As DataSet = New Informes().InfHojaTrabajoUltima_2(Esquema, Emp, "Empresa de prueba", 1, "", "01/01/2024", "31/12/2024", 0, 0, 0, 0, 0, True, "1", False, True)
+        Assert.Equal(1, ds.Tables("Detalle").Rows.Count)
+        Assert.Equal(1D, CDec(ds.Tables("Cabecera").Rows(0)("Numero1")))
+    End Sub
+
+    <Fact>
+    Public Sub HojaTrabajo2024CuentaLasFilasYNoDaPorDepreciadoElBienConValorNeto()
+        Activo(2022, 800000, 200000, 600000)
+        Dim ds As DataSet = New Informes().InfHojaTrabajo_2024(Esquema, Emp, "Empresa de prueba", 1, "", "01/01/2024", "31/12/2024", 0, 0, 0, 0, 0, False, "", False, True)
+        Assert.Equal("", ds.Tables("Detalle").Select("Campo1 = 'Tractor'").Single()("Campo3").ToString())
+        Assert.Equal(ds.Tables("Detalle").Rows.Count, CInt(ds.Tables("Cabecera").Rows(0)("Numero1")))
+    End Sub
+
+    <Fact>
+    Public Sub RevaluoImpositivoSinAniosRestantesNegativosYConLaCuentaDeFilas()
+        ' 2018 + 5 años de vida: en 2024 no le quedan años.
+        Activo(2018, 0, 1000000, 0)
+        Dim ds As DataSet = New Informes().InfRevaluoImpositivo_2024(Esquema, Emp, "Empresa de prueba", 1, "", "01/01/2024", "31/12/2024", 0, 0, 0, 0, 0, False, "", False, True)
+        Assert.Equal(0D, CDec(ds.Tables("Detalle").Select("Campo1 = 'Tractor'").Single()("Numero15")))
+        Assert.Equal(ds.Tables("Detalle").Rows.Count, CInt(ds.Tables("Cabecera").Rows(0)("Numero1")))
+    End Sub
+
 End Class
