@@ -88,6 +88,7 @@ Partial Public Class Informes
                 Dr.Item("Numero1") = Total
                 Ds.Tables("Cabecera").Rows.Add(Dr)
             Catch
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -135,6 +136,7 @@ Partial Public Class Informes
                 Dr.Item("Numero1") = Total
                 Ds.Tables("Cabecera").Rows.Add(Dr)
             Catch
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -181,6 +183,7 @@ Partial Public Class Informes
                 Dr.Item("Numero1") = Total
                 Ds.Tables("Cabecera").Rows.Add(Dr)
             Catch
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -231,6 +234,7 @@ Partial Public Class Informes
                 Dr.Item("Numero1") = Total
                 Ds.Tables("Cabecera").Rows.Add(Dr)
             Catch
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -336,6 +340,7 @@ RTRIM (Z.DESZONA) AS DESZONA, RTRIM(C.FECGRA) AS FECGRA, RTRIM(U.DESUSUARIO) AS 
                 Dr.Item("Numero1") = Total
                 Ds.Tables("Cabecera").Rows.Add(Dr)
             Catch
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -393,6 +398,7 @@ AND S.CODSUCURSAL = PR.CODSUCURSAL AND PP.CODPRIORIDAD = PR.CODPRIORIDAD AND M.C
                 Dr.Item("Numero1") = Total
                 Ds.Tables("Cabecera").Rows.Add(Dr)
             Catch
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
