@@ -75,13 +75,14 @@ Partial Public Class Informes
                 Fila.Item("Numero1") = i
                 Data.Tables("Cabecera").Rows.Add(Fila)
             Catch
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
                 ser.Cerrar(cnn)
             End Try
         Finally
-
+            ser.Cerrar(cnn)
         End Try
         Return Data
     End Function
@@ -208,14 +209,16 @@ Partial Public Class Informes
                 Fila.Item("Numero1") = i
                 Data.Tables("Cabecera").Rows.Add(Fila)
             Catch
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
                 ser.Cerrar(cnn)
             End Try
         Catch
+            Throw
         Finally
-
+            ser.Cerrar(cnn)
         End Try
         Return Data
     End Function
@@ -270,13 +273,14 @@ Partial Public Class Informes
                 Fila.Item("Numero1") = i
                 Data.Tables("Cabecera").Rows.Add(Fila)
             Catch
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
                 ser.Cerrar(cnn)
             End Try
         Finally
-
+            ser.Cerrar(cnn)
         End Try
         Return Data
     End Function
@@ -334,13 +338,14 @@ Partial Public Class Informes
                 Fila.Item("Numero1") = i
                 Data.Tables("Cabecera").Rows.Add(Fila)
             Catch
+                Throw
             Finally
                 dar.Close()
                 cnn.Close()
                 ser.Cerrar(cnn)
             End Try
         Finally
-
+            ser.Cerrar(cnn)
         End Try
         Return Data
     End Function
