@@ -224,4 +224,25 @@ Public Class InformesTests
         Assert.Equal(ds.Tables("Detalle").Rows.Count, CInt(ds.Tables("Cabecera").Rows(0)("Numero1")))
     End Sub
 
+    <Fact>
+    Public Sub CoaCuentaElIvaDeUnaCompraDelUltimoDiaConHora()
+        Proveedor(904901, "80012345-0")
+        Compra(904911, 904901, 1000)
+        Ejecutar("UPDATE CONCOMPRAS SET FECCOMPROBANTE = @p0 WHERE CODCONCOMPRA = 904911", New Date(2024, 3, 31, 15, 30, 0))
+        Dim fila As DataRow = New Informes().InfCoa(Esquema, Emp, "Empresa de prueba", "01/03/2024", "31/03/2024").Tables("Detalle").Rows(0)
+        Assert.Equal({1000D, 100D, 1100D}, {fila("Numero1"), fila("Numero2"), fila("Numero4")})
+    End Sub
+
+    <Fact>
+    Public Sub LibroVentasControlMCuentaDeUnaSucursal()
+        Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (904903, @p0, '4010101001', 'Ventas', 1, 5)", Emp)
+        Venta(904933, 1, 1, CStr(Emp), 1000, 100, 0)
+        Ejecutar("DELETE FROM CONVENTASDETALLE WHERE CODCONVENTAS = 904933")
+        Ejecutar("INSERT INTO CONVENTASDETALLE(CODCONVENTAS, CONLINEA, CODPLANCUENTA, IMPORTEEXENTO, IMPORTENETOGRAVADO, TIPOMOVIMIENTO, COMENTARIO) VALUES (904933, 1, 904903, 0, 1000, 1, 'Venta')")
+        ' Solo la sucursal 1.
+        Dim ds As DataSet = New Informes().InfLibroVentasControlMCuenta(Esquema, Emp, "Empresa de prueba", 1, "", "01/03/2024", "31/03/2024", 0, 0, 0, 0, "", "", 0, True, 1, False, 0, 0, 1, 1, "14", 0, 0, 1, 1, 0)
+        Assert.Equal({"4010101001"}, ds.Tables("Detalle").Rows.Cast(Of DataRow)().Select(Function(f) CStr(f("Numero5"))).ToArray())
+        Assert.Equal(1, ds.Tables("Cabecera").Rows.Count)
+    End Sub
+
 End Class
