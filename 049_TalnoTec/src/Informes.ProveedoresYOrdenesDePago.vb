@@ -111,6 +111,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
+            ser.Cerrar(cnn)
         End Try
         Return DsInforme
     End Function
@@ -253,6 +254,7 @@ Partial Public Class Informes
                 ser.Cerrar(cnn)
             End Try
         Finally
+            ser.Cerrar(cnn)
         End Try
         Return ds
     End Function
