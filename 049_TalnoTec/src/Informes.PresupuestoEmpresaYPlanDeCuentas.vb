@@ -571,6 +571,7 @@ Partial Public Class Informes
             End Try
 
         Finally
+            ser.Cerrar(cnn)
         End Try
 
         Dim ii As Integer = 0
