@@ -245,4 +245,32 @@ Public Class InformesTests
         Assert.Equal(1, ds.Tables("Cabecera").Rows.Count)
     End Sub
 
+    <Fact>
+    Public Sub LibroDiarioPorFechaDeGrabacionEnOrdenDeFechas()
+        Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (904901, @p0, '1010101001', 'Caja', 1, 5)", Emp)
+        ' Asiento 1 grabado el 15/02/2024 y asiento 2 el 02/03/2024.
+        For Each num As Integer In {1, 2}
+            Dim fecha As Date = If(num = 1, New Date(2024, 2, 15), New Date(2024, 3, 2))
+            Ejecutar("INSERT INTO ASIENTOS(CODASIENTO, CODMONEDA, CODUSUARIO, CODCENTRO, CODSUCURSAL, NUMASIENTO, CODEMPRESA, FECHAASIENTO, COTIZACION1, COTIZACION2, MARCACIERRE, GENERADO, HISTORICO, FECGRA, ELIMINADO) " &
+                     "VALUES (@p0, 1, 1, 1, 1, @p1, @p2, @p3, 1, 1, 0, 0, 0, @p3, 0)", 904900 + num, num, Emp, fecha)
+            Ejecutar("INSERT INTO DETASIENTO(CODDETASIENTO, CODASIENTO, CODPLANCUENTA, IMPORTED, IMPORTEH, COMENTARIO, ELIMINADO) VALUES (@p0, @p0, 904901, 100, 0, 'Venta', 0)", 904900 + num)
+        Next
+        ' Por fecha de grabacion, de febrero a marzo de 2024.
+        Dim ds As DataSet = New Informes().InfLibroDiario(False, "1", Esquema, Emp, "Empresa de prueba", 1, "", 3, "01/02/2024", "31/03/2024", 0, 0, 0, 0, "14",
+                                                         "01/02/2024", "31/03/2024", True, 0, 1, 1, 0, 0)
+        Assert.Equal({"1", "2"}, ds.Tables("Detalle").Rows.Cast(Of DataRow)().Select(Function(f) CStr(f("NroAsiento"))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ObligacionesDeLaEmpresaSucursalYFechasElegidas()
+        Ejecutar("DELETE FROM COMPRAS WHERE CODEMPRESA = @p0", Emp)
+        Proveedor(904901, "80012345-0")
+        Ejecutar("INSERT INTO COMPRAS(CODCOMPRA, CODMONEDA, CODEMPRESA, CODSUCURSAL, CODPROVEEDOR, CODCOMPROBANTE, NUMCOMPRA, FECHACOMPRA, TOTALCOMPRA) " &
+                 "VALUES (904941, 1, @p0, 1, 904901, @p0, '001-001-904941', @p1, 1100)", Emp, New Date(2024, 3, 10))
+        Dim ds As DataSet = New Informes().infObligaciones(Esquema, Emp, "Empresa de prueba", 1, "", "01/03/2024", "31/03/2024", 0)
+        Dim filas As DataRow() = ds.Tables("Detalle").Rows.Cast(Of DataRow)().ToArray()
+        Assert.Equal({"001-001-904941"}, filas.Select(Function(f) CStr(f("Campo4"))).Distinct().ToArray())
+        Assert.Equal(1100D, CDec(filas(0)("Numero2")))
+    End Sub
+
 End Class
