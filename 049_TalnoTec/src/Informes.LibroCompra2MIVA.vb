@@ -542,9 +542,6 @@ Partial Public Class Informes
                 dar2.Close()
             End While
             dar.Close()
-            ser.Cerrar(cnn)
-            ser2.Cerrar(cnn2)
-            ser3.Cerrar(cnn3)
             ' One header row is added after all months. Val returns 0 for an empty or non-numeric
             ' Tamano_Titulo, which then falls back to 14.
             dr = ds.Tables("Cabecera").NewRow
@@ -566,6 +563,10 @@ Partial Public Class Informes
             ' The error is shown to the user, and ds is still returned with whatever rows were
             ' added before it.
             MsgBox(ex.ToString)
+        Finally
+            ser.Cerrar(cnn)
+            ser2.Cerrar(cnn2)
+            ser3.Cerrar(cnn3)
         End Try
         Return ds
     End Function
