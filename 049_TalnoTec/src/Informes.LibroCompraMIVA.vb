@@ -252,6 +252,7 @@ Partial Public Class Informes
                                     aux.Text = dar("IMPUESTOSINF")
                                     aux.TextoSQL(aux.Text)
                                     fila.Item("Numero2") = Math.Round((aux.Text) / FactorCambio, candecimales)
+                                    Iva10 = Val(dar("IMPUESTOSINF"))
                                     ' Assigning the STR text to a Decimal uses the current
                                     ' culture, so it needs a dot as the decimal separator. The
                                     ' same holds wherever aux.Text is divided below.
@@ -323,6 +324,7 @@ Partial Public Class Informes
                                     Next als
                                 Else
                                     fila.Item("Numero2") = dar("IMPUESTOS")
+                                    Iva10 = dar("IMPUESTOS")
                                     Gravadas = dar("GRAVADAS")
                                     fila.Item("Numero7") = 0
                                 End If
@@ -391,6 +393,7 @@ Partial Public Class Informes
                                 aux.Text = dar("IMPUESTOSINF")
                                 aux.TextoSQL(aux.Text)
                                 fila.Item("Numero2") = Math.Round((aux.Text) / FactorCambio, candecimales)
+                                Iva10 = Val(dar("IMPUESTOSINF"))
                                 Gravadas = dar("GRAVADASINF")
                                 fila.Item("Numero7") = 0
                             End If
@@ -464,6 +467,7 @@ Partial Public Class Informes
 
                             Else
                                 fila.Item("Numero2") = dar("IMPUESTOS")
+                                Iva10 = dar("IMPUESTOS")
                                 Gravadas = dar("GRAVADAS")
                                 fila.Item("Numero7") = 0
                             End If
@@ -532,6 +536,7 @@ Partial Public Class Informes
                                     aux.Text = dar("IMPUESTOSINF")
                                     aux.TextoSQL(aux.Text)
                                     fila.Item("Numero2") = aux.Text
+                                    Iva10 = Val(dar("IMPUESTOSINF"))
                                     Gravadas = dar("GRAVADASINF")
                                     fila.Item("Numero7") = 0
                                 End If
@@ -604,6 +609,7 @@ Partial Public Class Informes
                                     aux.Text = dar("IMPUESTOSINF")
                                     aux.TextoSQL(aux.Text)
                                     fila.Item("Numero2") = Math.Round((aux.Text) / tempCotizacion2, candecimales)
+                                    Iva10 = Val(dar("IMPUESTOSINF"))
                                     Gravadas = dar("GRAVADASINF")
                                     fila.Item("Numero7") = 0
                                 End If
@@ -680,6 +686,7 @@ Partial Public Class Informes
                                     aux.Text = dar("IMPUESTOSINF")
                                     aux.TextoSQL(aux.Text)
                                     fila.Item("Numero2") = Math.Round((aux.Text) / FactorCambio, candecimales)
+                                    Iva10 = Val(dar("IMPUESTOSINF"))
                                     fila.Item("Numero7") = 0
                                     Gravadas = dar("GRAVADASINF")
                                 End If
@@ -807,6 +814,7 @@ Partial Public Class Informes
                                 aux.Text = dar("IMPUESTOSINF")
                                 aux.TextoSQL(aux.Text)
                                 fila.Item("Numero2") = Math.Round((aux.Text) / FactorCambio, candecimales)
+                                Iva10 = Val(dar("IMPUESTOSINF"))
                                 Gravadas = dar("GRAVADASINF")
                                 fila.Item("Numero7") = 0
                             End If
@@ -881,6 +889,7 @@ Partial Public Class Informes
 
                             Else
                                 fila.Item("Numero2") = dar("IMPUESTOS")
+                                Iva10 = dar("IMPUESTOS")
                                 Gravadas = dar("GRAVADAS")
                                 fila.Item("Numero7") = 0
                             End If
@@ -945,6 +954,7 @@ Partial Public Class Informes
                                     aux.Text = dar("IMPUESTOSINF")
                                     aux.TextoSQL(aux.Text)
                                     fila.Item("Numero2") = aux.Text
+                                    Iva10 = Val(dar("IMPUESTOSINF"))
                                     Gravadas = dar("GRAVADASINF")
                                     fila.Item("Numero7") = 0
                                 End If
@@ -1015,6 +1025,7 @@ Partial Public Class Informes
                                     aux.Text = dar("IMPUESTOSINF")
                                     aux.TextoSQL(aux.Text)
                                     fila.Item("Numero2") = Math.Round((aux.Text) / tempCotizacion2, candecimales)
+                                    Iva10 = Val(dar("IMPUESTOSINF"))
                                     Gravadas = dar("GRAVADASINF")
                                     fila.Item("Numero7") = 0
                                 End If
