@@ -3,8 +3,8 @@ Imports TalnoTec
 ''' <summary>
 ''' Informes de TalnoTec.Informes sobre el esquema DsBalance.xsd (tablas Cabecera y Detalle) con
 ''' filas que escribe cada prueba: el COA, el informe de errores de RUC y timbrado, el libro diario, el
-''' formulario 800, el libro de ventas con varios IVA, el saldo de una cuenta, el resultado del periodo
-''' y el balance de situacion PNUD.
+''' formulario 800, el libro de ventas con varios IVA, los libros de compras MIVA e IVA, el saldo de una cuenta,
+''' el resultado del periodo y el balance de situacion PNUD.
 ''' </summary>
 <Collection("SentBaseDatos")>
 Public Class InformesTests
@@ -271,6 +271,28 @@ Public Class InformesTests
         Dim filas As DataRow() = ds.Tables("Detalle").Rows.Cast(Of DataRow)().ToArray()
         Assert.Equal({"001-001-904941"}, filas.Select(Function(f) CStr(f("Campo4"))).Distinct().ToArray())
         Assert.Equal(1100D, CDec(filas(0)("Numero2")))
+    End Sub
+
+    <Fact>
+    Public Sub LibroComprasMIVAConCodivaSumaElIvaAlTotal()
+        Proveedor(904941, "80011111-1")
+        Compra(904941, 904941, 1000)
+        Ejecutar("UPDATE CONCOMPRAS SET CODIVA = @p0 WHERE CODCONCOMPRA = 904941", Emp)
+        Dim fila As DataRow = New Informes().InfLibroCompraMIVA(Esquema, Emp, "Empresa de prueba", 1, "", "01/03/2024", "31/03/2024", 0, True, 1, False, 0, 0, 0, 0, "14", 0, 0, 0, 1, 1, 0).Tables("Detalle").Rows(0)
+        Assert.Equal({1000D, 100D, 1100D}, {CDec(fila("Numero1")), CDec(fila("Numero2")), CDec(fila("Numero4"))})
+    End Sub
+
+    <Fact>
+    Public Sub LibroComprasIvaImportacionAlCincoEnSuMoneda()
+        ' Importacion (ACCION 2) en moneda 2 a 7000: base 1000 al 5% con IVA 50.
+        Ejecutar("INSERT INTO IVA(CODIVA, CODEMPRESA, NUMIVA, DESIVA, PORCENTAJEIVA, COHEFICIENTE) VALUES (904905, @p0, '5', 'IVA 5%', 5, 1.05)", Emp)
+        Proveedor(904951, "80022222-2")
+        Compra(904951, 904951, 1000)
+        Ejecutar("DELETE FROM MAGICIVA WHERE CODCONCOMPRA = 904951")
+        Ejecutar("INSERT INTO MAGICIVA(CODCONCOMPRA, CODIVA, IMPORTE, IMPUESTO) VALUES (904951, 904905, 1050, 50)")
+        Ejecutar("UPDATE CONCOMPRAS SET ACCION = 2, CODMONEDA = 2, COTIZACION1 = 7000, IMPORTEGRABADA = 1050, IMPORTEIVA = 50 WHERE CODCONCOMPRA = 904951")
+        Dim fila As DataRow = New Informes().InfRangoLibroComprasIvaConDevolucionVentas(False, "1", Esquema, Emp, "Empresa de prueba", "80000005-6", "", "", 0, 2, 1).Tables("Detalle").Rows(0)
+        Assert.Equal({1000D, 50D}, {CDec(fila("Numero1")), CDec(fila("Numero7"))})
     End Sub
 
 End Class
