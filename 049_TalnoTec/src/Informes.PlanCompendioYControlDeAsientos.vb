@@ -235,8 +235,8 @@ Partial Public Class Informes
 
         sql = ""
         ' cotizacion3 and cotizacion4 average the rates of entries in MonPrincipal within the same
-        ' window. The cast to NUMERIC without a scale makes them whole numbers, so an average of
-        ' 7.6 becomes 8.
+        ' window. The cast to NUMERIC without a scale makes cotizacion3 a whole number, so an
+        ' average of 7.6 becomes 8; cotizacion4 keeps its decimals.
         sql = " SELECT ASIE.FECHAASIENTO AS FECHAASIENTO, (d.codasiento) as codasiento, " & _
               " (asie.numasiento) as numasiento, (asie.codmoneda) as codmoneda, ISNULL (asie.cotizacion1,0) AS cotizacion1, ISNULL (asie.cotizacion2,0) AS cotizacion2, d.coddetasiento, p.numplancuenta, isnull(p.subcuenta,0) as subcuenta, isnull(rtrim(p.dessubcuenta),'') as dessubcuenta, " & _
                vbCrLf & " rtrim(p.desplancuenta) as desplancuenta,CAST (ISNULL ((select AVG (cotizacion1) " & _
@@ -244,7 +244,7 @@ Partial Public Class Informes
                vbCrLf & " where p.codplancuenta = d.codplancuenta and d.codasiento = asie.codasiento and asie.codmoneda = " & MonPrincipal & "  and asie.codempresa = " & EmpCodigo & " " & SqlFecha & " ),0) AS NUMERIC) as cotizacion3, " & _
                vbCrLf & " CAST (ISNULL ((select AVG (cotizacion2)" & _
                vbCrLf & " from detasiento d, plancuentas p, asientos asie " & _
-               vbCrLf & " where p.codplancuenta = d.codplancuenta and d.codasiento = asie.codasiento and asie.codmoneda = " & MonPrincipal & "  and asie.codempresa = " & EmpCodigo & " " & SqlFecha & " ),0)AS NUMERIC) as cotizacion4, " & _
+               vbCrLf & " where p.codplancuenta = d.codplancuenta and d.codasiento = asie.codasiento and asie.codmoneda = " & MonPrincipal & "  and asie.codempresa = " & EmpCodigo & " " & SqlFecha & " ),0)AS FLOAT) as cotizacion4, " & _
                vbCrLf & " rtrim(d.comentario) as comentario,(d.imported * asie.cotizacion1) as importedinforme, d.imported,(d.importeh * asie.cotizacion1) as importehinforme ,d.importeh " & _
                vbCrLf & " from detasiento d, plancuentas p, asientos asie " & _
                vbCrLf & " where p.codplancuenta = d.codplancuenta and d.codasiento = asie.codasiento  and asie.codempresa = " & EmpCodigo & " "
