@@ -262,9 +262,8 @@ Partial Public Class Informes
         SqlOrden = ""
         Select Case Criterio
             Case 1
-                ' This assigns rather than appends, so in entry-number mode only the number range
-                ' and the date window filter the lines.
-                SqlCriterio = " AND ASIE.NUMASIENTO BETWEEN CAST(@Desde AS BIGINT) AND CAST(@Hasta AS BIGINT) "
+                ' The number range is added to the cost-center and branch ranges built above.
+                SqlCriterio = SqlCriterio & " AND ASIE.NUMASIENTO BETWEEN CAST(@Desde AS BIGINT) AND CAST(@Hasta AS BIGINT) "
                 SqlOrden = SqlOrden & "  ORDER BY asie.numasiento, CONVERT(DATETIME, asie.fechaasiento, 103), d.coddetasiento"
             Case 2
                 SqlOrden = SqlOrden & "  ORDER BY CONVERT(DATETIME, asie.fechaasiento, 103), asie.numasiento, d.coddetasiento"
