@@ -143,7 +143,7 @@ Partial Public Class Informes
                 "  ORDER BY CONVERT(DATETIME, asie.fechaasiento, 103), asie.numasiento, d.coddetasiento"
             Case 3
                 sql = sql & _
-                "  ORDER BY CONVERT(char(10), ASIE.FECGRA, 103), asie.numasiento, d.coddetasiento"
+                "  ORDER BY CONVERT(char(8), ASIE.FECGRA, 112), asie.numasiento, d.coddetasiento"
         End Select
         Try
             cmd = New SqlCommand(sql, cnn)
@@ -344,7 +344,7 @@ Partial Public Class Informes
                 "  ORDER BY CONVERT(DATETIME, asie.fechaasiento, 103), asie.numasiento, d.coddetasiento"
             Case 3
                 Order = Order & _
-                "  ORDER BY CONVERT(char(10), ASIE.FECGRA, 103), asie.numasiento, d.coddetasiento"
+                "  ORDER BY CONVERT(char(8), ASIE.FECGRA, 112), asie.numasiento, d.coddetasiento"
         End Select
         ' The pieces join in a fixed order: base join and company filter, then Where, then the
         ' criterion filter in Desde2, then ORDER BY. Desde2 was built while Where was still empty,

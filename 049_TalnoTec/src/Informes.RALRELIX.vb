@@ -525,7 +525,7 @@ Partial Public Class Informes
         Select Case Criterio
             Case 1 : sql = sql & "  ORDER BY asie.numasiento, CONVERT(DATETIME, asie.fechaasiento, 103), d.coddetasiento"
             Case 2 : sql = sql & "  ORDER BY CONVERT(DATETIME, asie.fechaasiento, 103), asie.numasiento, d.coddetasiento"
-            Case 3 : sql = sql & "  ORDER BY CONVERT(char(10), ASIE.FECGRA, 103), asie.numasiento, d.coddetasiento"
+            Case 3 : sql = sql & "  ORDER BY CONVERT(char(8), ASIE.FECGRA, 112), asie.numasiento, d.coddetasiento"
         End Select
         Try
             cmd = New SqlCommand(sql, cnn)
