@@ -157,12 +157,11 @@ Partial Public Class Informes
                             rowExcel("Campo4") = dar5("RUCCONTRIBUYENTE")
 
                         End While
+                    Finally
                         dar5.Close()
-                    Catch ex As Exception
-
                     End Try
                 Catch ex As Exception
-
+                    Throw
                 End Try
 
 

@@ -170,8 +170,7 @@ Partial Public Class Informes
                              " RTRIM(isnull(e.ruccontribuyente,   '')) 		AS RUCCONTRIBUYENTE, 	 RTRIM(isnull(e.nomrepresentante,   '')) 		AS NOMREPRESENTANTE, 	 RTRIM(isnull(e.rucrepresentante,   ''))		AS RUCREPRESENTANTE, 	" & _
                              " RTRIM(isnull(c.nomcontador,        '')) 		AS NOMCONTADOR,    	     RTRIM(isnull(c.ruccontador,        '')) 		AS RUCONTADOR,     	     RTRIM(isnull(c.formularionro,      '')) 		AS FORMULARIONRO,   	 RTRIM(isnull(c.nroorden2,          ''))    	AS NROORDEN,		     RTRIM(isnull(c.inicio,		     ''))	    AS INICIO,		         RTRIM(isnull(c.fin,		         ''))       AS FIN   			    " & _
                              " FROM empresa e, conparametro c                      			         WHERE e.codempresa =  c.codempresa               				         AND e.codempresa = " & EmpCodigo & "						            "
-                ' Errors here are swallowed, so the header row is still added, only without
-                ' Campo4.
+                ' Errors here are passed on once the reader is closed.
                 Try
                     cmd2 = New SqlCommand(sqlEmpresa, cnn2)
                     cmd2.CommandTimeout = 600000000
@@ -180,12 +179,11 @@ Partial Public Class Informes
                         While dr.Read
                             fila("Campo4") = dr.Item("RUCCONTRIBUYENTE")
                         End While
+                    Finally
                         dr.Close()
-                    Catch ex As Exception
-
                     End Try
                 Catch ex As Exception
-
+                    Throw
                 End Try
 
                 ' Numero10 is 1 when the header must be hidden and 0 when it is shown.
