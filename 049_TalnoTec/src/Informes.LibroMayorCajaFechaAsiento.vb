@@ -684,7 +684,7 @@ Partial Public Class Informes
 
                     Catch ex As Exception
                         MsgBox(ex.ToString)
-
+                        Throw
                     Finally
 
                         Try

@@ -541,9 +541,10 @@ salir:
 
 
                     Catch ex As Exception
-                        ' The error is shown and the loop goes on with the next account. The
-                        ' Finally block still adds placeholder rows and closes dar2.
+                        ' The error is shown and passed on. The Finally block still adds
+                        ' placeholder rows and closes dar2.
                         MsgBox(ex.ToString)
+                        Throw
                     Finally
 
                         Try
