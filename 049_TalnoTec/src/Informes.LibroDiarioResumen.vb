@@ -172,7 +172,7 @@ Partial Public Class Informes
                 ' built above. Entries are filtered by number through @Desde/@Hasta and by date
                 ' through @DesdeFecha/@HastaFecha.
                 sql_centro_sucursal &= " AND ASIE.NUMASIENTO BETWEEN @Desde AND @Hasta "
-                sql_orden &= "  ORDER BY MONTH(FECHAASIENTO), FECHAASIENTO, ORDEN, NUMPLANCUENTA "
+                sql_orden &= "  ORDER BY MES, FECHAASIENTO, ORDEN, NUMPLANCUENTA "
             Case 2
                 sql_orden &= "  ORDER BY MES, FECHAASIENTO, ORDEN, NUMPLANCUENTA "
             Case 3
