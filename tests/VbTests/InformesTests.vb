@@ -295,4 +295,50 @@ Public Class InformesTests
         Assert.Equal({1000D, 50D}, {CDec(fila("Numero1")), CDec(fila("Numero7"))})
     End Sub
 
+    ''' <summary>Asiento 1 en la sucursal 1 y asiento 2 en la sucursal 2, los dos de 100 a Caja el 15/03/2024.</summary>
+    Private Sub AsientosEnDosSucursales()
+        Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (904901, @p0, '1010101001', 'Caja', 1, 5)", Emp)
+        For Each suc As Integer In {1, 2}
+            Ejecutar("INSERT INTO ASIENTOS(CODASIENTO, CODMONEDA, CODUSUARIO, CODCENTRO, CODSUCURSAL, NUMASIENTO, CODEMPRESA, FECHAASIENTO, COTIZACION1, COTIZACION2, MARCACIERRE, GENERADO, HISTORICO, FECGRA, ELIMINADO) " &
+                     "VALUES (@p0, 1, 1, 1, @p1, @p1, @p2, @p3, 1, 1, 0, 0, 0, @p3, 0)", 904900 + suc, suc, Emp, New Date(2024, 3, 15))
+            Ejecutar("INSERT INTO DETASIENTO(CODDETASIENTO, CODASIENTO, CODPLANCUENTA, IMPORTED, IMPORTEH, COMENTARIO, ELIMINADO) VALUES (@p0, @p0, 904901, 100, 0, 'Venta', 0)", 904900 + suc)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub LibroDiarioResumenPorNumeroSoloDeLaSucursalElegida()
+        AsientosEnDosSucursales()
+        Dim ds As DataSet = New Informes().InfLibroDiarioResumen(False, "1", Esquema, Emp, "Empresa de prueba", 1, "", 1, "1", "9", 0, 0, 2, 2, "14", "01/03/2024", "31/03/2024", True, 0, 1, 1, 0, 0)
+        Assert.Equal(1, ds.Tables("Detalle").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ControlDeAsientosPorNumeroSoloDeLaSucursalElegida()
+        AsientosEnDosSucursales()
+        Dim ds As DataSet = New Informes().InfControlDeAsientos(Esquema, Emp, "Empresa de prueba", 1, "", 1, "1", "9", 0, 0, 2, 2, "14", "01/03/2024", "31/03/2024", 0, 1, 1, 0, 0)
+        Assert.Equal({"2"}, ds.Tables("Detalle").Rows.Cast(Of DataRow)().Select(Function(f) CStr(f("NroAsiento"))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub LibroDiarioResumenConImagenDeUnaEmpresaSinMembrete()
+        Asiento()
+        Dim resumen As DataSet = New Informes().InfLibroDiarioResumen(True, "1", Esquema, Emp, "Empresa de prueba", 1, "", 2, "01/03/2024", "31/03/2024", 0, 0, 0, 0, "14")
+        Dim resumen2 As DataSet = New Informes().InfLibroDiarioResumen2(True, "1", Esquema, Emp, "Empresa de prueba", 1, "", 2, "01/03/2024", "31/03/2024", 0, 0, 0, 0, "14")
+        Assert.Equal({2, 2}, {resumen.Tables("Detalle").Rows.Count, resumen2.Tables("Detalle").Rows.Count})
+    End Sub
+
+    <Fact>
+    Public Sub LibroDiarioResumen2ConvierteConLaCotizacionPromedioConDecimales()
+        Asiento()
+        Ejecutar("UPDATE ASIENTOS SET COTIZACION2 = 2.5 WHERE CODASIENTO = 904901")
+        ' Asiento en moneda 3 sin cotizacion propia: 100 a 4 son 400, que se dividen por el promedio de marzo, 1,25.
+        Ejecutar("INSERT INTO ASIENTOS(CODASIENTO, CODMONEDA, CODUSUARIO, CODCENTRO, CODSUCURSAL, NUMASIENTO, CODEMPRESA, FECHAASIENTO, COTIZACION1, COTIZACION2, MARCACIERRE, GENERADO, HISTORICO, FECGRA, ELIMINADO) " &
+                 "VALUES (904902, 3, 1, 1, 1, 8, @p0, @p1, 4, 0, 0, 0, 0, @p1, 0)", Emp, New Date(2024, 3, 20))
+        Ejecutar("INSERT INTO DETASIENTO(CODDETASIENTO, CODASIENTO, CODPLANCUENTA, IMPORTED, IMPORTEH, COMENTARIO, ELIMINADO) VALUES (904903, 904902, 904901, 100, 0, 'Cobro', 0)")
+        Ejecutar("INSERT INTO DETASIENTO(CODDETASIENTO, CODASIENTO, CODPLANCUENTA, IMPORTED, IMPORTEH, COMENTARIO, ELIMINADO) VALUES (904904, 904902, 904902, 0, 100, 'Cobro', 0)")
+        Dim ds As DataSet = New Informes().InfLibroDiarioResumen2(False, "1", Esquema, Emp, "Empresa de prueba", 1, "", 2, "01/03/2024", "31/03/2024", 0, 0, 0, 0, "14", "", "", True, 0, 1, 1, 2, 0)
+        ' Caja: 500 del asiento en moneda 1 y 400 / 1,25 del de moneda 3.
+        Assert.Equal(820D, CDec(ds.Tables("Detalle").Select("Codigo = '1010101001'").Single()("Debito")))
+    End Sub
+
 End Class
