@@ -31,8 +31,8 @@ Partial Public Class Informes
         ' Numero columns written below. A missing table makes Tables(...) return Nothing, and the
         ' first NewRow throws.
         ds.ReadXml(Direccion)
-        ' The connection opened here serves both queries and is closed only at the end of the
-        ' outer Try.
+        ' The connection opened here serves both queries and is closed at the end of the outer
+        ' Try, or in its Catch after an error.
         ser = New BD.ABD
         cnn = ser.Abrir
         'fin
@@ -56,8 +56,8 @@ Partial Public Class Informes
             ' The *INF columns come back as text from STR(value, 15, 3): right-aligned in 15
             ' characters with three decimals. For example, 1234.5 becomes "       1234.500".
             ' EXENTASINF uses 0 decimals. A value too wide for 15 characters comes back as
-            ' asterisks. The *INF products multiply by the raw COTIZACION1, so a null rate gives
-            ' '0' there, even though the COTIZACION1 column itself defaults to 1. CAST AS FLOAT
+            ' asterisks. The *INF products multiply by COTIZACION1 with the same default of 1
+            ' for a null rate as the COTIZACION1 column. CAST AS FLOAT
             ' keeps the decimals of COTIZACION2 and COTIZACION3. COTIZACION3 is the average COTIZACION2 over all of the company's vouchers
             ' in the date range. It ignores the Nulo, ACCION, cost centre and branch filters added
             ' below, and it is 0 when no voucher in the range has a COTIZACION2.
@@ -67,10 +67,10 @@ Partial Public Class Informes
              " (RTRIM(PRO.APELLIDO) + ' ' + RTRIM(PRO.NOMBRE)) AS CLIENTE, PRO.RUC, " & vbCrLf & _
              " COM.IMPORTEBASEIMPO AS GRAVADAS, COM.IMPORTEIVA  AS IMPUESTOS, COM.IMPORTEEXENTA  AS EXENTAS, " & vbCrLf & _
              " (COM.IMPORTEBASEIMPO + COM.IMPORTEIVA + COM.IMPORTEEXENTA) AS TOTAL, COM.ACCION , " & vbCrLf & _
-             " ISNULL (STR ((COM.IMPORTEBASEIMPO * COM.COTIZACION1),15,3),0) AS GRAVADASINF, " & vbCrLf & _
-             " ISNULL(STR((COM.IMPORTEIVA * COM.COTIZACION1),15,3),0) AS IMPUESTOSINF, " & vbCrLf & _
-             " ISNULL (STR ((((COM.COTIZACION1 * COM.IMPORTEBASEIMPO) + (COM.COTIZACION1 * COM.IMPORTEIVA) + (COM.IMPORTEEXENTA * COM.COTIZACION1))),15,3),0) AS TOTALINF, " & vbCrLf & _
-             " ISNULL (STR ((COM.IMPORTEEXENTA * COM.COTIZACION1),15,0),0)  AS EXENTASINF, " & vbCrLf & _
+             " ISNULL (STR ((COM.IMPORTEBASEIMPO * ISNULL(COM.COTIZACION1,1)),15,3),0) AS GRAVADASINF, " & vbCrLf & _
+             " ISNULL(STR((COM.IMPORTEIVA * ISNULL(COM.COTIZACION1,1)),15,3),0) AS IMPUESTOSINF, " & vbCrLf & _
+             " ISNULL (STR ((((ISNULL(COM.COTIZACION1,1) * COM.IMPORTEBASEIMPO) + (ISNULL(COM.COTIZACION1,1) * COM.IMPORTEIVA) + (COM.IMPORTEEXENTA * ISNULL(COM.COTIZACION1,1)))),15,3),0) AS TOTALINF, " & vbCrLf & _
+             " ISNULL (STR ((COM.IMPORTEEXENTA * ISNULL(COM.COTIZACION1,1)),15,0),0)  AS EXENTASINF, " & vbCrLf & _
              " CAST (ISNULL ((SELECT AVG (COM.COTIZACION2) " & vbCrLf & _
              " FROM CONVENTAS COM, CLIENTES PRO " & vbCrLf & _
              " WHERE COM.CODEMPRESA = " & EmpCodigo & "  AND PRO.CODCLIENTE = COM.CODCLIENTE " & vbCrLf & _
@@ -244,10 +244,10 @@ Partial Public Class Informes
                                     aux.Text = dar.Item("IMPUESTOSINF")
                                     aux.TextoSQL(aux.Text)
                                     row.Item("Numero2") = Math.Round(aux.Text / FactorCambio, candecimales)
-                                    ' GRAVADASINF is STR text with a period as the decimal mark.
-                                    ' Converting it to a Decimal here follows the current
-                                    ' culture's separators.
-                                    vGravadaTotal = dar.Item("GRAVADASINF")
+                                    ' GRAVADASINF is STR text with a period as the decimal mark,
+                                    ' which Val reads whatever the culture.
+                                    vGravadaTotal = Val(dar.Item("GRAVADASINF"))
+                                    vImpuesto10 = Val(dar.Item("IMPUESTOSINF"))
                                     row.Item("Numero7") = 0
                                 End If
                                 aux.Text = dar.Item("EXENTASINF")
@@ -313,6 +313,7 @@ Partial Public Class Informes
                                 Else
                                     row.Item("Numero2") = dar.Item("IMPUESTOS")
                                     vGravadaTotal = dar.Item("GRAVADAS")
+                                    vImpuesto10 = dar.Item("IMPUESTOS")
                                     row.Item("Numero7") = 0
                                 End If
                                 row.Item("Numero3") = dar.Item("EXENTAS")
@@ -376,7 +377,8 @@ Partial Public Class Informes
                                 aux.Text = dar.Item("IMPUESTOSINF")
                                 aux.TextoSQL(aux.Text)
                                 row.Item("Numero2") = Math.Round(aux.Text / FactorCambio, candecimales)
-                                vGravadaTotal = dar.Item("GRAVADASINF")
+                                vGravadaTotal = Val(dar.Item("GRAVADASINF"))
+                                vImpuesto10 = Val(dar.Item("IMPUESTOSINF"))
                                 row.Item("Numero7") = 0
                             End If
                             aux.Text = dar.Item("EXENTASINF")
@@ -443,6 +445,7 @@ Partial Public Class Informes
                             Else
                                 row.Item("Numero2") = dar.Item("IMPUESTOS")
                                 vGravadaTotal = dar.Item("GRAVADAS")
+                                vImpuesto10 = dar.Item("IMPUESTOS")
                                 row.Item("Numero7") = 0
                             End If
                             row.Item("Numero3") = dar.Item("EXENTAS")
@@ -509,7 +512,8 @@ Partial Public Class Informes
                                     aux.Text = dar.Item("IMPUESTOSINF")
                                     aux.TextoSQL(aux.Text)
                                     row.Item("Numero2") = aux.Text
-                                    vGravadaTotal = dar.Item("GRAVADASINF")
+                                    vGravadaTotal = Val(dar.Item("GRAVADASINF"))
+                                    vImpuesto10 = Val(dar.Item("IMPUESTOSINF"))
                                     row.Item("Numero7") = 0
                                 End If
                                 aux.Text = dar.Item("EXENTASINF")
@@ -578,7 +582,8 @@ Partial Public Class Informes
                                     aux.Text = dar.Item("IMPUESTOSINF")
                                     aux.TextoSQL(aux.Text)
                                     row.Item("Numero2") = Math.Round(aux.Text / tempCotizacion2, candecimales)
-                                    vGravadaTotal = dar.Item("GRAVADASINF")
+                                    vGravadaTotal = Val(dar.Item("GRAVADASINF"))
+                                    vImpuesto10 = Val(dar.Item("IMPUESTOSINF"))
                                     row.Item("Numero7") = 0
                                 End If
                                 aux.Text = dar.Item("EXENTASINF")
@@ -651,7 +656,8 @@ Partial Public Class Informes
                                     aux.TextoSQL(aux.Text)
                                     row.Item("Numero2") = Math.Round(aux.Text / FactorCambio, candecimales)
                                     row.Item("Numero7") = 0
-                                    vGravadaTotal = dar.Item("GRAVADASINF")
+                                    vGravadaTotal = Val(dar.Item("GRAVADASINF"))
+                                    vImpuesto10 = Val(dar.Item("IMPUESTOSINF"))
                                 End If
                                 aux.Text = 0
                                 aux.Text = vGravadaTotal
@@ -773,7 +779,8 @@ Partial Public Class Informes
                                 aux.Text = dar.Item("IMPUESTOSINF")
                                 aux.TextoSQL(aux.Text)
                                 row.Item("Numero2") = Math.Round(aux.Text / FactorCambio, candecimales)
-                                vGravadaTotal = dar.Item("GRAVADASINF")
+                                vGravadaTotal = Val(dar.Item("GRAVADASINF"))
+                                vImpuesto10 = Val(dar.Item("IMPUESTOSINF"))
                                 row.Item("Numero7") = 0
                             End If
                             aux.Text = 0
@@ -845,6 +852,7 @@ Partial Public Class Informes
                             Else
                                 row.Item("Numero2") = dar.Item("IMPUESTOS")
                                 vGravadaTotal = dar.Item("GRAVADAS")
+                                vImpuesto10 = dar.Item("IMPUESTOS")
                                 row.Item("Numero7") = 0
                             End If
                             row.Item("Numero1") = vGravadaTotal
@@ -902,7 +910,8 @@ Partial Public Class Informes
                                     aux.Text = dar.Item("IMPUESTOSINF")
                                     aux.TextoSQL(aux.Text)
                                     row.Item("Numero2") = aux.Text
-                                    vGravadaTotal = dar.Item("GRAVADASINF")
+                                    vGravadaTotal = Val(dar.Item("GRAVADASINF"))
+                                    vImpuesto10 = Val(dar.Item("IMPUESTOSINF"))
                                     row.Item("Numero7") = 0
                                 End If
                                 aux.Text = 0
@@ -975,7 +984,8 @@ Partial Public Class Informes
                                     aux.Text = dar.Item("IMPUESTOSINF")
                                     aux.TextoSQL(aux.Text)
                                     row.Item("Numero2") = Math.Round(aux.Text / tempCotizacion2, candecimales)
-                                    vGravadaTotal = dar.Item("GRAVADASINF")
+                                    vGravadaTotal = Math.Round(Val(dar.Item("GRAVADASINF")) / tempCotizacion2, candecimales)
+                                    vImpuesto10 = Math.Round(Val(dar.Item("IMPUESTOSINF")) / tempCotizacion2, candecimales)
                                     row.Item("Numero7") = 0
                                 End If
                                 aux1.Text = 0
@@ -1083,9 +1093,9 @@ Partial Public Class Informes
             ds.Tables("Cabecera").Rows.Add(row)
         Catch ex As Exception
             ' Any exception shows a message box and then falls through to return ds with the rows
-            ' added so far. The connection close calls at the end of the Try are skipped on that
-            ' path.
+            ' added so far. The connection is closed here on that path.
             MsgBox(ex.ToString)
+            ser.Cerrar(cnn)
         End Try
         Return ds
     End Function
