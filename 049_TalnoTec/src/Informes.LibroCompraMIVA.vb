@@ -253,10 +253,9 @@ Partial Public Class Informes
                                     aux.TextoSQL(aux.Text)
                                     fila.Item("Numero2") = Math.Round((aux.Text) / FactorCambio, candecimales)
                                     Iva10 = Val(dar("IMPUESTOSINF"))
-                                    ' Assigning the STR text to a Decimal uses the current
-                                    ' culture, so it needs a dot as the decimal separator. The
-                                    ' same holds wherever aux.Text is divided below.
-                                    Gravadas = dar("GRAVADASINF")
+                                    ' The STR text has a dot as the decimal separator, which Val
+                                    ' reads whatever the culture.
+                                    Gravadas = Val(dar("GRAVADASINF"))
                                     fila.Item("Numero7") = 0
                                 End If
                                 aux.Text = dar("EXENTASINF")
@@ -394,7 +393,7 @@ Partial Public Class Informes
                                 aux.TextoSQL(aux.Text)
                                 fila.Item("Numero2") = Math.Round((aux.Text) / FactorCambio, candecimales)
                                 Iva10 = Val(dar("IMPUESTOSINF"))
-                                Gravadas = dar("GRAVADASINF")
+                                Gravadas = Val(dar("GRAVADASINF"))
                                 fila.Item("Numero7") = 0
                             End If
                             aux.Text = dar("EXENTASINF")
@@ -537,7 +536,7 @@ Partial Public Class Informes
                                     aux.TextoSQL(aux.Text)
                                     fila.Item("Numero2") = aux.Text
                                     Iva10 = Val(dar("IMPUESTOSINF"))
-                                    Gravadas = dar("GRAVADASINF")
+                                    Gravadas = Val(dar("GRAVADASINF"))
                                     fila.Item("Numero7") = 0
                                 End If
                                 aux.Text = dar("EXENTASINF")
@@ -610,7 +609,7 @@ Partial Public Class Informes
                                     aux.TextoSQL(aux.Text)
                                     fila.Item("Numero2") = Math.Round((aux.Text) / tempCotizacion2, candecimales)
                                     Iva10 = Val(dar("IMPUESTOSINF"))
-                                    Gravadas = dar("GRAVADASINF")
+                                    Gravadas = Val(dar("GRAVADASINF"))
                                     fila.Item("Numero7") = 0
                                 End If
                                 aux.Text = dar("EXENTASINF")
@@ -688,7 +687,7 @@ Partial Public Class Informes
                                     fila.Item("Numero2") = Math.Round((aux.Text) / FactorCambio, candecimales)
                                     Iva10 = Val(dar("IMPUESTOSINF"))
                                     fila.Item("Numero7") = 0
-                                    Gravadas = dar("GRAVADASINF")
+                                    Gravadas = Val(dar("GRAVADASINF"))
                                 End If
                                 ' Numero1 takes the summed detail base, or GRAVADASINF when CODIVA
                                 ' is set, divided by FactorCambio.
@@ -815,7 +814,7 @@ Partial Public Class Informes
                                 aux.TextoSQL(aux.Text)
                                 fila.Item("Numero2") = Math.Round((aux.Text) / FactorCambio, candecimales)
                                 Iva10 = Val(dar("IMPUESTOSINF"))
-                                Gravadas = dar("GRAVADASINF")
+                                Gravadas = Val(dar("GRAVADASINF"))
                                 fila.Item("Numero7") = 0
                             End If
                             aux.Text = "0"
@@ -955,7 +954,7 @@ Partial Public Class Informes
                                     aux.TextoSQL(aux.Text)
                                     fila.Item("Numero2") = aux.Text
                                     Iva10 = Val(dar("IMPUESTOSINF"))
-                                    Gravadas = dar("GRAVADASINF")
+                                    Gravadas = Val(dar("GRAVADASINF"))
                                     fila.Item("Numero7") = 0
                                 End If
                                 aux.Text = 0
@@ -1026,7 +1025,7 @@ Partial Public Class Informes
                                     aux.TextoSQL(aux.Text)
                                     fila.Item("Numero2") = Math.Round((aux.Text) / tempCotizacion2, candecimales)
                                     Iva10 = Val(dar("IMPUESTOSINF"))
-                                    Gravadas = dar("GRAVADASINF")
+                                    Gravadas = Val(dar("GRAVADASINF"))
                                     fila.Item("Numero7") = 0
                                 End If
                                 aux.Text = 0
