@@ -341,4 +341,39 @@ Public Class InformesTests
         Assert.Equal(820D, CDec(ds.Tables("Detalle").Select("Codigo = '1010101001'").Single()("Debito")))
     End Sub
 
+    <Fact>
+    Public Sub LibroVentasMIMCSumaElIvaDeLaCabecera()
+        ' Venta en moneda 1 con el IVA en la cabecera (CODIVA), sin factor de cambio.
+        Venta(904941, 1, 1, CStr(Emp), 1000, 100, 0)
+        Dim fila As DataRow = New Informes().InfLibroVentasMIMC(Esquema, Emp, "Empresa de prueba", 1, "", "01/03/2024", "31/03/2024", 0, True, 1, False, 0, 0, 0, 0, "14", 0, 0, 1, 1, 0).Tables("Detalle").Rows(0)
+        Assert.Equal({1000D, 100D, 1100D}, {CDec(fila("Numero1")), CDec(fila("Numero2")), CDec(fila("Numero4"))})
+    End Sub
+
+    <Fact>
+    Public Sub LibroVentasMIMCConFactorDeCambioLeeLaBaseConPuntoDecimal()
+        ' Venta en moneda 2 a 7000, informe en moneda 2 con factor 7000: base 1000 e IVA 100.
+        Venta(904942, 2, 7000, CStr(Emp), 1000, 100, 0)
+        Dim fila As DataRow = New Informes().InfLibroVentasMIMC(Esquema, Emp, "Empresa de prueba", 1, "", "01/03/2024", "31/03/2024", 0, True, 1, False, 0, 0, 0, 0, "14", 0, 7000, 2, 1, 2).Tables("Detalle").Rows(0)
+        Assert.Equal({1000D, 100D, 1100D}, {CDec(fila("Numero1")), CDec(fila("Numero2")), CDec(fila("Numero4"))})
+    End Sub
+
+    <Fact>
+    Public Sub SubDiarioVentaConElExentoNulo()
+        Ejecutar("DELETE FROM CONVENTASDETALLE WHERE CODCONVENTAS = 904951")
+        Venta(904951, 1, 1, CStr(Emp), 1000, 100, 0)
+        Ejecutar("INSERT INTO CONVENTASDETALLE(CODCONVENTAS, CONLINEA, CODPLANCUENTA, IMPORTEEXENTO, IMPORTENETOGRAVADO, TIPOMOVIMIENTO, COMENTARIO) VALUES (904951, 1, 904901, NULL, 1100, 0, 'Venta')")
+        Dim ds As DataSet = New Informes().InfSubDiarioVentaMIMC(Esquema, Emp, "Empresa de prueba", 1, "", 2, 0, 0, "", "", "01/03/2024", "31/03/2024", 0, 0, 0, 0, 0, 0, 0, "14")
+        Assert.Equal(1100D, CDec(ds.Tables("Detalle").Rows.Cast(Of DataRow)().Single()("Debito")))
+    End Sub
+
+    <Fact>
+    Public Sub LibroComprasMIVAEnLaMonedaSecundariaConElIvaDeLaCabecera()
+        ' Compra en moneda 2 a 7000 con el IVA en la cabecera, en el libro de la moneda 1 como lo abre el menu.
+        Proveedor(904901, "80012345-0")
+        Compra(904961, 904901, 1000)
+        Ejecutar("UPDATE CONCOMPRAS SET CODMONEDA = 2, COTIZACION1 = 7000, COTIZACION2 = 7000, CODIVA = @p0 WHERE CODCONCOMPRA = 904961", Emp)
+        Dim fila As DataRow = New Informes().InfLibroCompraMIVA(Esquema, Emp, "Empresa de prueba", 1, "", "01/03/2024", "31/03/2024", 0, True, 1, False, 0, 0, 0, 0, "14", 0, 0, 0, 1, 1, 2).Tables("Detalle").Rows(0)
+        Assert.Equal({7000000D, 700000D, 7700000D}, {CDec(fila("Numero1")), CDec(fila("Numero2")), CDec(fila("Numero4"))})
+    End Sub
+
 End Class
