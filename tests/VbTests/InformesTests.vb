@@ -2,9 +2,10 @@ Imports TalnoTec
 
 ''' <summary>
 ''' Informes de TalnoTec.Informes sobre el esquema DsBalance.xsd (tablas Cabecera y Detalle) con
-''' filas que escribe cada prueba: el COA, el informe de errores de RUC y timbrado, el libro diario, el
-''' formulario 800, el libro de ventas con varios IVA, los libros de compras MIVA e IVA, el saldo de una cuenta,
-''' el resultado del periodo y el balance de situacion PNUD.
+''' filas que escribe cada prueba: el COA, el informe de errores de RUC y timbrado, el libro diario y su
+''' resumen, el control de asientos, el formulario 800, los libros de ventas con varios IVA, MIMC y por cuenta,
+''' el subdiario de ventas, los libros de compras MIVA e IVA, las obligaciones, el saldo de una cuenta, el
+''' resultado del periodo, el balance de situacion PNUD, las hojas de trabajo y el revaluo impositivo.
 ''' </summary>
 <Collection("SentBaseDatos")>
 Public Class InformesTests
