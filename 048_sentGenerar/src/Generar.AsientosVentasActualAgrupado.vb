@@ -210,8 +210,6 @@ Partial Public Class Generar
                 contador = dr.Item("CONTADOR")
                 AsientoInicio = dr.Item("ASIENTOINICIO")
                 AsientoFin = dr.Item("ASIENTOFIN")
-            Catch ex As Exception
-                Throw
             Finally
                 dr.Close()
             End Try

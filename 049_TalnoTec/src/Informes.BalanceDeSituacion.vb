@@ -413,8 +413,6 @@ Partial Public Class Informes
                                 End If
 
                             End While ' llave del DAR2
-                        Catch
-                            Throw
                         Finally
                             ' cierra la conexion para dejarla libre y obviar el tmw accedido-- NUNCA OLVIDAR CERRARLA
                             dar2.Close()

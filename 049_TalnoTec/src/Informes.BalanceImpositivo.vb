@@ -50,11 +50,9 @@ Partial Public Class Informes
                 ' no revaluation rows, with a count of 0.
                 dr.Item("Numero1") = lngCantidad
                 ds.Tables("Cabecera").Rows.Add(dr)
-            Catch ex As Exception
-                Throw
             Finally
-                ' This runs whether or not reading failed. The Catch above passes the error on to
-                ' the caller once this block has run.
+                ' This runs whether or not reading failed; an error goes on to the caller once
+                ' this block has run.
                 dar.Close()
                 cnn.Close()
                 ser.Cerrar(cnn)

@@ -236,8 +236,6 @@ Partial Public Class Informes
             dr("Numero15") = Val(Tamano_Titulo)
 
             ds.Tables("Cabecera").Rows.Add(dr)
-        Catch
-            Throw
         Finally
             If dar IsNot Nothing Then dar.Close()
             If cnn IsNot Nothing Then cnn.Close()
@@ -443,8 +441,6 @@ Partial Public Class Informes
                     ' With no rows, Lugar stays 0.
                     Lugar = Numero_Credito.Substring(0, 1)
                 End While
-            Catch
-                Throw
             Finally
                 dr_Registro.Close()
             End Try

@@ -627,8 +627,6 @@ Partial Public Class Informes
                 dr("Campo6") = detmonedainf
                 dr("Numero1") = RegCant
                 ds.Tables("Cabecera").Rows.Add(dr)
-            Catch ex As Exception
-                Throw
             Finally
                 ' The reader and connection are closed here whether or not filling the rows raised
                 ' an error.

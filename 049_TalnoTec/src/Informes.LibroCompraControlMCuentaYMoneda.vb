@@ -249,8 +249,6 @@ Partial Public Class Informes
             End If
             dr.Item("Numero15") = Val(Tamano_Titulo)
             ds.Tables("Cabecera").Rows.Add(dr)
-        Catch ex As Exception
-            Throw
         Finally
             If dar IsNot Nothing Then dar.Close()
             ser.Cerrar(cnn)

@@ -211,8 +211,6 @@ Partial Public Class Informes
                 ' The header count is the number of detail rows added.
                 Drow.Item("Numero1") = NumReg
                 InfMayorCompendio.Tables("Cabecera").Rows.Add(Drow)
-            Catch
-                Throw
             Finally
                 ' The reader and connection close whether or not reading succeeded.
                 dar.Close()

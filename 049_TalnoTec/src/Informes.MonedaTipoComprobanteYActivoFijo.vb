@@ -132,8 +132,6 @@ Partial Public Class Informes
                 Cab.Item("Numero1") = contador
                 InfTipoComprobante.Tables("Cabecera").Rows.Add(Cab)
 
-            Catch ex As Exception
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -230,8 +228,6 @@ Partial Public Class Informes
                 Cab.Item("Numero15") = Val(Tamano_Titulo)
                 Cab.Item("Numero1") = contador
                 InfActivoFijo.Tables("Cabecera").Rows.Add(Cab)
-            Catch ex As Exception
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()

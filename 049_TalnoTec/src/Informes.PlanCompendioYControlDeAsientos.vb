@@ -60,8 +60,6 @@ Partial Public Class Informes
                     ds.Tables(1).Rows.Add(dr)
                     x = x + 1
                 End While
-            Catch
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -143,8 +141,6 @@ Partial Public Class Informes
                     ds.Tables(1).Rows.Add(dr)
                     x = x + 1
                 End While
-            Catch
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()

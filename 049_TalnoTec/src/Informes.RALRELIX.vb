@@ -573,8 +573,6 @@ Partial Public Class Informes
                         j = j + 1
                     Loop
 
-                Catch ex As Exception
-                    Throw
                 Finally
                     ' On any read error the loop stops and the error is passed on. The
                     ' reader is closed before its connection.

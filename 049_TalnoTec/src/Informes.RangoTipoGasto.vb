@@ -58,15 +58,11 @@ Partial Public Class Informes
                 dw.Item("Campo3") = hastaTipo
                 ds.Tables("Cabecera").Rows.Add(dw)
 
-            Catch
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
                 ser.Cerrar(cnn)
             End Try
-        Catch
-            Throw
         Finally
             ser.Cerrar(cnn)
         End Try

@@ -353,8 +353,6 @@ Partial Public Class Informes
 
                                 End If
                             End While
-                        Catch ex As Exception
-                            Throw
                         Finally
                             ' This closes in Finally so that cnn2 is free for the next account's
                             ' reader, even after an error.
@@ -675,8 +673,6 @@ Partial Public Class Informes
 
                     End While
 
-                Catch ex As Exception
-                    Throw
                 Finally
                     dar.Close()
 

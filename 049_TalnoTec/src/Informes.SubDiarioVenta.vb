@@ -348,8 +348,6 @@ Partial Public Class Informes
                     End If
                     ds.Tables("Detalle").Rows.Add(dr)
                 Loop
-            Catch ex As Exception
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()

@@ -53,8 +53,6 @@ Partial Public Class Informes
                 ' Numero1 carries how many detail rows were added, e.g. 5 models give 5.
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
-            Catch ex As Exception
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -197,8 +195,6 @@ Partial Public Class Informes
                 drow("Numero15") = Val(Tamano_Titulo)
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
-            Catch ex As Exception
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -210,8 +206,6 @@ Partial Public Class Informes
                 cnn3.Close()
                 ser3.Cerrar(cnn3)
             End Try
-        Catch ex As Exception
-            Throw
         Finally
             ser.Cerrar(cnn)
             ser2.Cerrar(cnn2)
@@ -258,8 +252,6 @@ Partial Public Class Informes
                 drow("Numero15") = Val(Tamano_Titulo)
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
-            Catch ex As Exception
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -312,8 +304,6 @@ Partial Public Class Informes
                 drow("Numero15") = Val(Tamano_Titulo)
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
-            Catch ex As Exception
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -365,8 +355,6 @@ Partial Public Class Informes
                 drow("Numero15") = Val(Tamano_Titulo)
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
-            Catch ex As Exception
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -425,8 +413,6 @@ Partial Public Class Informes
                 drow("Campo1") = EmpDescripcion
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
-            Catch ex As Exception
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -471,8 +457,6 @@ Partial Public Class Informes
                 drow("Campo1") = EmpDescripcion
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
-            Catch ex As Exception
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -518,8 +502,6 @@ Partial Public Class Informes
                 drow("Campo1") = EmpDescripcion
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
-            Catch ex As Exception
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -589,8 +571,6 @@ Partial Public Class Informes
                 drow("Numero15") = Val(Tamano_Titulo)
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
-            Catch ex As Exception
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -666,8 +646,6 @@ Partial Public Class Informes
                 drow("Numero15") = Val(Tamano_Titulo)
                 drow("Numero1") = x
                 M_Dataset.Tables("Cabecera").Rows.Add(drow)
-            Catch ex As Exception
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()

@@ -38,8 +38,6 @@ Partial Public Class Informes
                 Dr.Item("Campo1") = EmpDescripcion
                 Dr.Item("Numero1") = Total
                 Ds.Tables("Cabecera").Rows.Add(Dr)
-            Catch
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -87,8 +85,6 @@ Partial Public Class Informes
                 Dr.Item("Campo1") = EmpDescripcion
                 Dr.Item("Numero1") = Total
                 Ds.Tables("Cabecera").Rows.Add(Dr)
-            Catch
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -135,8 +131,6 @@ Partial Public Class Informes
                 Dr.Item("Campo1") = EmpDescripcion
                 Dr.Item("Numero1") = Total
                 Ds.Tables("Cabecera").Rows.Add(Dr)
-            Catch
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -182,8 +176,6 @@ Partial Public Class Informes
                 Dr.Item("Campo1") = EmpDescripcion
                 Dr.Item("Numero1") = Total
                 Ds.Tables("Cabecera").Rows.Add(Dr)
-            Catch
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -233,8 +225,6 @@ Partial Public Class Informes
                 Dr.Item("Campo1") = EmpDescripcion
                 Dr.Item("Numero1") = Total
                 Ds.Tables("Cabecera").Rows.Add(Dr)
-            Catch
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -288,8 +278,6 @@ RTRIM (Z.DESZONA) AS DESZONA, RTRIM(C.FECGRA) AS FECGRA, RTRIM(U.DESUSUARIO) AS 
                 Dr.Item("Numero15") = Val(Tamano_Titulo)
                 Dr.Item("Numero1") = Total
                 Ds.Tables("Cabecera").Rows.Add(Dr)
-            Catch
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -339,8 +327,6 @@ RTRIM (Z.DESZONA) AS DESZONA, RTRIM(C.FECGRA) AS FECGRA, RTRIM(U.DESUSUARIO) AS 
                 Dr.Item("Campo1") = EmpDescripcion
                 Dr.Item("Numero1") = Total
                 Ds.Tables("Cabecera").Rows.Add(Dr)
-            Catch
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -397,8 +383,6 @@ AND S.CODSUCURSAL = PR.CODSUCURSAL AND PP.CODPRIORIDAD = PR.CODPRIORIDAD AND M.C
                 Dr.Item("Campo1") = EmpDescripcion
                 Dr.Item("Numero1") = Total
                 Ds.Tables("Cabecera").Rows.Add(Dr)
-            Catch
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -477,15 +461,11 @@ AND P.CODDESCUENTO = D.CODDESCUENTO "
                 Dr.Item("Campo1") = EmpDescripcion
                 Dr.Item("Numero1") = tot
                 Ds.Tables("Cabecera").Rows.Add(Dr)
-            Catch
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
                 ser.Cerrar(cnn)
             End Try
-        Catch
-            Throw
         Finally
             ser.Cerrar(cnn)
         End Try

@@ -74,8 +74,6 @@ Partial Public Class Informes
                 Fila.Item("Numero15") = Val(Tamano_Titulo)
                 Fila.Item("Numero1") = i
                 Data.Tables("Cabecera").Rows.Add(Fila)
-            Catch
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -208,15 +206,11 @@ Partial Public Class Informes
                 End If
                 Fila.Item("Numero1") = i
                 Data.Tables("Cabecera").Rows.Add(Fila)
-            Catch
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
                 ser.Cerrar(cnn)
             End Try
-        Catch
-            Throw
         Finally
             ser.Cerrar(cnn)
         End Try
@@ -272,8 +266,6 @@ Partial Public Class Informes
                 Fila.Item("Campo1") = EmpDescripcion
                 Fila.Item("Numero1") = i
                 Data.Tables("Cabecera").Rows.Add(Fila)
-            Catch
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
@@ -337,8 +329,6 @@ Partial Public Class Informes
                 Fila.Item("Numero15") = Val(Tamano_Titulo)
                 Fila.Item("Numero1") = i
                 Data.Tables("Cabecera").Rows.Add(Fila)
-            Catch
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()

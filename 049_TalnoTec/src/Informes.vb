@@ -406,8 +406,6 @@ Partial Public Class Informes
 
                 dar.Close()
 
-            Catch ex1 As Exception
-                Throw
             Finally
                 dar.Close()
                 cnn.Close()
