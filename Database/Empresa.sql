@@ -4,7 +4,7 @@ GO
 -- Loaded by stubs/SqlServer after PELDAREX.sql. Batches are separated by GO.
 -- Helpers append their blocks at the end, each starting with a comment naming the part.
 
--- BD/Funcion/SentAuditoria (issue 7) and the data-access parts 025 026 028 029 031 033 034 035 036 037 039 045 046 047 050:
+-- BD/Funcion/SentAuditoria and the data-access parts 025 026 028 029 031 033 034 035 036 037 039 045 046 047 050:
 -- the tables their SQL reads and writes, with the columns it names.
 CREATE TABLE EMPRESA (
     CODEMPRESA NUMERIC(18,0) NOT NULL PRIMARY KEY,
@@ -879,7 +879,7 @@ RETURN (
     ) X
 )
 GO
--- 020_Contabilidad VB forms and classes (issue 9): PlanCuentas2/SentPlanCuentas, PlanesCuenta, Modulos/SentModulos,
+-- 020_Contabilidad VB forms and classes: PlanCuentas2/SentPlanCuentas, PlanesCuenta, Modulos/SentModulos,
 -- HistoricoComisiones/SentHistoricoComisiones, ClaseMeta, RangoRevaluo2 lookups; columns as their SQL names them.
 ALTER TABLE PLANCUENTAS ADD CODSUCURSAL NUMERIC(18,0) NULL, CODUSUARIO NUMERIC(18,0) NULL, SUBCUENTA INT NULL, DESSUBCUENTA VARCHAR(150) NULL, FECGRA DATETIME NULL
 GO
@@ -914,7 +914,7 @@ GO
 CREATE TABLE COLORACTIVO (CODCOLORACTIVO NUMERIC(18,0) NOT NULL, CODEMPRESA NUMERIC(18,0) NULL, NUMCOLORACTIVO VARCHAR(20) NULL, DESCOLORACTIVO VARCHAR(100) NULL)
 GO
 
--- 048_sentGenerar and 049_TalnoTec (issue 10), with SentLibroCompra, SentLibroVentas and sentAdecuacion: the columns
+-- 048_sentGenerar and 049_TalnoTec, with SentLibroCompra, SentLibroVentas and sentAdecuacion: the columns
 -- their SQL names on the book tables (CODIVA NULL = VAT itemised per code in MAGICIVA), the per-line detail of the
 -- multi-account books, the closing accounts of CONPARAMETRO and the "adecuacion" models of the cash-flow reports.
 ALTER TABLE CONCOMPRAS ADD CODSUCURSAL NUMERIC(18,0) NULL, CODCENTRO NUMERIC(18,0) NULL, CODMONEDA NUMERIC(18,0) NULL,
@@ -1053,7 +1053,7 @@ BEGIN
 END
 GO
 
--- 001/003/013/022/024_Reports (issue 11): the accounting tables the report procedures read, with the columns the 020
+-- 001/003/013/022/024_Reports: the accounting tables the report procedures read, with the columns the 020
 -- classes write them with (ClsPlandeCuentas.Grabar/Grabar_Clasificado/Grabar_Resultado, ClsComprobante
 -- GrabarLineaComprobante -> conComprobante_GuardarDetalle), the company register of sp_Registro_Sel, and the
 -- procedures of the classified balance, the income statement and the general balance.
@@ -1204,7 +1204,7 @@ BEGIN
 END
 GO
 
--- 030_Reports / 017_Reports (issue 11, Libro de Ventas / Libro de Compras): the purchase and sales documents as
+-- 030_Reports / 017_Reports (Libro de Ventas / Libro de Compras): the purchase and sales documents as
 -- ClscyvEncabezado.Grabar (sp_cyvGrabar_Encabezado) and Leer write and read them (tipo_ingreso 1 compras, 2 ventas),
 -- the SII document types (venDocumentosSii), the customers/suppliers (conCtacte), business units and branches.
 CREATE TABLE cyvEncabezado (
@@ -1255,7 +1255,7 @@ BEGIN
 END
 GO
 
--- 017_Reports (issue 11, Libro de Compras Extendido, ConLibro_CompraExtendido.dll): the purchase documents
+-- 017_Reports (Libro de Compras Extendido, ConLibro_CompraExtendido.dll): the purchase documents
 -- (cyvEncabezado tipo_ingreso 1) of period @periodo (month @mes, 0 all) or, with @periodo 0, booked in the months from
 -- @fechai to @fechaf; not voided, of the business units @codunidesde to @codunihasta (-1: all). Credit notes (60, 61) subtract.
 CREATE PROCEDURE sp_conLibro_Compra @fechai DATETIME, @fechaf DATETIME, @codunidesde INT, @codunihasta INT, @periodo INT, @mes INT
@@ -1284,7 +1284,7 @@ BEGIN
     ORDER BY c.tipo_documento, c.fecha_ing, c.num_documento
 END
 GO
--- 042/043_Reports (issue 11, Presupuesto Anual / Informe Comparativo): the budget groups (preGrupos, as
+-- 042/043_Reports (Presupuesto Anual / Informe Comparativo): the budget groups (preGrupos, as
 -- ClsPresupuesto.LeerGrupo reads them: a group of the period on one account), the items (conItem, as
 -- ClsPresupuesto.Grabar writes them), the monthly budget of each group, item and business unit (preValores, the
 -- rows FrmPresupuestoValoresReales keys on periodo, grupo, item, unineg) and sp_preInformeAnual.
@@ -1400,7 +1400,7 @@ BEGIN
 END
 GO
 
--- 019_Reports / 040_Reports (issue 11, Libro de Honorarios, certificate 1879): the fee receipts as ClsHonEncabezado.Grabar
+-- 019_Reports / 040_Reports (Libro de Honorarios, certificate 1879): the fee receipts as ClsHonEncabezado.Grabar
 -- (sp_honGrabar_Encabezado) and Leer write and read them (tipo 1 manual, 2 electronic; tipohonorario 1 fees).
 CREATE TABLE honEncabezado (
     origen INT NULL, rut INT NOT NULL, tipo INT NOT NULL, numero BIGINT NOT NULL, mes INT NULL, periodo INT NULL,
@@ -1432,7 +1432,7 @@ BEGIN
 END
 GO
 
--- 022/024_Reports (issue 11): income statement (EstadodeResultadosDetallado/Resumido). Each result account of the
+-- 022/024_Reports: income statement (EstadodeResultadosDetallado/Resumido). Each result account of the
 -- plan of @periodo carries in estadoResul the code of its line of ConPlanEstadoResultados (cuentaER); the line's Clase
 -- is the statement section (codTipoTotal: 1-2 operating, 3-4 non-operating, 5 income tax) and the section's own row
 -- (same Naturaleza and Clase, Subclase 0) names it (descTipoTotal). Amounts are haber - debe (income positive):
@@ -1472,7 +1472,7 @@ BEGIN
 END
 GO
 
--- 013_Reports (issue 11): the general balance (ConBalanceGeneral, "Balance General"): one row per account of the plan
+-- 013_Reports: the general balance (ConBalanceGeneral, "Balance General"): one row per account of the plan
 -- of @fecini's year, the title accounts (Imputacion 0) too, whose rows the report's group headers print (it hides them
 -- as detail lines), with the movements between @fecini and @fecfin: Debitos/Creditos the sums of debe/haber,
 -- Deudor/Acreedor the balance on its side, Activo/Pasivo that balance for the balance accounts (Naturaleza 1 and 2),
@@ -1500,11 +1500,11 @@ BEGIN
 END
 GO
 
--- 048_sentGenerar (issue 10): the depreciation account that GenerarAsientoDepreciacion reads beside CUENTADEPREACUMULADA.
+-- 048_sentGenerar: the depreciation account that GenerarAsientoDepreciacion reads beside CUENTADEPREACUMULADA.
 ALTER TABLE CONPARAMETRO ADD CUENTADEPRECIACION NUMERIC(18,0) NULL
 GO
 
--- 004-007_Reports (issue 11, Análisis de Cuentas Corrientes, ConAnalisisCtaCte.dll): the voucher lines (conComprobantes) that
+-- 004-007_Reports (Análisis de Cuentas Corrientes, ConAnalisisCtaCte.dll): the voucher lines (conComprobantes) that
 -- carry a current account (ctacte) between @fecini and @fecfin, of the accounts @ctaini to @ctafin, the current accounts
 -- @ctacteini to @ctactefin, business unit @unineg (-1: all) and classification @clasificacion (0: all). saldo_docto is the
 -- document's balance (debe - haber of every line of the same account, current account and document up to @fecfin);
@@ -1575,7 +1575,7 @@ BEGIN
 END
 GO
 
--- 048_sentGenerar (issue 10): the cash register of a sale (VENTAS.NUMCAJA) and its number (CAJA.NUMEROCAJA) for the
+-- 048_sentGenerar: the cash register of a sale (VENTAS.NUMCAJA) and its number (CAJA.NUMEROCAJA) for the
 -- entries per day, branch and register.
 ALTER TABLE VENTAS ADD NUMCAJA NUMERIC(18,0) NULL
 GO
@@ -1586,7 +1586,7 @@ CREATE TABLE CAJA (
 )
 GO
 
--- 040_Reports (issue 11, CERTIFICADO SOBRE HONORARIOS N° 1879, CertificadoHonorarios1879.dll): the monthly updating factors
+-- 040_Reports (CERTIFICADO SOBRE HONORARIOS N° 1879, CertificadoHonorarios1879.dll): the monthly updating factors
 -- (conFactores tipo 1: mes01..mes12 of a period) and the certificate rows: per payee and month of @periodo the gross fees and
 -- the tax withheld of honEncabezado, the month's factor and the updated amounts; correlativo numbers the payees by rut.
 -- No column records the 3% loan withholding, so monto_prestamo is 0.
@@ -1621,7 +1621,7 @@ GO
 -- The certificate's leftover TablaGrupo source (SELECT tipo, codigo, descripcion FROM ConResultadoIfrsEnc ...).
 CREATE TABLE ConResultadoIfrsEnc (tipo INT NOT NULL, codigo INT NOT NULL, descripcion VARCHAR(100) NULL)
 GO
--- 021_Reports (issue 11, Test de Datos, conTestDatos.dll): the consistency checks of the vouchers (conComprobantes) of
+-- 021_Reports (Test de Datos, conTestDatos.dll): the consistency checks of the vouchers (conComprobantes) of
 -- @PERIODO against the plan of accounts of the period (conPlanCuentas and its marca* flags), the current accounts
 -- (conCtacte), the items (conItem) and the business units (conUnidadNegocio). Each lists the offending lines.
 CREATE PROCEDURE sp_conTestDatosComprobanteDescuadrado @PERIODO INT
@@ -1714,7 +1714,7 @@ BEGIN
 END
 GO
 
--- 049_TalnoTec (issue 10): F801, the SET form 800/801 rows that Informes.Inf800a prints.
+-- 049_TalnoTec: F801, the SET form 800/801 rows that Informes.Inf800a prints.
 CREATE TABLE F801 (
     ORDEN801 NUMERIC(18,0) NOT NULL,
     CODEMPRESA NUMERIC(18,0) NULL,
@@ -1779,7 +1779,7 @@ CREATE TABLE CONINVENTARIO (
     NUMERO3 NUMERIC(18,5) NULL
 )
 GO
--- 018_Reports (issue 11, Libro de Caja, LibroDeCaja.dll): the cash book from the purchase and sales documents as
+-- 018_Reports (Libro de Caja, LibroDeCaja.dll): the cash book from the purchase and sales documents as
 -- ClscyvEncabezado writes them (cyvEncabezado: tipo_ingreso 2 ventas = ingresos, 1 compras = egresos), not voided, dated
 -- (fecha_ing) from @fecini to @fecfin, of the customer/supplier @proveedor (0: all). A document due (fecha_vto) after
 -- @fecfin is still to be collected / paid.
@@ -1840,7 +1840,7 @@ BEGIN
     ORDER BY c.fecha_ing, c.num_documento
 END
 GO
--- 008/009_Reports (issue 11, Análisis de Item de Gasto, AnalisisItemGasto.dll): the voucher lines (conComprobantes) with an
+-- 008/009_Reports (Análisis de Item de Gasto, AnalisisItemGasto.dll): the voucher lines (conComprobantes) with an
 -- item (conItem) from @itemini to @itemfin, on the accounts @ctaini to @ctafin of the plan of their period, dated from
 -- @fecini to @fecfin; line by line, and summed by account and by item.
 CREATE PROCEDURE sp_conAnalisisItem @fecini DATETIME, @fecfin DATETIME, @ctaini VARCHAR(20), @ctafin VARCHAR(20), @itemini INT, @itemfin INT
@@ -1882,7 +1882,7 @@ BEGIN
     ORDER BY c.item
 END
 GO
--- 011/027_Reports (issue 11, Análisis por U. de Negocio / Item and Análisis por Unidad de Negocio): the voucher lines
+-- 011/027_Reports (Análisis por U. de Negocio / Item and Análisis por Unidad de Negocio): the voucher lines
 -- (conComprobantes) dated from @fecini to @fecfin, of the business units @uninegini to @uninegfin and the accounts @ctaini to
 -- @ctafin, with the names of their account (plan of their period), unit (conUnidadNegocio), item (conItem) and additional
 -- analysis (conAnalisis of the account's tipoAnalisis, contipoAnalisis, as Analisis.cs and TipoAnalisis.cs write them).
@@ -1933,7 +1933,7 @@ BEGIN
 END
 GO
 
--- 020_Contabilidad (issue 15, FrmDocumentoscyv / FrmActualizaSaldosDoc / FrmLibrosElectronico / FrmFormulario29): the
+-- 020_Contabilidad (FrmDocumentoscyv / FrmActualizaSaldosDoc / FrmLibrosElectronico / FrmFormulario29): the
 -- pending copy of the purchase and sales documents (cyvEncabezadoTemp, same columns as cyvEncabezado plus the
 -- source), the balance of each purchase document (conSaldoDocumento, ClscyvEncabezado.ActualizarSaldoDocumentoReferenciado),
 -- the per-user folio ranges (cyvCorrelativos), the payments against documents (FinPago / FinPagoDetalle as
@@ -2193,7 +2193,7 @@ BEGIN
     FROM cyvEncabezado c WHERE 1 = 0
 END
 GO
--- 020_Contabilidad (issue 14: frmComprobante, FrmCentralizacion, FrmCentralizacionPagos, FrmAbreCierraMes, the vouchers
+-- 020_Contabilidad (frmComprobante, FrmCentralizacion, FrmCentralizacionPagos, FrmAbreCierraMes, the vouchers
 -- grid of FrmMenuPrincipal): ClsComprobante's two-phase save (sp_conComprobante_Ins writes the lines of an idinsert to
 -- conComprobantesTmp, sp_conComprobante_Confirmar moves them into conComprobantes), the reads, the deletion into
 -- (dates come as the program writes them, dd-mm-yyyy or dd/mm/yyyy, and are read with CONVERT style 103)
@@ -2489,7 +2489,7 @@ BEGIN
 END
 GO
 
--- 020_Contabilidad (issue 17, activo fijo: FrmAfiEstados, FrmAfiGrupos, FrmAfiSubGrupos, FrmAfiResponsables,
+-- 020_Contabilidad (activo fijo: FrmAfiEstados, FrmAfiGrupos, FrmAfiSubGrupos, FrmAfiResponsables,
 -- FrmAfiUbicaciones and their ayuAfi* lookups): the asset master tables as ClsAfiEstados, ClsAfiGrupo, ClsAfiSubGrupo,
 -- ClsAfiResponsables, ClsAfiUbicaciones and ClsAfiTipoUbicacion read and write them (sub-groups are numbered per group;
 -- remDepartamentos is what ayuAfiDepartamentos lists for a responsible's department).
@@ -2637,7 +2637,7 @@ BEGIN
 END
 GO
 
--- 020 FrmGruposIfrs, FrmNotasIfrs, FrmIfrsInformeResultado (issue 16): the IFRS statement groups of ConResultadoIfrsEnc
+-- 020 FrmGruposIfrs, FrmNotasIfrs, FrmIfrsInformeResultado: the IFRS statement groups of ConResultadoIfrsEnc
 -- (ClsFormula.Leer: idConcepto is the group's note, flujo), the IFRS accounts each group adds up (ConResultadoIfrsDet,
 -- the detail of that header; a company account reaches its IFRS account through conPlanCuentas.Ifrs), the group totals
 -- that FrmGruposIfrs.TotalGrupo writes and ClsComprobante.Ds_PlantillaEstadoResultado reads (ConResultadoIfrValores:
@@ -2696,7 +2696,7 @@ BEGIN
 END
 GO
 
--- 020_Contabilidad (issue 17, honorarios: FrmHonorarios, the fees grid of FrmMenuPrincipal, ayuHonorarios and
+-- 020_Contabilidad (honorarios: FrmHonorarios, the fees grid of FrmMenuPrincipal, ayuHonorarios and
 -- FrmCentralizacionHonorarios): ClsHonEncabezado.Grabar (sp_honGrabar_Encabezado, positional; a document is keyed by
 -- origen 1 emitted / 2 received, rut, tipo 1 manual / 2 electronic and numero; @origenActualizado is the origin it keeps),
 -- Borrar (also honDetalle), Honorarios (sp_HonListadoHonorarios: monto_bruto gross, monto_total liquid), the document
@@ -2795,12 +2795,12 @@ BEGIN
     WHERE periodo = @periodo AND mes = @mes AND numero = @numero AND origen = @origen AND tipo = @tipoHonorario AND rut = @rut
 END
 GO
--- 020_Contabilidad (issue 14): the movements that a deleted traspaso voucher takes with it (ClsComprobante
+-- 020_Contabilidad: the movements that a deleted traspaso voucher takes with it (ClsComprobante
 -- ValidarExisteMovimiento / EliminarComprobanteMov), with the columns their SQL names.
 CREATE TABLE arrMovimientos (numComprobante INT NULL, tipoComprobante INT NULL, fecha DATETIME NULL)
 GO
 
--- 020_Contabilidad (issue 17, fondos y rendiciones: FrmFondos, FrmTipoFondos, FrmConceptosRendicion, FrmRendicion and the
+-- 020_Contabilidad (fondos y rendiciones: FrmFondos, FrmTipoFondos, FrmConceptosRendicion, FrmRendicion and the
 -- rendiciones grid of FrmMenuPrincipal): the funds handed to a collaborator (ClsFondos: sp_rendFondo_Ins, sp_rendFondos_Sel,
 -- sp_rendFondo_ActualizaSaldoEstado: saldo = monto - the totals of its reports, estado 1 when nothing is left), the fund
 -- types and expense concepts with their accounts (ClsTipoFondos, ClsConceptosRendicion), the expense reports and their
@@ -3101,7 +3101,7 @@ BEGIN
     ORDER BY g.fecha, g.codigo
 END
 GO
--- 020_Contabilidad (issue 14, FrmDiseñaComprobante and the voucher print of FrmMenuPrincipal, ClsComprobante.Ds_Plantilla
+-- 020_Contabilidad (FrmDiseñaComprobante and the voucher print of FrmMenuPrincipal, ClsComprobante.Ds_Plantilla
 -- tipoInforme 1): the lines of voucher @tipo/@numero of @periodo for the 'plantillacomprobante' template, with the account
 -- and current account names; @diseno 1 with no voucher given takes the first voucher of the period as sample data.
 CREATE PROCEDURE sp_conPlantillaComprobante @diseno INT, @periodo INT, @tipo INT, @numero INT
@@ -3128,7 +3128,7 @@ GO
 ALTER TABLE CONPARAMETRO ADD NOMCONTADOR VARCHAR(100) NULL, RUCCONTADOR VARCHAR(20) NULL, FORMULARIONRO VARCHAR(20) NULL, NROORDEN2 VARCHAR(20) NULL
 GO
 
--- 041_Reports IfrsDetalleCuentas.dll (Informe 10, the viewer's drill from a group of an IFRS statement; issue 16 defines
+-- 041_Reports IfrsDetalleCuentas.dll (Informe 10, the viewer's drill from a group of an IFRS statement; FrmGruposIfrs defines
 -- the groups): the detail of group @codigo of statement @tipo, months 0 to @mes of @periodo, vouchers of classification
 -- @cla (0 all). tipo 1 rows: each company account of the group (debitos/creditos its movements, debe/haber its balance
 -- on each side, SALDO debe - haber); tipo 2 rows: the same accounts under their IFRS account (ifrs its number, as the
@@ -3214,7 +3214,7 @@ BEGIN
 END
 GO
 
--- 020_Contabilidad (issue 17, activo fijo: FrmAfiIngresoActivo, FrmAfiMovimientos, the assets and movements grids of
+-- 020_Contabilidad (activo fijo: FrmAfiIngresoActivo, FrmAfiMovimientos, the assets and movements grids of
 -- FrmMenuPrincipal and FrmAfiInformeMINEDUC): the assets (ClsAfiBienes, sp_afiBienes_Upsert: a known id is rewritten,
 -- a new one inserted), their stock per location (ClsAfiStock) and their movements between locations (ClsAfiMovimientos;
 -- the entry movement carries notas 'Entrada'), the two grids (0 / '0' / -1 take all, estado 999 the assets taken off;
@@ -3414,7 +3414,7 @@ BEGIN
 END
 GO
 
--- 020_Contabilidad (issue 17, bienes: FrmIngresarBienes, ayuBienes, FrmGeneraDepreciacion and the "Ver Bienes" and
+-- 020_Contabilidad (bienes: FrmIngresarBienes, ayuBienes, FrmGeneraDepreciacion and the "Ver Bienes" and
 -- "Depreciaciones" grids of FrmMenuPrincipal): the goods register that ClsBienes reads and writes through sp_arrBienes_*
 -- and ayuBienes lists from acfBienes (sp_arrbienes_ins_upd is positional: @nuevo 1 a new row, else the row is rewritten;
 -- fecing is the day it was entered, the date the "Ver Bienes" grid filters on), and the monthly depreciation that

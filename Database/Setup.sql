@@ -41,7 +41,7 @@ SELECT 'admin', n.nodo, 1 FROM (VALUES ('003'), ('004'), ('007'), ('010'), ('011
     ('077'), ('078'), ('079'), ('080'), ('081'), ('102'), ('103'), ('104'), ('105'), ('106'), ('107'), ('108'), ('109'), ('110'),
     ('111'), ('112'), ('113'), ('114'), ('115'), ('116'), ('117'), ('118'), ('119')) AS n(nodo)
 GO
--- 020_Contabilidad, MDIContabilidad's start (issue 9): the try company as the older (VB) forms see it in its own
+-- 020_Contabilidad, MDIContabilidad's start: the try company as the older (VB) forms see it in its own
 -- catalog: EMPRESA by RUC = the session's rut, the user whose DESUSUARIO is the session's login ('admin'), its
 -- branch, cost centre and currencies (MONEDA1/MONEDA2 by PRIORIDAD), the system CONTABILIDAD and the modules of
 -- MDIContabilidad's menu, with every permission for that user.
@@ -135,7 +135,7 @@ INSERT INTO Comuna (Id, Comuna, Id_region) VALUES (1, 'SANTIAGO', 13)
 GO
 INSERT INTO PriPaises (id, iso, descripcion, orden) VALUES (56, 'CL', 'CHILE', 1)
 GO
--- 020_Contabilidad (compras y ventas, issue 15): the SII document types the purchase and sales screens list
+-- 020_Contabilidad (compras y ventas): the SII document types the purchase and sales screens list
 -- (marcacyv = 1) and the code names.
 USE PELDAREX_760000000
 GO
