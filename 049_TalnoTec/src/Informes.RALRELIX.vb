@@ -282,55 +282,55 @@ Partial Public Class Informes
                                     ' opposite accumulator stays 0 for the account, so Debe equals
                                     ' the running net. Example: a debit of 100 then a credit of 30
                                     ' give 100, then 70.
-                                    SaldoDebe = CDec(timporteDebe) - CDec(timporteHaber)
+                                    SaldoDebe = timporteDebe - timporteHaber
                                     AcumuladoImporteDebe = AcumuladoImporteDebe + (Convert.ToDecimal(ImporteDebe) - Convert.ToDecimal(ImporteHaber))
-                                    Debe = CDec(AcumuladoImporteDebe) - CDec(AcumuladoImporteHaber)
-                                    rowDetalle("Numero11") = CalculoMoneda(Moneda_del_informe, Cotizacion_Informe_1, Cotizacion_Informe_2, CDec(Debe), CODMONEDA, Redondear, Moneda_Principal, Moneda_Secundaria)
+                                    Debe = AcumuladoImporteDebe - AcumuladoImporteHaber
+                                    rowDetalle("Numero11") = CalculoMoneda(Moneda_del_informe, Cotizacion_Informe_1, Cotizacion_Informe_2, Debe, CODMONEDA, Redondear, Moneda_Principal, Moneda_Secundaria)
                                     Exit Try
                                 End If
                                 '----PASIVO----'
                                 Orden = Val(AntCuenta.Substring(0, Len(Pasivo)))
                                 If Orden = Val(Pasivo) Then
-                                    SaldoHaber = CDec(timporteHaber) - CDec(timporteDebe)
+                                    SaldoHaber = timporteHaber - timporteDebe
                                     AcumuladoImporteHaber = AcumuladoImporteHaber + (Convert.ToDecimal(ImporteHaber) - Convert.ToDecimal(ImporteDebe))
-                                    Haber = CDec(AcumuladoImporteHaber) - CDec(AcumuladoImporteDebe)
-                                    rowDetalle("Numero12") = CalculoMoneda(Moneda_del_informe, Cotizacion_Informe_1, Cotizacion_Informe_2, CDec(Haber), CODMONEDA, Redondear, Moneda_Principal, Moneda_Secundaria)
+                                    Haber = AcumuladoImporteHaber - AcumuladoImporteDebe
+                                    rowDetalle("Numero12") = CalculoMoneda(Moneda_del_informe, Cotizacion_Informe_1, Cotizacion_Informe_2, Haber, CODMONEDA, Redondear, Moneda_Principal, Moneda_Secundaria)
                                     Exit Try
                                 End If
                                 '----PATRIMONIO----'
                                 Orden = Val(AntCuenta.Substring(0, Len(Patrimonio)))
                                 If Orden = Val(Patrimonio) Then
-                                    SaldoHaber = CDec(timporteHaber) - CDec(timporteDebe)
+                                    SaldoHaber = timporteHaber - timporteDebe
                                     AcumuladoImporteHaber = AcumuladoImporteHaber + (Convert.ToDecimal(ImporteHaber) - Convert.ToDecimal(ImporteDebe))
-                                    Haber = CDec(AcumuladoImporteHaber) - CDec(AcumuladoImporteDebe)
-                                    rowDetalle("Numero12") = CalculoMoneda(Moneda_del_informe, Cotizacion_Informe_1, Cotizacion_Informe_2, CDec(Haber), CODMONEDA, Redondear, Moneda_Principal, Moneda_Secundaria)
+                                    Haber = AcumuladoImporteHaber - AcumuladoImporteDebe
+                                    rowDetalle("Numero12") = CalculoMoneda(Moneda_del_informe, Cotizacion_Informe_1, Cotizacion_Informe_2, Haber, CODMONEDA, Redondear, Moneda_Principal, Moneda_Secundaria)
                                     Exit Try
                                 End If
                                 '----INGRESOS----'
                                 Orden = Val(AntCuenta.Substring(0, Len(Ingresos)))
                                 If Orden = Val(Ingresos) Then
-                                    SaldoHaber = CDec(timporteHaber) - CDec(timporteDebe)
+                                    SaldoHaber = timporteHaber - timporteDebe
                                     AcumuladoImporteHaber = AcumuladoImporteHaber + (Convert.ToDecimal(ImporteHaber) - Convert.ToDecimal(ImporteDebe))
-                                    Haber = CDec(AcumuladoImporteHaber) - CDec(AcumuladoImporteDebe)
-                                    rowDetalle("Numero12") = CalculoMoneda(Moneda_del_informe, Cotizacion_Informe_1, Cotizacion_Informe_2, CDec(Haber), CODMONEDA, Redondear, Moneda_Principal, Moneda_Secundaria)
+                                    Haber = AcumuladoImporteHaber - AcumuladoImporteDebe
+                                    rowDetalle("Numero12") = CalculoMoneda(Moneda_del_informe, Cotizacion_Informe_1, Cotizacion_Informe_2, Haber, CODMONEDA, Redondear, Moneda_Principal, Moneda_Secundaria)
                                     Exit Try
                                 End If
                                 '----EGRESOS----'
                                 Orden = Val(AntCuenta.Substring(0, Len(Egresos)))
                                 If Orden = Val(Egresos) Then
-                                    SaldoDebe = CDec(timporteDebe) - CDec(timporteHaber)
+                                    SaldoDebe = timporteDebe - timporteHaber
                                     AcumuladoImporteDebe = AcumuladoImporteDebe + (Convert.ToDecimal(ImporteDebe) - Convert.ToDecimal(ImporteHaber))
-                                    Debe = CDec(AcumuladoImporteDebe) - CDec(AcumuladoImporteHaber)
-                                    rowDetalle("Numero11") = CalculoMoneda(Moneda_del_informe, Cotizacion_Informe_1, Cotizacion_Informe_2, CDec(Debe), CODMONEDA, Redondear, Moneda_Principal, Moneda_Secundaria)
+                                    Debe = AcumuladoImporteDebe - AcumuladoImporteHaber
+                                    rowDetalle("Numero11") = CalculoMoneda(Moneda_del_informe, Cotizacion_Informe_1, Cotizacion_Informe_2, Debe, CODMONEDA, Redondear, Moneda_Principal, Moneda_Secundaria)
                                     Exit Try
                                 End If
                                 '----RESULTADOS----'
                                 Orden = Val(AntCuenta.Substring(0, Len(Resultados)))
                                 If Orden = Val(Resultados) Then
-                                    SaldoHaber = CDec(timporteHaber) - CDec(timporteDebe)
+                                    SaldoHaber = timporteHaber - timporteDebe
                                     AcumuladoImporteHaber = AcumuladoImporteHaber + (Convert.ToDecimal(ImporteHaber) - Convert.ToDecimal(ImporteDebe))
-                                    Haber = CDec(AcumuladoImporteHaber) - CDec(AcumuladoImporteDebe)
-                                    rowDetalle("Numero12") = CalculoMoneda(Moneda_del_informe, Cotizacion_Informe_1, Cotizacion_Informe_2, CDec(Haber), CODMONEDA, Redondear, Moneda_Principal, Moneda_Secundaria)
+                                    Haber = AcumuladoImporteHaber - AcumuladoImporteDebe
+                                    rowDetalle("Numero12") = CalculoMoneda(Moneda_del_informe, Cotizacion_Informe_1, Cotizacion_Informe_2, Haber, CODMONEDA, Redondear, Moneda_Principal, Moneda_Secundaria)
                                     Exit Try
                                 End If
                             Finally
@@ -563,10 +563,10 @@ Partial Public Class Informes
                         Importe = CDec(dar("imported"))
                         ' Debito and Haber are always filled, zero included, whereas the ledger
                         ' leaves zero amounts empty.
-                        rowDetalle("Debito") = CalculoMoneda(Moneda_del_informe, Cotizacion1, Cotizacion2, CDec(Importe), Moneda, Redondear, Moneda_Principal, Moneda_Secundaria)
+                        rowDetalle("Debito") = CalculoMoneda(Moneda_del_informe, Cotizacion1, Cotizacion2, Importe, Moneda, Redondear, Moneda_Principal, Moneda_Secundaria)
                         Importe = 0
                         Importe = CDec(dar("importeh"))
-                        rowDetalle("Haber") = CalculoMoneda(Moneda_del_informe, Cotizacion1, Cotizacion2, CDec(Importe), Moneda, Redondear, Moneda_Principal, Moneda_Secundaria)
+                        rowDetalle("Haber") = CalculoMoneda(Moneda_del_informe, Cotizacion1, Cotizacion2, Importe, Moneda, Redondear, Moneda_Principal, Moneda_Secundaria)
                         Importe = 0
                         ds.Tables("Detalle").Rows.Add(rowDetalle)
 
