@@ -337,7 +337,7 @@ Partial Public Class Informes
                         If Len(NUMPLANCUENTA_TEXTO) >= Len(Ingresos) Then
                             NUMPLANCUENTA = CLng(Val(NUMPLANCUENTA_TEXTO.Substring(0, Len(Ingresos))))
                             If NUMPLANCUENTA = Val(Ingresos) Then
-                                Diferencia = CDec(ImporteHaber) - CDec(ImporteDebe)
+                                Diferencia = ImporteHaber - ImporteDebe
                                 NUMPLANCUENTANUM = NUMPLANCUENTA
                             End If
                         End If
@@ -346,7 +346,7 @@ Partial Public Class Informes
                             If Len(NUMPLANCUENTA_TEXTO) >= Len(Activo) Then
                                 NUMPLANCUENTA = CLng(Val(NUMPLANCUENTA_TEXTO.Substring(0, Len(Activo))))
                                 If NUMPLANCUENTA = Val(Activo) Then
-                                    Diferencia = CDec(ImporteDebe) - CDec(ImporteHaber)
+                                    Diferencia = ImporteDebe - ImporteHaber
                                     NUMPLANCUENTANUM = NUMPLANCUENTA
                                 End If
                             End If
@@ -356,7 +356,7 @@ Partial Public Class Informes
                             If Len(NUMPLANCUENTA_TEXTO) >= Len(Patrimonio) Then
                                 NUMPLANCUENTA = CLng(Val(NUMPLANCUENTA_TEXTO.Substring(0, Len(Patrimonio))))
                                 If NUMPLANCUENTA = Val(Patrimonio) Then
-                                    Diferencia = CDec(ImporteHaber) - CDec(ImporteDebe)
+                                    Diferencia = ImporteHaber - ImporteDebe
                                     ' Equity rows store 2 in NUMERO13 instead of the prefix.
                                     ' Asset, liability and income rows store the numeric prefix,
                                     ' and the result rows below store 3.
@@ -369,7 +369,7 @@ Partial Public Class Informes
                             If Len(NUMPLANCUENTA_TEXTO) >= Len(Pasivo) Then
                                 NUMPLANCUENTA = CLng(Val(NUMPLANCUENTA_TEXTO.Substring(0, Len(Pasivo))))
                                 If NUMPLANCUENTA = Val(Pasivo) Then
-                                    Diferencia = CDec(ImporteHaber) - CDec(ImporteDebe)
+                                    Diferencia = ImporteHaber - ImporteDebe
                                     NUMPLANCUENTANUM = NUMPLANCUENTA
                                 End If
                             End If
