@@ -197,7 +197,7 @@ Partial Public Class Informes
                                     ' ASaldoDebe unchanged.
                                     Orden = Val(Cuenta.Substring(0, Len(Ingresos)))
                                     If Orden = Val(Ingresos) Then
-                                        ASaldoDebe = CDec(SumasHaber) - CDec(SumasDebe)
+                                        ASaldoDebe = SumasHaber - SumasDebe
                                         Exit Try
                                     End If
                                     Cuenta = dar("NUMPLANCUENTA")
@@ -207,14 +207,14 @@ Partial Public Class Informes
                                         ' minus Debe.
                                         Orden = Val(Cuenta.Substring(0, Len(Activo)))
                                         If Orden = Val(Activo) Then
-                                            ASaldoDebe = CDec(SumasDebe) - CDec(SumasHaber)
+                                            ASaldoDebe = SumasDebe - SumasHaber
                                             Exit Try
                                         End If
                                     End If
                                     If flag2 = 2 Then
                                         Orden = Val(Cuenta.Substring(0, Len(Patrimonio)))
                                         If Orden = Val(Patrimonio) Then
-                                            ASaldoDebe = CDec(SumasHaber) - CDec(SumasDebe)
+                                            ASaldoDebe = SumasHaber - SumasDebe
                                             Exit Try
                                         End If
                                     End If
@@ -223,7 +223,7 @@ Partial Public Class Informes
                                     If flag2 = 1 And Val(Cuenta.Substring(0, Len(Patrimonio))) <> Val(Patrimonio) Then
                                         Orden = Val(Cuenta.Substring(0, Len(Pasivo)))
                                         If Orden = Val(Pasivo) Then
-                                            ASaldoDebe = CDec(SumasHaber) - CDec(SumasDebe)
+                                            ASaldoDebe = SumasHaber - SumasDebe
                                             Exit Try
                                         End If
                                     End If
