@@ -118,17 +118,17 @@ Partial Public Class Informes
                 ' Pads the lower bound with zeros to 13 characters, matching the SQL padding. For
                 ' example, "1" becomes "1000000000000". Values of 13 or more characters are left
                 ' as they are.
-                If Len(CStr(Cta1)) < 14 Then
-                    For i = Len(CStr(Cta1)) To 12
-                        Cta1 = CStr(Cta1) & "0"
+                If Len(Cta1) < 14 Then
+                    For i = Len(Cta1) To 12
+                        Cta1 = Cta1 & "0"
                     Next i
                 End If
 
                 ' Pads the upper bound with nines, so "1" becomes "1999999999999" and the range
                 ' covers every account under that prefix.
-                If Len(CStr(Cta2)) < 14 Then
-                    For i = Len(CStr(Cta2)) To 12
-                        Cta2 = CStr(Cta2) & "9"
+                If Len(Cta2) < 14 Then
+                    For i = Len(Cta2) To 12
+                        Cta2 = Cta2 & "9"
                     Next i
                 End If
 
