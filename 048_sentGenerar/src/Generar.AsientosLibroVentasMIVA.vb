@@ -76,7 +76,7 @@ Partial Public Class Generar
                             CuentaDeAnt = dr.Item("CUENTAD")
                         End If
                         If TotalGeneralImpIva <> 0 Then
-                            For i As Decimal = 0 To CInt(dt.Rows.Count - 1)
+                            For i As Decimal = 0 To dt.Rows.Count - 1
                                 MakeDataSet(CanAsientos, "1010101001", "Ana Torres", "0", dt.Rows.Item(i).Item("Impuesto"), Comentario_Asiento, dt.Rows.Item(i).Item("CuentaHaber"), 1)
                             Next
 
@@ -134,7 +134,7 @@ Partial Public Class Generar
                                 ' Taxes are accumulated per IVA code. Two lines with code 5 and
                                 ' taxes 10 and 21 leave one dt row with 31. NoSumo True means the
                                 ' code was found.
-                                For y = 0 To CInt(dt.Rows.Count - 1)
+                                For y = 0 To dt.Rows.Count - 1
                                     If dt.Rows.Item(y).Item("Codigo") = ds.Tables("Table").Rows.Item(i).Item("codiva") Then
                                         NoSumo = True
                                         dt.Rows.Item(y).Item("Impuesto") = dt.Rows.Item(y).Item("Impuesto") + ds.Tables("Table").Rows.Item(i).Item("Impuesto")
@@ -196,7 +196,7 @@ Partial Public Class Generar
                 ' This closes the last group, which the loop has no later row to trigger.
                 MakeDataSet(CanAsientos, "1010101001", "Ana Torres", TotalGeneralImporte, "0", Comentario_Asiento, CLng(CuentaDeAnt), 1)
                 If TotalGeneralImpIva <> 0 Then
-                    For i As Decimal = 0 To CInt(dt.Rows.Count - 1)
+                    For i As Decimal = 0 To dt.Rows.Count - 1
                         MakeDataSet(CanAsientos, "1010101001", "Ana Torres", "0", dt.Rows.Item(i).Item("Impuesto"), Comentario_Asiento, dt.Rows.Item(i).Item("CuentaHaber"), 1)
                     Next
                 End If
