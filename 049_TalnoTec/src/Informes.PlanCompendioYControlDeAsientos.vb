@@ -27,7 +27,7 @@ Partial Public Class Informes
             dr("EmpCodigo") = EmpCodigo
             dr("EmpDescripcion") = EmpDescripcion
             ' Val gives 0 for a blank or non-numeric size, so the title size falls back to 14.
-            If Val(Tamano_Titulo) = 0 Then Tamano_Titulo = CInt(14)
+            If Val(Tamano_Titulo) = 0 Then Tamano_Titulo = 14
             dr("Numero15") = Val(Tamano_Titulo)
             dr("SucCodigo") = SucCodigo
             dr("SucDescripcion") = SucDescripcion
@@ -108,7 +108,7 @@ Partial Public Class Informes
             dr = ds.Tables(0).NewRow
             dr("EmpCodigo") = Codigo_de_Modelo
             dr("EmpDescripcion") = Descripcion_Modelo
-            If Val(Tamano_Titulo) = 0 Then Tamano_Titulo = CInt(14)
+            If Val(Tamano_Titulo) = 0 Then Tamano_Titulo = 14
             dr("Numero15") = Val(Tamano_Titulo)
             dr("SucCodigo") = SucCodigo
             dr("SucDescripcion") = SucDescripcion
@@ -188,7 +188,7 @@ Partial Public Class Informes
             dr = ds.Tables("Cabecera").NewRow
             dr("EmpCodigo") = EmpCodigo
             dr("EmpDescripcion") = EmpDescripcion
-            If Val(Tamano_Titulo) = 0 Then Tamano_Titulo = CInt(14)
+            If Val(Tamano_Titulo) = 0 Then Tamano_Titulo = 14
             dr("Numero15") = Val(Tamano_Titulo)
             dr("SucCodigo") = SucCodigo
             dr("SucDescripcion") = SucDescripcion
