@@ -10,7 +10,7 @@ Partial Public Class Generar
         ' chm is the company's result account code from CONPARAMETRO. It receives the balancing
         ' difference line.
         Dim chm As Long = sentFuncion.Descripcion_Tabla("CUENTARESULTADO", "CONPARAMETRO", "CODEMPRESA", EmpCodigo, EmpCodigo)
-        Dim NumPlanCuenta As String = sentFuncion.Descripcion_Tabla("DESPLANCUENTA", "PLANCUENTAS", "CODPLANCUENTA", chm, EmpCodigo)
+        Dim DesPlanCuenta As String = sentFuncion.Descripcion_Tabla("DESPLANCUENTA", "PLANCUENTAS", "CODPLANCUENTA", chm, EmpCodigo)
         ' Slots run from 0 to 999999. Only index ui is filled, starting at 1. On rollback the
         ' array is returned as it is, so unfilled slots are Nothing.
         Dim codAsientos(999999) As String
@@ -295,7 +295,7 @@ Partial Public Class Generar
     Public Function GenerarAsientoReapertura(ByVal UsuCodigo As Long, ByVal EmpCodigo As Long, ByVal SucCodigo As Long, ByVal fecini As String, ByVal fecfin As String, ByVal Fecha_Asiento As String, ByVal Comentario_Asiento As String, ByVal Codigo_Centro_De_Costos As Long, ByVal Codigo_De_Moneda As Long, ByVal Cotizacion1 As String, ByVal Cotizacion2 As String, ByVal Activo As String, ByVal Pasivo As String, ByVal Ingresos As String, ByVal Egresos As String, ByVal Resultados As String, ByVal Patrimonio As String) As String()
         Dim CodAsiento As Long
         Dim chm As Long = sentFuncion.Descripcion_Tabla("CUENTARESULTADO", "CONPARAMETRO", "CODEMPRESA", EmpCodigo, EmpCodigo)
-        Dim NumPlanCuenta As String = sentFuncion.Descripcion_Tabla("DESPLANCUENTA", "PLANCUENTAS", "CODPLANCUENTA", chm, EmpCodigo)
+        Dim DesPlanCuenta As String = sentFuncion.Descripcion_Tabla("DESPLANCUENTA", "PLANCUENTAS", "CODPLANCUENTA", chm, EmpCodigo)
 
         Dim codAsientos(999999) As String
 
