@@ -133,9 +133,6 @@ public bool Eliminar(string Codigo_De_Pc, long Codigo_de_Empresa)
         }
         catch (System.Data.SqlClient.SqlException sqlex )
         {
-
-            System.Data.SqlClient.SqlException err = (System.Data.SqlClient.SqlException)sqlex;
-
             if (myTrans.Connection != null)
             {
                 return false;
@@ -185,9 +182,6 @@ public bool Modificar(string Codigo_De_Pc, string Nombre_De_Pc, string Descripci
         }
         catch (System.Data.SqlClient.SqlException sqlex )
         {
-
-            System.Data.SqlClient.SqlException err = (System.Data.SqlClient.SqlException)sqlex;
-
             if (myTrans.Connection != null)
             {
                 return false;
