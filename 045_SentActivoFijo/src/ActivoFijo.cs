@@ -145,8 +145,6 @@ namespace SentActivoFijo
 				catch (Exception ex)
 				{
 					
-					Exception EX = ex;
-					
 					try
 					{
 						// The rollback names the transaction given at BeginTransaction; both names
@@ -155,8 +153,6 @@ namespace SentActivoFijo
 					}
 					catch (SqlException exc)
 					{
-						
-						SqlException ExSql = exc;
 						
 						if (myTrans.Connection != null)
 						{
@@ -225,8 +221,6 @@ namespace SentActivoFijo
 				catch (Exception ex)
 				{
 					
-					Exception EX = ex;
-					
 					try
 					{
 						// Undoes both deletes together; false is returned whatever the rollback
@@ -235,8 +229,6 @@ namespace SentActivoFijo
 					}
 					catch (SqlException exc)
 					{
-						
-						SqlException ExSql = exc;
 						
 						if (myTrans.Connection != null)
 						{
@@ -342,16 +334,12 @@ namespace SentActivoFijo
 					// Shows the sale date, acquisition date, SQL text and error to the user before
 					// rolling back, so this method must run where a message box can appear.
 					Interaction.MsgBox("<" + FECHAVENTA + ">" + "\r\n"+ "<" +fecadquisicion + ">" +"\r\n"+ "<" +sql + ">" + "\r\n"+ex.Message+ "\r\n"+ ex.StackTrace, MsgBoxStyle.OkOnly, null);
-					Exception EX = ex;
-					
 					try
 					{
 						myTrans.Rollback("ActivoFijoModificar");
 					}
 					catch (SqlException exc)
 					{
-						
-						SqlException ExSql = exc;
 						
 						if (myTrans.Connection != null)
 						{
