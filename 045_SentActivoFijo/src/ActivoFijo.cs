@@ -129,7 +129,7 @@ namespace SentActivoFijo
 					// Decimal commas are turned into points so the parameter text reads as a
 					// number regardless of the "es-PY" culture used elsewhere; "2,5" is sent as
 					// "2.5".
-					cmd.Parameters.AddWithValue("@porcentajevalorresidual", ValorNumerico(porcentajeValorResidual.ToString().Replace(",", ".")));
+					cmd.Parameters.AddWithValue("@porcentajevalorresidual", ValorNumerico(porcentajeValorResidual.Replace(",", ".")));
 
 				    cmd.CommandText = sql;
 				    cmd.ExecuteNonQuery ();
@@ -320,7 +320,7 @@ namespace SentActivoFijo
 					cmd.Parameters.AddWithValue("@fechaventa", ValorFecha(FECHAVENTA));
 					// Same comma-to-point conversion as on insert, so residual percentages typed
 					// with a decimal comma are stored correctly.
-					cmd.Parameters.AddWithValue("@porcentajevalorresidual", ValorNumerico(porcentajeValorResidual.ToString().Replace(",", ".")));
+					cmd.Parameters.AddWithValue("@porcentajevalorresidual", ValorNumerico(porcentajeValorResidual.Replace(",", ".")));
 
 					cmd.CommandText = sql;
 					cmd.ExecuteNonQuery ();
