@@ -17,15 +17,6 @@ namespace Reports
 	{
 		#region Variables
 
-		/// <summary>
-		/// These are the report variables that feed the ledger query. The unit and item bounds are
-		/// ints, the account bounds are strings and the dates are DateTime.
-		/// </summary>
-		/// <summary>
-		/// This is the company key passed to sp_Registro_Sel. The heading data comes from that
-		/// procedure.
-		/// </summary>
-
 		#endregion Variables
 
 		#region DataSources Getters

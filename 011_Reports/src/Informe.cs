@@ -39,6 +39,10 @@ namespace Reports
         /// </summary>
         public int UNIDADINI;
         public int UNIDADFIN;
+        /// <summary>
+        /// This is the company key passed to sp_Registro_Sel. The heading data comes from that
+        /// procedure.
+        /// </summary>
         public string RutEmpresa;
         /// <summary>
         /// Only the value 1 has an effect in CUENTA_Conditions; any other value leaves the styled

@@ -83,6 +83,10 @@ namespace Reports
         public StiText Text14;
         public StiGroupFooterBand GroupFooterBand1;
         public StiText Text79;
+        /// <summary>
+        /// Text34 shows the GroupHeaderBand1 total of Neto. Text34_Sum holds the running sum
+        /// between the reset in BeginRender and the binding in EndRender.
+        /// </summary>
         public StiText Text34;
         public StiSumDecimalFunctionService Text34_Sum;
         public StiText Text65;

@@ -18,10 +18,6 @@ namespace Reports
     public partial class Report : Stimulsoft.Report.StiReport
     {
         /// <summary>
-        /// Text34 shows the GroupHeaderBand1 total of Neto. Text34_Sum holds the running sum
-        /// between the reset in BeginRender and the binding in EndRender.
-        /// </summary>
-        /// <summary>
         /// The value starts as a marker expression, and the real total is filled in later by
         /// Text31_GetValue_End once EndRender binds it. The printed total comes from Text31_Count,
         /// so the field in this expression and the field fed to the accumulator must be kept in
