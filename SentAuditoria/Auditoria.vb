@@ -22,8 +22,8 @@ Public Class Auditoria
                           "       @INSERTAR, @MODIFICAR, @ELIMINAR"
         cmd.Parameters.AddWithValue("@EMPRESA", Codigo_Empresa)
         cmd.Parameters.AddWithValue("@TABLA", Tabla)
-        cmd.Parameters.AddWithValue("@NUMCODIGO", CStr(Numero_Codigo))
-        cmd.Parameters.AddWithValue("@DESCRIPCION", CStr(Descripcion))
+        cmd.Parameters.AddWithValue("@NUMCODIGO", Numero_Codigo)
+        cmd.Parameters.AddWithValue("@DESCRIPCION", Descripcion)
         cmd.Parameters.AddWithValue("@USUARIO", Codigo_Usuario)
         cmd.Parameters.AddWithValue("@INSERTAR", Insertar)
         cmd.Parameters.AddWithValue("@MODIFICAR", Modificar)
