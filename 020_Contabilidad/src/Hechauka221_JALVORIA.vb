@@ -115,7 +115,7 @@ Public Class Hechauka221_JALVORIA
                         temp6 = temp6.Replace(CStr(Chr(34)), Chr(180) & Chr(180))
                         temp7 = dt.Rows(I).Item("DIGITOVERIFICADOR")
                         temp7 = temp7.Replace("'", Chr(180))
-                        temp7 = temp7.Replace(CStr(Chr(34)), CStr(Chr(180) & Chr(180)))
+                        temp7 = temp7.Replace(CStr(Chr(34)), Chr(180) & Chr(180))
                         temp8 = dt.Rows(I).Item("NOMBRE")
                         temp8 = temp8.Replace("'", Chr(180))
                         temp8 = temp8.Replace(CStr(Chr(34)), Chr(180) & Chr(180))
