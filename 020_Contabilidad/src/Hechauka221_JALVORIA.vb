@@ -302,8 +302,7 @@ Public Class Hechauka221_JALVORIA
         Dim Dia As String = Mid(Now.ToShortDateString, 1, 2)
         Dim Mes As String = Mid(Now.ToShortDateString, 4, 2)
         Dim Ano As String = Mid(Now.ToShortDateString, 7)
-        Dim FechaCompleta As String = Ano & Mes
-        Return FechaCompleta
+        Return Ano & Mes
     End Function
 #End Region
 
