@@ -83,8 +83,7 @@ Public Class HistoricoComisiones
     ''' </summary>
     Private Sub Configuraciones()
 
-        Dim ArchivoConfiguracion As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
-        Dim _rutaPrograma As String = ArchivoConfiguracion.Location
+        Dim _rutaPrograma As String = System.Reflection.Assembly.GetExecutingAssembly().Location
         Dim _directorioPrincipal As String = _rutaPrograma
         _directorioPrincipal = System.IO.Path.GetDirectoryName(_rutaPrograma)
 
@@ -113,8 +112,7 @@ Public Class HistoricoComisiones
     ''' </summary>
     Private Sub _Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
-        Dim ArchivoConfiguracion As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
-        Dim _rutaPrograma As String = ArchivoConfiguracion.Location
+        Dim _rutaPrograma As String = System.Reflection.Assembly.GetExecutingAssembly().Location
         Dim _directorioPrincipal As String = _rutaPrograma
         _directorioPrincipal = System.IO.Path.GetDirectoryName(_rutaPrograma)
         Dim ArchivoAppConfig As System.IO.FileInfo = New System.IO.FileInfo(_directorioPrincipal & "\ElriVo.xml")

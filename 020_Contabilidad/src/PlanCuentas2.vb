@@ -81,8 +81,7 @@ Public Class PlanCuentas2
     ''' </summary>
     Private Sub Configuraciones()
 
-        Dim Configuracion As Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly()
-        Dim Ruta As String = Configuracion.Location
+        Dim Ruta As String = Reflection.Assembly.GetExecutingAssembly().Location
         Dim Directorio As String = Ruta
         Directorio = Path.GetDirectoryName(Ruta)
         Dim Miarchivo As New FileInfo(Directorio + "\ElriVo.xml")
@@ -114,8 +113,7 @@ Public Class PlanCuentas2
     ''' </summary>
     Private Sub _Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
-        Dim Configuracion As Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly()
-        Dim Ruta As String = Configuracion.Location
+        Dim Ruta As String = Reflection.Assembly.GetExecutingAssembly().Location
         Dim Directorio As String = Ruta
         Directorio = Path.GetDirectoryName(Ruta)
         Dim Miarchivo As New FileInfo(Directorio + "\ElriVo.xml")
