@@ -234,7 +234,7 @@ Public Class EliminarRevaluoDepreciacion
 
         Dim strComentario As String = Label4.Text.LastIndexOf("DEPRECIACION")
         If Label4.Text.LastIndexOf("REVALUO") >= 0 Then
-            If MsgBox("¿Está seguro de eliminar este Asiento?", 36, "Asiento de Cierre") = 6 Then
+            If MsgBox("¿Está seguro de eliminar este Asiento?", vbYesNo + vbQuestion, "Asiento de Cierre") = vbYes Then
                 If sentAsientos.EliminarAsiento(TextBox4.Tag, UsuCodigo, EmpCodigo, 0) Then
                     Mensaje("Registro Eliminado")
                     Limpiar()
@@ -243,7 +243,7 @@ Public Class EliminarRevaluoDepreciacion
                 End If
             End If
         ElseIf Label4.Text.LastIndexOf("DEPRECIACION") >= 0 Then
-            If MsgBox("¿Está seguro de eliminar este Asiento?", 36, "Asiento de Cierre") = 6 Then
+            If MsgBox("¿Está seguro de eliminar este Asiento?", vbYesNo + vbQuestion, "Asiento de Cierre") = vbYes Then
                 If sentAsientos.EliminarAsiento(TextBox4.Tag, UsuCodigo, EmpCodigo, 0) Then
                     Mensaje("Registro Eliminado")
                     Limpiar()
@@ -252,7 +252,7 @@ Public Class EliminarRevaluoDepreciacion
                 End If
             End If
         Else
-            If MsgBox("¿Está seguro de eliminar este Asiento?", 36, "Asiento de Cierre") = 6 Then
+            If MsgBox("¿Está seguro de eliminar este Asiento?", vbYesNo + vbQuestion, "Asiento de Cierre") = vbYes Then
                 If sentAsientos.EliminarAsiento(TextBox4.Tag, UsuCodigo, EmpCodigo, 0) Then
                     Mensaje("Registro Eliminado")
                     Limpiar()
