@@ -63,10 +63,7 @@ Public Class InfVentas
 
     Sub Configuraciones()
         'Leemos la configuración de la ventana que se guardo en el archivo XML
-        Dim MiDir As Assembly
-        MiDir = Assembly.GetExecutingAssembly
-
-        Dim NombrePath As String = MiDir.Location
+        Dim NombrePath As String = Assembly.GetExecutingAssembly.Location
         NombrePath = Path.GetDirectoryName(NombrePath)
         Dim fi As New FileInfo(NombrePath + "\ElriVo.xml")
 
@@ -109,10 +106,7 @@ Public Class InfVentas
 
     Private Sub VentasContabilidad_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         'Almacenando el estado de la ventana y los colores en el archivo XML
-        Dim MiDir As Assembly
-        MiDir = Assembly.GetExecutingAssembly
-
-        Dim NombrePath As String = MiDir.Location
+        Dim NombrePath As String = Assembly.GetExecutingAssembly.Location
         NombrePath = Path.GetDirectoryName(NombrePath)
         Dim fi As New FileInfo(NombrePath + "\ElriVo.xml")
 
