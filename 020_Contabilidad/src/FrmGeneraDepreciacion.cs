@@ -22,12 +22,12 @@ namespace Contabilidad
 		private void FrmGeneraDepreciacion_Load(object sender, EventArgs e)
 		{
 
-			lblnombrefantasia.Text = "<b>" + ((string)(My.MyProject.Forms.FrmMenuPrincipal.unRegistro.nombrefantasia.ToUpper())) + "</b>";
+			lblnombrefantasia.Text = "<b>" + My.MyProject.Forms.FrmMenuPrincipal.unRegistro.nombrefantasia.ToUpper() + "</b>";
 			ParametrosCon = new ClsParametrosCon(MdlVariables.StrCon);
 			unBien = new ClsBienes(MdlVariables.StrCon);
 			ParametrosCon.Leer();
 			TxtPeriodoDepreciacion.Value = ParametrosCon.Periodo;
-			CmbMesDepreciacion.SelectedIndex = (int)DateAndTime.Now.Month;
+			CmbMesDepreciacion.SelectedIndex = DateAndTime.Now.Month;
 			CargaUNegocios();
 			CmbUniNegocioDepreciacion.Text = "TODOS";
 			txtBienDesdeDepreciacion.Text = Conversions.ToString(1);
@@ -145,7 +145,7 @@ namespace Contabilidad
 		private void limpiar()
 		{
 			TxtPeriodoDepreciacion.Value = ParametrosCon.Periodo;
-			CmbMesDepreciacion.SelectedIndex = (int)DateAndTime.Now.Month;
+			CmbMesDepreciacion.SelectedIndex = DateAndTime.Now.Month;
 			CmbUniNegocioDepreciacion.Text = "TODOS";
 			txtBienDesdeDepreciacion.Text = Conversions.ToString(1);
 			TxtBienHastaDepreciacion.Text = Conversions.ToString(99999);

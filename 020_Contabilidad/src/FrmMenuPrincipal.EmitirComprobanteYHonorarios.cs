@@ -239,7 +239,7 @@ namespace Contabilidad
                             }
                         }
                         string tipoOriginal = null;
-                        string text = ((object)SuperTabItemComprobantes.Tag).ToString();
+                        string text = SuperTabItemComprobantes.Tag.ToString();
                         bool flag = Operators.CompareString(text, Conversions.ToString(1), false) == 0;
                         if (flag)
                         {

@@ -34,7 +34,7 @@ namespace Contabilidad
                     // windows with other tags are ignored here.
                     if ((Operators.CompareString(informe.Name, Contabilidad.My.MyProject.Forms.FrmInformePresupuesto.Name, false) == 0) && Operators.ConditionalCompareObjectEqual(informe.Tag, 1, false))
                     {
-                        ((Form)informe).Activate();
+                        informe.Activate();
                         return;
                     }
                 }

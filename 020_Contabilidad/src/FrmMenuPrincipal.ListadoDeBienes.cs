@@ -18,10 +18,10 @@ namespace Contabilidad
         {
             try
             {
-                if ((string)((System.Windows.Forms.TextBox)TxbUbiDestinoMov).Text != "")
+                if (((System.Windows.Forms.TextBox)TxbUbiDestinoMov).Text != "")
                 {
                     var Ubicacion = new ClsAfiUbicaciones();
-                    Ubicacion.Id = (int)Conversions.ToInteger(((System.Windows.Forms.TextBox)TxbUbiDestinoMov).Text);
+                    Ubicacion.Id = Conversions.ToInteger(((System.Windows.Forms.TextBox)TxbUbiDestinoMov).Text);
                     if (!Ubicacion.Leer())
                     {
                         MdlVariables.Alerta_Msgbox("Ubicación Destino no Existe", "Alerta");
@@ -46,10 +46,10 @@ namespace Contabilidad
         {
             try
             {
-                if ((string)((System.Windows.Forms.TextBox)TxbResponsableMov).Text != "")
+                if (((System.Windows.Forms.TextBox)TxbResponsableMov).Text != "")
                 {
                     var Responsable = new ClsAfiResponsables();
-                    Responsable.Id = (int)Conversions.ToInteger(((System.Windows.Forms.TextBox)TxbResponsableMov).Text);
+                    Responsable.Id = Conversions.ToInteger(((System.Windows.Forms.TextBox)TxbResponsableMov).Text);
                     if (!Responsable.Leer())
                     {
                         MdlVariables.Alerta_Msgbox("Responsable no Existe", "Alerta");
