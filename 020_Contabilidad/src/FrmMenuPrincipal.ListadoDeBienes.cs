@@ -18,18 +18,18 @@ namespace Contabilidad
         {
             try
             {
-                if (((System.Windows.Forms.TextBox)TxbUbiDestinoMov).Text != "")
+                if (TxbUbiDestinoMov.Text != "")
                 {
                     var Ubicacion = new ClsAfiUbicaciones();
-                    Ubicacion.Id = Conversions.ToInteger(((System.Windows.Forms.TextBox)TxbUbiDestinoMov).Text);
+                    Ubicacion.Id = Conversions.ToInteger(TxbUbiDestinoMov.Text);
                     if (!Ubicacion.Leer())
                     {
                         MdlVariables.Alerta_Msgbox("Ubicación Destino no Existe", "Alerta");
-                        ((System.Windows.Forms.TextBox)TxbUbiDestinoMov).Focus();
+                        TxbUbiDestinoMov.Focus();
                     }
                     else
                     {
-                        ((System.Windows.Forms.TextBox)TxbResponsableMov).Focus();
+                        TxbResponsableMov.Focus();
                     }
                 }
             }
@@ -46,18 +46,18 @@ namespace Contabilidad
         {
             try
             {
-                if (((System.Windows.Forms.TextBox)TxbResponsableMov).Text != "")
+                if (TxbResponsableMov.Text != "")
                 {
                     var Responsable = new ClsAfiResponsables();
-                    Responsable.Id = Conversions.ToInteger(((System.Windows.Forms.TextBox)TxbResponsableMov).Text);
+                    Responsable.Id = Conversions.ToInteger(TxbResponsableMov.Text);
                     if (!Responsable.Leer())
                     {
                         MdlVariables.Alerta_Msgbox("Responsable no Existe", "Alerta");
-                        ((System.Windows.Forms.TextBox)TxbResponsableMov).Focus();
+                        TxbResponsableMov.Focus();
                     }
                     else
                     {
-                        ((System.Windows.Forms.Control)this.ButtonX1).Focus();
+                        this.ButtonX1.Focus();
                     }
                 }
             }
@@ -90,14 +90,14 @@ namespace Contabilidad
         {
             try
             {
-                ((System.Windows.Forms.TextBox)TxbIDActivoBien).Text = "";
-                ((System.Windows.Forms.TextBox)TxbCodBarraBien).Text = "";
-                ((System.Windows.Forms.TextBox)TxbCodInternoBien).Text = "";
-                ((System.Windows.Forms.TextBox)TxbGrupoBien).Text = "";
-                ((System.Windows.Forms.TextBox)TxbSubGrupoBien).Text = "";
-                ((System.Windows.Forms.TextBox)TxbResponsableBien).Text = "";
-                ((System.Windows.Forms.TextBox)TxbUbicacionesBien).Text = "";
-                ((System.Windows.Forms.TextBox)TxbEstadoBien).Text = "";
+                TxbIDActivoBien.Text = "";
+                TxbCodBarraBien.Text = "";
+                TxbCodInternoBien.Text = "";
+                TxbGrupoBien.Text = "";
+                TxbSubGrupoBien.Text = "";
+                TxbResponsableBien.Text = "";
+                TxbUbicacionesBien.Text = "";
+                TxbEstadoBien.Text = "";
                 LblInfoBien.Text = "";
                 ChkSoloBaja.Checked = false;
                 CargaUsuarioActivo();
@@ -133,15 +133,15 @@ namespace Contabilidad
                 LblInfoBien.Text = " Buscando Datos...";
                 DgvBienes.DataSource = null;
 
-                ID = string.IsNullOrEmpty(((System.Windows.Forms.TextBox)TxbIDActivoBien).Text) ? 0 : Convert.ToInt32(((System.Windows.Forms.TextBox)TxbIDActivoBien).Text);
-                grupo = string.IsNullOrEmpty(((System.Windows.Forms.TextBox)TxbGrupoBien).Text) ? 0 : Convert.ToInt32(((System.Windows.Forms.TextBox)TxbGrupoBien).Text);
-                subGrupo = string.IsNullOrEmpty(((System.Windows.Forms.TextBox)TxbSubGrupoBien).Text) ? 0 : Convert.ToInt32(((System.Windows.Forms.TextBox)TxbSubGrupoBien).Text);
-                responsable = string.IsNullOrEmpty(((System.Windows.Forms.TextBox)TxbResponsableBien).Text) ? 0 : Convert.ToInt32(((System.Windows.Forms.TextBox)TxbResponsableBien).Text);
-                ubicaciones = string.IsNullOrEmpty(((System.Windows.Forms.TextBox)TxbUbicacionesBien).Text) ? 0 : Convert.ToInt32(((System.Windows.Forms.TextBox)TxbUbicacionesBien).Text);
-                estado = string.IsNullOrEmpty(((System.Windows.Forms.TextBox)TxbEstadoBien).Text) ? -1 : Convert.ToInt32(((System.Windows.Forms.TextBox)TxbEstadoBien).Text);
+                ID = string.IsNullOrEmpty(TxbIDActivoBien.Text) ? 0 : Convert.ToInt32(TxbIDActivoBien.Text);
+                grupo = string.IsNullOrEmpty(TxbGrupoBien.Text) ? 0 : Convert.ToInt32(TxbGrupoBien.Text);
+                subGrupo = string.IsNullOrEmpty(TxbSubGrupoBien.Text) ? 0 : Convert.ToInt32(TxbSubGrupoBien.Text);
+                responsable = string.IsNullOrEmpty(TxbResponsableBien.Text) ? 0 : Convert.ToInt32(TxbResponsableBien.Text);
+                ubicaciones = string.IsNullOrEmpty(TxbUbicacionesBien.Text) ? 0 : Convert.ToInt32(TxbUbicacionesBien.Text);
+                estado = string.IsNullOrEmpty(TxbEstadoBien.Text) ? -1 : Convert.ToInt32(TxbEstadoBien.Text);
                 estado = ChkSoloBaja.Checked ? 999 : estado;
-                codigoBarra = string.IsNullOrEmpty(((System.Windows.Forms.TextBox)TxbCodBarraBien).Text) ? "0" : ((System.Windows.Forms.TextBox)TxbCodBarraBien).Text;
-                codigoInterno = string.IsNullOrEmpty(((System.Windows.Forms.TextBox)TxbCodInternoBien).Text) ? "0" : ((System.Windows.Forms.TextBox)TxbCodInternoBien).Text;
+                codigoBarra = string.IsNullOrEmpty(TxbCodBarraBien.Text) ? "0" : TxbCodBarraBien.Text;
+                codigoInterno = string.IsNullOrEmpty(TxbCodInternoBien.Text) ? "0" : TxbCodInternoBien.Text;
 
                 UninegId = Conversions.ToInteger(Interaction.IIf(Information.IsNothing(RuntimeHelpers.GetObjectValue(CmbUninegActivo.SelectedValue)), 0, CmbUninegActivo.SelectedValue));
                 loging = Conversions.ToString(Interaction.IIf(Information.IsNothing(RuntimeHelpers.GetObjectValue(CmbUsuarioActivo.SelectedValue)), "(All)", CmbUsuarioActivo.SelectedValue));
@@ -475,7 +475,7 @@ namespace Contabilidad
             ayuda.ShowDialog();
             if (MdlVariables.retornoInteger != 0)
             {
-                ((System.Windows.Forms.TextBox)TxbIDActivoBien).Text = MdlVariables.retornoInteger.ToString();
+                TxbIDActivoBien.Text = MdlVariables.retornoInteger.ToString();
                 SendKeys.Send("{TAB}");
 
             }
@@ -488,7 +488,7 @@ namespace Contabilidad
             ayuda.ShowDialog();
             if (MdlVariables.retornoInteger != 0)
             {
-                ((System.Windows.Forms.TextBox)TxbGrupoBien).Text = MdlVariables.retornoInteger.ToString();
+                TxbGrupoBien.Text = MdlVariables.retornoInteger.ToString();
                 SendKeys.Send("{TAB}");
 
             }
