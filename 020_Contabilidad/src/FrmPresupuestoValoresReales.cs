@@ -291,13 +291,13 @@ namespace Contabilidad
         /// </summary>
         public FrmPresupuestoValoresReales()
         {
-            Load += Frmrealupuesto_Load;
+            Load += FrmPresupuestoValoresReales_Load;
             Shown += FrmPresupuestoValoresReales_Shown;
             nuevo = true;
             InitializeComponent();
         }
 
-        private void Frmrealupuesto_Load(object sender, System.EventArgs e)
+        private void FrmPresupuestoValoresReales_Load(object sender, System.EventArgs e)
         {
             // The fiscal year is fixed here. Load runs before Shown, so Actualizar always sees
             // this value.
@@ -548,7 +548,7 @@ namespace Contabilidad
             Actualizar();
         }
 
-        private ClsPresupuesto unrealupuesto;
+        private ClsPresupuesto unPresupuesto;
         private ClsPlandeCuentas plancuenta;
         private bool nuevo;
         private int periodo;
