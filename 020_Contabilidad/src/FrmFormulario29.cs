@@ -682,147 +682,147 @@ namespace Contabilidad
                 var unRe = new Registro(MdlVariables.StrCon);
                 unRe.Leer();
                 Hoja = objHojaExcel;
-                var argmayor = objHojaExcel.Range["R4"];
+                var celdaR4 = objHojaExcel.Range["R4"];
                 // MonthName follows the current culture, so the month text written depends on the
                 // machine's regional settings.
-                Hoja.Cells[argmayor.Row, argmayor.Column].Value = DateAndTime.MonthName(CmbMes.SelectedIndex + 1, false).ToUpper();
+                Hoja.Cells[celdaR4.Row, celdaR4.Column].Value = DateAndTime.MonthName(CmbMes.SelectedIndex + 1, false).ToUpper();
                 Hoja = objHojaExcel;
-                var argmayor1 = objHojaExcel.Range["U4"];
-                Hoja.Cells[argmayor1.Row, argmayor1.Column].Value = TxtAño.Value;
+                var celdaU4 = objHojaExcel.Range["U4"];
+                Hoja.Cells[celdaU4.Row, celdaU4.Column].Value = TxtAño.Value;
                 Hoja = objHojaExcel;
-                var argmayor2 = objHojaExcel.Range["Y4"];
+                var celdaY4 = objHojaExcel.Range["Y4"];
                 // FormatNumber with 0 decimals adds culture group separators, so 12345678 becomes
                 // "12,345,678" under a comma-grouping culture and "12.345.678" under a
                 // dot-grouping one, followed by "-" and the check digit.
-                Hoja.Cells[argmayor2.Row, argmayor2.Column].Value = Strings.FormatNumber(unRe.rutemp, 0).ToString() + "-" + unRe.digemp;
+                Hoja.Cells[celdaY4.Row, celdaY4.Column].Value = Strings.FormatNumber(unRe.rutemp, 0).ToString() + "-" + unRe.digemp;
 
                 Hoja = objHojaExcel;
-                var argmayor3 = objHojaExcel.Range["T67"];
-                Hoja.Cells[argmayor3.Row, argmayor3.Column].Value = TxtPPM.Value;
+                var celdaT67 = objHojaExcel.Range["T67"];
+                Hoja.Cells[celdaT67.Row, celdaT67.Column].Value = TxtPPM.Value;
 
                 //EXPORTACIONES
                 Hoja = objHojaExcel;
-                var argmayor4 = objHojaExcel.Range["T7"];
-                Hoja.Cells[argmayor4.Row, argmayor4.Column].Value = NullToLong(VCant_Exportaciones);
+                var celdaT7 = objHojaExcel.Range["T7"];
+                Hoja.Cells[celdaT7.Row, celdaT7.Column].Value = NullToLong(VCant_Exportaciones);
                 Hoja = objHojaExcel;
-                var argmayor5 = objHojaExcel.Range["AA7"];
-                Hoja.Cells[argmayor5.Row, argmayor5.Column].Value = NullToLong(VNeto_Exportaciones);
+                var celdaAA7 = objHojaExcel.Range["AA7"];
+                Hoja.Cells[celdaAA7.Row, celdaAA7.Column].Value = NullToLong(VNeto_Exportaciones);
 
                 //FACTURAS EXENTAS E ILAS
                 Hoja = objHojaExcel;
-                var argmayor6 = objHojaExcel.Range["T8"];
-                Hoja.Cells[argmayor6.Row, argmayor6.Column].Value = NullToLong(VCant_FacturasExentas);
+                var celdaT8 = objHojaExcel.Range["T8"];
+                Hoja.Cells[celdaT8.Row, celdaT8.Column].Value = NullToLong(VCant_FacturasExentas);
                 Hoja = objHojaExcel;
-                var argmayor7 = objHojaExcel.Range["AA8"];
+                var celdaAA8 = objHojaExcel.Range["AA8"];
                 // Credit notes subtract and debit notes add. For example, exempt invoices 100 +
                 // debit notes 20 - credit notes 5 = 115.
-                Hoja.Cells[argmayor7.Row, argmayor7.Column].Value = NullToLong(VNeto_FacturasExentas) + NullToLong(VNeto_Debito) - NullToLong(VNeto_Credito);
+                Hoja.Cells[celdaAA8.Row, celdaAA8.Column].Value = NullToLong(VNeto_FacturasExentas) + NullToLong(VNeto_Debito) - NullToLong(VNeto_Credito);
 
                 //FACTURA AFECTOS
                 Hoja = objHojaExcel;
-                var argmayor8 = objHojaExcel.Range["T14"];
-                Hoja.Cells[argmayor8.Row, argmayor8.Column].Value = NullToLong(VCant_Facturas);
+                var celdaT14 = objHojaExcel.Range["T14"];
+                Hoja.Cells[celdaT14.Row, celdaT14.Column].Value = NullToLong(VCant_Facturas);
                 Hoja = objHojaExcel;
-                var argmayor9 = objHojaExcel.Range["T16"];
-                Hoja.Cells[argmayor9.Row, argmayor9.Column].Value = NullToLong(VCant_Boletas);
+                var celdaT16 = objHojaExcel.Range["T16"];
+                Hoja.Cells[celdaT16.Row, celdaT16.Column].Value = NullToLong(VCant_Boletas);
                 Hoja = objHojaExcel;
-                var argmayor10 = objHojaExcel.Range["T17"];
-                Hoja.Cells[argmayor10.Row, argmayor10.Column].Value = NullToLong(VCant_NotasDebito);
+                var celdaT17 = objHojaExcel.Range["T17"];
+                Hoja.Cells[celdaT17.Row, celdaT17.Column].Value = NullToLong(VCant_NotasDebito);
                 Hoja = objHojaExcel;
-                var argmayor11 = objHojaExcel.Range["T18"];
-                Hoja.Cells[argmayor11.Row, argmayor11.Column].Value = NullToLong(VCant_NotasCredito);
+                var celdaT18 = objHojaExcel.Range["T18"];
+                Hoja.Cells[celdaT18.Row, celdaT18.Column].Value = NullToLong(VCant_NotasCredito);
 
                 //IVA
                 Hoja = objHojaExcel;
-                var argmayor12 = objHojaExcel.Range["AA14"];
-                Hoja.Cells[argmayor12.Row, argmayor12.Column].Value = NullToLong(VIva_Facturas);
+                var celdaAA14 = objHojaExcel.Range["AA14"];
+                Hoja.Cells[celdaAA14.Row, celdaAA14.Column].Value = NullToLong(VIva_Facturas);
                 Hoja = objHojaExcel;
-                var argmayor13 = objHojaExcel.Range["AA16"];
-                Hoja.Cells[argmayor13.Row, argmayor13.Column].Value = NullToLong(VIva_Boletas);
+                var celdaAA16 = objHojaExcel.Range["AA16"];
+                Hoja.Cells[celdaAA16.Row, celdaAA16.Column].Value = NullToLong(VIva_Boletas);
                 Hoja = objHojaExcel;
-                var argmayor14 = objHojaExcel.Range["AA17"];
-                Hoja.Cells[argmayor14.Row, argmayor14.Column].Value = NullToLong(VIva_NotasDebito);
+                var celdaAA17 = objHojaExcel.Range["AA17"];
+                Hoja.Cells[celdaAA17.Row, celdaAA17.Column].Value = NullToLong(VIva_NotasDebito);
                 Hoja = objHojaExcel;
-                var argmayor15 = objHojaExcel.Range["AA18"];
-                Hoja.Cells[argmayor15.Row, argmayor15.Column].Value = NullToLong(VIva_NotasCredito);
+                var celdaAA18 = objHojaExcel.Range["AA18"];
+                Hoja.Cells[celdaAA18.Row, celdaAA18.Column].Value = NullToLong(VIva_NotasCredito);
 
                 //CREDITOS CON DERECHO
                 //FAC ELECTRONICAS AFECTAS
                 misvalor = NullToLong(CIva_FactElectConDerecho) + NullToLong(CIva_NotasDebitoConDerecho) - NullToLong(CIva_NotasCreditoConDerecho);
                 misvalor = Operators.AddObject(misvalor, NullToLong(CIva_FactElectConDerecho) + NullToLong(CIva_NotasDebitoConDerecho) - NullToLong(CIva_NotasCreditoConDerecho));
                 Hoja = objHojaExcel;
-                var argmayor16 = objHojaExcel.Range["T30"];
-                Hoja.Cells[argmayor16.Row, argmayor16.Column].Value = misvalor;
+                var celdaT30 = objHojaExcel.Range["T30"];
+                Hoja.Cells[celdaT30.Row, celdaT30.Column].Value = misvalor;
                 //FAC ELECTRONICAS EXENTAS
                 misvalor = NullToLong(CNeto_FacturasSinDerecho) + NullToLong(CNeto_NotasDebitoSinDerecho) - NullToLong(CNeto_NotasCreditoSinDerecho);
                 Hoja = objHojaExcel;
-                var argmayor17 = objHojaExcel.Range["AA30"];
-                Hoja.Cells[argmayor17.Row, argmayor17.Column].Value = misvalor;
+                var celdaAA30 = objHojaExcel.Range["AA30"];
+                Hoja.Cells[celdaAA30.Row, celdaAA30.Column].Value = misvalor;
                 Hoja = objHojaExcel;
-                var argmayor18 = objHojaExcel.Range["T32"];
-                Hoja.Cells[argmayor18.Row, argmayor18.Column].Value = NullToLong(CCant_FacturasAfectaSinderecho);
+                var celdaT32 = objHojaExcel.Range["T32"];
+                Hoja.Cells[celdaT32.Row, celdaT32.Column].Value = NullToLong(CCant_FacturasAfectaSinderecho);
                 Hoja = objHojaExcel;
-                var argmayor19 = objHojaExcel.Range["AA32"];
-                Hoja.Cells[argmayor19.Row, argmayor19.Column].Value = NullToLong(CNeto_FacturasAfectasSinDerecho);
+                var celdaAA32 = objHojaExcel.Range["AA32"];
+                Hoja.Cells[celdaAA32.Row, celdaAA32.Column].Value = NullToLong(CNeto_FacturasAfectasSinDerecho);
                 Hoja = objHojaExcel;
-                var argmayor20 = objHojaExcel.Range["T36"];
-                Hoja.Cells[argmayor20.Row, argmayor20.Column].Value = NullToLong(CCant_FacturasAfectaConderecho);
+                var celdaT36 = objHojaExcel.Range["T36"];
+                Hoja.Cells[celdaT36.Row, celdaT36.Column].Value = NullToLong(CCant_FacturasAfectaConderecho);
                 Hoja = objHojaExcel;
-                var argmayor21 = objHojaExcel.Range["T37"];
+                var celdaT37 = objHojaExcel.Range["T37"];
                 // Row 37 always receives a fixed 0 count.
-                Hoja.Cells[argmayor21.Row, argmayor21.Column].Value = 0;
+                Hoja.Cells[celdaT37.Row, celdaT37.Column].Value = 0;
                 Hoja = objHojaExcel;
-                var argmayor22 = objHojaExcel.Range["T38"];
-                Hoja.Cells[argmayor22.Row, argmayor22.Column].Value = NullToLong(CCant_NotasCreditoConderecho);
+                var celdaT38 = objHojaExcel.Range["T38"];
+                Hoja.Cells[celdaT38.Row, celdaT38.Column].Value = NullToLong(CCant_NotasCreditoConderecho);
                 Hoja = objHojaExcel;
-                var argmayor23 = objHojaExcel.Range["T39"];
-                Hoja.Cells[argmayor23.Row, argmayor23.Column].Value = NullToLong(CCant_NotasDebitoConderecho);
+                var celdaT39 = objHojaExcel.Range["T39"];
+                Hoja.Cells[celdaT39.Row, celdaT39.Column].Value = NullToLong(CCant_NotasDebitoConderecho);
                 //CREDITOS /IVA   
                 Hoja = objHojaExcel;
-                var argmayor24 = objHojaExcel.Range["AA36"];
-                Hoja.Cells[argmayor24.Row, argmayor24.Column].Value = NullToLong(CIva_FacturasConDerecho);
+                var celdaAA36 = objHojaExcel.Range["AA36"];
+                Hoja.Cells[celdaAA36.Row, celdaAA36.Column].Value = NullToLong(CIva_FacturasConDerecho);
                 Hoja = objHojaExcel;
-                var argmayor25 = objHojaExcel.Range["AA37"];
+                var celdaAA37 = objHojaExcel.Range["AA37"];
                 // Row 37 always receives a fixed 0 amount.
-                Hoja.Cells[argmayor25.Row, argmayor25.Column].Value = 0;
+                Hoja.Cells[celdaAA37.Row, celdaAA37.Column].Value = 0;
                 Hoja = objHojaExcel;
-                var argmayor26 = objHojaExcel.Range["AA38"];
-                Hoja.Cells[argmayor26.Row, argmayor26.Column].Value = NullToLong(CIva_NotasCreditoConDerecho);
+                var celdaAA38 = objHojaExcel.Range["AA38"];
+                Hoja.Cells[celdaAA38.Row, celdaAA38.Column].Value = NullToLong(CIva_NotasCreditoConDerecho);
                 Hoja = objHojaExcel;
-                var argmayor27 = objHojaExcel.Range["AA39"];
-                Hoja.Cells[argmayor27.Row, argmayor27.Column].Value = NullToLong(CIva_NotasDebitoConDerecho);
+                var celdaAA39 = objHojaExcel.Range["AA39"];
+                Hoja.Cells[celdaAA39.Row, celdaAA39.Column].Value = NullToLong(CIva_NotasDebitoConDerecho);
                 Hoja = objHojaExcel;
-                var argmayor28 = objHojaExcel.Range["O67"];
+                var celdaO67 = objHojaExcel.Range["O67"];
                 // O67 receives all purchases, both taxable and exempt, regardless of document type
                 // or credit right.
-                Hoja.Cells[argmayor28.Row, argmayor28.Column].Value = NullToLong(TotalAfectos) + NullToLong(TotalExentos);
+                Hoja.Cells[celdaO67.Row, celdaO67.Column].Value = NullToLong(TotalAfectos) + NullToLong(TotalExentos);
                 long IPC = 0L;
                 Hoja = objHojaExcel;
-                var argmayor29 = objHojaExcel.Range["AA82"];
+                var celdaAA82 = objHojaExcel.Range["AA82"];
                 // AA82 is read from the template itself. IPC is computed only when that cell is
                 // greater than 0, and otherwise 0 is written to AA83. For example, AA82 =
                 // 1,000,000 with TxtIPC = 0.2 gives 1,000,000 / 100 * 0.2 = 2,000.
-                if (Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectGreater(Hoja.Cells[argmayor29.Row, argmayor29.Column].Value, 0, false))
-                    IPC = Conversions.ToLong(Hoja.Cells[argmayor29.Row, argmayor29.Column].Value / 100 * TxtIPC.Value);
+                if (Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectGreater(Hoja.Cells[celdaAA82.Row, celdaAA82.Column].Value, 0, false))
+                    IPC = Conversions.ToLong(Hoja.Cells[celdaAA82.Row, celdaAA82.Column].Value / 100 * TxtIPC.Value);
                 Hoja = objHojaExcel;
-                var argmayor30 = objHojaExcel.Range["AA83"];
-                Hoja.Cells[argmayor30.Row, argmayor30.Column].Value = IPC;
+                var celdaAA83 = objHojaExcel.Range["AA83"];
+                Hoja.Cells[celdaAA83.Row, celdaAA83.Column].Value = IPC;
 
                 //RETENCIONES
                 Hoja = objHojaExcel2;
-                var argmayor31 = objHojaExcel2.Range["N54"];
-                Hoja.Cells[argmayor31.Row, argmayor31.Column].Value = NullToLong(VRetencionFacturaCompra);
+                var celdaN54 = objHojaExcel2.Range["N54"];
+                Hoja.Cells[celdaN54.Row, celdaN54.Column].Value = NullToLong(VRetencionFacturaCompra);
 
                 //PPM
                 misvalor = tablaRetenciones.Compute("Sum(monto)", "1=1");
                 Hoja = objHojaExcel2;
-                var argmayor32 = objHojaExcel2.Range["N46"];
-                Hoja.Cells[argmayor32.Row, argmayor32.Column].Value = NullToLong(misvalor);
+                var celdaN46 = objHojaExcel2.Range["N46"];
+                Hoja.Cells[celdaN46.Row, celdaN46.Column].Value = NullToLong(misvalor);
                 //RRHH 
                 misvalor = tablaDetalles.Compute("Sum(monto)", "1=1");
                 Hoja = objHojaExcel2;
-                var argmayor33 = objHojaExcel2.Range["N58"];
-                Hoja.Cells[argmayor33.Row, argmayor33.Column].Value = NullToLong(misvalor);
+                var celdaN58 = objHojaExcel2.Range["N58"];
+                Hoja.Cells[celdaN58.Row, celdaN58.Column].Value = NullToLong(misvalor);
                 Ap.Application.ActiveWorkbook.Save();
                 mLibro = Ap.Application.ActiveWorkbook;
                 // The workbook is saved before this, so the copy the user opens already holds
