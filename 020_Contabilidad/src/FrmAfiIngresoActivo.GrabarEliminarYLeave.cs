@@ -340,8 +340,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al grabar Bien: " + ex2.Message, "Error al grabar Bien");
+                MdlVariables.Alerta_Msgbox("Error al grabar Bien: " + ex.Message, "Error al grabar Bien");
                 grabar = false;
                 ProjectData.ClearProjectError();
             }
@@ -394,8 +393,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al validar datos: " + ex2.Message, "Alerta");
+                MdlVariables.Alerta_Msgbox("Error al validar datos: " + ex.Message, "Alerta");
                 validar = false;
                 ProjectData.ClearProjectError();
             }
@@ -451,8 +449,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al Elimiar Bien: " + ex2.Message, "Error al Eliminar");
+                MdlVariables.Alerta_Msgbox("Error al Elimiar Bien: " + ex.Message, "Error al Eliminar");
                 eliminar = false;
                 ProjectData.ClearProjectError();
             }
@@ -567,8 +564,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Cuenta:" + ex2.Message, "Error al leer Cuenta");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Cuenta:" + ex.Message, "Error al leer Cuenta");
                 ProjectData.ClearProjectError();
             }
         }
@@ -600,8 +596,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Grupo: " + ex2.Message, "Error al leer Grupo");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Grupo: " + ex.Message, "Error al leer Grupo");
                 ProjectData.ClearProjectError();
             }
         }
@@ -635,8 +630,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Sub-Grupo: " + ex2.Message, "Error al leer Sub-Grupo");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Sub-Grupo: " + ex.Message, "Error al leer Sub-Grupo");
                 ProjectData.ClearProjectError();
             }
         }
@@ -667,8 +661,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Artículo: " + ex2.Message, "Error al leer Código Busqueda");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Artículo: " + ex.Message, "Error al leer Código Busqueda");
                 ProjectData.ClearProjectError();
             }
         }
@@ -702,8 +695,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Ubicacón: " + ex2.Message, "Error al leer Ubicación");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Ubicacón: " + ex.Message, "Error al leer Ubicación");
                 ProjectData.ClearProjectError();
             }
         }
@@ -735,8 +727,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Responsable: " + ex2.Message, "Error al leer Responsable");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Responsable: " + ex.Message, "Error al leer Responsable");
                 ProjectData.ClearProjectError();
             }
         }
@@ -766,8 +757,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Responsable: " + ex2.Message, "Error al leer Responsable");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Responsable: " + ex.Message, "Error al leer Responsable");
                 ProjectData.ClearProjectError();
             }
         }

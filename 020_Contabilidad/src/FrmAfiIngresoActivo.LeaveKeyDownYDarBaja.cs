@@ -34,8 +34,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception e2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Correlativo C/V: " + e2.Message, "Error al leer Correlativo");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Correlativo C/V: " + ex.Message, "Error al leer Correlativo");
                 ProjectData.ClearProjectError();
             }
         }
@@ -83,8 +82,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception e2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Unidad de Negocios: " + e2.Message, "Error al leer Unidad de Negocios");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Unidad de Negocios: " + ex.Message, "Error al leer Unidad de Negocios");
                 ProjectData.ClearProjectError();
             }
         }
@@ -112,8 +110,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception e2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Proveedor: " + e2.Message, "Error al leer Proveedor");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Proveedor: " + ex.Message, "Error al leer Proveedor");
                 ProjectData.ClearProjectError();
             }
         }

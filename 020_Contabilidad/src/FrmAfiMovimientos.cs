@@ -2242,8 +2242,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex2 = ex;
-                MdlVariables.Alerta_Msgbox(ex2.Message, "Alerta");
+                MdlVariables.Alerta_Msgbox(ex.Message, "Alerta");
                 ProjectData.ClearProjectError();
             }
         }
@@ -2285,8 +2284,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al limpiar: " + ex2.Message, "Alerta");
+                MdlVariables.Alerta_Msgbox("Error al limpiar: " + ex.Message, "Alerta");
                 ProjectData.ClearProjectError();
             }
         }
@@ -2388,8 +2386,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Movimiento: " + ex2.Message, "Error al consultar Movimiento");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Movimiento: " + ex.Message, "Error al consultar Movimiento");
                 ProjectData.ClearProjectError();
             }
         }
@@ -3035,8 +3032,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al grabar Movimiento: " + ex2.Message, "Error al grabar Movimiento");
+                MdlVariables.Alerta_Msgbox("Error al grabar Movimiento: " + ex.Message, "Error al grabar Movimiento");
                 functionReturnValue = false;
                 ProjectData.ClearProjectError();
             }
@@ -3093,8 +3089,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al validar datos: " + ex2.Message, "Alerta");
+                MdlVariables.Alerta_Msgbox("Error al validar datos: " + ex.Message, "Alerta");
                 functionReturnValue = false;
                 ProjectData.ClearProjectError();
             }
@@ -3153,8 +3148,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al Elimiar Movimiento: " + ex2.Message, "Error al Eliminar");
+                MdlVariables.Alerta_Msgbox("Error al Elimiar Movimiento: " + ex.Message, "Error al Eliminar");
                 ProjectData.ClearProjectError();
             }
 

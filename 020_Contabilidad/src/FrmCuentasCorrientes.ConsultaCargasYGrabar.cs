@@ -128,8 +128,7 @@ namespace Contabilidad
             catch (Exception exception1)
             {
                 ProjectData.SetProjectError(exception1);
-                Exception exception = exception1;
-                MdlVariables.Alerta_Msgbox(exception.Message, "Alerta");
+                MdlVariables.Alerta_Msgbox(exception1.Message, "Alerta");
                 ProjectData.ClearProjectError();
             }
         }
@@ -221,8 +220,7 @@ namespace Contabilidad
             catch (Exception exception1)
             {
                 ProjectData.SetProjectError(exception1);
-                Exception exception = exception1;
-                MessageBox.Show(exception.Message);
+                MessageBox.Show(exception1.Message);
                 ProjectData.ClearProjectError();
             }
             aaconex.Close();
@@ -269,8 +267,7 @@ namespace Contabilidad
             catch (Exception exception1)
             {
                 ProjectData.SetProjectError(exception1);
-                Exception exception = exception1;
-                MessageBox.Show(exception.Message);
+                MessageBox.Show(exception1.Message);
                 ProjectData.ClearProjectError();
             }
             aaconex_admin_master.Close();
@@ -294,8 +291,7 @@ namespace Contabilidad
             catch (Exception exception1)
             {
                 ProjectData.SetProjectError(exception1);
-                Exception exception = exception1;
-                MessageBox.Show(exception.Message);
+                MessageBox.Show(exception1.Message);
                 ProjectData.ClearProjectError();
             }
             aaconex.Close();
@@ -318,8 +314,7 @@ namespace Contabilidad
             catch (Exception exception1)
             {
                 ProjectData.SetProjectError(exception1);
-                Exception exception = exception1;
-                MessageBox.Show(exception.Message);
+                MessageBox.Show(exception1.Message);
                 ProjectData.ClearProjectError();
             }
             aaconex.Close();
@@ -338,8 +333,7 @@ namespace Contabilidad
             catch (Exception exception1)
             {
                 ProjectData.SetProjectError(exception1);
-                Exception exception = exception1;
-                MessageBox.Show(exception.Message);
+                MessageBox.Show(exception1.Message);
                 ProjectData.ClearProjectError();
             }
             aaconex.Close();
@@ -375,8 +369,7 @@ namespace Contabilidad
             catch (Exception exception1)
             {
                 ProjectData.SetProjectError(exception1);
-                Exception exception = exception1;
-                MessageBox.Show(exception.Message);
+                MessageBox.Show(exception1.Message);
                 ProjectData.ClearProjectError();
             }
             aaconex.Close();

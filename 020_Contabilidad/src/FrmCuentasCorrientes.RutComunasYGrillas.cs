@@ -58,7 +58,6 @@ public partial class FrmCuentasCorrientes : DevComponents.DotNetBar.Office2007Ri
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception ex2 = ex;
 			ProjectData.ClearProjectError();
 		}
 	}
@@ -578,8 +577,7 @@ public partial class FrmCuentasCorrientes : DevComponents.DotNetBar.Office2007Ri
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				MessageBox.Show(ex2.Message);
+				MessageBox.Show(ex.Message);
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -698,8 +696,7 @@ public partial class FrmCuentasCorrientes : DevComponents.DotNetBar.Office2007Ri
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception ex2 = ex;
-			Interaction.MsgBox(ex2.Message);
+			Interaction.MsgBox(ex.Message);
 			ProjectData.ClearProjectError();
 		}
 	}
@@ -729,8 +726,7 @@ public partial class FrmCuentasCorrientes : DevComponents.DotNetBar.Office2007Ri
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception ex2 = ex;
-			Interaction.MsgBox(ex2.Message);
+			Interaction.MsgBox(ex.Message);
 			ProjectData.ClearProjectError();
 		}
 	}

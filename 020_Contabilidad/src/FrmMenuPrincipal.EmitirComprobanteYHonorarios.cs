@@ -57,8 +57,7 @@ namespace Contabilidad
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    Exception ex2 = ex;
-                    MdlVariables.Alerta_Msgbox("Error al Abrir Documento\r\n" + ex2.Message, "Alerta");
+                    MdlVariables.Alerta_Msgbox("Error al Abrir Documento\r\n" + ex.Message, "Alerta");
                     ProjectData.ClearProjectError();
                 }
                 finally
@@ -303,8 +302,7 @@ namespace Contabilidad
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    Exception ex2 = ex;
-                    MdlVariables.Alerta_Msgbox(ex2.StackTrace, "Alerta");
+                    MdlVariables.Alerta_Msgbox(ex.StackTrace, "Alerta");
                     ProjectData.ClearProjectError();
                 }
                 finally

@@ -212,8 +212,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Activo: " + ex2.Message, "Error al leer Activo");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Activo: " + ex.Message, "Error al leer Activo");
                 ProjectData.ClearProjectError();
             }
         }
@@ -240,8 +239,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Grupo: " + ex2.Message, "Error al leer Grupo");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Grupo: " + ex.Message, "Error al leer Grupo");
                 ProjectData.ClearProjectError();
             }
         }
@@ -274,8 +272,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Sub-Grupo: " + ex2.Message, "Error al leer Sub-Grupo");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Sub-Grupo: " + ex.Message, "Error al leer Sub-Grupo");
                 ProjectData.ClearProjectError();
             }
         }
@@ -302,8 +299,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Responsable: " + ex2.Message, "Error al leer Responsable");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Responsable: " + ex.Message, "Error al leer Responsable");
                 ProjectData.ClearProjectError();
             }
         }
@@ -331,8 +327,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Ubicación: " + ex2.Message, "Error al leer Ubicación");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Ubicación: " + ex.Message, "Error al leer Ubicación");
                 ProjectData.ClearProjectError();
             }
         }
@@ -359,8 +354,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Estado: " + ex2.Message, "Error al leer Estado");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Estado: " + ex.Message, "Error al leer Estado");
                 ProjectData.ClearProjectError();
             }
         }
@@ -703,8 +697,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                MdlVariables.Alerta_Msgbox("Error al grabar Movimiento: " + ex2.Message, "Error al grabar Movimiento");
+                MdlVariables.Alerta_Msgbox("Error al grabar Movimiento: " + ex.Message, "Error al grabar Movimiento");
                 ProjectData.ClearProjectError();
             }
 

@@ -338,8 +338,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception excep = ex;
-                MdlVariables.Alerta_Msgbox(excep.Message, "Alerta");
+                MdlVariables.Alerta_Msgbox(ex.Message, "Alerta");
                 ProjectData.ClearProjectError();
             }
             finally

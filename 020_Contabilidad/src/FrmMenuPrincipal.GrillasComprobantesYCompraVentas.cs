@@ -558,8 +558,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                Interaction.MsgBox(ex2.Message, MsgBoxStyle.Critical, "Error al exportar a Excel");
+                Interaction.MsgBox(ex.Message, MsgBoxStyle.Critical, "Error al exportar a Excel");
                 ProjectData.ClearProjectError();
             }
             finally
@@ -602,7 +601,6 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
                 obj = null;
                 ProjectData.ClearProjectError();
             }

@@ -36,8 +36,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception exc = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Ubicación Destino: " + exc.Message, "Error al leer Ubicación Destino");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Ubicación Destino: " + ex.Message, "Error al leer Ubicación Destino");
                 ProjectData.ClearProjectError();
             }
         }
@@ -64,8 +63,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception exc = ex;
-                MdlVariables.Alerta_Msgbox("Error al comprobar Responsable: " + exc.Message, "Error al leer Responsable");
+                MdlVariables.Alerta_Msgbox("Error al comprobar Responsable: " + ex.Message, "Error al leer Responsable");
                 ProjectData.ClearProjectError();
             }
         }
@@ -109,8 +107,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception exc = ex;
-                MessageBox.Show("Ocurrió un error al filtrar los bienes: " + exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand);
+                MessageBox.Show("Ocurrió un error al filtrar los bienes: " + ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand);
                 ProjectData.ClearProjectError();
             }
         }
@@ -266,8 +263,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception exc = ex;
-                MessageBox.Show("Ocurrió un error al filtrar los movimientos: " + exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand);
+                MessageBox.Show("Ocurrió un error al filtrar los movimientos: " + ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand);
                 ProjectData.ClearProjectError();
             }
         }

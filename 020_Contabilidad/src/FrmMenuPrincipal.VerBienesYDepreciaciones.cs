@@ -637,8 +637,7 @@ namespace Contabilidad
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var exception = ex;
-                MessageBox.Show(exception.Message);
+                MessageBox.Show(ex.Message);
                 ProjectData.ClearProjectError();
             }
             finally

@@ -270,8 +270,7 @@ namespace Contabilidad
             catch (Exception excepcion)
             {
                 ProjectData.SetProjectError(excepcion);
-                var ex = excepcion;
-                MessageBox.Show(ex.Message);
+                MessageBox.Show(excepcion.Message);
                 ProjectData.ClearProjectError();
             }
             finally
@@ -302,8 +301,7 @@ namespace Contabilidad
             catch (Exception excepcion)
             {
                 ProjectData.SetProjectError(excepcion);
-                var ex = excepcion;
-                MessageBox.Show(ex.Message);
+                MessageBox.Show(excepcion.Message);
                 ProjectData.ClearProjectError();
             }
             finally
@@ -336,8 +334,7 @@ namespace Contabilidad
             catch (Exception excepcion)
             {
                 ProjectData.SetProjectError(excepcion);
-                var ex = excepcion;
-                MessageBox.Show(ex.Message);
+                MessageBox.Show(excepcion.Message);
                 ProjectData.ClearProjectError();
             }
         }

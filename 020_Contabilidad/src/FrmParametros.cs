@@ -148,7 +148,6 @@ namespace Contabilidad
                 catch(Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    Exception exception1 = ex;
                     i = Conversions.ToString(0);
                     ProjectData.ClearProjectError();
                 }
@@ -233,7 +232,6 @@ namespace Contabilidad
             catch(Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception exception1 = ex;
                 PicLogoDocumento.Image = null;
                 PicLogoDocumento.Refresh();
                 ProjectData.ClearProjectError();
@@ -267,8 +265,7 @@ namespace Contabilidad
             catch(Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception exception1 = ex;
-                MessageBox.Show(exception1.Message);
+                MessageBox.Show(ex.Message);
                 Result = false;
                 ProjectData.ClearProjectError();
             }
@@ -634,9 +631,8 @@ namespace Contabilidad
             catch(Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception exception1 = ex;
                 // Only the stack trace is shown, not the exception message.
-                MdlVariables.Alerta_Msgbox(exception1.StackTrace.ToString(), "Alerta");
+                MdlVariables.Alerta_Msgbox(ex.StackTrace.ToString(), "Alerta");
                 ProjectData.ClearProjectError();
             }
         }
@@ -729,8 +725,7 @@ namespace Contabilidad
             catch(Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception exception1 = ex;
-                MdlVariables.Alerta_Msgbox(exception1.StackTrace.ToString(), "Alerta");
+                MdlVariables.Alerta_Msgbox(ex.StackTrace.ToString(), "Alerta");
                 ProjectData.ClearProjectError();
             }
         }
