@@ -116,8 +116,7 @@ namespace Contabilidad
         }
         private void TxbID_KeyDown(object sender, KeyEventArgs e)
         {
-            Keys keyCode = e.KeyCode;
-            if (keyCode != Keys.F4)
+            if (e.KeyCode != Keys.F4)
                 return;
             var ayuAfiBienes = new ayuAfiBienes();
             MdlVariables.retornoInteger = 0L;
@@ -131,8 +130,7 @@ namespace Contabilidad
 
         private void TxbGrupo_KeyDown(object sender, KeyEventArgs e)
         {
-            Keys keyCode = e.KeyCode;
-            if (keyCode != Keys.F4)
+            if (e.KeyCode != Keys.F4)
                 return;
             var ayuAfiGrupos = new ayuAfiGrupos();
             MdlVariables.retornoInteger = 0L;
@@ -145,8 +143,7 @@ namespace Contabilidad
         }
         private void TxbSubGrupo_KeyDown(object sender, KeyEventArgs e)
         {
-            Keys keyCode = e.KeyCode;
-            if (keyCode != Keys.F4)
+            if (e.KeyCode != Keys.F4)
                 return;
             if (string.IsNullOrEmpty(TxbGrupo.Text))
             {
@@ -169,8 +166,7 @@ namespace Contabilidad
 
         private void TxbUnineg_KeyDown(object sender, KeyEventArgs e)
         {
-            Keys keyCode = e.KeyCode;
-            if (keyCode != Keys.F4)
+            if (e.KeyCode != Keys.F4)
                 return;
             var ayuCentroCosto = new ayuCentroCosto();
             MdlVariables.retornoInteger = 0L;
@@ -183,8 +179,7 @@ namespace Contabilidad
         }
         private void TxbCodbus_KeyDown(object sender, KeyEventArgs e)
         {
-            Keys keyCode = e.KeyCode;
-            if (keyCode != Keys.F4)
+            if (e.KeyCode != Keys.F4)
                 return;
             MdlVariables.codigobod = 1;
             MdlVariables.codigobus = "";
@@ -201,8 +196,7 @@ namespace Contabilidad
         }
         private void TxbUbicacion_KeyDown(object sender, KeyEventArgs e)
         {
-            Keys keyCode = e.KeyCode;
-            if (keyCode != Keys.F4)
+            if (e.KeyCode != Keys.F4)
                 return;
             var ayuAfiUbicaciones = new ayuAfiUbicaciones();
             MdlVariables.retornoInteger = 0L;
@@ -215,8 +209,7 @@ namespace Contabilidad
         }
         private void TxbReponsable_KeyDown(object sender, KeyEventArgs e)
         {
-            Keys keyCode = e.KeyCode;
-            if (keyCode != Keys.F4)
+            if (e.KeyCode != Keys.F4)
                 return;
             var ayuAfiResponsables = new ayuAfiResponsables();
             MdlVariables.retornoInteger = 0L;
@@ -230,8 +223,7 @@ namespace Contabilidad
 
         private void TxbCuenta_KeyDown(object sender, KeyEventArgs e)
         {
-            Keys keyCode = e.KeyCode;
-            if (keyCode != Keys.F4)
+            if (e.KeyCode != Keys.F4)
                 return;
             var ayuPlandeCuenta = new ayuPlandeCuenta();
             parametrosCon.Leer();
@@ -249,8 +241,7 @@ namespace Contabilidad
         }
         private void TxbRutcyv_KeyDown(object sender, KeyEventArgs e)
         {
-            Keys keyCode = e.KeyCode;
-            if (keyCode != Keys.F4)
+            if (e.KeyCode != Keys.F4)
                 return;
             MdlVariables.codigocte = null;
             var ayuClientes = new PrixusAyudantes.AyuClientes(MdlVariables.StrCon, lblnombrefantasia.Text, PrixusAyudantes.AyuClientes.enumTipoBusqueda.Nombre, "", (Action)null);
@@ -266,8 +257,7 @@ namespace Contabilidad
         }
         private void TxbDocumentocyv_KeyDown(object sender, KeyEventArgs e)
         {
-            Keys keyCode = e.KeyCode;
-            if (keyCode != Keys.F4)
+            if (e.KeyCode != Keys.F4)
                 return;
             if (string.IsNullOrEmpty(TxbRutcyv.Text.ToString()))
             {
@@ -297,8 +287,7 @@ namespace Contabilidad
         }
         private void TxbDepartamento_KeyDown(object sender, KeyEventArgs e)
         {
-            Keys keyCode = e.KeyCode;
-            if (keyCode != Keys.F4)
+            if (e.KeyCode != Keys.F4)
                 return;
             var ayuAfiDepartamentos = new ayuAfiDepartamentos();
             MdlVariables.retornoInteger = 0L;

@@ -3439,8 +3439,7 @@ namespace Contabilidad
 
         private void TxbID_KeyDown(object sender, KeyEventArgs e)
         {
-            var Key = e.KeyCode;
-            if (Key == Keys.F4)
+            if (e.KeyCode == Keys.F4)
             {
                 var obj = new ayuAfiMovimientos();
                 MdlVariables.retornoInteger = 0L;
@@ -3455,8 +3454,7 @@ namespace Contabilidad
 
         private void TxbIDActivo_KeyDown(object sender, KeyEventArgs e)
         {
-            var Key = e.KeyCode;
-            if (Key == Keys.F4)
+            if (e.KeyCode == Keys.F4)
             {
                 var obj = new ayuAfiBienesMov();
                 MdlVariables.retornoInteger = 0L;
@@ -3471,8 +3469,7 @@ namespace Contabilidad
 
         private void TxbUbiOrigen_KeyDown(object sender, KeyEventArgs e)
         {
-            var Key = e.KeyCode;
-            if (Key == Keys.F4)
+            if (e.KeyCode == Keys.F4)
             {
                 var obj = new ayuAfiUbicaciones();
                 obj.movimiento = true;
@@ -3488,8 +3485,7 @@ namespace Contabilidad
 
         private void TxbUbiDestino_KeyDown(object sender, KeyEventArgs e)
         {
-            var Key = e.KeyCode;
-            if (Key == Keys.F4)
+            if (e.KeyCode == Keys.F4)
             {
                 var obj = new ayuAfiUbicaciones();
                 MdlVariables.retornoInteger = 0L;
@@ -3504,8 +3500,7 @@ namespace Contabilidad
 
         private void TxbResponsable_KeyDown(object sender, KeyEventArgs e)
         {
-            var Key = e.KeyCode;
-            if (Key == Keys.F4)
+            if (e.KeyCode == Keys.F4)
             {
                 var obj = new ayuAfiResponsables();
                 MdlVariables.retornoInteger = 0L;

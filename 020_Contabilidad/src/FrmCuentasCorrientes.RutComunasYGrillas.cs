@@ -228,8 +228,7 @@ public partial class FrmCuentasCorrientes : DevComponents.DotNetBar.Office2007Ri
 
 	private void txtDigcte_KeyDown(object sender, KeyEventArgs e)
 	{
-		int keyValue = e.KeyValue;
-		if (keyValue == 13)
+		if (e.KeyValue == 13)
 		{
 			clsUtiles.tab(e);
 		}

@@ -84,8 +84,7 @@ namespace Contabilidad
 
         private void TxbIDActivoBien_KeyDown(object sender, System.Windows.Forms.KeyEventArgs e)
         {
-            System.Windows.Forms.Keys keyCode = e.KeyCode;
-            if (keyCode != System.Windows.Forms.Keys.F4)
+            if (e.KeyCode != System.Windows.Forms.Keys.F4)
             {
                 return;
             }
@@ -101,8 +100,7 @@ namespace Contabilidad
 
         private void TxbGrupoBien_KeyDown(object sender, System.Windows.Forms.KeyEventArgs e)
         {
-            System.Windows.Forms.Keys keyCode = e.KeyCode;
-            if (keyCode != System.Windows.Forms.Keys.F4)
+            if (e.KeyCode != System.Windows.Forms.Keys.F4)
             {
                 return;
             }
@@ -118,8 +116,7 @@ namespace Contabilidad
 
         private void TxbSubGrupoBien_KeyDown(object sender, System.Windows.Forms.KeyEventArgs e)
         {
-            System.Windows.Forms.Keys keyCode = e.KeyCode;
-            if (keyCode == System.Windows.Forms.Keys.F4)
+            if (e.KeyCode == System.Windows.Forms.Keys.F4)
             {
                 if (StringType.StrCmp(TxbGrupoBien.Text, "", false) == 0)
                 {
@@ -141,8 +138,7 @@ namespace Contabilidad
 
         private void TxbResponsableBien_KeyDown(object sender, System.Windows.Forms.KeyEventArgs e)
         {
-            System.Windows.Forms.Keys keyCode = e.KeyCode;
-            if (keyCode != System.Windows.Forms.Keys.F4)
+            if (e.KeyCode != System.Windows.Forms.Keys.F4)
             {
                 return;
             }
@@ -158,8 +154,7 @@ namespace Contabilidad
 
         private void TxbUbicacionesBien_KeyDown(object sender, System.Windows.Forms.KeyEventArgs e)
         {
-            System.Windows.Forms.Keys keyCode = e.KeyCode;
-            if (keyCode != System.Windows.Forms.Keys.F4)
+            if (e.KeyCode != System.Windows.Forms.Keys.F4)
             {
                 return;
             }
@@ -175,8 +170,7 @@ namespace Contabilidad
 
         private void TxbEstadoBien_KeyDown(object sender, System.Windows.Forms.KeyEventArgs e)
         {
-            System.Windows.Forms.Keys keyCode = e.KeyCode;
-            if (keyCode != System.Windows.Forms.Keys.F4)
+            if (e.KeyCode != System.Windows.Forms.Keys.F4)
             {
                 return;
             }

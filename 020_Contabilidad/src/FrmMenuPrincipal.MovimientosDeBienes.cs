@@ -514,8 +514,7 @@ namespace Contabilidad
 
         private void TxbActivoMov_KeyDown(object sender, KeyEventArgs e)
         {
-            Keys keyCode = e.KeyCode;
-            if (keyCode != Keys.F4)
+            if (e.KeyCode != Keys.F4)
                 return;
             ayuAfiBienes ayuda = new ayuAfiBienes();
             MdlVariables.retornoInteger = 0L;
@@ -529,8 +528,7 @@ namespace Contabilidad
 
         private void TxbUbiOrigenMov_KeyDown(object sender, KeyEventArgs e)
         {
-            Keys keyCode = e.KeyCode;
-            if (keyCode != Keys.F4)
+            if (e.KeyCode != Keys.F4)
                 return;
             ayuAfiUbicaciones ayuda = new ayuAfiUbicaciones();
             MdlVariables.retornoInteger = 0L;
@@ -544,8 +542,7 @@ namespace Contabilidad
 
         private void TxbUbiDestinoMov_KeyDown(object sender, KeyEventArgs e)
         {
-            Keys keyCode = e.KeyCode;
-            if (keyCode != Keys.F4)
+            if (e.KeyCode != Keys.F4)
                 return;
             ayuAfiUbicaciones ayuda = new ayuAfiUbicaciones();
             MdlVariables.retornoInteger = 0L;
@@ -559,8 +556,7 @@ namespace Contabilidad
 
         private void TxbResponsableMov_KeyDown(object sender, KeyEventArgs e)
         {
-            Keys keyCode = e.KeyCode;
-            if (keyCode != Keys.F4)
+            if (e.KeyCode != Keys.F4)
                 return;
             ayuAfiResponsables ayuda = new ayuAfiResponsables();
             MdlVariables.retornoInteger = 0L;
