@@ -173,14 +173,12 @@ namespace Contabilidad
 
         private bool CargaRegion()
         {
-            bool flag = false;
-            return flag;
+            return false;
         }
 
         private bool CargaCiudad()
         {
-            bool flag = false;
-            return flag;
+            return false;
         }
 
         private bool CargaComuna()

@@ -473,8 +473,7 @@ public partial class FrmCuentasCorrientes : DevComponents.DotNetBar.Office2007Ri
 
 	private bool CargaRegionComuna(int tipo = 1)
 	{
-		bool result = false;
-		return result;
+		return false;
 	}
 
 	private void CheckBoxX1_CheckedChanged(object sender, EventArgs e)

@@ -420,8 +420,7 @@ namespace Contabilidad
                 DgvListadoHonorarios.DataSource = null;
                 Application.DoEvents();
                 DataSet dataSet = EncabezadoHon.Honorarios(dictionary);
-                bool flag3 = dataSet.Tables.Count > 0;
-                if (flag3)
+                if (dataSet.Tables.Count > 0)
                 {
                     DgvListadoHonorarios.DataSource = dataSet.Tables[0];
                     SuperTabItemHonorarios.Visible = true;
