@@ -142,7 +142,7 @@ namespace Contabilidad
 
         private void BtnEliminar_Click(object sender, EventArgs e)
         {
-            if (MdlVariables.PreguntaSimple_Msgbox("¿Esta Seguro?", "Eliminar") != 6)
+            if (MdlVariables.PreguntaSimple_Msgbox("¿Esta Seguro?", "Eliminar") != (int)DialogResult.Yes)
                 return;
             if (Eliminar())
                 Nuevo();

@@ -144,7 +144,7 @@ namespace Contabilidad
             Llaves();
             if (!unBanco.Leer())
                 return;
-            if (MdlVariables.PreguntaSimple_Msgbox("¿Esta Seguro?", "Eliminar") != 6)
+            if (MdlVariables.PreguntaSimple_Msgbox("¿Esta Seguro?", "Eliminar") != (int)DialogResult.Yes)
                 return;
             unBanco.Borrar();
             Limpiar();

@@ -113,7 +113,7 @@ namespace Contabilidad
             Llaves();
             if (coddes == "" || !unCliente.LeerDespacho())
                 return;
-            if (MdlVariables.PreguntaSimple_Msgbox("¿Esta Seguro?", "Eliminar") != 6)
+            if (MdlVariables.PreguntaSimple_Msgbox("¿Esta Seguro?", "Eliminar") != (int)DialogResult.Yes)
                 return;
             unCliente.BorrarDespacho();
             CargaDespachos();

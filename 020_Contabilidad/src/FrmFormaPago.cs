@@ -119,7 +119,7 @@ namespace Contabilidad
                 MdlVariables.Alerta_Msgbox("Forma de Pago en uso en:\r\n" + uso, "Eliminar");
                 return;
             }
-            if (MdlVariables.PreguntaSimple_Msgbox("¿Esta Seguro?", "Eliminar") != 6)
+            if (MdlVariables.PreguntaSimple_Msgbox("¿Esta Seguro?", "Eliminar") != (int)DialogResult.Yes)
                 return;
             unPago.Borrar();
             Limpiar();

@@ -121,7 +121,7 @@ namespace Contabilidad
                 MdlVariables.Alerta_Msgbox("Item en uso en Comprobantes", "Eliminar");
                 return;
             }
-            if (MdlVariables.PreguntaSimple_Msgbox("¿Esta Seguro?", "Eliminar") != 6)
+            if (MdlVariables.PreguntaSimple_Msgbox("¿Esta Seguro?", "Eliminar") != (int)DialogResult.Yes)
                 return;
             unItem.Borrar();
             CargaItems();

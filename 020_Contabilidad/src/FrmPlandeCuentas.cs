@@ -310,7 +310,7 @@ namespace Contabilidad
                 return;
             }
             string pregunta = nivel == 4 ? "¿Esta Seguro?" : "Se eliminarán también sus niveles y cuentas. ¿Esta Seguro?";
-            if (MdlVariables.PreguntaSimple_Msgbox(pregunta, "Eliminar") != 6)
+            if (MdlVariables.PreguntaSimple_Msgbox(pregunta, "Eliminar") != (int)DialogResult.Yes)
                 return;
             switch (nivel)
             {

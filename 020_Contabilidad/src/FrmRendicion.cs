@@ -312,7 +312,7 @@ namespace Contabilidad
         {
             if (!existe)
                 return;
-            if (MdlVariables.PreguntaSimple_Msgbox("¿Esta Seguro?", "Eliminar") != 6)
+            if (MdlVariables.PreguntaSimple_Msgbox("¿Esta Seguro?", "Eliminar") != (int)DialogResult.Yes)
                 return;
             if (Eliminar())
                 Nuevo();

@@ -139,7 +139,7 @@ namespace Contabilidad
                 MdlVariables.Alerta_Msgbox("Sucursal en uso en:\r\n" + uso, "Eliminar");
                 return;
             }
-            if (MdlVariables.PreguntaSimple_Msgbox("¿Esta Seguro?", "Eliminar") != 6)
+            if (MdlVariables.PreguntaSimple_Msgbox("¿Esta Seguro?", "Eliminar") != (int)DialogResult.Yes)
                 return;
             unCliente.BorrarSucursal();
             CargaSucursales();

@@ -87,7 +87,7 @@ namespace Contabilidad
         {
             if (!existe)
                 return;
-            if (MdlVariables.PreguntaSimple_Msgbox("¿Esta Seguro?", "Eliminar") != 6)
+            if (MdlVariables.PreguntaSimple_Msgbox("¿Esta Seguro?", "Eliminar") != (int)DialogResult.Yes)
                 return;
             int codigo = Conversions.ToInteger(Conversion.Val(TxtCodigo.Text));
             TipoComprobante.Borrar(ref codigo);

@@ -120,7 +120,7 @@ namespace Contabilidad
                 MdlVariables.Alerta_Msgbox("Unidad de Negocio en uso en:\r\n" + uso, "Eliminar");
                 return;
             }
-            if (MdlVariables.PreguntaSimple_Msgbox("¿Esta Seguro?", "Eliminar") != 6)
+            if (MdlVariables.PreguntaSimple_Msgbox("¿Esta Seguro?", "Eliminar") != (int)DialogResult.Yes)
                 return;
             unaUnidad.Borrar();
             Limpiar();
