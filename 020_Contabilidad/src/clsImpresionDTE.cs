@@ -698,7 +698,7 @@ namespace Contabilidad
                 // closing the picker without a name in Tag, leaves without printing.
                 while (!isValid)
                 {
-                    if ((int)MdlVariables.PreguntaSimple_Msgbox("Impresora No disponible ¿Desea Seleccionar una?", "Confirmación") != (int)System.Windows.Forms.DialogResult.Yes)
+                    if (MdlVariables.PreguntaSimple_Msgbox("Impresora No disponible ¿Desea Seleccionar una?", "Confirmación") != (int)System.Windows.Forms.DialogResult.Yes)
                         return;
 
                     System.Windows.Forms.Form frm = My.MyProject.Forms.FrmImpresoras;
