@@ -621,14 +621,14 @@ namespace Contabilidad
 		/// Fetches only periodo, mes and correlativo for the document key. Any non-zero Importacion
 		/// reads the temporary table instead of the main one.
 		/// </summary>
-		public bool Leer_Documento(long Importacion = (long)0L)
+		public bool Leer_Documento(long Importacion = 0L)
 		{
 			bool flag = false;
 			string cSQLString;
 			object obj;
 			object obj1;
 			object obj2;
-			if (Importacion != (long)0L)
+			if (Importacion != 0L)
 			{
 				cSQLString = " SELECT periodo,mes,correlativo FROM cyvEncabezadoTemp ";
 				cSQLString = cSQLString + " WHERE tipo_ingreso   = " + Conversions.ToString(this._tipo_ingreso);
@@ -675,7 +675,7 @@ namespace Contabilidad
 		/// from an earlier read. Returns false when nothing matches, and in that case no field
 		/// changes.
 		/// </summary>
-		public bool Leer(bool Correlativo = false, int tEMPORAL = (int)0)
+		public bool Leer(bool Correlativo = false, int tEMPORAL = 0)
 		{
 			bool flag = false;
 			string cSQLString;
