@@ -500,7 +500,7 @@ namespace Contabilidad
                 foreach (System.Data.DataRow dtrCon in dtCon.Rows)
                 {
                     var nodo = new DevComponents.AdvTree.Node();
-                    nodo.Text = dtrCon["Naturaleza"].ToString().PadLeft(Convert.ToInt32(lnatuIFRS), '0');
+                    nodo.Text = dtrCon["Naturaleza"].ToString().PadLeft(lnatuIFRS, '0');
                     nodo.Image = Contabilidad.My.Resources.Resources.FolderClosed;
                     // Cell 0 holds the code and cell 1 the description. The search reads these two
                     // cells by index.
@@ -512,7 +512,7 @@ namespace Contabilidad
                     // This overwrites the padded number set above, so the node shows the full
                     // dashed code. That code is what the double-click handler splits.
                     nodo.Text = this.arma_codigo_Estado(Conversions.ToString(dtrCon["Naturaleza"]), Conversions.ToString(dtrCon["Clase"]), Conversions.ToString(dtrCon["Subclase"]));
-                    nodo.Tag = dtrCon["Naturaleza"].ToString().PadLeft(Convert.ToInt32(lnatuIFRS), '0');
+                    nodo.Tag = dtrCon["Naturaleza"].ToString().PadLeft(lnatuIFRS, '0');
                     AdvTree2.Nodes[0].Nodes.Add(nodo);
                     foreach (System.Data.DataRow dtrCon1 in dtCon1.Rows)
                     {
@@ -520,14 +520,14 @@ namespace Contabilidad
                         if (Operators.ConditionalCompareObjectEqual(dtrCon["Naturaleza"], dtrCon1["Naturaleza"], false))
                         {
                             var subnodo = new DevComponents.AdvTree.Node();
-                            subnodo.Text = dtrCon1["clase"].ToString().PadLeft(Convert.ToInt32(lclasIFRS), '0');
+                            subnodo.Text = dtrCon1["clase"].ToString().PadLeft(lclasIFRS, '0');
                             subnodo.Image = Contabilidad.My.Resources.Resources.FolderClosed;
                             subnodo.Cells.Add(new DevComponents.AdvTree.Cell(dtrCon1["descripcion"].ToString()));
                             subnodo.Name = dtrCon1["descripcion"].ToString();
                             subnodo.Cells[0].Editable = false;
                             subnodo.Cells[1].Editable = false;
                             subnodo.Text = this.arma_codigo_Estado(Conversions.ToString(dtrCon1["Naturaleza"]), Conversions.ToString(dtrCon1["Clase"]), Conversions.ToString(dtrCon1["Subclase"]));
-                            subnodo.Tag = dtrCon1["clase"].ToString().PadLeft(Convert.ToInt32(lclasIFRS), '0');
+                            subnodo.Tag = dtrCon1["clase"].ToString().PadLeft(lclasIFRS, '0');
                             nodo.Nodes.Add(subnodo);
                             foreach (System.Data.DataRow dtrCon2 in dtCon2.Rows)
                             {
@@ -535,14 +535,14 @@ namespace Contabilidad
                                 if (Conversions.ToBoolean(Operators.AndObject(Operators.CompareObjectEqual(dtrCon1["Clase"], dtrCon2["Clase"], false), Operators.CompareObjectEqual(dtrCon1["Naturaleza"], dtrCon2["Naturaleza"], false))))
                                 {
                                     var subnodo2 = new DevComponents.AdvTree.Node();
-                                    subnodo2.Text = dtrCon2["subclase"].ToString().PadLeft(Convert.ToInt32(lsubIFRS), '0');
+                                    subnodo2.Text = dtrCon2["subclase"].ToString().PadLeft(lsubIFRS, '0');
                                     subnodo2.Image = Contabilidad.My.Resources.Resources.FolderClosed;
                                     subnodo2.Cells.Add(new DevComponents.AdvTree.Cell(dtrCon2["descripcion"].ToString()));
                                     subnodo2.Name = dtrCon2["descripcion"].ToString();
                                     subnodo2.Cells[0].Editable = false;
                                     subnodo2.Cells[1].Editable = false;
                                     subnodo2.Text = this.arma_codigo_Estado(Conversions.ToString(dtrCon2["Naturaleza"]), Conversions.ToString(dtrCon2["Clase"]), Conversions.ToString(dtrCon2["Subclase"]));
-                                    subnodo2.Tag = dtrCon2["subclase"].ToString().PadLeft(Convert.ToInt32(lclasIFRS), '0');
+                                    subnodo2.Tag = dtrCon2["subclase"].ToString().PadLeft(lclasIFRS, '0');
                                     subnodo.Nodes.Add(subnodo2);
                                 }
                             }
@@ -565,10 +565,10 @@ namespace Contabilidad
         {
             // ***** Arma y devuelve el CODIGO DE ESTADO DE RESULTADO *****
             // COMPLETA CON CERO A LAS IZQUIERDAS SEGUN EL PARAMETRO CORRESPONDIENTE
-            nat = nat.PadLeft(Convert.ToInt32(lnatuIFRS), '0');
-            clase = clase.PadLeft(Convert.ToInt32(lclasIFRS), '0');
-            subclase = subclase.PadLeft(Convert.ToInt32(lsubIFRS), '0');
-            string codigo = nat + "-" + clase + "-" + subclase + "-" + cuenta.PadLeft(Convert.ToInt32(lcueIFRS), '0');
+            nat = nat.PadLeft(lnatuIFRS, '0');
+            clase = clase.PadLeft(lclasIFRS, '0');
+            subclase = subclase.PadLeft(lsubIFRS, '0');
+            string codigo = nat + "-" + clase + "-" + subclase + "-" + cuenta.PadLeft(lcueIFRS, '0');
             return codigo;
         }
 
