@@ -367,7 +367,7 @@ namespace Contabilidad
                     //Fecha del documento
                     Stfecdoc = Convert.ToString(DateAndTime.Year(Convert.ToDateTime(xdoc["fecdoc"]))) + "-" + DateAndTime.Month(Convert.ToDateTime(xdoc["fecdoc"])).ToString().PadLeft(2, '0') + "-" + Strings.Left(Convert.ToString(xdoc["fecdoc"]), 2);
                     //RUT del cliente
-                    Strutper = Convert.ToString((xdoc["rutcte"].ToString().PadLeft(8, '0') + "-") + xdoc["digcte"]);
+                    Strutper = xdoc["rutcte"].ToString().PadLeft(8, '0') + "-" + xdoc["digcte"];
                     //Nombre del cliente
                     Stdsrper = xdoc["nomcte"].ToString().TrimEnd(' ').PadRight(40, ' ');
                     //Remision o Codigo de merma o refencias
