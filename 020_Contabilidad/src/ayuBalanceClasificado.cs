@@ -475,7 +475,7 @@ namespace Contabilidad
                                 largo_texto = n3.Cells[1].Text;
                                 // The description search ignores case. An empty search box matches
                                 // every subclass, because Contains("") is true.
-                                if ((n3.Cells[1].Text.ToUpper()).Contains(TextBox1.Text.ToString().ToUpper()))
+                                if ((n3.Cells[1].Text.ToUpper()).Contains(TextBox1.Text.ToUpper()))
                                 {
                                     // All three ancestors are expanded so a match is visible even
                                     // after the rebuild collapsed them.
@@ -493,7 +493,7 @@ namespace Contabilidad
                                 // "10305" matches "1-03-05-0000" through its dashless form
                                 // "103050000".
                                 largo_sin_guiones = n3.Cells[0].Text.Replace("-", "");
-                                if ((largo_texto.Contains(TextBox1.Text.ToString())) | (largo_sin_guiones.Contains(TextBox1.Text.ToString())))
+                                if ((largo_texto.Contains(TextBox1.Text)) | (largo_sin_guiones.Contains(TextBox1.Text)))
                                 {
                                     n3.Parent.Parent.Parent.Expand();
                                     n3.Parent.Parent.Expand();

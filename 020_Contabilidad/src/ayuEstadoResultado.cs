@@ -382,7 +382,7 @@ namespace Contabilidad
                             if (ComboBox1.SelectedIndex == 0)
                             {
                                 descripcion = subSubC.Cells[1].Text;
-                                if (subSubC.Cells[1].Text.ToUpper().Contains(TextBox1.Text.ToString().ToUpper()))
+                                if (subSubC.Cells[1].Text.ToUpper().Contains(TextBox1.Text.ToUpper()))
                                 {
                                     // Expanding each ancestor makes the matched node visible in
                                     // the tree.
@@ -401,7 +401,7 @@ namespace Contabilidad
                                 // and with the dashes removed. For example, "40103" matches
                                 // "4-01-03-000". This comparison is case-sensitive.
                                 codigo = subSubC.Cells[0].Text.Replace("-", "");
-                                if (descripcion.Contains(TextBox1.Text.ToString()) | codigo.Contains(TextBox1.Text.ToString()))
+                                if (descripcion.Contains(TextBox1.Text) | codigo.Contains(TextBox1.Text))
                                 {
                                     subSubC.Parent.Parent.Parent.Expand();
                                     subSubC.Parent.Parent.Expand();

@@ -216,7 +216,7 @@ namespace Contabilidad
 								datoCol = AdvNode3.Cells[1].Text;
 								// The comparison is case-insensitive through ToUpper. An empty
 								// search box matches every subclase.
-								if (AdvNode3.Cells[1].Text.ToUpper().Contains(TextBox1.Text.ToString().ToUpper()))
+								if (AdvNode3.Cells[1].Text.ToUpper().Contains(TextBox1.Text.ToUpper()))
 								{
 									// Each ancestor is expanded so the highlighted node is
 									// visible.
@@ -233,7 +233,7 @@ namespace Contabilidad
 								//recupero los dos codigos, con y sin guiones
 								datoColSinGuion = AdvNode3.Cells[0].Text.Replace("-", "");
 								//si se encuentra en alguno de los dos datos ingresados, expando el label donde esta el estilo
-								if (datoCol.Contains(TextBox1.Text.ToString()) | datoColSinGuion.Contains(TextBox1.Text.ToString()))
+								if (datoCol.Contains(TextBox1.Text) | datoColSinGuion.Contains(TextBox1.Text))
 								{
 									AdvNode3.Parent.Parent.Parent.Expand();
 									AdvNode3.Parent.Parent.Expand();
