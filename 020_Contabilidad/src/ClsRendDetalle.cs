@@ -192,8 +192,7 @@ namespace Contabilidad
             // procedure unquoted.
             var sqlDetalle = "sp_rendDetalle_sel " + ValorSql(_codigorendicion);
             _bd.SetSentencia(sqlDetalle);
-            DataSet MyDS = _bd.ObtenerDataset();
-            return MyDS;
+            return _bd.ObtenerDataset();
         }
 
         /// <summary>
@@ -297,8 +296,7 @@ namespace Contabilidad
             sql += ", '" + TextoSql(filtro["item"]) + "'";
 
             _bd.SetSentencia(sql);
-            var tbaTablaOC = _bd.ObtenerDataset();
-            return tbaTablaOC;
+            return _bd.ObtenerDataset();
         }
 
     }

@@ -343,8 +343,7 @@ namespace Contabilidad
             sql += ", '" + TextoSql(filtro["item"]) + "'";
 
             _bd.SetSentencia(sql);
-            var tbaTablaOC = _bd.ObtenerDataset();
-            return tbaTablaOC;
+            return _bd.ObtenerDataset();
         }
 
     }
