@@ -280,8 +280,7 @@ namespace Contabilidad
             DataSet ds = _bd.ObtenerDataset();
             if ((ds.Tables.Count >= 1))
             {
-                ComboBox argcontrol = cmb;
-                var withBlock = argcontrol;
+                var withBlock = cmb;
                 withBlock.DataSource = ds.Tables[0];
                 withBlock.DisplayMember = "descripcion";
                 withBlock.ValueMember = "idunineg";
