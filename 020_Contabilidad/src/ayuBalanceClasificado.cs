@@ -420,8 +420,7 @@ namespace Contabilidad
             subclase = subclase.PadLeft(lsubIFRS, '0');
             // Segments longer than their width are not truncated, so an oversized value lengthens
             // the code but keeps the dash separators.
-            string arma_codigo_Balance = nat + "-" + clase + "-" + subclase + "-" + cuenta.PadLeft(lcueIFRS, '0');
-            return arma_codigo_Balance;
+            return nat + "-" + clase + "-" + subclase + "-" + cuenta.PadLeft(lcueIFRS, '0');
         }
 
         private void AdvTree2_NodeDoubleClick(object sender, DevComponents.AdvTree.TreeNodeMouseEventArgs e)

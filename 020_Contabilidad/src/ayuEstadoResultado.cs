@@ -568,8 +568,7 @@ namespace Contabilidad
             nat = nat.PadLeft(lnatuIFRS, '0');
             clase = clase.PadLeft(lclasIFRS, '0');
             subclase = subclase.PadLeft(lsubIFRS, '0');
-            string codigo = nat + "-" + clase + "-" + subclase + "-" + cuenta.PadLeft(lcueIFRS, '0');
-            return codigo;
+            return nat + "-" + clase + "-" + subclase + "-" + cuenta.PadLeft(lcueIFRS, '0');
         }
 
         /// <summary>
