@@ -699,8 +699,7 @@ public class ClsComprobante
         }
         catch (Exception ex)
         {
-            var argoutput = ex;
-            Log(dirdellog, string.Format("ERROR â€ {0}", "CARGA DOCUMENTACION " + argoutput.Message), argoutput.StackTrace, true, System.Windows.Forms.MessageBoxIcon.Asterisk, "Cuadro de Mensaje", true);
+            Log(dirdellog, string.Format("ERROR â€ {0}", "CARGA DOCUMENTACION " + ex.Message), ex.StackTrace, true, System.Windows.Forms.MessageBoxIcon.Asterisk, "Cuadro de Mensaje", true);
 
             ProjectData.ClearProjectError();
         }
@@ -934,8 +933,7 @@ public class ClsComprobante
     }
     catch (Exception ex)
     {
-        var argoutput = ex;
-        Alerta_Msgbox(argoutput.Message, "Alerta");
+        Alerta_Msgbox(ex.Message, "Alerta");
         marcoContabilizacion = false;
 
         ProjectData.ClearProjectError();
@@ -1080,7 +1078,6 @@ public class ClsComprobante
     }
     catch (Exception ex)
     {
-        var argoutput = ex;
         desactivoTrigger = false;
 
         ProjectData.ClearProjectError();
