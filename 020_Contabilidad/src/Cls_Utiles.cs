@@ -83,14 +83,14 @@ namespace Contabilidad
 
 
             string numbers = "765432765432";
-            string vAcAr = Conversions.ToString(rut.Length);
-            string rutlen = Conversions.ToString(numbers.Length);
+            string largoRut = Conversions.ToString(rut.Length);
+            string largoNumbers = Conversions.ToString(numbers.Length);
             int acum = 0;
 
-            for (iPosi = 1; iPosi <= Conversions.ToInteger(vAcAr); iPosi += 1)
+            for (iPosi = 1; iPosi <= Conversions.ToInteger(largoRut); iPosi += 1)
             {
-                string ctt = rut.Substring(Conversions.ToInteger(Math.Round(Conversions.ToDouble(vAcAr) - iPosi)), 1);
-                string cNts = numbers.Substring(Conversions.ToInteger(Math.Round(Conversions.ToDouble(rutlen) - iPosi)), 1);
+                string ctt = rut.Substring(Conversions.ToInteger(Math.Round(Conversions.ToDouble(largoRut) - iPosi)), 1);
+                string cNts = numbers.Substring(Conversions.ToInteger(Math.Round(Conversions.ToDouble(largoNumbers) - iPosi)), 1);
                 acum += Conversions.ToInteger(ctt) * Conversions.ToInteger(cNts);
             }
 
