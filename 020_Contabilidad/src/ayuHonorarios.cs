@@ -365,7 +365,7 @@ namespace Contabilidad
 				// The search text only goes to the procedure when the remembered column is
 				// "numero"; for any other column, or before any search, @texto is the integer 0.
 				object Texto = 0;
-				switch (Conversions.ToString(columna)) {
+				switch (columna) {
 					case "numero":
 						Texto = txtBuscar.Text.Trim();
 						break;
@@ -409,7 +409,7 @@ namespace Contabilidad
 				//SELECCIONA UNA COLUMNA ESPECIFICA al entrar a la grilla
 				
 				if (dgvAyuda.RowCount >= 1) {
-					switch (Conversions.ToString(columna)) {
+					switch (columna) {
 						case "0":
 							dgvAyuda.CurrentCell = dgvAyuda.Rows[0].Cells["numinv"];
 							break;
