@@ -657,9 +657,9 @@ namespace Contabilidad
                         biva = Conversions.ToString(Conversions.ToLong(foundRows[0]["monto"]));
                     }
 
-                    tpoliq = tpoliq.ToString().PadLeft(3, '0');
-                    exento = exento.ToString().PadLeft(4, '0');
-                    biva = biva.ToString().PadLeft(10, '0');
+                    tpoliq = tpoliq.PadLeft(3, '0');
+                    exento = exento.PadLeft(4, '0');
+                    biva = biva.PadLeft(10, '0');
 
                     oFile.Write("d:   ");
                     oFile.Write(lctipolibro);
