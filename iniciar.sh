@@ -10,7 +10,7 @@ export LANG=es_CL.UTF-8 MONO_IOMAP=all
 # The Excel program's stand-in (stubs/Excel/Programa/EXCEL), which F29 starts with the workbook it wrote.
 export PATH="$PWD/stubs/Excel/Programa:$PATH"
 PUERTO="${SQLSERVER_PORT:-14330}"
-EXE=020_Contabilidad/src/bin/Debug
+EXE=Contabilidad/bin/Debug
 
 dotnet build Contabilidad.sln -nologo -v q -clp:ErrorsOnly
 bash stubs/SqlServer/servidor.sh start

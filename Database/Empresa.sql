@@ -4,7 +4,9 @@ GO
 -- Loaded by stubs/SqlServer after PELDAREX.sql. Batches are separated by GO.
 -- Helpers append their blocks at the end, each starting with a comment naming the part.
 
--- BD/Funcion/SentAuditoria and the data-access parts 025 026 028 029 031 033 034 035 036 037 039 045 046 047 050:
+-- BD/Funcion/SentAuditoria and the data-access parts SentPrecioPrioridad, SentMetasProgramasBI2022, SentDepartamentoEmpresa, SentEmpresa,
+-- SentAsientos, SentRangoComprobanteDetalle, SentVerificacion, SentHechauka, SentCoa, sentPlanes, SentRangoComprobante,
+-- SentActivoFijo, SentFacturaAPagar, SentContactoC, SentRevaluo:
 -- the tables their SQL reads and writes, with the columns it names.
 CREATE TABLE EMPRESA (
     CODEMPRESA NUMERIC(18,0) NOT NULL PRIMARY KEY,
@@ -759,7 +761,7 @@ CREATE TABLE ORDENPRODUCCIONCABECERA (CODORDENPRODUCCION NUMERIC(18,0) NOT NULL,
 GO
 CREATE TABLE ORDENPRODUCCIONDETMPRIMA (CODORDENPRODUCCION NUMERIC(18,0) NOT NULL, CODPRODUCTO NUMERIC(18,0) NOT NULL, CANTIDAD NUMERIC(18,5) NULL)
 GO
--- 035_SentHechauka: numbers of the vouchers as the SET files take them (001-001-0000001 when the stored number has its 13 digits).
+-- SentHechauka: numbers of the vouchers as the SET files take them (001-001-0000001 when the stored number has its 13 digits).
 -- fnNumeroFactura: numero del comprobante de compra del libro (CONCOMPRAS).
 CREATE FUNCTION dbo.fnNumeroFactura (@CODCONCOMPRA NUMERIC(18,0))
 RETURNS VARCHAR(30)
@@ -824,7 +826,7 @@ BEGIN
     RETURN (SELECT FECHACOMPRA FROM COMPRAS WHERE CODCOMPRA = (SELECT MAX(PRF.CODCOMPRA) FROM PAGORETENFACTURA PRF WHERE PRF.CODRETEN = @CODRETEN))
 END
 GO
--- 050_SentRevaluo: the rows of the revaluation table (cuadro de revaluo) that Revaluo.Insertar_nuevo reads.
+-- SentRevaluo: the rows of the revaluation table (cuadro de revaluo) that Revaluo.Insertar_nuevo reads.
 -- FN_REVALUO_INICIAL: first period of an asset: [2] its cost in the company's currency, [4] the period's coefficient.
 CREATE FUNCTION dbo.FN_REVALUO_INICIAL (@CODACTIVO INT, @COHEF DECIMAL(18,5))
 RETURNS TABLE
@@ -879,7 +881,7 @@ RETURN (
     ) X
 )
 GO
--- 020_Contabilidad VB forms and classes: PlanCuentas2/SentPlanCuentas, PlanesCuenta, Modulos/SentModulos,
+-- Contabilidad VB forms and classes: PlanCuentas2/SentPlanCuentas, PlanesCuenta, Modulos/SentModulos,
 -- HistoricoComisiones/SentHistoricoComisiones, ClaseMeta, RangoRevaluo2 lookups; columns as their SQL names them.
 ALTER TABLE PLANCUENTAS ADD CODSUCURSAL NUMERIC(18,0) NULL, CODUSUARIO NUMERIC(18,0) NULL, SUBCUENTA INT NULL, DESSUBCUENTA VARCHAR(150) NULL, FECGRA DATETIME NULL
 GO
@@ -914,7 +916,7 @@ GO
 CREATE TABLE COLORACTIVO (CODCOLORACTIVO NUMERIC(18,0) NOT NULL, CODEMPRESA NUMERIC(18,0) NULL, NUMCOLORACTIVO VARCHAR(20) NULL, DESCOLORACTIVO VARCHAR(100) NULL)
 GO
 
--- 048_sentGenerar and 049_TalnoTec, with SentLibroCompra, SentLibroVentas and sentAdecuacion: the columns
+-- sentGenerar and TalnoTec, with SentLibroCompra, SentLibroVentas and sentAdecuacion: the columns
 -- their SQL names on the book tables (CODIVA NULL = VAT itemised per code in MAGICIVA), the per-line detail of the
 -- multi-account books, the closing accounts of CONPARAMETRO and the "adecuacion" models of the cash-flow reports.
 ALTER TABLE CONCOMPRAS ADD CODSUCURSAL NUMERIC(18,0) NULL, CODCENTRO NUMERIC(18,0) NULL, CODMONEDA NUMERIC(18,0) NULL,
@@ -984,7 +986,7 @@ CREATE TABLE DET2ADECUACION (
 )
 GO
 
--- 020_Contabilidad (FrmMenuPrincipal, inicio): parametros contables (ClsParametrosCon.Leer / Leer_Periodo),
+-- Contabilidad (FrmMenuPrincipal, inicio): parametros contables (ClsParametrosCon.Leer / Leer_Periodo),
 -- permisos del menu (ClsIngModulos, Confirma_Menu), datos de registro de la empresa (Registro),
 -- nombres de Panama (ClsPanama), parametros de ventas (ParametrosVen) y lo que cargan los combos del inicio.
 CREATE TABLE conParametros (
@@ -1053,7 +1055,7 @@ BEGIN
 END
 GO
 
--- 001/003/013/022/024_Reports: the accounting tables the report procedures read, with the columns the 020
+-- Reports (BalanceClasificadoDetallado, BalanceClasificadoResumido, ConBalanceGeneral, EstadodeResultadosDetallado, EstadodeResultadosResumido): the accounting tables the report procedures read, with the columns the Contabilidad
 -- classes write them with (ClsPlandeCuentas.Grabar/Grabar_Clasificado/Grabar_Resultado, ClsComprobante
 -- GrabarLineaComprobante -> conComprobante_GuardarDetalle), the company register of sp_Registro_Sel, and the
 -- procedures of the classified balance, the income statement and the general balance.
@@ -1204,7 +1206,7 @@ BEGIN
 END
 GO
 
--- 030_Reports / 017_Reports (Libro de Ventas / Libro de Compras): the purchase and sales documents as
+-- Reports/ConLibro_Venta / Reports/ConLibro_CompraExtendido (Libro de Ventas / Libro de Compras): the purchase and sales documents as
 -- ClscyvEncabezado.Grabar (sp_cyvGrabar_Encabezado) and Leer write and read them (tipo_ingreso 1 compras, 2 ventas),
 -- the SII document types (venDocumentosSii), the customers/suppliers (conCtacte), business units and branches.
 CREATE TABLE cyvEncabezado (
@@ -1255,7 +1257,7 @@ BEGIN
 END
 GO
 
--- 017_Reports (Libro de Compras Extendido, ConLibro_CompraExtendido.dll): the purchase documents
+-- Reports/ConLibro_CompraExtendido (Libro de Compras Extendido, ConLibro_CompraExtendido.dll): the purchase documents
 -- (cyvEncabezado tipo_ingreso 1) of period @periodo (month @mes, 0 all) or, with @periodo 0, booked in the months from
 -- @fechai to @fechaf; not voided, of the business units @codunidesde to @codunihasta (-1: all). Credit notes (60, 61) subtract.
 CREATE PROCEDURE sp_conLibro_Compra @fechai DATETIME, @fechaf DATETIME, @codunidesde INT, @codunihasta INT, @periodo INT, @mes INT
@@ -1284,7 +1286,7 @@ BEGIN
     ORDER BY c.tipo_documento, c.fecha_ing, c.num_documento
 END
 GO
--- 042/043_Reports (Presupuesto Anual / Informe Comparativo): the budget groups (preGrupos, as
+-- Reports (PreInformeAnual, PreInformeComparativo) (Presupuesto Anual / Informe Comparativo): the budget groups (preGrupos, as
 -- ClsPresupuesto.LeerGrupo reads them: a group of the period on one account), the items (conItem, as
 -- ClsPresupuesto.Grabar writes them), the monthly budget of each group, item and business unit (preValores, the
 -- rows FrmPresupuestoValoresReales keys on periodo, grupo, item, unineg) and sp_preInformeAnual.
@@ -1400,7 +1402,7 @@ BEGIN
 END
 GO
 
--- 019_Reports / 040_Reports (Libro de Honorarios, certificate 1879): the fee receipts as ClsHonEncabezado.Grabar
+-- Reports/ConLibroHonorarios / Reports/CertificadoHonorarios1879 (Libro de Honorarios, certificate 1879): the fee receipts as ClsHonEncabezado.Grabar
 -- (sp_honGrabar_Encabezado) and Leer write and read them (tipo 1 manual, 2 electronic; tipohonorario 1 fees).
 CREATE TABLE honEncabezado (
     origen INT NULL, rut INT NOT NULL, tipo INT NOT NULL, numero BIGINT NOT NULL, mes INT NULL, periodo INT NULL,
@@ -1432,7 +1434,7 @@ BEGIN
 END
 GO
 
--- 022/024_Reports: income statement (EstadodeResultadosDetallado/Resumido). Each result account of the
+-- Reports (EstadodeResultadosDetallado, EstadodeResultadosResumido): income statement (EstadodeResultadosDetallado/Resumido). Each result account of the
 -- plan of @periodo carries in estadoResul the code of its line of ConPlanEstadoResultados (cuentaER); the line's Clase
 -- is the statement section (codTipoTotal: 1-2 operating, 3-4 non-operating, 5 income tax) and the section's own row
 -- (same Naturaleza and Clase, Subclase 0) names it (descTipoTotal). Amounts are haber - debe (income positive):
@@ -1472,7 +1474,7 @@ BEGIN
 END
 GO
 
--- 013_Reports: the general balance (ConBalanceGeneral, "Balance General"): one row per account of the plan
+-- Reports/ConBalanceGeneral: the general balance (ConBalanceGeneral, "Balance General"): one row per account of the plan
 -- of @fecini's year, the title accounts (Imputacion 0) too, whose rows the report's group headers print (it hides them
 -- as detail lines), with the movements between @fecini and @fecfin: Debitos/Creditos the sums of debe/haber,
 -- Deudor/Acreedor the balance on its side, Activo/Pasivo that balance for the balance accounts (Naturaleza 1 and 2),
@@ -1500,11 +1502,11 @@ BEGIN
 END
 GO
 
--- 048_sentGenerar: the depreciation account that GenerarAsientoDepreciacion reads beside CUENTADEPREACUMULADA.
+-- sentGenerar: the depreciation account that GenerarAsientoDepreciacion reads beside CUENTADEPREACUMULADA.
 ALTER TABLE CONPARAMETRO ADD CUENTADEPRECIACION NUMERIC(18,0) NULL
 GO
 
--- 004-007_Reports (Análisis de Cuentas Corrientes, ConAnalisisCtaCte.dll): the voucher lines (conComprobantes) that
+-- Reports (ConAnalisisCtaCte.VersionA, ConAnalisisCtaCte, ConAnalisisCtaCteReservas, ConAnalisisCtaCteReservas.Variante) (Análisis de Cuentas Corrientes, ConAnalisisCtaCte.dll): the voucher lines (conComprobantes) that
 -- carry a current account (ctacte) between @fecini and @fecfin, of the accounts @ctaini to @ctafin, the current accounts
 -- @ctacteini to @ctactefin, business unit @unineg (-1: all) and classification @clasificacion (0: all). saldo_docto is the
 -- document's balance (debe - haber of every line of the same account, current account and document up to @fecfin);
@@ -1541,7 +1543,7 @@ BEGIN
     ORDER BY c.cuenta, c.ctacte, c.tipo_docto, c.num_docto, c.fecha, c.numero, c.linea
 END
 GO
--- 016_Reports (Flujo de Vencimientos de Documentos, ConFlujoVencimientos.dll, Informe 25 from FrmInfFlujoVencto): the
+-- Reports/ConFlujoVencimientos (Flujo de Vencimientos de Documentos, ConFlujoVencimientos.dll, Informe 25 from FrmInfFlujoVencto): the
 -- documents still open at the control date @fecha (lines of conComprobantes with a current account, grouped by account,
 -- current account and document, balance debe - haber up to @fecha not zero) of the accounts @ctaini to @ctafin and the
 -- current accounts @ctacteini to @ctactefin. Each balance goes to one column by its due date (the latest vencimiento, or
@@ -1575,7 +1577,7 @@ BEGIN
 END
 GO
 
--- 048_sentGenerar: the cash register of a sale (VENTAS.NUMCAJA) and its number (CAJA.NUMEROCAJA) for the
+-- sentGenerar: the cash register of a sale (VENTAS.NUMCAJA) and its number (CAJA.NUMEROCAJA) for the
 -- entries per day, branch and register.
 ALTER TABLE VENTAS ADD NUMCAJA NUMERIC(18,0) NULL
 GO
@@ -1586,7 +1588,7 @@ CREATE TABLE CAJA (
 )
 GO
 
--- 040_Reports (CERTIFICADO SOBRE HONORARIOS N° 1879, CertificadoHonorarios1879.dll): the monthly updating factors
+-- Reports/CertificadoHonorarios1879 (CERTIFICADO SOBRE HONORARIOS N° 1879, CertificadoHonorarios1879.dll): the monthly updating factors
 -- (conFactores tipo 1: mes01..mes12 of a period) and the certificate rows: per payee and month of @periodo the gross fees and
 -- the tax withheld of honEncabezado, the month's factor and the updated amounts; correlativo numbers the payees by rut.
 -- No column records the 3% loan withholding, so monto_prestamo is 0.
@@ -1621,7 +1623,7 @@ GO
 -- The certificate's leftover TablaGrupo source (SELECT tipo, codigo, descripcion FROM ConResultadoIfrsEnc ...).
 CREATE TABLE ConResultadoIfrsEnc (tipo INT NOT NULL, codigo INT NOT NULL, descripcion VARCHAR(100) NULL)
 GO
--- 021_Reports (Test de Datos, conTestDatos.dll): the consistency checks of the vouchers (conComprobantes) of
+-- Reports/conTestDatos (Test de Datos, conTestDatos.dll): the consistency checks of the vouchers (conComprobantes) of
 -- @PERIODO against the plan of accounts of the period (conPlanCuentas and its marca* flags), the current accounts
 -- (conCtacte), the items (conItem) and the business units (conUnidadNegocio). Each lists the offending lines.
 CREATE PROCEDURE sp_conTestDatosComprobanteDescuadrado @PERIODO INT
@@ -1714,7 +1716,7 @@ BEGIN
 END
 GO
 
--- 049_TalnoTec: F801, the SET form 800/801 rows that Informes.Inf800a prints.
+-- TalnoTec: F801, the SET form 800/801 rows that Informes.Inf800a prints.
 CREATE TABLE F801 (
     ORDEN801 NUMERIC(18,0) NOT NULL,
     CODEMPRESA NUMERIC(18,0) NULL,
@@ -1769,7 +1771,7 @@ CREATE TABLE F801 (
     C3 NUMERIC(18,2) NULL
 )
 GO
--- 020_Contabilidad (RangoConInventario, con TalnoTec.InfLibroConInventario): las lineas del libro inventario de la
+-- Contabilidad (RangoConInventario, con TalnoTec.InfLibroConInventario): las lineas del libro inventario de la
 -- empresa, con su descripcion y tres importes.
 CREATE TABLE CONINVENTARIO (
     CODEMPRESA NUMERIC(18,0) NOT NULL,
@@ -1779,7 +1781,7 @@ CREATE TABLE CONINVENTARIO (
     NUMERO3 NUMERIC(18,5) NULL
 )
 GO
--- 018_Reports (Libro de Caja, LibroDeCaja.dll): the cash book from the purchase and sales documents as
+-- Reports/LibroDeCaja (Libro de Caja, LibroDeCaja.dll): the cash book from the purchase and sales documents as
 -- ClscyvEncabezado writes them (cyvEncabezado: tipo_ingreso 2 ventas = ingresos, 1 compras = egresos), not voided, dated
 -- (fecha_ing) from @fecini to @fecfin, of the customer/supplier @proveedor (0: all). A document due (fecha_vto) after
 -- @fecfin is still to be collected / paid.
@@ -1840,7 +1842,7 @@ BEGIN
     ORDER BY c.fecha_ing, c.num_documento
 END
 GO
--- 008/009_Reports (Análisis de Item de Gasto, AnalisisItemGasto.dll): the voucher lines (conComprobantes) with an
+-- Reports (AnalisisItemGasto.Anterior, AnalisisItemGasto) (Análisis de Item de Gasto, AnalisisItemGasto.dll): the voucher lines (conComprobantes) with an
 -- item (conItem) from @itemini to @itemfin, on the accounts @ctaini to @ctafin of the plan of their period, dated from
 -- @fecini to @fecfin; line by line, and summed by account and by item.
 CREATE PROCEDURE sp_conAnalisisItem @fecini DATETIME, @fecfin DATETIME, @ctaini VARCHAR(20), @ctafin VARCHAR(20), @itemini INT, @itemfin INT
@@ -1882,7 +1884,7 @@ BEGIN
     ORDER BY c.item
 END
 GO
--- 011/027_Reports (Análisis por U. de Negocio / Item and Análisis por Unidad de Negocio): the voucher lines
+-- Reports (AnalisisUnidadItem, ConAnalisisUnidadNegocioDec) (Análisis por U. de Negocio / Item and Análisis por Unidad de Negocio): the voucher lines
 -- (conComprobantes) dated from @fecini to @fecfin, of the business units @uninegini to @uninegfin and the accounts @ctaini to
 -- @ctafin, with the names of their account (plan of their period), unit (conUnidadNegocio), item (conItem) and additional
 -- analysis (conAnalisis of the account's tipoAnalisis, contipoAnalisis, as Analisis.cs and TipoAnalisis.cs write them).
@@ -1933,7 +1935,7 @@ BEGIN
 END
 GO
 
--- 020_Contabilidad (FrmDocumentoscyv / FrmActualizaSaldosDoc / FrmLibrosElectronico / FrmFormulario29): the
+-- Contabilidad (FrmDocumentoscyv / FrmActualizaSaldosDoc / FrmLibrosElectronico / FrmFormulario29): the
 -- pending copy of the purchase and sales documents (cyvEncabezadoTemp, same columns as cyvEncabezado plus the
 -- source), the balance of each purchase document (conSaldoDocumento, ClscyvEncabezado.ActualizarSaldoDocumentoReferenciado),
 -- the per-user folio ranges (cyvCorrelativos), the payments against documents (FinPago / FinPagoDetalle as
@@ -2193,7 +2195,7 @@ BEGIN
     FROM cyvEncabezado c WHERE 1 = 0
 END
 GO
--- 020_Contabilidad (frmComprobante, FrmCentralizacion, FrmCentralizacionPagos, FrmAbreCierraMes, the vouchers
+-- Contabilidad (frmComprobante, FrmCentralizacion, FrmCentralizacionPagos, FrmAbreCierraMes, the vouchers
 -- grid of FrmMenuPrincipal): ClsComprobante's two-phase save (sp_conComprobante_Ins writes the lines of an idinsert to
 -- conComprobantesTmp, sp_conComprobante_Confirmar moves them into conComprobantes), the reads, the deletion into
 -- (dates come as the program writes them, dd-mm-yyyy or dd/mm/yyyy, and are read with CONVERT style 103)
@@ -2391,7 +2393,7 @@ BEGIN
         WHERE correlativocierre = @idCierre AND (@idCaja = 0 OR caja = @idCaja)
 END
 GO
--- 020_Contabilidad, master-table screens (FrmPlandeCuentas, FrmTipoComprobante, FrmBancos, FrmFormaPago, FrmMaestroAnalisis,
+-- Contabilidad, master-table screens (FrmPlandeCuentas, FrmTipoComprobante, FrmBancos, FrmFormaPago, FrmMaestroAnalisis,
 -- FrmUnidadNegocio, FrmSucursalesCliente, FrmDirDespacho) and their lookups: the tables and procedures of ClsPlandeCuentas,
 -- TiposComprobantes, Bancos/ayuBancos, FormaPago/ClsDatosPago, Analisis, UniNeg and the Clientes branch/delivery blocks.
 CREATE TABLE conPlanIFRS (
@@ -2489,7 +2491,7 @@ BEGIN
 END
 GO
 
--- 020_Contabilidad (activo fijo: FrmAfiEstados, FrmAfiGrupos, FrmAfiSubGrupos, FrmAfiResponsables,
+-- Contabilidad (activo fijo: FrmAfiEstados, FrmAfiGrupos, FrmAfiSubGrupos, FrmAfiResponsables,
 -- FrmAfiUbicaciones and their ayuAfi* lookups): the asset master tables as ClsAfiEstados, ClsAfiGrupo, ClsAfiSubGrupo,
 -- ClsAfiResponsables, ClsAfiUbicaciones and ClsAfiTipoUbicacion read and write them (sub-groups are numbered per group;
 -- remDepartamentos is what ayuAfiDepartamentos lists for a responsible's department).
@@ -2637,7 +2639,7 @@ BEGIN
 END
 GO
 
--- 020 FrmGruposIfrs, FrmNotasIfrs, FrmIfrsInformeResultado: the IFRS statement groups of ConResultadoIfrsEnc
+-- Contabilidad FrmGruposIfrs, FrmNotasIfrs, FrmIfrsInformeResultado: the IFRS statement groups of ConResultadoIfrsEnc
 -- (ClsFormula.Leer: idConcepto is the group's note, flujo), the IFRS accounts each group adds up (ConResultadoIfrsDet,
 -- the detail of that header; a company account reaches its IFRS account through conPlanCuentas.Ifrs), the group totals
 -- that FrmGruposIfrs.TotalGrupo writes and ClsComprobante.Ds_PlantillaEstadoResultado reads (ConResultadoIfrValores:
@@ -2696,7 +2698,7 @@ BEGIN
 END
 GO
 
--- 020_Contabilidad (honorarios: FrmHonorarios, the fees grid of FrmMenuPrincipal, ayuHonorarios and
+-- Contabilidad (honorarios: FrmHonorarios, the fees grid of FrmMenuPrincipal, ayuHonorarios and
 -- FrmCentralizacionHonorarios): ClsHonEncabezado.Grabar (sp_honGrabar_Encabezado, positional; a document is keyed by
 -- origen 1 emitted / 2 received, rut, tipo 1 manual / 2 electronic and numero; @origenActualizado is the origin it keeps),
 -- Borrar (also honDetalle), Honorarios (sp_HonListadoHonorarios: monto_bruto gross, monto_total liquid), the document
@@ -2795,12 +2797,12 @@ BEGIN
     WHERE periodo = @periodo AND mes = @mes AND numero = @numero AND origen = @origen AND tipo = @tipoHonorario AND rut = @rut
 END
 GO
--- 020_Contabilidad: the movements that a deleted traspaso voucher takes with it (ClsComprobante
+-- Contabilidad: the movements that a deleted traspaso voucher takes with it (ClsComprobante
 -- ValidarExisteMovimiento / EliminarComprobanteMov), with the columns their SQL names.
 CREATE TABLE arrMovimientos (numComprobante INT NULL, tipoComprobante INT NULL, fecha DATETIME NULL)
 GO
 
--- 020_Contabilidad (fondos y rendiciones: FrmFondos, FrmTipoFondos, FrmConceptosRendicion, FrmRendicion and the
+-- Contabilidad (fondos y rendiciones: FrmFondos, FrmTipoFondos, FrmConceptosRendicion, FrmRendicion and the
 -- rendiciones grid of FrmMenuPrincipal): the funds handed to a collaborator (ClsFondos: sp_rendFondo_Ins, sp_rendFondos_Sel,
 -- sp_rendFondo_ActualizaSaldoEstado: saldo = monto - the totals of its reports, estado 1 when nothing is left), the fund
 -- types and expense concepts with their accounts (ClsTipoFondos, ClsConceptosRendicion), the expense reports and their
@@ -3101,7 +3103,7 @@ BEGIN
     ORDER BY g.fecha, g.codigo
 END
 GO
--- 020_Contabilidad (FrmDiseñaComprobante and the voucher print of FrmMenuPrincipal, ClsComprobante.Ds_Plantilla
+-- Contabilidad (FrmDiseñaComprobante and the voucher print of FrmMenuPrincipal, ClsComprobante.Ds_Plantilla
 -- tipoInforme 1): the lines of voucher @tipo/@numero of @periodo for the 'plantillacomprobante' template, with the account
 -- and current account names; @diseno 1 with no voucher given takes the first voucher of the period as sample data.
 CREATE PROCEDURE sp_conPlantillaComprobante @diseno INT, @periodo INT, @tipo INT, @numero INT
@@ -3119,16 +3121,16 @@ BEGIN
     ORDER BY c.linea
 END
 GO
--- 020_Contabilidad (RangoLibroComprasIva, con TalnoTec.InfRangoLibroComprasIvaConDevolucionVentas): las devoluciones
+-- Contabilidad (RangoLibroComprasIva, con TalnoTec.InfRangoLibroComprasIvaConDevolucionVentas): las devoluciones
 -- de ventas del libro de compras leen tambien la segunda cotizacion y los totales gravado, de IVA y de descuento.
 ALTER TABLE DEVOLUCION ADD COTIZACION2 NUMERIC(18,5) NULL, TOTALGRAVADA NUMERIC(18,5) NULL, TOTALIVA NUMERIC(18,5) NULL, TOTALDESCUENTO NUMERIC(18,5) NULL
 GO
--- 020_Contabilidad (RangoLibroDiario, RangoConInventario: cabecera de TalnoTec.InfLibroDiario e InfLibroConInventario):
+-- Contabilidad (RangoLibroDiario, RangoConInventario: cabecera de TalnoTec.InfLibroDiario e InfLibroConInventario):
 -- los datos del contador y del formulario que la cabecera lee de los parametros de la empresa.
 ALTER TABLE CONPARAMETRO ADD NOMCONTADOR VARCHAR(100) NULL, RUCCONTADOR VARCHAR(20) NULL, FORMULARIONRO VARCHAR(20) NULL, NROORDEN2 VARCHAR(20) NULL
 GO
 
--- 041_Reports IfrsDetalleCuentas.dll (Informe 10, the viewer's drill from a group of an IFRS statement; FrmGruposIfrs defines
+-- Reports/IfrsDetalleCuentas IfrsDetalleCuentas.dll (Informe 10, the viewer's drill from a group of an IFRS statement; FrmGruposIfrs defines
 -- the groups): the detail of group @codigo of statement @tipo, months 0 to @mes of @periodo, vouchers of classification
 -- @cla (0 all). tipo 1 rows: each company account of the group (debitos/creditos its movements, debe/haber its balance
 -- on each side, SALDO debe - haber); tipo 2 rows: the same accounts under their IFRS account (ifrs its number, as the
@@ -3158,13 +3160,13 @@ BEGIN
     ORDER BY x.tipo, x.ifrs, x.cuenta
 END
 GO
--- 020_Contabilidad FrmCuentasCorrientes (opened by the ribbon's Proveedores button too): the communes and countries its
+-- Contabilidad FrmCuentasCorrientes (opened by the ribbon's Proveedores button too): the communes and countries its
 -- Load (CargaComuna) lists in its combos; Clientes reads the commune by IdComuna.
 CREATE TABLE PriComuna (IdComuna INT NOT NULL PRIMARY KEY, descripcion VARCHAR(100) NULL, comuna VARCHAR(100) NULL)
 GO
 CREATE TABLE PriPaises (id INT NOT NULL PRIMARY KEY, iso VARCHAR(5) NULL, descripcion VARCHAR(100) NULL, orden INT NULL)
 GO
--- 020_Contabilidad FrmParametros (BtnOpciones): the sale documents its Load lists (CargarDocumentos; coddoc/grudoc/codsii
+-- Contabilidad FrmParametros (BtnOpciones): the sale documents its Load lists (CargarDocumentos; coddoc/grudoc/codsii
 -- as Cls_MDocumentos and clsImpresionDTE read them), the expense-report approval settings (ClsParametrosRend.Leer reads
 -- tipoAprobacion as 'GENERAL' / 'POR USUARIO', Grabar sends it as 0 / 1 to sp_rendParametros_Ins), and the flags that
 -- ClsParametrosCon.Grabar writes as the text 'True' / 'False' and Leer reads with Conversions.ToBoolean.
@@ -3191,7 +3193,7 @@ ALTER TABLE conParametros ALTER COLUMN betaCtaCte VARCHAR(5) NULL
 GO
 ALTER TABLE conParametros ALTER COLUMN guardaDirectoImpCV VARCHAR(5) NULL
 GO
--- 020_Contabilidad FrmCuentasCorrientes (Tablas: Proveedores / Tabla Ctas Corrientes): the current account as Clientes
+-- Contabilidad FrmCuentasCorrientes (Tablas: Proveedores / Tabla Ctas Corrientes): the current account as Clientes
 -- reads it (Leer: SELECT *) and writes it (Grabar / Grabar_Cliente), the regions and communes of its dispatch and branch
 -- combos (Region RIGHT OUTER JOIN Comuna, as ObtenerRegion reads them) and the region of a commune
 -- (Clientes.Region_PorComuna).
@@ -3214,7 +3216,7 @@ BEGIN
 END
 GO
 
--- 020_Contabilidad (activo fijo: FrmAfiIngresoActivo, FrmAfiMovimientos, the assets and movements grids of
+-- Contabilidad (activo fijo: FrmAfiIngresoActivo, FrmAfiMovimientos, the assets and movements grids of
 -- FrmMenuPrincipal and FrmAfiInformeMINEDUC): the assets (ClsAfiBienes, sp_afiBienes_Upsert: a known id is rewritten,
 -- a new one inserted), their stock per location (ClsAfiStock) and their movements between locations (ClsAfiMovimientos;
 -- the entry movement carries notas 'Entrada'), the two grids (0 / '0' / -1 take all, estado 999 the assets taken off;
@@ -3414,7 +3416,7 @@ BEGIN
 END
 GO
 
--- 020_Contabilidad (bienes: FrmIngresarBienes, ayuBienes, FrmGeneraDepreciacion and the "Ver Bienes" and
+-- Contabilidad (bienes: FrmIngresarBienes, ayuBienes, FrmGeneraDepreciacion and the "Ver Bienes" and
 -- "Depreciaciones" grids of FrmMenuPrincipal): the goods register that ClsBienes reads and writes through sp_arrBienes_*
 -- and ayuBienes lists from acfBienes (sp_arrbienes_ins_upd is positional: @nuevo 1 a new row, else the row is rewritten;
 -- fecing is the day it was entered, the date the "Ver Bienes" grid filters on), and the monthly depreciation that
@@ -3522,7 +3524,7 @@ BEGIN
     ORDER BY d.idBien, d.periodo, d.mes
 END
 GO
--- 020_Contabilidad (RangoLibroMayor, con TalnoTec.InfLibroMayor): el mayor muestra por linea la orden de pago de la
+-- Contabilidad (RangoLibroMayor, con TalnoTec.InfLibroMayor): el mayor muestra por linea la orden de pago de la
 -- compra, del cheque, del deposito o del recibo: las ordenes de pago (numero y cotizacion), sus cheques (debito e
 -- importe), las facturas que afecta cada pago, y el numero de orden de compras y creditos.
 CREATE TABLE ORDENPAGO (
@@ -3545,15 +3547,15 @@ ALTER TABLE COMPRAS ADD NROORDEN NUMERIC(18,0) NULL
 GO
 ALTER TABLE CREDITOS ADD NROORDEN NUMERIC(18,0) NULL
 GO
--- 049_TalnoTec (Informes.LibroVentasIvaConDevolucionCompras InfRangoLibroVentasIvaConDevolucionComprasUltimo, Informes.LibroComprasIvaMatricial InfRangoLibroComprasIvaMatricial):
+-- TalnoTec (Informes.LibroVentasIvaConDevolucionCompras InfRangoLibroVentasIvaConDevolucionComprasUltimo, Informes.LibroComprasIvaMatricial InfRangoLibroComprasIvaMatricial):
 -- las devoluciones de compra leen la segunda cotizacion y los totales gravado, de IVA y de descuento.
 ALTER TABLE DEVOLUCIONCOMPRA ADD COTIZACION2 NUMERIC(18,5) NULL, TOTALGRAVADA NUMERIC(18,5) NULL, TOTALIVA NUMERIC(18,5) NULL, TOTALDESCUENTO NUMERIC(18,5) NULL
 GO
--- 026_SentMetasProgramasBI2022 (MetasProgramasBI.DsRecorrerDescripcionDet), 020_Contabilidad (ClaseMeta.DsRecorrerDescripcionDet) y
--- 049_TalnoTec (Informes.RangoTipoGasto): la marca de predeterminado del detalle del tipo de gasto.
+-- SentMetasProgramasBI2022 (MetasProgramasBI.DsRecorrerDescripcionDet), Contabilidad (ClaseMeta.DsRecorrerDescripcionDet) y
+-- TalnoTec (Informes.RangoTipoGasto): la marca de predeterminado del detalle del tipo de gasto.
 ALTER TABLE TIPOGASTODET ADD PREDETERMINADO INT NULL
 GO
--- 020_Contabilidad (ClsParametrosCon.LeerUninegocioUsuario, la grilla de compras y ventas del menu principal):
+-- Contabilidad (ClsParametrosCon.LeerUninegocioUsuario, la grilla de compras y ventas del menu principal):
 -- la unidad de negocio asignada a cada usuario.
 CREATE TABLE priParametrosUsuario (
     login VARCHAR(50) NOT NULL PRIMARY KEY,

@@ -5,7 +5,7 @@ GO
 -- The central tables Empresas, Usuarios, UsrSesion, ObusToken are written from their callers by the part that reads them.
 -- Helpers append their blocks at the end, each starting with a comment naming the part.
 
--- 020_Contabilidad (FrmMenuPrincipal, inicio): empresas, usuarios, sesiones y tokens que lee el inicio
+-- Contabilidad (FrmMenuPrincipal, inicio): empresas, usuarios, sesiones y tokens que lee el inicio
 -- (CargarIdContrato_IdEmpresa, CargarPais, CargarContrato, obtenerToken, leer_tablatemp/leer_tablatemp2,
 -- Registro, MdlVariables.unidad()/admin()/..., ClsUsuario y la vigilancia de sesion unica).
 CREATE TABLE Empresas (

@@ -4,7 +4,7 @@
 USE RINDEONLINE
 GO
 
--- 020_Contabilidad (ClsRindeOnline, FrmMenuPrincipal btnSincronizaRindeOnline_Click): the companies (business, found by
+-- Contabilidad (ClsRindeOnline, FrmMenuPrincipal btnSincronizaRindeOnline_Click): the companies (business, found by
 -- legalNumber = the company's rut and check digit, MdlVariables.rutCompletoEmpresa), the users (email, isvalid), the funds
 -- (fund, as GrabarFondo writes them; prixusId the fund's code in the program), the expense reports (surrender: status
 -- 'Abierto' until the program takes it, then 'Cerrado' with prixusId = the report's code, actualizaIDPrixus /

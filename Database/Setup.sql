@@ -5,7 +5,7 @@
 USE PELDAREX
 GO
 
--- 020_Contabilidad (inicio de FrmMenuPrincipal): la empresa de prueba, su usuario con todos los permisos del
+-- Contabilidad (inicio de FrmMenuPrincipal): la empresa de prueba, su usuario con todos los permisos del
 -- menu, la sesion que el programa recibe en la linea de comandos (ID 'SESION-PRUEBA') y el token del usuario.
 -- ObusToken.host es el equipo donde el usuario tiene la sesion: el inicio lo debe dejar con el nombre de
 -- este equipo (la vigilancia de sesion unica cierra el programa si el token esta en otro equipo).
@@ -41,7 +41,7 @@ SELECT 'admin', n.nodo, 1 FROM (VALUES ('003'), ('004'), ('007'), ('010'), ('011
     ('077'), ('078'), ('079'), ('080'), ('081'), ('102'), ('103'), ('104'), ('105'), ('106'), ('107'), ('108'), ('109'), ('110'),
     ('111'), ('112'), ('113'), ('114'), ('115'), ('116'), ('117'), ('118'), ('119')) AS n(nodo)
 GO
--- 020_Contabilidad, MDIContabilidad's start: the try company as the older (VB) forms see it in its own
+-- Contabilidad, MDIContabilidad's start: the try company as the older (VB) forms see it in its own
 -- catalog: EMPRESA by RUC = the session's rut, the user whose DESUSUARIO is the session's login ('admin'), its
 -- branch, cost centre and currencies (MONEDA1/MONEDA2 by PRIORIDAD), the system CONTABILIDAD and the modules of
 -- MDIContabilidad's menu, with every permission for that user.
@@ -88,20 +88,20 @@ INSERT INTO MODULOS (CODMODULO, CODEMPRESA, CODSISTEMAS, DESMODULO) VALUES (911,
 GO
 INSERT INTO MODULOUSUARIO (CODMODULO, CODUSUARIO, CODEMPRESA, INSERTAR, MODIFICAR, ELIMINAR, CONSULTAR, REPORTE) SELECT CODMODULO, 1, 1, 1, 1, 1, 1, 1 FROM MODULOS WHERE CODSISTEMAS = 901
 GO
--- 020_Contabilidad FrmParametros: the try company's sale document (the Load selects the first one; 33 is the
+-- Contabilidad FrmParametros: the try company's sale document (the Load selects the first one; 33 is the
 -- document the settings file names by default).
 USE PELDAREX_760000000
 GO
 INSERT INTO VenDocumentos (grudoc, coddoc, nomdoc, codsii, copias) VALUES (2, 33, 'FACTURA ELECTRONICA', 33, 1)
 GO
--- 020_Contabilidad, electronic books (ClsLibroCompraConta / ClsLibroVentaConta, FrmLibrosElectronico): the try company's
+-- Contabilidad, electronic books (ClsLibroCompraConta / ClsLibroVentaConta, FrmLibrosElectronico): the try company's
 -- sales parameters, the folder the book files are written to (LibrosElectronicos, beside the program, which runs from its
 -- own folder) and the year.
 USE PELDAREX_760000000
 GO
 INSERT INTO VenParametros (directorio3, año) VALUES ('LibrosElectronicos', 2026)
 GO
--- 020_Contabilidad (Rendiciones, Sincroniza Rinde Online): the try company in the Rinde Online database (legalNumber = its rut
+-- Contabilidad (Rendiciones, Sincroniza Rinde Online): the try company in the Rinde Online database (legalNumber = its rut
 -- and check digit), one of its users and three reports not yet taken by the program, two of them on the service's fund 501.
 -- The program takes a report whose user's email is a current account's email (conCtacte.emacte); idConcepto is the
 -- concept's Rinde Online code (rendConceptos.concepto_rindeonline), idFondo the fund's (rendFondos.rindeOnline).
@@ -123,7 +123,7 @@ INSERT INTO expense (surrenderId, documentType, documentNumber, documentRut, ot,
     (1, 33, 7001, '77.100.200-2', NULL, 'TAXI', 8500, 0, 'TAXI AL TERMINAL'), (1, 33, 7002, '77.100.200-2', NULL, 'COMIDA', 15000, 0, 'ALMUERZO'),
     (2, 39, 8801, '', NULL, 'COMIDA', 12000, 0, 'CAFE CON CLIENTE'), (3, 33, 450, '76.543.210-3', 15, 'MATERIAL', 9990, 1, 'RESMAS')
 GO
--- 020_Contabilidad FrmCuentasCorrientes: the try company's commune, region and country for its combos (a current account
+-- Contabilidad FrmCuentasCorrientes: the try company's commune, region and country for its combos (a current account
 -- needs a commune to be saved).
 USE PELDAREX_760000000
 GO
@@ -135,7 +135,7 @@ INSERT INTO Comuna (Id, Comuna, Id_region) VALUES (1, 'SANTIAGO', 13)
 GO
 INSERT INTO PriPaises (id, iso, descripcion, orden) VALUES (56, 'CL', 'CHILE', 1)
 GO
--- 020_Contabilidad (compras y ventas): the SII document types the purchase and sales screens list
+-- Contabilidad (compras y ventas): the SII document types the purchase and sales screens list
 -- (marcacyv = 1) and the code names.
 USE PELDAREX_760000000
 GO

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Libro de ventas multicuenta. Los informes de 049 solo lo crean (ningún miembro se llama).
+''' Libro de ventas multicuenta. Los informes de TalnoTec solo lo crean (ningún miembro se llama).
 ''' </summary>
 Public Class LibroVentasMC
 

@@ -1,5 +1,5 @@
 // Stand-in for the LaMarvin ColorPicker control (LaMarvin.Windows.Forms.ColorPicker), written from
-// the forms that use it (032 Madre, 020 skins): a small swatch that shows a Color, lets the user
+// the forms that use it (HKeyDll's Madre, Contabilidad's skins): a small swatch that shows a Color, lets the user
 // pick another one with the colour dialog and raises ColorChanged.
 using System;
 using System.ComponentModel;

@@ -1,5 +1,5 @@
 // Stand-in for the Crystal Reports viewer (CrystalDecisions.Windows.Forms.CrystalReportViewer),
-// written from 020_Contabilidad's forms (VerInformes: ReportSource, DisplayGroupTree). It shows the
+// written from Contabilidad's forms (VerInformes: ReportSource, DisplayGroupTree). It shows the
 // data the report was given: each of its tables (Cabecera, Detalle ...) with its rows and columns,
 // page by page, and the group tree lists the tables.
 using System;

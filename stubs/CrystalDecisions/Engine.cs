@@ -1,5 +1,5 @@
 // Stand-in for the Crystal Reports engine (CrystalDecisions.CrystalReports.Engine), written from the
-// report classes of 020_Contabilidad (Inf*.Designer.cs, Cached*.vb/.cs) and the forms that fill them
+// report classes of Contabilidad (Inf*.Designer.cs, Cached*.vb/.cs) and the forms that fill them
 // with SetDataSource(DataSet) and hand them to the viewer. A report keeps the data it is given (its
 // tables Cabecera, Detalle ...) and its sections; CrystalReportViewer shows those tables.
 using System.Collections.Generic;

@@ -1,5 +1,5 @@
 // Stand-in for CrystalDecisions.ReportSource (Crystal Reports), written from the Cached* report
-// wrappers of 020_Contabilidad: the cached-report contract and its default timeout.
+// wrappers of Contabilidad: the cached-report contract and its default timeout.
 using System;
 using CrystalDecisions.CrystalReports.Engine;
 using CrystalDecisions.Shared;

@@ -1,4 +1,4 @@
-// Stand-in for CrystalDecisions.Shared (Crystal Reports), written from 020_Contabilidad's report
+// Stand-in for CrystalDecisions.Shared (Crystal Reports), written from Contabilidad's report
 // classes: ExportOptions names the report icon (ToolboxBitmap) and RequestContext is what a cached
 // report is asked for its cache key with. Nothing exports here.
 namespace CrystalDecisions.Shared

@@ -1,5 +1,5 @@
 // Stand-in for Excel.Application as CreateObject("Excel.Application") makes it (the ProgId below),
-// written from its caller 020_Contabilidad/src/FrmFormulario29.cs. There is no Excel here: the
+// written from its caller Contabilidad/FrmFormulario29.cs. There is no Excel here: the
 // workbook is opened, written and saved through ClosedXML; nothing is shown (no window, Hwnd 0).
 using System;
 using System.Runtime.InteropServices;

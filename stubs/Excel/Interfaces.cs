@@ -1,5 +1,5 @@
 // Stand-in for the Excel object model (Microsoft.Office.Interop.Excel), written from its caller
-// 020_Contabilidad/src/FrmFormulario29.cs: only the interfaces and members that form uses.
+// Contabilidad/FrmFormulario29.cs: only the interfaces and members that form uses.
 namespace Microsoft.Office.Interop.Excel
 {
     public interface Application

@@ -1,6 +1,6 @@
 /*
  * Stand-in for the HARDkey dongle library hkey-w32.dll (entry point HARDkey), written from its
- * caller 032_HKeyDll/src/Module1.vb and HardKeyNet.vb. There is no key on this machine: every
+ * caller HKeyDll/Module1.vb and HardKeyNet.vb. There is no key on this machine: every
  * request is answered with the status 00002, which HardKeyNet reads as
  * "No se encontró llave de seguridad HARDkey". It never answers a valid key.
  *

@@ -43,7 +43,7 @@ namespace CSharpTests
             Assert.Equal(new[] { "690" }, t["Text234"]);
             Assert.Equal(new[] { "1.190" }, t["Text250"]);
             Assert.Equal(new[] { "500" }, t["Text251"]);
-            // Sin Resumen el informe va con Resumen 1 (detalle) y las condiciones de 004 dejan los rotulos de totales por rut, cuenta e informe.
+            // Sin Resumen el informe va con Resumen 1 (detalle) y las condiciones de Report.Condiciones dejan los rotulos de totales por rut, cuenta e informe.
             Assert.Equal(new[] { "Total Rut" }, t["Text233"]);
             Assert.Equal(new[] { "Total Cuenta" }, t["Text245"]);
             Assert.Equal(new[] { "Total Informe" }, t["Text257"]);

@@ -1,7 +1,7 @@
 Imports Contabilidad
 
 ''' <summary>
-''' Pruebas de la parte Visual Basic de 020_Contabilidad: metas de recaudacion (ClaseMeta), plan de
+''' Pruebas de la parte Visual Basic de Contabilidad: metas de recaudacion (ClaseMeta), plan de
 ''' cuentas (PlanesCuenta y el de PlanCuentas2), el buscador general (MdBuscador) y las condiciones
 ''' del formulario de revaluo.
 ''' </summary>

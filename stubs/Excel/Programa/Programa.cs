@@ -1,4 +1,4 @@
-// Stand-in for the Excel program as FrmFormulario29 (020_Contabilidad/src/FrmFormulario29.cs) starts it once the
+// Stand-in for the Excel program as FrmFormulario29 (Contabilidad/FrmFormulario29.cs) starts it once the
 // workbook is written: Process.Start("EXCEL", "\"file\""). The script EXCEL beside this file is what the PATH finds;
 // it runs this program, which shows each sheet of the workbook (read with ClosedXML) as a grid of its used cells.
 // The desktop's opener (xdg-open beside this file) starts it too with the ';'-separated .csv that Exportar writes.
