@@ -3326,7 +3326,7 @@ namespace Reports
                     new Stimulsoft.Report.Dictionary.StiDataParameter("@itemfin", 8, 0)});
             this.Dictionary.DataSources.Add(this.sp_conAnalisisItem_Cuenta);
             this.sp_conAnalisisItem_Cuenta.Connecting += new System.EventHandler(this.Getsp_conAnalisisItem_Cuenta_SqlCommand);
-            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("Conexión", "Conexión", "Initial Catalog=PELDAREX_7;Integrated Security=False;Password=<password>;User ID=sa;Data Source=reports-db.example;Persist Security Info=False", false));
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("Conexión", "Conexión", "Initial Catalog=PELDAREX_7;Integrated Security=False;Data Source=reports-db.example;Persist Security Info=False", false));
         }
     }
 }

@@ -2278,7 +2278,7 @@ namespace Reports
                     new Stimulsoft.Report.Dictionary.StiDataParameter("@itemini", 8, 0),
                     new Stimulsoft.Report.Dictionary.StiDataParameter("@itemfin", 8, 0)});
             this.Dictionary.DataSources.Add(this.sp_conAnalisisUnidad);
-            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPeldarexAlremex", "ConexiónPeldarexAlremex", "Initial Catalog=PELDAREX_7;Integrated Security=False;Password=<password>;User ID=sa;Data Source=reports-db.example;Persist Security Info=False", false));
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPeldarexAlremex", "ConexiónPeldarexAlremex", "Initial Catalog=PELDAREX_7;Integrated Security=False;Data Source=reports-db.example;Persist Security Info=False", false));
             this.sp_Registro_Sel.Connecting += new System.EventHandler(this.Getsp_Registro_Sel_SqlCommand);
             this.sp_conAnalisisUnidad.Connecting += new System.EventHandler(this.Getsp_conAnalisisUnidad_SqlCommand);
         }

@@ -545,7 +545,7 @@ namespace Reports
             this.sp_conBalanceClasDetResultado.Type = Stimulsoft.Report.Dictionary.StiSqlSourceType.StoredProcedure;
             // The data sources above are declared before the database is added. The Connecting
             // handlers are attached only after this point.
-            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("Conexión", "Conexión", @"Integrated Security=False;Data Source= db.example,49970;Initial Catalog=ErpDb_00000000;Password=<password>;User ID=<user>", false));
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("Conexión", "Conexión", @"Integrated Security=False;Data Source= db.example,49970;Initial Catalog=ErpDb_00000000", false));
             #endregion DataSource
 
             #region ComponentEvents

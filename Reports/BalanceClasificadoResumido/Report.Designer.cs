@@ -1099,7 +1099,7 @@ namespace Reports
                     new Stimulsoft.Report.Dictionary.StiDataParameter("@unegocio", 8, 0)});
             this.DataSources.Add(this.sp_conBalanceClasResResultado);
             this.sp_conBalanceClasResResultado.Type = Stimulsoft.Report.Dictionary.StiSqlSourceType.StoredProcedure;
-            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("Conexión", "Conexión", "Data Source=127.0.0.1,14330;Initial Catalog=PELDAREX_760000000;User ID=sa", false));
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("Conexión", "Conexión", "Data Source=127.0.0.1,14330;Initial Catalog=PELDAREX_760000000", false));
             this.sp_conBalanceClasResActivos.Connecting += new System.EventHandler(this.Getsp_conBalanceClasResActivos_SqlCommand);
             this.sp_conBalanceClasResPasivos.Connecting += new System.EventHandler(this.Getsp_conBalanceClasResPasivos_SqlCommand);
             this.sp_Registro_Sel.Connecting += new System.EventHandler(this.Getsp_Registro_Sel_SqlCommand);

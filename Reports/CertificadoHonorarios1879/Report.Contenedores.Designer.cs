@@ -902,7 +902,7 @@ namespace Reports {
             // Registers the SQL connection in the report dictionary. The connect timeout is 200
             // seconds, well above the usual 15-second default, so slow queries on this connection
             // are given more time before they fail.
-            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPrixusAlremex", "ConexiónPrixusAlremex", "Connect Timeout=200;Initial Catalog=PELDAREX_EMPRESA;Integrated Security=False;Password=YOUR_PASSWORD;User ID=sa;Data Source=db-server.example;Persist Security Info=False", false));
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPrixusAlremex", "ConexiónPrixusAlremex", "Connect Timeout=200;Initial Catalog=PELDAREX_EMPRESA;Integrated Security=False;Data Source=db-server.example;Persist Security Info=False", false));
             // Each data source raises Connecting just before it opens its connection at render
             // time. The handlers attached here run at that moment, once for each source.
             this.sp_Registro_Sel.Connecting += new System.EventHandler(this.Getsp_Registro_Sel_SqlCommand);

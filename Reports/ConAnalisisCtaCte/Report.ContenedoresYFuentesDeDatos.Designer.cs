@@ -300,8 +300,7 @@ namespace Reports
             // Both data sources name this connection string key in their constructors. Renaming it
             // here requires the same change in sp_conAnalisisCtaCteDataSource and
             // sp_Registro_SelDataSource.
-            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPrixusAlremex", "ConexiónPrixusAlremex", "Integrated Security=False;Data Source=203.0.113.10,1433;Initial Catalog=PRIXUS_111;" +
-                    "Password=<password>;User ID=sa", false));
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPrixusAlremex", "ConexiónPrixusAlremex", "Integrated Security=False;Data Source=203.0.113.10,1433;Initial Catalog=PRIXUS_111", false));
             // These handlers run as each source connects, so the command text and every parameter
             // value are taken from the report variables at render time, not at initialization. A
             // variable changed after this method but before rendering is still picked up.

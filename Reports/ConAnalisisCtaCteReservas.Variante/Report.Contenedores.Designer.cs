@@ -1075,7 +1075,7 @@ namespace Reports
             this.DataSources.Add(this.sp_Registro_Sel);
             // Both data sources are resolved against this named connection. Renaming it requires
             // changing the name the sources refer to.
-            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPeldarexAlremex", "ConexiónPeldarexAlremex", "Initial Catalog=PELDAREX_111;Integrated Security=False;Password=<password>;User ID=sa" +
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPeldarexAlremex", "ConexiónPeldarexAlremex", "Initial Catalog=PELDAREX_111;Integrated Security=False" +
                 ";Data Source=203.0.113.10,1433;Persist Security Info=False", false));
             // Connecting fires just before each source opens. The handler is where the SQL command
             // and parameter values are assigned, so each source gets a handler of its own.

@@ -813,7 +813,7 @@ namespace Reports
 
 			// Registers the SQL Server connection under the name "ConexiónPeldarexAlremex", the
 			// same name as this file. The last argument is passed as false.
-			this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPeldarexAlremex", "ConexiónPeldarexAlremex", "Initial Catalog=PELDAREX_111;Integrated Security=False;Password=<password>;User ID=sa;Data Sourc" +
+			this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPeldarexAlremex", "ConexiónPeldarexAlremex", "Initial Catalog=PELDAREX_111;Integrated Security=False;Data Sourc" +
 						"e=203.0.113.10,1433;Persist Security Info=False", false));
 			#region Adding handlers
 			// The Connecting handlers run before each source opens, so the SQL command for each

@@ -1157,7 +1157,7 @@ namespace Reports
                     new Stimulsoft.Report.Dictionary.StiDataColumn("Comuna", "Comuna", "Comuna", typeof(System.String)),
                     new Stimulsoft.Report.Dictionary.StiDataColumn("nombre_fantasia", "nombre_fantasia", "nombre_fantasia", typeof(System.String))});
             this.DataSources.Add(sp_Registro_Sel);
-            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPeldarexAlremex", "ConexiónPeldarexAlremex", "Data Source=127.0.0.1,14330;Initial Catalog=PELDAREX_760000000;Integrated Security=False;User ID=sa;Password=<password>;Connect Timeout=40", false));
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPeldarexAlremex", "ConexiónPeldarexAlremex", "Data Source=127.0.0.1,14330;Initial Catalog=PELDAREX_760000000;Integrated Security=False;Connect Timeout=40", false));
             sp_conAnalisisCtaCte.Connecting += new System.EventHandler(this.Getsp_conAnalisisCtaCte_SqlCommand);
             sp_Registro_Sel.Connecting += new System.EventHandler(this.Getsp_Registro_Sel_SqlCommand);
         }

@@ -1060,8 +1060,8 @@ namespace Reports
             // This registers the SQL Server connection in the report dictionary under the name
             // given as its first two arguments. The Connecting handlers attached next run when
             // each data source opens.
-            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPeldarexAlremex", "ConexiónPeldarexAlremex", "User ID=sa;Integrated Security=False;Data Source=sqlserver.example,49172;Initial Catalog=" +
-						"PELDAREX_00000000;Password=YOUR_PASSWORD;Persist Security Info=True", false));
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPeldarexAlremex", "ConexiónPeldarexAlremex", "Integrated Security=False;Data Source=sqlserver.example,49172;Initial Catalog=" +
+						"PELDAREX_00000000;Persist Security Info=True", false));
             ((Stimulsoft.Report.Dictionary.StiDataSource)(this.sp_Registro_Sel)).Connecting += new System.EventHandler(this.Getsp_Registro_Sel_SqlCommand);
             ((Stimulsoft.Report.Dictionary.StiDataSource)(this.sp_conAnalisisUnidad)).Connecting += new System.EventHandler(this.Getsp_conAnalisisUnidad_SqlCommand);
         }

@@ -416,7 +416,7 @@ namespace Reports
 			// Registers the SQL connection under a single name, used as both name and alias. A
 			// data source that refers to its database by name stops resolving if only this side is
 			// renamed.
-			this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPrixusAlremex", "ConexiónPrixusAlremex", "User ID=sa;Integrated Security=False;Data Source=dbserver.example\\SQLEXPRESS;Initial Catalog=ContabilidadDemo;Password=YOUR_PASSWORD;Persist Security Info=False",false));
+			this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPrixusAlremex", "ConexiónPrixusAlremex", "Integrated Security=False;Data Source=dbserver.example\\SQLEXPRESS;Initial Catalog=ContabilidadDemo;Persist Security Info=False",false));
 
 			// Connecting fires when a data source opens its connection, during rendering, not
 			// here. Each handler therefore runs after the whole object graph built in this method

@@ -408,7 +408,7 @@ namespace Reports
 			this.sp_ConBalanceGeneral.Type = Stimulsoft.Report.Dictionary.StiSqlSourceType.StoredProcedure;
             // Every source in the dictionary reaches the server through this named connection. The
             // name given here is the one each data source must refer to.
-            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("CONECCIONAPRIXUS", "CONECCIONAPRIXUS", @"Initial Catalog=Prixus_00000000;Integrated Security=False;Password=<password>;User ID=<user>;Data Source=db-server.example\SQLEXPRESS;Persist Security Info=True", false));
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("CONECCIONAPRIXUS", "CONECCIONAPRIXUS", @"Initial Catalog=Prixus_00000000;Integrated Security=False;Data Source=db-server.example\SQLEXPRESS;Persist Security Info=True", false));
             // Each Connecting handler builds the SQL command text just before its source is
             // opened. This lets the filters chosen at run time reach the query. Without a handler
             // a source keeps whatever command text it already had.

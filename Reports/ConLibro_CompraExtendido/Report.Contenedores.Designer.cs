@@ -655,7 +655,7 @@ namespace Reports
             // 
             // DatabasePELDAREX
             // 
-            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("CONECCIONAPRIXUS", "CONECCIONAPRIXUS", "Initial Catalog=CONTA_DB;Integrated Security=False;Password=<password>;User ID=sa;Data So" +
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("CONECCIONAPRIXUS", "CONECCIONAPRIXUS", "Initial Catalog=CONTA_DB;Integrated Security=False;Data So" +
                         "urce=sqlserver.example,49660;Persist Security Info=True", false));
             // 
             // sp_Registro_Sel

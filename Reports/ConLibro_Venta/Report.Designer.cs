@@ -1695,7 +1695,7 @@ namespace Reports
                     new Stimulsoft.Report.Dictionary.StiDataParameter("@codunidesde", 8, 0),
                     new Stimulsoft.Report.Dictionary.StiDataParameter("@codunihasta", 8, 0)});
             this.DataSources.Add(sp_conLibro_Venta);
-            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("CONECCIONAPRIXUS", "CONECCIONAPRIXUS", "Data Source=127.0.0.1,14330;Initial Catalog=PELDAREX_760000000;Integrated Security=False;User ID=sa;Password=<password>;Connect Timeout=40", false));
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("CONECCIONAPRIXUS", "CONECCIONAPRIXUS", "Data Source=127.0.0.1,14330;Initial Catalog=PELDAREX_760000000;Integrated Security=False;Connect Timeout=40", false));
             sp_Registro_Sel.Connecting += new System.EventHandler(this.Getsp_Registro_Sel_SqlCommand);
             DatosUnidadIni.Connecting += new System.EventHandler(this.GetDatosUnidadIni_SqlCommand);
             DatosUnidadFin.Connecting += new System.EventHandler(this.GetDatosUnidadFin_SqlCommand);

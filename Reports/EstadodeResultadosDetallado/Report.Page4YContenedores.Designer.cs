@@ -1310,8 +1310,7 @@ this.sp_conEstadoResultadoDetallado.Type = Stimulsoft.Report.Dictionary.StiSqlSo
             this.DataSources.Add(this.sp_Registro_Sel);
             // Data sources reach this database through its name, "Conexión". Renaming the database
             // entry breaks every source that refers to it.
-            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("Conexión", "Conexión", "Integrated Security=False;Data Source= db.example,47660\n;Initial Catalog=Contab_10;Pa" +
-                            "ssword=<password>;User ID=sa", false));
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("Conexión", "Conexión", "Integrated Security=False;Data Source= db.example,47660\n;Initial Catalog=Contab_10", false));
 // Connecting fires just before the source opens its connection. Building the SQL command here lets
 // it use the parameter values that are current at render time, not the values present at design
 // time.

@@ -1330,7 +1330,7 @@ namespace Reports
                     new Stimulsoft.Report.Dictionary.StiDataColumn("pais", "pais", "pais", typeof(string)),
                     new Stimulsoft.Report.Dictionary.StiDataColumn("num_legal", "num_legal", "num_legal", typeof(string))});
             this.DataSources.Add(this.sp_Registro_Sel);
-            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("Conexión", "Conexión", "Data Source=127.0.0.1,14330;Initial Catalog=PELDAREX_760000000;User ID=sa", false));
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("Conexión", "Conexión", "Data Source=127.0.0.1,14330;Initial Catalog=PELDAREX_760000000", false));
             this.sp_conEstadoResultadoResumido.Connecting += new System.EventHandler(this.Getsp_conEstadoResultadoResumido_SqlCommand);
             this.sp_Registro_Sel.Connecting += new System.EventHandler(this.Getsp_Registro_Sel_SqlCommand);
             #endregion DataSource

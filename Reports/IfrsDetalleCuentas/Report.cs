@@ -1066,7 +1066,7 @@ namespace Reports
             this.DataSources.Add(TablaGrupo);
             // Every SQL source names this connection by its first argument. Renaming the database
             // entry here means renaming it in the three data-source constructors too.
-            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPeldarexAlremex", "ConexiónPeldarexAlremex", @"Connect Timeout=200;Initial Catalog=PELDAREX_76377910;Integrated Security=False;Password=<password>;User ID=sa;Data Source=db-server.example\SQLEXPRESS;Persist Security Info=False", false));
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPeldarexAlremex", "ConexiónPeldarexAlremex", @"Connect Timeout=200;Initial Catalog=PELDAREX_76377910;Integrated Security=False;Data Source=db-server.example\SQLEXPRESS;Persist Security Info=False", false));
             // SQL text is rebuilt on each Connecting event. Variable values set by the caller
             // before rendering are therefore the ones sent to the server.
             sp_Registro_Sel.Connecting += new System.EventHandler(this.Getsp_Registro_Sel_SqlCommand);

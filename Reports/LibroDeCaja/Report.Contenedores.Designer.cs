@@ -405,8 +405,8 @@ namespace Reports
             // sources leaves them without a connection. The connection string is built by
             // concatenation across two lines, so any edit must keep the pieces joined into one
             // valid string.
-            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPeldarex", "ConexiónPeldarex", "User ID=sa;Integrated Security=False;Data Source=dbserver.example,49172;Initial Catalog=" +
-                        "CATALOGO_EJEMPLO;Password=<password>;Persist Security Info=False", false));
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("ConexiónPeldarex", "ConexiónPeldarex", "Integrated Security=False;Data Source=dbserver.example,49172;Initial Catalog=" +
+                        "CATALOGO_EJEMPLO;Persist Security Info=False", false));
             // These Connecting handlers build each procedure's SQL command just before it opens.
             // Registering them after the database is added means that when a source connects, its
             // connection name already resolves. Each source needs its own handler, or it runs

@@ -799,7 +799,7 @@ namespace Reports
             // Every SQL data source resolves its connection through the name "CONECCIONPELVINEX".
             // Renaming the database entry without renaming the sources' references leaves them
             // with no connection.
-            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("CONECCIONPELVINEX", "CONECCIONPELVINEX", "Initial Catalog=PELDAREX_7;Integrated Security=False;Password=<password>;User ID=sa;Data Source=reports-db.example,47945;Persist Security Info=False", false));
+            this.Dictionary.Databases.Add(new Stimulsoft.Report.Dictionary.StiSqlDatabase("CONECCIONPELVINEX", "CONECCIONPELVINEX", "Initial Catalog=PELDAREX_7;Integrated Security=False;Data Source=reports-db.example,47945;Persist Security Info=False", false));
             // Each data source's Connecting event runs a Get..._SqlCommand handler just before its
             // query opens. That lets the command text be built at run time, for example from
             // report variables, instead of being fixed at design time.
