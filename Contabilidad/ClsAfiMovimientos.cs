@@ -268,7 +268,7 @@ namespace Contabilidad
                         // The parameter names here must match those declared by
                         // sp_afiMovimientos_Upsert, since SQL Server binds stored procedure
                         // parameters by name.
-                        cmd.Parameters.AddWithValue("@ubicacinOrigen", UbicacionOrigen);
+                        cmd.Parameters.AddWithValue("@ubicacionOrigen", UbicacionOrigen);
                         cmd.Parameters.AddWithValue("@ubicacionDestino", UbicacionDestino);
                         // An unset FechaMovimiento is DateTime.MinValue, which SQL Server rejects
                         // for datetime, so Grabar would return false.

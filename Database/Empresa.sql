@@ -3304,19 +3304,19 @@ BEGIN
     FROM afiMovimientos WHERE id = @id AND (@idActivo = 0 OR idActivo = @idActivo)
 END
 GO
-CREATE PROCEDURE sp_afiMovimientos_Upsert @id INT, @idActivo INT, @ubicacinOrigen INT, @ubicacionDestino INT,
+CREATE PROCEDURE sp_afiMovimientos_Upsert @id INT, @idActivo INT, @ubicacionOrigen INT, @ubicacionDestino INT,
     @fechaMovimiento DATETIME, @responsable INT, @cantidadMov INT, @notas VARCHAR(300), @stock INT, @motivo INT
 AS
 BEGIN
     IF EXISTS (SELECT 1 FROM afiMovimientos WHERE id = @id)
-        UPDATE afiMovimientos SET idActivo = @idActivo, ubicacionOrigen = @ubicacinOrigen, ubicacionDestino = @ubicacionDestino,
+        UPDATE afiMovimientos SET idActivo = @idActivo, ubicacionOrigen = @ubicacionOrigen, ubicacionDestino = @ubicacionDestino,
             fechaMovimiento = @fechaMovimiento, responsable = @responsable, cantidadMovida = @cantidadMov, notas = @notas,
             stock = @stock, motivo = @motivo
         WHERE id = @id
     ELSE
         INSERT INTO afiMovimientos (id, idActivo, ubicacionOrigen, ubicacionDestino, fechaMovimiento, cantidadMovida, responsable,
             notas, stock, motivo)
-        VALUES (@id, @idActivo, @ubicacinOrigen, @ubicacionDestino, @fechaMovimiento, @cantidadMov, @responsable, @notas, @stock,
+        VALUES (@id, @idActivo, @ubicacionOrigen, @ubicacionDestino, @fechaMovimiento, @cantidadMov, @responsable, @notas, @stock,
             @motivo)
 END
 GO
