@@ -58,8 +58,8 @@ namespace Reports
         }
         public void Text150__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
-            // Passing GroupHeaderBand6 as the first argument limits the debit total to the current
-            // group of that band. The matching credit total is Text151. Text159 and Text160 do the
+            // The debit total of the business unit: Text150_Sum is reset in GroupHeaderBand5__BeginRender,
+            // whatever band is named here. The matching credit total is Text151. Text159 and Text160 do the
             // same for GroupHeaderBand7, and Text71 and Text72 for GroupHeaderBand3.
             e.Value = "#%#{Sum(GroupHeaderBand6,sp_conAnalisisUnidad.debe)}";
 

@@ -50,7 +50,6 @@ namespace Reports
 			this.Text32_Sum.CalcItem(sp_conAnalisisUnidad.haber);
 			this.Text33_Sum1.CalcItem(sp_conAnalisisUnidad.haber);
 			this.Text33_Sum2.CalcItem(sp_conAnalisisUnidad.debe);
-			this.Text67_Sum.CalcItem(sp_conAnalisisUnidad.haber);
 		}
 
 		public void Datasp_conAnalisisCtaCte__Rendering(object sender, System.EventArgs e)

@@ -877,9 +877,8 @@ namespace Reports
 		public void Text144__GetValue(object sender, StiGetValueEventArgs e)
 		{
 			// The sum is deferred with "#%#" and StoreToPrinted, so the subtotal is filled in only
-			// after the whole business-unit group has been rendered. The group named here,
-			// GroupHeaderBand5, decides the scope: naming GroupHeaderBand6 would total per account
-			// instead.
+			// after the whole account group has been rendered. Text144_Sum is reset in
+			// GroupHeaderBand6__BeginRender, so it totals one account, whatever group is named here.
 			e.Value = "#%#{Sum(GroupHeaderBand5,sp_conAnalisisUnidad.debe)}";
 			e.StoreToPrinted = true;
 		}
@@ -894,7 +893,7 @@ namespace Reports
 
 		public void Text145__GetValue(object sender, StiGetValueEventArgs e)
 		{
-			// Credit subtotal for the business-unit group, deferred the same way as the debit
+			// Credit subtotal for the account group, deferred the same way as the debit
 			// subtotal in Text144.
 			e.Value = "#%#{Sum(GroupHeaderBand5,sp_conAnalisisUnidad.haber)}";
 			e.StoreToPrinted = true;
