@@ -529,8 +529,10 @@ namespace Contabilidad
 
                 dynamic ListOSs = ObjCWMI.ExecQuery("Select * From Win32_Printer");
                 int i = 0;
+                ds_print = new string[0];
                 foreach (dynamic OS in ListOSs)
                 {
+                    Array.Resize(ref ds_print, i + 1);
                     ds_print[i] = NewLateBinding.LateGet(OS, null, "Name", new object[] { }, null, null, null).ToString();
                     i += 1;
                 }
