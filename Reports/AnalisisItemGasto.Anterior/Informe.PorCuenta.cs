@@ -249,7 +249,7 @@ namespace Reports
 		/// </summary>
 		public void Text81__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
 		{
-			e.Value = "#%#{Sum(GroupHeaderBand3,sp_conAnalisisItem.debe)}";
+			e.Value = "#%#{Sum(GroupHeaderBand2,sp_conAnalisisItem.debe)}";
 			e.StoreToPrinted = true;
 		}
 
@@ -259,7 +259,7 @@ namespace Reports
 		}
 		public void Text82__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
 		{
-			e.Value = "#%#{Sum(GroupHeaderBand3,sp_conAnalisisItem.haber)}";
+			e.Value = "#%#{Sum(GroupHeaderBand2,sp_conAnalisisItem.haber)}";
 			e.StoreToPrinted = true;
 		}
 
@@ -468,8 +468,6 @@ namespace Reports
             Text72_Sum.CalcItem(sp_conAnalisisItem.haber);
             Text74_Sum1.CalcItem(sp_conAnalisisItem.debe);
             Text74_Sum2.CalcItem(sp_conAnalisisItem.haber);
-            Text81_Sum.CalcItem(sp_conAnalisisItem.debe);
-            Text82_Sum.CalcItem(sp_conAnalisisItem.haber);
 		}
 
 		public void GroupHeaderBand1__Rendering(object sender, EventArgs e)
@@ -502,6 +500,8 @@ namespace Reports
 
 		public void GroupHeaderBand2__Rendering(object sender, EventArgs e)
 		{
+            Text81_Sum.CalcItem(sp_conAnalisisItem.debe);
+            Text82_Sum.CalcItem(sp_conAnalisisItem.haber);
             Text83_Sum1.CalcItem(sp_conAnalisisItem.debe);
             Text83_Sum2.CalcItem(sp_conAnalisisItem.haber);
 		}
