@@ -40,6 +40,7 @@ Partial Public Class Hechauka
               " SET @TIPOINFORMACION = 911 " & vbCrLf & _
               " SET @CODIGOFORMULARIO = 211 " & vbCrLf & _
               " SET @CODEMPRESA = " & codempresa & " " & vbCrLf & _
+              " SET @CODCLIENTEGENERAL = (SELECT ISNULL(CLIENTE,0) FROM VENTASCONFIG WHERE CODEMPRESA = @CODEMPRESA) " & vbCrLf & _
               " SELECT 1 AS TIPO, " & vbCrLf & _
               " RTRIM(LTRIM(CAST(YEAR(@FECHA2) AS VARCHAR(4)))) + REPLICATE('0', 2 - LEN(RTRIM(LTRIM(CAST(MONTH(@FECHA2) AS VARCHAR(2))))) ) + RTRIM(LTRIM(CAST(MONTH(@FECHA2) AS VARCHAR(2)))) AS PERIODO, " & vbCrLf & _
               " @TIPOREPORTE AS TIPOREPORTE, " & vbCrLf & _

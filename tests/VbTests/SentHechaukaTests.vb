@@ -8,7 +8,7 @@ Public Class SentHechaukaTests
     Public Sub New()
         Preparar()
         Ejecutar("DELETE FROM MAGICIVA WHERE CODCONCOMPRA = @p0", Emp)
-        For Each t As String In {"EMPRESA", "PROVEEDOR", "CONCOMPRAS", "TIPOCOMPROBANTE", "IVA"}
+        For Each t As String In {"EMPRESA", "PROVEEDOR", "CONCOMPRAS", "TIPOCOMPROBANTE", "IVA", "DEVOLUCION", "CLIENTES", "SUCURSAL", "MONEDA", "VENTASCONFIG"}
             Ejecutar("DELETE FROM " & t & " WHERE CODEMPRESA = @p0", Emp)
         Next
         Ejecutar("INSERT INTO EMPRESA(CODEMPRESA, NOMFANTASIA, NOMCONTRIBUYENTE, RUCCONTRIBUYENTE, NOMREPRESENTANTE, RUCREPRESENTANTE) VALUES (@p0, 'Sent', 'Comercial SA', '80012345-6', 'Ana Pérez', '1234567-8')", Emp)
@@ -39,6 +39,25 @@ Public Class SentHechaukaTests
     Public Sub LibroCompras211CabeceraSumaLasComprasDelMes()
         Dim cabecera As DataRow = New Hechauka2().CargarLibroCompras211(Emp, 1, "01/03/2024", "31/03/2024").Select("TIPO = 1")(0)
         Assert.Equal(100000D, CDec(cabecera("MONTOTOTAL")))
+    End Sub
+
+    <Fact>
+    Public Sub LibroCompras211DevolucionAlClienteGeneralVaConsolidada()
+        ' El cliente general de VENTASCONFIG tiene RUC propio: su devolución igual va como importes consolidados.
+        Ejecutar("INSERT INTO VENTASCONFIG(CODEMPRESA, CLIENTE) VALUES (@p0, @p0)", Emp)
+        Ejecutar("INSERT INTO CLIENTES(CODCLIENTE, CODEMPRESA, NUMCLIENTE, APELLIDO, NOMBRE, RUC) VALUES (@p0, @p0, '1', 'Cliente', 'General', '80000001-2')", Emp)
+        Ejecutar("INSERT INTO SUCURSAL(CODSUCURSAL, CODEMPRESA, NUMSUCURSAL, DESSUCURSAL) VALUES (@p0, @p0, '1', 'Central')", Emp)
+        Ejecutar("INSERT INTO MONEDA(CODMONEDA, CODEMPRESA, NUMMONEDA, DESMONEDA, PRIORIDAD) VALUES (@p0, @p0, 'GS', 'Guaranies', 1)", Emp)
+        Ejecutar("INSERT INTO DEVOLUCION(CODDEVOLUCION, CODEMPRESA, CODSUCURSAL, CODCOMPROBANTE, CODCLIENTE, CODMONEDA, NUMDEVOLUCION, FECHADEVOLUCION, COTIZACION1, TOTALEXENTA, ESTADO, TIMBRADO) " &
+                 "VALUES (@p0, @p0, @p0, @p0, @p0, @p0, '0010010000077', @p1, 1, 5000, 0, '12345678')", Emp, New Date(2024, 3, 12))
+        For Each dt As DataTable In {New Hechauka().CargarLibroCompras211_26_03_2015(Emp, 1, "01/03/2024", "31/03/2024", "", ""),
+                                     New Hechauka().CargarLibroCompras211(Emp, 1, "01/03/2024", "31/03/2024", "", ""),
+                                     New Hechauka2().CargarLibroCompras211(Emp, 1, "01/03/2024", "31/03/2024")}
+            Dim devolucion As DataRow = dt.Select("TIPODOCUMENTO = 3")(0)
+            Assert.Equal("44444401", devolucion("RUC"))
+            Assert.Equal("7", devolucion("DIGITOVERIFICADOR"))
+            Assert.Equal("Importes Consolidados", devolucion("NOMBRE"))
+        Next
     End Sub
 
 End Class
