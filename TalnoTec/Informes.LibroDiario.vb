@@ -317,8 +317,12 @@ Partial Public Class Informes
                 " AND (CAST(CONVERT(char(10), ASIE.FECGRA, 103) AS DATETIME)) BETWEEN (CAST(@Desde_Fecha AS DATETIME)) AND (CAST(@Hasta_Fecha AS DATETIME))"
         End Select
         sql = ""
+        ' cotizacion4 averages COTIZACION2 over the lines in the criterion's range (Desde2), the
+        ' rate used below for an entry whose own COTIZACION2 is 0 or null.
         sql = " SELECT ASIE.FECHAASIENTO AS FECHAASIENTO,   (d.codasiento) as codasiento,  (asie.numasiento) as numasiento, " & _
        "(asie.codmoneda) as codmoneda, ISNULL (asie.cotizacion1,0) AS cotizacion1, ISNULL (asie.cotizacion2,0) AS cotizacion2, " & _
+ " CAST (ISNULL ((SELECT AVG (COTIZACION2) FROM DETASIENTO D, PLANCUENTAS P, ASIENTOS ASIE " & vbCrLf & _
+ " WHERE P.CODPLANCUENTA = D.CODPLANCUENTA AND D.CODASIENTO = ASIE.CODASIENTO AND ASIE.CODEMPRESA = @EmpCodigo " & Desde2 & " ),0) AS FLOAT) AS cotizacion4, " & _
  "d.coddetasiento, p.numplancuenta, isnull(p.subcuenta,0) as subcuenta, isnull(rtrim(p.dessubcuenta),'') as dessubcuenta, " & vbCrLf & _
  " rtrim(p.desplancuenta) as desplancuenta, " & vbCrLf & _
  " rtrim(d.comentario) as comentario, (d.imported * asie.cotizacion1)   as importedinforme, d.imported, (d.importeh * asie.cotizacion1)  as importehinforme ,d.importeh " & vbCrLf & _
@@ -357,6 +361,7 @@ Partial Public Class Informes
             cmd.Parameters.AddWithValue("@Hasta", If(Hasta, ""))
             cmd.Parameters.AddWithValue("@Desde_Fecha", If(Desde_Fecha, ""))
             cmd.Parameters.AddWithValue("@Hasta_Fecha", If(Hasta_Fecha, ""))
+            cmd.Parameters.AddWithValue("@EmpCodigo", EmpCodigo)
             dar = cmd.ExecuteReader
             Try
                 cont = 0
