@@ -547,8 +547,8 @@ namespace Reports
         
         public void Text246__GetValue(object sender, Stimulsoft.Report.Events.StiGetValueEventArgs e)
         {
-            // Debe total scoped to the GroupHeaderBand21 group, so it restarts for each
-            // uni_negocio value.
+            // Debe total of one holder: Text246_Sum is reset in GroupHeaderBand17__BeginRender,
+            // whatever group is named here.
             e.Value = @"#%#{Sum(GroupHeaderBand21,sp_conAnalisisCtaCte.debe)}";
             e.StoreToPrinted = true;
         }
