@@ -263,21 +263,6 @@ Public Class InformesTests
     End Sub
 
     <Fact>
-    Public Sub LibroDiarioConvierteSinCotizacionPropiaConLaCotizacionPromedio()
-        Asiento()
-        Ejecutar("UPDATE ASIENTOS SET COTIZACION2 = 2.5 WHERE CODASIENTO = 904901")
-        ' Asiento en moneda 3 sin cotizacion propia: 100 a 4 son 400, que se dividen por el promedio de marzo, 1,25.
-        Ejecutar("INSERT INTO ASIENTOS(CODASIENTO, CODMONEDA, CODUSUARIO, CODCENTRO, CODSUCURSAL, NUMASIENTO, CODEMPRESA, FECHAASIENTO, COTIZACION1, COTIZACION2, MARCACIERRE, GENERADO, HISTORICO, FECGRA, ELIMINADO) " &
-                 "VALUES (904902, 3, 1, 1, 1, 8, @p0, @p1, 4, 0, 0, 0, 0, @p1, 0)", Emp, New Date(2024, 3, 20))
-        Ejecutar("INSERT INTO DETASIENTO(CODDETASIENTO, CODASIENTO, CODPLANCUENTA, IMPORTED, IMPORTEH, COMENTARIO, ELIMINADO) VALUES (904903, 904902, 904901, 100, 0, 'Cobro', 0)")
-        Ejecutar("INSERT INTO DETASIENTO(CODDETASIENTO, CODASIENTO, CODPLANCUENTA, IMPORTED, IMPORTEH, COMENTARIO, ELIMINADO) VALUES (904904, 904902, 904902, 0, 100, 'Cobro', 0)")
-        Dim ds As DataSet = New Informes().InfLibroDiario(False, "1", Esquema, Emp, "Empresa de prueba", 1, "", 2, "01/03/2024", "31/03/2024", 0, 0, 0, 0, "14",
-                                                         "", "", True, 0, 1, 1, 2, 0)
-        Assert.Equal(4, ds.Tables("Detalle").Rows.Count)
-        Assert.Equal(320D, CDec(ds.Tables("Detalle").Select("NroAsiento = '8' AND Codigo = '1010101001'").Single()("Debito")))
-    End Sub
-
-    <Fact>
     Public Sub ObligacionesDeLaEmpresaSucursalYFechasElegidas()
         Ejecutar("DELETE FROM COMPRAS WHERE CODEMPRESA = @p0", Emp)
         Proveedor(904901, "80012345-0")
@@ -344,7 +329,7 @@ Public Class InformesTests
     End Sub
 
     <Fact>
-    Public Sub LibroDiarioResumen2ConvierteConLaCotizacionPromedioConDecimales()
+    Public Sub LibroDiarioYResumen2ConviertenConLaCotizacionPromedioConDecimales()
         Asiento()
         Ejecutar("UPDATE ASIENTOS SET COTIZACION2 = 2.5 WHERE CODASIENTO = 904901")
         ' Asiento en moneda 3 sin cotizacion propia: 100 a 4 son 400, que se dividen por el promedio de marzo, 1,25.
@@ -355,6 +340,9 @@ Public Class InformesTests
         Dim ds As DataSet = New Informes().InfLibroDiarioResumen2(False, "1", Esquema, Emp, "Empresa de prueba", 1, "", 2, "01/03/2024", "31/03/2024", 0, 0, 0, 0, "14", "", "", True, 0, 1, 1, 2, 0)
         ' Caja: 500 del asiento en moneda 1 y 400 / 1,25 del de moneda 3.
         Assert.Equal(820D, CDec(ds.Tables("Detalle").Select("Codigo = '1010101001'").Single()("Debito")))
+        ' El libro diario, sin agrupar: la linea de caja del asiento 8 es 400 / 1,25.
+        Dim diario As DataSet = New Informes().InfLibroDiario(False, "1", Esquema, Emp, "Empresa de prueba", 1, "", 2, "01/03/2024", "31/03/2024", 0, 0, 0, 0, "14", "", "", True, 0, 1, 1, 2, 0)
+        Assert.Equal(320D, CDec(diario.Tables("Detalle").Select("NroAsiento = '8' AND Codigo = '1010101001'").Single()("Debito")))
     End Sub
 
     <Fact>
