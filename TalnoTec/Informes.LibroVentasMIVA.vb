@@ -262,14 +262,15 @@ Partial Public Class Informes
                                     Next
                                 Else
                                     ' With CODIVA set, the invoice header totals are used. All tax
-                                    ' goes to Numero2 and Numero7 is 0. MontoIva10 and MontoIva5
-                                    ' stay 0 on this path, so the Numero4 sum below adds only base
-                                    ' and exempt.
+                                    ' goes to Numero2 and Numero7 is 0. The header tax goes into
+                                    ' MontoIva10, so the Numero4 sum below adds it to base and
+                                    ' exempt.
                                     aux.Text = dar.Item("IMPUESTOSINF")
                                     aux.TextoSQL(aux.Text)
                                     fila.Item("Numero2") = Math.Round(aux.Text / FactorCambio, candecimales)
 
                                     MontoGrav = dar.Item("GRAVADASINF")
+                                    MontoIva10 = dar.Item("IMPUESTOSINF")
                                     fila.Item("Numero7") = 0
                                 End If
 
@@ -345,6 +346,7 @@ Partial Public Class Informes
                                 Else
                                     fila.Item("Numero2") = dar.Item("IMPUESTOS")
                                     MontoGrav = dar.Item("GRAVADAS")
+                                    MontoIva10 = dar.Item("IMPUESTOS")
                                     fila.Item("Numero7") = 0
                                 End If
 
@@ -431,6 +433,7 @@ Partial Public Class Informes
                                 fila.Item("Numero2") = Math.Round(aux.Text / FactorCambio, candecimales)
 
                                 MontoGrav = dar.Item("GRAVADASINF")
+                                MontoIva10 = dar.Item("IMPUESTOSINF")
                                 fila.Item("Numero7") = 0
                             End If
 
@@ -517,6 +520,7 @@ Partial Public Class Informes
                             Else
                                 fila.Item("Numero2") = dar.Item("IMPUESTOS")
                                 MontoGrav = dar.Item("GRAVADAS")
+                                MontoIva10 = dar.Item("IMPUESTOS")
                                 fila.Item("Numero7") = 0
                             End If
 
@@ -597,6 +601,7 @@ Partial Public Class Informes
                                     fila.Item("Numero2") = aux.Text
 
                                     MontoGrav = dar.Item("GRAVADASINF")
+                                    MontoIva10 = dar.Item("IMPUESTOSINF")
                                     fila.Item("Numero7") = 0
                                 End If
 
@@ -688,6 +693,7 @@ Partial Public Class Informes
                                     fila.Item("Numero2") = Math.Round(aux.Text / tempCotizacion2, candecimales)
 
                                     MontoGrav = dar.Item("GRAVADASINF")
+                                    MontoIva10 = dar.Item("IMPUESTOSINF")
                                     fila.Item("Numero7") = 0
                                 End If
 
@@ -792,6 +798,7 @@ Partial Public Class Informes
 
                                     fila.Item("Numero7") = 0
                                     MontoGrav = dar.Item("GRAVADASINF")
+                                    MontoIva10 = dar.Item("IMPUESTOSINF")
                                 End If
 
                                 aux.Text = 0
@@ -945,6 +952,7 @@ Partial Public Class Informes
                                 fila.Item("Numero2") = Math.Round(aux.Text / FactorCambio, candecimales)
 
                                 MontoGrav = dar.Item("GRAVADASINF")
+                                MontoIva10 = dar.Item("IMPUESTOSINF")
                                 fila.Item("Numero7") = 0
                             End If
 
@@ -1038,6 +1046,7 @@ Partial Public Class Informes
                             Else
                                 fila.Item("Numero2") = dar.Item("IMPUESTOS")
                                 MontoGrav = dar.Item("GRAVADAS")
+                                MontoIva10 = dar.Item("IMPUESTOS")
                                 fila.Item("Numero7") = 0
                             End If
 
@@ -1128,6 +1137,7 @@ Partial Public Class Informes
                                     fila.Item("Numero2") = aux.Text
 
                                     MontoGrav = dar.Item("GRAVADASINF")
+                                    MontoIva10 = dar.Item("IMPUESTOSINF")
                                     fila.Item("Numero7") = 0
                                 End If
 
@@ -1222,6 +1232,7 @@ Partial Public Class Informes
                                     fila.Item("Numero2") = Math.Round(aux.Text / tempCotizacion2, candecimales)
 
                                     MontoGrav = Math.Round(CDec(dar.Item("GRAVADASINF")) / tempCotizacion2, candecimales)
+                                    MontoIva10 = Math.Round(CDec(dar.Item("IMPUESTOSINF")) / tempCotizacion2, candecimales)
                                     fila.Item("Numero7") = 0
                                 End If
                                 aux1.Text = 0

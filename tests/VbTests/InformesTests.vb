@@ -86,6 +86,13 @@ Public Class InformesTests
     End Sub
 
     <Fact>
+    Public Sub LibroVentasMIVASumaElIvaDeLaCabecera()
+        ' Venta en moneda 1 con el IVA en la cabecera (CODIVA): base 1000, IVA 100 y exenta 50.
+        Venta(904933, 1, 1, CStr(Emp), 1000, 100, 50)
+        Assert.Equal(1150D, CDec(LibroVentasMIVA(0)("Numero4")))
+    End Sub
+
+    <Fact>
     Public Sub SaldoSinFactorDeCambio()
         Asiento()
         Dim saldos As Decimal() = New Informes().Saldo("101", Emp, 1, "01/01/2024", "31/12/2024", "1", "2", "3", "4", "5", "6", "7", "8", 0, 0, 0, 0)
