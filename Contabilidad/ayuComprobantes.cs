@@ -359,7 +359,7 @@ namespace Contabilidad
 			if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape)
 			{
 
-				if (dgvAyuda.RowCount > 0) {
+				if (e.KeyCode == Keys.Return && dgvAyuda.RowCount > 0) {
 					DataGridViewRow f = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
 					MdlVariables.retornoInteger = Conversions.ToLong(f.Cells[0].Value);
 					MdlVariables.retornoString = Conversions.ToString(f.Cells[1].Value);

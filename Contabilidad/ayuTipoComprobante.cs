@@ -339,7 +339,7 @@ namespace Contabilidad
 		{
 			if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape)
 			{
-				if (dgvAyuda.RowCount > 0 && dgvAyuda.CurrentRow != null)
+				if (e.KeyCode == Keys.Return && dgvAyuda.RowCount > 0 && dgvAyuda.CurrentRow != null)
 				{
 					DataGridViewRow fila = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
 					MdlVariables.retornoInteger = Conversions.ToLong(fila.Cells[0].Value);

@@ -276,7 +276,7 @@ namespace Contabilidad
         {
             if (dgvAyuda.RowCount > 0)
             {
-                if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape)
+                if (e.KeyCode == Keys.Return)
                 {
                     DataGridViewRow unaFila = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
                     MdlVariables.retornoString = Conversions.ToString(unaFila.Cells["numero"].Value);
@@ -286,6 +286,8 @@ namespace Contabilidad
                     this.Tag = unaFila;
                     this.Close();
                 }
+                else if (e.KeyCode == Keys.Escape)
+                    this.Close();
             }
         }
         private void ButtonX5_Click(Object sender, System.EventArgs e)

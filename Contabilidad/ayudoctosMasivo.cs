@@ -443,9 +443,8 @@ namespace Contabilidad
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                // Return or Escape in a non-empty grid closes the form with the current row stored
-                // in Tag and in the shared return variables. Escape is not a cancel here: it also
-                // returns a row.
+                // Return in a non-empty grid closes the form with the current row stored in Tag and
+                // in the shared return variables; Escape closes it leaving them as they were.
                 KeyPressEventHandler eventHandler = dgvAyuda_KeyPress;
                 DataGridViewCellEventHandler eventHandler1 = dgvAyuda_CellDoubleClick;
                 KeyEventHandler eventHandler2 = dgvAyuda_KeyDown;

@@ -140,6 +140,30 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void AyudaDeTiposDeComprobanteCerradaConEscapeNoEligeNinguno()
+        {
+            string puerto = Environment.GetEnvironmentVariable("SQLSERVER_PORT");
+            MdlVariables.mi_Servidor = "127.0.0.1," + (string.IsNullOrEmpty(puerto) ? "14330" : puerto);
+            MdlVariables.bdempresa = "PELDAREX_760000000";
+            MdlVariables.usuario = "sa";
+            MdlVariables.pass = "peldarex";
+            SentBaseDatos.Ejecutar("DELETE FROM conTipoComprobante WHERE codigo = 991");
+            SentBaseDatos.Ejecutar("INSERT INTO conTipoComprobante (codigo, descripcion) VALUES (991, 'AJUSTE')");
+            // Como FrmTipoComprobante.TxtCodigo_ButtonCustomClick: el retorno en 0, y 0 al volver si no se eligio.
+            MdlVariables.retornoInteger = 0;
+            using (var ayuda = new ayuTipoComprobante())
+            {
+                ayuda.Show();
+                var grilla = Campo<System.Windows.Forms.DataGridView>(ayuda, "dgvAyuda");
+                Assert.NotNull(grilla.CurrentRow);
+                Llamar(ayuda, "dgvAyuda_KeyDown", grilla, new System.Windows.Forms.KeyEventArgs(System.Windows.Forms.Keys.Escape));
+                Assert.True(ayuda.IsDisposed);
+            }
+            Assert.Equal(0L, MdlVariables.retornoInteger);
+            SentBaseDatos.Ejecutar("DELETE FROM conTipoComprobante WHERE codigo = 991");
+        }
+
+        [Fact]
         public void BancoSeCreaCambiaYElimina()
         {
             SentBaseDatos.Ejecutar("DELETE FROM cobMisBancos WHERE codban = 991");
