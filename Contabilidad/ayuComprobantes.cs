@@ -306,12 +306,12 @@ namespace Contabilidad
 
 				string var_codcomp = Conversions.ToString(0); ;
 				string var_ctroCosto = "";
-				fecha = DateAndTime.DateSerial(1, 1, 1900).ToString();
+				fecha = DateAndTime.DateSerial(1900, 1, 1).ToString();
 
 
 				switch (Colname)
 				{
-					case "Numero":
+					case "numero":
 						var_codcomp = Strings.Trim(txtBuscar.Text);
 						break;
 					case "fecha":
@@ -322,10 +322,13 @@ namespace Contabilidad
 						break;
 				}
 
-				sqlconsulta = "sp_conComprobantes_Sel_All " + Conversions.ToString(periodo) + "," + Conversions.ToString(tipo);
+				sqlconsulta = "sp_conComprobantes_Sel_All " + Conversions.ToString(periodo) + "," + Conversions.ToString(tipo) + ",@numero,@fecha,@glosa";
 
 				//RESCATO DATOS
 				SqlCommand comando = new SqlCommand(sqlconsulta, conequipo);
+				comando.Parameters.AddWithValue("@numero", var_codcomp);
+				comando.Parameters.AddWithValue("@fecha", Conversions.ToDate(fecha));
+				comando.Parameters.AddWithValue("@glosa", var_ctroCosto);
 				SqlDataAdapter data = new SqlDataAdapter();
 				data.SelectCommand = comando;
 				DataSet DS = new DataSet();

@@ -2285,6 +2285,20 @@ BEGIN
     ORDER BY c.linea
 END
 GO
+-- The vouchers of a type for the help ayuComprobantes, one row each with its debit total: of the period (0: every
+-- period), narrowed by the help's search on the number (0: any), the date (1900-01-01: any) or the gloss (empty: any).
+CREATE PROCEDURE sp_conComprobantes_Sel_All @periodo INT, @tipo INT, @numero INT = 0, @fecha DATETIME = '19000101',
+    @glosa VARCHAR(200) = ''
+AS
+BEGIN
+    SELECT numero, MAX(fecha) AS fecha, SUM(debe) AS debe, SUM(haber) AS haber, MAX(glosa) AS glosa, MAX(loging) AS loging
+    FROM conComprobantes
+    WHERE tipo = @tipo AND (@periodo = 0 OR periodo = @periodo) AND (@numero = 0 OR numero = @numero)
+      AND (@fecha = '19000101' OR CONVERT(DATE, fecha) = CONVERT(DATE, @fecha)) AND ISNULL(glosa, '') LIKE '%' + @glosa + '%'
+    GROUP BY periodo, numero
+    ORDER BY periodo, numero
+END
+GO
 -- The lines of the last deletion of a voucher.
 CREATE PROCEDURE sp_conComprobantesDeleted_Sel @tipo INT, @numero INT, @periodo INT
 AS
