@@ -138,6 +138,9 @@ namespace Contabilidad
             if (e.KeyChar == (char)Keys.Return)
             {
                 FILTRAR();
+                foreach (DataRow r0 in ((DataTable)dgvAyuda.DataSource).Select())
+                    if (!r0[Conversions.ToInteger(colum)].ToString().ToUpper().Contains(Strings.Trim(txtBuscar.Text)))
+                        r0.Table.Rows.Remove(r0);
                 Pn_Buscar.Visible = false;
             }
         }

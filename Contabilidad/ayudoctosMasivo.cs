@@ -418,7 +418,8 @@ namespace Contabilidad
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                // Pressing Return in the search box reruns FILTRAR and hides the search panel.
+                // Pressing Return in the search box reruns FILTRAR, keeps the rows whose chosen column
+                // holds the typed text and hides the search panel.
                 // Typing a printable key in the grid opens this box preloaded with that character.
                 KeyPressEventHandler eventHandler = txtBuscar_KeyPress;
                 if (_txtBuscar != null)
