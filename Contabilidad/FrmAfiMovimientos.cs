@@ -2629,9 +2629,10 @@ namespace Contabilidad
                             objAfiStock.FechaUltimaActualizacion = DateAndTime.Now;
                             if (objAfiStock.Grabar())
                             {
-                                // This Leer runs on the same object without resetting Id or
-                                // Ubicacion. It therefore reads the row just written for the
-                                // origin, not one for the destination.
+                                // As above, Id 0 and the destination make Leer look up the
+                                // destination row, not the origin row just written.
+                                objAfiStock.Id = 0;
+                                objAfiStock.Ubicacion = objAfiMovimiento.UbicacionDestino;
                                 if (objAfiStock.Leer())
                                 {
                                     objAfiStock.CantidadDisponible = Conversions.ToInteger(TxbDestinoStock.Text) + objAfiMovimiento.Cantidad;

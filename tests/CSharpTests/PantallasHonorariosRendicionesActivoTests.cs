@@ -426,6 +426,29 @@ namespace CSharpTests
             });
         }
         [Fact]
+        public void MovimientoNuevoSinFilaDeStockEnElOrigenGrabaElOrigenYElDestinoConMensaje()
+        {
+            EnPantalla(() =>
+            {
+                Ejecutar("DELETE FROM afiMovimientos; DELETE FROM afiStock; DELETE FROM afiBienes; DELETE FROM afiUbicaciones WHERE id IN (81, 82)");
+                Ejecutar("INSERT INTO afiUbicaciones (id, nombre, sucursal, tipoUbicacion) VALUES (81, 'SALA 1', 0, 0), (82, 'SALA 2', 0, 0)");
+                Ejecutar("INSERT INTO afiBienes (id, nombre, fechaCompra, costoCompra, grupo, ubicacion) VALUES (1, 'SILLA', '20320201', 30000, 1, 81)");
+                // 1 de las 3 sillas que muestra la sala 1, que aun no tiene fila de stock del bien
+                var frm = new FrmAfiMovimientos();
+                Campo<TextBox>(frm, "TxbID").Text = "*";
+                Campo<TextBox>(frm, "TxbIDActivo").Text = "1";
+                Campo<TextBox>(frm, "TxbUbiOrigen").Text = "81";
+                Campo<TextBox>(frm, "TxbOrigenStock").Text = "3";
+                Campo<TextBox>(frm, "TxbUbiDestino").Text = "82";
+                Campo<TextBox>(frm, "TxbDestinoStock").Text = "0";
+                Campo<TextBox>(frm, "TxbCantidad").Text = "1";
+                Campo<TextBox>(frm, "TxbResponsable").Text = "1";
+                Llamar(frm, "Grabar");
+                Func<int, int> stock = ubicacion => Convert.ToInt32(Ejecutar("SELECT cantidadDisponible FROM afiStock WHERE idActivo = 1 AND ubicacion = @p0", ubicacion));
+                Assert.Equal(new[] { 2, 1 }, new[] { stock(81), stock(82) });
+            });
+        }
+        [Fact]
         public void PlanillaMineducPreguntaUnaVezCreaSuFormatoYLoImprimeConLosBienes()
         {
             EnPantalla(() =>
