@@ -173,7 +173,7 @@ Partial Public Class Informes
                                 ' column Numero2, and Numero7 is 0.
                                 If IsDBNull(dar.Item("CODIVA")) = True Then
                                     ' The result is read from its table named "Table", one row per
-                                    ' rate, with PORCENTAJEIVA, IMPORTE and COHEFICIENTE. dt is
+                                    ' VAT line, with PORCENTAJEIVA, IMPORTE and COHEFICIENTE. dt is
                                     ' replaced for every voucher that takes this path.
                                     dt = obj1.DsRecorrerDescripcionMIVAMC("", dar.Item("CODCONVENTAS"))
                                     Dim i As Decimal = 0
@@ -187,6 +187,7 @@ Partial Public Class Informes
                                     ' and its vGravadaTotal stays 0.
                                     If dt.Tables("Table").Rows.Count > 0 Then
                                         For i = 0 To dt.Tables("Table").Rows.Count - 1
+                                            vGravada = 0
                                             vImporteIva = 0
                                             ' PORCENTAJEIVA is held as a String. Comparing it with
                                             ' 10 or 5 converts it to a number, so "10.00" also
@@ -208,7 +209,7 @@ Partial Public Class Informes
                                                 ' candecimales must be within what Math.Round
                                                 ' accepts (0 to 15 for Double, 0 to 28 for Decimal),
                                                 ' or it throws.
-                                                vImpuesto10 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                                vImpuesto10 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                                 vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                                 aux.Text = Math.Round(vImpuesto10, candecimales)
                                                 aux.TextoSQL(aux.Text)
@@ -223,7 +224,7 @@ Partial Public Class Informes
                                             End If
                                             '****************************Impuestos al 5% **************************************************
                                             If vPorcIva = 5 Then
-                                                vImpuesto5 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                                vImpuesto5 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                                 vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                                 aux.Text = Math.Round(vImpuesto5, candecimales)
                                                 aux.TextoSQL(aux.Text)
@@ -282,13 +283,14 @@ Partial Public Class Informes
                                     vGravada = 0
                                     If dt.Tables("Table").Rows.Count > 0 Then
                                         For i = 0 To dt.Tables("Table").Rows.Count - 1
+                                            vGravada = 0
                                             Dim vPorcIva As String = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                             vImporteIva = dt.Tables("Table").Rows(i).Item("IMPORTE")
                                             vCohe = dt.Tables("Table").Rows(i).Item("COHEFICIENTE")
                                             vPorcentaje = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                             '****************************Impuestos al 10% **************************************************
                                             If vPorcIva = 10 Then
-                                                vImpuesto10 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                                vImpuesto10 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                                 vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                                 row.Item("Numero2") = Math.Round(vImpuesto10, candecimales)
                                                 If IsDBNull(row.Item("Numero7")) = True Then
@@ -297,7 +299,7 @@ Partial Public Class Informes
                                             End If
                                             '****************************Impuesto al 5% **************************************************
                                             If vPorcIva = 5 Then
-                                                vImpuesto5 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                                vImpuesto5 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                                 vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                                 row.Item("Numero7") = Math.Round(vImpuesto5, candecimales)
                                                 If IsDBNull(row.Item("Numero2")) = True Then
@@ -341,13 +343,14 @@ Partial Public Class Informes
                                 Dim vMsg As Boolean = False
                                 If dt.Tables("Table").Rows.Count > 0 Then
                                     For i = 0 To dt.Tables("Table").Rows.Count - 1
+                                        vGravada = 0
                                         Dim vPorcIva As String = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                         vImporteIva = dt.Tables("Table").Rows(i).Item("IMPORTE")
                                         vCohe = dt.Tables("Table").Rows(i).Item("COHEFICIENTE")
                                         vPorcentaje = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                         '****************************Impuestos al 10% **************************************************
                                         If vPorcIva = 10 Then
-                                            vImpuesto10 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                            vImpuesto10 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                             vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                             aux.Text = Math.Round(vImpuesto10, candecimales)
                                             aux.TextoSQL(aux.Text)
@@ -358,7 +361,7 @@ Partial Public Class Informes
                                         End If
                                         '****************************Impuesto al 5% **************************************************
                                         If vPorcIva = 5 Then
-                                            vImpuesto5 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                            vImpuesto5 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                             vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                             aux.Text = Math.Round(vImpuesto5, candecimales)
                                             aux.TextoSQL(aux.Text)
@@ -414,13 +417,14 @@ Partial Public Class Informes
                                 Dim vMsg As Boolean = False
                                 If dt.Tables("Table").Rows.Count > 0 Then
                                     For i = 0 To dt.Tables("Table").Rows.Count - 1
+                                        vGravada = 0
                                         Dim vPorcIva As String = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                         vImporteIva = dt.Tables("Table").Rows(i).Item("IMPORTE")
                                         vCohe = dt.Tables("Table").Rows(i).Item("COHEFICIENTE")
                                         vPorcentaje = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                         '****************************Impuestos al 10% **************************************************
                                         If vPorcIva = 10 Then
-                                            vImpuesto10 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                            vImpuesto10 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                             vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                             row.Item("Numero2") = Math.Round(vImpuesto10, candecimales)
                                             If IsDBNull(row.Item("Numero7")) = True Then
@@ -429,7 +433,7 @@ Partial Public Class Informes
                                         End If
                                         '****************************Impuesto al 5% **************************************************
                                         If vPorcIva = 5 Then
-                                            vImpuesto5 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                            vImpuesto5 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                             vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                             row.Item("Numero7") = Math.Round(vImpuesto5, candecimales)
                                             If IsDBNull(row.Item("Numero2")) = True Then
@@ -476,13 +480,14 @@ Partial Public Class Informes
                                     Dim vMsg As Boolean = False
                                     If dt.Tables("Table").Rows.Count > 0 Then
                                         For i = 0 To dt.Tables("Table").Rows.Count - 1
+                                            vGravada = 0
                                             Dim vPorcIva As String = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                             vImporteIva = dt.Tables("Table").Rows(i).Item("IMPORTE")
                                             vCohe = dt.Tables("Table").Rows(i).Item("COHEFICIENTE")
                                             vPorcentaje = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                             '****************************Impuestos al 10% **************************************************
                                             If vPorcIva = 10 Then
-                                                vImpuesto10 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                                vImpuesto10 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                                 vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                                 aux.Text = Math.Round(vImpuesto10, candecimales)
                                                 aux.TextoSQL(aux.Text)
@@ -493,7 +498,7 @@ Partial Public Class Informes
                                             End If
                                             '****************************Impuesto al 5% **************************************************
                                             If vPorcIva = 5 Then
-                                                vImpuesto5 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                                vImpuesto5 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                                 vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                                 aux.Text = Math.Round(vImpuesto5, candecimales)
                                                 aux.TextoSQL(aux.Text)
@@ -546,13 +551,14 @@ Partial Public Class Informes
                                     Dim vMsg As Boolean = False
                                     If dt.Tables("Table").Rows.Count > 0 Then
                                         For i = 0 To dt.Tables("Table").Rows.Count - 1
+                                            vGravada = 0
                                             Dim vPorcIva As String = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                             vImporteIva = dt.Tables("Table").Rows(i).Item("IMPORTE")
                                             vCohe = dt.Tables("Table").Rows(i).Item("COHEFICIENTE")
                                             vPorcentaje = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                             '****************************Impuestos al 10% **************************************************
                                             If vPorcIva = 10 Then
-                                                vImpuesto10 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                                vImpuesto10 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                                 vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                                 aux.Text = Math.Round(vImpuesto10, candecimales)
                                                 aux.TextoSQL(aux.Text)
@@ -563,7 +569,7 @@ Partial Public Class Informes
                                             End If
                                             '****************************Impuesto al 5% **************************************************
                                             If vPorcIva = 5 Then
-                                                vImpuesto5 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                                vImpuesto5 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                                 vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                                 aux.Text = Math.Round(vImpuesto5, candecimales)
                                                 aux.TextoSQL(aux.Text)
@@ -619,13 +625,14 @@ Partial Public Class Informes
                                     Dim vMsg As Boolean = False
                                     If dt.Tables("Table").Rows.Count > 0 Then
                                         For i = 0 To dt.Tables("Table").Rows.Count - 1
+                                            vGravada = 0
                                             Dim vPorcIva As String = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                             vImporteIva = dt.Tables("Table").Rows(i).Item("IMPORTE")
                                             vCohe = dt.Tables("Table").Rows(i).Item("COHEFICIENTE")
                                             vPorcentaje = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                             '****************************Impuestos al 10% **************************************************
                                             If vPorcIva = 10 Then
-                                                vImpuesto10 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                                vImpuesto10 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                                 vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                                 aux.Text = Math.Round(vImpuesto10, candecimales)
                                                 aux.TextoSQL(aux.Text)
@@ -636,7 +643,7 @@ Partial Public Class Informes
                                             End If
                                             '****************************Impuesto al 5% **************************************************
                                             If vPorcIva = 5 Then
-                                                vImpuesto5 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                                vImpuesto5 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                                 vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                                 aux.Text = Math.Round(vImpuesto5, candecimales)
                                                 aux.TextoSQL(aux.Text)
@@ -689,13 +696,14 @@ Partial Public Class Informes
                                     Dim vMsg As Boolean = False
                                     If dt.Tables("Table").Rows.Count > 0 Then
                                         For i = 0 To dt.Tables("Table").Rows.Count - 1
+                                            vGravada = 0
                                             Dim vPorcIva As String = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                             vImporteIva = dt.Tables("Table").Rows(i).Item("IMPORTE")
                                             vCohe = dt.Tables("Table").Rows(i).Item("COHEFICIENTE")
                                             vPorcentaje = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                             '****************************Impuestos al 10% **************************************************
                                             If vPorcIva = 10 Then
-                                                vImpuesto10 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                                vImpuesto10 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                                 vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                                 row.Item("Numero2") = Math.Round(vImpuesto10, candecimales)
                                                 If IsDBNull(row.Item("Numero7")) = True Then
@@ -704,7 +712,7 @@ Partial Public Class Informes
                                             End If
                                             '****************************Impuesto al 5% **************************************************
                                             If vPorcIva = 5 Then
-                                                vImpuesto5 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                                vImpuesto5 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                                 vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                                 row.Item("Numero7") = Math.Round(vImpuesto5, candecimales)
                                                 If IsDBNull(row.Item("Numero2")) = True Then
@@ -743,13 +751,14 @@ Partial Public Class Informes
                                 Dim vMsg As Boolean = False
                                 If dt.Tables("Table").Rows.Count > 0 Then
                                     For i = 0 To dt.Tables("Table").Rows.Count - 1
+                                        vGravada = 0
                                         Dim vPorcIva As String = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                         vImporteIva = dt.Tables("Table").Rows(i).Item("IMPORTE")
                                         vCohe = dt.Tables("Table").Rows(i).Item("COHEFICIENTE")
                                         vPorcentaje = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                         '****************************Impuestos al 10% **************************************************
                                         If vPorcIva = 10 Then
-                                            vImpuesto10 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                            vImpuesto10 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                             vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                             aux.Text = Math.Round(vImpuesto10, candecimales)
                                             aux.TextoSQL(aux.Text)
@@ -760,7 +769,7 @@ Partial Public Class Informes
                                         End If
                                         '****************************Impuesto al 5% **************************************************
                                         If vPorcIva = 5 Then
-                                            vImpuesto5 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                            vImpuesto5 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                             vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                             aux.Text = Math.Round(vImpuesto5, candecimales)
                                             aux.TextoSQL(aux.Text)
@@ -819,6 +828,7 @@ Partial Public Class Informes
                                 Dim vMsg As Boolean = False
                                 If dt.Tables("Table").Rows.Count > 0 Then
                                     For i = 0 To dt.Tables("Table").Rows.Count - 1
+                                        vGravada = 0
                                         Dim vPorcIva As String = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                         vImporteIva = dt.Tables("Table").Rows(i).Item("IMPORTE")
                                         vCohe = dt.Tables("Table").Rows(i).Item("COHEFICIENTE")
@@ -827,7 +837,7 @@ Partial Public Class Informes
                                         If vPorcIva = 10 Then
                                             ' IMPORTE is used as stored here, without COTIZACION1,
                                             ' unlike the matching ACCION 2 branch.
-                                            vImpuesto10 = Math.Round(vImporteIva / vCohe * vPorcentaje / 100, candecimales)
+                                            vImpuesto10 += Math.Round(vImporteIva / vCohe * vPorcentaje / 100, candecimales)
                                             vGravada = Math.Round(vImporteIva / vCohe, candecimales)
                                             row.Item("Numero2") = Math.Round(vImpuesto10, candecimales)
                                             If IsDBNull(row.Item("Numero7")) = True Then
@@ -836,7 +846,7 @@ Partial Public Class Informes
                                         End If
                                         '****************************Impuesto al 5% **************************************************
                                         If vPorcIva = 5 Then
-                                            vImpuesto5 = Math.Round(vImporteIva / vCohe * vPorcentaje / 100, candecimales)
+                                            vImpuesto5 += Math.Round(vImporteIva / vCohe * vPorcentaje / 100, candecimales)
                                             vGravada = Math.Round(vImporteIva / vCohe, candecimales)
                                             row.Item("Numero7") = Math.Round(vImpuesto5, candecimales)
                                             If IsDBNull(row.Item("Numero2")) = True Then
@@ -874,13 +884,14 @@ Partial Public Class Informes
                                     Dim vMsg As Boolean = False
                                     If dt.Tables("Table").Rows.Count > 0 Then
                                         For i = 0 To dt.Tables("Table").Rows.Count - 1
+                                            vGravada = 0
                                             Dim vPorcIva As String = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                             vImporteIva = dt.Tables("Table").Rows(i).Item("IMPORTE")
                                             vCohe = dt.Tables("Table").Rows(i).Item("COHEFICIENTE")
                                             vPorcentaje = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                             '****************************Impuestos al 10% **************************************************
                                             If vPorcIva = 10 Then
-                                                vImpuesto10 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                                vImpuesto10 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                                 vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                                 aux.Text = Math.Round(vImpuesto10, candecimales)
                                                 aux.TextoSQL(aux.Text)
@@ -891,7 +902,7 @@ Partial Public Class Informes
                                             End If
                                             '****************************Impuesto al 5% **************************************************
                                             If vPorcIva = 5 Then
-                                                vImpuesto5 = Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
+                                                vImpuesto5 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
                                                 vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
                                                 aux.Text = Math.Round(vImpuesto5, candecimales)
                                                 aux.TextoSQL(aux.Text)
@@ -946,6 +957,7 @@ Partial Public Class Informes
                                     Dim vMsg As Boolean = False
                                     If dt.Tables("Table").Rows.Count > 0 Then
                                         For i = 0 To dt.Tables("Table").Rows.Count - 1
+                                            vGravada = 0
                                             Dim vPorcIva As String = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                             vImporteIva = dt.Tables("Table").Rows(i).Item("IMPORTE")
                                             vCohe = dt.Tables("Table").Rows(i).Item("COHEFICIENTE")
@@ -957,7 +969,7 @@ Partial Public Class Informes
                                                 ' For example, IMPORTE 770000, tempCotizacion2 7000,
                                                 ' COHEFICIENTE 1.1 and rate 10 give a base of 100
                                                 ' and a tax of 10.
-                                                vImpuesto10 = Math.Round(vImporteIva / tempCotizacion2 / vCohe * vPorcentaje / 100, candecimales)
+                                                vImpuesto10 += Math.Round(vImporteIva / tempCotizacion2 / vCohe * vPorcentaje / 100, candecimales)
                                                 vGravada = Math.Round(vImporteIva / tempCotizacion2 / vCohe, candecimales)
                                                 aux.Text = vImpuesto10
                                                 aux.TextoSQL(aux.Text)
@@ -968,7 +980,7 @@ Partial Public Class Informes
                                             End If
                                             '****************************Impuesto al 5% **************************************************
                                             If vPorcIva = 5 Then
-                                                vImpuesto5 = Math.Round(vImporteIva / tempCotizacion2 / vCohe * vPorcentaje / 100, candecimales)
+                                                vImpuesto5 += Math.Round(vImporteIva / tempCotizacion2 / vCohe * vPorcentaje / 100, candecimales)
                                                 vGravada = Math.Round(vImporteIva / tempCotizacion2 / vCohe, candecimales)
                                                 aux.Text = Math.Round(vImpuesto5, candecimales)
                                                 aux.TextoSQL(aux.Text)

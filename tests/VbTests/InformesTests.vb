@@ -361,6 +361,18 @@ Public Class InformesTests
     End Sub
 
     <Fact>
+    Public Sub LibroVentasMIMCSumaElIvaDeCadaLinea()
+        ' Dos lineas al 10% y una exenta (0%) en MAGICIVA, como en el libro de ventas MIVA.
+        Ejecutar("INSERT INTO IVA(CODIVA, CODEMPRESA, NUMIVA, DESIVA, PORCENTAJEIVA, COHEFICIENTE) VALUES (904990, @p0, 'EX', 'Exenta', 0, 1)", Emp)
+        Venta(904943, 1, 1, "NULL", 1500, 150, 200)
+        Ejecutar("INSERT INTO MAGICIVA(CODCONVENTAS, CODIVA, IMPORTE, IMPUESTO) VALUES (904943, @p0, 1100, 100)", Emp)
+        Ejecutar("INSERT INTO MAGICIVA(CODCONVENTAS, CODIVA, IMPORTE, IMPUESTO) VALUES (904943, @p0, 550, 50)", Emp)
+        Ejecutar("INSERT INTO MAGICIVA(CODCONVENTAS, CODIVA, IMPORTE, IMPUESTO) VALUES (904943, 904990, 200, 0)")
+        Dim fila As DataRow = New Informes().InfLibroVentasMIMC(Esquema, Emp, "Empresa de prueba", 1, "", "01/03/2024", "31/03/2024", 0, True, 1, False, 0, 0, 0, 0, "14", 0, 0, 1, 1, 0).Tables("Detalle").Rows(0)
+        Assert.Equal({1500D, 150D, 1850D}, {CDec(fila("Numero1")), CDec(fila("Numero2")), CDec(fila("Numero4"))})
+    End Sub
+
+    <Fact>
     Public Sub LibroVentasMIMCConFactorDeCambioLeeLaBaseConPuntoDecimal()
         ' Venta en moneda 2 a 7000, informe en moneda 2 con factor 7000: base 1000 e IVA 100.
         Venta(904942, 2, 7000, CStr(Emp), 1000, 100, 0)
