@@ -424,8 +424,8 @@ Partial Public Class Informes
                                         vPorcentaje = dt.Tables("Table").Rows(i).Item("PORCENTAJEIVA")
                                         '****************************Impuestos al 10% **************************************************
                                         If vPorcIva = 10 Then
-                                            vImpuesto10 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
-                                            vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
+                                            vImpuesto10 += Math.Round(vImporteIva / vCohe * vPorcentaje / 100, candecimales)
+                                            vGravada = Math.Round(vImporteIva / vCohe, candecimales)
                                             row.Item("Numero2") = Math.Round(vImpuesto10, candecimales)
                                             If IsDBNull(row.Item("Numero7")) = True Then
                                                 row.Item("Numero7") = 0
@@ -433,8 +433,8 @@ Partial Public Class Informes
                                         End If
                                         '****************************Impuesto al 5% **************************************************
                                         If vPorcIva = 5 Then
-                                            vImpuesto5 += Math.Round((((vImporteIva * dar.Item("COTIZACION1")) / vCohe) * vPorcentaje / 100), candecimales)
-                                            vGravada = Math.Round(((vImporteIva * dar.Item("COTIZACION1")) / vCohe), candecimales)
+                                            vImpuesto5 += Math.Round(vImporteIva / vCohe * vPorcentaje / 100, candecimales)
+                                            vGravada = Math.Round(vImporteIva / vCohe, candecimales)
                                             row.Item("Numero7") = Math.Round(vImpuesto5, candecimales)
                                             If IsDBNull(row.Item("Numero2")) = True Then
                                                 row.Item("Numero2") = 0
@@ -453,9 +453,8 @@ Partial Public Class Informes
                                 row.Item("Numero7") = 0
                             End If
                             row.Item("Numero3") = dar.Item("EXENTAS")
-                            ' Voucher in MonInforme with FactorCambio 0: header amounts are
-                            ' written unconverted. Only the detail split multiplies by
-                            ' COTIZACION1.
+                            ' Voucher in MonInforme with FactorCambio 0: header amounts and
+                            ' the detail split are written unconverted.
                             row.Item("Numero4") = vImpuesto5 + vImpuesto10 + dar.Item("EXENTAS") + vGravadaTotal
                         Else
                             If MonSecundaria = dar.Item("CODMONEDA") Then
@@ -836,7 +835,7 @@ Partial Public Class Informes
                                         '****************************Impuestos al 10% **************************************************
                                         If vPorcIva = 10 Then
                                             ' IMPORTE is used as stored here, without COTIZACION1,
-                                            ' unlike the matching ACCION 2 branch.
+                                            ' as in the matching ACCION 2 branch.
                                             vImpuesto10 += Math.Round(vImporteIva / vCohe * vPorcentaje / 100, candecimales)
                                             vGravada = Math.Round(vImporteIva / vCohe, candecimales)
                                             row.Item("Numero2") = Math.Round(vImpuesto10, candecimales)

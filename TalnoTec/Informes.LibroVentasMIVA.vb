@@ -495,8 +495,8 @@ Partial Public Class Informes
                                     porcIva = dsIva.Tables("Table").Rows(indice1).Item("PORCENTAJEIVA")
 
                                     If porcentajeIva = 10 Then
-                                        MontoIva10 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
-                                        MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
+                                        MontoIva10 += Math.Round(((precio / cohef) * porcIva) / 100, candecimales)
+                                        MontoGravItem = Math.Round((precio / cohef), candecimales)
 
                                         fila.Item("Numero2") = Math.Round(MontoIva10, candecimales)
 
@@ -506,8 +506,8 @@ Partial Public Class Informes
 
                                     End If
                                     If porcentajeIva = 5 Then
-                                        MontoIva5 += Math.Round((((precio * dar.Item("COTIZACION1")) / cohef) * porcIva) / 100, candecimales)
-                                        MontoGravItem = Math.Round(((precio * dar.Item("COTIZACION1")) / cohef), candecimales)
+                                        MontoIva5 += Math.Round(((precio / cohef) * porcIva) / 100, candecimales)
+                                        MontoGravItem = Math.Round((precio / cohef), candecimales)
                                         fila.Item("Numero7") = Math.Round(MontoIva5, candecimales)
 
                                         If IsDBNull(fila.Item("Numero2")) Then

@@ -373,6 +373,17 @@ Public Class InformesTests
     End Sub
 
     <Fact>
+    Public Sub LibroVentasEnSuMonedaSinFactorNoConvierteLasLineasDeUnaVentaQueNoGenera()
+        ' Venta en moneda 2 a 7000 con ACCION 2 y el IVA por linea, en el libro de la moneda 2 sin factor: base 100 e IVA 10.
+        Venta(904944, 2, 7000, "NULL", 100, 10, 0)
+        Ejecutar("UPDATE CONVENTAS SET ACCION = 2 WHERE CODCONVENTAS = 904944")
+        Ejecutar("INSERT INTO MAGICIVA(CODCONVENTAS, CODIVA, IMPORTE, IMPUESTO) VALUES (904944, @p0, 110, 10)", Emp)
+        Dim mimc As DataRow = New Informes().InfLibroVentasMIMC(Esquema, Emp, "Empresa de prueba", 1, "", "01/03/2024", "31/03/2024", 0, True, 1, False, 0, 0, 0, 0, "14", 0, 0, 2, 1, 2).Tables("Detalle").Rows(0)
+        Dim miva As DataRow = New Informes().InfLibroVentasMIVA(Esquema, Emp, "Empresa de prueba", 1, "", "01/03/2024", "31/03/2024", 0, True, 1, False, 0, 0, 0, 0, "14", 0, 0, 2, 1, 2).Tables("Detalle").Rows(0)
+        Assert.Equal({10D, 110D, 10D, 110D}, {CDec(mimc("Numero2")), CDec(mimc("Numero4")), CDec(miva("Numero2")), CDec(miva("Numero4"))})
+    End Sub
+
+    <Fact>
     Public Sub LibroVentasMIMCConFactorDeCambioLeeLaBaseConPuntoDecimal()
         ' Venta en moneda 2 a 7000, informe en moneda 2 con factor 7000: base 1000 e IVA 100.
         Venta(904942, 2, 7000, CStr(Emp), 1000, 100, 0)
