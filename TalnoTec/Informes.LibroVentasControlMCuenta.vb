@@ -312,6 +312,9 @@ Partial Public Class Informes
             ds.Tables("Cabecera").Rows.Add(drw)
 
         Catch
+        Finally
+            If dar IsNot Nothing Then dar.Close()
+            ser.Cerrar(cnn)
         End Try
         Return ds
     End Function

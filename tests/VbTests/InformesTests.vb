@@ -242,15 +242,19 @@ Public Class InformesTests
     End Sub
 
     <Fact>
-    Public Sub LibroVentasControlMCuentaDeUnaSucursal()
+    Public Sub LibroVentasControlMCuentaDeUnaSucursalYCierraSuConexion()
         Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (904903, @p0, '4010101001', 'Ventas', 1, 5)", Emp)
         Venta(904933, 1, 1, CStr(Emp), 1000, 100, 0)
         Ejecutar("DELETE FROM CONVENTASDETALLE WHERE CODCONVENTAS = 904933")
         Ejecutar("INSERT INTO CONVENTASDETALLE(CODCONVENTAS, CONLINEA, CODPLANCUENTA, IMPORTEEXENTO, IMPORTENETOGRAVADO, TIPOMOVIMIENTO, COMENTARIO) VALUES (904933, 1, 904903, 0, 1000, 1, 'Venta')")
         ' Solo la sucursal 1.
-        Dim ds As DataSet = New Informes().InfLibroVentasControlMCuenta(Esquema, Emp, "Empresa de prueba", 1, "", "01/03/2024", "31/03/2024", 0, 0, 0, 0, "", "", 0, True, 1, False, 0, 0, 1, 1, "14", 0, 0, 1, 1, 0)
+        Dim informe As New Informes()
+        Dim ds As DataSet = informe.InfLibroVentasControlMCuenta(Esquema, Emp, "Empresa de prueba", 1, "", "01/03/2024", "31/03/2024", 0, 0, 0, 0, "", "", 0, True, 1, False, 0, 0, 1, 1, "14", 0, 0, 1, 1, 0)
         Assert.Equal({"4010101001"}, ds.Tables("Detalle").Rows.Cast(Of DataRow)().Select(Function(f) CStr(f("Numero5"))).ToArray())
         Assert.Equal(1, ds.Tables("Cabecera").Rows.Count)
+        ' La conexion del informe queda cerrada.
+        Dim cnn As SqlClient.SqlConnection = GetType(Informes).GetField("cnn", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(informe)
+        Assert.Equal(ConnectionState.Closed, cnn.State)
     End Sub
 
     <Fact>
