@@ -83,6 +83,8 @@ Partial Public Class Informes
                                   Optional MonInforme As Integer = 1, Optional MonPrincipal As Integer = 0, Optional MonSecundaria As Integer = 0, Optional Redondeo As Integer = 0) As DataSet
         'Cargar el resultado del ejercicio
         Dim NumeroCuentaResultado, descripcionCuentaResultado, ordenCuentaResultado As String
+        ' A factor of 0 means no conversion.
+        If FactorCambio = 0 Then FactorCambio = 1
         ds.Dispose()
         ds = New DataSet
         ds.ReadXml(Direccion)
@@ -198,10 +200,8 @@ Partial Public Class Informes
 
                     aux.Text = dar("SumasDebe")
                     aux.TextoSQL(aux.Text)
-                    ' FactorCambio must be nonzero. With its default of 0 the quotient is not
-                    ' finite and cannot be stored in the Decimal SumaD. The query already
-                    ' multiplied each line by cotizacion1, so this divides the converted total; a
-                    ' sum of 1500000 with a factor of 1000 gives 1500.
+                    ' The query already multiplied each line by cotizacion1, so this divides the
+                    ' converted total; a sum of 1500000 with a factor of 1000 gives 1500.
                     SumaD = aux.Text / FactorCambio
                     aux.Text = 0
                     aux.Text = dar("SumasHaber")

@@ -414,4 +414,12 @@ Public Class InformesTests
         Assert.Equal({7000000D, 700000D, 7700000D}, {CDec(fila("Numero1")), CDec(fila("Numero2")), CDec(fila("Numero4"))})
     End Sub
 
+    <Fact>
+    Public Sub BalanceImpositivoSinFactorDeCambio()
+        Asiento()
+        Dim ds As DataSet = New Informes().InfBalanceImpositivo(Esquema, Emp, "Empresa de prueba", 1, "", "01/01/2024", "31/12/2024", "1", "2", "3", "4", "5", "6", "7", "8", 0, 0, 0, 0, "14")
+        Dim caja As DataRow = ds.Tables("Detalle").Select("Campo2 = '1010101001'").Single()
+        Assert.Equal({500D, 500D}, {CDec(caja("Numero1")), CDec(caja("Numero5"))})
+    End Sub
+
 End Class
