@@ -15,9 +15,8 @@ Partial Public Class Informes
 
     ''' <summary>
     ''' Fills the report dataset loaded from the XML at Direccion: voucher rows by month and expense
-    ''' type into Detalle, then one header row into Cabecera. FactorCambio must be non-zero; with
-    ''' its default of 0, every Double division below gives Infinity or NaN rather than an
-    ''' exception.
+    ''' type into Detalle, then one header row into Cabecera. A FactorCambio of 0 means no
+    ''' conversion.
     ''' </summary>
     Function InfLibroCompra2(ByVal Direccion As String,
                              ByVal EmpCodigo As Long, ByVal EmpDescripcion As String,
@@ -29,6 +28,8 @@ Partial Public Class Informes
                            Optional ByVal FactorCambio As Integer = 0, Optional ByVal MonInforme As Integer = 1, Optional ByVal MonPrincipal As Integer = 0, Optional ByVal MonSecundaria As Integer = 0) As DataSet
 
 
+
+        If FactorCambio = 0 Then FactorCambio = 1
 
         ' The field must already hold a DataSet, or this throws. A dataset returned by an earlier
         ' call is disposed here, so callers must not keep using it.

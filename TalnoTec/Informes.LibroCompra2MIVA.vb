@@ -29,6 +29,8 @@ Partial Public Class Informes
 
         gravada10 = 0
         gravada5 = 0
+        ' A factor of 0 means no conversion.
+        If FactorCambio = 0 Then FactorCambio = 1
 
         ' ds is shared by the class and rebuilt from the XML so each call starts from the tables
         ' it defines. The XML must define "Detalle" and "Cabecera" with the Campo and Numero

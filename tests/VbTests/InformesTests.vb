@@ -422,4 +422,21 @@ Public Class InformesTests
         Assert.Equal({500D, 500D}, {CDec(caja("Numero1")), CDec(caja("Numero5"))})
     End Sub
 
+    <Fact>
+    Public Sub LibrosDeComprasPorTipoDeGastoSinFactorDeCambio()
+        Ejecutar("DELETE FROM TIPOGASTODET WHERE CODEMPRESA = @p0", Emp)
+        Ejecutar("DELETE FROM TIPOGASTO WHERE CODEMPRESA = @p0", Emp)
+        Ejecutar("INSERT INTO TIPOGASTO(CODTIPOGASTO, CODEMPRESA, NUMTIPOGASTO, DESTIPOGASTO) VALUES (@p0, @p0, '1', 'Gastos generales')", Emp)
+        Ejecutar("INSERT INTO TIPOGASTODET(CODTIPOGASTODET, CODTIPOGASTO, CODEMPRESA, NUMTIPOGASTODET, DESTIPOGASTODET) VALUES (@p0, @p0, @p0, '1', 'Papeleria')", Emp)
+        Proveedor(904901, "80012345-0")
+        Compra(904971, 904901, 1000)
+        Ejecutar("UPDATE CONCOMPRAS SET CODIVA = @p0, CODTIPOGASTODET = @p0 WHERE CODCONCOMPRA = 904971", Emp)
+        Dim miva As DataSet = New Informes().InfLibroCompra2MIVA(Esquema, Emp, "Empresa de prueba", 1, "", "01/03/2024", "31/03/2024", 0, "", "", True, 1, False, 0, 0, 0, 0, "14", 0)
+        Dim fila As DataRow = miva.Tables("Detalle").Select("Campo2 = '001-001-904971'").Single()
+        Assert.Equal({1000D, 100D, 1100D}, {CDec(fila("Numero1")), CDec(fila("Numero2")), CDec(fila("Numero4"))})
+        Dim libro As DataSet = New Informes().InfLibroCompra2(Esquema, Emp, "Empresa de prueba", 1, "", "01/03/2024", "31/03/2024", 0, "", "", True, 1, False, 0, 0, 0, 0, "14")
+        fila = libro.Tables("Detalle").Select("Campo2 = '001-001-904971'").Single()
+        Assert.Equal({1000D, 100D, 1100D}, {CDec(fila("Numero1")), CDec(fila("Numero2")), CDec(fila("Numero4"))})
+    End Sub
+
 End Class
