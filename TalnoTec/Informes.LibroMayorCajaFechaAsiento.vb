@@ -79,7 +79,7 @@ Partial Public Class Informes
                   " set @Hasta		= @ParHasta " & vbCrLf & _
                   " set @CuentaDesde	= @ParCuentaDesde " & vbCrLf & _
                   " set @CuentaHasta	= @ParCuentaHasta " & vbCrLf & _
-                  " /*set @cot = (select  avg(cotizacion2)  from asientos where  codempresa = @empre    AND ( fechaasiento between @Inicio and @Fin))*/ " & vbCrLf & _
+                  " set @cot = (select  avg(cotizacion2)  from asientos where  codempresa = @empre    AND ( fechaasiento between @Inicio and @Fin)) " & vbCrLf & _
                   " "
             sql = Declaracion & " /*Todas las cuentas asentables de mi Plan de Cuentas*/ " & vbCrLf & _
                     " select c.codplancuenta, c.numplancuenta, rtrim(c.desplancuenta) as Desplancuenta, /*@cot as promcot2,*/ " & vbCrLf & _
@@ -90,7 +90,13 @@ Partial Public Class Informes
                     " when 10 then cast(ppp.numplancuenta as varchar(18)) + '000'" & _
                     " end as Cuenta from plancuentas ppp where ppp.codempresa = @Empre and ppp.codplancuenta = c.codplancuenta) as  Cuenta, " & vbCrLf & _
                     " isnull((select  ltrim (str(sum(d.ImporteD * a.cotizacion1),20,4)) from detasiento d, asientos a where a.codempresa = @empre and a.codasiento = d.codasiento AND d.codplancuenta = c.codplancuenta AND (a.fechaasiento <  @Desde) AND (a.fechaasiento between @Inicio and @Fin)), 0) as TransporteSumasDebeInf, " & vbCrLf & _
-                    " isnull((select ltrim(str(sum(d.ImporteH * a.cotizacion1),20,4)) from detasiento d, asientos a where a.codempresa = @empre and a.codasiento = d.codasiento AND d.codplancuenta = c.codplancuenta AND (a.fechaasiento <  @Desde) AND (a.fechaasiento between @Inicio and @Fin)), 0) as TransporteSumasHaberInf " & vbCrLf & _
+                    " isnull((select ltrim(str(sum(d.ImporteH * a.cotizacion1),20,4)) from detasiento d, asientos a where a.codempresa = @empre and a.codasiento = d.codasiento AND d.codplancuenta = c.codplancuenta AND (a.fechaasiento <  @Desde) AND (a.fechaasiento between @Inicio and @Fin)), 0) as TransporteSumasHaberInf, " & vbCrLf & _
+                    " isnull((select ltrim(str(sum(d.ImporteH / a.cotizacion2),20,4)) from detasiento d, asientos a where a.codempresa = @empre and a.codasiento = d.codasiento AND d.codplancuenta = c.codplancuenta AND (a.fechaasiento <  @Desde) AND a.cotizacion1 = 1 AND a.cotizacion2 > 1 AND (a.fechaasiento between @Inicio and @Fin)), 0) as HaberInfGsDl, " & vbCrLf & _
+                    " isnull((select ltrim(str(sum(d.ImporteH / nullif(@cot, 0)),20,4)) from detasiento d, asientos a where a.codempresa = @empre and a.codasiento = d.codasiento AND d.codplancuenta = c.codplancuenta AND (a.fechaasiento <  @Desde) AND a.cotizacion1 = 1 AND a.cotizacion2 <= 1 AND (a.fechaasiento between @Inicio and @Fin)), 0) as HaberInfGsDlCero, " & vbCrLf & _
+                    " isnull((select sum(d.ImporteH) from detasiento d, asientos a where a.codempresa = @empre and a.codasiento = d.codasiento AND d.codplancuenta = c.codplancuenta AND (a.fechaasiento <  @Desde) AND a.cotizacion1 <> 1 AND (a.fechaasiento between @Inicio and @Fin)), 0) as HaberInfDl, " & vbCrLf & _
+                    " isnull((select ltrim(str(sum(d.ImporteD / a.cotizacion2),20,4)) from detasiento d, asientos a where a.codempresa = @empre and a.codasiento = d.codasiento AND d.codplancuenta = c.codplancuenta AND (a.fechaasiento <  @Desde) AND a.cotizacion1 = 1 AND a.cotizacion2 > 1 AND (a.fechaasiento between @Inicio and @Fin)), 0) as DebeInfGsDl, " & vbCrLf & _
+                    " isnull((select ltrim(str(sum(d.ImporteD / nullif(@cot, 0)),20,4)) from detasiento d, asientos a where a.codempresa = @empre and a.codasiento = d.codasiento AND d.codplancuenta = c.codplancuenta AND (a.fechaasiento <  @Desde) AND a.cotizacion1 = 1 AND a.cotizacion2 <= 1 AND (a.fechaasiento between @Inicio and @Fin)), 0) as DebeInfGsDlCero, " & vbCrLf & _
+                    " isnull((select sum(d.ImporteD) from detasiento d, asientos a where a.codempresa = @empre and a.codasiento = d.codasiento AND d.codplancuenta = c.codplancuenta AND (a.fechaasiento <  @Desde) AND a.cotizacion1 <> 1 AND (a.fechaasiento between @Inicio and @Fin)), 0) as DebeInfDl " & vbCrLf & _
                     " from plancuentas c where c.codempresa = @Empre " & vbCrLf & _
                     " and (select case len(p.numplancuenta) when 1 then cast(p.numplancuenta as varchar(18)) + '000000000000'" & _
                     " when 3 then cast(p.numplancuenta as varchar(18)) + '0000000000'" & _
