@@ -154,7 +154,8 @@ Public Class Revaluo
                 Dim drActivo As SqlDataReader
                 ' cnn2 carries only this reader. Unless the connection string enables MARS, a
                 ' SqlConnection allows one open reader at a time, and lookups and inserts run
-                ' while drActivo is still open. That is why three connections are opened.
+                ' while drActivo is still open. That is why drActivo has a connection of its own,
+                ' and the lookups and inserts run on cnn, inside the transaction.
                 drActivo = DrActivoFijo(codempresa, fecini, fecfin, deprecia, cnn2)
                 Try
                     While drActivo.Read
@@ -170,7 +171,7 @@ Public Class Revaluo
                         Dim drSentRevaluo As SqlDataReader
                         Try
                             ' esto es para traer datos
-                            cmd = New SqlCommand(sql, cnn3)
+                            cmd = New SqlCommand(sql, cnn, myTrans)
                             cmd.Parameters.AddWithValue("@fecini", fecini)
                             cmd.Parameters.AddWithValue("@fecfin", fecfin)
                             ' creo el datareader

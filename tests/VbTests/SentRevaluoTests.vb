@@ -45,4 +45,23 @@ Public Class SentRevaluoTests
         Assert.Equal(825000D, CDec(Ejecutar("SELECT NETO FROM REVALUO WHERE CODACTIVO = 9051 AND YEAR(INICIO) = 2024")))
     End Sub
 
+    <Fact>
+    Public Sub RevaluoQueFallaEnUnActivoNoGrabaLosAnterioresConMensaje()
+        ' El saldo de 9051 no trae cuota de depreciación: la corrida falla después de grabar 9050.
+        Ejecutar("INSERT INTO REVALUO(CODREVALUO, CODACTIVO, CODEMPRESA, CODMONEDA, INICIO, FIN, RAVALUOANTERIOR, DEPRECIAACUMULADA, ACCION) VALUES (9051, 9051, @p0, 1, @p1, @p2, 1000000, 0, 1)", Emp, New Date(2023, 1, 1), New Date(2023, 12, 31))
+        ' El mensaje del error se contesta solo.
+        Dim cierre As New Windows.Forms.Timer With {.Interval = 300}
+        AddHandler cierre.Tick, Sub()
+                                    With Windows.Forms.Application.OpenForms
+                                        For i As Integer = .Count - 1 To 0 Step -1
+                                            If .Item(i).Modal Then .Item(i).Close()
+                                        Next
+                                    End With
+                                End Sub
+        cierre.Start()
+        Assert.False(New Revaluo().Insertar(1, Emp, Emp, "01/01/2024", "31/12/2024", 1, 1, True))
+        cierre.Dispose()
+        Assert.Equal(0, CInt(Ejecutar("SELECT COUNT(*) FROM REVALUO WHERE CODEMPRESA = @p0 AND YEAR(INICIO) = 2024", Emp)))
+    End Sub
+
 End Class
