@@ -155,7 +155,7 @@ Public Class MetasProgramasBI
 
                 sql = ""
                 sql = " IF EXISTS (SELECT CODANHO, MES,DESMES,CODCENTRO FROM METAPROGRAMAS_BI  " & vbCrLf &
-                      "            WHERE CODEMPRESA = " & CodEmpresa & "  AND MES = @MesBusqueda) " & vbCrLf &
+                      "            WHERE CODEMPRESA = " & CodEmpresa & "  AND MES = @MesBusqueda AND CODANHO = @CodAnho AND CODCENTRO = @CodCentro) " & vbCrLf &
                       "    BEGIN " & vbCrLf &
                       "      /*MODIFICAR*/" & vbCrLf &
                        "      UPDATE METAPROGRAMAS_BI " & vbCrLf &

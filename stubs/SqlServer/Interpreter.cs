@@ -28,6 +28,22 @@ public sealed partial class Session
 
     int tryDepth;
 
+    /// <summary>Declares, without a value, the variables that the statement declares and that are not declared yet.</summary>
+    void DeclareOnly(TSqlStatement s, Frame f)
+    {
+        if (s == null) return;
+        var found = new Declarations();
+        s.Accept(found);
+        foreach (var el in found.List)
+            if (!f.Vars.ContainsKey(el.VariableName.Value)) DeclareVar(f, el.VariableName.Value, el.DataType);
+    }
+
+    sealed class Declarations : TSqlFragmentVisitor
+    {
+        public readonly List<DeclareVariableElement> List = new();
+        public override void ExplicitVisit(DeclareVariableStatement node) { List.AddRange(node.Declarations); base.ExplicitVisit(node); }
+    }
+
     /// <summary>Errors that end only the statement (constraints, divide by zero, truncation, RAISERROR);
     /// the others (conversion, unknown names, syntax) end the batch.</summary>
     static bool StatementLevel(Exception ex) => ex switch
@@ -89,9 +105,14 @@ public sealed partial class Session
             case SetIdentityInsertStatement: case SetErrorLevelStatement: case SetStatisticsStatement:
                 break;
             case IfStatement ifs:
-                if (EvalBool(ifs.Predicate, f)) Exec(ifs.ThenStatement, f);
-                else if (ifs.ElseStatement != null) Exec(ifs.ElseStatement, f);
-                break;
+                {
+                    // A DECLARE is scoped to the batch, as on the server: the branch not taken declares its variables too.
+                    bool then = EvalBool(ifs.Predicate, f);
+                    DeclareOnly(then ? ifs.ElseStatement : ifs.ThenStatement, f);
+                    if (then) Exec(ifs.ThenStatement, f);
+                    else if (ifs.ElseStatement != null) Exec(ifs.ElseStatement, f);
+                    break;
+                }
             case WhileStatement w:
                 while (EvalBool(w.Predicate, f))
                 {

@@ -43,4 +43,17 @@ Public Class SentMetasProgramasBI2022Tests
         Assert.Equal(4, CInt(Ejecutar("SELECT COUNT(*) FROM AUDITORIATABLAS WHERE EMPRESA = @p0", Emp)))
     End Sub
 
+    <Fact>
+    Public Sub ModificarGrabaLasMetasDeUnAnhoNuevo()
+        Dim m As New MetasProgramasBI
+        m.Insertar(Metas(), CStr(Emp), 1, Emp)
+        Dim nuevo As DataTable = Metas()
+        For Each fila As DataRow In nuevo.Rows
+            fila("CodAnho") = "2025"
+        Next
+        Assert.Equal(-1L, m.Modificar(nuevo, CStr(Emp), 1, Emp))
+        Assert.Equal(2, m.DsRecorrerDescripcion(2025, Emp, "").Tables(0).Rows.Count)
+        Assert.Equal(2, m.DsRecorrerDescripcion(2024, Emp, "").Tables(0).Rows.Count)
+    End Sub
+
 End Class
