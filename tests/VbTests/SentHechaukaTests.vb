@@ -60,4 +60,29 @@ Public Class SentHechaukaTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub LibroVentas221ListaSoloLasVentasDeLaEmpresa()
+        ' Otra empresa vende en el mismo mes a un cliente exento.
+        Ejecutar("INSERT INTO VENTASCONFIG(CODEMPRESA, CLIENTE) VALUES (@p0, 0)", Emp)
+        For Each e As Long In {Emp, Emp + 1}
+            For Each t As String In {"CONVENTAS", "VENTAS", "CLIENTES"}
+                Ejecutar("DELETE FROM " & t & " WHERE CODEMPRESA = @p0", e)
+            Next
+            Ejecutar("INSERT INTO CLIENTES(CODCLIENTE, CODEMPRESA, NUMCLIENTE, APELLIDO, NOMBRE, RUC, CLIENTEEXENTO) VALUES (@p0, @p0, '1', 'Pérez', 'Luis', @p1, @p2)", e, If(e = Emp, "80000001-2", "77777701-0"), If(e = Emp, 0, 1))
+            Ejecutar("INSERT INTO VENTAS(CODVENTA, CODEMPRESA, TIMBRADO, MODALIDADPAGO) VALUES (@p0, @p0, '12345678', '0')", e)
+            Ejecutar("INSERT INTO CONVENTAS(CODCONVENTAS, CODEMPRESA, CODCLIENTE, CODCOMPROBANTE, CODVENTA, NUMVENTA, FECCOMPROBANTE, ANULADO, EXPORTACION, IMPORTEGRABADA, IMPORTEEXENTA, COTIZACION1) " &
+                     "VALUES (@p0, @p0, @p0, @p1, @p0, @p2, @p3, 0, 0, @p4, 0, 1)", e, Emp, If(e = Emp, "0010010000055", "0010010000066"), New Date(2024, 3, 15), If(e = Emp, 100000, 70000))
+        Next
+        ' CANTIDADREGISTROS: los libros de Hechauka cuentan las ventas con RUC; el de Hechauka2, las exentas y las del cliente general.
+        Dim libros As DataTable() = {New Hechauka().CargarLibroVentas221Zendenor(Emp, 1, "01/03/2024", "31/03/2024", "0", ""),
+                                     New Hechauka().CargarLibroVentas221ZendenorOriginal_30032015(Emp, 1, "01/03/2024", "31/03/2024", "0", ""),
+                                     New Hechauka2().CargarLibroVentas221Zendenor(Emp, 1, "01/03/2024", "31/03/2024", "", "")}
+        For i As Integer = 0 To libros.Length - 1
+            Assert.Equal("001-001-0000055", Assert.Single(libros(i).Select("TIPO = 2"))("NUMVENTA"))
+            Dim cabecera As DataRow = libros(i).Select("TIPO = 1")(0)
+            Assert.Equal(If(i < 2, 1, 0), CInt(cabecera("CANTIDADREGISTROS")))
+            Assert.Equal(100000D, CDec(cabecera("MONTOTOTAL")))
+        Next
+    End Sub
+
 End Class
