@@ -651,8 +651,8 @@ namespace Contabilidad
         {
             if (dgvAyuda.RowCount > 0)
             {
-                // Escape confirms the current row just as Enter does; it does not cancel.
-                if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape)
+                // Enter confirms the current row; Escape closes without confirming it.
+                if (e.KeyCode == Keys.Return)
                 {
                     DataGridViewRow row = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
                     if (Conversions.ToInteger(row.Cells["codtipo"].Value) == 4) // NOTA DE CRÉDITO
@@ -677,6 +677,8 @@ namespace Contabilidad
                     MdlVariables.idConceptoFin = Conversions.ToInteger(row.Cells["CONCEPTO"].Value);
                     Close();
                 }
+                else if (e.KeyCode == Keys.Escape)
+                    Close();
             }
         }
 

@@ -335,7 +335,7 @@ namespace Contabilidad
         {
             if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape)
             {
-                if (dgvAyuda.CurrentRow != null)
+                if (e.KeyCode == Keys.Return && dgvAyuda.CurrentRow != null)
                 {
                     DataGridViewRow drow = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
                     MdlVariables.retornoInteger = Conversions.ToLong(drow.Cells[0].Value);

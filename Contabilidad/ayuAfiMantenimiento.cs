@@ -305,7 +305,7 @@ namespace Contabilidad
 		private void dgvAyuda_KeyDown(object sender, KeyEventArgs e)
 		{
 			if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape) {
-				if (dgvAyuda.CurrentRow != null) {
+				if (e.KeyCode == Keys.Return && dgvAyuda.CurrentRow != null) {
 					var fila = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
 					MdlVariables.retornoInteger = Conversions.ToLong(fila.Cells["id"].Value);
 				}

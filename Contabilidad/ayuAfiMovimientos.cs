@@ -328,10 +328,9 @@ namespace Contabilidad {
 	
 		private void dgvAyuda_KeyDown(System.Object sender, System.Windows.Forms.KeyEventArgs e)
 		{
-			// Escape also picks the current row and closes, just like Enter; there is no cancel
-			// that leaves the return value untouched.
+			// Enter picks the current row and closes; Escape closes leaving the return value untouched.
 			if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape) {
-				if (dgvAyuda.CurrentRow == null) {
+				if (e.KeyCode == Keys.Escape || dgvAyuda.CurrentRow == null) {
 					Close();
 					return;
 				}

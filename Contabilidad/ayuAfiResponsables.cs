@@ -289,9 +289,9 @@ namespace Contabilidad {
 	
 		private void dgvAyuda_KeyDown(System.Object sender, System.Windows.Forms.KeyEventArgs e)
 		{
-			// Enter and Escape both return the current row's id and close the window.
+			// Enter returns the current row's id and closes the window; Escape closes it returning nothing.
 			if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape) {
-				if (dgvAyuda.CurrentRow != null) {
+				if (e.KeyCode == Keys.Return && dgvAyuda.CurrentRow != null) {
 					DataGridViewRow R = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
 					MdlVariables.retornoInteger = Convert.ToInt64(R.Cells[0].Value);
 				}

@@ -361,11 +361,10 @@ namespace Contabilidad
 
         private void dgvAyuda_KeyDown(System.Object sender, KeyEventArgs e)
         {
-            // Both Enter and Escape take the current row and close. Escape does not cancel, it
-            // picks the row too.
+            // Enter takes the current row and closes; Escape closes without taking it.
             if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape)
             {
-                if (dgvAyuda.CurrentRow != null)
+                if (e.KeyCode == Keys.Return && dgvAyuda.CurrentRow != null)
                 {
                     var row = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
                     MdlVariables.retornoInteger = Conversions.ToLong(row.Cells[0].Value);

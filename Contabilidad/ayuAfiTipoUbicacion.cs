@@ -337,10 +337,10 @@ namespace Contabilidad
 
         private void dgvAyuda_KeyDown(System.Object sender, KeyEventArgs e)
         {
-            // Enter and Escape both select the current row and close the dialog.
+            // Enter selects the current row and closes the dialog; Escape closes it selecting nothing.
             if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape)
             {
-                if (dgvAyuda.CurrentRow != null)
+                if (e.KeyCode == Keys.Return && dgvAyuda.CurrentRow != null)
                 {
                     var row = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
                     MdlVariables.retornoInteger = Conversions.ToLong(row.Cells[0].Value);

@@ -297,10 +297,10 @@ namespace Contabilidad
 
         private void dgvAyuda_KeyDown(object sender, KeyEventArgs e)
         {
-            // Return and Escape both return the current row's first cell and close the form.
+            // Return returns the current row's first cell and closes the form; Escape closes it returning nothing.
             if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape)
             {
-                if (dgvAyuda.CurrentRow != null)
+                if (e.KeyCode == Keys.Return && dgvAyuda.CurrentRow != null)
                 {
                     DataGridViewRow _R = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
                     MdlVariables.retornoInteger = Conversions.ToLong(_R.Cells[0].Value);

@@ -296,7 +296,7 @@ namespace Contabilidad
         {
             if (e.KeyCode == System.Windows.Forms.Keys.Return | e.KeyCode == System.Windows.Forms.Keys.Escape)
             {
-                if (dgvAyuda.CurrentRow is not null)
+                if (e.KeyCode == System.Windows.Forms.Keys.Return && dgvAyuda.CurrentRow is not null)
                 {
                     var r = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
                     MdlVariables.retornoInteger = Conversions.ToLong(r.Cells[0].Value);

@@ -344,14 +344,15 @@ namespace Contabilidad
 
         private void dgvAyuda_KeyDown(object sender, KeyEventArgs e)
         {
-            // Both Enter and Escape pick the current row; Escape does not cancel. With no current
-            // row, nothing happens and the form stays open.
+            // Enter picks the current row; Escape closes without picking it. With no current row,
+            // nothing happens and the form stays open.
             if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape)
             {
                 if (!Information.IsNothing(dgvAyuda.CurrentRow))
                 {
                     DataGridViewRow row = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
-                    MdlVariables.retornoInteger = Conversions.ToLong(row.Cells[0].Value);
+                    if (e.KeyCode == Keys.Return)
+                        MdlVariables.retornoInteger = Conversions.ToLong(row.Cells[0].Value);
                     Close();
                 }
             }

@@ -288,7 +288,7 @@ namespace Contabilidad
 		{
 			if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape)
 			{
-				if (dgvAyuda.CurrentRow != null)
+				if (e.KeyCode == Keys.Return && dgvAyuda.CurrentRow != null)
 				{
 					DataGridViewRow dgvFila = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
 

@@ -285,14 +285,15 @@ namespace Contabilidad
 
         private void dgvAyuda_KeyDown(object sender, KeyEventArgs e)
         {
-            // Enter and Escape both select the current row; nothing is returned while there is no
-            // current row.
+            // Enter selects the current row and Escape closes selecting nothing; while there is no
+            // current row neither closes and nothing is returned.
             if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape)
             {
                 if (dgvAyuda.CurrentRow != null)
                 {
                     var withBlock = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
-                    MdlVariables.retornoInteger = Conversions.ToLong(withBlock.Cells["idCierre"].Value);
+                    if (e.KeyCode == Keys.Return)
+                        MdlVariables.retornoInteger = Conversions.ToLong(withBlock.Cells["idCierre"].Value);
                     Close();
                 }
             }

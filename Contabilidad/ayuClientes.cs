@@ -300,9 +300,10 @@ namespace Contabilidad
             {
                 DataGridViewRow fila = dgvAyuda.Rows[dgvAyuda.CurrentRow.Index];
                 // Cells[1] is taken by position, which is rutcte in the SELECT order. Users can
-                // drag columns, but that changes only DisplayIndex, not the cell index. This path
-                // hands back the raw text, as a double-click does.
-                MdlVariables.codigocte = Conversions.ToString(fila.Cells[1].Value);
+                // drag columns, but that changes only DisplayIndex, not the cell index. Return
+                // hands back the raw text, as a double-click does; Escape closes handing back nothing.
+                if (e.KeyCode == Keys.Return)
+                    MdlVariables.codigocte = Conversions.ToString(fila.Cells[1].Value);
                 Close();
             }
         }

@@ -344,7 +344,7 @@ namespace Contabilidad
         {
             System.Windows.Forms.DataGridViewRow _row = null;
           
-            if (e.KeyCode == Keys.Return | e.KeyCode == Keys.Escape)
+            if (e.KeyCode == Keys.Return)
             {
                 try
                 {
@@ -364,6 +364,8 @@ namespace Contabilidad
 
                Close();
             }
+            else if (e.KeyCode == Keys.Escape)
+                Close();
 
             if (e.KeyCode == Keys.F5)
             {

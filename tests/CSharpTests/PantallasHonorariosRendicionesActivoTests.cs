@@ -318,6 +318,37 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void AyudasConFilasSeCierranConEscapeSinElegir()
+        {
+            EnPantalla(() =>
+            {
+                // ayuBancos y ayuBienes arman su conexion con el servidor y la base de la empresa
+                string puerto = Environment.GetEnvironmentVariable("SQLSERVER_PORT");
+                MdlVariables.mi_Servidor = "127.0.0.1," + (string.IsNullOrEmpty(puerto) ? "14330" : puerto);
+                MdlVariables.bdempresa = "PELDAREX_760000000";
+                MdlVariables.usuario = "sa";
+                MdlVariables.pass = "peldarex";
+                Ejecutar("DELETE FROM afiUbicaciones WHERE id = 83; DELETE FROM priSucursales WHERE codsuc = 83; DELETE FROM conBancos WHERE idbanco = 83; DELETE FROM acfBienes WHERE id = 83");
+                Ejecutar("INSERT INTO priSucursales (codsuc, nomsuc) VALUES (83, 'CENTRAL')");
+                Ejecutar("INSERT INTO afiUbicaciones (id, nombre, sucursal, tipoUbicacion) VALUES (83, 'PATIO NORTE', 83, 0)");
+                Ejecutar("INSERT INTO conBancos (idbanco, nombre) VALUES (83, 'BANCO NORTE')");
+                Ejecutar("INSERT INTO acfBienes (id, descripcion, vidaUtil, valorBien) VALUES (83, 'LOCAL', 5, 6000000)");
+                foreach (Form ayuda in new Form[] { new ayuAfiUbicaciones(), new ayuBancos(), new ayuBienes() })
+                {
+                    // Como sus llamadores: el retorno en 0, y 0 al volver si no se eligio
+                    MdlVariables.retornoInteger = 0;
+                    ayuda.Show();
+                    var grilla = Campo<DataGridView>(ayuda, "dgvAyuda");
+                    Assert.NotNull(grilla.CurrentRow);
+                    Llamar(ayuda, "dgvAyuda_KeyDown", grilla, new KeyEventArgs(Keys.Escape));
+                    Assert.True(ayuda.IsDisposed, ayuda.Name);
+                    Assert.Equal(0L, MdlVariables.retornoInteger);
+                }
+                Ejecutar("DELETE FROM afiUbicaciones WHERE id = 83; DELETE FROM priSucursales WHERE codsuc = 83; DELETE FROM conBancos WHERE idbanco = 83; DELETE FROM acfBienes WHERE id = 83");
+            });
+        }
+
+        [Fact]
         public void AyudasDeActivoMantienenSusColumnasTrasBuscar()
         {
             EnPantalla(() =>
