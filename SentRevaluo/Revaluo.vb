@@ -15,7 +15,6 @@ Public Class Revaluo
     Dim da As SqlDataAdapter
     Dim cnn As SqlConnection
     Dim cnn2 As SqlConnection
-    Dim cnn3 As SqlConnection
     Dim myTrans As SqlTransaction
     Dim Sentfuncion2 As New Funcion.Cadenas
     Dim codrevaluo As Long
@@ -136,9 +135,6 @@ Public Class Revaluo
             cnn2 = cnnnab.Abrir
 
 
-            Dim cnnCorto As New BD.ABD
-            cnn3 = cnnCorto.Abrir
-
             Dim cmd As SqlCommand
             cmd = cnn.CreateCommand()
             codrevaluo = sentFuncion.MaximoMas1("codrevaluo", "Revaluo", cnn)
@@ -258,7 +254,6 @@ Public Class Revaluo
             Finally
                 cnn.Close()
                 cnn2.Close()
-                cnn3.Close()
             End Try
         Catch ex As Exception
             MsgBox(sql & vbCrLf & ex.Message & vbCrLf & ex.ToString)
