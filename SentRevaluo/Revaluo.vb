@@ -286,8 +286,8 @@ Public Class Revaluo
                     ' One batch runs the whole recalculation with a server cursor. Cursor rows are
                     ' ordered by INICIAL, then CODACTIVO, so every first-period row (INICIAL 0) is
                     ' inserted before any later period is built. With fecini and fecfin in year Y,
-                    ' REVALUO rows whose INICIO and FIN fall in Y-1 become period Y, and assets
-                    ' acquired in Y get their initial period Y.
+                    ' the company's REVALUO rows whose INICIO and FIN fall in Y-1 become period Y,
+                    ' and its assets acquired in Y get their initial period Y.
                     sql = " DECLARE @periodo INT; " & vbCrLf & _
                     " DECLARE @linea INT; " & vbCrLf & _
                     " DECLARE @TIPO INT; " & vbCrLf & _
@@ -318,7 +318,7 @@ Public Class Revaluo
                     "   FROM REVALUO R " & vbCrLf & _
                     "   INNER JOIN ACTIVOFIJO A ON A.CODACTIVO=R.CODACTIVO " & vbCrLf & _
                     "   WHERE  YEAR(R.INICIO) >= YEAR(@FECHAINICIO)-1 AND YEAR(R.FIN) <=YEAR(@FECHAFIN)-1 " & vbCrLf & _
-                    "   AND YEAR(R.INICIO)> = YEAR(A.FECADQUISICION) " & vbCrLf & _
+                    "   AND YEAR(R.INICIO)> = YEAR(A.FECADQUISICION) AND A.CODEMPRESA = @codempresa " & vbCrLf & _
                     "   UNION ALL " & vbCrLf & _
                     "       SELECT " & vbCrLf & _
                     "     ROW_NUMBER() OVER (PARTITION BY A.CODACTIVO ORDER BY A.FECADQUISICION) AS LINEA, " & vbCrLf & _
@@ -327,7 +327,7 @@ Public Class Revaluo
                     " 	ISNULL((SELECT COHEFICIENTE FROM COHEFICIENTE_REVALUO CO WHERE CO.AÑO=YEAR(A.FECADQUISICION)),1)COHEFI, " & vbCrLf & _
                     " 	0 INICIAL " & vbCrLf & _
                     "   FROM  ACTIVOFIJO A  " & vbCrLf & _
-                    "   WHERE  YEAR(A.FECADQUISICION) >= YEAR(@FECHAINICIO) AND YEAR(A.FECADQUISICION) <=YEAR(@FECHAFIN) " & vbCrLf & _
+                    "   WHERE  YEAR(A.FECADQUISICION) >= YEAR(@FECHAINICIO) AND YEAR(A.FECADQUISICION) <=YEAR(@FECHAFIN) AND A.CODEMPRESA = @codempresa " & vbCrLf & _
                     "   ORDER BY INICIAL,CODACTIVO " & vbCrLf & _
                     "  " & vbCrLf & _
                     " OPEN revalCursor " & vbCrLf & _
@@ -410,6 +410,7 @@ Public Class Revaluo
                     cmd.Parameters.AddWithValue("@fecini", fecini)
                     cmd.Parameters.AddWithValue("@fecfin", fecfin)
                     cmd.Parameters.AddWithValue("@fechaCompilacion", fechaCompilacion)
+                    cmd.Parameters.AddWithValue("@codempresa", codempresa)
                     ' The cursor covers every asset and period in a single call, so the timeout,
                     ' in seconds, is set far above the 30-second default.
                     cmd.CommandTimeout = 999999999

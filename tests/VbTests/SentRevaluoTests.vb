@@ -7,7 +7,7 @@ Public Class SentRevaluoTests
 
     Public Sub New()
         Preparar()
-        Ejecutar("DELETE FROM REVALUO WHERE CODEMPRESA = @p0 OR CODACTIVO IN (9050, 9051)", Emp)
+        Ejecutar("DELETE FROM REVALUO WHERE CODEMPRESA = @p0 OR CODACTIVO IN (9050, 9051, 9052)", Emp)
         For Each t As String In {"ACTIVOFIJO", "SUCURSAL", "CENTROCOSTO", "VIDAUTIL"}
             Ejecutar("DELETE FROM " & t & " WHERE CODEMPRESA = @p0", Emp)
         Next
@@ -43,6 +43,19 @@ Public Class SentRevaluoTests
         Assert.Equal(1100000D, CDec(Ejecutar("SELECT VALORREVALUO FROM REVALUO WHERE CODACTIVO = 9051 AND YEAR(INICIO) = 2024")))
         Assert.Equal(275000D, CDec(Ejecutar("SELECT CUOTADEPRE FROM REVALUO WHERE CODACTIVO = 9051 AND YEAR(INICIO) = 2024")))
         Assert.Equal(825000D, CDec(Ejecutar("SELECT NETO FROM REVALUO WHERE CODACTIVO = 9051 AND YEAR(INICIO) = 2024")))
+    End Sub
+
+    <Fact>
+    Public Sub RevaluoDelEjercicioNoTocaLosActivosDeOtraEmpresa()
+        Ejecutar("DELETE FROM ACTIVOFIJO WHERE CODACTIVO = 9052")
+        Ejecutar("INSERT INTO ACTIVOFIJO(CODACTIVO, CODEMPRESA, CODMONEDA, NUMACTIVO, DESACTIVO, FECADQUISICION, COSTO, COTIZACION1, COHEFIACTUAL, NODEPRECIAR, VALORRESIDUAL) " &
+                 "VALUES (9052, @p0, 1, 'B', 'Grua', @p1, 2000000, 1, 1, 0, 500)", Emp + 1, New Date(2023, 5, 2))
+        Dim r As New Revaluo
+        Assert.True(r.Insertar_nuevo(1, Emp, Emp, "01/01/2023", "31/12/2023", 1, 1, True))
+        Assert.True(r.Insertar_nuevo(1, Emp, Emp, "01/01/2024", "31/12/2024", 1, 1, True))
+        Assert.Equal(0, CInt(Ejecutar("SELECT COUNT(*) FROM REVALUO WHERE CODACTIVO = 9052")))
+        Assert.Equal(500D, CDec(Ejecutar("SELECT VALORRESIDUAL FROM ACTIVOFIJO WHERE CODACTIVO = 9052")))
+        Ejecutar("DELETE FROM ACTIVOFIJO WHERE CODACTIVO = 9052")
     End Sub
 
     <Fact>
