@@ -7,7 +7,7 @@ Public Class SentMetasProgramasBI2022Tests
 
     Public Sub New()
         Preparar()
-        For Each t As String In {"METAPROGRAMAS_BI", "CENTRO", "CENTROCOSTO", "USUARIO"}
+        For Each t As String In {"METAPROGRAMAS_BI", "CENTRO", "CENTROCOSTO", "USUARIO", "TIPOGASTODET"}
             Ejecutar("DELETE FROM " & t & " WHERE CODEMPRESA = @p0", Emp)
         Next
         Ejecutar("DELETE FROM AUDITORIATABLAS WHERE EMPRESA = @p0", Emp)
@@ -23,6 +23,16 @@ Public Class SentMetasProgramasBI2022Tests
         Next
         dt.Rows.Add("2024", CStr(Emp), "1", "Enero", "1.500,5", "1.000", "500")
         dt.Rows.Add("2024", CStr(Emp), "2", "Febrero", "2.000", "1.000", "500")
+        Return dt
+    End Function
+
+    Private Function Columnas(ParamArray codigoYDescripcion() As String) As DataTable
+        Dim dt As New DataTable
+        dt.Columns.Add("Codigo")
+        dt.Columns.Add("Descripcion")
+        For i As Integer = 0 To codigoYDescripcion.Length - 1 Step 2
+            dt.Rows.Add(codigoYDescripcion(i), codigoYDescripcion(i + 1))
+        Next
         Return dt
     End Function
 
@@ -54,6 +64,15 @@ Public Class SentMetasProgramasBI2022Tests
         Assert.Equal(-1L, m.Modificar(nuevo, CStr(Emp), 1, Emp))
         Assert.Equal(2, m.DsRecorrerDescripcion(2025, Emp, "").Tables(0).Rows.Count)
         Assert.Equal(2, m.DsRecorrerDescripcion(2024, Emp, "").Tables(0).Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub GrabarColumnasActualizaLaColumnaExistente()
+        Dim m As New MetasProgramasBI
+        Assert.True(m.GrabarColumnas(CInt(Emp), 1, Emp, Columnas("101", "Papeleria")))
+        Assert.True(m.GrabarColumnas(CInt(Emp), 1, Emp, Columnas("101", "Papeleria y utiles")))
+        Assert.Equal(1, CInt(Ejecutar("SELECT COUNT(*) FROM TIPOGASTODET WHERE CODEMPRESA = @p0", Emp)))
+        Assert.Equal("Papeleria y utiles", CStr(Ejecutar("SELECT DESTIPOGASTODET FROM TIPOGASTODET WHERE CODEMPRESA = @p0", Emp)))
     End Sub
 
 End Class
