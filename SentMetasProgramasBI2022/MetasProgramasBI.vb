@@ -463,7 +463,8 @@ Public Class MetasProgramasBI
 
                 If Codigo_Existente = 0 Then
                     Dim Codigo_Maximo As Long
-                    Codigo_Maximo = sentFuncion.Maximo("CODTIPOGASTODET", "TIPOGASTODET") + 1
+                    cmd2 = New SqlClient.SqlCommand("SELECT ISNULL(MAX(CODTIPOGASTODET), 0) + 1 FROM TIPOGASTODET", cnn, myTrans)
+                    Codigo_Maximo = cmd2.ExecuteScalar
 
                     sql = ""
                     sql = "INSERT INTO TIPOGASTODET(CODTIPOGASTODET, CODTIPOGASTO, NUMTIPOGASTODET, DESTIPOGASTODET, CODUSUARIO, CODEMPRESA, FECGRA) " &

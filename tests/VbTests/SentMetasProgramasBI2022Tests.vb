@@ -75,4 +75,10 @@ Public Class SentMetasProgramasBI2022Tests
         Assert.Equal("Papeleria y utiles", CStr(Ejecutar("SELECT DESTIPOGASTODET FROM TIPOGASTODET WHERE CODEMPRESA = @p0", Emp)))
     End Sub
 
+    <Fact>
+    Public Sub GrabarColumnasDaUnCodigoDistintoACadaColumnaNueva()
+        Assert.True(New MetasProgramasBI().GrabarColumnas(CInt(Emp), 1, Emp, Columnas("101", "Papeleria", "102", "Aseo")))
+        Assert.Equal(2, CInt(Ejecutar("SELECT COUNT(DISTINCT CODTIPOGASTODET) FROM TIPOGASTODET WHERE CODEMPRESA = @p0", Emp)))
+    End Sub
+
 End Class
