@@ -4,7 +4,8 @@ Imports Funcion.Funcion
 Imports Funcion.Cadenas
 
 ''' <summary>
-''' Each method opens its own connection. The connection, reader and SQL text are instance fields,
+''' Each method opens its own connection, but NuevoAsiento and GrabarAsiento run on the caller's
+''' transaction when given one. The connection, reader and SQL text are instance fields,
 ''' so calls on the same instance overwrite each other's values.
 ''' </summary>
 Public Class Asientos
@@ -33,18 +34,19 @@ Public Class Asientos
     ''' <summary>
     ''' Next entry number for the company within the fiscal period set in conparametro. The period's
     ''' maximum plus one, for example 41 becomes 42. With no entries yet in the period, the result
-    ''' is 1.
+    ''' is 1. Given the caller's transaction, it reads on that transaction's connection, so it sees
+    ''' the entries the caller saved in it.
     ''' </summary>
-    Public Function NuevoAsiento(ByVal codigo_empresa As Long) As Long
+    Public Function NuevoAsiento(ByVal codigo_empresa As Long, Optional ByVal transaccion As SqlClient.SqlTransaction = Nothing) As Long
         Dim codAsiento As Long = 1
         ser = New BD.ABD()
-        cnn = ser.Abrir
+        cnn = If(transaccion Is Nothing, ser.Abrir, transaccion.Connection)
         sql = " declare @Inicio datetime, @Fin datetime, @Emp numeric(9) " & _
                 " set @emp    = " & codigo_empresa & "    set @Inicio = (select pa.inicio from conparametro pa where codempresa = @emp) " & _
                 " set @Fin    = (select pa.fin from conparametro pa where codempresa = @emp)   SELECT isnull(MAX(NUMASIENTO),0) AS maximo FROM ASIENTOS WHERE " & _
                 "CODEMPRESA = @emp and fechaasiento  between @inicio AND @fin "
         Try
-            cmd = New SqlClient.SqlCommand(sql, cnn)
+            cmd = New SqlClient.SqlCommand(sql, cnn, transaccion)
             ' Lets the query run with practically no time limit.
             cmd.CommandTimeout = 999999999
             dr = cmd.ExecuteReader()
@@ -59,7 +61,7 @@ Public Class Asientos
                 dr.Close()
             End Try
         Finally
-            cnn.Close()
+            If transaccion Is Nothing Then cnn.Close()
         End Try
     End Function
 
@@ -70,7 +72,8 @@ Public Class Asientos
     ''' <summary>
     ''' Saves the header and all its lines in one transaction. Returns {CODASIENTO, NUMASIENTO} as
     ''' text, which is the number actually used and may be higher than numero_asiento. Both values
-    ''' are "0" if anything fails, and then nothing is kept.
+    ''' are "0" if anything fails, and then nothing is kept. Given the caller's transaction, the entry
+    ''' is saved in it, and the caller commits or rolls it back.
     ''' </summary>
     Public Function GrabarAsiento(ByVal codigo_moneda As Long, ByVal codigo_usuario As Long, _
                                 ByVal codigo_centro As Long, ByVal codigo_sucursal As Long, _
@@ -78,10 +81,10 @@ Public Class Asientos
                                 ByVal fecha_asiento As Date, ByVal cotizacion1 As Decimal, _
                                 ByVal cotizacion2 As Decimal, ByVal marca_cierre As Integer, _
                                 ByVal generado As Integer, ByVal historico As Integer, _
-                                ByVal detalles As DataTable) As String()
+                                ByVal detalles As DataTable, Optional ByVal transaccion As SqlClient.SqlTransaction = Nothing) As String()
 
         cnn = New SqlClient.SqlConnection
-        cnn = ser.Abrir
+        cnn = If(transaccion Is Nothing, ser.Abrir, transaccion.Connection)
         Dim cmd1 As SqlClient.SqlCommand = cnn.CreateCommand()
         Dim myTran As SqlClient.SqlTransaction
         Dim Resultado(1) As String
@@ -93,7 +96,7 @@ Public Class Asientos
         strFecha = b.ToString("s")
 
         ' The same name must be given to Rollback below.
-        myTran = cnn.BeginTransaction(IsolationLevel.ReadCommitted, "AsientosContables")
+        myTran = If(transaccion, cnn.BeginTransaction(IsolationLevel.ReadCommitted, "AsientosContables"))
         cmd1.Connection = cnn
         cmd1.Transaction = myTran
         Try
@@ -169,12 +172,12 @@ Public Class Asientos
                 cmd1.ExecuteNonQuery()
             Next
 
-            myTran.Commit()
+            If transaccion Is Nothing Then myTran.Commit()
             Return Resultado
         Catch ex As Exception
             ' Whether or not the rollback itself throws, the caller receives zeros.
             Try
-                myTran.Rollback("AsientosContables")
+                If transaccion Is Nothing Then myTran.Rollback("AsientosContables")
             Catch exc As SqlClient.SqlException
                 If myTran.Connection IsNot Nothing Then
                     Resultado(0) = 0
@@ -187,7 +190,7 @@ Public Class Asientos
             Return Resultado
         Finally
             ' Runs on every path, including after a failure.
-            cnn.Close()
+            If transaccion Is Nothing Then cnn.Close()
         End Try
 
 

@@ -338,19 +338,25 @@ Partial Public Class Generar
                 detAsiento2 = New DataTable
                 MakeTable2()
                 CrearDataTable(Indice)
-                asientoNuevo = sentAsientos.NuevoAsiento(EmpCodigo)
+                ' The entries, and the vouchers tied to them, are saved in the transaction, so a
+                ' failure later on undoes them all.
+                asientoNuevo = sentAsientos.NuevoAsiento(EmpCodigo, transaction)
                 Dim filaGrupo As DataRow = detAsiento3.Select("Actual = " & Indice)(0)
-                Dim codasi As Long = sentAsientos.GrabarAsiento(Codigo_De_Moneda, UsuCodigo, filaGrupo("Centro"), SucCodigo, asientoNuevo, EmpCodigo, Fecha_Asiento, filaGrupo("Cotizacion1"), filaGrupo("Cotizacion2"), 0, 1, 0, detAsiento2)(0)
+                Dim grabado As String() = sentAsientos.GrabarAsiento(Codigo_De_Moneda, UsuCodigo, filaGrupo("Centro"), SucCodigo, asientoNuevo, EmpCodigo, Fecha_Asiento, filaGrupo("Cotizacion1"), filaGrupo("Cotizacion2"), 0, 1, 0, detAsiento2, transaction)
+                Dim codasi As Long = grabado(0)
 
-                ' A zero code means the entry was not saved. The transaction is rolled back and
-                ' the array is returned as filled so far.
+                ' A zero code means the entry was not saved. The transaction is rolled back, the
+                ' entries saved before it with it, and -1 in slot 1 tells the caller so.
                 If codasi = 0 Then
                     transaction.Rollback("GenerarAsientosLibroCompras")
+                    asientos(1) = -1
                     Return asientos
                 End If
                 ' Links the vouchers of this group to the saved entry before its number is stored.
-                UpdateBoletas(Indice, codasi, 0)
-                asientos(Indice) = sentFuncion.Descripcion_Tabla("NUMASIENTO", "ASIENTOS", "CODASIENTO", codasi, EmpCodigo)
+                UpdateBoletas(Indice, codasi, 0, 0, transaction)
+                ' The number comes from GrabarAsiento: until the commit, the entry can only be read
+                ' on the transaction's connection.
+                asientos(Indice) = grabado(1)
                 Indice = Indice + 1
             Loop
             transaction.Commit()
@@ -378,14 +384,15 @@ Partial Public Class Generar
 
     ''' <summary>
     ''' Quien 0 links each voucher of group actual by its code. Quien 1 moves every voucher carrying
-    ''' CodAsiento to the new entry. This method opens its own connection.
+    ''' CodAsiento to the new entry. This method opens its own connection, or runs in the caller's
+    ''' transaction when given one.
     ''' </summary>
-    Public Sub UpdateBoletas(ByVal actual As Long, ByVal asiento As String, ByVal CodAsiento As Long, Optional ByVal Quien As Integer = 0)
+    Public Sub UpdateBoletas(ByVal actual As Long, ByVal asiento As String, ByVal CodAsiento As Long, Optional ByVal Quien As Integer = 0, Optional ByVal transaccion As SqlTransaction = Nothing)
         Dim Indice As Integer
         Dim CONX As SqlConnection
         Dim ac As New BD.ABD
         CONX = New SqlConnection
-        CONX = ac.Abrir()
+        CONX = If(transaccion Is Nothing, ac.Abrir(), transaccion.Connection)
 
         Dim largo As Integer = detAsiento3.Rows.Count
         For Indice = 1 To largo Step 1
@@ -394,12 +401,12 @@ Partial Public Class Generar
                 ' asiento is inserted into the SQL as text, so it must be numeric.
                 If Quien = 0 Then sql = "UPDATE CONCOMPRAS SET CODASIENTO = " & asiento & " WHERE CODCONCOMPRA = " & detAsiento3.Rows(Indice - 1)("Boletas") & ""
                 If Quien = 1 Then sql = "UPDATE CONCOMPRAS SET CODASIENTO = " & asiento & " WHERE CODASIENTO = " & CodAsiento & ""
-                cmd = New SqlCommand(sql, CONX)
+                cmd = New SqlCommand(sql, CONX, transaccion)
                 cmd.ExecuteNonQuery()
             End If
         Next
 
-        CONX.Close()
+        If transaccion Is Nothing Then CONX.Close()
     End Sub
 
 #End Region

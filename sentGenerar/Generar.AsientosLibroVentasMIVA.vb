@@ -273,21 +273,26 @@ Partial Public Class Generar
                 MakeTable2()
                 'añadir los datos a la tabla
                 CrearDataTable(x) 'Asignacion.Variables.Tabla.
-                NumAs = sentAsientos.NuevoAsiento(EmpCodigo)
+                ' The entries, and the sales lines tied to them, are saved in Trans1, so a failure
+                ' later on undoes them all.
+                NumAs = sentAsientos.NuevoAsiento(EmpCodigo, Trans1)
                 Dim filaAsiento As DataRow = detAsiento3.Select("Actual = " & x)(0)
-                CodAsiento = sentAsientos.GrabarAsiento(Codigo_De_Moneda, UsuCodigo, filaAsiento.Item("Centro"), SucCodigo, NumAs, EmpCodigo, Fecha_Asiento, filaAsiento.Item("Cotizacion1"), filaAsiento.Item("Cotizacion2"), 0, 1, 0, detAsiento2)(0)
+                Dim grabado As String() = sentAsientos.GrabarAsiento(Codigo_De_Moneda, UsuCodigo, filaAsiento.Item("Centro"), SucCodigo, NumAs, EmpCodigo, Fecha_Asiento, filaAsiento.Item("Cotizacion1"), filaAsiento.Item("Cotizacion2"), 0, 1, 0, detAsiento2, Trans1)
+                CodAsiento = grabado(0)
 
-                ' A code of 0 means the save failed. The work is rolled back and the array is
-                ' returned holding only the numbers of the entries saved before it.
+                ' A code of 0 means the save failed. The work is rolled back, the entries saved
+                ' before it with it, and -1 in slot 1 tells the caller that no entry was generated.
                 If CodAsiento = 0 Then
                     Trans1.Rollback("GenerarAsientosLibroVentas")
+                    NumAsiento(1) = -1
                     Return NumAsiento
                 End If
                 ' The second argument is the new entry code written into CODASIENTO. The third
-                ' argument is only read when Quien = 1, so 0 is passed here. The updates run on a
-                ' connection opened inside UpdateVentas, with no transaction set on its command.
-                UpdateVentas(x, CodAsiento, 0, 0)
-                NumAsiento(x) = sentFuncion.Descripcion_Tabla("NUMASIENTO", "ASIENTOS", "CODASIENTO", CodAsiento, EmpCodigo)
+                ' argument is only read when Quien = 1, so 0 is passed here.
+                UpdateVentas(x, CodAsiento, 0, 0, Trans1)
+                ' The number comes from GrabarAsiento: until the commit, the entry can only be read
+                ' on Trans1's connection.
+                NumAsiento(x) = grabado(1)
 
                 x += 1
             Loop
@@ -416,12 +421,13 @@ Partial Public Class Generar
         Return dr
     End Function
 
-    Public Sub UpdateVentas(ByVal actual As Long, ByVal asiento As String, ByVal CodAsiento As Long, Optional ByVal Quien As Integer = 0)
+    Public Sub UpdateVentas(ByVal actual As Long, ByVal asiento As String, ByVal CodAsiento As Long, Optional ByVal Quien As Integer = 0, Optional ByVal transaccion As SqlTransaction = Nothing)
 
         Dim i As Integer
         Dim cn As New SqlConnection
         Dim ABD1 As New BD.ABD
-        cn = ABD1.Abrir
+        ' Given the caller's transaction, the updates run in it.
+        cn = If(transaccion Is Nothing, ABD1.Abrir, transaccion.Connection)
         Dim cantidadRows As Integer = detAsiento3.Rows.Count
 
         ' Rows are numbered from 1 here, so the zero-based index is i - 1.
@@ -433,13 +439,13 @@ Partial Public Class Generar
                 If Quien = 1 Then
                     sql = "UPDATE CONVENTAS SET CODASIENTO = @Asiento WHERE CODASIENTO = " & CodAsiento & ""
                 End If
-                cmd = New SqlCommand(sql, cn)
+                cmd = New SqlCommand(sql, cn, transaccion)
                 cmd.Parameters.AddWithValue("@Asiento", asiento)
                 cmd.Parameters.AddWithValue("@Boletas", detAsiento3.Rows.Item(i - 1).Item("Boletas"))
                 cmd.ExecuteNonQuery()
             End If
         Next
-        cn.Close()
+        If transaccion Is Nothing Then cn.Close()
     End Sub
 
 End Class
