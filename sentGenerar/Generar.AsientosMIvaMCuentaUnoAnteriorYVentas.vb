@@ -104,6 +104,8 @@ Partial Public Class Generar
 
                         End If
 
+                        newasiento = sentFuncion.Maximo("CODASIENTO", "ASIENTOS") + 1
+
                         If conaux = True Then
                             asientoinicio = newasiento
                             conaux = False
@@ -113,9 +115,12 @@ Partial Public Class Generar
 
                         numinterno = 0
 
+                        ' Every batch selects @CODINI, the code of the first entry of the run, with its
+                        ' own @CODA, so the last one read gives the first and the last code.
                         sqlGeneral = " DECLARE @INICIO CHAR(30), @FIN CHAR(20), @EMP NUMERIC(9), @NUEVO AS NUMERIC(9), @CODA AS NUMERIC(18), @CODINI AS NUMERIC(18)  " & vbCrLf & _
                                      " SET @EMP    = " & EmpCodigo & " " & vbCrLf & _
                                      " SET @CODA   = (SELECT ISNULL(MAX(CODASIENTO),0) + 1 FROM ASIENTOS) " & vbCrLf & _
+                                     " SET @CODINI = " & asientoinicio & " " & vbCrLf & _
                                      " SET @INICIO = (SELECT PA.INICIO FROM CONPARAMETRO PA WHERE CODEMPRESA = @EMP)   " & vbCrLf & _
                                      " SET @FIN    = (SELECT PA.FIN FROM CONPARAMETRO PA WHERE CODEMPRESA = @EMP)  " & vbTab & "  " & vbCrLf & _
                                      " SET @NUEVO  = (SELECT ISNULL(MAX(NUMASIENTO),0) AS MAXIMO FROM ASIENTOS " & vbCrLf & _
@@ -413,10 +418,13 @@ Partial Public Class Generar
 
                         numinterno = 0
 
+                        ' Every batch selects @CODINI, the code of the first entry of the run, with its
+                        ' own @CODA, so the last one read gives the first and the last code.
                         sqlGeneral = " DECLARE @INICIO CHAR(30), @FIN CHAR(20), @EMP NUMERIC(9), @NUEVO AS NUMERIC(9), @CODA AS NUMERIC(18), @CODINI AS NUMERIC(18)  " & _
                                           " " & vbCrLf & _
                                           " SET @EMP    = " & EmpCodigo & " " & vbCrLf & _
                                              " SET @CODA   = (SELECT ISNULL(MAX(CODASIENTO),0)+1 FROM ASIENTOS) " & vbCrLf & _
+                                             " SET @CODINI = " & asientoinicio & " " & vbCrLf & _
                                              " SET @INICIO = (SELECT PA.INICIO FROM CONPARAMETRO PA WHERE CODEMPRESA = @EMP)   " & vbCrLf & _
                                              " SET @FIN    = (SELECT PA.FIN FROM CONPARAMETRO PA WHERE CODEMPRESA = @EMP)  " & vbTab & "  " & vbCrLf & _
                                              " SET @NUEVO  = (SELECT ISNULL(MAX(NUMASIENTO),0) AS MAXIMO FROM ASIENTOS " & vbCrLf & _

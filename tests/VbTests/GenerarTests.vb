@@ -305,6 +305,22 @@ Public Class GenerarTests
     End Sub
 
     <Fact>
+    Public Sub UnAsientoPorComprobanteDevuelveElPrimerYElUltimoCodigo()
+        ' Dos compras y dos ventas, un asiento por comprobante en cada libro.
+        For Each cod As Long In {904865, 904866}
+            Compra(cod, 1)
+            Ejecutar("INSERT INTO CONCOMPRASDETALLE(CODCONCOMPRA, CONLINEA, CODPLANCUENTA, IMPORTEEXENTO, IMPORTENETOGRAVADO, TIPOMOVIMIENTO, COMENTARIO) VALUES (@p0, 1, 51, 0, 1000, 0, 'Gasto')", cod)
+        Next
+        Dim r As String() = New Generar().GenerarAsientosLibroComprasMIvaMCuentaUno_ANTERIOR(1, Emp, 1, 1, 0, "")
+        Assert.Equal({CStr(Ejecutar("SELECT MIN(CODASIENTO) FROM CONCOMPRAS WHERE CODEMPRESA = @p0", Emp)), CStr(Ejecutar("SELECT MAX(CODASIENTO) FROM CONCOMPRAS WHERE CODEMPRESA = @p0", Emp))}, {r(0), r(1)})
+
+        VentasConDetalle()
+        Ejecutar("UPDATE CONVENTAS SET NUMVENTA = '2' WHERE CODCONVENTAS = 904852")
+        Dim v As String() = New Generar().GenerarAsientosLibroVentasMIvaMCuentaUno(1, Emp, 1, 1, 0, "")
+        Assert.Equal({CStr(Ejecutar("SELECT MIN(CODASIENTO) FROM CONVENTAS WHERE CODEMPRESA = @p0", Emp)), CStr(Ejecutar("SELECT MAX(CODASIENTO) FROM CONVENTAS WHERE CODEMPRESA = @p0", Emp))}, {v(0), v(1)})
+    End Sub
+
+    <Fact>
     Public Sub UnAsientoPorDiaSucursalYCaja()
         VentasConDetalle()
         Dim r As String() = New Generar().GenerarAsientosVentasActualAgrupado(1, Emp, 1, 1, 0, "", 1)
