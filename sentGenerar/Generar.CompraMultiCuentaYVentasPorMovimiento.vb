@@ -98,7 +98,7 @@ Partial Public Class Generar
                 " MAX(CA.COTIZACION1) AS COTIZACION1, MAX(CA.COTIZACION2) AS COTIZACION1, " & vbCrLf & _
                 " MAX(CA.MARCACIERRE) AS MARCACIERRE,MAX(CA.GENERADO) AS GENERADO, MAX(CA.HISTORICO) AS HISTORICO," & _
                 " MAX(CA.FECGRA) AS FECRA, GETDATE()," & _
-                " MAX(CA.CODUSUARIO) AS CODUSUARIO, 3 " & vbCrLf & _
+                " @USUCODIGO, 3 " & vbCrLf & _
                 " FROM CONCOMPRAS CC, ASIENTOS CA " & vbCrLf & _
                 " WHERE CC.CODEMPRESA = " & EmpCodigo & " " & vbCrLf & _
                 " AND CC.CODASIENTO = CA.CODASIENTO" & vbCrLf & _
@@ -128,6 +128,8 @@ Partial Public Class Generar
                         " AND CUENTAD IS NULL " & vbCrLf & _
                         " AND CUENTAH IS NULL   " & condFecha2 & " "
 
+            ' The user who reverts is the one recorded as having deleted the entries.
+            cmd0.Parameters.AddWithValue("@USUCODIGO", UsuCodigo)
             cmd0.CommandText = sql
 
             cmd0.CommandTimeout = 999999999

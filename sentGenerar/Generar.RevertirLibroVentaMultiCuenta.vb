@@ -105,7 +105,7 @@ Partial Public Class Generar
                 & " MARCACIERRE,GENERADO, HISTORICO,FECGRA, FECELIMINADO, USUELIMINADO, ELIMINADO)  " & vbCrLf _
                 & " SELECT (SELECT ISNULL(MAX(AE.CODASIENTOELI),0) FROM ASIENTOSELI AE) + ROW_NUMBER() OVER (ORDER BY CV.CODASIENTO), MAX(CA.CODASIENTO) AS CODASIENTO, MAX(CA.CODSUCURSAL) AS CODSUCURSAL, MAX(CA.CODCENTRO) AS CODCENTRO, " & vbCrLf _
                 & " MAX(CA.CODUSUARIO) AS CODUSUARIO, MAX(CA.CODEMPRESA) AS CODEMPRESA, MAX(CA.CODMONEDA) AS CODMONEDA, MAX(CA.NUMASIENTO) AS NUMASIENTO, MAX(CA.FECHAASIENTO) AS FECHAASIENTO, MAX(CA.COTIZACION1) AS COTIZACION1, MAX(CA.COTIZACION2) AS COTIZACION1, " & vbCrLf _
-                & " MAX(CA.MARCACIERRE) AS MARCACIERRE,MAX(CA.GENERADO) AS GENERADO, MAX(CA.HISTORICO) AS HISTORICO, MAX(CA.FECGRA) AS FECRA, GETDATE(), MAX(CA.CODUSUARIO) AS CODUSUARIO, 3 " & vbCrLf _
+                & " MAX(CA.MARCACIERRE) AS MARCACIERRE,MAX(CA.GENERADO) AS GENERADO, MAX(CA.HISTORICO) AS HISTORICO, MAX(CA.FECGRA) AS FECRA, GETDATE(), @UsuCodigo, 3 " & vbCrLf _
                 & " from conventas CV, ASIENTOS CA " & vbCrLf _
                 & " where CV.CODEMPRESA = " & EmpCodigo & " " & vbCrLf _
                 & " AND CV.CODASIENTO = CA.CODASIENTO" & vbCrLf _
@@ -126,7 +126,8 @@ Partial Public Class Generar
                 & " AND CODASIENTO IS NOT NULL" & vbCrLf _
                 & " " & clausulaWhereCV & " "
 
-
+            ' The user who reverts is the one recorded as having deleted the entries.
+            cmd.Parameters.AddWithValue("@UsuCodigo", UsuCodigo)
             cmd.CommandText = sql
             cmd.CommandTimeout = 999999999
             cmd.ExecuteNonQuery()

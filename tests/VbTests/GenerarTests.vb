@@ -321,6 +321,21 @@ Public Class GenerarTests
     End Sub
 
     <Fact>
+    Public Sub LaReversionAnotaAlUsuarioQueLaHace()
+        ' Asientos generados por el usuario 1 y revertidos por el 7.
+        VentasConDetalle()
+        Call New Generar().GenerarAsientosLibroVentasMIvaMCuentaPorMovimiento(1, Emp, 1, 1, 0, "", 1)
+        Call New Generar().RevertirLibroVentaMIVAMULTICUENTA(7, Emp, "", "", 0, 0, "", "")
+        Compra(904867, 1)
+        Ejecutar("INSERT INTO CONCOMPRASDETALLE(CODCONCOMPRA, CONLINEA, CODPLANCUENTA, IMPORTEEXENTO, IMPORTENETOGRAVADO, TIPOMOVIMIENTO, COMENTARIO) VALUES (904867, 1, 51, 0, 1000, 0, 'Gasto')")
+        Ejecutar("UPDATE CONCOMPRAS SET CUENTAD = NULL, CUENTAH = NULL, CODCOMPRA = CODCONCOMPRA WHERE CODCONCOMPRA = 904867")
+        Ejecutar("INSERT INTO COMPRAS(CODCOMPRA, CODEMPRESA, CODCONCOMPRA) VALUES (904867, @p0, 904867)", Emp)
+        Call New Generar().GenerarAsientosLibroComprasMIvaMCuentaUno(1, Emp, 1, 1, 0, "")
+        Call New Generar().RevertirLibroCompraMIVAMULTICUENTA(7, Emp, "", "", 0, 0, "", "", 0, False)
+        Assert.Equal(3, Contar("ASIENTOSELI WHERE CODEMPRESA = @p0 AND USUELIMINADO = 7"))
+    End Sub
+
+    <Fact>
     Public Sub UnAsientoPorDiaSucursalYCaja()
         VentasConDetalle()
         Dim r As String() = New Generar().GenerarAsientosVentasActualAgrupado(1, Emp, 1, 1, 0, "", 1)
