@@ -119,7 +119,7 @@ Partial Public Class Generar
                         " AND CC.CODIVA IS NULL" & vbCrLf & _
                         " AND CC.CUENTAD IS NULL " & vbCrLf & _
                         " AND CC.CUENTAH IS NULL   " & condFecha & " GROUP BY CC.CODASIENTO, DA.CODDETASIENTO" & vbCrLf & _
-                        " DELETE FROM DETASIENTO WHERE CODASIENTO IN (SELECT AE.CODASIENTO FROM ASIENTOSELI AE, CONCOMPRAS CC WHERE AE.CODASIENTO = CC.CODASIENTO " & _
+                        " DELETE FROM DETASIENTO WHERE CODASIENTO IN (SELECT AE.CODASIENTO FROM ASIENTOSELI AE, CONCOMPRAS CC WHERE AE.CODASIENTO = CC.CODASIENTO AND CC.CODEMPRESA = @EMPCODIGO " & _
                         condFecha & " ) " & vbCrLf & _
                         " UPDATE CONCOMPRAS SET CODASIENTO = NULL" & vbCrLf & _
                         " WHERE CODEMPRESA = " & EmpCodigo & vbCrLf & _
@@ -128,8 +128,10 @@ Partial Public Class Generar
                         " AND CUENTAD IS NULL " & vbCrLf & _
                         " AND CUENTAH IS NULL   " & condFecha2 & " "
 
-            ' The user who reverts is the one recorded as having deleted the entries.
+            ' The user who reverts is the one recorded as having deleted the entries, and only the
+            ' company's lines are deleted.
             cmd0.Parameters.AddWithValue("@USUCODIGO", UsuCodigo)
+            cmd0.Parameters.AddWithValue("@EMPCODIGO", EmpCodigo)
             cmd0.CommandText = sql
 
             cmd0.CommandTimeout = 999999999

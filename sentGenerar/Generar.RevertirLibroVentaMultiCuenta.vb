@@ -120,14 +120,16 @@ Partial Public Class Generar
                 & " AND CV.CODASIENTO IS NOT NULL" & vbCrLf _
                 & " " & clausulaWhereAS & " GROUP BY CV.CODASIENTO, DA.CODDETASIENTO" & vbCrLf _
                 & " DELETE FROM DETASIENTO WHERE CODASIENTO " & vbCrLf _
-                & " IN (SELECT AE.CODASIENTO FROM ASIENTOSELI AE, CONVENTAS CV WHERE AE.CODASIENTO = CV.CODASIENTO " & clausulaWhereAS & " ) " & vbCrLf _
+                & " IN (SELECT AE.CODASIENTO FROM ASIENTOSELI AE, CONVENTAS CV WHERE AE.CODASIENTO = CV.CODASIENTO AND CV.CODEMPRESA = @EmpCodigo " & clausulaWhereAS & " ) " & vbCrLf _
                 & " UPDATE CONVENTAS SET CODASIENTO = NULL" & vbCrLf _
                 & " where CODEMPRESA = " & EmpCodigo & "" & vbCrLf _
                 & " AND CODASIENTO IS NOT NULL" & vbCrLf _
                 & " " & clausulaWhereCV & " "
 
-            ' The user who reverts is the one recorded as having deleted the entries.
+            ' The user who reverts is the one recorded as having deleted the entries, and only the
+            ' company's lines are deleted.
             cmd.Parameters.AddWithValue("@UsuCodigo", UsuCodigo)
+            cmd.Parameters.AddWithValue("@EmpCodigo", EmpCodigo)
             cmd.CommandText = sql
             cmd.CommandTimeout = 999999999
             cmd.ExecuteNonQuery()

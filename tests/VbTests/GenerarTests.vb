@@ -336,6 +336,33 @@ Public Class GenerarTests
     End Sub
 
     <Fact>
+    Public Sub LaReversionMultiCuentaNoBorraLineasDeOtraEmpresa()
+        ' Las ventas se generan y se revierten; otra empresa genera después con los dos códigos que
+        ' quedaron libres el asiento de una venta y el de una compra, y la primera vuelve a revertir.
+        VentasConDetalle()
+        Call New Generar().GenerarAsientosLibroVentasMIvaMCuentaPorMovimiento(1, Emp, 1, 1, 0, "", 1)
+        Dim codigos As Long() = {CLng(Ejecutar("SELECT MIN(CODASIENTO) FROM CONVENTAS WHERE CODEMPRESA = @p0", Emp)), CLng(Ejecutar("SELECT MAX(CODASIENTO) FROM CONVENTAS WHERE CODEMPRESA = @p0", Emp))}
+        Call New Generar().RevertirLibroVentaMIVAMULTICUENTA(1, Emp, "", "", 0, 0, "", "")
+        Try
+            For Each c As Long In codigos
+                Ejecutar("INSERT INTO ASIENTOS(CODASIENTO, CODMONEDA, CODUSUARIO, CODCENTRO, CODSUCURSAL, NUMASIENTO, CODEMPRESA, FECHAASIENTO, COTIZACION1, COTIZACION2, MARCACIERRE, GENERADO, HISTORICO, ELIMINADO) " &
+                         "VALUES (@p0, 1, 1, 1, 1, @p0, @p1, @p2, 1, 1, 0, 1, 0, 0)", c, Emp + 100, New Date(2024, 3, 20))
+                Ejecutar("INSERT INTO DETASIENTO(CODDETASIENTO, CODASIENTO, CODPLANCUENTA, IMPORTED, IMPORTEH, COMENTARIO, ELIMINADO) VALUES (1, @p0, 13, 500, 0, 'Otra empresa', 0)", c)
+            Next
+            Ejecutar("INSERT INTO CONVENTAS(CODCONVENTAS, CODEMPRESA, NUMVENTA, FECCOMPROBANTE, ACCION, ANULADO, CODASIENTO) VALUES (904859, @p0, '9', @p1, 0, 0, @p2)", Emp + 100, New Date(2024, 3, 20), codigos(0))
+            Ejecutar("INSERT INTO CONCOMPRAS(CODCONCOMPRA, CODEMPRESA, CODCOMPRA, NUMCOMPRA, FECCOMPROBANTE, ACCION, CODASIENTO) VALUES (904869, @p0, 904869, 9, @p1, 0, @p2)", Emp + 100, New Date(2024, 3, 20), codigos(1))
+            Ejecutar("INSERT INTO COMPRAS(CODCOMPRA, CODEMPRESA, CODCONCOMPRA) VALUES (904869, @p0, 904869)", Emp + 100)
+            Call New Generar().RevertirLibroVentaMIVAMULTICUENTA(1, Emp, "", "", 0, 0, "", "")
+            Call New Generar().RevertirLibroCompraMIVAMULTICUENTA(1, Emp, "", "", 0, 0, "", "", 0, False)
+            Assert.Equal(2, CInt(Ejecutar("SELECT COUNT(*) FROM DETASIENTO WHERE CODASIENTO IN (@p0, @p1)", codigos(0), codigos(1))))
+        Finally
+            For Each t As String In {"DETASIENTO WHERE CODASIENTO IN (SELECT CODASIENTO FROM ASIENTOS WHERE CODEMPRESA = @p0)", "ASIENTOS WHERE CODEMPRESA = @p0", "CONVENTAS WHERE CODEMPRESA = @p0", "CONCOMPRAS WHERE CODEMPRESA = @p0", "COMPRAS WHERE CODEMPRESA = @p0"}
+                Ejecutar("DELETE FROM " & t, Emp + 100)
+            Next
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub UnAsientoPorDiaSucursalYCaja()
         VentasConDetalle()
         Dim r As String() = New Generar().GenerarAsientosVentasActualAgrupado(1, Emp, 1, 1, 0, "", 1)
