@@ -201,6 +201,7 @@ Partial Public Class Generar
         Dim cReader As New BD.ABD
         Dim cnn As New SqlConnection
         cnn = cReader.Abrir
+        Dim cmd As New SqlCommand
         Dim sqlTran As SqlTransaction = cnn.BeginTransaction(IsolationLevel.ReadCommitted, "InsertarAsientos")
 
         cmd.Connection = cnn
@@ -232,8 +233,8 @@ Partial Public Class Generar
             Return False
 
         Finally
-            Me.cnn.Close()
-            cReader.Cerrar(Me.cnn)
+            cnn.Close()
+            cReader.Cerrar(cnn)
 
         End Try
 

@@ -363,6 +363,12 @@ Public Class GenerarTests
     End Sub
 
     <Fact>
+    Public Sub InsertarAsientosEjecutaElLote()
+        Assert.True(New Generar().InsertarAsientos("UPDATE CONPARAMETRO SET CUENTAVENTA = 41 WHERE CODEMPRESA = " & Emp))
+        Assert.Equal(41, CInt(Ejecutar("SELECT CUENTAVENTA FROM CONPARAMETRO WHERE CODEMPRESA = @p0", Emp)))
+    End Sub
+
+    <Fact>
     Public Sub UnAsientoPorDiaSucursalYCaja()
         VentasConDetalle()
         Dim r As String() = New Generar().GenerarAsientosVentasActualAgrupado(1, Emp, 1, 1, 0, "", 1)
