@@ -420,7 +420,7 @@ Public Class Verificacion
             Return 1
 
         Finally
-            ser.Cerrar(sqlc)
+            ser.Cerrar(cnn)
 
         End Try
 

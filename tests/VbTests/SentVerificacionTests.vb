@@ -50,4 +50,12 @@ Public Class SentVerificacionTests
         Assert.Equal({"COMPRA", "VENTA"}, tipos.ToArray())
     End Sub
 
+    <Fact>
+    Public Sub VerificacionGeneralCierraSuConexion()
+        Dim v As New Verificacion
+        Assert.Equal(0L, v.VerificacionGeneral(Emp, "WHERE 1 = 1", ""))
+        Dim cnn = CType(GetType(Verificacion).GetField("cnn", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(v), SqlClient.SqlConnection)
+        Assert.Equal(ConnectionState.Closed, cnn.State)
+    End Sub
+
 End Class
