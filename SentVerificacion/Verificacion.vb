@@ -407,10 +407,11 @@ Public Class Verificacion
             Return 0
         Catch ex As Exception
             MsgBox(ex.ToString())
-            ' Only a SqlException from the rollback is absorbed here. Either way the result is 1.
+            ' A failing rollback is absorbed here: a SqlException, or the InvalidOperationException
+            ' raised when the server has already ended the transaction. Either way the result is 1.
             Try
                 myTrans.Rollback("InsertarVerificacion")
-            Catch ex2 As SqlException
+            Catch ex2 As Exception
                 If myTrans.Connection IsNot Nothing Then
 
                     Return 1
