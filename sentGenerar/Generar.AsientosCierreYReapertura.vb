@@ -59,9 +59,8 @@ Partial Public Class Generar
                     OrdenCuenta = drA.Item("NUMPLANCUENTA")
                     ' This compares the leading digits of the account number with the group code.
                     ' Example: Patrimonio "3" and account "30105" give 3 = 3. An account number
-                    ' shorter than the code makes Substring throw, which the Catch below
-                    ' passes on, ending the generation.
-                    Orden = Val(OrdenCuenta.Substring(0, Len(Patrimonio)))
+                    ' shorter than the code is compared whole, so it is not in that group.
+                    Orden = Val(Left(OrdenCuenta, Len(Patrimonio)))
 
                     ' Patrimonio is tested before Pasivo, so an account matching both prefixes is
                     ' posted once, as equity. Zero balances add no line.
@@ -72,7 +71,7 @@ Partial Public Class Generar
                         Call MakeDataSet(CanAsientos, "1010101001", "Pablo Rios", SaldoACD, "0", Comentario_Asiento2, drA.Item("codplancuenta"), 1)
                     Else
 
-                        Orden = Val(OrdenCuenta.Substring(0, Len(Pasivo)))
+                        Orden = Val(Left(OrdenCuenta, Len(Pasivo)))
                         If Orden = Val(Pasivo) And drA.Item("SALDO") <> 0 Then
                             CanAsientos = 1
                             SaldoACD = drA.Item("SALDO")
@@ -89,7 +88,7 @@ Partial Public Class Generar
                 dr1 = LeerCuentasHaber(UsuCodigo, EmpCodigo, fecini, fecfin)
                 While dr1.Read
                     OrdenCuenta = dr1.Item("NUMPLANCUENTA")
-                    Orden = Val(OrdenCuenta.Substring(0, Len(Activo)))
+                    Orden = Val(Left(OrdenCuenta, Len(Activo)))
 
                     ' Only asset accounts are taken from this read, and each is credited with its
                     ' debit balance.
@@ -340,7 +339,7 @@ Partial Public Class Generar
                 drA = LeerCuentasHaber(UsuCodigo, CStr(EmpCodigo), fecini, fecfin, True)
                 While drA.Read
                     OrdenCuenta = drA.Item("NUMPLANCUENTA")
-                    Orden = Val(OrdenCuenta.Substring(0, Len(Activo)))
+                    Orden = Val(Left(OrdenCuenta, Len(Activo)))
 
                     If Orden = Val(Activo) And drA.Item("SALDO") <> 0 Then
                         SaldoACD = drA.Item("SALDO")
@@ -355,7 +354,7 @@ Partial Public Class Generar
 
                 While dr1.Read
                     OrdenCuenta = dr1.Item("NUMPLANCUENTA")
-                    Orden = Val(OrdenCuenta.Substring(0, Len(Patrimonio)))
+                    Orden = Val(Left(OrdenCuenta, Len(Patrimonio)))
 
                     If Orden = Val(Patrimonio) And dr1.Item("SALDO") <> 0 Then
                         SaldoACH = dr1.Item("SALDO")
@@ -363,7 +362,7 @@ Partial Public Class Generar
                         Call MakeDataSet(CanAsientos, "1010101001", "Pablo Rios", "0", SaldoACH, Comentario_Asiento, dr1.Item("codplancuenta"), 1)
 
                     Else
-                        Orden = Val(OrdenCuenta.Substring(0, Len(Pasivo)))
+                        Orden = Val(Left(OrdenCuenta, Len(Pasivo)))
 
                         If Orden = Val(Pasivo) And dr1.Item("SALDO") <> 0 Then
                             SaldoACH = dr1.Item("SALDO")

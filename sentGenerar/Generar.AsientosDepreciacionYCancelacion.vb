@@ -462,8 +462,8 @@ Partial Public Class Generar
                     OrdenCuenta = Trim(snCuentasDebe.Item("NUMPLANCUENTA"))
                     ' An account belongs to a group when its leading digits, as many as the group
                     ' prefix has, equal that prefix. Example: Ingresos "4" matches "41101". A
-                    ' number shorter than the prefix throws, and line building stops there.
-                    Orden = Val(OrdenCuenta.Substring(0, Len(Ingresos)))
+                    ' number shorter than the prefix is compared whole, so it is not in that group.
+                    Orden = Val(Left(OrdenCuenta, Len(Ingresos)))
                     ' Income balances are debited to bring them to zero.
                     If Orden = Val(Ingresos) And snCuentasDebe.Item("SALDO") <> 0 Then
                         CanAsientos = 1
@@ -485,7 +485,7 @@ Partial Public Class Generar
 
                 For Each dtr In snCuentasHaberdt.Rows
                     OrdenCuenta = Trim(dtr.Item("NUMPLANCUENTA").ToString)
-                    Orden = Val(OrdenCuenta.Substring(0, Len(Egresos)))
+                    Orden = Val(Left(OrdenCuenta, Len(Egresos)))
                     ' Expense and result balances are credited.
                     If Orden = Val(Egresos) And Val(dtr.Item("SALDO")) <> 0 Then
                         CanAsientos = 1
@@ -494,7 +494,7 @@ Partial Public Class Generar
                         MakeDataSet(CanAsientos, "1010101001", "Carlos Benitez", 0, egre, Comentario_Asiento, dtr.Item("codplancuenta"), 1)  ' para determinar la cuenta de cancelacion
                     End If
 
-                    Orden = Val(OrdenCuenta.Substring(0, Len(Resultados)))
+                    Orden = Val(Left(OrdenCuenta, Len(Resultados)))
                     If Orden = Val(Resultados) And Val(dtr.Item("SALDO")) <> 0 Then
                         CanAsientos = 1
                         egre = Val(dtr.Item("SALDO"))

@@ -376,4 +376,42 @@ Public Class GenerarTests
         Assert.Equal({2200D, 2000D}, {Suma("IMPORTED", 13), Suma("IMPORTEH", 41)})
     End Sub
 
+    ''' <summary>Las cuentas con sus números y un asiento del 01/05/2024 con las líneas {código, cuenta, debe, haber}.</summary>
+    Private Sub PlanYAsiento(ByVal cuentas As Dictionary(Of Long, String), ByVal lineas As Object()())
+        For Each c As KeyValuePair(Of Long, String) In cuentas
+            Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE) VALUES (@p0, @p1, @p2, @p2, 1)", c.Key, Emp, c.Value)
+        Next
+        Ejecutar("INSERT INTO ASIENTOS(CODASIENTO, CODMONEDA, CODUSUARIO, CODCENTRO, CODSUCURSAL, NUMASIENTO, CODEMPRESA, FECHAASIENTO, COTIZACION1, COTIZACION2, MARCACIERRE, GENERADO, HISTORICO, ELIMINADO) " &
+                 "VALUES (904871, 1, 1, 1, 1, 1, @p0, @p1, 1, 1, 0, 0, 0, 0)", Emp, New Date(2024, 5, 1))
+        For Each l As Object() In lineas
+            Ejecutar("INSERT INTO DETASIENTO(CODDETASIENTO, CODASIENTO, CODPLANCUENTA, IMPORTED, IMPORTEH, COMENTARIO, ELIMINADO) VALUES (@p0, 904871, @p1, @p2, @p3, 'Mayo', 0)", l)
+        Next
+    End Sub
+
+    ' Con los grupos dados a cinco dígitos, la caja "101" es más corta que sus prefijos: no es de
+    ' esos grupos, y la cancelación de resultados y el cierre se generan sin tomarla en ellos.
+    <Fact>
+    Public Sub LaCancelacionDejaDeLadoLaCuentaMasCortaQueElGrupo()
+        Ejecutar("UPDATE CONPARAMETRO SET CUENTAVENTA = 904873 WHERE CODEMPRESA = @p0", Emp)
+        PlanYAsiento(New Dictionary(Of Long, String) From {{904871, "4010101001"}, {904872, "5010101001"}, {904873, "6010101001"}, {904874, "101"}},
+                     {New Object() {1, 904874, 1000, 0}, New Object() {2, 904871, 0, 1000}, New Object() {3, 904872, 300, 0}, New Object() {4, 904874, 0, 300}})
+        Dim r As String() = New Generar().GenerarAsientoCancelacion(1, Emp, 1, "01/01/2024", "31/12/2024", "31/12/2024", "Cancelación", "Cancelación de resultados", 1, 1, "1", "1", "101", "20101", "40101", "50101", "60101", "30101")
+        Assert.Equal("2", r(1))
+        Assert.Equal({1000D, 300D, 700D}, {Suma("IMPORTED", 904871), Suma("IMPORTEH", 904872), Suma("IMPORTEH", 904873)})
+    End Sub
+
+    <Fact>
+    Public Sub ElCierreDejaDeLadoLaCuentaMasCortaQueElGrupo()
+        Ejecutar("UPDATE CONPARAMETRO SET CUENTARESULTADO = 904874 WHERE CODEMPRESA = @p0", Emp)
+        PlanYAsiento(New Dictionary(Of Long, String) From {{904871, "101"}, {904872, "2010101001"}, {904873, "3010101001"}, {904874, "3020101001"}},
+                     {New Object() {1, 904871, 1000, 0}, New Object() {2, 904872, 0, 600}, New Object() {3, 904873, 0, 400}})
+        Dim grupos As String() = {"101", "20101", "40101", "50101", "60101", "30101"}
+        Dim r As String() = New Generar().GenerarAsientoCierre(1, Emp, 1, "01/01/2024", "31/12/2024", "31/12/2024", "Cierre", "Cierre del ejercicio", 1, 1, "1", "1", grupos(0), grupos(1), grupos(2), grupos(3), grupos(4), grupos(5))
+        Assert.Equal("2", r(1))
+        Assert.Equal({600D, 400D, 1000D}, {Suma("IMPORTED", 904872), Suma("IMPORTED", 904873), Suma("IMPORTEH", 904871)})
+        Dim ap As String() = New Generar().GenerarAsientoReapertura(1, Emp, 1, "01/01/2024", "31/12/2024", "31/12/2024", "Reapertura", 1, 1, "1", "1", grupos(0), grupos(1), grupos(2), grupos(3), grupos(4), grupos(5))
+        Assert.Equal("3", ap(1))
+        Assert.Equal({2000D, 1200D, 800D}, {Suma("IMPORTED", 904871), Suma("IMPORTEH", 904872), Suma("IMPORTEH", 904873)})
+    End Sub
+
 End Class
