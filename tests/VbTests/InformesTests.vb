@@ -112,6 +112,23 @@ Public Class InformesTests
         Assert.Equal(500D, CDec(ds.Tables("Detalle").Select("Campo2 = '2010101001'").Single()("Numero5")))
     End Sub
 
+    ''' <summary>Libro mayor compendio de marzo de 2024 entre las cuentas dadas, en moneda 1 sin factor de cambio.</summary>
+    Private Function MayorCompendio(ByVal informes As Informes, ByVal desde As String, ByVal hasta As String) As DataRow()
+        Return informes.InfMayorCompendio(Esquema, Emp, "Empresa de prueba", 1, desde, hasta, "", "01/03/2024", "31/03/2024", 0, 0, 0, 0, "", "", 0, 0, 0, 0, 0, "14", 0, 1, 1, 2).Tables("Detalle").Rows.Cast(Of DataRow)().ToArray()
+    End Function
+
+    <Fact>
+    Public Sub MayorCompendioSoloDeLasCuentasElegidas()
+        ' Una compra a Caja (1010101001) y otra a Proveedores (2010101001); el rango 2 a 2010101001 deja la segunda.
+        Asiento()
+        Proveedor(904901, "80012345-0")
+        Compra(904981, 904901, 1000)
+        Compra(904982, 904901, 2000)
+        Ejecutar("UPDATE CONCOMPRAS SET CUENTAD = 904901 WHERE CODCONCOMPRA = 904981")
+        Ejecutar("UPDATE CONCOMPRAS SET CUENTAD = 904902 WHERE CODCONCOMPRA = 904982")
+        Assert.Equal({"904982"}, MayorCompendio(New Informes(), "2", "2010101001").Select(Function(f) CStr(f("Campo1"))).ToArray())
+    End Sub
+
     <Fact>
     Public Sub CoaSumaPorProveedorYSeparaLosMenoresDeQuinientosMil()
         Proveedor(904901, "80012345-0")
