@@ -56,6 +56,7 @@ Partial Public Class Informes
 
         ' A date range applies only when both ends are given. Stored dates are read as style 103
         ' (dd/mm/yyyy). Single quotes are doubled so the bounds stay string literals.
+        RangoFecha = ""
         If Desde_Fecha_Comprobante <> "" And Hasta_Fecha_Comprobante <> "" Then
             ' RangoFecha is used twice: in the COTIZACION3 subquery and in the main WHERE clause.
             RangoFecha = RangoFecha & "AND CONVERT(datetime, COM.FECCOMPROBANTE, 103) BETWEEN " & _

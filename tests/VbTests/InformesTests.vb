@@ -130,6 +130,18 @@ Public Class InformesTests
     End Sub
 
     <Fact>
+    Public Sub MayorCompendioDeMarzoDespuesDeOtrasFechas()
+        ' El mismo Informes, como la pantalla, primero con febrero y luego con marzo.
+        Asiento()
+        Proveedor(904901, "80012345-0")
+        Compra(904983, 904901, 1000)
+        Ejecutar("UPDATE CONCOMPRAS SET CUENTAD = 904901 WHERE CODCONCOMPRA = 904983")
+        Dim informes As New Informes()
+        informes.InfMayorCompendio(Esquema, Emp, "Empresa de prueba", 1, "0", "9", "", "01/02/2024", "29/02/2024", 0, 0, 0, 0, "", "", 0, 0, 0, 0, 0, "14", 0, 1, 1, 2)
+        Assert.Single(MayorCompendio(informes, "0", "9"))
+    End Sub
+
+    <Fact>
     Public Sub CoaSumaPorProveedorYSeparaLosMenoresDeQuinientosMil()
         Proveedor(904901, "80012345-0")
         Proveedor(904902, "1234567-9")
