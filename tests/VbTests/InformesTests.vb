@@ -142,6 +142,17 @@ Public Class InformesTests
     End Sub
 
     <Fact>
+    Public Sub MayorCompendioConLaGravadaSinIva()
+        ' Compra en moneda 1 con base 1000 e IVA 100: la gravada guardada (1100) lleva el IVA.
+        Asiento()
+        Proveedor(904901, "80012345-0")
+        Compra(904984, 904901, 1000)
+        Ejecutar("UPDATE CONCOMPRAS SET CUENTAD = 904901 WHERE CODCONCOMPRA = 904984")
+        Dim fila As DataRow = MayorCompendio(New Informes(), "0", "9").Single()
+        Assert.Equal({1000D, 100D, 1100D}, {CDec(fila("Numero1")), CDec(fila("Numero2")), CDec(fila("Numero5"))})
+    End Sub
+
+    <Fact>
     Public Sub CoaSumaPorProveedorYSeparaLosMenoresDeQuinientosMil()
         Proveedor(904901, "80012345-0")
         Proveedor(904902, "1234567-9")
