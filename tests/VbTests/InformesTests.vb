@@ -256,6 +256,15 @@ Public Class InformesTests
     End Sub
 
     <Fact>
+    Public Sub HojaTrabajoUltima2SinCuotasDelAnioAnteriorGuardaElRevaluo()
+        ' Sin REVALUO de 2023: no hay cuotas del año anterior que restar al neto.
+        Activo(2022, 800000, 200000, 600000)
+        Dim ds As DataSet = New Informes().InfHojaTrabajoUltima_2(Esquema, Emp, "Empresa de prueba", 1, "", "01/01/2024", "31/12/2024", 0, 0, 0, 0, 0, True, "1", False, True)
+        Assert.Equal(800000D, CDec(ds.Tables("Detalle").Rows.Cast(Of DataRow)().Single()("Numero16")))
+        Assert.Equal(400000D, CDec(Ejecutar("SELECT DEPREACU FROM REVALUO WHERE CODREVALUO = 904942")))
+    End Sub
+
+    <Fact>
     Public Sub HojaTrabajo2024CuentaLasFilasYNoDaPorDepreciadoElBienConValorNeto()
         Activo(2022, 800000, 200000, 600000)
         Dim ds As DataSet = New Informes().InfHojaTrabajo_2024(Esquema, Emp, "Empresa de prueba", 1, "", "01/01/2024", "31/12/2024", 0, 0, 0, 0, 0, False, "", False, True)
