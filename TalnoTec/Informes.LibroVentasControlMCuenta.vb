@@ -8,8 +8,8 @@ Partial Public Class Informes
 
     ''' <summary>
     ''' Fills the report layout read from Direccion with one Detalle row per voucher detail line and
-    ''' one Cabecera row describing the filters. Any exception ends the fill, and the data set is
-    ''' returned as filled up to that point.
+    ''' one Cabecera row describing the filters. Any exception ends the fill and goes on to the
+    ''' caller once the reader and the connection are closed.
     ''' </summary>
     Public Function InfLibroVentasControlMCuenta(ByVal Direccion As String, ByVal EmpCodigo As Long, ByVal EmpDescripcion As String, ByVal SucCodigo As Long, ByVal SucDescripcion As String, ByVal Desde_Fecha_Comprobante As String, ByVal Hasta_Fecha_Comprobante As String, ByVal Desde_Numero_Comprobante As Long, ByVal Hasta_Numero_Comprobante As Long, ByVal Desde_Numero_Compra As Long, ByVal Hasta_Numero_Compra As Long, ByVal Desde_Fecha_Grabacion As String, ByVal Hasta_Fecha_Grabacion As String, ByVal Nulo As Integer, ByVal NumeroDePagina As Boolean, ByVal Filtro_No_Generar As Integer, ByVal Mostrar_Marca_No_Generar As Boolean, ByVal Desde_Centro_De_Costos As Long, ByVal Hasta_Centro_De_Costos As Long, ByVal Desde_Sucursal As Long, ByVal Hasta_Sucursal As Long, ByVal Tamano_Titulo As String, ByVal candecimales As Integer, Optional ByVal FactorCambio As Integer = Nothing, Optional ByVal MonInforme As Integer = 1, Optional ByVal MonPrincipal As Integer = Nothing, Optional ByVal MonSecundaria As Integer = Nothing) As DataSet
 
@@ -311,7 +311,6 @@ Partial Public Class Informes
 
             ds.Tables("Cabecera").Rows.Add(drw)
 
-        Catch
         Finally
             If dar IsNot Nothing Then dar.Close()
             ser.Cerrar(cnn)

@@ -306,6 +306,21 @@ Public Class InformesTests
         Assert.Equal(ConnectionState.Closed, cnn.State)
     End Sub
 
+    ''' <summary>Venta de 1000 mas IVA 100 con su linea al haber de Ventas (4010101001), y el libro por cuenta de marzo en la moneda 1 con 2 decimales.</summary>
+    Private Function LibroVentasControlMCuenta(ByVal moneda As Integer, ByVal cotizacion As Decimal) As DataSet
+        Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (904903, @p0, '4010101001', 'Ventas', 1, 5)", Emp)
+        Venta(904934, moneda, cotizacion, CStr(Emp), 1000, 100, 0)
+        Ejecutar("DELETE FROM CONVENTASDETALLE WHERE CODCONVENTAS = 904934")
+        Ejecutar("INSERT INTO CONVENTASDETALLE(CODCONVENTAS, CONLINEA, CODPLANCUENTA, IMPORTEEXENTO, IMPORTENETOGRAVADO, TIPOMOVIMIENTO, COMENTARIO) VALUES (904934, 1, 904903, 0, 1000, 1, 'Venta')")
+        Return New Informes().InfLibroVentasControlMCuenta(Esquema, Emp, "Empresa de prueba", 1, "", "01/03/2024", "31/03/2024", 0, 0, 0, 0, "", "", 0, True, 1, False, 0, 0, 1, 1, "14", 2, 0, 1, 1, 0)
+    End Function
+
+    <Fact>
+    Public Sub LibroVentasControlMCuentaSinCotizacionDaElError()
+        ' Venta en moneda 2 sin cotizacion: no se puede convertir a la moneda 1.
+        Assert.Throws(Of ArgumentException)(Function() LibroVentasControlMCuenta(2, 0))
+    End Sub
+
     <Fact>
     Public Sub LibroDiarioPorFechaDeGrabacionEnOrdenDeFechas()
         Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (904901, @p0, '1010101001', 'Caja', 1, 5)", Emp)
