@@ -24,6 +24,8 @@ Partial Public Class Informes
         aux.TxtMonedaDecimales = candecimales
         aux1.TxtMonedaDecimales = candecimales
         aux2.TxtMonedaDecimales = candecimales
+        ' The rate keeps its decimals here; the class field of the same name is an Integer.
+        Dim tempCotizacion2 As Double
 
 
         Try
@@ -42,12 +44,12 @@ Partial Public Class Informes
             ' The join with CONVENTASDETALLE yields one row per detail line, so voucher totals
             ' (GRAVADAS, TOTAL and the rest) repeat on every line of a voucher. The INF columns
             ' are those amounts multiplied by COTIZACION1. COTIZACION2 and COTIZACION3 are cast to
-            ' NUMERIC with no decimals, and COTIZACION3 is the average COTIZACION2 over the
+            ' FLOAT, so their decimals are kept, and COTIZACION3 is the average COTIZACION2 over the
             ' filtered dates.
             sql = " DECLARE @EMPRE AS NUMERIC(9)  " & vbCrLf & _
                   " SET @EMPRE =   " & EmpCodigo & "    " & vbCrLf & _
                   " SELECT  VEN.NUMCOMPROBANTE, VEN.CODCOMPROBANTE, RTRIM(COMPRO.DESCOMPROBANTE) AS DESCOMPROBANTE, " & vbCrLf & _
-                  " ISNULL (VEN.COTIZACION1,0) AS COTIZACION1,ISNULL (CAST (VEN.COTIZACION2 AS NUMERIC),0) AS COTIZACION2, ISNULL (VEN.CODMONEDA,0) AS CODMONEDA, " & vbCrLf & _
+                  " ISNULL (VEN.COTIZACION1,0) AS COTIZACION1,ISNULL (CAST (VEN.COTIZACION2 AS FLOAT),0) AS COTIZACION2, ISNULL (VEN.CODMONEDA,0) AS CODMONEDA, " & vbCrLf & _
                   " CONVERT(CHAR(10), VEN.FECCOMPROBANTE, 103) AS FECCOMPROBANTE, VEN.CODCONVENTAS, VEN.NUMVENTA,  " & vbCrLf & _
                   " (RTRIM(CLI.APELLIDO) + ' ' + RTRIM(CLI.NOMBRE)) AS CLIENTE, CLI.RUC, " & vbCrLf & _
                   " VEN.IMPORTEBASEIMPO AS GRAVADAS, VEN.IMPORTEIVA AS IMPUESTOS, VEN.IMPORTEEXENTA AS EXENTAS,  " & vbCrLf & _
@@ -60,7 +62,7 @@ Partial Public Class Informes
                   " ISNULL (((VEN.IMPORTEBASEIMPO * VEN.COTIZACION1)),0) AS GRAVADASINF,ISNULL (((VEN.IMPORTEIVA * VEN.COTIZACION1)),0) AS IMPUESTOSINF, " & vbCrLf & _
                   " ISNULL ((((VEN.IMPORTEBASEIMPO + VEN.IMPORTEIVA + VEN.IMPORTEEXENTA)* (VEN.COTIZACION1))),0) AS TOTALINF, " & vbCrLf & _
                   " ISNULL (((VEN.IMPORTEEXENTA * VEN.COTIZACION1)),0)  AS EXENTASINF,  " & vbCrLf & _
-                  " CAST (ISNULL ((SELECT AVG (VEN.COTIZACION2)FROM CONVENTAS VEN, CLIENTES CLI WHERE VEN.CODEMPRESA = @EMPRE AND VEN.CODCLIENTE = VEN.CODCLIENTE " & RangoFecha & " ),0)AS NUMERIC) AS COTIZACION3  " & vbCrLf & _
+                  " CAST (ISNULL ((SELECT AVG (VEN.COTIZACION2)FROM CONVENTAS VEN, CLIENTES CLI WHERE VEN.CODEMPRESA = @EMPRE AND VEN.CODCLIENTE = VEN.CODCLIENTE " & RangoFecha & " ),0)AS FLOAT) AS COTIZACION3  " & vbCrLf & _
                   " FROM CONVENTAS VEN, CLIENTES CLI, TIPOCOMPROBANTE COMPRO, PLANCUENTAS PLA, CONVENTASDETALLE CD " & vbCrLf & _
                   " WHERE VEN.CODEMPRESA = @EMPRE AND CLI.CODCLIENTE = VEN.CODCLIENTE AND CD.CODCONVENTAS=VEN.CODCONVENTAS AND PLA.CODPLANCUENTA=CD.CODPLANCUENTA  " & vbCrLf & _
                   " AND COMPRO.CODCOMPROBANTE = VEN.CODCOMPROBANTE" & vbTab
@@ -190,8 +192,7 @@ Partial Public Class Informes
                     End If
                 Else
                     ' Without a factor, the voucher's own COTIZACION2 is the divisor, and the
-                    ' period average is used when that is 0. Both values are whole numbers because
-                    ' of the NUMERIC cast.
+                    ' period average is used when that is 0. Both keep their decimals.
                     tempCotizacion2 = dar!COTIZACION2
 
                     If tempCotizacion2 = 0 Then

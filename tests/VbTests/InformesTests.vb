@@ -322,6 +322,13 @@ Public Class InformesTests
     End Sub
 
     <Fact>
+    Public Sub LibroVentasControlMCuentaConvierteConLaCotizacionConDecimales()
+        ' Venta en moneda 2 a 7350,5: base 1000 e IVA 100 en esa moneda.
+        Dim fila As DataRow = LibroVentasControlMCuenta(2, 7350.5D).Tables("Detalle").Rows(0)
+        Assert.Equal({1000D, 100D}, {CDec(fila("Numero1")), CDec(fila("Numero2"))})
+    End Sub
+
+    <Fact>
     Public Sub LibroDiarioPorFechaDeGrabacionEnOrdenDeFechas()
         Ejecutar("INSERT INTO PLANCUENTAS(CODPLANCUENTA, CODEMPRESA, NUMPLANCUENTA, DESPLANCUENTA, ASENTABLE, NIVELCUENTA) VALUES (904901, @p0, '1010101001', 'Caja', 1, 5)", Emp)
         ' Asiento 1 grabado el 15/02/2024 y asiento 2 el 02/03/2024.
