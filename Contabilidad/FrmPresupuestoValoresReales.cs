@@ -299,9 +299,11 @@ namespace Contabilidad
 
         private void FrmPresupuestoValoresReales_Load(object sender, System.EventArgs e)
         {
-            // The fiscal year is fixed here. Load runs before Shown, so Actualizar always sees
-            // this value.
-            periodo = 2013;
+            // The fiscal year is the company's, from its parameters. Load runs before Shown, so
+            // Actualizar always sees this value.
+            var parametros = new ClsParametrosCon(MdlVariables.StrCon);
+            parametros.Leer();
+            periodo = parametros.Periodo;
             // Tag 0 means keep running and 1 means cancel. It is reset on every load so that a
             // reused form does not start out cancelled.
             ButtonX1.Tag = 0;

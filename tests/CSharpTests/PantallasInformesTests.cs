@@ -170,6 +170,32 @@ namespace CSharpTests
         }
 
         [Fact]
+        public void ValoresRealesDelPresupuestoSonLosDelPeriodoDeLosParametrosConMensaje()
+        {
+            EnPantalla(() =>
+            {
+                Ejecutar("DELETE FROM preGrupos WHERE periodo = 2082; DELETE FROM preValores WHERE periodo = 2082; DELETE FROM conComprobantes WHERE periodo = 2082");
+                Ejecutar("INSERT INTO preGrupos (periodo, codigo, descripcion, cuenta) VALUES (2082, 3000, 'GASTOS GENERALES', '5101001')");
+                Ejecutar("INSERT INTO conComprobantes (periodo, tipo, numero, linea, mes, fecha, cuenta, debe, haber, glosa_linea, item, uni_negocio) VALUES (2082, 1, 1, 1, 3, @p0, '5101001', 250, 0, 'Prueba', 1, 1)", new DateTime(2082, 3, 10));
+                object periodo = Ejecutar("SELECT periodo FROM conParametros");
+                Ejecutar("UPDATE conParametros SET periodo = 2082");
+                try
+                {
+                    // Al mostrarse calcula los reales del periodo, avisa que termino y se cierra.
+                    var reales = new FrmPresupuestoValoresReales();
+                    reales.Show();
+                    Application.DoEvents();
+                }
+                finally
+                {
+                    Ejecutar("UPDATE conParametros SET periodo = @p0", periodo);
+                }
+
+                Assert.Equal(250m, Convert.ToDecimal(Ejecutar("SELECT marreal FROM preValores WHERE periodo = 2082 AND grupo = 3000 AND item = 1 AND unineg = 1")));
+            });
+        }
+
+        [Fact]
         public void GruposIfrsMuestranLasCuentasDelGrupoElegidoYGuardanSinLasFilasSinCodigo()
         {
             EnPantalla(() =>
