@@ -312,6 +312,8 @@ Partial Public Class Informes
 
             ds.Tables("Cabecera").Rows.Add(drw)
 
+        Catch
+            Throw
         Finally
             If dar IsNot Nothing Then dar.Close()
             ser.Cerrar(cnn)

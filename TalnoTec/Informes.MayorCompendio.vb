@@ -124,11 +124,12 @@ Partial Public Class Informes
             sql = sql & " AND CAST(COM.NUMCOMPRA AS NUMERIC(25))     BETWEEN " & Desde_Numero_Compra & " AND " & Hasta_Numero_Compra & ""
         End If
 
-        ' The debit account, padded to 13 characters as the bounds are, must fall in the range.
-        sql = sql & " AND (SELECT CASE LEN(PLA.NUMPLANCUENTA) WHEN 1 THEN CAST(PLA.NUMPLANCUENTA AS VARCHAR(18)) + '000000000000' " & _
+        ' The debit account, padded to 13 characters as the bounds are, must fall in the range; a
+        ' purchase with no debit account counts as account 0, as its DEBITO column shows.
+        sql = sql & " AND ISNULL((SELECT CASE LEN(PLA.NUMPLANCUENTA) WHEN 1 THEN CAST(PLA.NUMPLANCUENTA AS VARCHAR(18)) + '000000000000' " & _
             "WHEN 3 THEN CAST(PLA.NUMPLANCUENTA AS VARCHAR(18)) + '0000000000' WHEN 5 THEN CAST(PLA.NUMPLANCUENTA AS VARCHAR(18)) + '00000000' " & _
             "WHEN 7 THEN CAST(PLA.NUMPLANCUENTA AS VARCHAR(18)) + '000000' WHEN 10 THEN CAST(PLA.NUMPLANCUENTA AS VARCHAR(18)) + '000' END " & _
-            "FROM PLANCUENTAS PLA WHERE PLA.CODPLANCUENTA = COM.CUENTAD AND PLA.CODEMPRESA = @EMPRE) BETWEEN @CuentaDesde AND @CuentaHasta "
+            "FROM PLANCUENTAS PLA WHERE PLA.CODPLANCUENTA = COM.CUENTAD AND PLA.CODEMPRESA = @EMPRE), '0000000000000') BETWEEN @CuentaDesde AND @CuentaHasta "
 
         sql = sql & RangoFecha
         ' This sort gives the order of the detail rows in the report.
