@@ -104,9 +104,8 @@ Partial Public Class Generar
 
                         End If
 
-                        newasiento = sentFuncion.Maximo("CODASIENTO", "ASIENTOS") + 1
-
                         If conaux = True Then
+                            newasiento = sentFuncion.Maximo("CODASIENTO", "ASIENTOS") + 1
                             asientoinicio = newasiento
                             conaux = False
                         End If
